@@ -1,0 +1,71 @@
+Namespace CRM.Forms
+Partial Class xCRC150011
+    Inherits eBookGeneralRibbonForm
+
+    Friend WithEvents FirstSplitterControl As DevExpress.XtraEditors.SplitterControl
+    Friend WithEvents StatsLayoutControl As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents StatusLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents CountryLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents SegmentoLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents ParentCompanyLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents ClaveTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents GiroLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents ExecutiveLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents StateLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents LayoutControlGroup1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents StatsLayoutControlGroup As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents CoreBusinessLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ExecutiveLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents StateLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ParentIdLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents CodeLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents MarketSegmentLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents CountryLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents StatusLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents GeneralSplitContainerControl As DevExpress.XtraEditors.SplitContainerControl
+    Friend WithEvents GeneralInfoLayoutControl As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents TipoComboBoxEdit As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents RFCTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents CodigoPostalFiscalTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents StateTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents PaisFiscalTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents NombreComercialTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents FaxTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents MunicipioTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TelefonoTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents EmailTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LocalidadTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents NoInteriorTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ReferenciaTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents NoExteriorTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents RazonSocialTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents CalleTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ColoniaFiscalTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LayoutControlGroup2 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents ComercialNameLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents RazonSocialLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents StreetLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents OutdoorNumberLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents IndoorNumberLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ReferenceLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ColoniaLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LocalidadLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents MunicipioLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EStateLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents PostCodeLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmailLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents PhoneLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents FaxLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents RFCLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents RFCTypeLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents AditionalInfoXtraTabControl As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents ContactsXtraTabPage As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents ContactGridPanelControl As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents ContactsGridControl As DevExpress.XtraGrid.GridControl
+    Friend WithEvents ContactsGridView As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents ContactNameGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ContactPositionGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ContactEmailGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+End Class
+End Namespace

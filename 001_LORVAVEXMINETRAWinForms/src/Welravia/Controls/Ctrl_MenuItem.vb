@@ -1,0 +1,4 @@
+Namespace Welravia.Controls
+Public Class Ctrl_MenuItem
+End Class
+End Namespace

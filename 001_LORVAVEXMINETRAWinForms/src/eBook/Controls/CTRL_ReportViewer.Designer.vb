@@ -1,0 +1,306 @@
+Namespace eBOOK.Controls
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class CTRL_ReportViewer
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim SuperToolTip11 As DevExpress.Utils.SuperToolTip = New DevExpress.Utils.SuperToolTip()
+        Dim ToolTipTitleItem11 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem()
+        Dim ToolTipItem11 As DevExpress.Utils.ToolTipItem = New DevExpress.Utils.ToolTipItem()
+        Dim ToolTipSeparatorItem11 As DevExpress.Utils.ToolTipSeparatorItem = New DevExpress.Utils.ToolTipSeparatorItem()
+        Dim ToolTipTitleItem12 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem()
+        Dim SuperToolTip12 As DevExpress.Utils.SuperToolTip = New DevExpress.Utils.SuperToolTip()
+        Dim ToolTipTitleItem13 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem()
+        Dim ToolTipItem12 As DevExpress.Utils.ToolTipItem = New DevExpress.Utils.ToolTipItem()
+        Dim ToolTipSeparatorItem12 As DevExpress.Utils.ToolTipSeparatorItem = New DevExpress.Utils.ToolTipSeparatorItem()
+        Dim ToolTipTitleItem14 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem()
+        Dim SuperToolTip13 As DevExpress.Utils.SuperToolTip = New DevExpress.Utils.SuperToolTip()
+        Dim ToolTipTitleItem15 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem()
+        Dim ToolTipItem13 As DevExpress.Utils.ToolTipItem = New DevExpress.Utils.ToolTipItem()
+        Dim ToolTipSeparatorItem13 As DevExpress.Utils.ToolTipSeparatorItem = New DevExpress.Utils.ToolTipSeparatorItem()
+        Dim ToolTipTitleItem16 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem()
+        Dim SuperToolTip14 As DevExpress.Utils.SuperToolTip = New DevExpress.Utils.SuperToolTip()
+        Dim ToolTipTitleItem17 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem()
+        Dim ToolTipItem14 As DevExpress.Utils.ToolTipItem = New DevExpress.Utils.ToolTipItem()
+        Dim ToolTipSeparatorItem14 As DevExpress.Utils.ToolTipSeparatorItem = New DevExpress.Utils.ToolTipSeparatorItem()
+        Dim ToolTipTitleItem18 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem()
+        Dim SuperToolTip1 As DevExpress.Utils.SuperToolTip = New DevExpress.Utils.SuperToolTip()
+        Dim ToolTipTitleItem1 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem()
+        Dim ToolTipItem1 As DevExpress.Utils.ToolTipItem = New DevExpress.Utils.ToolTipItem()
+        Dim ToolTipSeparatorItem1 As DevExpress.Utils.ToolTipSeparatorItem = New DevExpress.Utils.ToolTipSeparatorItem()
+        Dim ToolTipTitleItem2 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem()
+        Dim SuperToolTip2 As DevExpress.Utils.SuperToolTip = New DevExpress.Utils.SuperToolTip()
+        Dim ToolTipTitleItem3 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem()
+        Dim ToolTipItem2 As DevExpress.Utils.ToolTipItem = New DevExpress.Utils.ToolTipItem()
+        Dim ToolTipSeparatorItem2 As DevExpress.Utils.ToolTipSeparatorItem = New DevExpress.Utils.ToolTipSeparatorItem()
+        Dim ToolTipTitleItem4 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(CTRL_ReportViewer))
+        Me.ReportGridControl = New DevExpress.XtraGrid.GridControl()
+        Me.ReportGridView = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.ReportRibbonPage = New DevExpress.XtraBars.Ribbon.RibbonPage()
+        Me.ReporteRibbonPageGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
+        Me.FormattedExcelBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
+        Me.RefreshBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
+        Me.QuickSearchBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
+        Me.SendReportByEmailBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
+        Me.RibbonPageGroup1 = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
+        Me.PrintPreviewBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
+        Me.ExportExcelBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
+        Me.ExcelSinFormatoBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
+        Me.searchBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
+        Me.LargeImageCollection = New DevExpress.Utils.ImageCollection(Me.components)
+        Me.FilterBarXtraUserControl1 = New LORVAVEX.MINETRA.WinForms.eBook.Controls.FilterBarXtraUserControl()
+        CType(Me.ReportGridControl, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ReportGridView, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.LargeImageCollection, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'ReportGridControl
+        '
+        Me.ReportGridControl.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ReportGridControl.Location = New System.Drawing.Point(0, 0)
+        Me.ReportGridControl.MainView = Me.ReportGridView
+        Me.ReportGridControl.Name = "ReportGridControl"
+        Me.ReportGridControl.Size = New System.Drawing.Size(788, 579)
+        Me.ReportGridControl.TabIndex = 6
+        Me.ReportGridControl.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.ReportGridView})
+        '
+        'ReportGridView
+        '
+        Me.ReportGridView.Appearance.HeaderPanel.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ReportGridView.Appearance.HeaderPanel.Options.UseFont = True
+        Me.ReportGridView.Appearance.ViewCaption.Font = New System.Drawing.Font("Tahoma", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ReportGridView.Appearance.ViewCaption.Options.UseFont = True
+        Me.ReportGridView.GridControl = Me.ReportGridControl
+        Me.ReportGridView.GroupPanelText = "Arrastra una columna aqui para agrupar mediante esa columna"
+        Me.ReportGridView.Name = "ReportGridView"
+        Me.ReportGridView.OptionsBehavior.AllowAddRows = DevExpress.Utils.DefaultBoolean.False
+        Me.ReportGridView.OptionsBehavior.AllowDeleteRows = DevExpress.Utils.DefaultBoolean.False
+        Me.ReportGridView.OptionsBehavior.Editable = False
+        Me.ReportGridView.OptionsSelection.EnableAppearanceFocusedCell = False
+        Me.ReportGridView.OptionsView.BestFitMaxRowCount = 100
+        Me.ReportGridView.OptionsView.ColumnAutoWidth = False
+        Me.ReportGridView.OptionsView.ShowFooter = True
+        '
+        'ReportRibbonPage
+        '
+        Me.ReportRibbonPage.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.ReporteRibbonPageGroup, Me.RibbonPageGroup1})
+        Me.ReportRibbonPage.Name = "ReportRibbonPage"
+        Me.ReportRibbonPage.Text = "Reporte"
+        '
+        'ReporteRibbonPageGroup
+        '
+        Me.ReporteRibbonPageGroup.ItemLinks.Add(Me.FormattedExcelBarButtonItem)
+        Me.ReporteRibbonPageGroup.ItemLinks.Add(Me.RefreshBarButtonItem)
+        Me.ReporteRibbonPageGroup.ItemLinks.Add(Me.QuickSearchBarButtonItem)
+        Me.ReporteRibbonPageGroup.ItemLinks.Add(Me.SendReportByEmailBarButtonItem)
+        Me.ReporteRibbonPageGroup.Name = "ReporteRibbonPageGroup"
+        Me.ReporteRibbonPageGroup.Text = "Reporte"
+        '
+        'FormattedExcelBarButtonItem
+        '
+        Me.FormattedExcelBarButtonItem.Caption = "Excel Formateado"
+        Me.FormattedExcelBarButtonItem.Id = 8
+        Me.FormattedExcelBarButtonItem.ImageIndexDisabled = 4
+        Me.FormattedExcelBarButtonItem.ImageOptions.DisabledImageIndex = 4
+        Me.FormattedExcelBarButtonItem.ImageOptions.LargeImageIndex = 3
+        Me.FormattedExcelBarButtonItem.Name = "FormattedExcelBarButtonItem"
+        ToolTipTitleItem11.Text = "Excel Formateado"
+        ToolTipItem11.LeftIndent = 6
+        ToolTipItem11.Text = "Abre el archivo de excel formateado que ha relacionado a los datos de este report" &
+    "e."
+        ToolTipTitleItem12.LeftIndent = 6
+        ToolTipTitleItem12.Text = "RalleNia"
+        SuperToolTip11.Items.Add(ToolTipTitleItem11)
+        SuperToolTip11.Items.Add(ToolTipItem11)
+        SuperToolTip11.Items.Add(ToolTipSeparatorItem11)
+        SuperToolTip11.Items.Add(ToolTipTitleItem12)
+        Me.FormattedExcelBarButtonItem.SuperTip = SuperToolTip11
+        '
+        'RefreshBarButtonItem
+        '
+        Me.RefreshBarButtonItem.Caption = "Actualizar Reporte"
+        Me.RefreshBarButtonItem.Id = 9
+        Me.RefreshBarButtonItem.ImageOptions.ImageIndex = 5
+        Me.RefreshBarButtonItem.ImageOptions.LargeImageIndex = 2
+        Me.RefreshBarButtonItem.Name = "RefreshBarButtonItem"
+        ToolTipTitleItem13.Text = "Actualizar reporte"
+        ToolTipItem12.LeftIndent = 6
+        ToolTipItem12.Text = "Vuelve a preguntar los parametros del reporte y actualiza los datos."
+        ToolTipTitleItem14.LeftIndent = 6
+        ToolTipTitleItem14.Text = "RalleNia"
+        SuperToolTip12.Items.Add(ToolTipTitleItem13)
+        SuperToolTip12.Items.Add(ToolTipItem12)
+        SuperToolTip12.Items.Add(ToolTipSeparatorItem12)
+        SuperToolTip12.Items.Add(ToolTipTitleItem14)
+        Me.RefreshBarButtonItem.SuperTip = SuperToolTip12
+        Me.RefreshBarButtonItem.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
+        '
+        'QuickSearchBarButtonItem
+        '
+        Me.QuickSearchBarButtonItem.Caption = "Busqueda Rapida"
+        Me.QuickSearchBarButtonItem.Description = "Habilita el renglon de busqueda rapida en el reporte"
+        Me.QuickSearchBarButtonItem.Id = 10
+        Me.QuickSearchBarButtonItem.ImageOptions.ImageIndex = 6
+        Me.QuickSearchBarButtonItem.ImageOptions.LargeImageIndex = 4
+        Me.QuickSearchBarButtonItem.Name = "QuickSearchBarButtonItem"
+        ToolTipTitleItem15.Text = "Habilitar Busqueda Rapida"
+        ToolTipItem13.LeftIndent = 6
+        ToolTipItem13.Text = "Habilita el renglon de busqueda rapida en el grid del reporte. Mediante este grid " &
+    "usted puede filtrar y buscar la informacion de forma rapida."
+        ToolTipTitleItem16.LeftIndent = 6
+        ToolTipTitleItem16.Text = "RalleNia"
+        SuperToolTip13.Items.Add(ToolTipTitleItem15)
+        SuperToolTip13.Items.Add(ToolTipItem13)
+        SuperToolTip13.Items.Add(ToolTipSeparatorItem13)
+        SuperToolTip13.Items.Add(ToolTipTitleItem16)
+        Me.QuickSearchBarButtonItem.SuperTip = SuperToolTip13
+        '
+        'SendReportByEmailBarButtonItem
+        '
+        Me.SendReportByEmailBarButtonItem.Caption = "Enviar X Email"
+        Me.SendReportByEmailBarButtonItem.Description = "Envia la vista actual del reporte por correo electrónico."
+        Me.SendReportByEmailBarButtonItem.Id = 11
+        Me.SendReportByEmailBarButtonItem.ImageOptions.LargeImageIndex = 5
+        Me.SendReportByEmailBarButtonItem.Name = "SendReportByEmailBarButtonItem"
+        ToolTipTitleItem17.Text = "Enviar Por Correo"
+        ToolTipItem14.LeftIndent = 6
+        ToolTipItem14.Text = "Envíe la vista actual del reporte por correo electrónico."
+        ToolTipTitleItem18.LeftIndent = 6
+        ToolTipTitleItem18.Text = "RalleNia"
+        SuperToolTip14.Items.Add(ToolTipTitleItem17)
+        SuperToolTip14.Items.Add(ToolTipItem14)
+        SuperToolTip14.Items.Add(ToolTipSeparatorItem14)
+        SuperToolTip14.Items.Add(ToolTipTitleItem18)
+        Me.SendReportByEmailBarButtonItem.SuperTip = SuperToolTip14
+        '
+        'RibbonPageGroup1
+        '
+        Me.RibbonPageGroup1.ItemLinks.Add(Me.PrintPreviewBarButtonItem)
+        Me.RibbonPageGroup1.ItemLinks.Add(Me.ExportExcelBarButtonItem)
+        Me.RibbonPageGroup1.ItemLinks.Add(Me.ExcelSinFormatoBarButtonItem)
+        Me.RibbonPageGroup1.ItemLinks.Add(Me.searchBarButtonItem)
+        Me.RibbonPageGroup1.Name = "RibbonPageGroup1"
+        Me.RibbonPageGroup1.Text = "Herramientas"
+        '
+        'PrintPreviewBarButtonItem
+        '
+        Me.PrintPreviewBarButtonItem.Caption = "Vista preliminar"
+        Me.PrintPreviewBarButtonItem.Id = 6
+        Me.PrintPreviewBarButtonItem.ImageOptions.LargeImageIndex = 7
+        Me.PrintPreviewBarButtonItem.Name = "PrintPreviewBarButtonItem"
+        ToolTipTitleItem1.Text = "Vista Preliminar"
+        ToolTipItem1.LeftIndent = 6
+        ToolTipItem1.Text = "Genera una vista preliminar del formato listo para impresion."
+        ToolTipTitleItem2.LeftIndent = 6
+        ToolTipTitleItem2.Text = "RalleNia"
+        SuperToolTip1.Items.Add(ToolTipTitleItem1)
+        SuperToolTip1.Items.Add(ToolTipItem1)
+        SuperToolTip1.Items.Add(ToolTipSeparatorItem1)
+        SuperToolTip1.Items.Add(ToolTipTitleItem2)
+        Me.PrintPreviewBarButtonItem.SuperTip = SuperToolTip1
+        '
+        'ExportExcelBarButtonItem
+        '
+        Me.ExportExcelBarButtonItem.Caption = "Exportar a Excel"
+        Me.ExportExcelBarButtonItem.Id = 7
+        Me.ExportExcelBarButtonItem.ImageOptions.ImageIndex = 4
+        Me.ExportExcelBarButtonItem.ImageOptions.LargeImageIndex = 6
+        Me.ExportExcelBarButtonItem.Name = "ExportExcelBarButtonItem"
+        ToolTipTitleItem3.Text = "Exportar a Excel"
+        ToolTipItem2.LeftIndent = 6
+        ToolTipItem2.Text = "Exporta los datos y vista conenidos en este reporte a un archivo de excel."
+        ToolTipTitleItem4.LeftIndent = 6
+        ToolTipTitleItem4.Text = "RalleNia"
+        SuperToolTip2.Items.Add(ToolTipTitleItem3)
+        SuperToolTip2.Items.Add(ToolTipItem2)
+        SuperToolTip2.Items.Add(ToolTipSeparatorItem2)
+        SuperToolTip2.Items.Add(ToolTipTitleItem4)
+        Me.ExportExcelBarButtonItem.SuperTip = SuperToolTip2
+        '
+        'ExcelSinFormatoBarButtonItem
+        '
+        Me.ExcelSinFormatoBarButtonItem.Caption = "Excel sin Formato"
+        Me.ExcelSinFormatoBarButtonItem.Id = 13
+        Me.ExcelSinFormatoBarButtonItem.ImageOptions.LargeImageIndex = 9
+        Me.ExcelSinFormatoBarButtonItem.Name = "ExcelSinFormatoBarButtonItem"
+        '
+        'searchBarButtonItem
+        '
+        Me.searchBarButtonItem.Caption = "Buscar"
+        Me.searchBarButtonItem.Id = 12
+        Me.searchBarButtonItem.ImageOptions.LargeImageIndex = 8
+        Me.searchBarButtonItem.Name = "searchBarButtonItem"
+        '
+        'LargeImageCollection
+        '
+        Me.LargeImageCollection.ImageSize = New System.Drawing.Size(32, 32)
+        Me.LargeImageCollection.ImageStream = CType(resources.GetObject("LargeImageCollection.ImageStream"), DevExpress.Utils.ImageCollectionStreamer)
+        Me.LargeImageCollection.Images.SetKeyName(0, "Printer Search.png")
+        Me.LargeImageCollection.Images.SetKeyName(1, "excelicon.png")
+        Me.LargeImageCollection.Images.SetKeyName(2, "Report Refresh.png")
+        Me.LargeImageCollection.Images.SetKeyName(3, "ExcelIcon64.png")
+        Me.LargeImageCollection.Images.SetKeyName(4, "Report Search.png")
+        Me.LargeImageCollection.Images.SetKeyName(5, "Email Edit 2.png")
+        Me.LargeImageCollection.Images.SetKeyName(6, "Excel.png")
+        Me.LargeImageCollection.Images.SetKeyName(7, "Printer.png")
+        Me.LargeImageCollection.Images.SetKeyName(8, "Search.png")
+        Me.LargeImageCollection.Images.SetKeyName(9, "SpreadSheet.png")
+        '
+        'FilterBarXtraUserControl1
+        '
+        Me.FilterBarXtraUserControl1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.FilterBarXtraUserControl1.Location = New System.Drawing.Point(0, 0)
+        Me.FilterBarXtraUserControl1.Name = "FilterBarXtraUserControl1"
+        Me.FilterBarXtraUserControl1.SearchCaption = "Buscar"
+        Me.FilterBarXtraUserControl1.Size = New System.Drawing.Size(788, 29)
+        Me.FilterBarXtraUserControl1.TabIndex = 7
+        '
+        'CTRL_ReportViewer
+        '
+        Me.Controls.Add(Me.ReportGridControl)
+        Me.Controls.Add(Me.FilterBarXtraUserControl1)
+        Me.Name = "CTRL_ReportViewer"
+        Me.Size = New System.Drawing.Size(788, 579)
+        CType(Me.ReportGridControl, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ReportGridView, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.LargeImageCollection, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents ReportGridControl As DevExpress.XtraGrid.GridControl
+    Friend WithEvents ReportGridView As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents ReportRibbonPage As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents ReporteRibbonPageGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents PrintPreviewBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents ExportExcelBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents FormattedExcelBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RefreshBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents LargeImageCollection As DevExpress.Utils.ImageCollection
+    Friend WithEvents QuickSearchBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents SendReportByEmailBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents searchBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RibbonPageGroup1 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents ExcelSinFormatoBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents FilterBarXtraUserControl1 As FilterBarXtraUserControl
+
+    Private _ProgramMessageBarStaticItem As DevExpress.XtraBars.BarStaticItem
+End Class
+End Namespace

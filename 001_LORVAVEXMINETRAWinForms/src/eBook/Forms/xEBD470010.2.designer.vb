@@ -1,0 +1,70 @@
+Namespace eBOOK.Forms
+Partial Class xEBD470010
+    Inherits eBookGeneralRibbonForm
+
+    Friend WithEvents SplitContainerControl1 As DevExpress.XtraEditors.SplitContainerControl
+    Friend WithEvents LayoutControl1 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents LayoutControlGroup1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents GroupControl1 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents LayoutControl2 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents DescriptionTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents NameTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LayoutControlGroup2 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem2 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem1 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LayoutControlItem3 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControl3 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents GroupControl2 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents LayoutControlGroup3 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem4 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents UpdateChkCheckEdit As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents LayoutControlItem5 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControl4 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents LayoutControlGroup4 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents ParameterGridPanelControl As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents ParameterGridControl As DevExpress.XtraGrid.GridControl
+    Friend WithEvents ParameterGridView As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents ParameterNameGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ParameterDescriptionGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents FieldTypeGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents CompareOperatorGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DefaultValueGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents AyudaGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents HelpRepositoryItemLookUpEdit As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit
+    Friend WithEvents FiltroPadreGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents EnvironmentVariableGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents EnvironmentVariablesRepositoryItemLookUpEdit As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit
+    Friend WithEvents IdGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ObligatorioGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemCheckEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents ReadOnlyGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemCheckEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents RepositoryItemLookUpEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit
+    Friend WithEvents EnvironmentVariablesRepositoryItemComboBox As DevExpress.XtraEditors.Repository.RepositoryItemComboBox
+    Friend WithEvents GridView1 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents ParameterPrincipalControlToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsbAddParameter As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbEditParameter As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbDeleteParameter As System.Windows.Forms.ToolStripButton
+    Friend WithEvents LayoutControlItem6 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ParameterEditionLayoutControl As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents AyudaMultipleComboBoxEdit As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents FiltroPadreComboBoxEdit As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents ReadOnlyComboBoxEdit As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents ObligatorioComboBoxEdit As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents EnvironmentVariableComboBoxEdit As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents DefaultValueTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents CompareOperatorComboBoxEdit As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents FieldTypeComboBoxEdit As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents DescriptionParamTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ParameterNameTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ParameterHelpTextEdit As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents LayoutControlGroup5 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents ParameterNameLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents DescriptionLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents FieldTypeLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents CompareOperatorLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents DefaultValueLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
+End Class
+End Namespace

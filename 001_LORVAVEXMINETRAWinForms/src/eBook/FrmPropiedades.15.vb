@@ -1,0 +1,375 @@
+Imports System.ComponentModel
+Imports System.Data.SqlClient
+Imports System.Data.Odbc
+Imports Oracle.ManagedDataAccess.Client
+Imports LORVAVEX.MINETRA.WinForms.eBook.Delegates
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.Delegates
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
+Imports DevExpress.XtraGrid.Views.Grid
+Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer
+Imports DevExpress.XtraEditors
+Imports DevExpress.XtraEditors.Controls
+Imports LORVAVEX.EVRERA
+Imports LORVAVEX.EVRERA.Forms
+Imports LORVAVEX.EVRERA.DataAccess
+Imports LORVAVEX.EVRERA.GLOBAL
+
+Namespace eBook
+
+Partial Public Class FrmPropiedades
+    Inherits Form
+
+#Region "Métodos / Functions"
+
+    Private Sub TablaBinding(ByVal TextBoxCtrl As Object)
+        Dim cs_ As New CLS_DATA(CONFIG.SystemConnectionString)
+        Dim Ds_bloque As New DataSet("Ds_")
+        Try
+            cs_.SetDataAdapter_("SELECT * FROM dbCONF_BLOQ WHERE ESTATUS = 'A' AND BLQxMES = 'No' AND FOL_INIT > 0")
+            cs_.DataAdapter.Fill(Ds_bloque, "Bloques")
+            Dim Dr_ As DataRow = ayudaF4x_(Ds_bloque.Tables("Bloques"), TextBoxCtrl.Text, "Ayuda de Books", "DES_BLOQ", "Books", "", "", "", "", "", "")
+            If Not Dr_ Is Nothing Then
+                If Trim(Dr_("DES_BLOQ")).Length < 45 Then
+                    TextBoxCtrl.Text = Dr_("DES_BLOQ").Trim()
+                    TextBoxCtrl.Tag = Dr_("CVE_BLOQ")
+                    If Not Ctrl Is Nothing Then
+                        Ctrl.ID_Plantilla = Dr_("CVE_DOC")
+                    Else
+                        Column.ID_Plantilla = Dr_("CVE_DOC")
+                    End If
+                Else
+                    MessageBox.Show("El nombre del book es demasiado largo para poder guardarlo en la base de datos", "Precaución", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+                End If
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Error en cargar la tabla de ayuda", "Error", MessageBoxButtons.OK)
+        End Try
+    End Sub
+
+    Private Sub TablaBindingBV(ByVal TextBoxCtrl As Object)
+        Try
+
+        Catch ex As Exception
+            MessageBox.Show("Error en la función TablaBindingBV(): " & ex.Message, "Error", MessageBoxButtons.OK)
+        End Try
+    End Sub
+
+    Private Sub txtcampobinding_KeyDown(sender As Object, e As KeyEventArgs) Handles txtnomCampoTXT.KeyDown, txtnomcampoCVE.KeyDown, txtnomcampoNUM.KeyDown, txtnomCampoFHA.KeyDown, SINOImportationFieldNameTextEdit.KeyDown
+        If e.KeyCode = Keys.F4 And Servidor = "" Then
+            GetBindingHeaderFieldHelp(sender)
+        ElseIf e.KeyCode = Keys.F4 And Servidor <> "" Then
+            CampoBindingBV(sender)
+        ElseIf e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Después de elegir el book relacionado, deberá elegir el campo del book externo que servirá para llenar la información de este campo.")
+        End If
+    End Sub
+
+    Private Sub GetBindingHeaderFieldHelp(Sender As Object)
+        Try
+            If (txttablabindingCVE.Tag IsNot Nothing AndAlso IsNumeric(txttablabindingCVE.Tag)) OrElse
+               (txtTablaBindingTXT.Tag IsNot Nothing AndAlso IsNumeric(txtTablaBindingTXT.Tag)) OrElse
+               (txttablabindingNUM.Tag IsNot Nothing AndAlso IsNumeric(txttablabindingNUM.Tag)) OrElse
+               (txttablabindingFHA.Tag IsNot Nothing AndAlso IsNumeric(txttablabindingFHA.Tag)) OrElse
+               (SINOImportationBookTextEdit.Tag IsNot Nothing AndAlso IsNumeric(SINOImportationBookTextEdit.Tag)) Then
+                Dim sTipoCampo As String
+                If Ctrl Is Nothing Then
+                    sTipoCampo = Column.TipoCampo.Trim().ToUpper()
+                Else
+                    sTipoCampo = Ctrl.TipoCampo.Trim().ToUpper()
+                End If
+                Dim BookInfo As CLS_BookInfo = New CLS_Book().GetBook(CInt(txttablabindingCVE.Tag & txtTablaBindingTXT.Tag & txttablabindingFHA.Tag & txttablabindingNUM.Tag & SINOImportationBookTextEdit.Tag))
+                CLS_BasicHelps.FieldHelp(Sender, BookInfo.TemplateId, "E", sTipoCampo, True)
+            Else
+                MessageBox.Show("Debe especificar la tabla de la cual se importará la información.")
+            End If
+        Catch ex As Exception
+            MessageBox.Show("GetHeaderFieldHelp: " & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub CampoBindingBV(ByVal TextBoxCtrl As Object)
+        If txttablabindingCVE.Text <> "" Or txtTablaBindingTXT.Text <> "" Or txttablabindingFHA.Text <> "" Or txttablabindingNUM.Text <> "" OrElse SINOImportationBookTextEdit.Text <> "" Then
+            If txttablabindingCVE.Text = "0" Or txtTablaBindingTXT.Text = "0" Or txttablabindingFHA.Text = "0" Or txttablabindingNUM.Text = "0" Or SINOImportationBookTextEdit.Text = "0" Then
+                MessageBox.Show("Se necesita especificar el campo Tabla Binding para desplegar la ayuda", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Else
+                Dim Ds_ As New DataSet("Ds_")
+                Dim Dt_ As New DataTable("TabCol")
+                Try
+                    If TipoBD = "SQL" Then
+                        Dim SqlDa As New SqlDataAdapter("SELECT * FROM " & txttablabindingCVE.Text & txttablabindingFHA.Text & txttablabindingNUM.Text & txtTablaBindingTXT.Text & SINOImportationBookTextEdit.Text, "server=" & Servidor & ";uid=" & Usuario & ";pwd=" & Password & ";database=" & BaseDatos)
+                        Ds_.Tables.Add("ColTabla")
+                        SqlDa.FillSchema(Ds_.Tables("ColTabla"), SchemaType.Mapped)
+                    ElseIf TipoBD = "ORACLE" Then
+
+                    ElseIf TipoBD = "PROGRESS" Then
+                        Dim OdbcDa As New OdbcDataAdapter("SELECT * FROM " & txttablabindingCVE.Text & txttablabindingFHA.Text & txttablabindingNUM.Text & txtTablaBindingTXT.Text & SINOImportationBookTextEdit.Text, "DSN=" & Servidor & ";DB=" & BaseDatos & ";UID=" & Usuario & ";PWD=" & Password & ";")
+                        Ds_.Tables.Add("ColTabla")
+                        OdbcDa.FillSchema(Ds_.Tables("ColTabla"), SchemaType.Mapped)
+                    End If
+                    Dt_.Columns.Add("Columnas")
+                    For Each Col As DataColumn In Ds_.Tables("ColTabla").Columns
+                        Dim DrCol As DataRow = Dt_.NewRow()
+                        DrCol("Columnas") = Col.ColumnName
+                        Dt_.Rows.Add(DrCol)
+                    Next
+                    Dim frmAyuda As New AyudaF4(Dt_, TextBoxCtrl.Text.Trim(), "Columnas", "Campos", "", "", "", "")
+                    frmAyuda.Text = "Campos"
+                    frmAyuda.ShowDialog()
+                    Dim Dr_ As DataRow = frmAyuda.RowSelected
+                    If Not Dr_ Is Nothing Then
+                        TextBoxCtrl.Text = Dr_("Columnas")
+                        TextBoxCtrl.Tag = Dr_("Columnas")
+                    End If
+                Catch ex As Exception
+                    MessageBox.Show("Error en cargar la tabla de ayuda: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                End Try
+            End If
+        Else
+            MessageBox.Show("Se necesita especificar el campo Tabla Binding para desplegar la ayuda", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
+    End Sub
+
+    Private Sub txtIDplantilla_KeyDown(sender As Object, e As KeyEventArgs)
+        If e.KeyCode = Keys.F4 Then
+            IDPlantilla(sender)
+        End If
+    End Sub
+
+    Private Sub IDPlantilla(ByVal TextBoxCtrl As Object)
+        Dim cs_ As New CLS_DATA(CONFIG.SystemConnectionString)
+        Dim Ds_plantilla As New DataSet("Ds_2")
+        Try
+            cs_.SetDataAdapter_("SELECT * FROM dbCONF_DOC")
+            cs_.DataAdapter.Fill(Ds_plantilla, "Plantillas")
+            Dim frmAyuda As New AyudaF4(Ds_plantilla.Tables("Plantillas"), TextBoxCtrl.Text, "CVE_DOC", "Núm Plantilla", "DESC_DOC", "Descripción", "", "")
+            frmAyuda.Text = "Plantillas"
+            frmAyuda.ShowDialog()
+            Dim Dr_ As DataRow = frmAyuda.RowSelected
+            If Not Dr_ Is Nothing Then
+                TextBoxCtrl.Text = Dr_("CVE_DOC")
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Error en cargar la tabla de ayuda", "Error", MessageBoxButtons.OK)
+        End Try
+    End Sub
+
+    Private Sub txttablapassword_KeyDown(sender As Object, e As KeyEventArgs) Handles txttablapasswordCVE.KeyDown
+        If e.KeyCode = Keys.F4 Then
+            passTableHelp(sender)
+        ElseIf e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Deberá teclear F4 para seleccionar la ayuda del book que contiene la tabla donde ha guardado los passwords validos para este campo.")
+        End If
+    End Sub
+
+    Private Sub txtNumerico_Leave(sender As Object, e As EventArgs) Handles txttablabindingCVE.Leave, txtayudaCVE.Leave, txttablapasswordCVE.Leave, txttablabindingNUM.Leave, txttablabindingFHA.Leave, txttabindexFHA.Leave, txtTablaBindingTXT.Leave, txtayudaTXT.Leave, txtAyudaNum.Leave, CVETabIndexSpinEdit.Leave, CVEWidthTextEdit.Leave, NUMLinkToBookButtonEdit.Leave, NUMWidthTextEdit.Leave, NUMTabIndexSpinEdit.Leave, TXTTabindexSpinEdit.Leave, TXTWidthSpinEdit.Leave, SINOTabIndexSpinEdit.Leave, SINOImportationBookTextEdit.Leave
+        If sender.Text = "" Or sender.Text = "0" Then
+            sender.Tag = 0
+            sender.Text = 0
+        End If
+        If Not Ctrl Is Nothing Then
+            If Ctrl.TipoCampo = "Numero" And NUMLinkToBookButtonEdit.Tag <> "0" And NUMLinkToBookButtonEdit.Text <> "" Then
+                NUMWidthTextEdit.Text = "0"
+                NUMWidthTextEdit.Enabled = False
+            Else
+                NUMWidthTextEdit.Enabled = True
+            End If
+        Else
+            If Column.TipoCampo = "Numero" And NUMLinkToBookButtonEdit.Tag <> "0" And NUMLinkToBookButtonEdit.Text <> "" Then
+                NUMWidthTextEdit.Enabled = False
+            Else
+                NUMWidthTextEdit.Enabled = True
+            End If
+        End If
+
+    End Sub
+
+    Private Sub TXTMaxLengthSpinEdit_Leave(sender As Object, e As EventArgs) Handles TXTMaxLengthSpinEdit.Leave
+        If Not Ctrl Is Nothing Then
+            If IsNumeric(TXTMaxLengthSpinEdit.Text.Trim()) Then
+                If Ctrl.ID_Datos <> 0 Then
+                    If TXTMaxLengthSpinEdit.Text.Trim() < Ctrl.Longitud Then
+                        MessageBox.Show("No es posible hacer más pequeño la longitud del campo", "Importante", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        sender.text = Ctrl.Longitud
+                        sender.focus()
+                        Exit Sub
+                    End If
+                End If
+            End If
+        Else
+            If IsNumeric(TXTMaxLengthSpinEdit.Text.Trim()) Then
+                If Column.ID_Datos <> 0 Then
+                    If TXTMaxLengthSpinEdit.Text.Trim() < Column.Longitud Then
+                        MessageBox.Show("No es posible hacer más pequeño la longitud del campo", "Importante", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        sender.text = Column.Longitud
+                        sender.focus()
+                        Exit Sub
+                    End If
+                End If
+            End If
+        End If
+        If sender.Text = "" Or sender.Text = "0" Then
+            sender.Text = 50
+            sender.Tag = 50
+        End If
+    End Sub
+
+#End Region
+
+    Private Sub FrmPropiedades_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Return Then
+            e.Handled = True
+            Me.ProcessTabKey(True)
+        End If
+    End Sub
+
+    Private Sub NUMValidationButtonEdit_KeyPress(sender As Object, e As KeyPressEventArgs) Handles NUMValidationButtonEdit.KeyPress
+        If Not Char.IsControl(e.KeyChar) Then e.Handled = True
+    End Sub
+
+    Private Sub NUMValidationButtonEdit_KeyDown(sender As Object, e As KeyEventArgs) Handles NUMValidationButtonEdit.KeyDown
+        If e.KeyCode = Keys.F4 Then
+            PerformValidationForm(sender)
+        ElseIf e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Presione F4 para configurar la validación de los números que podrá capturar el usuario en este campo.")
+        End If
+    End Sub
+
+    Private Sub NUMValidationButtonEdit_ButtonClick(sender As Object, e As EventArgs) Handles NUMValidationButtonEdit.ButtonClick
+        PerformValidationForm(sender)
+    End Sub
+
+    Private Sub PerformValidationForm(Sender As Object)
+        Dim _xEBC210012 As New Forms.xEBC210012
+        _xEBC210012.ShowDialog()
+        Sender.Text = _xEBC210012.Validacion
+    End Sub
+
+    Private Sub txtformula_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtformula.KeyPress
+        If Not Char.IsControl(e.KeyChar) Then e.Handled = True
+    End Sub
+
+    Private Sub txtformula_KeyDown(sender As Object, e As KeyEventArgs) Handles txtformula.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Presione F4 para ver la ayuda que le permita configurar una formula que le permita llenar los datos de este campo. Ej. Campo3 = (Campo2+Campo1)/2")
+        End If
+        If Not Ctrl Is Nothing Then
+            If e.KeyCode = Keys.F4 Then
+                FormulaHelp()
+            End If
+        ElseIf Not Column Is Nothing Then
+            If e.KeyCode = Keys.F4 Then
+                FormulaHelp2()
+            End If
+        End If
+    End Sub
+
+    Private Sub txtNombre_LostFocus(sender As Object, e As EventArgs) Handles txtNombreFHA.LostFocus, NUMFieldNameTextEdit.LostFocus, TXTFieldNameTextEdit.LostFocus, SINOFieldNameTextEdit.LostFocus
+        If bEnableEvents Then
+            bEnableEvents = False
+            Me.Cursor = Cursors.WaitCursor
+            Try
+                If Not bSalir Then
+                    If Not Ctrl Is Nothing Then
+                        If Valida_NoDuplicarNombre(Ctrl, True, sender) Then
+                        ElseIf ValidaNombresReservados(sender) Then
+                        End If
+                    Else
+                        If Valida_NoDuplicarNombre(Column, False, sender) Then
+                        ElseIf ValidaNombresReservados(sender) Then
+                        End If
+                    End If
+                End If
+            Catch ex As Exception
+                MessageBox.Show(String.Format("LoadDataBarButtonItem_ItemClick: {0}", ex.Message))
+            Finally
+                bEnableEvents = True
+                Me.Cursor = Cursors.Default
+            End Try
+        End If
+    End Sub
+
+    Private Sub FrmPropiedades_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
+        bSalir = True
+    End Sub
+
+    Private Sub txtdescripcionCVE_TextChanged(sender As Object, e As EventArgs) Handles CVEDescriptionTextEdit.TextChanged
+        If CVEFieldNameTextEdit.Enabled And Not esVista_ And Not esVirtual_ Then
+            CVEFieldNameTextEdit.Text = Genera_Nombre(CVEDescriptionTextEdit)
+        End If
+    End Sub
+
+    Private Sub txtdescripcionFHA_TextChanged(sender As Object, e As EventArgs) Handles txtdescripcionFHA.TextChanged
+        If txtNombreFHA.Enabled And Not esVista_ And Not esVirtual_ Then
+            txtNombreFHA.Text = Genera_Nombre(txtdescripcionFHA)
+        End If
+    End Sub
+
+    Private Sub txtdescripcionNUM_TextChanged(sender As Object, e As EventArgs) Handles NUMDescriptionTextEdit.TextChanged
+        If NUMFieldNameTextEdit.Enabled And Not esVista_ And Not esVirtual_ Then
+            NUMFieldNameTextEdit.Text = Genera_Nombre(sender)
+        End If
+    End Sub
+
+    Private Sub TXTDescriptionTextEdit_TextChanged(sender As Object, e As EventArgs) Handles TXTDescriptionTextEdit.TextChanged
+        If TXTFieldNameTextEdit.Enabled And Not esVista_ And Not esVirtual_ Then
+            TXTFieldNameTextEdit.Text = Genera_Nombre(TXTDescriptionTextEdit)
+        End If
+    End Sub
+
+    Private Sub TXTDescriptionSINO_TextChanged(sender As Object, e As EventArgs) Handles txtDescripcionSINO.TextChanged
+        If SINOFieldNameTextEdit.Enabled And Not esVista_ And Not esVirtual_ Then
+            SINOFieldNameTextEdit.Text = Genera_Nombre(txtDescripcionSINO)
+        End If
+    End Sub
+
+    Private Sub txtdescripcionCVE_KeyDown(sender As Object, e As KeyEventArgs) Handles txtdescripcionFHA.KeyDown, CVEDescriptionTextEdit.KeyDown, NUMDescriptionTextEdit.KeyDown, TXTDescriptionTextEdit.KeyDown, txtDescripcionSINO.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Escriba un nombre de etiqueta. La etiqueta es el nombre con el cual los usuarios identifican su nuevo campo." & vbNewLine & "Ej. Habitacion: ")
+        End If
+    End Sub
+
+    Private Sub cboObligatorio_Keydown(sender As Object, e As KeyEventArgs) Handles CVEIsMandatoryComboBoxEdit.KeyDown, NUMMandatoryComboBoxEdit.KeyDown, TXTMandatoryComboBoxEdit.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Poner un campo como obligatorio forzará al usuario a tener que escribir algo en este campo antes de poder grabar la captura.")
+        End If
+    End Sub
+
+    Private Sub cboOculto_Keydown(sender As Object, e As KeyEventArgs) Handles cmbvisibleFHA.KeyDown, CVEHideComboBoxEdit.KeyDown, NUMHideComboBoxEdit.KeyDown, TXTHideComboBoxEdit.KeyDown, SINOHideComboBoxEdit.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Ocultar un campo le permitirá hacer que el usuario no pueda ver este campo aún y cuando este exista y guarde información.")
+        End If
+    End Sub
+
+    Private Sub txtOrdenCaptura_Keydown(sender As Object, e As KeyEventArgs) Handles txttabindexFHA.KeyDown, CVETabIndexSpinEdit.KeyDown, NUMTabIndexSpinEdit.KeyDown, TXTTabindexSpinEdit.KeyDown, SINOTabIndexSpinEdit.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Deberá escribir un número que indica cual es la prioridad y orden para capturar los campos. 0 es la prioridad más alta, 4 se captura antes que 8, pero después que 2.")
+        End If
+
+    End Sub
+
+    Private Sub txtAncho_Keydown(sender As Object, e As KeyEventArgs) Handles CVEWidthTextEdit.KeyDown, NUMWidthTextEdit.KeyDown, TXTWidthSpinEdit.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Escriba un número que indique el ancho en pixeles de la caja de texto que se usará para la captura.")
+        End If
+    End Sub
+
+    Private Sub txtLongitud_Keydown(sender As Object, e As KeyEventArgs) Handles TXTMaxLengthSpinEdit.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Escriba un número que indique la cantidad máxima de caracteres que el usuario podrá escribir en este campo. Ejemplo: 4, el usuario solo podrá escribir 4 caracteres.")
+        End If
+    End Sub
+
+    Private Sub cmbSoloLectura_Keydown(sender As Object, e As KeyEventArgs) Handles cmbSoloLecturaFHA.KeyDown, CVEReadOnlyComboBoxEdit.KeyDown, NUMReadOnlyComboBoxEdit.KeyDown, TXTReadOnlyComboBoxEdit.KeyDown, SINOReadOnlyComboBoxEdit.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Poner el campo como solo lectura hará que el usuario pueda ver el contenido de este campo pero no podrá modificarlo. El campo le aparece deshabilitado.")
+        End If
+    End Sub
+
+    Private Sub txtNombre_Keydown(sender As Object, e As KeyEventArgs) Handles txtNombreFHA.KeyDown, CVEFieldNameTextEdit.KeyDown, NUMFieldNameTextEdit.KeyDown, TXTFieldNameTextEdit.KeyDown, SINOFieldNameTextEdit.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Escribe el nombre de la columna de la base de datos a la cual estará relacionado. Este campo actualizará siempre esta columna de la base de datos.")
+        End If
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,64 @@
+Partial Class xCRC150510
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
+
+    Friend WithEvents MainSplitContainerControl As DevExpress.XtraEditors.SplitContainerControl
+    Friend WithEvents NombreComercialTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents AdditionalXtraTabControl As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents ContactsXtraTabPage As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents DatosFiscalesXtraTabPage As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents LargeImageCollection As DevExpress.Utils.ImageCollection
+
+    Friend WithEvents SaveBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents GeneralRibbonPage As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents GeneralRibbonPageGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents ColoniaTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents CalleyNumeroTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents CiudadTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents PaisTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents EmailTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents FaxTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TelefonoTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents GiroLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents RFCTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents RazonSocialTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents NoInteriorTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents NoExteriorTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents CalleTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ReferenciaTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ColoniaFiscalTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LocalidadTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents MunicipioTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents CodigoPostalFiscalTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents PaisFiscalTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents EstadoLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents EstadoFiscalLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents CodigoPostalTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ExpedienteXtraTabPage As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents SehanHospedadoCheckEdit As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents TipoMovimientoLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents VecesalAnioTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents VecesalMesTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents NochesEstanciaTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents PersonasTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents CtosNochealMesTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents EnviarKitBanquetesCheckEdit As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents HanUsadoSalonesCheckEdit As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents RentanSalonesCheckEdit As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents EnviarFolletosCheckEdit As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents TarifasActualizadasCheckEdit As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents NoFolletosTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents FaltaParaHospedarTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ConocemosTodosContactosCheckEdit As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents RecorridosXtraTabPage As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents VinieronRecorridoCheckEdit As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents QuienVinoTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents QuienVinoLabelControl As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents PuestoQuienVinoTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents PuestoQuienVinoLabelControl As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents QuienAtendioLabelControl As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents CuandoVinoDateEdit As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents CuandoVinoLabelControl As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents QuienAtendioLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents EjecutivaLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents DxValidationProvider1 As DevExpress.XtraEditors.DXErrorProvider.DXValidationProvider
+End Class

@@ -1,0 +1,130 @@
+Imports LORVAVEX.EVRERA
+
+Namespace Common.DataLayer
+Public Module Functions
+
+#Region "Functions"
+
+    Public Function GetDataTable(ByVal Fields As List(Of String), ByVal TableName As String, ByVal FilterString As String, ByVal ConnectionString As String, ByRef ProgressValue As Integer, ByRef ProgressMaximum As Integer) As DataTable
+        Dim dt As DataTable = Nothing
+        Try
+            If Not TableName Is Nothing AndAlso TableName.Trim <> "" AndAlso Not ConnectionString Is Nothing AndAlso ConnectionString.Trim <> "" Then
+                Dim sql As String
+
+                Dim SelectString As String = ""
+
+                If Not Fields Is Nothing AndAlso Fields.Count > 0 Then
+                    For Each Field As String In Fields
+                        If Not Field Is Nothing AndAlso Field.Trim <> "" Then
+                            SelectString &= IIf(SelectString.Trim <> "", ", " & Field, Field)
+                        End If
+                    Next
+                Else
+                    SelectString = "*"
+                End If
+
+                If SelectString.Trim <> "" Then
+                    sql = String.Format("select {0} from {1}{2}", _
+                                       SelectString, _
+                                       TableName, _
+                                       IIf(Not FilterString Is Nothing AndAlso FilterString.Trim <> "", " where " & FilterString, ""))
+                    dt = GetDataTable(sql, ConnectionString, ProgressValue, ProgressMaximum)
+                End If
+            End If
+        Catch ex As Exception
+            Console.WriteLine("Functions.GetDataTable: " + ex.Message)
+            Throw ex
+        End Try
+        Return dt
+    End Function
+
+    Public Function GetDataTable(ByVal SQLStatement As String, ByVal ConnectionString As String, ByRef ProgressValue As Integer, ByRef ProgressMaximum As Integer) As DataTable
+        Dim dt As DataTable = Nothing
+        Try
+            If Not SQLStatement Is Nothing AndAlso SQLStatement.Trim <> "" AndAlso Not ConnectionString Is Nothing AndAlso ConnectionString.Trim <> "" Then
+                Dim cn As SqlClient.SqlConnection = New SqlClient.SqlConnection(ConnectionString)
+                cn.Open()
+
+                'Se saca la cuenta de registros a procesar:
+                Dim cmd As New SqlClient.SqlCommand("select count(*) " & Mid(SQLStatement, InStr(SQLStatement.Trim.ToUpper, " FROM ")), cn)
+                ProgressMaximum = CInt(cmd.ExecuteScalar)
+                ProgressValue = 0
+
+                cmd = New SqlClient.SqlCommand(SQLStatement, cn)
+                Dim dr As SqlClient.SqlDataReader = cmd.ExecuteReader
+                Dim dtSchema As DataTable = dr.GetSchemaTable
+                If Not dtSchema Is Nothing AndAlso dtSchema.Rows.Count > 0 Then
+                    dt = New DataTable
+                    For Each row As DataRow In dtSchema.Rows
+                        dt.Columns.Add(row("ColumnName").ToString, Type.GetType(row("DataType").ToString))
+                    Next
+                Else
+                    Throw New Exception("No fue posible obtener el schema.")
+                End If
+                Dim rRow As DataRow
+                Do While dr.Read
+                    rRow = dt.NewRow
+                    Dim rValues(dt.Columns.Count - 1) As Object
+                    dr.GetValues(rValues)
+                    rRow.ItemArray = rValues
+                    dt.Rows.Add(rRow)
+                    If ProgressValue < ProgressMaximum Then
+                        ProgressValue = ProgressValue + 1
+                    End If
+                Loop
+                dr.Close()
+                cn.Close()
+                cn.Dispose()
+            Else
+                Throw New Exception("No recibí los parámetros completos.")
+            End If
+        Catch ex As Exception
+            Console.WriteLine("Functions.GetDataTable: " + ex.Message)
+            Throw ex
+        End Try
+        Return dt
+    End Function
+
+    Public Function GetDataTable(ByVal SQLStatement As String, ByVal ConnectionString As String) As DataTable
+        Dim dt As DataTable = Nothing
+        Try
+            If Not SQLStatement Is Nothing AndAlso SQLStatement.Trim <> "" AndAlso Not ConnectionString Is Nothing AndAlso ConnectionString.Trim <> "" Then
+                Dim cn As SqlClient.SqlConnection = New SqlClient.SqlConnection(ConnectionString)
+                cn.Open()
+
+                Dim cmd As New SqlClient.SqlCommand(SQLStatement, cn)
+                Dim dr As SqlClient.SqlDataReader = cmd.ExecuteReader
+                Dim dtSchema As DataTable = dr.GetSchemaTable
+                If Not dtSchema Is Nothing AndAlso dtSchema.Rows.Count > 0 Then
+                    dt = New DataTable
+                    For Each row As DataRow In dtSchema.Rows
+                        dt.Columns.Add(row("ColumnName").ToString, Type.GetType(row("DataType").ToString))
+                    Next
+                Else
+                    Throw New Exception("No fue posible obtener el schema.")
+                End If
+                Dim rRow As DataRow
+                Do While dr.Read
+                    rRow = dt.NewRow
+                    Dim rValues(dt.Columns.Count - 1) As Object
+                    dr.GetValues(rValues)
+                    rRow.ItemArray = rValues
+                    dt.Rows.Add(rRow)
+                Loop
+                dr.Close()
+                cn.Close()
+                cn.Dispose()
+            Else
+                Throw New Exception("No recibí los parámetros completos.")
+            End If
+        Catch ex As Exception
+            Console.WriteLine("Functions.GetDataTable: " + ex.Message)
+            Throw ex
+        End Try
+        Return dt
+    End Function
+
+#End Region
+
+End Module
+End Namespace

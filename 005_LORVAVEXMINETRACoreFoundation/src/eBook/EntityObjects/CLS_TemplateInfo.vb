@@ -1,0 +1,22 @@
+Option Explicit On
+Imports System
+
+Namespace eBook.EntityObjects
+
+Public Class CLS_TemplateInfo
+
+    ''' <summary>
+    ''' Each kind has an explicit number, so reordering members keeps the same values.
+    ''' </summary>
+    Public Enum eType
+        Usuario = 0
+        ImportacionExcel = 1
+        DeModulo = 2
+        Mensual = 3
+        Virtual = 4
+        Workspace = 5
+        Interna = 6
+    End Enum
+
+End Class
+End Namespace

@@ -1,0 +1,122 @@
+Namespace Forms
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class xCNC200010
+    Inherits LORVAVEX.MINETRA.WinForms.Chk_Net.Forms.eBookGeneralRibbonForm
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(xCNC200010))
+        Me.SecurityCodeXtraUserControl1 = New LORVAVEX.MINETRA.WinForms.Chk_Net.Controls.SecurityCodeXtraUserControl()
+        Me.BannerPictureEdit = New DevExpress.XtraEditors.PictureEdit()
+        Me.AcceptSimpleButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.CancelSimpleButton = New DevExpress.XtraEditors.SimpleButton()
+        CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ClientPanel, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ClientPanel.SuspendLayout()
+        CType(Me.GeneralSmallImageCollection, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.RepositoryItemProgressBar1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.BannerPictureEdit.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'RibbonControl
+        '
+        Me.RibbonControl.ExpandCollapseItem.Id = 0
+        Me.RibbonControl.ExpandCollapseItem.Name = ""
+        Me.RibbonControl.Size = New System.Drawing.Size(607, 49)
+        '
+        'ClientPanel
+        '
+        Me.ClientPanel.Controls.Add(Me.CancelSimpleButton)
+        Me.ClientPanel.Controls.Add(Me.AcceptSimpleButton)
+        Me.ClientPanel.Controls.Add(Me.BannerPictureEdit)
+        Me.ClientPanel.Controls.Add(Me.SecurityCodeXtraUserControl1)
+        Me.ClientPanel.Location = New System.Drawing.Point(0, 49)
+        Me.ClientPanel.Size = New System.Drawing.Size(607, 327)
+        '
+        'GeneralSmallImageCollection
+        '
+        Me.GeneralSmallImageCollection.ImageStream = CType(resources.GetObject("GeneralSmallImageCollection.ImageStream"), DevExpress.Utils.ImageCollectionStreamer)
+        Me.GeneralSmallImageCollection.Images.SetKeyName(0, "exit_24_hot.png")
+        Me.GeneralSmallImageCollection.Images.SetKeyName(1, "user_32.png")
+        Me.GeneralSmallImageCollection.Images.SetKeyName(2, "win_32_hot.png")
+        Me.GeneralSmallImageCollection.Images.SetKeyName(3, "Help.png")
+        '
+        'SecurityCodeXtraUserControl1
+        '
+        Me.SecurityCodeXtraUserControl1.LicenseInfo = Nothing
+        Me.SecurityCodeXtraUserControl1.Location = New System.Drawing.Point(128, 123)
+        Me.SecurityCodeXtraUserControl1.Name = "SecurityCodeXtraUserControl1"
+        Me.SecurityCodeXtraUserControl1.Size = New System.Drawing.Size(350, 148)
+        Me.SecurityCodeXtraUserControl1.TabIndex = 0
+        '
+        'BannerPictureEdit
+        '
+        Me.BannerPictureEdit.Dock = System.Windows.Forms.DockStyle.Top
+        Me.BannerPictureEdit.EditValue = My.Resources.Resources.banner_lorvavex
+        Me.BannerPictureEdit.Location = New System.Drawing.Point(0, 0)
+        Me.BannerPictureEdit.MenuManager = Me.RibbonControl
+        Me.BannerPictureEdit.Name = "BannerPictureEdit"
+        Me.BannerPictureEdit.Properties.PictureStoreMode = DevExpress.XtraEditors.Controls.PictureStoreMode.Image
+        Me.BannerPictureEdit.Properties.SizeMode = DevExpress.XtraEditors.Controls.PictureSizeMode.Stretch
+        Me.BannerPictureEdit.Size = New System.Drawing.Size(607, 95)
+        Me.BannerPictureEdit.TabIndex = 1
+        '
+        'AcceptSimpleButton
+        '
+        Me.AcceptSimpleButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.AcceptSimpleButton.Image = My.Resources.Resources.Symbol_Check
+        Me.AcceptSimpleButton.Location = New System.Drawing.Point(417, 290)
+        Me.AcceptSimpleButton.Name = "AcceptSimpleButton"
+        Me.AcceptSimpleButton.Size = New System.Drawing.Size(75, 23)
+        Me.AcceptSimpleButton.TabIndex = 2
+        Me.AcceptSimpleButton.Text = "&Aceptar"
+        '
+        'CancelSimpleButton
+        '
+        Me.CancelSimpleButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.CancelSimpleButton.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.CancelSimpleButton.Image = My.Resources.Resources.Symbol_Delete_12x12
+        Me.CancelSimpleButton.Location = New System.Drawing.Point(510, 290)
+        Me.CancelSimpleButton.Name = "CancelSimpleButton"
+        Me.CancelSimpleButton.Size = New System.Drawing.Size(75, 23)
+        Me.CancelSimpleButton.TabIndex = 3
+        Me.CancelSimpleButton.Text = "&Cancelar"
+        '
+        'xCNC200010
+        '
+        Me.AllowGenericDocumentation = True
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.CancelButton = Me.CancelSimpleButton
+        Me.ClientSize = New System.Drawing.Size(607, 407)
+        Me.Name = "xCNC200010"
+        Me.Text = "ACTUALIZACIÓN DE PERFIL DE SEGURIDAD"
+        CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ClientPanel, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ClientPanel.ResumeLayout(False)
+        CType(Me.GeneralSmallImageCollection, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.RepositoryItemProgressBar1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.BannerPictureEdit.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents SecurityCodeXtraUserControl1 As LORVAVEX.MINETRA.WinForms.Chk_Net.Controls.SecurityCodeXtraUserControl
+    Friend WithEvents BannerPictureEdit As DevExpress.XtraEditors.PictureEdit
+    Friend WithEvents CancelSimpleButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents AcceptSimpleButton As DevExpress.XtraEditors.SimpleButton
+End Class
+End Namespace

@@ -1,0 +1,79 @@
+Imports LORVAVEX.MINETRA.CORE.Foundation.eBook.BusinessLayer
+Imports LORVAVEX.MINETRA.CORE.Foundation.eBook.EntityObjects
+
+Namespace eBook.BusinessLayer
+''' <summary>
+''' Template that links a subject to an expertise. Both keys are required.
+''' </summary>
+Public Class CLS_RH_MAT_EXP
+    Inherits CLS_InternalBook
+
+    ''' <summary>
+    ''' Both getBookName and BookName return this value, so changing it changes the name this book
+    ''' is known by.
+    ''' </summary>
+    Public Const m_BookName = "RH_RelMatExp_Sist"
+
+    Public Shared Function getBookName() As String
+        Return m_BookName
+    End Function
+
+    Public ReadOnly Property BookName As String
+        Get
+            Return m_BookName
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Builds a new collection on every call. It returns the collection or rethrows, never Nothing.
+    ''' </summary>
+    Public Shared Function GetTemplateFieldStruct() As CLS_Template_Field_Collection
+        Dim rtrn As CLS_Template_Field_Collection = Nothing
+
+        Try
+            Dim lista As New CLS_Template_Field_Collection
+
+            Dim field_1 As New CLS_Template_Fields
+            With field_1
+                .Coord_X = 5
+                .Coord_Y = 5
+                .Description = "Clave Materia"
+                .FieldName = "ClaveMateria"
+                .FieldType = "CLAVE"
+                .isMandatory = True
+                .Length = 50
+                .Letter = ""
+                .Read_Only = False
+                .SectionType = "E"
+                .TabIndex = 0
+            End With
+            lista.Add(field_1)
+
+            Dim field_2 As New CLS_Template_Fields
+            With field_2
+                .Coord_X = 5
+                .Coord_Y = 25
+                .Description = "Clave Expertise"
+                .FieldName = "ClaveExpertise"
+                .FieldType = "CLAVE"
+                .isMandatory = True
+                .Length = 50
+                .Letter = ""
+                .Read_Only = False
+                .SectionType = "E"
+                .TabIndex = 4
+            End With
+            lista.Add(field_2)
+
+            rtrn = lista
+        Catch ex As Exception
+            Console.WriteLine("CLS_RH_MAT_EXP.GetTemplateFieldStruct: " & ex.Message)
+            Throw ex
+        End Try
+
+        Return rtrn
+
+    End Function
+
+End Class
+End Namespace
