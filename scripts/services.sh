@@ -1,0 +1,45 @@
+# Sourced by test.sh and start.sh: installs what a new machine lacks, builds, starts and stops the services.
+ROOT="$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)"
+RUN="$ROOT/.run"
+export MONO_IOMAP=all
+MARIADB_PORT="${LVX_MARIADB_PORT:-3307}"
+
+lvx_install() {
+    local need=()
+    command -v mono >/dev/null || need+=(mono-complete)
+    command -v xvfb-run >/dev/null || need+=(xvfb xauth)
+    command -v mariadbd >/dev/null || [ -x /usr/sbin/mariadbd ] || need+=(mariadb-server)
+    if [ ${#need[@]} -gt 0 ]; then
+        apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq "${need[@]}" >/dev/null
+    fi
+}
+
+lvx_build() {
+    dotnet build "$ROOT/LORVAVEX.sln" -nologo -v:q -clp:ErrorsOnly
+}
+
+lvx_start_services() {
+    mkdir -p "$RUN"
+    if [ ! -d "$RUN/mariadb/mysql" ]; then
+        mkdir -p "$RUN/mariadb"
+        mariadb-install-db --no-defaults --datadir="$RUN/mariadb" --user="$(id -un)" --auth-root-authentication-method=normal >/dev/null
+    fi
+    mariadbd --no-defaults --datadir="$RUN/mariadb" --user="$(id -un)" --bind-address=127.0.0.1 --port="$MARIADB_PORT" \
+        --socket="$RUN/mariadb.sock" --pid-file="$RUN/mariadb.pid" --lower-case-table-names=1 --skip-log-bin \
+        >"$RUN/mariadb.log" 2>&1 &
+    for _ in $(seq 1 60); do
+        mariadb-admin --no-defaults --socket="$RUN/mariadb.sock" -uroot ping >/dev/null 2>&1 && break
+        sleep 0.5
+    done
+    if [ -f "$ROOT/bin/SqlServerStandIn.exe" ]; then
+        mono "$ROOT/bin/SqlServerStandIn.exe" >"$RUN/sqlserver.log" 2>&1 &
+        echo $! >"$RUN/sqlserver.pid"
+        sleep 1
+    fi
+}
+
+lvx_stop_services() {
+    [ -f "$RUN/sqlserver.pid" ] && kill "$(cat "$RUN/sqlserver.pid")" 2>/dev/null
+    rm -f "$RUN/sqlserver.pid"
+    mariadb-admin --no-defaults --socket="$RUN/mariadb.sock" -uroot shutdown >/dev/null 2>&1 || true
+}

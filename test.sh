@@ -1,0 +1,21 @@
+#!/usr/bin/env bash
+# Builds the suite, starts MariaDB and the SQL Server stand-in, runs the tests, stops what it started.
+# Prints "N passed, N failed"; exits non-zero on any failure.
+set -u
+source "$(dirname "$0")/scripts/services.sh"
+lvx_install
+lvx_build || { echo "0 passed, 1 failed"; exit 1; }
+lvx_start_services
+trap lvx_stop_services EXIT
+RUNNER="$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)"
+OUT="$(xvfb-run -a mono "$RUNNER" "$ROOT/bin/LORVAVEX.Tests.dll" -noshadow -parallel none 2>&1)"
+echo "$OUT" | grep -vE '^\s*$' | tail -40
+TOTAL=$(echo "$OUT" | sed -n 's/.*Total: \([0-9]*\).*/\1/p' | tail -1)
+FAILED=$(echo "$OUT" | sed -n 's/.*Failed: \([0-9]*\).*/\1/p' | tail -1)
+ERRORS=$(echo "$OUT" | sed -n 's/.*Errors: \([0-9]*\).*/\1/p' | tail -1)
+SKIPPED=$(echo "$OUT" | sed -n 's/.*Skipped: \([0-9]*\).*/\1/p' | tail -1)
+TOTAL=${TOTAL:-0}; FAILED=${FAILED:-0}; ERRORS=${ERRORS:-1}; SKIPPED=${SKIPPED:-0}
+FAILED=$((FAILED + ERRORS))
+PASSED=$((TOTAL - FAILED - SKIPPED))
+echo "$PASSED passed, $FAILED failed"
+[ "$FAILED" -eq 0 ] && [ "$PASSED" -gt 0 ]
