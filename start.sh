@@ -6,11 +6,11 @@ set -u
 source "$(dirname "$0")/scripts/services.sh"
 PROGRAM="$1"; shift
 lvx_install
-[ -f "$ROOT/bin/$PROGRAM.exe" ] || lvx_build || exit 1
-[ -f "$ROOT/bin/$PROGRAM.exe" ] || { echo "$PROGRAM.exe is not built yet (README, section \"Left out\")"; exit 1; }
+[ -f "${BIN}$PROGRAM.exe" ] || lvx_build || exit 1
+[ -f "${BIN}$PROGRAM.exe" ] || { echo "$PROGRAM.exe is not built yet (README, section \"Left out\")"; exit 1; }
 lvx_start_services
 trap lvx_stop_services EXIT
-cd "$ROOT/bin"
+cd "$BIN"
 if [ -n "${DISPLAY:-}" ]; then
     mono "$PROGRAM.exe" "$@"
 else

@@ -1,6 +1,8 @@
 # Sourced by test.sh and start.sh: installs what a new machine lacks, builds, starts and stops the services.
 ROOT="$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)"
-RUN="$ROOT/.run"
+# LVX_SLOT (optional) gives a build its own bin/ and .run/ folders (see Directory.Build.props).
+BIN="$ROOT/bin/${LVX_SLOT:+$LVX_SLOT/}"
+RUN="$ROOT/.run/${LVX_SLOT:+$LVX_SLOT/}"
 export MONO_IOMAP=all
 MARIADB_PORT="${LVX_MARIADB_PORT:-3307}"
 
@@ -31,8 +33,8 @@ lvx_start_services() {
         mariadb-admin --no-defaults --socket="$RUN/mariadb.sock" -uroot ping >/dev/null 2>&1 && break
         sleep 0.5
     done
-    if [ -f "$ROOT/bin/SqlServerStandIn.exe" ]; then
-        mono "$ROOT/bin/SqlServerStandIn.exe" >"$RUN/sqlserver.log" 2>&1 &
+    if [ -f "${BIN}SqlServerStandIn.exe" ]; then
+        mono "${BIN}SqlServerStandIn.exe" >"$RUN/sqlserver.log" 2>&1 &
         echo $! >"$RUN/sqlserver.pid"
         sleep 1
     fi

@@ -1,0 +1,1 @@
+' Stand-in for ECsoft DataGridEx (see README).

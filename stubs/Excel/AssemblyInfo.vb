@@ -1,0 +1,1 @@
+' Stand-in for the Excel.Application COM object (see README): writes workbooks through ClosedXML.

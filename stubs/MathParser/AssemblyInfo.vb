@@ -1,0 +1,1 @@
+' Stand-in for Bestcode MathParser (see README).

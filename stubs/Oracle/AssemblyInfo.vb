@@ -1,0 +1,1 @@
+' Stand-in for Oracle.ManagedDataAccess (see README).

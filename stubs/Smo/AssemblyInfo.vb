@@ -1,0 +1,1 @@
+' Stand-in for SQL Server Management Objects (see README): lists the server of the settings.

@@ -1,0 +1,1 @@
+' Stand-in for SpreadsheetGear (see README): reads workbooks through ExcelDataReader.
