@@ -33,15 +33,24 @@ lvx_start_services() {
         mariadb-admin --no-defaults --socket="$RUN/mariadb.sock" -uroot ping >/dev/null 2>&1 && break
         sleep 0.5
     done
+    # The SQL Server stand-in (stubs/SqlServer): its port is in SqlServerStandIn.exe.config; it is up once the port answers.
     if [ -f "${BIN}SqlServerStandIn.exe" ]; then
-        mono "${BIN}SqlServerStandIn.exe" >"$RUN/sqlserver.log" 2>&1 &
+        LVX_MARIADB_PORT="$MARIADB_PORT" mono "${BIN}SqlServerStandIn.exe" >"$RUN/sqlserver.log" 2>&1 &
         echo $! >"$RUN/sqlserver.pid"
-        sleep 1
+        local port
+        port="$(sed -n 's/.*key="Port" value="\([0-9]*\)".*/\1/p' "${BIN}SqlServerStandIn.exe.config")"
+        for _ in $(seq 1 60); do
+            (exec 3<>"/dev/tcp/127.0.0.1/${LVX_SQLSERVER_PORT:-$port}") 2>/dev/null && break
+            sleep 0.5
+        done
     fi
 }
 
 lvx_stop_services() {
-    [ -f "$RUN/sqlserver.pid" ] && kill "$(cat "$RUN/sqlserver.pid")" 2>/dev/null
-    rm -f "$RUN/sqlserver.pid"
+    if [ -f "$RUN/sqlserver.pid" ]; then
+        kill "$(cat "$RUN/sqlserver.pid")" 2>/dev/null
+        tail --pid="$(cat "$RUN/sqlserver.pid")" -f /dev/null 2>/dev/null
+        rm -f "$RUN/sqlserver.pid"
+    fi
     mariadb-admin --no-defaults --socket="$RUN/mariadb.sock" -uroot shutdown >/dev/null 2>&1 || true
 }

@@ -12,7 +12,6 @@ Imports LORVAVEX.EVRERA
 ''' Clase:      EB140016.vb
 ''' </remarks>
 Public Class EB140016
-    Inherits frm_FullScreen_Grl_1
 
 #Region "PROPIEDADES PUBLICAS"
     ''' <summary>

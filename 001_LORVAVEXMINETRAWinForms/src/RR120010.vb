@@ -11,7 +11,6 @@ Imports DevExpress.XtraBars
 ''' prefilled from the session given by SessionId.
 ''' </summary>
 Public Class RR120010
-    Inherits [LORVAVEX].[MINETRA].[WinForms].eBookGeneralRibbonForm
 
 
     Private m_FileName As String

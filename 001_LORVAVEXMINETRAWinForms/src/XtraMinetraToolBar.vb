@@ -1,4 +1,5 @@
 Imports LORVAVEX.EVRERA
+Imports LORVAVEX.EVRERA.Funciones
 
 Public Class XtraMinetraToolBar
     ''' <summary>
@@ -91,7 +92,7 @@ Public Class XtraMinetraToolBar
 
     Private Sub bbtnCalendario_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbtnCalendario.ItemClick
 
-        Dim frmCalendario As New xCalendario
+        Dim frmCalendario As New Forms.Calendario
         frmCalendario.WindowState = FormWindowState.Normal
         frmCalendario.ShowDialog()
 

@@ -14,7 +14,6 @@ Imports LORVAVEX.EVRERA.[GLOBAL]
 Imports LORVAVEX.EVRERA.Funciones
 
 Public Class CTRL_Organigrama
-    Inherits XtraUserControl
 
     'Declaración de Objetos Internos
     Private TreeBook As CLS_BookInfo

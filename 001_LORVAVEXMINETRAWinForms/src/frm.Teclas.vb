@@ -1,10 +1,10 @@
 Imports LORVAVEX.EVRERA.Classes
 Imports LORVAVEX.EVRERA
+Imports LORVAVEX.EVRERA.Funciones
 Imports LORVAVEX.EVRERA.BusinessLayer
 
 Partial Public Class xfrm_Teclas
 
-    Inherits eBookGeneralRibbonForm
 
     Private WelraviaTrigger As Welravia.CLS_FormFunctionTrigger
     Private m_WelraviaMainForm As Object
@@ -105,7 +105,7 @@ Partial Public Class xfrm_Teclas
 
         Try
 
-            Dim xfrm As New xCalculadora
+            Dim xfrm As New Forms.Calculadora
             ' With an MDI parent the calculator opens as a non-modal child and the guard is
             ' released at once. Without one it is modal, so the guard stays off until it closes.
             If MdiParent IsNot Nothing Then
@@ -250,7 +250,7 @@ Partial Public Class xfrm_Teclas
 
         Try
 
-            ChPass_(GLOBAL.gUsuario)
+            ChPass_([GLOBAL].gUsuario)
 
 
         Catch ex As Exception

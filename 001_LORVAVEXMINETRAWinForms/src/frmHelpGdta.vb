@@ -19,7 +19,6 @@ Imports System.Data.SqlClient
 ''' closes with DialogResult.OK, which happens when a row is picked and also after an unlink.
 ''' </summary>
 Public Class frmHelpGdta
-    Inherits eBookGeneralRibbonForm
 
     ''' <summary>
     ''' These hold the last selection. valueID and valueTotal are Strings, so the Integer 0

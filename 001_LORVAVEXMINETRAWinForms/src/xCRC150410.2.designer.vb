@@ -1,5 +1,4 @@
 Partial Class xCRC150410
-    Inherits MinetraGeneralXtraForm
 
     Friend WithEvents GeneralBarManager As DevExpress.XtraBars.BarManager
     Friend WithEvents OptionBar As DevExpress.XtraBars.Bar

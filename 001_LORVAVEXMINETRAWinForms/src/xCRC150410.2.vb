@@ -7,7 +7,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook
 Imports LORVAVEX.MINETRA.CoreFoundation.Welravia
 
 Partial Public Class xCRC150410
-    Inherits MinetraGeneralXtraForm
 
     Public Property ClientId() As Integer
         Get

@@ -4,7 +4,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks
 
 Partial Public Class xCRC150410
-    Inherits MinetraGeneralXtraForm
 
 #Region "Procedimientos"
 

@@ -5,7 +5,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.CRM
 Imports LORVAVEX.EVRERA
 
 Partial Public Class xCRC150410
-    Inherits LORVAVEX.MINETRA.WinForms.MinetraGeneralXtraForm
 
 #Region "Private Variables Commun"
 

@@ -8,7 +8,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.EntityObjects
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class xCRC150410
-    Inherits MinetraGeneralXtraForm
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer

@@ -1,7 +1,6 @@
 Imports LORVAVEX.EVRERA.[GLOBAL]
 
 Partial Public Class xCRC150510
-    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     'Identificador interno de la entidad comercial
     Public Property ClientId() As Integer

@@ -1,5 +1,4 @@
 Partial Class xCRC150510
-    Inherits eBookGeneralRibbonForm
 
     Friend WithEvents ContactPrincipalControlToolStrip As ToolStrip
     Friend WithEvents tsbAddContact As ToolStripButton

@@ -20,7 +20,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.CRM.EntityObjects
 Imports LORVAVEX.MINETRA.CoreFoundation.CRM.BusinessLayer
 
 Partial Public Class xCRC150510
-    Inherits eBookGeneralRibbonForm
 
 #Region " Local Variables "
 

@@ -17,7 +17,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.EntityObjects
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.xMVC.Interfaces
 
 Partial Public Class xCRC150510
-    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
 #Region "Variables"
 

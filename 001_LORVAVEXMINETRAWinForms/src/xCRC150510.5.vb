@@ -3,7 +3,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK
 Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL
 
 Partial Public Class xCRC150510
-    Inherits eBookGeneralRibbonForm
 
 #Region " Methods "
 

@@ -5,7 +5,6 @@ Imports LORVAVEX.EVRERA.GLOBAL
 Imports LORVAVEX.EVRERA.Classes
 
 Partial Public Class xCRC150510
-    Inherits eBookGeneralRibbonForm
 
 #Region "           Helpers             "
     ''' <summary>

@@ -8,7 +8,6 @@ Imports LORVAVEX.MINETRA.WinForms.Common
 Imports LORVAVEX.EVRERA.BusinessLayer
 
 Partial Public Class xCRC150510
-    Inherits eBookGeneralRibbonForm
 
 #Region "   Refresh Data   "
 

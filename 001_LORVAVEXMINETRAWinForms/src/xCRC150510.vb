@@ -10,7 +10,6 @@ Imports xBook = LORVAVEX.MINETRA.CoreFoundation.eBook.ReportObjects.CLS_BookRepo
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class xCRC150510
-    Inherits eBookGeneralRibbonForm
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer

@@ -1,5 +1,4 @@
 Partial Class xfrm_Teclas
-    Inherits eBookGeneralRibbonForm
 
     Friend WithEvents LabelControl11 As DevExpress.XtraEditors.LabelControl
     Friend WithEvents RibbonSimpleButto As DevExpress.XtraEditors.SimpleButton

@@ -1,5 +1,4 @@
 Partial Class xfrm_Teclas
-    Inherits eBookGeneralRibbonForm
 
     Friend WithEvents LayoutControl1 As DevExpress.XtraLayout.LayoutControl
     Friend WithEvents PermissionConfigPanelControl As DevExpress.XtraEditors.PanelControl

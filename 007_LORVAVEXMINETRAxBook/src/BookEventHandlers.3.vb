@@ -34,7 +34,7 @@ Partial Public Class BookEventHandlers
                 ' go through the purchase-order checks. All other types go straight to the
                 ' unit-price check.
                 If idtipo.ToString() = setting.dtEnc.Rows(0)("ID_EDI") OrElse idtipo.ToString() = setting.dtEnc.Rows(0)("ID_EC") Then
-                    Dim tblHeader As String = Functions.GetHeaderTableName("COM_DocumentoGeneral")
+                    Dim tblHeader As String = CoreFoundation.eBOOK.DataLayer.Functions.GetHeaderTableName("COM_DocumentoGeneral")
                     If strOrdenCompra.Length > 0 AndAlso Not String.IsNullOrEmpty(tblHeader) Then
                         ' Looks up the non-cancelled purchasing document that carries this order
                         ' number. The first row found is the order that gets updated.
@@ -303,7 +303,7 @@ Partial Public Class BookEventHandlers
             filasDetalle = tblDetalle.Select("", "", DataViewRowState.CurrentRows)
             If filasDetalle IsNot Nothing AndAlso filasDetalle.Length > 0 Then
                 For Each _fila As DataRow In filasDetalle
-                    If Not Inventarios_ValidaUnidadSalida(eBookForm, objDetalle) Then
+                    If Not xBook.Inventarios_ValidaUnidadSalida(eBookForm, objDetalle) Then
                         Return False
                     End If
 

@@ -169,7 +169,7 @@ Partial Public Class BookEventHandlers
 #End Region
 
 #Region "IntegradorOcultarMostrarCamposConCondicion"
-    Public Shared Sub IntegradorOcultarMostrarCamposConCondicion(ByVal eBookForm As Object, ByVal InParameters As String, ByVal Visible As Boolean)
+    Public Shared Sub IntegradorOcultarMostrarCamposConCondicion(ByVal eBookForm As Object, ByVal InParameters As String, Optional ByVal Visible As Boolean = False)
         Try
             If eBookForm IsNot Nothing Then
                 If eBookForm.GetType().Name = "xEBC850010" Then

@@ -58,7 +58,7 @@ Partial Public Class BookEventHandlers
                 Case "comprasenabledforreqcompra"
                     ComprasEnabledForReqCompra(eBookEditForm)
                 Case "monyordeshabilitacontrolesrecibos"
-                    BrararaDisableControlsRecibos(eBookEditForm)
+                    MonyorDisableControlsRecibos(eBookEditForm)
                 Case "memberdeshabilitacontrolesrecibos"
                     MemberDisableControlsRecibos(eBookEditForm)
                 Case "deshabilitagrabarintegrador"
@@ -104,7 +104,7 @@ Partial Public Class BookEventHandlers
         Dim AvailableHandlers As DataTable = Nothing
         Try
             Dim ds As New DataSet
-            Dim tr As New System.Xml.XmlTextReader(New System.IO.StringReader(xbook.My.Resources.eBookEditionEventHandlerDefinition))
+            Dim tr As New System.Xml.XmlTextReader(New System.IO.StringReader(My.Resources.eBookEditionEventHandlerDefinition))
             ds.ReadXml(tr)
             ' Clone copies only the schema, so the matching rows are imported one by one below.
             Dim handlersTable As DataTable = ds.Tables(0).Clone

@@ -268,7 +268,7 @@ Partial Public Class xBook
     ''' range when price caps are enabled. The second is the deviation from the item's average cost
     ''' beyond PorcTolerancia. Each stage can stop the line through a Yes/No prompt.
     ''' </summary>
-    Private Shared Function Inventarios_ValidaPrecioU(ByVal ClientForm As Object, ByVal ClaveControl) As Boolean
+    Private Shared Function Inventarios_ValidaPrecioU(ByVal ClientForm As Object, ByVal ClaveControl As Object) As Boolean
 
         Dim Clave As String
         Dim Cantidad, UltimoPrecio, PrecioFinalPorcTotal As Double

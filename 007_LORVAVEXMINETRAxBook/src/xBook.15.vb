@@ -1,4 +1,4 @@
-Imports LORVAVEX.EVRERA.GLOBAL.CONFIG
+Imports LORVAVEX.EVRERA.GLOBAL
 Imports LORVAVEX.EVRERA.DataAccess.SqlHelper
 Imports LORVAVEX.MINETRA.CoreFoundation
 Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK
@@ -44,7 +44,7 @@ Partial Public Class xBook
             End If
 
             Dim tResultado As New DataTable
-            tResultado = ExecuteDatatable(sSQL, SystemConnectionString)
+            tResultado = ExecuteDatatable(sSQL, CONFIG.SystemConnectionString)
             ' The invoiced check runs first and counts any number of generated, uncancelled
             ' documents. ORDER BY NUM_DOC DESC makes the message show the latest one.
             If tResultado.Rows.Count > 0 Then
@@ -58,7 +58,7 @@ Partial Public Class xBook
             strsql = String.Format("SELECT top(1) ENC.NUM_DOC, ENC.folioserie, ENC.folionumber FROM {0} ENC INNER JOIN {1} DET ON ENC.CVE_ENC = DET.CVE_ENC WHERE (ENC.NUM_DOC > 0) and (ISNULL(ENC.IsGenerated,0) = 0) and (ISNULL(ENC.IsCancelled,0) = 0) and ((ENC.nodeorden = '{2}') or (DET.extranumericodet10 = '{3}' AND DET.OBSERVACIONESDET10 = '{4}')) ORDER BY ENC.NUM_DOC DESC", BookInfo.HeaderTableName, BookInfo.DetailTableName, sNodeOrden.Replace("'", "''"), sNodeOrden.Substring(1).Replace("'", "''"), sNodeOrden.Substring(0, 1).Replace("'", "''"))
 
             Dim tPreFactura As New DataTable
-            tPreFactura = ExecuteDatatable(strsql, SystemConnectionString)
+            tPreFactura = ExecuteDatatable(strsql, CONFIG.SystemConnectionString)
 
             ' ENC.NUM_DOC > 0 in the query means a document whose number can't be read (left at 0)
             ' never matches itself. Any pending pre-invoice then blocks it, while the document
@@ -128,7 +128,7 @@ Partial Public Class xBook
             sSQL = String.Format("SELECT top(1) ENC.folioserie, ENC.folionumber FROM {0} ENC INNER JOIN {1} DET ON ENC.CVE_ENC = DET.CVE_ENC WHERE (ENC.NUM_DOC > 0) AND (ISNULL(ENC.IsGenerated,0) = 1) AND (ISNULL(ENC.IsCancelled,0) = 0) and ((ENC.nodeorden = '{2}') or (DET.extranumericodet10 = '{2}' and DET.ObservacionesDET10 = '{3}')) ORDER BY ENC.NUM_DOC DESC", BookInfo.HeaderTableName, BookInfo.DetailTableName, sNodeDetOrden.Replace("'", "''"), dgv_Det.CurrentRow.Cells("ObservacionesDet10").Value.ToString.Replace("'", "''"))
 
             Dim tResultado As New DataTable
-            tResultado = ExecuteDatatable(sSQL, SystemConnectionString)
+            tResultado = ExecuteDatatable(sSQL, CONFIG.SystemConnectionString)
             If tResultado.Rows.Count > 0 Then
                 MessageBox.Show(String.Format("Este folio ya está facturado en el Folio :  {0}-{1}", tResultado.Rows(0)("FolioSerie").ToString, tResultado.Rows(0)("FolioNumber").ToString))
                 Return False
@@ -138,7 +138,7 @@ Partial Public Class xBook
             'veo si ya está en pre, una sola vez
             strsql = String.Format("SELECT top(1) ENC.NUM_DOC, ENC.folioserie, ENC.folionumber FROM {0} ENC INNER JOIN {1} DET ON ENC.CVE_ENC = DET.CVE_ENC WHERE (ENC.NUM_DOC > 0)  AND (ISNULL(ENC.IsGenerated,0) = 0) AND (ISNULL(ENC.IsCancelled,0) = 0) and ((ENC.nodeorden = '{2}') or (DET.extranumericodet10 = '{2}' and DET.ObservacionesDET10 = '{3}')) ORDER BY ENC.NUM_DOC DESC", BookInfo.HeaderTableName, BookInfo.DetailTableName, sNodeDetOrden.Replace("'", "''"), dgv_Det.CurrentRow.Cells("ObservacionesDet10").Value.ToString.Replace("'", "''"))
             Dim tPreFactura As New DataTable
-            tPreFactura = ExecuteDatatable(strsql, SystemConnectionString)
+            tPreFactura = ExecuteDatatable(strsql, CONFIG.SystemConnectionString)
 
             If tPreFactura.Rows.Count > 0 Then
                 ' Like the header check, a pre-invoice holding this order is allowed only when it
@@ -180,7 +180,7 @@ Partial Public Class xBook
                 Dim SqlChkFolio As String = String.Concat("select m.tab_enc from dbmaestra m ", _
                                             "inner join dbconf_bloq bloq on m.cve_bloq = bloq.cve_bloq ", _
                                             "where bloq.des_bloq = 'eProduct' and bloq.estatus = 'A' and bloq.fol_init > 0;")
-                Dim dtChkFolio = ExecuteDatatable(SqlChkFolio, SystemConnectionString)
+                Dim dtChkFolio = ExecuteDatatable(SqlChkFolio, CONFIG.SystemConnectionString)
                 Dim strTab_Enc As String = ""
                 '--- obtiene el Tab_Enc por si hubiera cambio.
                 If Not dtChkFolio Is Nothing AndAlso dtChkFolio.Rows.Count > 0 AndAlso dtChkFolio.Rows(0).Item("TAB_ENC").ToString.Trim <> String.Empty Then
@@ -190,7 +190,7 @@ Partial Public Class xBook
                 Dim sSQL As String = String.Format("Select top(1) PrecioDeVenta4, desglozaiva,GeneraISH,Descripcion from {0} where clave = '{1}'", strTab_Enc, sClave.Replace("'", "''"))
                 Dim t As DataTable
                 Dim bCampoEditable As Boolean
-                t = ExecuteDatatable(sSQL, SystemConnectionString)
+                t = ExecuteDatatable(sSQL, CONFIG.SystemConnectionString)
                 If t.Rows.Count > 0 Then
                     ' PrecioDeVenta4 = "1" marks a product whose description the user may edit,
                     ' and any other value locks the cell.

@@ -182,7 +182,7 @@ Partial Public Class xBook
     ''' <summary>
     ''' Calcula la duración
     ''' </summary>
-    Public Shared Function TecmDuracionEvento(ByVal Book As Object, ByVal sender As Object) As Boolean
+    Public Shared Function DuracionEvento(ByVal Book As Object, ByVal sender As Object) As Boolean
         Try
             Dim ini As Date, fin As Date
             Dim duracion As Integer

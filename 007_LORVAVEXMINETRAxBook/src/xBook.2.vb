@@ -28,18 +28,18 @@ Partial Public Class xBook
             Case "DuracionEvento" : EstatusEjec = DuracionEvento(Book, sender)
             Case "RentaSalon" : EstatusEjec = RentaSalon(Book, sender)
             Case "EventoDuracPrecio" : EstatusEjec = EventoDuracPrecio(Book, sender)
-            Case "TecmEventoDuracPrecio" : EstatusEjec = TecmEventoDuracPrecio(Book, sender)
-            Case "CamBanqEventoDuracPrecio" : EstatusEjec = CamBanqEventoDuracPrecio(Book, sender)
+            Case "TecmEventoDuracPrecio" : EstatusEjec = EventoDuracPrecio(Book, sender)
+            Case "CamBanqEventoDuracPrecio" : EstatusEjec = EventoDuracPrecio(Book, sender)
             Case "VillBanqEventoDuracPrecio" : EstatusEjec = VillBanqEventoDuracPrecio(Book, sender)
             Case "ConvierteAMayusculas" : EstatusEjec = ConvierteAMayusculas(sender)
             Case "Totales" : EstatusEjec = Totales(Book, sender)
-            Case "Coparmex_NoFacturar" : EstatusEjec = Coparmex_NoFacturar(Book, sender)
-            Case "MaxiClean" : EstatusEjec = MaxiClean(Book, sender)
+            Case "Aldevia_NoFacturar" : EstatusEjec = Aldevia_NoFacturar(Book, sender)
+            Case "ZenreVik" : EstatusEjec = ZenreVik(Book, sender)
             Case "TotalAPagarALetra" : EstatusEjec = TotalAPagarALetra(Book, sender)
             Case "NumeroALetra" : EstatusEjec = NumeroALetra(Book, sender)
-            ' The catalog name keeps the AutoExpress_ prefix, although the routine it calls does
-            ' not have it. Renaming either side breaks the link.
-            Case "AutoExpress_ObtenPaisEstadoDePrefactura" : EstatusEjec = ObtenPaisEstadoDePrefactura(Book, sender)
+            ' The catalog name (Get_Funcion_Avanzada_) keeps the NorvoVia_ prefix, although the
+            ' routine it calls does not have it. Renaming either side breaks the link.
+            Case "NorvoVia_ObtenPaisEstadoDePrefactura" : EstatusEjec = ObtenPaisEstadoDePrefactura(Book, sender)
             Case "ObtenerCuentasReferenciadas" : EstatusEjec = ObtenerCuentasReferenciadas(Book, sender)
             Case "GetProjectOrderDescription" : EstatusEjec = GetProjectOrderDescription(Book, sender)
             Case "cxcObtenerFacturasDelCliente" : EstatusEjec = cxcObtenerFacturasDelCliente(Book, sender)

@@ -169,9 +169,9 @@ Partial Public Class xBook
         Try
             Dim Seccion As String = ""
             Dim DatabaseConnector As String = ""
-            Dim ProjectBL As New Chk_Net.BusinessLayer.CLS_Project
-            Dim Projects As List(Of CHK_NET.EntityObjects.CLS_ProjectInfo) = ProjectBL.DeserializeProjects()
-            For Each Project As CHK_NET.EntityObjects.CLS_ProjectInfo In Projects
+            Dim ProjectBL As New CoreFoundation.Chk_Net.BusinessLayer.CLS_Project
+            Dim Projects As List(Of CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo) = ProjectBL.DeserializeProjects()
+            For Each Project As CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo In Projects
                 If Project.Id.ToString = ClientForm.objDocumentUI.GetFieldValue("IDAlmacen").ToString.Trim() Then
                     DatabaseConnector = Project.EbookDatabase
                     ClientForm.objDocumentUI.WriteinHeaderField("BaseDatos", DatabaseConnector)

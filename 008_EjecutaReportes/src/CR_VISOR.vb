@@ -170,10 +170,10 @@ Public Class CR_VISOR
             Cursor = Cursors.WaitCursor
             Dim myConnectionInfo As ConnectionInfo = New ConnectionInfo()
             With myConnectionInfo
-                .ServerName = gConfig.Server
-                .DatabaseName = gConfig.DbSystem
-                .UserID = gConfig.Username
-                .Password = gConfig.Password
+                .ServerName = LORVAVEX.EVRERA.[GLOBAL].CONFIG.Server
+                .DatabaseName = LORVAVEX.EVRERA.[GLOBAL].CONFIG.DbSystem
+                .UserID = LORVAVEX.EVRERA.[GLOBAL].CONFIG.Username
+                .Password = LORVAVEX.EVRERA.[GLOBAL].CONFIG.Password
             End With
 
             ' Set the logon info for each table in the report
@@ -219,10 +219,10 @@ Out:
             ' Tables collection.
             Dim myConnectionInfo As ConnectionInfo = New ConnectionInfo()
             With myConnectionInfo
-                .ServerName = gConfig.Server
-                .DatabaseName = gConfig.DbSystem
-                .UserID = gConfig.Username
-                .Password = gConfig.Password
+                .ServerName = LORVAVEX.EVRERA.[GLOBAL].CONFIG.Server
+                .DatabaseName = LORVAVEX.EVRERA.[GLOBAL].CONFIG.DbSystem
+                .UserID = LORVAVEX.EVRERA.[GLOBAL].CONFIG.Username
+                .Password = LORVAVEX.EVRERA.[GLOBAL].CONFIG.Password
             End With
             Dim CRDatabase As CrystalDecisions.CrystalReports.Engine.Database
             CRDatabase = reporte.Database()
@@ -244,7 +244,7 @@ Out:
                         ' DbSystem "Ventas" and " Clientes " give "Ventas.dbo.Clientes". A failure
                         ' here is only reported, so the report is still returned with its original
                         ' table.
-                        myCRTable.Location = gConfig.DbSystem & ".dbo." & SourceTableName.Trim
+                        myCRTable.Location = LORVAVEX.EVRERA.[GLOBAL].CONFIG.DbSystem & ".dbo." & SourceTableName.Trim
 
                     Catch ex As Exception
                         MessageBox.Show("No pude cambiar la tabla: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -1170,7 +1170,7 @@ Public NotInheritable Class Funciones
         Try
             Dim strQuery As String
             Dim iResult As Integer
-            Dim connString As String = "server=203.0.113.10;uid=mailuser;pwd=YOUR_PASSWORD"
+            Dim connString As String = "server=" & CONFIG.MailServer & ";uid=mailuser;pwd=YOUR_PASSWORD"
             Dim mbody As String
 
             mbody = body

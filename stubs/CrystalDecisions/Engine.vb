@@ -23,9 +23,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
             End Get
         End Property
 
-        Public Function Database() As Database
-            Return New Database
-        End Function
+        Public ReadOnly Property Database As New Database
 
         Public Sub Load(ByVal filename As String, Optional ByVal openMethod As OpenReportMethod = OpenReportMethod.OpenReportByDefault)
             If Not File.Exists(filename) Then
@@ -140,14 +138,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public Sub New(ByVal message As String)
             MyBase.New(message)
         End Sub
-    End Class
-
-    Public Class ExportOptions
-        Public Property ExportDestinationType As ExportDestinationType
-        Public Property ExportFormatType As ExportFormatType
-        Public Property DestinationOptions As Object
-        Public Property FormatOptions As Object
-        Public Property ExportFormatOptions As Object
     End Class
 
     Public Class PrintOptions

@@ -18,6 +18,14 @@ Namespace CrystalDecisions.Shared
         OpenReportByTempCopy = 1
     End Enum
 
+    Public Class ExportOptions
+        Public Property ExportDestinationType As ExportDestinationType
+        Public Property ExportFormatType As ExportFormatType
+        Public Property DestinationOptions As Object
+        Public Property FormatOptions As Object
+        Public Property ExportFormatOptions As Object
+    End Class
+
     Public Class DiskFileDestinationOptions
         Public Property DiskFileName As String = ""
     End Class
@@ -35,6 +43,12 @@ Namespace CrystalDecisions.Shared
         Public Property UserID As String = ""
         Public Property Password As String = ""
         Public Property IntegratedSecurity As Boolean
+        Public Property LogonProperties As New NameValuePairs2
+    End Class
+
+    ' The driver's logon properties of a connection: name/value pairs.
+    Public Class NameValuePairs2
+        Inherits System.Collections.ArrayList
     End Class
 
     Public Class TableLogOnInfo
@@ -51,8 +65,14 @@ Namespace CrystalDecisions.ReportSource
     Public Class RequestContext
     End Class
 
+    Public NotInheritable Class CachedReportConstants
+        Private Sub New()
+        End Sub
+        Public Shared ReadOnly DEFAULT_TIMEOUT As TimeSpan = TimeSpan.FromHours(6)
+    End Class
+
     Public Interface ICachedReport
-        ReadOnly Property IsCacheable As Boolean
+        Property IsCacheable As Boolean
         Property ShareDBLogonInfo As Boolean
         Property CacheTimeOut As TimeSpan
         Function CreateReport() As CrystalDecisions.CrystalReports.Engine.ReportDocument

@@ -18,6 +18,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.DataLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
 
 Imports LORVAVEX.EVRERA
+Imports LORVAVEX.EVRERA.Funciones
 
 Imports DevExpress.XtraReports
 Imports DevExpress.XtraReports.UI

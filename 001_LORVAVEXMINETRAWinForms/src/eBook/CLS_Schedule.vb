@@ -23,13 +23,13 @@ Public Class CLS_Schedule
             Dim cls_bita As New CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
 
             'BITACORA: GLOBAL.gUsuario.ID, entrar al modulo
-            cls_bita.PushBitacora(GLOBAL.gUsuario.ID, CoreFoundation.Welravia.EntityObjects.CLS_BitacoraInfo.eType.abrir, "Entra" & " Agenda de Actividades")
+            cls_bita.PushBitacora([GLOBAL].gUsuario.ID, CoreFoundation.Welravia.EntityObjects.CLS_BitacoraInfo.eType.abrir, "Entra" & " Agenda de Actividades")
 
             myProcessStartInfo.FileName = Funciones.mod_path_(path) & "AgendaActividades.exe"
             myProcessStartInfo.WorkingDirectory = path
             ' The agenda program receives the user's ID first, then the login, separated by one
             ' space.
-            myProcessStartInfo.Arguments = GLOBAL.gUsuario.ID & " " & GLOBAL.gUsuario.Login
+            myProcessStartInfo.Arguments = [GLOBAL].gUsuario.ID & " " & [GLOBAL].gUsuario.Login
 
             myProcess.StartInfo = myProcessStartInfo
             myProcess.Start()
@@ -59,7 +59,7 @@ Public Class CLS_Schedule
     Public Sub ExecuteSchedule(ByVal ScheduleConfigurationInfo As CLS_ScheduleConfigInfo)
         Dim ScheduleConfigInfoList As New List(Of CLS_ScheduleConfigInfo)
         ScheduleConfigInfoList.Add(ScheduleConfigurationInfo)
-        Using AgendaEvento As New xSCC130011 With {.ScheduleConfigurationList = ScheduleConfigInfoList, .UserId = GLOBAL.gUsuario.ID}
+        Using AgendaEvento As New xSCC130011 With {.ScheduleConfigurationList = ScheduleConfigInfoList, .UserId = [GLOBAL].gUsuario.ID}
             AgendaEvento.ShowDialog()
         End Using
     End Sub

@@ -1010,7 +1010,7 @@ Public Class CTRL_BookCapture
             Try
                 bEnableEvents = False
                 Cursor = Windows.Forms.Cursors.WaitCursor
-                Using oConsultaFormulas As New WinForms.eBook.Forms.xEBC400011()
+                Using oConsultaFormulas As New WinForms.eBook.Forms.xEBC400012()
                     oConsultaFormulas.Fields = HeaderFields + FieldsDET
                     oConsultaFormulas.ShowDialog()
                 End Using

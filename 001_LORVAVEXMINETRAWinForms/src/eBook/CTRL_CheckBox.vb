@@ -5,7 +5,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook
 
 Namespace eBook
 Public Class CTRL_CheckBox
-    Inherits CTRL_BASE
     Dim m_FieldId As Integer
     Public Property Id() As Integer
         Get

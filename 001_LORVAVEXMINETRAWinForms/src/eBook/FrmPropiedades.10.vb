@@ -10,7 +10,6 @@ Imports LORVAVEX.MINETRA.LogicLayer
 
 Namespace eBook
 Partial Public Class FrmPropiedades
-    Inherits System.Windows.Forms.Form
 
 #Region " Variables privadas de sólo lectura "
 

@@ -13,7 +13,6 @@ Imports LORVAVEX.EVRERA.DataAccess
 
 Namespace eBook
 Partial Public Class FrmPropiedades
-    Inherits System.Windows.Forms.Form
 
 #Region "Members"
 

@@ -9,7 +9,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
 
 Namespace eBook
 Partial Public Class FrmPropiedades
-    Inherits System.Windows.Forms.Form
 
 
 #Region "Campos para settign de tabla y campo de book virtual (cuando es de otra base de Datos)"

@@ -4,7 +4,6 @@ Imports System.Web
 
 Namespace eBook
 Partial Public Class FrmPropiedades
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Returns True when the name is already taken, after showing a message and focusing txtSender.

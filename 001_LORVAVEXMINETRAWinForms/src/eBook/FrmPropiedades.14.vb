@@ -5,7 +5,6 @@ Imports System.Windows.Forms
 
 Namespace eBook
     Partial Public Class FrmPropiedades
-        Inherits Form
 
         Private Sub txtNombreCVE_KeyPress(sender As Object, e As KeyPressEventArgs) Handles CVEFieldNameTextEdit.KeyPress, SINOFieldNameTextEdit.KeyPress
 
@@ -47,7 +46,7 @@ Namespace eBook
 
         Private Sub txtNumericos_KeyPress(sender As Object, e As KeyPressEventArgs) Handles NUMWidthTextEdit.KeyPress, TXTWidthSpinEdit.KeyPress, _
             TXTTabindexSpinEdit.KeyPress, NUMTabIndexSpinEdit.KeyPress, txtordencalculo.KeyPress, txttablapasswordCVE.KeyPress, _
-            txttabindexFHA.KeyPress, CVEWidthTextEdit.KeyPress, CVETabIndexSpinEdit.KeyPress, TXTMaxLengthSpinEdit.KeyPress
+            txttabindexFHA.KeyPress, CVEWidthTextEdit.KeyPress, CVETabIndexSpinEdit.KeyPress, TXTMaxLengthSpinEdit.KeyPress, NUMDefaultValueTextEdit.KeyPress
 
             Dim KeyAscii As Short = CShort(Asc(e.KeyChar))
             ' This uses the same 0-means-reject rule as the name boxes, but with the numeric
@@ -62,7 +61,7 @@ Namespace eBook
             txtnomcampoNUM.KeyPress, txttablabindingNUM.KeyPress, txtcampofiltroNUM.KeyPress, txtcampofiltroCVE.KeyPress, NUMLinkToBookButtonEdit.KeyPress, _
             txttablabindingCVE.KeyPress, txtayudaCVE.KeyPress, txtAyudaNum.KeyPress, txttablabindingFHA.KeyPress, txtcampofiltroTXT.KeyPress, _
             txtayudaTXT.KeyPress, SINOImportationBookTextEdit.KeyPress, txtnomCampoTXT.KeyPress, txtTablaBindingTXT.KeyPress, _
-            SINOImportationFieldNameTextEdit.KeyPress
+            SINOImportationFieldNameTextEdit.KeyPress, NUMLinkToViewButtonEdit.KeyPress
 
             ' Only control keys such as Backspace get through, so these boxes are filled by their
             ' F4/F6 helps rather than by typing.

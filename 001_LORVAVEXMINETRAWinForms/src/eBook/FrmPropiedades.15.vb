@@ -10,6 +10,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraEditors.Controls
 Imports LORVAVEX.EVRERA
+Imports LORVAVEX.EVRERA.Funciones
 Imports LORVAVEX.EVRERA.Forms
 Imports LORVAVEX.EVRERA.DataAccess
 Imports LORVAVEX.EVRERA.GLOBAL
@@ -17,7 +18,6 @@ Imports LORVAVEX.EVRERA.GLOBAL
 Namespace eBook
 
 Partial Public Class FrmPropiedades
-    Inherits Form
 
 #Region "Métodos / Functions"
 
@@ -155,13 +155,13 @@ Partial Public Class FrmPropiedades
 
     Private Sub txttablapassword_KeyDown(sender As Object, e As KeyEventArgs) Handles txttablapasswordCVE.KeyDown
         If e.KeyCode = Keys.F4 Then
-            passTableHelp(sender)
+            AyudaF4(sender)
         ElseIf e.KeyCode = Keys.F1 Then
             ayudaF1_(sender, "Deberá teclear F4 para seleccionar la ayuda del book que contiene la tabla donde ha guardado los passwords validos para este campo.")
         End If
     End Sub
 
-    Private Sub txtNumerico_Leave(sender As Object, e As EventArgs) Handles txttablabindingCVE.Leave, txtayudaCVE.Leave, txttablapasswordCVE.Leave, txttablabindingNUM.Leave, txttablabindingFHA.Leave, txttabindexFHA.Leave, txtTablaBindingTXT.Leave, txtayudaTXT.Leave, txtAyudaNum.Leave, CVETabIndexSpinEdit.Leave, CVEWidthTextEdit.Leave, NUMLinkToBookButtonEdit.Leave, NUMWidthTextEdit.Leave, NUMTabIndexSpinEdit.Leave, TXTTabindexSpinEdit.Leave, TXTWidthSpinEdit.Leave, SINOTabIndexSpinEdit.Leave, SINOImportationBookTextEdit.Leave
+    Private Sub txtNumerico_Leave(sender As Object, e As EventArgs) Handles txttablabindingCVE.Leave, txtayudaCVE.Leave, txttablapasswordCVE.Leave, txttablabindingNUM.Leave, txttablabindingFHA.Leave, txttabindexFHA.Leave, txtTablaBindingTXT.Leave, txtayudaTXT.Leave, txtAyudaNum.Leave, CVETabIndexSpinEdit.Leave, CVEWidthTextEdit.Leave, NUMLinkToBookButtonEdit.Leave, NUMWidthTextEdit.Leave, NUMTabIndexSpinEdit.Leave, TXTTabindexSpinEdit.Leave, TXTWidthSpinEdit.Leave, SINOTabIndexSpinEdit.Leave, SINOImportationBookTextEdit.Leave, NUMLinkToViewButtonEdit.Leave
         If sender.Text = "" Or sender.Text = "0" Then
             sender.Tag = 0
             sender.Text = 0
@@ -370,6 +370,266 @@ Partial Public Class FrmPropiedades
             ayudaF1_(sender, "Escribe el nombre de la columna de la base de datos a la cual estará relacionado. Este campo actualizará siempre esta columna de la base de datos.")
         End If
     End Sub
+
+#Region "Help on double-click and F1, Leave"
+
+    ''' <summary>
+    ''' A double-click opens the same help as F4 in each of these boxes.
+    ''' </summary>
+    Private Sub txtAyudas_DoubleClick(sender As Object, e As EventArgs) Handles txtayudaCVE.DoubleClick, txtayudaTXT.DoubleClick, txtAyudaNum.DoubleClick, txttablapasswordCVE.DoubleClick
+        AyudaF4(sender)
+    End Sub
+
+    Private Sub txtcampofiltro_DoubleClick(sender As Object, e As EventArgs) Handles txtcampofiltroCVE.DoubleClick, txtcampofiltroTXT.DoubleClick, txtcampofiltroNUM.DoubleClick
+        CampoFiltro(sender)
+    End Sub
+
+    Private Sub txttabbng_DoubleClick(sender As Object, e As EventArgs) Handles txttablabindingCVE.DoubleClick, txttablabindingNUM.DoubleClick, txttablabindingFHA.DoubleClick, txtTablaBindingTXT.DoubleClick, SINOImportationBookTextEdit.DoubleClick
+        TablaBinding(sender)
+    End Sub
+
+    Private Sub txtcampobinding_DoubleClick(sender As Object, e As EventArgs) Handles txtnomCampoTXT.DoubleClick, txtnomcampoCVE.DoubleClick, txtnomcampoNUM.DoubleClick, txtnomCampoFHA.DoubleClick, SINOImportationFieldNameTextEdit.DoubleClick
+        If Servidor = "" Then
+            GetBindingHeaderFieldHelp(sender)
+        Else
+            CampoBindingBV(sender)
+        End If
+    End Sub
+
+    Private Sub txtformula_DoubleClick(sender As Object, e As EventArgs) Handles txtformula.DoubleClick
+        If Not Ctrl Is Nothing Then
+            FormulaHelp()
+        ElseIf Not Column Is Nothing Then
+            FormulaHelp2()
+        End If
+    End Sub
+
+    Private Sub txtFuncionEsp_DoubleClick(sender As Object, e As EventArgs) Handles txtFuncionEspCVE.DoubleClick, txtFuncionEspFHA.DoubleClick, txtFuncionEspNUM.DoubleClick, txtFuncionEspTXT.DoubleClick, SINOSpecialFunctionTextEdit.DoubleClick,
+        txtValidaEspCVE.DoubleClick, txtValidaEspFHA.DoubleClick, txtValidaEspNUM.DoubleClick, txtValidaEspTXT.DoubleClick, SINOSpecialValidationTextEdit.DoubleClick
+        SpecialFunctionHelp(sender)
+    End Sub
+
+    Private Sub txtFuncionEsp_KeyDown(sender As Object, e As KeyEventArgs) Handles txtFuncionEspCVE.KeyDown, txtFuncionEspFHA.KeyDown, txtFuncionEspNUM.KeyDown, txtFuncionEspTXT.KeyDown, SINOSpecialFunctionTextEdit.KeyDown
+        If e.KeyCode = Keys.F4 Then
+            SpecialFunctionHelp(sender)
+        ElseIf e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Presione F4 para elegir la función especial que se ejecutará con este campo (F12 o al validar el dato).")
+        End If
+    End Sub
+
+    Private Sub txtValidaEsp_KeyDown(sender As Object, e As KeyEventArgs) Handles txtValidaEspCVE.KeyDown, txtValidaEspFHA.KeyDown, txtValidaEspNUM.KeyDown, txtValidaEspTXT.KeyDown, SINOSpecialValidationTextEdit.KeyDown
+        If e.KeyCode = Keys.F4 Then
+            SpecialFunctionHelp(sender)
+        ElseIf e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Presione F4 para elegir la función especial que validará el dato capturado en este campo.")
+        End If
+    End Sub
+
+    Private Sub txtParametros_DoubleClick(sender As Object, e As EventArgs) Handles txtCVEParametrosEntrada.DoubleClick, txtCVEParametrosSalida.DoubleClick, txtFHAParametrosEntrada.DoubleClick, txtFhaParametrosSalida.DoubleClick,
+        txtNUMParametrosEntrada.DoubleClick, txtNUMParametrosSalida.DoubleClick, txtTXTParametrosEntrada.DoubleClick, txtTXTParametrosSalida.DoubleClick, SINOInParameterTextEdit.DoubleClick
+        ParametersHelp(sender)
+    End Sub
+
+    Private Sub txtDocumentacion_KeyDown(sender As Object, e As KeyEventArgs) Handles CVEDocumentationMemoEdit.KeyDown, NUMDocumentationMemoEdit.KeyDown, SINODocumentationMemoEdit.KeyDown, TXTDocumentationMemoEdit.KeyDown, txtDocumentacionFHA.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Escriba la documentación del campo. Es el texto de ayuda que verá el usuario al capturar este campo.")
+        End If
+    End Sub
+
+    Private Sub txtValorDefault_KeyDown(sender As Object, e As KeyEventArgs) Handles TXTDefaultValueTextEdit.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Escriba el valor con el que inicia este campo en un documento nuevo.")
+        End If
+    End Sub
+
+    Private Sub cmbUnico_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbUnicoNUM.KeyDown, cmbunicoCVE.KeyDown, cmbunicoTXT.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Un campo único no permite que dos documentos tengan el mismo valor en este campo.")
+        End If
+    End Sub
+
+    Private Sub cmbcampollave_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbcampollaveCVE.KeyDown, cmbcampollaveFHA.KeyDown, cmbcampollaveNUM.KeyDown, cmbcampollaveTXT.KeyDown, SINOIsKeyFieldComboBoxEdit.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Indique si este campo forma parte de la llave del documento. Los campos llave se muestran en la ayuda de documentos.")
+        End If
+    End Sub
+
+    Private Sub cmbcampopadre_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbcampopadreCVE.KeyDown, cmbcampopadreNUM.KeyDown, cmbcampopadreTXT.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Elija el campo padre: su valor filtra la ayuda de este campo por el campo filtro.")
+        End If
+    End Sub
+
+    Private Sub cmbOpciones_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbPasswordCVE.KeyDown, cmbmultiple.KeyDown, TXTIsEmailComboBoxEdit.KeyDown, TXTMultilineComboBoxEdit.KeyDown
+        If e.KeyCode <> Keys.F1 Then Exit Sub
+        If sender Is cmbPasswordCVE Then
+            ayudaF1_(sender, "Un campo de contraseña oculta lo que se captura y lo valida contra la tabla de contraseñas elegida.")
+        ElseIf sender Is cmbmultiple Then
+            ayudaF1_(sender, "Una ayuda múltiple permite elegir varios valores de la ayuda para este campo.")
+        ElseIf sender Is TXTIsEmailComboBoxEdit Then
+            ayudaF1_(sender, "Indique si este campo guarda una dirección de correo electrónico.")
+        Else
+            ayudaF1_(sender, "Un campo multilínea permite capturar varias líneas de texto.")
+        End If
+    End Sub
+
+    Private Sub txtordencalculo_KeyDown(sender As Object, e As KeyEventArgs) Handles txtordencalculo.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Escriba un número que indique el orden en que se calcula la fórmula de este campo respecto de los demás campos calculados.")
+        End If
+    End Sub
+
+    Private Sub NUMLinkToViewButtonEdit_ButtonClick(sender As Object, e As EventArgs) Handles NUMLinkToViewButtonEdit.ButtonClick
+        CLS_BasicHelps.ViewHelp(sender)
+    End Sub
+
+    Private Sub NUMLinkToViewButtonEdit_KeyDown(sender As Object, e As KeyEventArgs) Handles NUMLinkToViewButtonEdit.KeyDown
+        If e.KeyCode = Keys.F4 Then
+            CLS_BasicHelps.ViewHelp(sender)
+        ElseIf e.KeyCode = Keys.F1 Then
+            ayudaF1_(sender, "Teclea F4 para seleccionar la vista con la que se abrirá el book ligado.")
+        End If
+    End Sub
+
+    Private Sub NUMDisplayFormatButtonEdit_ButtonClick(sender As Object, e As EventArgs) Handles NUMDisplayFormatButtonEdit.ButtonClick
+        Dim dtFormats As New DataTable("Formatos")
+        dtFormats.Columns.Add("Formato")
+        dtFormats.Columns.Add("Ejemplo")
+        For Each sFormat As String In New String() {"n0", "n2", "n4", "c2", "p2", "#,##0.00", "0000"}
+            dtFormats.Rows.Add(sFormat, (1234.5678).ToString(sFormat))
+        Next
+        Dim drFormat As DataRow = ayudaF4x_(dtFormats, sender.Text, "Formatos numéricos", "Formato", "Formato", "Ejemplo", "Ejemplo", "", "", "", "")
+        If drFormat IsNot Nothing Then sender.Text = drFormat("Formato")
+    End Sub
+
+    ''' <summary>
+    ''' The default of a number field must be a number.
+    ''' </summary>
+    Private Sub NUMDefaultValueTextEdit_Leave(sender As Object, e As EventArgs) Handles NUMDefaultValueTextEdit.Leave
+        If NUMDefaultValueTextEdit.Text.Trim <> "" AndAlso Not IsNumeric(NUMDefaultValueTextEdit.Text.Trim) Then
+            MessageBox.Show("El valor por omisión de un campo numérico debe ser un número.", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            NUMDefaultValueTextEdit.Text = ""
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The default of a text field cannot be longer than the field.
+    ''' </summary>
+    Private Sub TXTDefaultValueTextEdit_Leave(sender As Object, e As EventArgs) Handles TXTDefaultValueTextEdit.Leave
+        If IsNumeric(TXTMaxLengthSpinEdit.Text) AndAlso TXTDefaultValueTextEdit.Text.Length > CInt(TXTMaxLengthSpinEdit.Text) Then
+            MessageBox.Show("El valor por omisión es más largo que el campo.", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            TXTDefaultValueTextEdit.Text = TXTDefaultValueTextEdit.Text.Substring(0, CInt(TXTMaxLengthSpinEdit.Text))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The description doubles as the field's documentation while the user has written none.
+    ''' </summary>
+    Private Sub txtDescripcion_Leave(sender As Object, e As EventArgs) Handles CVEDescriptionTextEdit.Leave, NUMDescriptionTextEdit.Leave, TXTDescriptionTextEdit.Leave, txtDescripcionSINO.Leave, txtdescripcionFHA.Leave
+        Dim oDocumentation As Control
+        If sender Is CVEDescriptionTextEdit Then
+            oDocumentation = CVEDocumentationMemoEdit
+        ElseIf sender Is NUMDescriptionTextEdit Then
+            oDocumentation = NUMDocumentationMemoEdit
+        ElseIf sender Is TXTDescriptionTextEdit Then
+            oDocumentation = TXTDocumentationMemoEdit
+        ElseIf sender Is txtDescripcionSINO Then
+            oDocumentation = SINODocumentationMemoEdit
+        Else
+            oDocumentation = txtDocumentacionFHA
+        End If
+        If oDocumentation.Text.Trim = "" Then oDocumentation.Text = CType(sender, Control).Text.Trim
+    End Sub
+
+    ''' <summary>
+    ''' Lists the available special functions (xBook) and puts the chosen one in the box.
+    ''' </summary>
+    Private Sub SpecialFunctionHelp(ByVal TextBoxCtrl As Object)
+        Try
+            Dim dtFunctions As DataTable = xBook.BookEventHandlers.GetAvailableHandlers(CInt(CONFIG.LicenseCode))
+            If dtFunctions Is Nothing OrElse dtFunctions.Rows.Count = 0 Then
+                MessageBox.Show("No existen funciones especiales disponibles.", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
+            End If
+            Dim sColumn As String = dtFunctions.Columns(If(dtFunctions.Columns.Count > 1, 1, 0)).ColumnName
+            Dim drFunction As DataRow = ayudaF4x_(dtFunctions, TextBoxCtrl.Text, "Funciones especiales", sColumn, "Función", "", "", "", "", "", "")
+            If drFunction IsNot Nothing Then TextBoxCtrl.Text = drFunction(sColumn).ToString.Trim
+        Catch ex As Exception
+            MessageBox.Show("SpecialFunctionHelp: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Adds a field of the template to the parameters of the special function; the parameters are
+    ''' field names separated by a space.
+    ''' </summary>
+    Private Sub ParametersHelp(ByVal TextBoxCtrl As Object)
+        Try
+            Dim iTemplateId As Integer = If(Ctrl IsNot Nothing, Ctrl.ID_Plantilla, Column.ID_Plantilla)
+            Dim oPicked As New TextBox
+            CLS_BasicHelps.FieldHelp(oPicked, iTemplateId, "E", True)
+            If oPicked.Tag IsNot Nothing AndAlso oPicked.Tag.ToString <> "" Then
+                TextBoxCtrl.Text = (TextBoxCtrl.Text.ToString.Trim & " " & oPicked.Tag.ToString).Trim
+            End If
+        Catch ex As Exception
+            MessageBox.Show("ParametersHelp: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Formula help of a header field: lists the letters of the other number fields of the header
+    ''' and adds the chosen one to the formula.
+    ''' </summary>
+    Private Sub FormulaHelp()
+        Dim dtLetters As New DataTable("Letras")
+        dtLetters.Columns.Add("Letra")
+        dtLetters.Columns.Add("Campo")
+        Dim oContainers As New List(Of Control)
+        If TypeOf PnlEncabezado Is TabControl Then
+            For Each oPage As TabPage In CType(PnlEncabezado, TabControl).TabPages
+                oContainers.Add(oPage)
+            Next
+        ElseIf PnlEncabezado IsNot Nothing Then
+            oContainers.Add(PnlEncabezado)
+        End If
+        For Each oContainer As Control In oContainers
+            For Each oLocal As Control In oContainer.Controls
+                Dim oField As CLS_Controles = TryCast(oLocal, CLS_Controles)
+                If oField IsNot Nothing AndAlso oField IsNot Ctrl AndAlso oField.TipoCampo.Trim.ToUpper = "NUMERO" Then dtLetters.Rows.Add(oField.Letra, oField.Descripcion)
+            Next
+        Next
+        AddFormulaLetter(dtLetters)
+    End Sub
+
+    ''' <summary>
+    ''' Formula help of a detail column: lists the letters of the other number columns of the detail
+    ''' and adds the chosen one to the formula.
+    ''' </summary>
+    Private Sub FormulaHelp2()
+        Dim dtLetters As New DataTable("Letras")
+        dtLetters.Columns.Add("Letra")
+        dtLetters.Columns.Add("Campo")
+        If dgDetalle IsNot Nothing Then
+            For Each oStyle As DataGridTableStyle In dgDetalle.TableStyles
+                For Each oColumnStyle As DataGridColumnStyle In oStyle.GridColumnStyles
+                    Dim oColumn As CLS_TextBoxColumn = TryCast(oColumnStyle, CLS_TextBoxColumn)
+                    If oColumn IsNot Nothing AndAlso oColumn IsNot Column AndAlso oColumn.TipoCampo.Trim.ToUpper = "NUMERO" Then dtLetters.Rows.Add(oColumn.Letra, oColumn.Descripcion)
+                Next
+            Next
+        End If
+        AddFormulaLetter(dtLetters)
+    End Sub
+
+    Private Sub AddFormulaLetter(ByVal dtLetters As DataTable)
+        If dtLetters.Rows.Count = 0 Then
+            MessageBox.Show("No existen otros campos numéricos para la fórmula.", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+        Dim drLetter As DataRow = ayudaF4x_(dtLetters, "", "Campos para la fórmula", "Letra", "Letra", "Campo", "Campo", "", "", "", "")
+        If drLetter IsNot Nothing Then txtformula.Text &= drLetter("Letra").ToString.Trim
+    End Sub
+
+#End Region
 
 End Class
 End Namespace

@@ -1,6 +1,5 @@
 Namespace eBook
 Partial Public Class FrmPropiedades
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents txttablabindingFHA As System.Windows.Forms.TextBox
     Friend WithEvents txtdescripcionFHA As System.Windows.Forms.TextBox

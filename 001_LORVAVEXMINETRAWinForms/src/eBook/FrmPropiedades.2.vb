@@ -1,7 +1,6 @@
 Imports LORVAVEX.MINETRA.CoreFoundation.Common.EntityObjects
 Namespace eBook
 Partial Public Class FrmPropiedades
-    Inherits System.Windows.Forms.Form
 
     Public Property esVista As Boolean
         Get

@@ -1,6 +1,5 @@
 Namespace eBook
 Partial Class FrmPropiedades
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents cboFuncionAutomTXT As System.Windows.Forms.ComboBox
     Friend WithEvents Label72 As System.Windows.Forms.Label

@@ -8,7 +8,6 @@ Imports System.Windows.Forms
 
 Namespace eBook
 Partial Public Class FrmPropiedades
-    Inherits System.Windows.Forms.Form
 
 #Region "Propiedades de Clave "
     ''' <summary>

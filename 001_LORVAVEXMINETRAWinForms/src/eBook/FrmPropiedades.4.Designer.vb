@@ -1,6 +1,5 @@
 Namespace eBook
 Partial Class FrmPropiedades
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents NumericHelpPanel As System.Windows.Forms.Panel
     Friend WithEvents cmbcampopadreNUM As System.Windows.Forms.ComboBox

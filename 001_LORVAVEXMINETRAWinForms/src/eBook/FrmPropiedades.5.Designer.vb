@@ -1,6 +1,5 @@
 Namespace eBook
 Partial Class FrmPropiedades
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents NUMLinkToBookLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents NUMUseColorLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem

@@ -1,6 +1,5 @@
 Namespace eBook
 Partial Class FrmPropiedades
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents TXTMaxLengthSpinEdit As DevExpress.XtraEditors.SpinEdit
     Friend WithEvents TXTMaxLenghtLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem

@@ -3,7 +3,6 @@ Imports LORVAVEX.EVRERA.[GLOBAL]
 
 Namespace eBook
 Partial Public Class FrmPropiedades
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Leer = True fills the controls from Column; False writes the controls back into Column. Any

@@ -1,6 +1,5 @@
 Namespace eBook
 Partial Class FrmPropiedades
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents LayoutControlItem4 As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents LayoutControlItem5 As DevExpress.XtraLayout.LayoutControlItem

@@ -6,7 +6,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer
 
 Namespace eBook
 Partial Public Class FrmPropiedades
-    Inherits System.Windows.Forms.Form
 
 #Region " Code "
 

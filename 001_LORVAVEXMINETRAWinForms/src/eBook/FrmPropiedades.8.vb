@@ -19,7 +19,6 @@ Imports DevExpress.XtraDashboard
 
 Namespace eBook
 Partial Public Class FrmPropiedades
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' When Leer is True, this loads the column settings and catalog binding into the editors. When

@@ -2,7 +2,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook
 
 Namespace eBook
 Partial Public Class FrmPropiedades
-   Inherits System.Windows.Forms.Form
 
 #Region " Variables "
 #End Region

@@ -7,7 +7,6 @@ Imports DevExpress.XtraGrid.Views.Grid
 
 Namespace eBook
 Partial Public Class FrmPropiedades
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Holds non-visual components of the form. A component created with this container is disposed

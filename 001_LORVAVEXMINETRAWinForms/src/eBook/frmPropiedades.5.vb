@@ -11,7 +11,6 @@ Imports LORVAVEX.MINETRA.Foundation.Presentation.Windows.Interface
 
 Namespace eBook
 Partial Public Class FrmPropiedades
-    Inherits System.Windows.Forms.Form
 
 #Region " PROPIEDADES DE TEXTO "
     ''' <summary>

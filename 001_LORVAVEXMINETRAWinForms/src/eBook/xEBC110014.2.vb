@@ -6,6 +6,7 @@ Imports LORVAVEX.MINETRA.WinForms.eBook.Forms
 Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.EntityObjects
 Imports LORVAVEX.EVRERA
+Imports LORVAVEX.EVRERA.Funciones
 Imports LORVAVEX.EVRERA.Classes
 Imports DevExpress.XtraWaitForm
 
@@ -261,7 +262,7 @@ Partial Public Class xEBC110014
                 bEnableEvents = False
                 Me.Cursor = Cursors.WaitCursor
 
-                Using Frm As New xEBC400011
+                Using Frm As New xEBC400012
                     ' Formulas see header and detail fields together.
                     Frm.Fields = HeaderFields + FieldsDET
                     Frm.ShowDialog()

@@ -9,7 +9,6 @@ Imports LORVAVEX.MINETRA.WinForms.eBook.EventArgsObjects
 Imports LORVAVEX.EVRERA.BusinessLayer
 Namespace eBook
 Public Class xEBC710011
-    Inherits eBookGeneralRibbonForm
 
     ''' <summary>
     ''' Zero means no report source is loaded yet. LoadOLAPCubeSource compares against this value to

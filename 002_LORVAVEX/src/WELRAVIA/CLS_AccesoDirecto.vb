@@ -35,7 +35,7 @@ Public Class CLS_AccesoDirecto
     ''' The owner defaults to the login at construction time and is written into every insert and
     ''' update.
     ''' </summary>
-    Private Usuario_ As String = [GLOBAL].gUsuario.Login
+    Private Usuario_ As String = LORVAVEX.EVRERA.[GLOBAL].gUsuario.Login
 
     Private Label As Label
     Private picBox As PictureBox
@@ -223,7 +223,7 @@ Public Class CLS_AccesoDirecto
                 "'" & Replace(Nombre_, "'", "''") & "', '" & Replace(Descripcion_, "'", "''") & "', '" & Replace(Archivo_, "'", "''") & "', '" & Replace(Filename_, "'", "''") & "', '" & Replace(Parametros_, "'", "''") & "', " & IdFile_ & ", " & CoordX_ & ", " & CoordY_ & ", '" & Replace(Usuario_, "'", "''") & "');" &
                 " SELECT @@IDENTITY As 'Identity'"
 
-            Return SqlHelper.ExecuteScalar(sSql, [GLOBAL].CONFIG.CONN_STRING_SIST)
+            Return SqlHelper.ExecuteScalar(sSql, LORVAVEX.EVRERA.[GLOBAL].CONFIG.CONN_STRING_SIST)
         Catch ex As Exception
             MessageBox.Show("Error en el método insert: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -245,7 +245,7 @@ Public Class CLS_AccesoDirecto
                             & "USUARIO = '" & Replace(Usuario_, "'", "''") & "' " _
                             & "WHERE ID = " & Id_
 
-                Return SqlHelper.ExecuteScalar(sSQL, [GLOBAL].CONFIG.CONN_STRING_SIST)
+                Return SqlHelper.ExecuteScalar(sSQL, LORVAVEX.EVRERA.[GLOBAL].CONFIG.CONN_STRING_SIST)
 
             End If
 
@@ -259,7 +259,7 @@ Public Class CLS_AccesoDirecto
             ' Unsaved tiles have no row, so nothing is deleted and 0 is returned.
             If Id_ > 0 Then
                 Dim sSQL As String = "DELETE dbCONF_ACCESODIREC WHERE ID = " & Id_
-                Return SqlHelper.ExecuteScalar(sSQL, [GLOBAL].CONFIG.CONN_STRING_SIST)
+                Return SqlHelper.ExecuteScalar(sSQL, LORVAVEX.EVRERA.[GLOBAL].CONFIG.CONN_STRING_SIST)
             End If
 
         Catch ex As Exception
@@ -437,7 +437,7 @@ Public Class CLS_AccesoDirecto
             Dim sql_select As String
             sql_select = String.Format("SELECT * FROM dbCONF_ACCESODIREC WHERE USUARIO = '{0}' ;", Replace(UserName.Trim, "'", "''"))
 
-            Dim dt_Results As DataTable = SqlHelper.ExecuteDatatable(sql_select, [GLOBAL].CONFIG.WelraviaConnectionString)
+            Dim dt_Results As DataTable = SqlHelper.ExecuteDatatable(sql_select, LORVAVEX.EVRERA.[GLOBAL].CONFIG.WelraviaConnectionString)
 
             dt_Catalog = dt_Results
 

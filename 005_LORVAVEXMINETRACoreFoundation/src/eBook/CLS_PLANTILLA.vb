@@ -2,6 +2,7 @@ Imports LORVAVEX.EVRERA
 Imports LORVAVEX.EVRERA.DataAccess
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook
 Imports System.Data.SqlClient
+Imports LORVAVEX.MINETRA.CoreFoundation.Templates
 
 Namespace eBook
 ''' <summary>

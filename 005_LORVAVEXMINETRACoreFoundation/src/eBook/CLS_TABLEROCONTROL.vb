@@ -34,7 +34,7 @@ Public Class CLS_TABLEROCONTROL
     Dim _maximoDetalleCaroneERP As Boolean = False
     Dim _idReportCaroneERP As Integer
     Dim _dtConfiguracion As DataTable
-    Dim _objWS As CLS_WORKSPACE
+    Dim _objWS As BusinessLayer.CLS_WorkSpace
     Dim _dtSumatorias As DataTable
     Dim _dtTablero As DataTable
     Dim _dtStructAcum As DataTable
@@ -263,7 +263,7 @@ Public Class CLS_TABLEROCONTROL
         End Set
     End Property
 
-    Public ReadOnly Property WorkSpace() As CLS_WORKSPACE
+    Public ReadOnly Property WorkSpace() As BusinessLayer.CLS_WorkSpace
         Get
             Return _objWS
         End Get
@@ -306,7 +306,7 @@ Public Class CLS_TABLEROCONTROL
 
                     ' The workspace is built from CVEBLOQ20, or from 0 when that column is null.
                     ' Code that later reaches _objWS needs this step to have run.
-                    _objWS = New CLS_WORKSPACE(_cveAreaTrabajo)
+                    _objWS = New BusinessLayer.CLS_WorkSpace(_cveAreaTrabajo)
                 Else
                     MessageBox.Show("No pude obtener los datos de la configuración del tablero.", "Alerta", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
@@ -679,7 +679,7 @@ Public Class CLS_TABLEROCONTROL
         Try
             ' The per-user table name is the workspace header table plus "_" plus the user's
             ' initials. The per-user procedure name follows the same suffix rule.
-            If chkifTableExists(_objWS.Book.TAB_ENC & "_" & [GLOBAL].gUsuario.Iniciales) Then
+            If chkifTableExists(_objWS.OriginalWSTableName & "_" & [GLOBAL].gUsuario.Iniciales) Then
                 'Nunca debe borrarse el stored procedure de este tablero porque al hacerlo, se borra la configuración de
                 'Anexos y con ello, no se podra cargar la información de la table que da origen a los datos del tablero, pero no solo eso
                 'sino que además, se borrarían los anexos (indicaciones) de resultado de cada detalle del tablero.
@@ -2257,7 +2257,7 @@ Public Class CLS_TABLEROCONTROL
 
                     generatedBoards(generatedBoards.Length - 1) = idTablero
 
-                    If Not board.WorkSpace.objSessWS.ActualPrompts Is Nothing AndAlso board.WorkSpace.objSessWS.ActualPrompts.Trim <> "" Then
+                    If Not board.WorkSpace.SessionWorkSpaceInfo.ActualPrompts Is Nothing AndAlso board.WorkSpace.SessionWorkSpaceInfo.ActualPrompts.Trim <> "" Then
 
                         resultDataSource = dataSource.Clone()
 
@@ -2266,14 +2266,14 @@ Public Class CLS_TABLEROCONTROL
 
                         ' Column 0 is NIVEL, the renamed DISPLAYMEMBER, so each info line lands in
                         ' the label column of the extra file.
-                        staticInfo(0) = "   INFO1: " & board.WorkSpace.objSessWS.AditionalInfo1
+                        staticInfo(0) = "   INFO1: " & board.WorkSpace.SessionWorkSpaceInfo.AditionalInfo1
 
                         resultDataSource.Rows.Add(staticInfo)
 
                         ' INFO 2
                         staticInfo = resultDataSource.NewRow
 
-                        staticInfo(0) = "   INFO2: " & board.WorkSpace.objSessWS.AditionalInfo2
+                        staticInfo(0) = "   INFO2: " & board.WorkSpace.SessionWorkSpaceInfo.AditionalInfo2
 
                         resultDataSource.Rows.Add(staticInfo)
 
@@ -2281,7 +2281,7 @@ Public Class CLS_TABLEROCONTROL
 
                         staticInfo = resultDataSource.NewRow
 
-                        staticInfo(0) = "   INFO3: " & board.WorkSpace.objSessWS.AditionalInfo3
+                        staticInfo(0) = "   INFO3: " & board.WorkSpace.SessionWorkSpaceInfo.AditionalInfo3
 
                         resultDataSource.Rows.Add(staticInfo)
 
@@ -2294,7 +2294,7 @@ Public Class CLS_TABLEROCONTROL
                         ' This file is written in addition to the plain one above. Its name is
                         ' prefixed with the first four characters of ActualPrompts, so both
                         ' exports can exist side by side.
-                        BusinessLayer.CLS_Excel.Save2ExcelFile(resultDataSource, dirplantillas & Mid(board.WorkSpace.objSessWS.ActualPrompts, 1, 4).Trim & "_" & CStr(board.Id) & "_" & board.NOMBRE)
+                        BusinessLayer.CLS_Excel.Save2ExcelFile(resultDataSource, dirplantillas & Mid(board.WorkSpace.SessionWorkSpaceInfo.ActualPrompts, 1, 4).Trim & "_" & CStr(board.Id) & "_" & board.NOMBRE)
 
                     End If
 

@@ -52,7 +52,7 @@ Public Module ModFunciones
     End Function
     Public Function isReservedName(FieldName As String) As Boolean
         Try
-            For Each xName As String In ReservedNames
+            For Each xName As String In DataLayer.Functions.ReservedNames
                 ' The match ignores case and surrounding blanks.
                 If xName.Trim().ToUpper() = FieldName.Trim().ToUpper() Then
                     Return True

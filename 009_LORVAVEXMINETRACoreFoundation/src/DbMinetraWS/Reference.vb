@@ -7,6 +7,10 @@ Imports System.Diagnostics
 Imports System.Web.Services
 Imports System.Web.Services.Protocols
 Imports System.Xml.Serialization
+Imports LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects
+Imports LORVAVEX.MINETRA.CoreFoundation.ABCP.EntityObjects
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
+Imports LORVAVEX.EVRERA.DataAccess.EntityObjects
 
 Namespace DbMinetraWS
     
@@ -74,7 +78,7 @@ Namespace DbMinetraWS
             MyBase.New
             ' The address comes from the application settings. Callers may replace it through Url
             ' after construction.
-            Me.Url = My.MySettings.Default.MinetraLogic_v5_1_0_10_DbMinetraWS_Minetra
+            Me.Url = My.MySettings.Default.PrivoRia_v5_1_0_10_DbMinetraWS_Minetra
             ' Default credentials are switched on only for a localhost address on port 1024 or
             ' above. The flag stays False so a later move to another host can switch them off
             ' again. For any other address the flag is set True, and the Url setter then never

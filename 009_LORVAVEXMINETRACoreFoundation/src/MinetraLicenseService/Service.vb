@@ -2,6 +2,8 @@ Imports System.ComponentModel
 Imports System.Web.Services
 Imports System.Web.Services.Protocols
 Imports System.Xml.Serialization
+Imports LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects
+Imports LORVAVEX.EVRERA.DataAccess.EntityObjects
 
 Namespace MinetraLicenseService
     
@@ -555,9 +557,9 @@ Namespace MinetraLicenseService
         
         <System.Web.Services.Protocols.SoapHeaderAttribute("AuthSoapHdValue"),  _
          System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/GetMinetraConnectionInfo", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
-        Public Function GetMinetraConnectionInfo() As CLS_ServerInfo
+        Public Function GetMinetraConnectionInfo() As CLS_SQLConnectionInfo
             Dim results() As Object = Me.Invoke("GetMinetraConnectionInfo", New Object(-1) {})
-            Return CType(results(0),CLS_ServerInfo)
+            Return CType(results(0),CLS_SQLConnectionInfo)
         End Function
         
         Public Overloads Sub GetMinetraConnectionInfoAsync()

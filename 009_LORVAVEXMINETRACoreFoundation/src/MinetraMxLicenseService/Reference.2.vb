@@ -23,12 +23,12 @@ Namespace MinetraMxLicenseService
             Me.results = results
         End Sub
         
-        Public ReadOnly Property Result() As LORVAVEX.MINETRA.CoreFoundation.MinetraMxLicenseService.CLS_SatelliteInfo()
+        Public ReadOnly Property Result() As LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo()
             Get
                 ' Throws when the call failed or was cancelled, so check Error and Cancelled
                 ' before reading Result.
                 Me.RaiseExceptionIfNecessary
-                Return CType(Me.results(0),LORVAVEX.MINETRA.CoreFoundation.MinetraMxLicenseService.CLS_SatelliteInfo())
+                Return CType(Me.results(0),LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo())
             End Get
         End Property
     End Class

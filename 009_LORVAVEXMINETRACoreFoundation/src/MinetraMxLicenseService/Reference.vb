@@ -7,6 +7,9 @@ Imports System.Diagnostics
 Imports System.Web.Services
 Imports System.Web.Services.Protocols
 Imports System.Xml.Serialization
+Imports LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects
+Imports LORVAVEX.MINETRA.CoreFoundation.MinetraLicenseService
+Imports LORVAVEX.EVRERA.DataAccess.EntityObjects
 
 Namespace MinetraMxLicenseService
     
@@ -94,7 +97,7 @@ Namespace MinetraMxLicenseService
             MyBase.New
             ' The endpoint address comes from the application settings entry of this name. The
             ' assignment runs the Url setter below before the credential flag has been decided.
-            Me.Url = My.MySettings.Default.Minetra_Logic_MinetraMxLicenseService_Service
+            Me.Url = My.MySettings.Default.PrivoRia_MinetraMxLicenseService_Service
             ' A configured address that is not a valid absolute URI makes
             ' IsLocalFileSystemWebService throw UriFormatException here, so construction fails
             ' rather than the first call.
@@ -577,11 +580,11 @@ Namespace MinetraMxLicenseService
         '''<remarks/>
         <System.Web.Services.Protocols.SoapHeaderAttribute("AuthSoapHdValue"),  _
          System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/GetMinetraConnectionInfo", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
-        Public Function GetMinetraConnectionInfo() As CLS_ServerInfo
+        Public Function GetMinetraConnectionInfo() As CLS_SQLConnectionInfo
             ' Like HelloWorld and GetTrainingSatellites, this sends no arguments and relies only
             ' on the SOAP header and the endpoint URL.
             Dim results() As Object = Me.Invoke("GetMinetraConnectionInfo", New Object(-1) {})
-            Return CType(results(0),CLS_ServerInfo)
+            Return CType(results(0),CLS_SQLConnectionInfo)
         End Function
         
         '''<remarks/>

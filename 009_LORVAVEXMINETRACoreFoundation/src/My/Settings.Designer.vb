@@ -16,7 +16,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://www.vendor.example/ToolService/service.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1/ToolService/service.asmx")>  _
         Public ReadOnly Property PrivoRia_MinetraToolService_Service1() As String
             Get
                 Return CType(Me("PrivoRia_MinetraToolService_Service1"),String)
@@ -26,7 +26,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://www.vendor.example/LicenseService2012/Service.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1/LicenseService2012/Service.asmx")>  _
         Public ReadOnly Property PrivoRia_MinetraLicenseService_Service() As String
             Get
                 Return CType(Me("PrivoRia_MinetraLicenseService_Service"),String)
@@ -36,7 +36,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://www.vendor-mx.example/LicenseService2012/Service.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1/LicenseServiceMx2012/Service.asmx")>  _
         Public ReadOnly Property PrivoRia_MinetraMxLicenseService_Service() As String
             Get
                 Return CType(Me("PrivoRia_MinetraMxLicenseService_Service"),String)
@@ -46,7 +46,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://vendor.example/DbService/service.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1/DbService/service.asmx")>  _
         Public ReadOnly Property PrivoRia_v5_1_0_10_DbMinetraWS_Minetra() As String
             Get
                 Return CType(Me("PrivoRia_v5_1_0_10_DbMinetraWS_Minetra"),String)

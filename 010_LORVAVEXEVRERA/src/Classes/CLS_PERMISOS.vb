@@ -26,6 +26,29 @@ Namespace Classes
             _PERMIT(Index) = Value
         End Set
     End Property
+    ''' <summary>
+    ''' The same flags by name, as perms.Item(5).
+    ''' </summary>
+    Public ReadOnly Property Item(ByVal Index As Integer) As Boolean
+        Get
+            Return _PERMIT(Index)
+        End Get
+    End Property
+    ''' <summary>
+    ''' Standard permissions of a capture screen, numbered as Permissions.
+    ''' </summary>
+    Public Enum ePermission
+        Add = 0
+        Edit = 1
+        Delete = 2
+        View = 3
+    End Enum
+    ''' <summary>
+    ''' Permission that shows the export and print buttons of a report.
+    ''' </summary>
+    Public Enum Security
+        HasReports = 4
+    End Enum
     Public Property Sistema() As String
         Get
             Return _SISTEMA

@@ -36,9 +36,9 @@ Partial Class MyApplication
                         End
                     Case "TEST"
 
-                        If [GLOBAL].CONFIG Is Nothing OrElse [GLOBAL].CONFIG.SystemConnectionString.Trim = "" Then
-                            [GLOBAL].CONFIG = New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99("Lorvavex")
-                            With [GLOBAL].CONFIG_CORP
+                        If LORVAVEX.EVRERA.[GLOBAL].CONFIG Is Nothing OrElse LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString.Trim = "" Then
+                            LORVAVEX.EVRERA.[GLOBAL].CONFIG = New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99("Lorvavex")
+                            With LORVAVEX.EVRERA.[GLOBAL].CONFIG_CORP
                                 .Read()
                                 .CONN_STRING_SIST = .WelraviaConnectionString
                                 .CONN_STRING_PASS = .PassConnectionString
@@ -71,9 +71,9 @@ Partial Class MyApplication
         Try
             ' The config is built and read only when it is missing or has a blank system
             ' connection string, so a config that is already set up is kept.
-            If [GLOBAL].CONFIG Is Nothing OrElse [GLOBAL].CONFIG.SystemConnectionString.Trim = "" Then
-                [GLOBAL].CONFIG = New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99("Lorvavex")
-                With [GLOBAL].CONFIG
+            If LORVAVEX.EVRERA.[GLOBAL].CONFIG Is Nothing OrElse LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString.Trim = "" Then
+                LORVAVEX.EVRERA.[GLOBAL].CONFIG = New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99("Lorvavex")
+                With LORVAVEX.EVRERA.[GLOBAL].CONFIG
                     .Read()
                     .CONN_STRING_SIST = .WelraviaConnectionString
                     .CONN_STRING_PASS = .PassConnectionString
@@ -94,7 +94,7 @@ Partial Class MyApplication
                 My.Application.DoEvents()
 
                 ' Llamar al método de verificación de las bases de datos
-                Chk.VerifyProjectDatabases([GLOBAL].CONFIG)
+                Chk.VerifyProjectDatabases(LORVAVEX.EVRERA.[GLOBAL].CONFIG)
 
                 ' Cerrar el progress bar al finalizar
                 pbarr.Close()
@@ -110,9 +110,9 @@ Partial Class MyApplication
 
     Private Sub ExecuteProductForm()
         Try
-            If [GLOBAL].CONFIG Is Nothing OrElse [GLOBAL].CONFIG.SystemConnectionString.Trim = "" Then
-                [GLOBAL].CONFIG = New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99("Lorvavex")
-                With [GLOBAL].CONFIG
+            If LORVAVEX.EVRERA.[GLOBAL].CONFIG Is Nothing OrElse LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString.Trim = "" Then
+                LORVAVEX.EVRERA.[GLOBAL].CONFIG = New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99("Lorvavex")
+                With LORVAVEX.EVRERA.[GLOBAL].CONFIG
                     .Read()
                     .CONN_STRING_SIST = .WelraviaConnectionString
                     .CONN_STRING_PASS = .PassConnectionString
@@ -124,7 +124,7 @@ Partial Class MyApplication
             Dim LS = New LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer.CLS_LicenseServiceProxy
             LS.LicenseServiceActive()
             ' CInt throws on a non-numeric project code, and the Catch below reports it.
-            Dim PInfo = LS.GetProject(CInt([GLOBAL].CONFIG.ProjectCode))
+            Dim PInfo = LS.GetProject(CInt(LORVAVEX.EVRERA.[GLOBAL].CONFIG.ProjectCode))
 
             Using FrmExec = New LORVAVEX.MINETRA.WinForms.Chk_Net.Forms.xCNC100014 With {.Project = PInfo}
                 FrmExec.ShowDialog()
@@ -138,9 +138,9 @@ Partial Class MyApplication
 
     Private Sub ChkAuto()
         Try
-            If [GLOBAL].CONFIG Is Nothing OrElse [GLOBAL].CONFIG.SystemConnectionString.Trim = "" Then
-                [GLOBAL].CONFIG = New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99("Lorvavex")
-                With [GLOBAL].CONFIG
+            If LORVAVEX.EVRERA.[GLOBAL].CONFIG Is Nothing OrElse LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString.Trim = "" Then
+                LORVAVEX.EVRERA.[GLOBAL].CONFIG = New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99("Lorvavex")
+                With LORVAVEX.EVRERA.[GLOBAL].CONFIG
                     .Read()
                     .CONN_STRING_SIST = .WelraviaConnectionString
                     .CONN_STRING_PASS = .PassConnectionString
@@ -162,7 +162,7 @@ Partial Class MyApplication
             ' Connect has no timeout, so it waits until the server opens the pipe. The project
             ' reports over that connected pipe.
             ProjectChk.namedPipeClientStream = namedPipeClientStream
-            ProjectChk.VerifyProjectDatabases([GLOBAL].CONFIG)
+            ProjectChk.VerifyProjectDatabases(LORVAVEX.EVRERA.[GLOBAL].CONFIG)
 
             ' Cerrar los streams después de completar el proceso
             namedPipeClientStream.Close()

@@ -335,7 +335,7 @@ Public Class xPWC100011
     Private Sub btnSistema_Click(ByVal sender As Object, ByVal e As EventArgs) _
     Handles btnSistema11.Click, btnSistema10.Click, btnSistema9.Click, btnSistema8.Click, btnSistema7.Click, btnSistema6.Click, btnSistema5.Click, btnSistema4.Click, btnSistema3.Click, btnSistema2.Click, btnSistema1.Click, btnSistema0.Click
         Dim Sender2 As Button = CType(sender, Button)
-        Dim aForm As xPWC110011
+        Dim aForm As xPWC110012
         Dim MyPermiso As CLS_PERMISOS
         Try
             Dim nIndex As Integer = aPERMISOS.GetIndexByID_(Sender2.Tag)
@@ -345,14 +345,14 @@ Public Class xPWC100011
                 Else
                     MyPermiso = CLS_PERMISOS.GetPermisosByUserAndSystem_(Sender2.Tag, mUSUARIO.ID)
                 End If
-                aForm = New xPWC110011(Sender2.Tag, MyPermiso)
+                aForm = New xPWC110012(Sender2.Tag, MyPermiso)
             Else
                 If (nIndex >= 0) Then
                     MyPermiso = aPERMISOS.Item(nIndex)
                 Else
                     MyPermiso = New CLS_PERMISOS
                 End If
-                aForm = New xPWC110011(Sender2.Tag, MyPermiso)
+                aForm = New xPWC110012(Sender2.Tag, MyPermiso)
             End If
             aForm.ShowDialog(Me)
             nIndex = aPERMISOS.GetIndexByID_(Sender2.Tag)

@@ -248,7 +248,7 @@ Public Class xPWC120011
       Dim btn = DirectCast(sender, Button)
       Dim index As Integer
       Dim cPermiso As CLS_PERMISOS
-      Dim f As xPWC110011
+      Dim f As xPWC110012
       ' The button's Tag holds the subsystem ID set by Show_sistemas_. A permission already edited
       ' in this session is reused, so earlier changes carry over.
       index = aPERMISOS.GetIndexByID_(CInt(btn.Tag))
@@ -260,14 +260,14 @@ Public Class xPWC120011
           ' new position, they start as an empty CLS_PERMISOS.
           cPermiso = CLS_PERMISOS.GetPermisosByPuestoAndSystem_(CInt(btn.Tag), mPUESTO.ID)
         End If
-        f = New xPWC110011(CInt(btn.Tag), cPermiso)
+        f = New xPWC110012(CInt(btn.Tag), cPermiso)
       Else
         If Not index < 0 Then
           cPermiso = aPERMISOS(index)
         Else
           cPermiso = New CLS_PERMISOS
         End If
-        f = New xPWC110011(CInt(btn.Tag), cPermiso)
+        f = New xPWC110012(CInt(btn.Tag), cPermiso)
       End If
       ' *  Ubicamos la posicion modificada en el repository
       f.ShowDialog(Me)

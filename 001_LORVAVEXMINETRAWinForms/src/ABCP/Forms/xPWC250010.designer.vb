@@ -49,7 +49,7 @@ Partial Class xPWC250010
         Me.NombreLayoutControlItem2 = New DevExpress.XtraLayout.LayoutControlItem()
         Me.EmailsLayoutControlItem = New DevExpress.XtraLayout.LayoutControlItem()
         Me.GroupControl1 = New DevExpress.XtraEditors.GroupControl()
-        Me.BodyHtmlEditor = New LORVAVEX.MINETRA.WinForms.HTMLEditor()
+        Me.BodyHtmlEditor = New LORVAVEX.MINETRA.WinForms.eBook.HTMLEditor()
         CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ClientPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ClientPanel.SuspendLayout()
@@ -477,7 +477,7 @@ Partial Class xPWC250010
     Friend WithEvents LayoutControlItem6 As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents EmptySpaceItem4 As DevExpress.XtraLayout.EmptySpaceItem
     Friend WithEvents GroupControl1 As DevExpress.XtraEditors.GroupControl
-    Friend WithEvents BodyHtmlEditor As HTMLEditor
+    Friend WithEvents BodyHtmlEditor As LORVAVEX.MINETRA.WinForms.eBook.HTMLEditor
     Friend WithEvents EmailTextEdit As DevExpress.XtraEditors.TextEdit
     Friend WithEvents EmailsLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
 

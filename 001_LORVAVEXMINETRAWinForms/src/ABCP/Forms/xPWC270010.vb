@@ -57,7 +57,7 @@ Public Class xPWC270010
 #Region "BarItems"
 
     Private Sub AddBarButtonItem_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles AddBarButtonItem.ItemClick
-        Dim UserDetailForm As xPWC100012 = New xPWC100012
+        Dim UserDetailForm As xPWC100011 = New xPWC100011
         UserDetailForm.ShowDialog
         ' Reloads whatever the dialog's result, so a cancelled add also re-queries the users.
         Me.LoadData()
@@ -135,7 +135,7 @@ Public Class xPWC270010
                 ' The detail form is opened by initials, not by id. A user whose record has no
                 ' initials cannot be edited from here.
                 If Not String.IsNullOrEmpty(UserInitial) Then
-                    Dim UserDetailForm As New xPWC100012
+                    Dim UserDetailForm As New xPWC100011
                     UserDetailForm.UserInitialsParm = UserInitial
                     UserDetailForm.ShowDialog
                     Me.LoadData()

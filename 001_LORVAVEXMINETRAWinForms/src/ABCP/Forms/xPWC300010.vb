@@ -7,7 +7,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects
 Namespace ABCP.Forms
 
 Public Class xPWC300010
-    Inherits eBooks.WinForms.eBookGeneralRibbonForm
 
     Property Projects As List(Of CLS_ProjectInfo)
     Property Iniciales As String

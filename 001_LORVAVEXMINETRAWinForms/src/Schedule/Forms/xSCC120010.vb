@@ -7,7 +7,6 @@ Imports LORVAVEX.MINETRA.WinForms.Common.Forms
 
 Namespace Schedule.Forms
 Public Class xSCC120010
-    Inherits eBookGeneralRibbonForm
 
     ''' <summary>
     ''' Variable de Lógica que maneja la plantilla de agendas.

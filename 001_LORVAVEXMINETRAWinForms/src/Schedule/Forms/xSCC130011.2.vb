@@ -14,7 +14,6 @@ Imports LORVAVEX.MINETRA.WinForms.ABCP
 
 Namespace Schedule.Forms
 Partial Public Class xSCC130011
-    Inherits eBookGeneralRibbonForm
 
 #Region "Propiedades"
 

@@ -4,7 +4,6 @@ Imports DevExpress.XtraScheduler
 Namespace Schedule.Forms
 
 Partial Public Class xSCC130011
-    Inherits eBookGeneralRibbonForm
 
     Private dtAppointments As DataTable
 

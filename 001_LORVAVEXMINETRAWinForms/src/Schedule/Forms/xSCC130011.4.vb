@@ -15,7 +15,6 @@ Imports LORVAVEX.MINETRA.WinForms.ABCP
 
 Namespace Schedule.Forms
 Partial Public Class xSCC130011
-    Inherits eBookGeneralRibbonForm
 
     Private Enum ElementLocation
         Top

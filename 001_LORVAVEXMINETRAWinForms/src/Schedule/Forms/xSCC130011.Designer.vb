@@ -1,6 +1,5 @@
 Namespace Schedule.Forms
 Partial Class xSCC130011
-    Inherits eBookGeneralRibbonForm
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  

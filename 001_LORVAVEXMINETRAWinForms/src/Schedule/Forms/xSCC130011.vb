@@ -55,7 +55,6 @@ Partial Public Class xSCC130011
     ''' </summary>
     Private UseFormCapture As Boolean = False
 
-    Public Property ScheduleConfigurationList As List(Of CLS_ScheduleConfigInfo)
     Public Property UserId As Integer
     Public Property UserLogin As String
 

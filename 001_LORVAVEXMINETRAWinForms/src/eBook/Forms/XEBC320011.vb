@@ -7,7 +7,6 @@ Imports LORVAVEX.EVRERA.DataAccess
 Namespace eBook.Forms
 
 Public Class xEBC320011
-    Inherits eBookGeneralRibbonForm
     ''' <summary>
     ''' This instance is replaced in CargaConfiguracion once the configuration table name is known.
     ''' </summary>

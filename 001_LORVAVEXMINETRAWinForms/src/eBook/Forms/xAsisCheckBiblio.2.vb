@@ -18,7 +18,6 @@ Namespace eBook.Forms
 #Region "CHECKLIST"
 
 Partial Public Class xAsisCheckBiblio
-    Inherits eBookGeneralRibbonForm
 
 #Region "Variables"
 

@@ -10,7 +10,6 @@ Imports LORVAVEX.MINETRA.DataTier
 Namespace eBook.Forms
 
 Partial Class xAsisCheckBiblio
-    Inherits eBookGeneralRibbonForm
 
     Public ContadorVistas As Integer
     Public ContadorFiltros As Integer

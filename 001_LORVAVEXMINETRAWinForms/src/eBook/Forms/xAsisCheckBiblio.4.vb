@@ -6,7 +6,6 @@ Imports System.Windows.Forms.VisualStyles.VisualStyleElement
 
 Namespace eBook.Forms
 Partial Public Class xAsisCheckBiblio
-    Inherits eBookGeneralRibbonForm
 
     'Esta variable se pobla en PREPARAEPROCESO
     'Y posteriormente se actualiza en ValidarReportes,ValidarSubconjuntos e 

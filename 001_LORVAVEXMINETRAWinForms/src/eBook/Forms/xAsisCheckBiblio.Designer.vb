@@ -1,6 +1,6 @@
 Namespace eBook.Forms
     Partial Class xAsisCheckBiblio
-        Inherits eBookGeneralRibbonForm
+        Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
         Friend WithEvents F4WizardControl As DevExpress.XtraWizard.WizardControl
         Friend WithEvents WelcomeWizardPage1 As DevExpress.XtraWizard.WelcomeWizardPage

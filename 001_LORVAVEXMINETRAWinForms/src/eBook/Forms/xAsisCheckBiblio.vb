@@ -10,7 +10,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 
 Namespace eBook.Forms
 Partial Public Class xAsisCheckBiblio
-    Inherits LORVAVEX.MINETRA.WinForms.eBook.eBookGeneralRibbonForm
 
     Friend WithEvents GridColumn_descripcion_integrador As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents GridColumn_vistas_BookId As DevExpress.XtraGrid.Columns.GridColumn
@@ -96,7 +95,7 @@ Partial Public Class xAsisCheckBiblio
 
     End Sub
 
-    Private Sub xAsisCheckBiblio_Load(sender As Object, e As EventArgs)
+    Private Sub xAsisCheckBiblio_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
 

@@ -9,7 +9,6 @@ Namespace eBook.Forms
 ''' or leave it Nothing to create a new one.
 ''' </summary>
 Public Class xEBA110012
-    Inherits eBookGeneralRibbonForm
 
     Dim m_Help As CLS_TabEstInfo
     Public Property Help() As CLS_TabEstInfo

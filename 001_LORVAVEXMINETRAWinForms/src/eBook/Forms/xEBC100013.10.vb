@@ -4,7 +4,6 @@ Imports System.Data.OleDb
 
 Namespace eBook.Forms
 Partial Public Class xEBC100013
-    Inherits eBookGeneralRibbonForm
 
 #Region " Funciones Generales "
 

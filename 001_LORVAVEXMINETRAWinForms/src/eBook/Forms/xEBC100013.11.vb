@@ -4,7 +4,6 @@ Imports LORVAVEX.MINETRA.WinForms.eCORE
 
 Namespace eBook.Forms
 Partial Public Class xEBC100013
-    Inherits eBookGeneralRibbonForm
 
 
 #Region "Declaraciones"

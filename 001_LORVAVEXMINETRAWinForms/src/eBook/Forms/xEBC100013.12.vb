@@ -15,7 +15,6 @@ Imports LORVAVEX.MINETRA.WinForms.helpers
 
 Namespace eBook.Forms
 Partial Public Class xEBC100013
-    Inherits eBookGeneralRibbonForm
 
     Private Sub CamposVirtual(ByVal Plantilla As Integer)
         Try

@@ -1,6 +1,5 @@
 Namespace eBook.Forms
 Partial Class xEBC100013
-        Inherits LORVAVEX.MINETRA.WinForms.eBook.Forms.eBookGeneralRibbonForm
 
     Friend WithEvents SplitHorizontal As System.Windows.Forms.Splitter
     Friend WithEvents pnlDetalle As System.Windows.Forms.Panel

@@ -2,7 +2,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 
 Namespace eBook.Forms
 Partial Public Class xEBC100013
-    Inherits eBookGeneralRibbonForm
 
     Private idGrid As Integer
     Private idLetra As Integer

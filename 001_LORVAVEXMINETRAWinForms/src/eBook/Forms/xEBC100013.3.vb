@@ -24,7 +24,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.COMMONS.DataAccessLayer
 
 Namespace eBook.Forms
 Partial Public Class xEBC100013
-    Inherits LORVAVEX.MINETRA.WinForms.eBook.Forms.eBookGeneralRibbonForm
 
     Private Columna As Integer
 

@@ -5,7 +5,6 @@ Imports System.Windows.Forms
 
 Namespace eBook.Forms
 Partial Public Class xEBC100013
-    Inherits LORVAVEX.MINETRA.WinForms.eBook.Forms.eBookGeneralRibbonForm
 
     ''' <summary>
     ''' Set only when Find_doc loads a non-empty key; Nothing for a new template, in which case the

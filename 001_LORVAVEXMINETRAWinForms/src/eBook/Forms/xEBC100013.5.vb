@@ -6,7 +6,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
 
 Namespace eBook.Forms
 Partial Public Class xEBC100013
-    Inherits eBookGeneralRibbonForm
 
     Dim dtCamposExistentes As DataTable
 

@@ -11,7 +11,6 @@ Imports LORVAVEX.MINETRA.Core.WinForms
 
 Namespace eBook.Forms
     Partial Public Class xEBC100013
-        Inherits eBookGeneralRibbonForm
 
 #Region "Declaracion de Variables"
 

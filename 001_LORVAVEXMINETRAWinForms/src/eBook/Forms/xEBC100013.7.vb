@@ -6,7 +6,6 @@ Imports LORVAVEX.MINETRA.WinForms.eBook.UserControls
 
 Namespace eBook.Forms
     Partial Public Class xEBC100013
-        Inherits eBookGeneralRibbonForm
 
         ''' <summary>
         ''' Builds the field layout from dsConfDoc. Each Datos, Claves and Numeros row whose

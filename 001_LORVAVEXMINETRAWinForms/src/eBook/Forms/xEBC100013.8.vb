@@ -9,7 +9,6 @@ Imports LORVAVEX.MINETRA.WinForms.eBook.Forms.EncabezadosP
 Namespace eBook.Forms
 
 Partial Public Class xEBC100013
-    Inherits LORVAVEX.MINETRA.WinForms.eBook.eBookGeneralRibbonForm
 
 #Region "Atributos"
 
@@ -351,6 +350,45 @@ Partial Public Class xEBC100013
         If e.KeyCode = Keys.F4 Then
             templateNameHelp()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' A double-click opens the same help as F4.
+    ''' </summary>
+    Private Sub txttipodoc_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txttipodoc.DoubleClick
+        templateHelp()
+    End Sub
+
+    Private Sub txtdescripcion_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtdescripcion.DoubleClick
+        templateNameHelp()
+    End Sub
+
+    ''' <summary>
+    ''' Enter moves to the next control, as in the other configuration screens.
+    ''' </summary>
+    Private Sub xEBC100013_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            e.Handled = True
+            Me.ProcessTabKey(True)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' F4 on the template key: the template picked in the template help is loaded.
+    ''' </summary>
+    Private Sub templateHelp()
+        Dim iTemplateId As Integer = CLS_BasicHelps.TemplateHelp()
+        If iTemplateId > 0 Then
+            txttipodoc.Text = iTemplateId.ToString
+            Find_doc()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' F4 on the description: the template help lists the templates by description.
+    ''' </summary>
+    Private Sub templateNameHelp()
+        templateHelp()
     End Sub
 
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncancelar.Click

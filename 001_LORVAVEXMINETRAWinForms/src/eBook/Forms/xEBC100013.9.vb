@@ -7,7 +7,6 @@ Imports LORVAVEX.EVRERA.DataAccess
 
 Namespace eBook.Forms
     Partial Public Class xEBC100013
-        Inherits eBookGeneralRibbonForm
 
         Private Sub CreaBloqueAyuda(Ayuda As CLS_TAB_EST)
             Dim IDb As Integer

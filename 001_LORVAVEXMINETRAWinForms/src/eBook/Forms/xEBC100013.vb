@@ -15,7 +15,6 @@ Imports LORVAVEX.EVRERA.DataAccess
 Namespace eBook.Forms
 
     Partial Public Class xEBC100013
-        Inherits eBookGeneralRibbonForm
 
 #Region "Controls"
 

@@ -4,7 +4,6 @@ Namespace eBook.Forms
     ''' once the list is empty.
     ''' </summary>
     Public Class xEBC270011
-        Inherits eBookGeneralRibbonForm
 
 #Region "Declaración de Variables"
         Private PnlEncabezado_ As System.Windows.Forms.Control

@@ -8,7 +8,6 @@ Namespace eBook.Forms
 ''' checked codes and descriptions, the selected node, or a quick-memory slot to the caller.
 ''' </summary>
 Public Class xEBC330011
-    Inherits LORVAVEX.MINETRA.WinForms.eBook.eBookGeneralRibbonForm
 
 #Region "Constructor"
 

@@ -5,7 +5,6 @@ Imports LORVAVEX.MINETRA.WinForms.eBook
 
 Namespace eBOOK.Forms
 Partial Public Class xEBC560013
-    Inherits eBookGeneralRibbonForm
 
 #Region "Forms Controls Dedalrations"
 

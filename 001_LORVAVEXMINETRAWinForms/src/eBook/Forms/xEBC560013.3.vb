@@ -13,7 +13,6 @@ Imports DevExpress.XtraBars
 Namespace eBOOK.Forms
 
     Partial Public Class xEBC560013
-        Inherits eBookGeneralRibbonForm
 
 #Region "Declaraciones"
 

@@ -19,7 +19,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.Common
 
 Namespace eBOOK.Forms
 Partial Public Class xEBC560013
-    Inherits LORVAVEX.MINETRA.WinForms.Common.eBookGeneralRibbonForm
 
     ''' <summary>
     ''' Opens the attachment dialog for the focused document and writes the dialog's attachment flag

@@ -16,7 +16,6 @@ Imports LORVAVEX.EVRERA.Controls
 
 Namespace eBOOK.Forms
     Partial Public Class xEBC560013
-        Inherits LORVAVEX.MINETRA.WinForms.eBOOK.Forms.eBookGeneralRibbonForm
 
 #Region "Variables de Instancia"
         Private SubsetActualSQLStatement As String

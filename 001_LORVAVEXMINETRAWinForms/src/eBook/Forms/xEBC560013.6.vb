@@ -19,7 +19,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_Bu
 
 Namespace eBOOK.Forms
     Partial Public Class xEBC560013
-        Inherits eBookGeneralRibbonForm
 
 #Region "FIELDS"
 

@@ -21,7 +21,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer
 
 Namespace eBOOK.Forms
     Partial Public Class xEBC560013
-        Inherits eBookGeneralRibbonForm
 
         ''' <summary>
         ''' The schedule is loaded once and then cached in m_ScheduleConfigInfo. The cycle's own

@@ -1,7 +1,6 @@
 Namespace eBOOK.Forms
 
     Partial Public Class xEBC560013
-        Inherits LORVAVEX.MINETRA.WinForms.eBOOK.Forms.eBookGeneralRibbonForm
 
 #Region "Variables"
 

@@ -14,7 +14,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.eBookGlobal
 
 Namespace eBOOK.Forms
 Partial Public Class xEBC560013
-    Inherits LORVAVEX.MINETRA.WinForms.eBOOK.eBookGeneralRibbonForm
 
     Friend WithEvents NotaBarButtonItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents DevolverBarButtonItem As DevExpress.XtraBars.BarButtonItem

@@ -1,7 +1,6 @@
 Imports LORVAVEX.MINETRA.WinForms.eBook.Forms
 Namespace eBook.Forms
 Partial Class xEBC580013
-    Inherits eBookGeneralRibbonForm
 
     Friend WithEvents MainSplitContainerControl As DevExpress.XtraEditors.SplitContainerControl
     Friend WithEvents ConfigurationLayoutControl As DevExpress.XtraLayout.LayoutControl

@@ -14,7 +14,6 @@ Imports LORVAVEX.EVRERA.BusinessLayer
 
 Namespace eBook.Forms
 Partial Public Class xEBC580013
-    Inherits eBookGeneralRibbonForm
 
 #Region "Eventos"
     Private Sub CicloDeFirmasButtonEdit_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CicloDeFirmasButtonEdit.KeyDown

@@ -13,7 +13,6 @@ Imports LORVAVEX.MINETRA.WinForms.eBook.EventArgsObjects
 
 Namespace eBook.Forms
 Partial Public Class xEBC580013
-    Inherits eBookGeneralRibbonForm
 
 #Region "Variables CLS_SubSet"
 #End Region

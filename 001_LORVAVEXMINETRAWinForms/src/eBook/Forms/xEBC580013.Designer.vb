@@ -3,7 +3,7 @@ Imports LORVAVEX.MINETRA.WinForms.eBook.Controls
 
 Namespace eBook.Forms
 Partial Class xEBC580013
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
     'Se puede modificar usando el Diseñador de Windows Forms.  

@@ -6,7 +6,6 @@ Imports LORVAVEX.MINETRA.WinForms.Common.Classes
 
 Namespace eBook.Forms
 Partial Public Class xEBC580013
-    Inherits eBookGeneralRibbonForm
 
     Friend WithEvents CicloDeFirmasButtonEdit As DevExpress.XtraEditors.ButtonEdit
     Friend WithEvents CicloDeFirmasLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem

@@ -3,7 +3,7 @@ Imports LORVAVEX.MINETRA.WinForms.eBook.Controls
 Namespace eBook.Forms
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class xEBC720012
-    Inherits LORVAVEX.MINETRA.WinForms.eBook.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     'Form reemplaza a Dispose para limpiar la lista de componentes.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -17,7 +17,6 @@ Namespace eBook.Forms
 ''' activation, then fills the pivot grid from the filter answers and the stored layout.
 ''' </summary>
 Public Class xEBC720012
-    Inherits eBookGeneralRibbonForm
 
 #Region "Propiedades"
 

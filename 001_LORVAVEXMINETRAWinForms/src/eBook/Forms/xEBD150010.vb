@@ -4,7 +4,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 
 Namespace eBook.Forms
 Public Class xEBD150010
-    Inherits eBookGeneralRibbonForm
     Public Sub New()
         InitializeComponent()
     End Sub

@@ -6,7 +6,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.Common.EntityObjects
 
 Namespace eBook.Forms
 Public Class xEBD190010
-    Inherits eBookGeneralRibbonForm
 
     ''' <summary>
     ''' Elapsed-time counter kept as today's midnight plus one second per tick, so that HH:mm:ss

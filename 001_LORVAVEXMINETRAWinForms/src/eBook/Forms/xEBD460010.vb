@@ -5,7 +5,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks
 Imports LORVAVEX.EVRERA
 Namespace eBOOK.Forms
 Public Class xEBD460010
-    Inherits LORVAVEX.MINETRA.WinForms.eBook.eBookGeneralRibbonForm
 
     Private m_Answers As Hashtable
     Private m_XMLString As String

@@ -1,6 +1,5 @@
 Namespace eBOOK.Forms
 Partial Class xEBD470010
-    Inherits eBookGeneralRibbonForm
 
     Friend WithEvents SplitContainerControl1 As DevExpress.XtraEditors.SplitContainerControl
     Friend WithEvents LayoutControl1 As DevExpress.XtraLayout.LayoutControl

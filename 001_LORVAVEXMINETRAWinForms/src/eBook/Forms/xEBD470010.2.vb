@@ -6,14 +6,13 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
 
 Namespace eBOOK.Forms
 Partial Public Class xEBD470010
-    Inherits eBookGeneralRibbonForm
 
 #Region "Declaraciones"
 
 #End Region
 
 #Region "Carga de Formulario"
-    Private Sub xEBD470010_Load(sender As Object, e As EventArgs)
+    Private Sub xEBD470010_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' bEnableEvents is cleared while fields are filled so change handlers on these controls do
         ' nothing during loading.
         If bStart Then

@@ -15,7 +15,6 @@ Imports DevExpress.XtraRichEdit
 
 Namespace eBOOK.Forms
     Partial Class xEBD470010
-        Inherits eBookGeneralRibbonForm
 
         'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
         'Se puede modificar usando el Diseñador de Windows Forms.  

@@ -14,17 +14,15 @@ Imports System.IO
 
 Namespace eBOOK.Forms
 Partial Public Class xEBD480010
-    Inherits eBookGeneralRibbonForm
 
 #Region "Variables / Propiedades"
     Public Property FromDashboard As Boolean
     Public Property DashboardXMLName As String
     Public Property DashboardXMLContent As String
-    Public Property AllQuestions As List(Of CLS_ReportQuestionInfo)
 #End Region
 
 #Region "xEBD480010_Load"
-    Private Sub xEBD480010_Load(sender As Object, e As EventArgs)
+    Private Sub xEBD480010_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' This flag blocks re-entry while loading. Finally always restores it, even after an
         ' error.
         If bEnableEvents Then

@@ -11,7 +11,6 @@ Imports LORVAVEX.EVRERA.GLOBAL
 
 Namespace eBOOK.Forms
   Partial Public Class xEBD480010
-    Inherits eBookGeneralRibbonForm
 
 #Region "Variables"
 

@@ -1,6 +1,5 @@
 Namespace eBOOK.Forms
 Partial Class xEBD480010
-    Inherits eBookGeneralRibbonForm
 
     Friend WithEvents PieLabelsDataLabelsArgumentValueAndPercentBarItem1 As DevExpress.DashboardWin.Bars.PieLabelsDataLabelsArgumentValueAndPercentBarItem
     Friend WithEvents PieLabelPositionBarItem1 As DevExpress.DashboardWin.Bars.PieLabelPositionBarItem

@@ -1,6 +1,5 @@
 Namespace eBOOK.Forms
 Partial Class xEBD480010
-    Inherits eBookGeneralRibbonForm
 
     Friend WithEvents InteractivitySettingsRibbonPageGroup1 As DevExpress.DashboardWin.Bars.InteractivitySettingsRibbonPageGroup
     Friend WithEvents DashboardItemDesignRibbonPage1 As DevExpress.DashboardWin.Bars.DashboardItemDesignRibbonPage

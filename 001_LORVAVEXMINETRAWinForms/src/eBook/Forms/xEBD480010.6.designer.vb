@@ -1,6 +1,5 @@
 Namespace eBOOK.Forms
 Partial Class xEBD480010
-    Inherits eBookGeneralRibbonForm
 
     Friend WithEvents FilteringRibbonPageGroup7 As DevExpress.DashboardWin.Bars.FilteringRibbonPageGroup
     Friend WithEvents MasterFilterRibbonPageGroup6 As DevExpress.DashboardWin.Bars.MasterFilterRibbonPageGroup

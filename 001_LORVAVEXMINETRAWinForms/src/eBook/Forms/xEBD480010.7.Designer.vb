@@ -1,6 +1,5 @@
 Namespace eBOOK.Forms
 Partial Class xEBD480010
-    Inherits LORVAVEX.MINETRA.WinForms.eBOOK.Forms.eBookGeneralRibbonForm
 
     Friend WithEvents MapLegendPositionPageGroup3 As DevExpress.DashboardWin.Bars.MapLegendPositionPageGroup
     Friend WithEvents WeightedLegendPageGroup2 As DevExpress.DashboardWin.Bars.WeightedLegendPageGroup

@@ -1,6 +1,6 @@
 Namespace eBOOK.Forms
 Partial Class xEBD480010
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Friend WithEvents DashboardDesigner1 As DevExpress.DashboardWin.DashboardDesigner
     Friend WithEvents DashboardBackstageViewControl1 As DevExpress.DashboardWin.Bars.DashboardBackstageViewControl

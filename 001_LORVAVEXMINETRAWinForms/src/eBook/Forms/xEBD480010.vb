@@ -10,7 +10,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
 Namespace eBOOK.Forms
 <Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class xEBD480010
-    Inherits eBookGeneralRibbonForm
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer

@@ -10,7 +10,6 @@ Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
 
 Namespace eBOOK.Forms
 Partial Public Class xEBD620010
-    Inherits eBookGeneralRibbonForm
     Friend WithEvents WizardControl1 As DevExpress.XtraWizard.WizardControl
     Friend WithEvents WelcomeWizardPage1 As DevExpress.XtraWizard.WelcomeWizardPage
     Friend WithEvents AptWizardPage As DevExpress.XtraWizard.WizardPage

@@ -37,11 +37,9 @@ Imports DevExpress.Data.Filtering
 
 Namespace eBOOK.Forms
 Partial Public Class xEBD620010
-    Inherits LORVAVEX.MINETRA.WinForms.eBook.Forms.eBookGeneralRibbonForm
 
-    Public Property ScheduleId As Integer
 
-    Private Sub xEBD620010_Load(sender As Object, e As EventArgs)
+    Private Sub xEBD620010_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             FormNameBarStaticItem.Caption = Me.Name
 

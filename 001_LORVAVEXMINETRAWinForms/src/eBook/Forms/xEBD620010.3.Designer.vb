@@ -2,7 +2,6 @@ Imports LORVAVEX.MINETRA.WinBase.eBOOK
 
 Namespace eBOOK.Forms
     Partial Class xEBD620010
-        Inherits eBookGeneralRibbonForm
 
         Friend WithEvents LayoutControlItem11 As DevExpress.XtraLayout.LayoutControlItem
         Friend WithEvents LayoutControl3 As DevExpress.XtraLayout.LayoutControl

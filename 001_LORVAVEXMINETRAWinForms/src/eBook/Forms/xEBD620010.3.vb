@@ -15,7 +15,6 @@ Imports LORVAVEX.MINETRA.Shared.PresentationLayer
 
 Namespace eBOOK.Forms
     Partial Public Class xEBD620010
-        Inherits eBookGeneralRibbonForm
 
 #Region "Events"
 

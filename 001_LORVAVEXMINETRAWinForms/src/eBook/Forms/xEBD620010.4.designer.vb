@@ -1,6 +1,5 @@
 Namespace eBOOK.Forms
 Partial Class xEBD620010
-    Inherits LORVAVEX.MINETRA.WinForms.eBOOK.Forms.eBookGeneralRibbonForm
 
     Friend WithEvents StaFieldNameRepositoryItemLookUpEdit As DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit
     Friend WithEvents EmptySpaceItem4 As DevExpress.XtraLayout.EmptySpaceItem

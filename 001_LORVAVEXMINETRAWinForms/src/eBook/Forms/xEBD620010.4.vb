@@ -17,7 +17,6 @@ Imports DevExpress.XtraWizard
 
 Namespace eBOOK.Forms
 Partial Public Class xEBD620010
-    Inherits eBookGeneralRibbonForm
 #Region "Atributos"
 
 #End Region

@@ -11,7 +11,6 @@ Imports LORVAVEX.MINETRA.WinForms.eBOOK.Forms
 
 Namespace eBOOK.Forms
     Partial Public Class xEBD620010
-        Inherits eBookGeneralRibbonForm
 
 
 #Region "Variables Locales"

@@ -2,7 +2,7 @@ Imports LORVAVEX.MINETRA.WinForms.eBOOK.Controls
 
 Namespace eBOOK.Forms
 Partial Public Class xEBD620010
-    Inherits LORVAVEX.MINETRA.WinForms.eBOOK.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
     'Se puede modificar usando el Diseñador de Windows Forms.  

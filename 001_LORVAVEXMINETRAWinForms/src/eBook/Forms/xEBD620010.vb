@@ -5,7 +5,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer
 Namespace eBOOK.Forms
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class xEBD620010
-    Inherits eBookGeneralRibbonForm
 
     'Requerido por el Diseñador de Windows Forms
     Private components As System.ComponentModel.IContainer
@@ -30,7 +29,7 @@ Partial Public Class xEBD620010
     ''' This auto-implemented Integer holds 0 until it is assigned. Code that reads it cannot tell
     ''' "never set" from an id of 0 unless it tracks that separately.
     ''' </summary>
-    Private Property ScheduleId As Integer
+    Public Property ScheduleId As Integer
 
 #End Region
 End Class

@@ -17,7 +17,6 @@ Namespace eBook.Forms
 ''' 18/Oct/2008 - Creación.
 ''' </history>
 Public Class xEBR100016
-    Inherits eBookGeneralRibbonForm
 
     Private ReportBAL As CLS_ReportBAL
     Public ReportAnswers As Hashtable

@@ -4,7 +4,6 @@ Imports LORVAVEX.MINETRA.WinForms.eBook.Controls
 
 Namespace eBook.Forms
 Partial Class xEBR120011
-    Inherits LORVAVEX.MINETRA.WinForms.eBOOK.Forms.eBookGeneralRibbonForm
 
 #Region "Properties"
 

@@ -5,7 +5,6 @@ Imports LORVAVEX.MINETRA.WinForms.eBook.Controls
 
 Namespace eBook.Forms
 Partial Public Class xEBR120011
-    Inherits eBookGeneralRibbonForm
 
     Friend WithEvents BookRelationsXtraUserControl1 As LORVAVEX.MINETRA.WinForms.eBook.Controls.BookRelationsXtraUserControl
     Friend WithEvents CommonTemplatesSimpleButton As DevExpress.XtraEditors.SimpleButton

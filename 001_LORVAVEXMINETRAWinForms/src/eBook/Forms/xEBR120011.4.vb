@@ -12,7 +12,6 @@ Imports LORVAVEX.EVRERA.BusinessLayer
 
 Namespace eBook.Forms
     Partial Public Class xEBR120011
-        Inherits eBookGeneralRibbonForm
 
         ''' <summary>
         ''' Builds the report setup from the form's controls into ReportDataSet1 and returns it as

@@ -1,6 +1,6 @@
 Namespace eBook.Forms
 Partial Class xEBR120011
-    Inherits LORVAVEX.MINETRA.WinForms.eBook.Forms.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Friend WithEvents ReportWizardControl As DevExpress.XtraWizard.WizardControl
     Friend WithEvents WelcomeWizardPage1 As DevExpress.XtraWizard.WelcomeWizardPage

@@ -14,7 +14,6 @@ Imports LORVAVEX.MINETRA.WinForms.eBook.Controls
 Namespace eBook.Forms
 
 Partial Public Class xEBR120011
-    Inherits eBookGeneralRibbonForm
 
     Friend WithEvents ReportNameTextEdit As DevExpress.XtraEditors.TextEdit
     Friend WithEvents ReportDataSet1 As eBook.Reports.ReportsDataSet

@@ -51,7 +51,7 @@ Partial Public Class xEBR150010
 #End Region
 #Region "Form/Control Methods"
 
-    Private Sub xEBR150010_Load(sender As Object, e As EventArgs)
+    Private Sub xEBR150010_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             ' The window is shown first, so it is already visible while the answers are gathered
             ' and the procedure runs.

@@ -1,6 +1,5 @@
 Namespace eBook.Forms
 Partial Class xEBR210012
-    Inherits eBookGeneralRibbonForm
 
     Friend WithEvents RibbonPage1 As DevExpress.XtraBars.Ribbon.RibbonPage
     Friend WithEvents RibbonPageGroup1 As DevExpress.XtraBars.Ribbon.RibbonPageGroup

@@ -4,7 +4,7 @@ Imports DevExpress.Utils
 
 Namespace eBook.Forms
 Partial Class xEBR210012
-    Inherits LORVAVEX.MINETRA.WinForms.eBook.Forms.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
     'Se puede modificar usando el Diseñador de Windows Forms.  

@@ -11,7 +11,6 @@ Imports DevExpress.XtraEditors
 
 Namespace eBook.Forms
 Partial Public Class xEBR210012
-    Inherits eBookGeneralRibbonForm
 
     Friend WithEvents LayoutControlItem3 As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents LayoutControlItem4 As DevExpress.XtraLayout.LayoutControlItem
@@ -64,7 +63,7 @@ Partial Public Class xEBR210012
 
 #Region "Form Events"
 
-    Private Sub xEBR210012_Load(sender As Object, e As EventArgs)
+    Private Sub xEBR210012_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' Both flags are cleared while the controls are filled, so handlers that check
         ' bEnableEvents ignore changes made here. The Finally block restores them even when

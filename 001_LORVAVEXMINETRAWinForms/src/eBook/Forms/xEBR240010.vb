@@ -9,7 +9,6 @@ Namespace eBook.Forms
 ''' ObjectRelatedId. It also removes that attachment when saved with an empty file name.
 ''' </summary>
 Public Class xEBR240010
-    Inherits eBookGeneralRibbonForm
 
 #Region " WinForm MustInherit"
 

@@ -52,7 +52,7 @@ Partial Public Class xEBT130010
 
 #Region "Programador"
 
-    Private Sub xEBT130010_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub xEBT130010_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' bStart and bEnableEvents keep this body from running re-entrantly. While the editors are
         ' filled, they also stop other guarded handlers from reacting. Both flags are restored in
@@ -115,6 +115,29 @@ Partial Public Class xEBT130010
                 End Try
             End If
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The book of the trigger is picked from the book help, with the button, a double-click or F4.
+    ''' </summary>
+    Private Sub BookTriggerButtonEdit1_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles BookTriggerButtonEdit1.ButtonClick
+        CLS_BasicHelps.BookHelp(sender)
+    End Sub
+
+    Private Sub BookTriggerButtonEdit1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BookTriggerButtonEdit1.DoubleClick
+        CLS_BasicHelps.BookHelp(sender)
+    End Sub
+
+    Private Sub BookTriggerButtonEdit1_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles BookTriggerButtonEdit1.Enter
+        SetProgramMessage("<F4> Ayuda de books")
+    End Sub
+
+    Private Sub BookTriggerButtonEdit1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles BookTriggerButtonEdit1.KeyDown
+        If e.KeyCode = Keys.F4 Then CLS_BasicHelps.BookHelp(sender)
+    End Sub
+
+    Private Sub BookTriggerButtonEdit1_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles BookTriggerButtonEdit1.Leave
+        SetProgramMessage("")
     End Sub
 
     ''' <summary>

@@ -5,7 +5,7 @@ Imports DevExpress.XtraBars
 Namespace eBook.Forms
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class xFrmMailTemplate
-    Inherits LORVAVEX.MINETRA.WinForms.eBook.Forms.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

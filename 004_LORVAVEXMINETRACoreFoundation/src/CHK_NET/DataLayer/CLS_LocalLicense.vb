@@ -59,30 +59,30 @@ Namespace CHK_NET.DataLayer
           Dim LicObj As LocalLicenseInfo = New LocalLicenseInfo()
           With LicObj
 
-            .ClientId = BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD02").ToString())
-            .ClientType = CInt(BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD03").ToString()))
+            .ClientId = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD02").ToString())
+            .ClientType = CInt(LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD03").ToString()))
 
-            .ExpirationDate = StringToDateConv(BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD06").ToString()))
-            .LastVerification = StringToDateConv(BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD10").ToString()))
+            .ExpirationDate = StringToDateConv(LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD06").ToString()))
+            .LastVerification = StringToDateConv(LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD10").ToString()))
 
             ' A failure reading FIELD13 is swallowed, so IsLibrary keeps whatever the new object
             ' already holds. The value is written as an encrypted 1 or 0 and converted back to
             ' Boolean on assignment.
             Try
-              .IsLibrary = BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD13").ToString())
+              .IsLibrary = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD13").ToString())
             Catch ex As Exception
             End Try
 
-            .LicenseCode = BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD12").ToString())
-            .LicenseId = BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD01").ToString())
-            .LicenseStatus = BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD09").ToString())
-            .LicenseType = BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD11").ToString())
-            .MaxProjects = BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD07").ToString())
-            .MaxUsers = BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD08").ToString())
-            .ProductVersion = BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD14").ToString())
+            .LicenseCode = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD12").ToString())
+            .LicenseId = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD01").ToString())
+            .LicenseStatus = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD09").ToString())
+            .LicenseType = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD11").ToString())
+            .MaxProjects = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD07").ToString())
+            .MaxUsers = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD08").ToString())
+            .ProductVersion = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD14").ToString())
 
-            .ProjectId = BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD04").ToString())
-            .ProjectName = BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD05").ToString())
+            .ProjectId = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD04").ToString())
+            .ProjectName = LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Decrypt(Row("FIELD05").ToString())
 
           End With
 
@@ -138,20 +138,20 @@ Namespace CHK_NET.DataLayer
             Sql.AppendLine(String.Format(",[{0}], [{1}], [{2}]", "FIELD07", "FIELD08", "FIELD14"))
             Sql.AppendLine(String.Format(",[{0}], [{1}]) ", "FIELD04", "FIELD05"))
 
-            Sql.AppendLine(String.Format("VALUES('{0}', '{1}', '{2}'", BusinessLayer.CLS_Encryption.Encrypt(.ClientId),
-                                        BusinessLayer.CLS_Encryption.Encrypt(.ClientType), BusinessLayer.CLS_Encryption.Encrypt(DateToStringConv(.ExpirationDate))))
+            Sql.AppendLine(String.Format("VALUES('{0}', '{1}', '{2}'", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ClientId),
+                                        LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ClientType), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(DateToStringConv(.ExpirationDate))))
 
-            Sql.AppendLine(String.Format(",'{0}', '{1}', '{2}'", BusinessLayer.CLS_Encryption.Encrypt(IIf(.IsLibrary, 1, 0)),
-                                        BusinessLayer.CLS_Encryption.Encrypt(DateToStringConv(.LastVerification)), BusinessLayer.CLS_Encryption.Encrypt(.LicenseCode)))
+            Sql.AppendLine(String.Format(",'{0}', '{1}', '{2}'", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(IIf(.IsLibrary, 1, 0)),
+                                        LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(DateToStringConv(.LastVerification)), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseCode)))
 
-            Sql.AppendLine(String.Format(",'{0}', '{1}', '{2}'", BusinessLayer.CLS_Encryption.Encrypt(.LicenseId),
-                                        BusinessLayer.CLS_Encryption.Encrypt(.LicenseStatus), BusinessLayer.CLS_Encryption.Encrypt(.LicenseType)))
+            Sql.AppendLine(String.Format(",'{0}', '{1}', '{2}'", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseId),
+                                        LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseStatus), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseType)))
 
-            Sql.AppendLine(String.Format(",'{0}', '{1}', '{2}'", BusinessLayer.CLS_Encryption.Encrypt(.MaxProjects),
-                                        BusinessLayer.CLS_Encryption.Encrypt(.MaxUsers), BusinessLayer.CLS_Encryption.Encrypt(.ProductVersion)))
+            Sql.AppendLine(String.Format(",'{0}', '{1}', '{2}'", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.MaxProjects),
+                                        LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.MaxUsers), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProductVersion)))
 
-            Sql.AppendLine(String.Format(",'{0}', '{1}');", BusinessLayer.CLS_Encryption.Encrypt(.ProjectId),
-                                        BusinessLayer.CLS_Encryption.Encrypt(.ProjectName)))
+            Sql.AppendLine(String.Format(",'{0}', '{1}');", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectId),
+                                        LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectName)))
 
             ' Save runs this script through ExecuteScalar but does not use the returned identity.
             Sql.AppendLine("Select @@Identity as Id;")
@@ -190,20 +190,20 @@ Namespace CHK_NET.DataLayer
             Sql.AppendLine(String.Format(",[{0}], [{1}], [{2}]", "FIELD07", "FIELD08", "FIELD14"))
             Sql.AppendLine(String.Format(",[{0}], [{1}]) ", "FIELD04", "FIELD05"))
 
-            Sql.AppendLine(String.Format("VALUES('{0}', '{1}', '{2}'", BusinessLayer.CLS_Encryption.Encrypt(.ClientId),
-                                        BusinessLayer.CLS_Encryption.Encrypt(.ClientType), BusinessLayer.CLS_Encryption.Encrypt(DateToStringConv(.ExpirationDate))))
+            Sql.AppendLine(String.Format("VALUES('{0}', '{1}', '{2}'", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ClientId),
+                                        LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ClientType), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(DateToStringConv(.ExpirationDate))))
 
-            Sql.AppendLine(String.Format(",'{0}', '{1}', '{2}'", BusinessLayer.CLS_Encryption.Encrypt(IIf(.IsLibrary, 1, 0)),
-                                        BusinessLayer.CLS_Encryption.Encrypt(DateToStringConv(.LastVerification)), BusinessLayer.CLS_Encryption.Encrypt(.LicenseCode)))
+            Sql.AppendLine(String.Format(",'{0}', '{1}', '{2}'", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(IIf(.IsLibrary, 1, 0)),
+                                        LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(DateToStringConv(.LastVerification)), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseCode)))
 
-            Sql.AppendLine(String.Format(",'{0}', '{1}', '{2}'", BusinessLayer.CLS_Encryption.Encrypt(.LicenseId),
-                                        BusinessLayer.CLS_Encryption.Encrypt(.LicenseStatus), BusinessLayer.CLS_Encryption.Encrypt(.LicenseType)))
+            Sql.AppendLine(String.Format(",'{0}', '{1}', '{2}'", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseId),
+                                        LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseStatus), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseType)))
 
-            Sql.AppendLine(String.Format(",'{0}', '{1}', '{2}'", BusinessLayer.CLS_Encryption.Encrypt(.MaxProjects),
-                                        BusinessLayer.CLS_Encryption.Encrypt(.MaxUsers), BusinessLayer.CLS_Encryption.Encrypt(.ProductVersion)))
+            Sql.AppendLine(String.Format(",'{0}', '{1}', '{2}'", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.MaxProjects),
+                                        LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.MaxUsers), LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProductVersion)))
 
-            Sql.AppendLine(String.Format(",'{0}', '{1}');", BusinessLayer.CLS_Encryption.Encrypt(.ProjectId),
-                                        BusinessLayer.CLS_Encryption.Encrypt(.ProjectName)))
+            Sql.AppendLine(String.Format(",'{0}', '{1}');", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectId),
+                                        LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectName)))
 
             ' The selected id is discarded by the ExecuteScalar call below.
             Sql.AppendLine("Select scope_identity() as Id;")
@@ -238,20 +238,20 @@ Namespace CHK_NET.DataLayer
           Dim Sql As StringBuilder = New StringBuilder()
 
           With LocalLicenseInfo
-            Sql.AppendLine(String.Format("UPDATE dbCAT_OBJ SET [{0}] = '{1}', ", "FIELD02", BusinessLayer.CLS_Encryption.Encrypt(.ClientId)))
-            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD03", BusinessLayer.CLS_Encryption.Encrypt(.ClientType)))
-            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD06", BusinessLayer.CLS_Encryption.Encrypt(DateToStringConv(.ExpirationDate))))
-            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD13", BusinessLayer.CLS_Encryption.Encrypt(IIf(.IsLibrary, 1, 0))))
-            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD10", BusinessLayer.CLS_Encryption.Encrypt(DateToStringConv(.LastVerification))))
-            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD12", BusinessLayer.CLS_Encryption.Encrypt(.LicenseCode)))
-            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD01", BusinessLayer.CLS_Encryption.Encrypt(.LicenseId)))
-            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD09", BusinessLayer.CLS_Encryption.Encrypt(.LicenseStatus)))
-            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD11", BusinessLayer.CLS_Encryption.Encrypt(.LicenseType)))
-            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD07", BusinessLayer.CLS_Encryption.Encrypt(.MaxProjects)))
-            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD08", BusinessLayer.CLS_Encryption.Encrypt(.MaxUsers)))
-            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD14", BusinessLayer.CLS_Encryption.Encrypt(.ProductVersion)))
-            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD04", BusinessLayer.CLS_Encryption.Encrypt(.ProjectId)))
-            Sql.AppendLine(String.Format("[{0}] = '{1}' ", "FIELD05", BusinessLayer.CLS_Encryption.Encrypt(.ProjectName)))
+            Sql.AppendLine(String.Format("UPDATE dbCAT_OBJ SET [{0}] = '{1}', ", "FIELD02", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ClientId)))
+            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD03", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ClientType)))
+            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD06", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(DateToStringConv(.ExpirationDate))))
+            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD13", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(IIf(.IsLibrary, 1, 0))))
+            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD10", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(DateToStringConv(.LastVerification))))
+            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD12", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseCode)))
+            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD01", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseId)))
+            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD09", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseStatus)))
+            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD11", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.LicenseType)))
+            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD07", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.MaxProjects)))
+            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD08", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.MaxUsers)))
+            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD14", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProductVersion)))
+            Sql.AppendLine(String.Format("[{0}] = '{1}', ", "FIELD04", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectId)))
+            Sql.AppendLine(String.Format("[{0}] = '{1}' ", "FIELD05", LORVAVEX.EVRERA.BusinessLayer.CLS_Encryption.Encrypt(.ProjectName)))
             Sql.AppendLine("Select @@rowcount as Updated;")
           End With
 

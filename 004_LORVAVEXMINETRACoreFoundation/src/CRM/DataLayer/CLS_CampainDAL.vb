@@ -28,7 +28,7 @@ Public Class CLS_CampainDAL
         Try
             ' The book's physical table is resolved at run time. An empty result means the book is
             ' not registered, and that throws below.
-            Dim BookTableName As String = Functions.GetHeaderTableName(BookName)
+            Dim BookTableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
 
             ' Validate if we found the table
             If Not String.IsNullOrEmpty(BookTableName) Then
@@ -114,7 +114,7 @@ Public Class CLS_CampainDAL
                     RList.Add(New CLS_FieldValues("Name", .Name, FieldType.Texto))
 
                     ' Make insert
-                    Return Functions.InsertinBook(BookName, RList, Nothing)
+                    Return eBOOK.DataLayer.Functions.InsertinBook(BookName, RList, Nothing)
                 End With
             Else
                 Throw New Exception("No recibí los parámetros para realizar esta operación.")
@@ -144,7 +144,7 @@ Public Class CLS_CampainDAL
                     RList.Add(New CLS_FieldValues("Name", .Name, FieldType.Texto))
 
                     ' Update object
-                    Return Functions.UpdateinBook(BookName, RList, Nothing, nCampain.Id)
+                    Return eBOOK.DataLayer.Functions.UpdateinBook(BookName, RList, Nothing, nCampain.Id)
                 End With
             Else
                 Throw New Exception("No recibí los parámetros para realizar esta operación.")
@@ -167,7 +167,7 @@ Public Class CLS_CampainDAL
         Try
             ' Validate parameters
             If Campain IsNot Nothing Then
-                Dim Table As String = Functions.GetHeaderTableName(BookName)
+                Dim Table As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
 
                 ' Validate if we found the table
                 If Not String.IsNullOrEmpty(Table) Then
@@ -261,7 +261,7 @@ Public Class CLS_CampainDAL
     ''' <returns>Tabla de campañas en formato de ayuda simple</returns>
     Public Shared Function GetSimpleHelpTable() As DataTable
         Try
-            Dim BookTableName As String = Functions.GetHeaderTableName(BookName)
+            Dim BookTableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
             If Not String.IsNullOrEmpty(BookTableName) Then
 
                 Dim Query As New System.Text.StringBuilder

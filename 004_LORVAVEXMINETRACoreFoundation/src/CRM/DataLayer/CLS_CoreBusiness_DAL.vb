@@ -27,7 +27,7 @@ Namespace CRM.DataLayer
 			' returns no default object.
 			Dim blnkCoreBusiness As CLS_CoreBusiness_Info = Nothing
 			Try
-				Dim TableName As String = Functions.GetHeaderTableName(BookName)
+				Dim TableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
 				If Not String.IsNullOrEmpty(TableName) Then
 					' Id is formatted in as an integer. Unlike the other queries, there is no
 					' num_doc > 0 filter here.
@@ -79,7 +79,7 @@ Namespace CRM.DataLayer
 						' InsertinBook.
 						Fields.Add(New CLS_FieldValues("CoreBusiness", .CoreBusiness, FieldType.Texto))
 					End With
-					Return Functions.InsertinBook(BookName, Fields, Nothing)
+					Return eBOOK.DataLayer.Functions.InsertinBook(BookName, Fields, Nothing)
 				Else
 					Throw New Exception("No recibí los parámetros para realizar esta operación.")
 				End If
@@ -100,7 +100,7 @@ Namespace CRM.DataLayer
 						Fields.Add(New CLS_FieldValues("num_doc", .Id, FieldType.Numero))
 						Fields.Add(New CLS_FieldValues("CoreBusiness", .CoreBusiness, FieldType.Texto))
 					End With
-					Return Functions.UpdateinBook(BookName, Fields, Nothing, nBusinessCore.Id)
+					Return eBOOK.DataLayer.Functions.UpdateinBook(BookName, Fields, Nothing, nBusinessCore.Id)
 				Else
 					Throw New Exception("No recibí los parámetros para realizar esta operación.")
 				End If
@@ -120,7 +120,7 @@ Namespace CRM.DataLayer
 			Dim List_CoreBusiness As List(Of CLS_CoreBusiness_Info) = Nothing
 			Try
 				If CoreBusiness IsNot Nothing Then
-					Dim TableName As String = Functions.GetHeaderTableName(BookName)
+					Dim TableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
 					If Not String.IsNullOrEmpty(TableName) Then
 						Dim blnkCoreBusiness As New CLS_CoreBusiness_Info
 						Dim strWhere As New Text.StringBuilder
@@ -178,7 +178,7 @@ Namespace CRM.DataLayer
 		''' <returns>DataTable</returns>
 		Public Shared Function GetSimpleHelpTable() As DataTable
 			Try
-				Dim TableName As String = Functions.GetHeaderTableName(BookName)
+				Dim TableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
 				If Not String.IsNullOrEmpty(TableName) Then
 					Dim sbSQL As New System.Text.StringBuilder
 					' Only the id and the name are returned, for help menus, ordered by name.

@@ -21,7 +21,7 @@ Public Class CLS_CustomerAdditionalDAL
 
         Try
 
-            Dim tableName As String = Functions.GetHeaderTableName(BookName)
+            Dim tableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
             If Not String.IsNullOrEmpty(tableName) Then
                 Dim query As String = String.Format("select * from {0} where num_doc = {1}", tableName, Id)
                 Dim table As DataTable = SQL.SQLDisconectedSchema.ExecuteDatatable(query, CONFIG.SystemConnectionString)
@@ -98,7 +98,7 @@ Public Class CLS_CustomerAdditionalDAL
                     list.Add(New CLS_FieldValues("RelationField", .RelationFieldName, ModEnums.FieldType.Texto))
                     list.Add(New CLS_FieldValues("RelationType", CStr(CInt(.RelationType)), ModEnums.FieldType.Numero))
                     list.Add(New CLS_FieldValues("ViewId", CStr(.ViewId), ModEnums.FieldType.Numero))
-                    Return Functions.InsertinBook(BookName, list, Nothing)
+                    Return eBOOK.DataLayer.Functions.InsertinBook(BookName, list, Nothing)
                 End With
             Else
                 Throw New Exception("No recibí los parámetros para realizar esta operación.")
@@ -128,7 +128,7 @@ Public Class CLS_CustomerAdditionalDAL
                     list.Add(New CLS_FieldValues("RelationField", .RelationFieldName, ModEnums.FieldType.Texto))
                     list.Add(New CLS_FieldValues("RelationType", CStr(CInt(.RelationType)), ModEnums.FieldType.Numero))
                     list.Add(New CLS_FieldValues("ViewId", CStr(.ViewId), ModEnums.FieldType.Numero))
-                    Return Functions.UpdateinBook(BookName, list, Nothing, CLng(.Id))
+                    Return eBOOK.DataLayer.Functions.UpdateinBook(BookName, list, Nothing, CLng(.Id))
                 End With
             Else
                 Throw New Exception("No recibí los parámetros para realizar esta operación.")
@@ -149,7 +149,7 @@ Public Class CLS_CustomerAdditionalDAL
         Dim result As List(Of CLS_CustomerAdditionalInfo) = Nothing
         Try
             If Additional IsNot Nothing Then
-                Dim tableName As String = Functions.GetHeaderTableName(BookName)
+                Dim tableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
                 If Not String.IsNullOrEmpty(tableName) Then
                     Dim find As CLS_CustomerAdditionalInfo = New CLS_CustomerAdditionalInfo()
                     Dim where As New Text.StringBuilder
@@ -241,7 +241,7 @@ Public Class CLS_CustomerAdditionalDAL
     ''' <returns>Un datatable con los datos del reporte</returns>
     Public Shared Function GetSimpleReport() As DataTable
         Try
-            Dim tableName As String = Functions.GetHeaderTableName(BookName)
+            Dim tableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
             If Not String.IsNullOrEmpty(tableName) Then
                 Dim query As New Text.StringBuilder
                 With query

@@ -20,7 +20,7 @@ Namespace CRM.DataLayer
 
 		Public Shared Function GetEntityObject() As CLS_GeneralConfigInfo
 			Try
-				Dim TableName As String = Functions.GetHeaderTableName(BookName)
+				Dim TableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
 				If Not String.IsNullOrEmpty(TableName) Then
 					' Only the newest document counts: the highest num_doc above zero. Rows with
 					' num_doc of zero or below are never read.
@@ -75,7 +75,7 @@ Namespace CRM.DataLayer
 						Fields.Add(New CLS_FieldValues("ClientNextCode", .ClientNextCode, FieldType.Texto))
 						' Written as 1 or 0 so that the read rule above sees it as on or off.
 						Fields.Add(New CLS_FieldValues("FrontReplication", IIf(.AllowFrontReplication, 1, 0), FieldType.Numero))
-						Return Functions.InsertinBook(BookName, Fields, Nothing)
+						Return eBOOK.DataLayer.Functions.InsertinBook(BookName, Fields, Nothing)
 					End With
 				Else
 					Throw New Exception("No recibí el parámetro de configuración general.")
@@ -97,7 +97,7 @@ Namespace CRM.DataLayer
 						Fields.Add(New CLS_FieldValues("FrontReplication", IIf(.AllowFrontReplication, 1, 0), FieldType.Numero))
 						' The document to change is chosen by Id. num_doc is also sent in the
 						' field list.
-						Return Functions.UpdateinBook(BookName, Fields, Nothing, .Id)
+						Return eBOOK.DataLayer.Functions.UpdateinBook(BookName, Fields, Nothing, .Id)
 					End With
 				Else
 					Throw New Exception("No recibí el parámetro de configuración general.")

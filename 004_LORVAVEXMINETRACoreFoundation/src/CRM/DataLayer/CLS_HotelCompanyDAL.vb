@@ -14,8 +14,8 @@ Namespace CRM.DataLayer
 				' written into the query as an integer.
 				If HotelId > 0 Then
 					Dim Cfg As CLS_GeneralConfigInfo = Front.DataLayer.CLS_GeneralConfigDAL.GetEntityObject()
-					Dim Tab_Est As String = Functions.GetHeaderTableName(Cfg.Tab_EstBookId)
-					Dim Tabcia73 As String = Functions.GetHeaderTableName(Cfg.Tabcia73BookId)
+					Dim Tab_Est As String = eBOOK.DataLayer.Functions.GetHeaderTableName(Cfg.Tab_EstBookId)
+					Dim Tabcia73 As String = eBOOK.DataLayer.Functions.GetHeaderTableName(Cfg.Tabcia73BookId)
 					If Not String.IsNullOrEmpty(Tab_Est) AndAlso Not String.IsNullOrEmpty(Tabcia73) Then
 						Dim strSql As New System.Text.StringBuilder
 						strSql.Append(String.Format("select tabcia.{0}, tabcia.FHAMOV73, tabcia.{1}, tabest.{2}", "CVECIA73", "RFC___73", "[DESC]"))

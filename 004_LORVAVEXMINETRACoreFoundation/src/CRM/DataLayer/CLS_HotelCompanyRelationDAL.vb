@@ -70,7 +70,7 @@ Namespace CRM.DataLayer
 
                     End With
 
-                    Return Functions.InsertinBook(BookName, lFields)
+                    Return eBOOK.DataLayer.Functions.InsertinBook(BookName, lFields)
                 Else
                     Throw New Exception("No recibí una instacia del objeto HotelCompanyRelationInfo")
                 End If
@@ -103,7 +103,7 @@ Namespace CRM.DataLayer
                     End With
 
                     ' The Id is passed both as the num_doc field and as the row argument.
-                    Return Functions.UpdateinBook(BookName, lFields, , Relation.Id)
+                    Return eBOOK.DataLayer.Functions.UpdateinBook(BookName, lFields, , Relation.Id)
                 Else
                     Throw New Exception("No recibí una instacia del objeto HotelCompanyRelationInfo")
                 End If
@@ -164,7 +164,7 @@ Namespace CRM.DataLayer
                     lWhere.Append("num_doc > 0")
 
                     ' Sorted by num_doc, unlike the hotel search, which sorts by name.
-                    lSQL = String.Format("select * from {0} where {1} order by num_doc;", Functions.GetHeaderTableName(BookName), lWhere.ToString)
+                    lSQL = String.Format("select * from {0} where {1} order by num_doc;", eBOOK.DataLayer.Functions.GetHeaderTableName(BookName), lWhere.ToString)
 
                     lDr = SQLDisconectedSchema.ExecuteDatatable(lSQL, [GLOBAL].CONFIG.SystemConnectionString)
 

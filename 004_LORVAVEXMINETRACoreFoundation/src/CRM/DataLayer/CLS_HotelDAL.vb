@@ -86,7 +86,7 @@ Namespace CRM.DataLayer
 
                     End With
 
-                    Return Functions.InsertinBook(BookName, lFields)
+                    Return eBOOK.DataLayer.Functions.InsertinBook(BookName, lFields)
                 Else
                     Throw New Exception("No recibí una instacia del objeto HotelInfo")
                 End If
@@ -123,7 +123,7 @@ Namespace CRM.DataLayer
 
                     ' The Id is sent twice: as the num_doc field and as the row argument of
                     ' UpdateinBook.
-                    Return Functions.UpdateinBook(BookName, lFields, , HotelConfig.Id)
+                    Return eBOOK.DataLayer.Functions.UpdateinBook(BookName, lFields, , HotelConfig.Id)
                 Else
                     Throw New Exception("No recibí una instacia del objeto HotelInfo")
                 End If
@@ -209,7 +209,7 @@ Namespace CRM.DataLayer
                     lWhere.Append("num_doc > 0")
 
                     ' Results are sorted by name.
-                    lSQL = String.Format("select * from {0} where {1} order by name;", Functions.GetHeaderTableName(BookName), lWhere.ToString)
+                    lSQL = String.Format("select * from {0} where {1} order by name;", eBOOK.DataLayer.Functions.GetHeaderTableName(BookName), lWhere.ToString)
 
                     lDr = SQLDisconectedSchema.ExecuteDatatable(lSQL, [GLOBAL].CONFIG.SystemConnectionString)
 
@@ -243,7 +243,7 @@ Namespace CRM.DataLayer
         ''' </summary>
         Public Shared Function GetSimpleHelpTable() As DataTable
             Try
-                Dim lBkTable As String = Functions.GetHeaderTableName(BookName)
+                Dim lBkTable As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
 
                 If Not String.IsNullOrEmpty(lBkTable) Then
                     Dim lSQL As String = String.Format("select num_doc as id, {0} as Name from {1} where num_doc > 0;", NameField, lBkTable)

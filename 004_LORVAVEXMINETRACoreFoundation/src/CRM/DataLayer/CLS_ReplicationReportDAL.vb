@@ -100,7 +100,7 @@ Public Class CLS_ReplicationReportDAL
                     Headers.Add(New CLS_FieldValues("HotelId", CStr(.HotelId), FieldType.Numero))
                     ' CStr formats the date with the current culture's settings.
                     Headers.Add(New CLS_FieldValues("ProcessDate", CStr(.ProcessDate), FieldType.Fecha))
-                    Return Functions.InsertinBook(BookName, Headers, Nothing, ConnString)
+                    Return eBOOK.DataLayer.Functions.InsertinBook(BookName, Headers, Nothing, ConnString)
                 End With
             Else
                 Throw New Exception("No recibí el parámetro.")
@@ -128,7 +128,7 @@ Public Class CLS_ReplicationReportDAL
                     Headers.Add(New CLS_FieldValues("HasError", CStr(IIf(.HasError, 1, 0)), FieldType.Numero))
                     Headers.Add(New CLS_FieldValues("HotelId", CStr(.HotelId), FieldType.Numero))
                     Headers.Add(New CLS_FieldValues("ProcessDate", CStr(.ProcessDate), FieldType.Fecha))
-                    Return Functions.UpdateinBook(BookName, Headers, Nothing, .Id, ConnString)
+                    Return eBOOK.DataLayer.Functions.UpdateinBook(BookName, Headers, Nothing, .Id, ConnString)
                 End With
             Else
                 Throw New Exception("No recibí el parámetro.")

@@ -1,4 +1,5 @@
 Imports LORVAVEX.EVRERA
+Imports LORVAVEX.EVRERA.Funciones
 Imports LORVAVEX.EVRERA.DataAccess
 Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.EntityObjects
 

@@ -715,7 +715,7 @@ Public Class CLS_NIVMEN00
                 ' Nothing list deletes nothing because of the guard above.
                 Dim Query As String = String.Format("DELETE FROM dbNIVMEN00 WHERE ID NOT IN ({0})", StrParents)
                 ' The query text is written to DeleteMenu.txt before it runs.
-                ProcLorvavex.BusinessLayer.CLS_FileAccess.WriteTextFile("DeleteMenu.txt", Query)
+                LORVAVEX.EVRERA.BusinessLayer.CLS_FileAccess.WriteTextFile("DeleteMenu.txt", Query)
                 PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery(Query, ConnectionString)
             End If
         Catch ex As Exception

@@ -1,6 +1,6 @@
 Imports Lorvavex.MineTra.CoreFoundation.eBook.EntityObjects
-Imports Lorvavex.ProcLorvavex.DataAccess
-Imports Lorvavex.ProcLorvavex.Funciones
+Imports LORVAVEX.EVRERA.DataAccess
+Imports LORVAVEX.EVRERA.Funciones
 
 Namespace eBOOK.DataLayer
 Public Class CLS_BaseConf_ReportesDAL
@@ -10,8 +10,8 @@ Public Class CLS_BaseConf_ReportesDAL
     Public Sub New()
         ' ConnectionString is only filled when the global config exists and holds a non-empty
         ' string. Otherwise it stays unset and must be assigned before any query runs.
-        If (Not IsNothing(Lorvavex.ProcLorvavex.Global.Config)) AndAlso (Not String.IsNullOrEmpty(Lorvavex.ProcLorvavex.Global.Config.SystemConnectionString)) Then
-            Me.ConnectionString = Lorvavex.ProcLorvavex.Global.Config.SystemConnectionString
+        If (Not IsNothing(LORVAVEX.EVRERA.[GLOBAL].CONFIG)) AndAlso (Not String.IsNullOrEmpty(LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString)) Then
+            Me.ConnectionString = LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString
         End If
     End Sub
 #End Region
@@ -28,10 +28,10 @@ Public Class CLS_BaseConf_ReportesDAL
                                 "('{0}', '{1}', {2}, '{3}', {4}, '{5}', {6}, {7}, '{8}', '{9}', {10}, {11}, {12}, {13}, {14}); " + _
                                 "select @@identity as Id"
 
-        Dim Statement As String = String.Format(StatementFormat, Lorvavex.ProcLorvavex.Funciones.sqlEscape(ReportInfo.Name), Lorvavex.ProcLorvavex.Funciones.sqlEscape(ReportInfo.Description), _
-                                                CInt(ReportInfo.ReportType), Lorvavex.ProcLorvavex.Funciones.sqlEscape(ReportInfo.Configuration), IIf(ReportInfo.IsBasic, 1, 0), _
-                                                Lorvavex.ProcLorvavex.Funciones.sqlEscape(ReportInfo.SQLStatement), _
-                                                IIf(ReportInfo.ReporteX, 1, 0), ReportInfo.BookWorkSpaceId, Lorvavex.ProcLorvavex.Funciones.sqlEscape(ReportInfo.StoredProcedure), _
+        Dim Statement As String = String.Format(StatementFormat, LORVAVEX.EVRERA.Funciones.sqlEscape(ReportInfo.Name), LORVAVEX.EVRERA.Funciones.sqlEscape(ReportInfo.Description), _
+                                                CInt(ReportInfo.ReportType), LORVAVEX.EVRERA.Funciones.sqlEscape(ReportInfo.Configuration), IIf(ReportInfo.IsBasic, 1, 0), _
+                                                LORVAVEX.EVRERA.Funciones.sqlEscape(ReportInfo.SQLStatement), _
+                                                IIf(ReportInfo.ReporteX, 1, 0), ReportInfo.BookWorkSpaceId, LORVAVEX.EVRERA.Funciones.sqlEscape(ReportInfo.StoredProcedure), _
                                                 IIf(ReportInfo.IsActive, "A", "D"), IIf(ReportInfo.IsCommonTemplate, 1, 0), IIf(ReportInfo.GenerateXls, 1, 0), _
                                                 IIf(ReportInfo.GenerateXml, 1, 0), ReportInfo.IdMailHelp, IIf(ReportInfo.ActualizarPorChk, 1, 0))
         Return CType(SqlHelper.ExecuteScalar(Statement, ConnectionString), Integer)
@@ -43,10 +43,10 @@ Public Class CLS_BaseConf_ReportesDAL
                                 "sentenciasql = '{5}', reportex = {6}, tablero = {7}, storedproc = '{8}', estatus = " + _
                                 "'{9}', Common_template = {10}, generatexls = {11}, generatexml = {12}, IdHelpMail = {13}, ActualizarPorChk = {14} where id = {15}; " + _
                                 "select @@rowcount as Modificados;"
-        Dim Statement As String = String.Format(StatementFormat, Lorvavex.ProcLorvavex.Funciones.sqlEscape(ReportInfo.Name), Lorvavex.ProcLorvavex.Funciones.sqlEscape(ReportInfo.Description), _
-                                                CInt(ReportInfo.ReportType), Lorvavex.ProcLorvavex.Funciones.sqlEscape(ReportInfo.Configuration), _
-                                                IIf(ReportInfo.IsBasic, 1, 0), Lorvavex.ProcLorvavex.Funciones.sqlEscape(ReportInfo.SQLStatement), IIf(ReportInfo.ReporteX, 1, 0), _
-                                                ReportInfo.BookWorkSpaceId, Lorvavex.ProcLorvavex.Funciones.sqlEscape(ReportInfo.StoredProcedure), IIf(ReportInfo.IsActive, "A", "D"), _
+        Dim Statement As String = String.Format(StatementFormat, LORVAVEX.EVRERA.Funciones.sqlEscape(ReportInfo.Name), LORVAVEX.EVRERA.Funciones.sqlEscape(ReportInfo.Description), _
+                                                CInt(ReportInfo.ReportType), LORVAVEX.EVRERA.Funciones.sqlEscape(ReportInfo.Configuration), _
+                                                IIf(ReportInfo.IsBasic, 1, 0), LORVAVEX.EVRERA.Funciones.sqlEscape(ReportInfo.SQLStatement), IIf(ReportInfo.ReporteX, 1, 0), _
+                                                ReportInfo.BookWorkSpaceId, LORVAVEX.EVRERA.Funciones.sqlEscape(ReportInfo.StoredProcedure), IIf(ReportInfo.IsActive, "A", "D"), _
                                                 IIf(ReportInfo.IsCommonTemplate, 1, 0), IIf(ReportInfo.GenerateXls, 1, 0), IIf(ReportInfo.GenerateXml, 1, 0), ReportInfo.IdMailHelp, _
                                                 IIf(ReportInfo.ActualizarPorChk, 1, 0), ReportInfo.Id)
         Return CType(SqlHelper.ExecuteScalar(Statement, ConnectionString), Integer)

@@ -19,6 +19,11 @@ Namespace Common.EntityObjects
             LoginYSusSubordinados
             MesProcesoSinf
             AnioProcesoSinf
+            ' MesProceso and AnioProceso are the Sinf process month and year (CLS_EnvironmentVariablesBAL).
+            MesProceso = MesProcesoSinf
+            AnioProceso = AnioProcesoSinf
+            ListCenterCost
+            ListOfParty
         End Enum
 #End Region
 

@@ -37,6 +37,31 @@ Public Class CLS_BitacoraInfo
         Backup
         Satellites
         Chk_Version
+        ValidacionDeProcesos
+        ResDaBac
+        eEdit
+        EjecutaListas
+        ABCP
+        Activity
+        Books
+        Create
+        EJECUCION_Y_MUESTREO_DE_REPORTES
+        ENTER_DISK
+        Inicia_ejecucion_de_tarea
+        LICENSE
+        LecturaLogica
+        Log
+        MENU_CONF
+        MODIFICACION
+        MODIFICACION_DE_CONTENIDO
+        OPTIONS
+        PERFORMDASHBOARD
+        Warning
+        abrir
+        eBookTraces
+        eBook_Accion
+        eBook_Operacion
+        libro
     End Enum
 
     Public Class FieldName

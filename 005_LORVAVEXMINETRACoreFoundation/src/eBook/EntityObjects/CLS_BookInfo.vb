@@ -406,6 +406,13 @@ Public Class CLS_BookInfo
     Enum eStatus
         Active
         Inactive
+        ' Other names the callers use for the same two states (estatus 'A' / 'D').
+        Activo = Active
+        ACT = Active
+        eActivated = Active
+        Online = Active
+        Editable = Active
+        Deleted = Inactive
     End Enum
 
 

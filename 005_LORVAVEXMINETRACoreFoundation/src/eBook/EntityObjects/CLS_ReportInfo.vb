@@ -48,6 +48,13 @@ Namespace eBook.EntityObjects
       ReportesDeUsuario
       ReportesDeLosModulos
       ReportesInternos
+      ' Names the modules use for the reports they create, and the workspace reports.
+      Reporte = ReportesDeLosModulos
+      BaseQuery = ReportesDeLosModulos
+      CRYSTAL = ReportesDeLosModulos
+      [Function] = ReportesDeLosModulos
+      Query = ReportesDeLosModulos
+      WorkSpace = ReportesDeUsuario
     End Enum
 
 #Region "Propiedades"

@@ -32,6 +32,9 @@ Namespace eBook.EntityObjects
         Public Enum eStatus
             Inactive = 0
             Active = 1
+            ' Other names the callers use.
+            Activo = Active
+            sActivo = Active
         End Enum
 
         ''' <summary>

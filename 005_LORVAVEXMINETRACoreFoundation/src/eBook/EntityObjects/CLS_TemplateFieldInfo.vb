@@ -11,12 +11,12 @@ Namespace eBook.EntityObjects
         Implements System.IEquatable(Of CLS_TemplateFieldInfo)
         Implements Interfaces.iField
 
-        Public Property Id() As Integer
+        Public Property Id() As Integer Implements Interfaces.iField.Id
         ''' <summary>
         ''' Starts as an empty string rather than Nothing. The setter stores whatever it is given,
         ''' Nothing included. The same holds for every property backed by a field initialised to "".
         ''' </summary>
-        Public Property Description() As String
+        Public Property Description() As String Implements Interfaces.iField.Description
             Get
                 Return m_description
             End Get
@@ -26,11 +26,11 @@ Namespace eBook.EntityObjects
         End Property
         Private m_description As String = ""
 
-        Public Property SectionType() As Char
-        Public Property IsMandatory() As Boolean
-        Public Property HelpId() As Integer
-        Public Property HelpName() As String
-        Public Property ParentField() As String
+        Public Property SectionType() As Char Implements Interfaces.iField.SectionType
+        Public Property IsMandatory() As Boolean Implements Interfaces.iField.IsMandatory
+        Public Property HelpId() As Integer Implements Interfaces.iField.HelpId
+        Public Property HelpName() As String Implements Interfaces.iField.HelpName
+        Public Property ParentField() As String Implements Interfaces.iField.ParentField
             Get
                 Return m_ParentField
             End Get
@@ -39,7 +39,7 @@ Namespace eBook.EntityObjects
             End Set
         End Property
         Private m_ParentField As String = ""
-        Public Property FilterField() As String
+        Public Property FilterField() As String Implements Interfaces.iField.FilterField
             Get
                 Return m_FilterField
             End Get
@@ -48,9 +48,9 @@ Namespace eBook.EntityObjects
             End Set
         End Property
         Private m_FilterField As String = ""
-        Public Property BindingTable() As Integer
-        Public Property BindingBookName() As String
-        Public Property BindingField() As String
+        Public Property BindingTable() As Integer Implements Interfaces.iField.BindingTable
+        Public Property BindingBookName() As String Implements Interfaces.iField.BindingBookName
+        Public Property BindingField() As String Implements Interfaces.iField.BindingField
             Get
                 Return m_BindingField
             End Get
@@ -60,14 +60,14 @@ Namespace eBook.EntityObjects
         End Property
         Private m_BindingField As String = ""
 
-        Public Property IsKeyField() As Boolean
-        Public Property TemplateId() As Integer
+        Public Property IsKeyField() As Boolean Implements Interfaces.iField.IsKeyField
+        Public Property TemplateId() As Integer Implements Interfaces.iField.TemplateId
         ''' <summary>
         ''' Stored and returned trimmed and upper-cased, so " text " reads back as "TEXT" and
         ''' comparisons need no case handling. The setter calls Trim on the value, so it must not be
         ''' Nothing.
         ''' </summary>
-        Public Property FieldType() As String
+        Public Property FieldType() As String Implements Interfaces.iField.FieldType
             Get
                 Return m_FieldType.Trim().ToUpper()
             End Get
@@ -77,14 +77,14 @@ Namespace eBook.EntityObjects
         End Property
         Private m_FieldType As String = ""
 
-        Public Property Hide() As Boolean
-        Public Property ActualizaChecka() As Boolean
-        Public Property IsPassword() As Boolean
-        Public Property PasswordTable() As Integer
+        Public Property Hide() As Boolean Implements Interfaces.iField.Hide
+        Public Property ActualizaChecka() As Boolean Implements Interfaces.iField.ActualizaChecka
+        Public Property IsPassword() As Boolean Implements Interfaces.iField.IsPassword
+        Public Property PasswordTable() As Integer Implements Interfaces.iField.PasswordTable
         ''' <summary>
         ''' The backing field is Int16 and starts at 50, so values outside -32768..32767 do not fit.
         ''' </summary>
-        Public Property Length() As Integer
+        Public Property Length() As Integer Implements Interfaces.iField.Length
             Get
                 Return m_Length
             End Get
@@ -93,7 +93,7 @@ Namespace eBook.EntityObjects
             End Set
         End Property
         Private m_Length As Int16 = 50
-        Public Property Validation() As String
+        Public Property Validation() As String Implements Interfaces.iField.Validation
             Get
                 Return m_Validation
             End Get
@@ -102,9 +102,9 @@ Namespace eBook.EntityObjects
             End Set
         End Property
         Private m_Validation As String = ""
-        Public Property TabIndex() As Integer
-        Public Property BaseField() As Integer
-        Public Property WebService() As String
+        Public Property TabIndex() As Integer Implements Interfaces.iField.TabIndex
+        Public Property BaseField() As Integer Implements Interfaces.iField.BaseField
+        Public Property WebService() As String Implements Interfaces.iField.WebService
             Get
                 Return m_WebService
             End Get
@@ -113,9 +113,9 @@ Namespace eBook.EntityObjects
             End Set
         End Property
         Private m_WebService As String = ""
-        Public Property Unique() As Boolean
-        Public Property Multiple() As Boolean
-        Public Property Formula() As String
+        Public Property Unique() As Boolean Implements Interfaces.iField.Unique
+        Public Property Multiple() As Boolean Implements Interfaces.iField.Multiple
+        Public Property Formula() As String Implements Interfaces.iField.Formula
             Get
                 Return m_Formula
             End Get
@@ -124,7 +124,7 @@ Namespace eBook.EntityObjects
             End Set
         End Property
         Private m_Formula As String = ""
-        Public Property Letter() As String
+        Public Property Letter() As String Implements Interfaces.iField.Letter
             Get
                 Return m_Letter
             End Get
@@ -133,10 +133,10 @@ Namespace eBook.EntityObjects
             End Set
         End Property
         Private m_Letter As String = ""
-        Public Property CalculationOrder() As Integer
-        Public Property [ReadOnly]() As Boolean
-        Public Property Definitive() As Boolean
-        Public Property FieldName() As String
+        Public Property CalculationOrder() As Integer Implements Interfaces.iField.CalculationOrder
+        Public Property [ReadOnly]() As Boolean Implements Interfaces.iField.ReadOnly
+        Public Property Definitive() As Boolean Implements Interfaces.iField.Definitive
+        Public Property FieldName() As String Implements Interfaces.iField.FieldName
             Get
                 Return m_FieldName
             End Get
@@ -146,7 +146,7 @@ Namespace eBook.EntityObjects
         End Property
         Private m_FieldName As String = ""
 
-        Public Property Documentation() As String
+        Public Property Documentation() As String Implements Interfaces.iField.Documentation
             Get
                 Return m_Documentation
             End Get
@@ -156,7 +156,7 @@ Namespace eBook.EntityObjects
         End Property
         Private m_Documentation As String = ""
 
-        Public Property SpecialValidation() As String
+        Public Property SpecialValidation() As String Implements Interfaces.iField.SpecialValidation
             Get
                 Return m_SpecialValidation
             End Get
@@ -166,7 +166,7 @@ Namespace eBook.EntityObjects
         End Property
         Private m_SpecialValidation As String = ""
 
-        Public Property SpecialFunction() As String
+        Public Property SpecialFunction() As String Implements Interfaces.iField.SpecialFunction
             Get
                 Return m_SpecialFunction
             End Get
@@ -176,14 +176,14 @@ Namespace eBook.EntityObjects
         End Property
         Private m_SpecialFunction As String = ""
 
-        Public Property AutomaticSpecialFunction() As Boolean
+        Public Property AutomaticSpecialFunction() As Boolean Implements Interfaces.iField.AutomaticSpecialFunction
 
-        Public Property LinkToBook() As Integer
-        Public Property UseColor() As Boolean
-        Public Property LinkToBookName() As String
+        Public Property LinkToBook() As Integer Implements Interfaces.iField.LinkToBook
+        Public Property UseColor() As Boolean Implements Interfaces.iField.UseColor
+        Public Property LinkToBookName() As String Implements Interfaces.iField.LinkToBookName
 
-        Public Property View() As Integer
-        Public Property DefaultValue() As String
+        Public Property View() As Integer Implements Interfaces.iField.View
+        Public Property DefaultValue() As String Implements Interfaces.iField.DefaultValue
             Get
                 Return m_DefaultValue
             End Get
@@ -193,10 +193,10 @@ Namespace eBook.EntityObjects
         End Property
         Private m_DefaultValue As String = ""
 
-        Public Property HourType() As Boolean
-        Public Property PageIndex() As Integer
-        Public Property Coord_X() As Integer
-        Public Property Coord_Y() As Integer
+        Public Property HourType() As Boolean Implements Interfaces.iField.HourType
+        Public Property PageIndex() As Integer Implements Interfaces.iField.PageIndex
+        Public Property Coord_X() As Integer Implements Interfaces.iField.Coord_X
+        Public Property Coord_Y() As Integer Implements Interfaces.iField.Coord_Y
         ''' <summary>
         ''' Narrowed with CShort into an Int16 that starts at 112, so widths above 32767 do not fit.
         ''' </summary>
@@ -210,12 +210,12 @@ Namespace eBook.EntityObjects
         End Property
         Private m_Width As Int16 = 112
 
-        Public Property IsTotalizable() As Boolean
+        Public Property IsTotalizable() As Boolean Implements Interfaces.iField.IsTotalizable
 
-        Public Property MultiLine() As Boolean
-        Public Property IsEmail() As Boolean
-        Public Property EnvironmentVariable() As CLS_EnvironmentVariables.eVariable
-        Public Property DisplayFormat() As String
+        Public Property MultiLine() As Boolean Implements Interfaces.iField.MultiLine
+        Public Property IsEmail() As Boolean Implements Interfaces.iField.IsEmail
+        Public Property EnvironmentVariable() As CLS_EnvironmentVariables.eVariable Implements Interfaces.iField.EnvironmentVariable
+        Public Property DisplayFormat() As String Implements Interfaces.iField.DisplayFormat
             Get
                 Return m_DisplayFormat
             End Get

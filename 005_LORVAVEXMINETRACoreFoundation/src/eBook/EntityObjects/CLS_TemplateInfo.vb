@@ -16,6 +16,14 @@ Public Class CLS_TemplateInfo
         Virtual = 4
         Workspace = 5
         Interna = 6
+        ' Other names the callers use for the kinds above.
+        Internal = Interna
+        ConfiguracionSistema = Interna
+        Seccion_Unica = Interna
+        Process = DeModulo
+        DefaultBook = DeModulo
+        UsuarioEmpleado = DeModulo
+        Encuesta = DeModulo
     End Enum
 
 End Class

@@ -107,7 +107,7 @@ Public Class CLS_CoreBusiness_BAL
         Try
             Dim BL As New CLS_Conf_Bloq
             Dim BookId As Integer = BL.GetBookId(BookName)
-            Dim TableName As String = Functions.GetHeaderTableName(BookName)
+            Dim TableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
             If (BookId > 0) Then
                 Dim HELP As New CLS_HELP
                 Dim Filter As New CLS_TabEstInfo

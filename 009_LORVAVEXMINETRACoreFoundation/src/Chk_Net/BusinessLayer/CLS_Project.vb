@@ -476,7 +476,7 @@ Namespace Chk_Net.BusinessLayer
             Dim id As Integer
             Try
                 Dim DAL_WS_Minetra As New LORVAVEX.MINETRA.CoreFoundation.DbMinetraWS.Minetra
-                Dim Projectinfows As New MINETRA.CoreFoundation.DbMinetraWS.CLS_ProjectInfo
+                Dim Projectinfows As New MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo
                 With Projectinfows
                     .Id = ProjectInfo.Id
                     .ProjectName = ProjectInfo.ConfigurationName

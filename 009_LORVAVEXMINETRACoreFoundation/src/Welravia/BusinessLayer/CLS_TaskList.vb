@@ -34,7 +34,7 @@ Namespace Welravia.BusinessLayer
         Private nbrRunOK_ As Integer
         Private nbrRunError_ As Integer
         Private ListHeader As CLS_TaskListInfo
-        Private objSession As CLS_SESS_VARS  'objeto que almacena las variables de una secion
+        Private objSession As eBook.BusinessLayer.CLS_SESS_VARS  'objeto que almacena las variables de una secion
 
         '=== Constants ===
         Public Const ItemRunStatusPending = 0
@@ -587,7 +587,7 @@ Namespace Welravia.BusinessLayer
             Try
                 ' A new session replaces any current one, and closeSession is not called on the
                 ' old object.
-                objSession = New CLS_SESS_VARS()
+                objSession = New eBook.BusinessLayer.CLS_SESS_VARS()
                 objSession.putVar(ModuleName + "SESSION_ID", objSession.getSessionId())
                 ' In .NET the '/' and ':' in DateFormat are replaced by the current culture's
                 ' separators.

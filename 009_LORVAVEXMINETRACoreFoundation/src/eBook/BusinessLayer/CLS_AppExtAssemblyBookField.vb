@@ -10,7 +10,7 @@ Namespace eBook.BusinessLayer
     Public Class CLS_AppExtAssemblyBookField
         Private m_AssemblyField As String = ""
         Private m_BookField As String = ""
-        Private m_SectionType As Mod_Enums.eSectionType
+        Private m_SectionType As DataLayer.ModEnums.eSectionType
         Private m_FieldDocumentation As String = ""
 
         Public Property AssemblyField As String
@@ -29,11 +29,11 @@ Namespace eBook.BusinessLayer
                 m_BookField = value
             End Set
         End Property
-        Public Property SectionType As Mod_Enums.eSectionType
+        Public Property SectionType As DataLayer.ModEnums.eSectionType
             Get
                 Return m_SectionType
             End Get
-            Set(value As Mod_Enums.eSectionType)
+            Set(value As DataLayer.ModEnums.eSectionType)
                 m_SectionType = value
             End Set
         End Property

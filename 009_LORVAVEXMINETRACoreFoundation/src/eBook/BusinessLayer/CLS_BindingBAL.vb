@@ -7,7 +7,7 @@ Namespace eBook.BusinessLayer
 
 
 Public Class CLS_BindingBAL
-    Private m_BindingDAL As DataLayer.CLS_TAB_EST
+    Private m_BindingDAL As CLS_TAB_EST
 
     Public Property ConnectionString() As String
         Get
@@ -33,7 +33,7 @@ Public Class CLS_BindingBAL
     Public Function GetBindingBookTableFromId(ByVal BindingId As Integer) As String
         GetBindingBookTableFromId = Nothing
         If BindingId > 0 Then
-            Dim _tabEstDAL As New DataLayer.CLS_TAB_EST
+            Dim _tabEstDAL As New CLS_TAB_EST
 
             Dim _bindingInfo As EntityObjects.CLS_TabEstInfo = _tabEstDAL.GetTab_Est(BindingId)
             ' A missing record and a record with Id 0 or less both count as not found.

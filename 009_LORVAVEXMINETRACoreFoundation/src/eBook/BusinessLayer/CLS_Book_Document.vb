@@ -246,7 +246,7 @@ Namespace eBook.BusinessLayer
                 vUpdated = Me.Update()
 
                 'Se registra la bitácora
-                Dim Bitacora As New CLS_Bitacora
+                Dim Bitacora As New Welravia.BusinessLayer.CLS_Bitacora
                 Bitacora.PushBitacora(gUsuario.ID, CLS_BitacoraInfo.eType.eEdit,
                                       String.Format("Documento [{0}] borrado satisfactoriamente.", vNumDoc))
 
@@ -403,7 +403,7 @@ Namespace eBook.BusinessLayer
                                     'Manejamos la excepcion hasta que se tenga el registro actualizado
                                 End Try
                                 'Se registra la bitácora
-                                Dim Bitacora As New CLS_Bitacora
+                                Dim Bitacora As New Welravia.BusinessLayer.CLS_Bitacora
                                 Bitacora.PushBitacora(gUsuario.ID, CLS_BitacoraInfo.eType.eEdit,
                                                       String.Format("Book [{0}] Documento [{1}] guardado correctamente.",
                                                                     m_Book.Name, vNumdoc))
@@ -592,11 +592,11 @@ Namespace eBook.BusinessLayer
                                 ' num_doc, the key filter compares against NumDocValue instead of
                                 ' KeyValue.
                                 If (String.Compare(KeyField.FieldType, "NUMERO", True) = 0 And KeyField.HelpId > 0) And String.Compare(vHelpDef.Field1, "num_doc", True) = 0 Then
-                                    vFilters(0) = New CLS_GENERAL_FILTER(CLS_GENERAL_FILTER.JoinFilterOperator.Equal, KeyField.BindingField,
-                                                                         CLS_GENERAL_FILTER.Comparators.Equal, NumDocValue)
+                                    vFilters(0) = New CLS_GENERAL_FILTER(CLS_GENERAL_FILTER.JoinFilterOperator.JoinFilter_AND, KeyField.BindingField,
+                                                                         CLS_GENERAL_FILTER.Comparators.Comparator_Equals, NumDocValue)
                                 Else
-                                    vFilters(0) = New CLS_GENERAL_FILTER(CLS_GENERAL_FILTER.JoinFilterOperator.Equal, KeyField.BindingField,
-                                                                         CLS_GENERAL_FILTER.Comparators.Equal, KeyValue)
+                                    vFilters(0) = New CLS_GENERAL_FILTER(CLS_GENERAL_FILTER.JoinFilterOperator.JoinFilter_AND, KeyField.BindingField,
+                                                                         CLS_GENERAL_FILTER.Comparators.Comparator_Equals, KeyValue)
 
                                 End If
                                 ' A positive NumDocValue restricts the lookup to that document.
@@ -605,10 +605,10 @@ Namespace eBook.BusinessLayer
                                 If Not NumDocValue Is Nothing AndAlso IsNumeric(NumDocValue) AndAlso
                                     NumDocValue > 0 Then
                                     ReDim Preserve vFilters(1)
-                                    vFilters(1) = New CLS_GENERAL_FILTER(CLS_GENERAL_FILTER.JoinFilterOperator.Equal, "num_doc", CLS_GENERAL_FILTER.Comparators.Equal, NumDocValue)
+                                    vFilters(1) = New CLS_GENERAL_FILTER(CLS_GENERAL_FILTER.JoinFilterOperator.JoinFilter_AND, "num_doc", CLS_GENERAL_FILTER.Comparators.Comparator_Equals, NumDocValue)
                                 Else
                                     ReDim Preserve vFilters(1)
-                                    vFilters(1) = New CLS_GENERAL_FILTER(CLS_GENERAL_FILTER.JoinFilterOperator.Equal, "num_doc", CLS_GENERAL_FILTER.Comparators.Different, CStr(0))
+                                    vFilters(1) = New CLS_GENERAL_FILTER(CLS_GENERAL_FILTER.JoinFilterOperator.JoinFilter_AND, "num_doc", CLS_GENERAL_FILTER.Comparators.Comparator_Diferent, CStr(0))
                                 End If
                                 vQueryResult = GetSimpleQueryTable(Nothing, vHelpDef.TableName, vFilters)
                                 If Not vQueryResult Is Nothing AndAlso vQueryResult.Rows.Count > 0 Then

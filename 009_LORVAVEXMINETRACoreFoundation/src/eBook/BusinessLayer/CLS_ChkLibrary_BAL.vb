@@ -1163,13 +1163,13 @@ Public Class CLS_ChkLibrary_BAL
         Try
             If Id <= 0 Then Return 0
             PROCNASA.GLOBAL.CONFIG.SystemConnectionString = OldConnectionString
-            Dim TemplateFiltersBal = New CLS_TemplateFilters
-            Dim TemplateFiltersInfo = New CLS_TemplateFilters(Id)
+            Dim TemplateFiltersBal = New InternalBooks.CLS_TemplateFilters
+            Dim TemplateFiltersInfo = New InternalBooks.CLS_TemplateFilters(Id)
             If TemplateFiltersInfo Is Nothing OrElse Not TemplateFiltersInfo.FilterId > 0 Then Throw New Exception(String.Format("No se encontró la configuración del filtro [{0}]", Id))
 
             PROCNASA.GLOBAL.CONFIG.SystemConnectionString = NewConnectionString
             ' Filters are matched by FilterDescription in the target.
-            Dim FilterId As Integer = CLS_TemplateFilters.GetFilterId(TemplateFiltersInfo.FilterDescription)
+            Dim FilterId As Integer = InternalBooks.CLS_TemplateFilters.GetFilterId(TemplateFiltersInfo.FilterDescription)
             If Not OverWrite AndAlso FilterId > 0 Then Return FilterId
 
             TemplateFiltersInfo.TemplateId = GetOrCreateView(TemplateFiltersInfo.TemplateId, OldConnectionString, NewConnectionString, False)

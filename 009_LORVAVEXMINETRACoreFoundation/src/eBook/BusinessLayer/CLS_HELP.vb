@@ -143,7 +143,7 @@ Namespace eBook.BusinessLayer
 
                             If bookinfo IsNot Nothing AndAlso bookinfo.IsWorkSpace Then
                                 Dim WorkSpcace As New CLS_WORKSPACE(bookinfo.Id)
-                                WorkSpcace.refresh()
+                                WorkSpcace.ReBuildTable(WorkSpcace.SqlStatement)
                             End If
                         End If
 

@@ -1,4 +1,5 @@
 Imports LORVAVEX.EVRERA
+Imports LORVAVEX.EVRERA.Funciones
 Imports System.Windows.Forms
 Imports System.Text.RegularExpressions
 Imports CrystalDecisions.CrystalReports.Engine

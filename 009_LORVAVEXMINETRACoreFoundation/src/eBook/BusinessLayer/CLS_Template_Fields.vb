@@ -80,7 +80,21 @@ Namespace eBook.BusinessLayer
          Fecha = 1
          Clave = 2
          Numero = 3
+         Carateres = Texto
+         Number = Numero
+         Numeric = Numero
 
+      End Enum
+
+      ''' <summary>
+      ''' Search order (BaseField) of the fixed fields of the signature books.
+      ''' </summary>
+      Public Enum eBaseField
+         Ninguno = 0
+         FechaFirmado = 1
+         GrupoFirmante = 2
+         Iniciales = 3
+         DocID = 4
       End Enum
 
 #End Region

@@ -269,6 +269,16 @@ Namespace eBook.BusinessLayer
             End Try
         End Function
 
+        ''' <summary>
+        ''' The columns of the workspace table, without rows; Nothing when the table does not exist.
+        ''' </summary>
+        Public Function getTableStruct() As DataTable
+            If Me.TableName <> String.Empty AndAlso ModFunciones.chkifTableExists(Me.TableName) Then
+                Return SqlHelper.ExecuteDatatable("select * from " & Me.TableName & " where 1 > 2;", CONFIG.CONN_STRING_BOOK)
+            End If
+            Return Nothing
+        End Function
+
         Public Function GetSimpleHelpTable() As DataTable
             Return DataLayer.CLS_WorkSpace.GetSimpleHelpTable
         End Function

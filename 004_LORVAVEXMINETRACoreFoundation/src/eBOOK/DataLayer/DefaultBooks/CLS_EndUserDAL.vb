@@ -18,10 +18,10 @@ Namespace eBOOK.DataLayer.DefaultBooks
             End If
         End Sub
 
-        Function GetContactInfo(Row As DataRow) As CLS_ContactUserInfo
+        Function GetContactInfo(Row As DataRow) As CLS_EmployeeUserInfo
             Try
                 If Row IsNot Nothing Then
-                    Dim Contact As New CLS_ContactUserInfo
+                    Dim Contact As New CLS_EmployeeUserInfo
                     With Contact
                         .City = Row("City").ToString.Trim
                         If Not IsDBNull(Row("ClientId")) Then
@@ -79,7 +79,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
         End Function
 
 
-        Function GetContactInfo(Id As Integer) As CLS_ContactUserInfo
+        Function GetContactInfo(Id As Integer) As CLS_EmployeeUserInfo
             Try
                 Dim c As New CLS_MAESTRA With {.ConnectionString = ConnectionString}
                 Dim HeaderTable As String = c.GetHeaderTableName(BookName)
@@ -97,7 +97,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
         End Function
 
         ' Get the Contact information related to the Company of the current Book
-        Function GetContactInfo(ContactId As Integer, BookId As Integer) As CLS_ContactUserInfo
+        Function GetContactInfo(ContactId As Integer, BookId As Integer) As CLS_EmployeeUserInfo
             Try
                 Dim c As New CLS_MAESTRA With {.ConnectionString = ConnectionString}
                 Dim HeaderTable As String = c.GetHeaderTableName(BookId)
@@ -114,7 +114,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
             Return Nothing
         End Function
 
-        Function GetContactInfo(UserName As String, Password As String) As CLS_ContactUserInfo
+        Function GetContactInfo(UserName As String, Password As String) As CLS_EmployeeUserInfo
             Try
                 Dim c As New CLS_MAESTRA With {.ConnectionString = ConnectionString}
                 Dim HeaderTable As String = c.GetHeaderTableName(BookName)
@@ -134,7 +134,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
             Return Nothing
         End Function
 
-        Function GetContactInfo(UserName As String) As CLS_ContactUserInfo
+        Function GetContactInfo(UserName As String) As CLS_EmployeeUserInfo
             Try
                 Dim c As New CLS_MAESTRA With {.ConnectionString = ConnectionString}
                 Dim HeaderTable As String = c.GetHeaderTableName(BookName)
@@ -152,12 +152,12 @@ Namespace eBOOK.DataLayer.DefaultBooks
         End Function
 
 
-        Function GetContactsList() As List(Of CLS_ContactUserInfo)
-            Return FindBy(New CLS_ContactUserInfo)
+        Function GetContactsList() As List(Of CLS_EmployeeUserInfo)
+            Return FindBy(New CLS_EmployeeUserInfo)
         End Function
 
 
-        Function GetContactInfoByClaveCliente(ClaveCliente As Integer) As CLS_ContactUserInfo
+        Function GetContactInfoByClaveCliente(ClaveCliente As Integer) As CLS_EmployeeUserInfo
             Dim Sql As String = ""
             Try
                 Dim c As New CLS_MAESTRA With {.ConnectionString = ConnectionString}
@@ -177,7 +177,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
             Return Nothing
         End Function
 
-        Function Insert(Contact As CLS_ContactUserInfo) As Integer
+        Function Insert(Contact As CLS_EmployeeUserInfo) As Integer
             Try
                 If Contact IsNot Nothing Then
                     'Pasamos el objeto del Perfil a los campos uno a uno
@@ -219,7 +219,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
             End Try
         End Function
 
-        Function Update(Contact As CLS_ContactUserInfo) As Integer
+        Function Update(Contact As CLS_EmployeeUserInfo) As Integer
             Try
                 'Pasamos el objeto del Contacto a los campos uno a uno
                 Dim Values As New List(Of CLS_FieldValues)
@@ -258,14 +258,14 @@ Namespace eBOOK.DataLayer.DefaultBooks
             End Try
         End Function
 
-        Function FindBy(User As CLS_ContactUserInfo) As List(Of CLS_ContactUserInfo)
+        Function FindBy(User As CLS_EmployeeUserInfo) As List(Of CLS_EmployeeUserInfo)
             Try
                 If User IsNot Nothing Then
                     Dim c As New CLS_MAESTRA With {.ConnectionString = ConnectionString}
                     Dim HeaderTable As String = c.GetHeaderTableName(BookName)
                     If Not IsNullOrEmpty(HeaderTable) Then
                         Dim filter As New StringBuilder()
-                        Dim EmptyContact As New CLS_ContactUserInfo
+                        Dim EmptyContact As New CLS_EmployeeUserInfo
                         Dim Sql As String
                         Dim dt As DataTable
                         With User
@@ -409,7 +409,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                         Sql = String.Format("select * from {0} where {1};", HeaderTable, filter.ToString)
                         dt = DataAccess.SqlHelper.ExecuteDatatable(Sql, ConnectionString)
                         If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
-                            Dim List As New List(Of CLS_ContactUserInfo)
+                            Dim List As New List(Of CLS_EmployeeUserInfo)
                             For Each r As DataRow In dt.Rows
                                 If Not IsDBNull(r("num_doc")) Then
                                     List.Add(GetContactInfo(r))

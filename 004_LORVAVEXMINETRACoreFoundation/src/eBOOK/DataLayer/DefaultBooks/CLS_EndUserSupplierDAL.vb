@@ -15,10 +15,10 @@ Namespace eBOOK.DataLayer.DefaultBooks
             End If
         End Sub
 
-        Public Function GetContactInfo(Row As DataRow) As CLS_ContactUserInfo
+        Public Function GetContactInfo(Row As DataRow) As CLS_EmployeeUserInfo
             Try
                 If Row IsNot Nothing Then
-                    Dim NewUserInfo As CLS_ContactUserInfo = New CLS_ContactUserInfo
+                    Dim NewUserInfo As CLS_EmployeeUserInfo = New CLS_EmployeeUserInfo
                     With NewUserInfo
                         .City = Row("City").ToString.Trim
                         If Not IsDBNull(Row("ClientId")) Then .ClientId = CType(Row("ClientId"), Integer)
@@ -56,8 +56,8 @@ Namespace eBOOK.DataLayer.DefaultBooks
             End Try
         End Function
 
-        Public Function GetContactInfo(Id As Integer) As CLS_ContactUserInfo
-            Dim Contact As CLS_ContactUserInfo = Nothing
+        Public Function GetContactInfo(Id As Integer) As CLS_EmployeeUserInfo
+            Dim Contact As CLS_EmployeeUserInfo = Nothing
             Try
                 Dim maestra As CLS_MAESTRA = New CLS_MAESTRA() With {
                     .ConnectionString = ConnectionString
@@ -80,8 +80,8 @@ Namespace eBOOK.DataLayer.DefaultBooks
             Return Contact
         End Function
 
-        Public Function GetContactInfo(ContactId As Integer, BookId As Integer) As CLS_ContactUserInfo
-            Dim Contact As CLS_ContactUserInfo = Nothing
+        Public Function GetContactInfo(ContactId As Integer, BookId As Integer) As CLS_EmployeeUserInfo
+            Dim Contact As CLS_EmployeeUserInfo = Nothing
             Try
                 Dim maestra As CLS_MAESTRA = New CLS_MAESTRA() With {
                     .ConnectionString = ConnectionString
@@ -104,8 +104,8 @@ Namespace eBOOK.DataLayer.DefaultBooks
             Return Contact
         End Function
 
-        Public Function GetContactInfo(UserName As String, Password As String) As CLS_ContactUserInfo
-            Dim Contact As CLS_ContactUserInfo = Nothing
+        Public Function GetContactInfo(UserName As String, Password As String) As CLS_EmployeeUserInfo
+            Dim Contact As CLS_EmployeeUserInfo = Nothing
 
             Try
                 Dim maestra As CLS_MAESTRA = New CLS_MAESTRA() With {
@@ -129,8 +129,8 @@ Namespace eBOOK.DataLayer.DefaultBooks
             Return Contact
         End Function
 
-        Public Function GetContactInfo(UserName As String) As CLS_ContactUserInfo
-            Dim Contact As CLS_ContactUserInfo = Nothing
+        Public Function GetContactInfo(UserName As String) As CLS_EmployeeUserInfo
+            Dim Contact As CLS_EmployeeUserInfo = Nothing
 
             Try
                 Dim maestra As CLS_MAESTRA = New CLS_MAESTRA() With {
@@ -154,8 +154,8 @@ Namespace eBOOK.DataLayer.DefaultBooks
             Return Contact
         End Function
 
-        Public Function GetContactInfoByClaveSupplier(ClaveSupplier As Integer) As CLS_ContactUserInfo
-            Dim Contact As CLS_ContactUserInfo = Nothing
+        Public Function GetContactInfoByClaveSupplier(ClaveSupplier As Integer) As CLS_EmployeeUserInfo
+            Dim Contact As CLS_EmployeeUserInfo = Nothing
             Try
                 Dim maestra As CLS_MAESTRA = New CLS_MAESTRA() With {
                     .ConnectionString = ConnectionString
@@ -178,12 +178,12 @@ Namespace eBOOK.DataLayer.DefaultBooks
             Return Contact
         End Function
 
-        Public Function GetContactsList() As List(Of CLS_ContactUserInfo)
-            Dim ContactsList As List(Of CLS_ContactUserInfo) = FindBy(New CLS_ContactUserInfo)
+        Public Function GetContactsList() As List(Of CLS_EmployeeUserInfo)
+            Dim ContactsList As List(Of CLS_EmployeeUserInfo) = FindBy(New CLS_EmployeeUserInfo)
             Return ContactsList
         End Function
 
-        Public Function Insert(Contact As CLS_ContactUserInfo) As Integer
+        Public Function Insert(Contact As CLS_EmployeeUserInfo) As Integer
             Try
                 If Contact IsNot Nothing Then
                     Dim FieldValues As List(Of CLS_FieldValues) = New List(Of CLS_FieldValues)
@@ -221,7 +221,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
             End Try
         End Function
 
-        Public Function Update(Contact As CLS_ContactUserInfo) As Integer
+        Public Function Update(Contact As CLS_EmployeeUserInfo) As Integer
             Try
                 Dim FieldVALUES As List(Of CLS_FieldValues) = New List(Of CLS_FieldValues)
                 With Contact
@@ -256,8 +256,8 @@ Namespace eBOOK.DataLayer.DefaultBooks
             End Try
         End Function
 
-        Public Function FindBy(User As CLS_ContactUserInfo) As List(Of CLS_ContactUserInfo)
-            Dim UsersList As List(Of CLS_ContactUserInfo) = Nothing
+        Public Function FindBy(User As CLS_EmployeeUserInfo) As List(Of CLS_EmployeeUserInfo)
+            Dim UsersList As List(Of CLS_EmployeeUserInfo) = Nothing
             Try
                 If User IsNot Nothing Then
                     Dim maestra As CLS_MAESTRA = New CLS_MAESTRA() With {
@@ -267,7 +267,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                     Dim TableName As String = maestra.GetHeaderTableName(BookName)
                     If Not String.IsNullOrEmpty(TableName) Then
                         Dim Condition As StringBuilder = New StringBuilder
-                        Dim DefaultUser As CLS_ContactUserInfo = New CLS_ContactUserInfo
+                        Dim DefaultUser As CLS_EmployeeUserInfo = New CLS_EmployeeUserInfo
 
                         With User
                             If .City.ToString.Trim <> DefaultUser.City.ToString.Trim Then
@@ -374,7 +374,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                         Dim DT As DataTable = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(Sql, ConnectionString)
 
                         If DT IsNot Nothing AndAlso DT.Rows.Count > 0 Then
-                            Dim NewList As New List(Of CLS_ContactUserInfo)
+                            Dim NewList As New List(Of CLS_EmployeeUserInfo)
                             For Each Row As DataRow In DT.Rows
                                 If Not IsDBNull(Row("num_doc")) Then
                                     NewList.Add(GetContactInfo(Row))

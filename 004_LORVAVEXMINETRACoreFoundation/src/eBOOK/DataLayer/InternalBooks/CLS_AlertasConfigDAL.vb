@@ -221,7 +221,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                         ListofValues.Add(New CLS_FieldValues(EnumAlertaConfig.Titulo.ToString, .Titulo, FieldType.Texto))
                         ListofValues.Add(New CLS_FieldValues(EnumAlertaConfig.Valor.ToString, .Valor, FieldType.Texto))
 
-                        Return CoreFoundation.Common.DataLayer.Functions.InsertinBook(BookName, ListofValues, Nothing, ConnectionString)
+                        Return CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook(BookName, ListofValues, Nothing, ConnectionString)
 
                     End With
                 Else
@@ -261,7 +261,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                         ListofValues.Add(New CLS_FieldValues(EnumAlertaConfig.Titulo.ToString, .Titulo, FieldType.Texto))
                         ListofValues.Add(New CLS_FieldValues(EnumAlertaConfig.Valor.ToString, .Valor, FieldType.Texto))
 
-                        Return CoreFoundation.Common.DataLayer.Functions.UpdateinBook(BookName, ListofValues, Nothing, .Id, ConnectionString)
+                        Return CoreFoundation.eBOOK.DataLayer.Functions.UpdateinBook(BookName, ListofValues, Nothing, .Id, ConnectionString)
                     End With
                 Else
                     Throw New Exception("No recibí los parámetros para realizar esta operación.")

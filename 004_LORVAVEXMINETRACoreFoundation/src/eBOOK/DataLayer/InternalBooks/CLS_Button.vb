@@ -25,7 +25,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                 If HeaderTableName IsNot Nothing AndAlso HeaderTableName.Trim <> "" Then
                     ' Id is numeric, so it goes into the SQL without quotes.
                     Dim Query As String = String.Format("select * from {0} where {1} = {2};", HeaderTableName, "num_doc", Id)
-                    Dim Dt As DataTable = DataAccess.SqlHelper.ExecuteDatatable(Query, GLOBAL.CONFIG.SystemConnectionString)
+                    Dim Dt As DataTable = DataAccess.SqlHelper.ExecuteDatatable(Query, [GLOBAL].CONFIG.SystemConnectionString)
                     If Dt IsNot Nothing AndAlso Dt.Rows.Count > 0 Then
                         Dim Row As DataRow = Dt.Rows(0)
                         Return GetEntityObject(Row)
@@ -52,7 +52,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                     Query.AppendLine(String.Format("and {0} = '{1}' ", "eProgramSectionName", Replace(SectionName, "'", "''")))
                     Query.AppendLine(String.Format("and {0} = '{1}' ", "ePrompt", Replace(Prompt, "'", "''")))
                     Query.AppendLine(String.Format("and {0} > 0 ", "num_doc"))
-                    Dim Dt As DataTable = DataAccess.SqlHelper.ExecuteDatatable(Query.ToString, GLOBAL.CONFIG.SystemConnectionString)
+                    Dim Dt As DataTable = DataAccess.SqlHelper.ExecuteDatatable(Query.ToString, [GLOBAL].CONFIG.SystemConnectionString)
                     If Dt IsNot Nothing AndAlso Dt.Rows.Count > 0 Then
                         Dim Row As DataRow = Dt.Rows(0)
                         Return GetEntityObject(Row)
@@ -122,7 +122,7 @@ Namespace eBOOK.DataLayer.InternalBooks
             Dim cls As New CLS_MAESTRA
             Dim HeaderTableName As String = cls.GetHeaderTableName(BookName)
             Dim Query As String = String.Format("update {0} set num_doc = num_doc * (-1) where num_doc = {1}", HeaderTableName, Id)
-            DataAccess.SqlHelper.ExecuteDatatable(Query, GLOBAL.CONFIG.SystemConnectionString)
+            DataAccess.SqlHelper.ExecuteDatatable(Query, [GLOBAL].CONFIG.SystemConnectionString)
             Return True
         End Function
 
@@ -275,7 +275,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                         ' Sorted by program, configuration and section, then by eOrder, so each
                         ' section's buttons come back in display order.
                         Dim Query As String = String.Format("SELECT * FROM {0} WHERE {1} ORDER BY eProgramName,IdConfiguracion,eProgramSectionName,{2}", HeaderTableName, Filter.ToString, "eOrder")
-                        Dim Dt As DataTable = DataAccess.SqlHelper.ExecuteDatatable(Query, GLOBAL.CONFIG.SystemConnectionString)
+                        Dim Dt As DataTable = DataAccess.SqlHelper.ExecuteDatatable(Query, [GLOBAL].CONFIG.SystemConnectionString)
                         If Dt IsNot Nothing AndAlso Dt.Rows.Count > 0 Then
                             Dim List As New List(Of CLS_ButtonInfo)
                             For Each Row As DataRow In Dt.Rows
@@ -307,7 +307,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                 Dim HeaderTableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
                 If Not String.IsNullOrWhiteSpace(HeaderTableName) Then
                     Dim Query As String = String.Format("SELECT TOP 1 NUM_DOC FROM {0} WHERE NUM_DOC>0 AND CODE = '{1}';", HeaderTableName, Replace(Code, "'", "''"))
-                    Dim oId As Object = DataAccess.SqlHelper.ExecuteScalar(Query, GLOBAL.CONFIG.SystemConnectionString)
+                    Dim oId As Object = DataAccess.SqlHelper.ExecuteScalar(Query, [GLOBAL].CONFIG.SystemConnectionString)
                     ' A missing row and a NULL result both fall through to the default 0.
                     If oId IsNot Nothing AndAlso Not IsDBNull(oId) Then
                         Return oId
@@ -338,7 +338,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 
                 ' If the scalar is Nothing because no row was found, it converts to 0, so 0 means
                 ' no other row matches.
-                Dim oId As Decimal = DataAccess.SqlHelper.ExecuteScalar(Query.ToString, GLOBAL.CONFIG.SystemConnectionString)
+                Dim oId As Decimal = DataAccess.SqlHelper.ExecuteScalar(Query.ToString, [GLOBAL].CONFIG.SystemConnectionString)
                 Return Convert.ToInt32(oId)
             Catch ex As Exception
                 Dim msg As String = String.Format("CLS_Process.FindId: {0}", ex.Message)

@@ -150,7 +150,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                     ObjFields.Add(New CLS_FieldValues("eUserName", .UserName, ModEnums.FieldType.Texto))
                 End With
 
-                Return LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.Functions.Functions.InsertinBook(BookName, ObjFields, Nothing)
+                Return LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook(BookName, ObjFields, Nothing)
 
             Catch ex As Exception
                 Dim message = String.Format("CLS_DatabaseConnection.Insert: {0}", ex.Message)
@@ -175,7 +175,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                     ObjFields.Add(New CLS_FieldValues("eUserName", .UserName, ModEnums.FieldType.Texto))
                 End With
 
-                Return LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.Functions.Functions.UpdateinBook(BookName, ObjFields, Nothing, ConnInfo.Id)
+                Return LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.UpdateinBook(BookName, ObjFields, Nothing, ConnInfo.Id)
 
             Catch ex As Exception
                 Dim message = String.Format("CLS_ScheduleAppointment.Update: {0}", ex.Message)

@@ -1,5 +1,5 @@
 Imports LORVAVEX.EVRERA.DataAccess
-Imports LORVAVEX.EVRERA.GLOBAL.CONFIG
+Imports LORVAVEX.EVRERA.GLOBAL
 Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
@@ -35,7 +35,7 @@ Namespace eBook.DataLayer.InternalBooks
                 ' The physical table name comes from GetHeaderTableName, not from BookName
                 ' directly. Only the first returned row is used.
                 sqlQuery = String.Format("SELECT * FROM {0} WHERE num_Doc > 0", TableName)
-                dt = SqlHelper.ExecuteDatatable(sqlQuery, CONN_STRING_BOOK)
+                dt = SqlHelper.ExecuteDatatable(sqlQuery, CONFIG.CONN_STRING_BOOK)
                 If (dt IsNot Nothing AndAlso dt.Rows.Count > 0) Then
                     Dim dr As DataRow = dt.Rows(0)
                     Dim ScheduleConfigInfo As New CLS_ScheduleUserConfigurationInfo
@@ -133,7 +133,7 @@ Namespace eBook.DataLayer.InternalBooks
                     Campos.Add(New CLS_FieldValues("ActiveViewType", .ActiveViewType, DataLayer.ModEnums.FieldType.Numero))                         'ActiveViewType
                 End With
                 ' The value from InsertinBook is passed back unchanged.
-                Return Functions.InsertinBook(BookName, Campos, Nothing, CONN_STRING_BOOK)
+                Return Functions.InsertinBook(BookName, Campos, Nothing, CONFIG.CONN_STRING_BOOK)
             Catch ex As Exception
                 ' The error is written to the console and then thrown again to the caller.
                 Console.WriteLine(String.Format("CLS_ScheduleConfigDAL.Insert: {0}", ex.Message))
@@ -177,7 +177,7 @@ Namespace eBook.DataLayer.InternalBooks
                 Campos.Add(New CLS_FieldValues("ActiveViewType", .ActiveViewType, DataLayer.ModEnums.FieldType.Numero))                        'ActiveViewType
             End With
             ' Writes through CONN_STRING_BOOK, the same connection GetEntityObject reads from.
-            Return Functions.UpdateinBook(BookName, Campos, Nothing, 1, CONN_STRING_BOOK)
+            Return Functions.UpdateinBook(BookName, Campos, Nothing, 1, CONFIG.CONN_STRING_BOOK)
         End Function
 
     End Class

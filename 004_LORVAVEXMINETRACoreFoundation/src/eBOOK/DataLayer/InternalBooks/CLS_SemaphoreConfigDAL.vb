@@ -49,7 +49,7 @@ Namespace eBOOK.DataLayer.InternalBooks
         Public Function GetEntityObject(ByVal Id As Integer) As EntityObjects.InternalBooks.CLS_SemaphoreConfigInfo
             Dim Temp As EntityObjects.InternalBooks.CLS_SemaphoreConfigInfo = Nothing
             Try
-                Dim headertable As New PROCNASA.CLS_MAESTRA With {.ConnectionString = Me.ConnectionString}
+                Dim headertable As New CLS_MAESTRA With {.ConnectionString = Me.ConnectionString}
                 Dim headerTableName As String = headertable.GetHeaderTableName(BookName)
 
                 If Not String.IsNullOrEmpty(headerTableName) Then
@@ -83,7 +83,7 @@ Namespace eBOOK.DataLayer.InternalBooks
         Public Function GetEntityObject(ByVal Code As String) As EntityObjects.InternalBooks.CLS_SemaphoreConfigInfo
             Dim Temp As EntityObjects.InternalBooks.CLS_SemaphoreConfigInfo = Nothing
             Try
-                Dim headertable As New PROCNASA.CLS_MAESTRA With {.ConnectionString = Me.ConnectionString}
+                Dim headertable As New CLS_MAESTRA With {.ConnectionString = Me.ConnectionString}
                 Dim headerTableName As String = headertable.GetHeaderTableName(BookName)
 
                 If Not String.IsNullOrEmpty(headerTableName) Then
@@ -187,7 +187,7 @@ Namespace eBOOK.DataLayer.InternalBooks
         ''' callers.
         ''' </summary>
         Public Function GetId(ByVal Code As String) As Integer
-            Dim headertable As New PROCNASA.CLS_MAESTRA With {.ConnectionString = Me.ConnectionString}
+            Dim headertable As New CLS_MAESTRA With {.ConnectionString = Me.ConnectionString}
             Dim headerTableName As String = headertable.GetHeaderTableName(BookName)
 
             If Not String.IsNullOrEmpty(headerTableName) Then
@@ -289,7 +289,7 @@ Namespace eBOOK.DataLayer.InternalBooks
         End Function
 
         Public Function Delete(ByVal ConfigurationID As Integer) As Integer
-            Dim headertable As New PROCNASA.CLS_MAESTRA With {.ConnectionString = Me.ConnectionString}
+            Dim headertable As New CLS_MAESTRA With {.ConnectionString = Me.ConnectionString}
             Dim headerTableName As String = headertable.GetHeaderTableName(BookName)
 
             If Not String.IsNullOrEmpty(headerTableName) Then
@@ -400,7 +400,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 
             End With
 
-            Dim headertable As New PROCNASA.CLS_MAESTRA With {.ConnectionString = Me.ConnectionString}
+            Dim headertable As New CLS_MAESTRA With {.ConnectionString = Me.ConnectionString}
             Dim headerTableName As String = headertable.GetHeaderTableName(BookName)
 
             If String.IsNullOrEmpty(headerTableName) Then
@@ -434,7 +434,7 @@ Namespace eBOOK.DataLayer.InternalBooks
         ''' </summary>
         Public Function GetSimpleReport() As DataTable
             Try
-                Dim headertable As New PROCNASA.CLS_MAESTRA With {.ConnectionString = Me.ConnectionString}
+                Dim headertable As New CLS_MAESTRA With {.ConnectionString = Me.ConnectionString}
                 Dim headerTableName As String = headertable.GetHeaderTableName(BookName)
 
                 If Not String.IsNullOrEmpty(headerTableName) Then

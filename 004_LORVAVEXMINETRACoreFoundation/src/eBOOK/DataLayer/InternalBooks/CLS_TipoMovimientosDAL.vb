@@ -1,5 +1,5 @@
 Imports LORVAVEX.EVRERA.DataAccess
-Imports LORVAVEX.EVRERA.GLOBAL.CONFIG
+Imports LORVAVEX.EVRERA.GLOBAL
 Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
 
 Namespace eBOOK.DataLayer.InternalBooks
@@ -28,7 +28,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                 Dim oMaestra As New DataLayer.CLS_MAESTRA
                 ' The system connection string is set before the table name lookup. The query
                 ' below runs on that same connection.
-                oMaestra.ConnectionString = SystemConnectionString
+                oMaestra.ConnectionString = CONFIG.SystemConnectionString
                 Dim tableName = oMaestra.GetHeaderTableName(HeaderTableName)
                 ' The Id and Descripcion aliases are the column names callers bind to. Rows with
                 ' num_doc of zero or less are left out.
@@ -36,7 +36,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                                                                                                            "Num_Doc",
                                                                                                            "Descripcion",
                                                                                                            tableName)
-                Return SqlHelper.ExecuteDatatable(sqlQuery, SystemConnectionString)
+                Return SqlHelper.ExecuteDatatable(sqlQuery, CONFIG.SystemConnectionString)
             Catch ex As Exception
                 Dim msg As String = String.Format("CLS_TipoMovimientosDAL.GetSimpleHelpTable: {0}", ex.Message)
                 Console.WriteLine(msg)

@@ -16,7 +16,7 @@ Namespace eBOOK.DataLayer.InternalBooks
         ''' </summary>
         Public Function GetSimpleHelpTable() As System.Data.DataTable
             Try
-                Dim headertable As New PROCNASA.CLS_MAESTRA With {.ConnectionString = PROCNASA.GLOBAL.CONFIG.SystemConnectionString}
+                Dim headertable As New CLS_MAESTRA With {.ConnectionString = PROCNASA.GLOBAL.CONFIG.SystemConnectionString}
                 Dim headerTableName As String = headertable.GetHeaderTableName(BookName)
                 Dim Query As String = String.Format("select {0} as Id, {1} as Tipo, {2} as Descripcion From {3} where num_doc > 0 ;", _
                                              "Num_Doc", "Tipo", "Descripcion", headerTableName)

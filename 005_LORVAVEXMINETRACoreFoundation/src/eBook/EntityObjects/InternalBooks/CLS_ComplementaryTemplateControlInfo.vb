@@ -30,6 +30,13 @@ Namespace eBook.EntityObjects.InternalBooks
 		Public Enum eTemplateComplementaryControlTypes
 			DataGrid
 			Label
+			Grid = DataGrid
+			GridView = DataGrid
+			Table = DataGrid
+			Etiqueta = Label
+			External
+			FromProyect
+			Indefinido = -1
 		End Enum
 
 		''' <summary>

@@ -21,6 +21,8 @@ Public Class CLS_DatabaseConnectionInfo
     ''' </summary>
     Public Enum eDatabaseType
         SQL = 0
+        SQLServer = SQL
+        _SqlServer = SQL
     End Enum
     ''' <summary>
     ''' Help class with database field names

@@ -4,7 +4,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.DataLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer
-Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
 Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.BusinessLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.DataLayer.DefaultBooks
@@ -2119,11 +2118,11 @@ Public Class CLS_CuentaContableBAL
             Dim CuentaContableBookInfo As CLS_BookInfo = CuentaContableBookBAL.GetBook(BookName)
             Dim TemplateId As Integer = CuentaContableBookInfo.TemplateId
 
-            Dim TemplateFiltersBAL As New CLS_TemplateFilters()
+            Dim TemplateFiltersBAL As New InternalBooks.CLS_TemplateFilters()
             TemplateFiltersBAL.FilterDescription = "Solo Cuentas Proveedores"
             ' The lookup object carries only the description. TemplateId is set only when the
             ' filter is created.
-            Dim listaFilter = CLS_TemplateFilters.FindBy(TemplateFiltersBAL)
+            Dim listaFilter = InternalBooks.CLS_TemplateFilters.FindBy(TemplateFiltersBAL)
 
             If listaFilter IsNot Nothing AndAlso listaFilter.Count > 0 Then
                 Return listaFilter.Item(0).FilterId
@@ -2248,9 +2247,9 @@ Public Class CLS_CuentaContableBAL
             Dim CuentaContableBookInfo As CLS_BookInfo = CuentaContableBookBAL.GetBook(BookName)
             Dim TemplateId As Integer = CuentaContableBookInfo.TemplateId
 
-            Dim TemplateFiltersBAL As New CLS_TemplateFilters()
+            Dim TemplateFiltersBAL As New InternalBooks.CLS_TemplateFilters()
             TemplateFiltersBAL.FilterDescription = "Solo Cuentas CLientes"
-            Dim listaFilter = CLS_TemplateFilters.FindBy(TemplateFiltersBAL)
+            Dim listaFilter = InternalBooks.CLS_TemplateFilters.FindBy(TemplateFiltersBAL)
 
             If listaFilter IsNot Nothing AndAlso listaFilter.Count > 0 Then
                 Return listaFilter.Item(0).FilterId
@@ -2375,9 +2374,9 @@ Public Class CLS_CuentaContableBAL
             Dim CuentaContableBookInfo As CLS_BookInfo = CuentaContableBookBAL.GetBook(BookName)
             Dim TemplateId As Integer = CuentaContableBookInfo.TemplateId
 
-            Dim TemplateFiltersBAL As New CLS_TemplateFilters()
+            Dim TemplateFiltersBAL As New InternalBooks.CLS_TemplateFilters()
             TemplateFiltersBAL.FilterDescription = "Solo Cuentas Nivel8"
-            Dim listaFilter = CLS_TemplateFilters.FindBy(TemplateFiltersBAL)
+            Dim listaFilter = InternalBooks.CLS_TemplateFilters.FindBy(TemplateFiltersBAL)
 
             If listaFilter IsNot Nothing AndAlso listaFilter.Count > 0 Then
                 Return listaFilter.Item(0).FilterId
@@ -2475,9 +2474,9 @@ Public Class CLS_CuentaContableBAL
             Dim CuentaContableBookInfo As CLS_BookInfo = CuentaContableBookBAL.GetBook(BookName)
             Dim TemplateId As Integer = CuentaContableBookInfo.TemplateId
 
-            Dim TemplateFiltersBAL As New CLS_TemplateFilters()
+            Dim TemplateFiltersBAL As New InternalBooks.CLS_TemplateFilters()
             TemplateFiltersBAL.FilterDescription = "Solo Cuentas Nivel8"
-            Dim listaFilter = CLS_TemplateFilters.FindBy(TemplateFiltersBAL)
+            Dim listaFilter = InternalBooks.CLS_TemplateFilters.FindBy(TemplateFiltersBAL)
 
             If listaFilter IsNot Nothing AndAlso listaFilter.Count > 0 Then
                 Return listaFilter.Item(0).FilterId
@@ -2569,9 +2568,9 @@ Public Class CLS_CuentaContableBAL
             Dim CuentaContableBookInfo As CLS_BookInfo = CuentaContableBookBAL.GetBook(BookName)
             Dim TemplateId As Integer = CuentaContableBookInfo.TemplateId
 
-            Dim TemplateFiltersBAL As New CLS_TemplateFilters()
+            Dim TemplateFiltersBAL As New InternalBooks.CLS_TemplateFilters()
             TemplateFiltersBAL.FilterDescription = "Capital Cuentas Nivel8"
-            Dim listaFilter = CLS_TemplateFilters.FindBy(TemplateFiltersBAL)
+            Dim listaFilter = InternalBooks.CLS_TemplateFilters.FindBy(TemplateFiltersBAL)
 
             If listaFilter IsNot Nothing AndAlso listaFilter.Count > 0 Then
                 Return listaFilter.Item(0).FilterId

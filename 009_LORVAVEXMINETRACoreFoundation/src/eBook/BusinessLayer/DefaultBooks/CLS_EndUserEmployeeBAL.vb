@@ -197,7 +197,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                     .Length = 20
                     .Letter = ""
                     .Read_Only = False
-                    .SectionType = CLS_Template_Fields.eSectionType.Encabezado
+                    .SectionType = "E"c
                     .SpecialValidation = "PersonaFisica_RFC"
                     .TabIndex = 0
                     .Width = 112
@@ -218,7 +218,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                     .Length = 300
                     .Letter = ""
                     .Read_Only = False
-                    .SectionType = CLS_Template_Fields.eSectionType.Encabezado
+                    .SectionType = "E"c
                     .TabIndex = 16
                     .Width = 437
                 End With
@@ -475,7 +475,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                 Dim Book As CLS_BookInfo = BlBook.GetBook(BookName)
                 Dim FieldFilter As New CLS_Template_Fields
                 FieldFilter.FieldName = "ClientId"
-                FieldFilter.SectionType = CLS_Template_Fields.eSectionType.Encabezado
+                FieldFilter.SectionType = "E"c
                 FieldFilter.TemplateId = Book.TemplateId
                 Dim fields As CLS_Template_Field_Collection = CLS_Template_Fields.FindBy(FieldFilter)
                 If fields IsNot Nothing AndAlso fields.Count > 0 Then

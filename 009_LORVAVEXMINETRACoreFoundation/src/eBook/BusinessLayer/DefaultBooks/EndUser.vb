@@ -42,19 +42,19 @@ Namespace eBook.BusinessLayer.DefaultBooks
 #End Region
 #Region "Public Methods"
 #Region "Get Methods"
-		Public Function GetContactInfo(ByVal Id As Integer) As CLS_ContactUserInfo
+		Public Function GetContactInfo(ByVal Id As Integer) As CLS_EmployeeUserInfo
 			Return m_ContactDAL.GetContactInfo(Id)
 		End Function
-		Public Function GetContactInfo(ByVal UserName As String) As CLS_ContactUserInfo
+		Public Function GetContactInfo(ByVal UserName As String) As CLS_EmployeeUserInfo
 			Return m_ContactDAL.GetContactInfo(UserName)
 		End Function
-		Public Function GetContactsList() As List(Of CLS_ContactUserInfo)
+		Public Function GetContactsList() As List(Of CLS_EmployeeUserInfo)
 			Return m_ContactDAL.GetContactsList
 		End Function
-		Public Function GetContactInfo(ByVal UserName As String, ByVal Password As String) As CLS_ContactUserInfo
+		Public Function GetContactInfo(ByVal UserName As String, ByVal Password As String) As CLS_EmployeeUserInfo
 			Return m_ContactDAL.GetContactInfo(UserName, Password)
 		End Function
-		Public Function GetContactInfoByClaveCliente(ByVal ClaveCliente As Integer) As CLS_ContactUserInfo
+		Public Function GetContactInfoByClaveCliente(ByVal ClaveCliente As Integer) As CLS_EmployeeUserInfo
 			Return m_ContactDAL.GetContactInfoByClaveCliente(ClaveCliente)
 		End Function
 		Public Function GetSimpleHelpTable(ByVal DirectoryCode As String, ByVal BookId As Integer) As DataTable
@@ -62,7 +62,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
 		End Function
 
 
-		Public Function Save(ByVal Contact As CLS_ContactUserInfo) As Integer
+		Public Function Save(ByVal Contact As CLS_EmployeeUserInfo) As Integer
 			Try
 				If Not Contact Is Nothing Then
 					If Contact.Id = 0 Then
@@ -81,7 +81,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
 			End Try
 		End Function
 
-		Function UserConfigurationIsValid(ByVal Contact As CLS_ContactUserInfo) As Boolean
+		Function UserConfigurationIsValid(ByVal Contact As CLS_EmployeeUserInfo) As Boolean
 			Const ErrText As String = "CLS_EndUser.UserConfigurationIsValid: "
 			Try
 				With Contact
@@ -98,7 +98,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
 			End Try
 		End Function
 
-		Public Overridable Sub SendWelcomeEmail(ByVal Contact As CLS_ContactUserInfo)
+		Public Overridable Sub SendWelcomeEmail(ByVal Contact As CLS_EmployeeUserInfo)
 			Try
 				If Not Contact Is Nothing Then
 					With Contact
@@ -130,7 +130,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
 			End Try
 		End Sub
 
-		Public Overridable Sub SendWelcomeEmail(ByVal Contact As CLS_ContactUserInfo, ByVal GeneralConfig As CLS_WelraviaConfigurationInfo)
+		Public Overridable Sub SendWelcomeEmail(ByVal Contact As CLS_EmployeeUserInfo, ByVal GeneralConfig As CLS_WelraviaConfigurationInfo)
 			Try
 				If Not Contact Is Nothing Then
 					With Contact
@@ -161,7 +161,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
 				Throw New Exception(Message)
 			End Try
 		End Sub
-		Public Function GetContactInfo(ByVal ContactId As Integer, ByVal BookId As Integer) As CLS_ContactUserInfo
+		Public Function GetContactInfo(ByVal ContactId As Integer, ByVal BookId As Integer) As CLS_EmployeeUserInfo
 			Return m_ContactDAL.GetContactInfo(ContactId, BookId)
 		End Function
 #End Region
@@ -668,7 +668,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
 
 #End Region
 
-		Public Function FindBy(ByVal User As CLS_ContactUserInfo) As List(Of CLS_ContactUserInfo)
+		Public Function FindBy(ByVal User As CLS_EmployeeUserInfo) As List(Of CLS_EmployeeUserInfo)
 			Return m_ContactDAL.FindBy(User)
 		End Function
 		Public Function GetSimpleHelpTable() As DataTable
@@ -681,7 +681,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
 		Public Function UserExists(ByVal UserName As String) As Boolean
 			Try
 				If Not String.IsNullOrEmpty(UserName) Then
-					Dim FindUser As New CLS_ContactUserInfo
+					Dim FindUser As New CLS_EmployeeUserInfo
 					FindUser.UserName = UserName
 					Dim Users = FindBy(FindUser)
 					If Not Users Is Nothing Then
@@ -701,7 +701,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
 		End Function
 		Public Function EmailExists(ByVal Email As String) As Boolean
 			If Not String.IsNullOrEmpty(Email) Then
-				Dim Users = m_ContactDAL.FindBy(New CLS_ContactUserInfo() With {.Email = Email})
+				Dim Users = m_ContactDAL.FindBy(New CLS_EmployeeUserInfo() With {.Email = Email})
 				Return Not Users Is Nothing AndAlso Users.Count > 0
 			Else
 				Throw New Exception("No recibí el parámetro de usuario.")
@@ -712,7 +712,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
 			Try
 				If Not String.IsNullOrEmpty(UserName) Then
 					If UserName.Length > 6 AndAlso UserName.Length < 15 Then
-						Dim FindUser As New CLS_ContactUserInfo
+						Dim FindUser As New CLS_EmployeeUserInfo
 						FindUser.UserName = UserName
 						Dim Users = FindBy(FindUser)
 						If Not Users Is Nothing Then
@@ -810,7 +810,7 @@ http://www.webportal.example/publecom/clients/demo/aspnet/activar.asp?ID={@userI
 						_help.Code = String.Format("AF4-{0}", BookId.ToString)
 						_help.Header1 = "Contacto"
 						_help.TableName = HeaderTableName
-						Return CType(HelpMgr, DataLayer.CLS_TAB_EST).Insert(_help)
+						Return CType(HelpMgr, CLS_TAB_EST).Insert(_help)
 					End If
 				End If
 			Catch ex As Exception

@@ -44,8 +44,8 @@ Public Class EndUserSupplier
     ''' Regresa la información de un eEndUser dado su PKID
     ''' </summary>
     ''' <param name="Id">PKID del eEndUser.</param>
-    ''' <returns>Regresa un objeto de tipo CLS_ContactUserInfo</returns>
-    Public Function GetContactInfo(ByVal Id As Integer) As CLS_ContactUserInfo
+    ''' <returns>Regresa un objeto de tipo CLS_EmployeeUserInfo</returns>
+    Public Function GetContactInfo(ByVal Id As Integer) As CLS_EmployeeUserInfo
         Return m_ContactDAL.GetContactInfo(Id)
     End Function
 
@@ -53,12 +53,12 @@ Public Class EndUserSupplier
     ''' Regresa la información de un eEndUser dado su UserName
     ''' </summary>
     ''' <param name="UserName">UserName del eEndUser.</param>
-    ''' <returns>Regresa un objeto de tipo CLS_ContactUserInfo</returns>
-    Public Function GetContactInfo(ByVal [UserName] As String) As CLS_ContactUserInfo
+    ''' <returns>Regresa un objeto de tipo CLS_EmployeeUserInfo</returns>
+    Public Function GetContactInfo(ByVal [UserName] As String) As CLS_EmployeeUserInfo
         Return m_ContactDAL.GetContactInfo(UserName)
     End Function
 
-    Public Function GetContactsList() As List(Of CLS_ContactUserInfo)
+    Public Function GetContactsList() As List(Of CLS_EmployeeUserInfo)
         Return m_ContactDAL.GetContactsList
     End Function
 
@@ -67,8 +67,8 @@ Public Class EndUserSupplier
     ''' </summary>
     ''' <param name="UserName">UserName del eEndUser.</param>
     ''' <param name="Password">Password del eEndUser.</param>
-    ''' <returns>Regresa un objeto de tipo CLS_ContactUserInfo</returns>
-    Public Function GetContactInfo(ByVal [UserName] As String, ByVal [Password] As String) As CLS_ContactUserInfo
+    ''' <returns>Regresa un objeto de tipo CLS_EmployeeUserInfo</returns>
+    Public Function GetContactInfo(ByVal [UserName] As String, ByVal [Password] As String) As CLS_EmployeeUserInfo
         Return m_ContactDAL.GetContactInfo(UserName, Password)
     End Function
 
@@ -76,8 +76,8 @@ Public Class EndUserSupplier
     ''' Regresa la información de un eEndUser dado su ClaveSupplier
     ''' </summary>
     ''' <param name="ClaveSupplier">Clave del supplier.</param>
-    ''' <returns>Regresa un objeto de tipo CLS_ContactUserInfo</returns>
-    Public Function GetContactInfoByClaveSupplier(ByVal ClaveSupplier As Integer) As CLS_ContactUserInfo
+    ''' <returns>Regresa un objeto de tipo CLS_EmployeeUserInfo</returns>
+    Public Function GetContactInfoByClaveSupplier(ByVal ClaveSupplier As Integer) As CLS_EmployeeUserInfo
         Return m_ContactDAL.GetContactInfoByClaveSupplier(ClaveSupplier)
     End Function
 
@@ -90,7 +90,7 @@ Public Class EndUserSupplier
         Return m_ContactDAL.GetSimpleHelpTable(DirectoryCode, BookId)
     End Function
 
-    Public Function Save(ByVal Contact As CLS_ContactUserInfo) As Integer
+    Public Function Save(ByVal Contact As CLS_EmployeeUserInfo) As Integer
         Try
             If Not (Contact Is Nothing) Then
                 If (Contact.Id = 0) Then
@@ -108,7 +108,7 @@ Public Class EndUserSupplier
         End Try
     End Function
 
-    Public Function UserConfigurationIsValid(ByVal Contact As CLS_ContactUserInfo) As Boolean
+    Public Function UserConfigurationIsValid(ByVal Contact As CLS_EmployeeUserInfo) As Boolean
         Try
             With Contact
                 If String.IsNullOrEmpty(.Email) Then
@@ -133,7 +133,7 @@ Public Class EndUserSupplier
         End Try
     End Function
 
-    Public Overridable Sub SendWelcomeEmail(ByVal Contact As CLS_ContactUserInfo)
+    Public Overridable Sub SendWelcomeEmail(ByVal Contact As CLS_EmployeeUserInfo)
         Try
             If Not (Contact Is Nothing) Then
                 With Contact
@@ -167,7 +167,7 @@ Public Class EndUserSupplier
         End Try
     End Sub
 
-    Public Overridable Sub SendWelcomeEmail(ByVal Contact As CLS_ContactUserInfo, ByVal GeneralConfig As CLS_WelraviaConfigurationInfo)
+    Public Overridable Sub SendWelcomeEmail(ByVal Contact As CLS_EmployeeUserInfo, ByVal GeneralConfig As CLS_WelraviaConfigurationInfo)
         Try
             If Not (Contact Is Nothing) Then
                 With Contact
@@ -201,7 +201,7 @@ Public Class EndUserSupplier
         End Try
     End Sub
 
-    Public Function GetContactInfo(ByVal ContactId As Integer, ByVal BookId As Integer) As CLS_ContactUserInfo
+    Public Function GetContactInfo(ByVal ContactId As Integer, ByVal BookId As Integer) As CLS_EmployeeUserInfo
         Return m_ContactDAL.GetContactInfo(ContactId, BookId)
     End Function
 
@@ -664,7 +664,7 @@ Public Class EndUserSupplier
     ''' </summary>
     ''' <param name="User">Objeto de ContactUsuario con los parámetros de ContactES.</param>
     ''' <returns>Regresa una colección de objetos de ContactESDir que cumplen con los parámetros especificados.</returns>
-    Public Function FindBy(ByVal User As CLS_ContactUserInfo) As List(Of CLS_ContactUserInfo)
+    Public Function FindBy(ByVal User As CLS_EmployeeUserInfo) As List(Of CLS_EmployeeUserInfo)
         Return m_ContactDAL.FindBy(User)
     End Function
 
@@ -688,7 +688,7 @@ Public Class EndUserSupplier
     Public Function UserExists(ByVal UserName As String) As Boolean
         Try
             If Not String.IsNullOrEmpty(UserName) Then
-                Dim user As New CLS_ContactUserInfo()
+                Dim user As New CLS_EmployeeUserInfo()
                 user.UserName = UserName
                 Dim conts = m_ContactDAL.FindBy(user)
                 If Not (conts Is Nothing) AndAlso conts.Count > 0 Then
@@ -710,7 +710,7 @@ Public Class EndUserSupplier
     ''' <param name="Email">Email a verificar</param>
     Public Function EmailExists(ByVal Email As String) As Boolean
         If Not String.IsNullOrEmpty(Email) Then
-            Dim conts = m_ContactDAL.FindBy(New CLS_ContactUserInfo() With {.Email = Email})
+            Dim conts = m_ContactDAL.FindBy(New CLS_EmployeeUserInfo() With {.Email = Email})
             If Not (conts Is Nothing) AndAlso conts.Count > 0 Then
                 Return True
             End If
@@ -723,7 +723,7 @@ Public Class EndUserSupplier
         Try
             If Not String.IsNullOrEmpty(UserName) Then
                 If UserName.Length > 6 AndAlso UserName.Length < 15 Then
-                    Dim user As New CLS_ContactUserInfo()
+                    Dim user As New CLS_EmployeeUserInfo()
                     user.UserName = UserName
                     Dim conts = m_ContactDAL.FindBy(user)
                     If Not (conts Is Nothing) AndAlso conts.Count > 0 Then

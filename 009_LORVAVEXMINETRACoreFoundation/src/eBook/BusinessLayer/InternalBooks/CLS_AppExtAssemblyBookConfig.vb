@@ -358,7 +358,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                                 newAppField.BookField = FlTemplate.FieldName
                                 ' Only "D" maps to Detail. Any other section code leaves the
                                 ' SectionType a new field starts with.
-                                If FlTemplate.SectionType = "D" Then newAppField.SectionType = eSectionType.Detail
+                                If FlTemplate.SectionType = "D" Then newAppField.SectionType = DataLayer.ModEnums.eSectionType.Detail
                                 newAppField.FieldDocumentation = FlTemplate.Documentation
                                 assembly.AssemblyBookFields.Add(newAppField)
 
@@ -377,7 +377,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                             newAppField.AssemblyField = FlTemplate.FieldName
                             newAppField.BookField = FlTemplate.FieldName
                             ' Same rule as for an existing registration: only "D" becomes Detail.
-                            If FlTemplate.SectionType = "D" Then newAppField.SectionType = eSectionType.Detail
+                            If FlTemplate.SectionType = "D" Then newAppField.SectionType = DataLayer.ModEnums.eSectionType.Detail
                             newAppField.FieldDocumentation = FlTemplate.Documentation
                             assembly.AssemblyBookFields.Add(newAppField)
                         End If

@@ -10,7 +10,7 @@ Namespace eBook.BusinessLayer.InternalBooks
     ''' </summary>
     Public Class CLS_IntegradorConfigBAL
         Inherits CLS_InternalBook
-        Implements DataLayer.InternalBooks.IInternalBook
+        Implements IInternalBook
 
 
 #Region "Constantes"
@@ -76,13 +76,13 @@ Namespace eBook.BusinessLayer.InternalBooks
             m_IntegradorConfigDAL = New CLS_IntegradorConfigDAL
         End Sub
 
-        Public ReadOnly Property BookName() As String Implements DataLayer.InternalBooks.IInternalBook.BookName
+        Public ReadOnly Property BookName() As String Implements IInternalBook.BookName
             Get
                 Return m_BookName
             End Get
         End Property
 
-        Public ReadOnly Property BookDescription() As String Implements DataLayer.InternalBooks.IInternalBook.BookDescription
+        Public ReadOnly Property BookDescription() As String Implements IInternalBook.BookDescription
             Get
                 Return m_BookDescription
             End Get
@@ -169,13 +169,13 @@ Namespace eBook.BusinessLayer.InternalBooks
             Return m_IntegradorConfigDAL.GetViewTableIntegradorBook(IntegradorBookId)
         End Function
 
-        Public ReadOnly Property Version() As String Implements DataLayer.InternalBooks.IInternalBook.Version
+        Public ReadOnly Property Version() As String Implements IInternalBook.Version
             Get
                 Return m_Version
             End Get
         End Property
 
-        Public ReadOnly Property FixedHeaderTable() As Boolean Implements DataLayer.InternalBooks.IInternalBook.FixedHeaderTable
+        Public ReadOnly Property FixedHeaderTable() As Boolean Implements IInternalBook.FixedHeaderTable
             Get
                 Return m_FixedTableName
             End Get
@@ -187,7 +187,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' TabIndex goes up in steps of 5 (5, 10, 15 ...), which lets a field be placed between two
         ''' others without renumbering.
         ''' </summary>
-        Public Function GetTemplateFieldStruct() As BusinessLayer.CLS_Template_Field_Collection Implements DataLayer.InternalBooks.IInternalBook.GetTemplateFieldStruct
+        Public Function GetTemplateFieldStruct() As BusinessLayer.CLS_Template_Field_Collection Implements IInternalBook.GetTemplateFieldStruct
             Dim strResult As CLS_Template_Field_Collection = Nothing
             Try
                 Dim TemplateFieldCollection As New CLS_Template_Field_Collection

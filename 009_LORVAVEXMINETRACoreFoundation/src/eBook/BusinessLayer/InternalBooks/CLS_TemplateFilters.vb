@@ -1,3 +1,4 @@
+Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.Common.EntityObjects
 Imports Procnasa.UtilesEntradaSalida
 Imports System.Windows.Forms
@@ -51,7 +52,7 @@ System.ComponentModel.Browsable(False), _
 System.ComponentModel.ReadOnly(True), _
 System.ComponentModel.Bindable(False), _
 System.ComponentModel.DesignOnly(False)> _
-Public ReadOnly Property BookName() As String Implements BusinessLayer.IInternalBook.BookName
+Public ReadOnly Property BookName() As String Implements IInternalBook.BookName
         Get
             Return m_BookName
         End Get
@@ -511,7 +512,7 @@ Public Property FilterCollection() As List(Of CLS_TemplateFilters_Detail)
     ''' </summary>
     ''' <value></value>
     ''' <remarks>Este atributo debe ser usado al obtener los atributos del objeto para ser visualizados en algún control grafico.</remarks>
-    Public ReadOnly Property BookDescription() As String Implements BusinessLayer.IInternalBook.BookDescription
+    Public ReadOnly Property BookDescription() As String Implements IInternalBook.BookDescription
         Get
             Return m_BookDescription
         End Get
@@ -522,7 +523,7 @@ Public Property FilterCollection() As List(Of CLS_TemplateFilters_Detail)
     ''' </summary>
     ''' <value></value>
     ''' <remarks>Este valor debe estar registrado en la DB en la Tabla de Include_Headers EBOOK.</remarks>
-    Public ReadOnly Property Version() As String Implements BusinessLayer.IInternalBook.Version
+    Public ReadOnly Property Version() As String Implements IInternalBook.Version
         Get
             Return m_Version
         End Get
@@ -533,13 +534,13 @@ Public Property FilterCollection() As List(Of CLS_TemplateFilters_Detail)
     ''' </summary>
     ''' <value></value>
     ''' <remarks>Esta propiedad determina si el libro soportara headers o no, debe ser manejado con cuidado.</remarks>
-    Public ReadOnly Property FixedHeaderTable() As Boolean Implements BusinessLayer.IInternalBook.FixedHeaderTable
+    Public ReadOnly Property FixedHeaderTable() As Boolean Implements IInternalBook.FixedHeaderTable
         Get
             Return m_FixedTableName
         End Get
     End Property
 
-    Public Function GetTemplateFieldStruct() As BusinessLayer.CLS_Template_Field_Collection Implements BusinessLayer.IInternalBook.GetTemplateFieldStruct
+    Public Function GetTemplateFieldStruct() As BusinessLayer.CLS_Template_Field_Collection Implements IInternalBook.GetTemplateFieldStruct
         Dim collfields As BusinessLayer.CLS_Template_Field_Collection = Nothing
         Try
             collfields = New BusinessLayer.CLS_Template_Field_Collection

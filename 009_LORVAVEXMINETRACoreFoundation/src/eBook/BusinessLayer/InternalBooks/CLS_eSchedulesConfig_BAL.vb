@@ -1012,10 +1012,10 @@ Public Class CLS_eSchedulesConfig_BAL
                 Dim BaseDate As Date = Now.Date
                 ' The dates passed in as parameters are used only when the configuration marks
                 ' that side as UserDefined. For other types they are ignored.
-                If .SchedulesConfigInfo.StartDateInfo.Type = CLS_eSchedulesConfig_Info.eDateType.UserDefined Then
+                If .SchedulesConfigInfo.StartDateInfo.Type = CLS_eSchedulesConfig_Info.eDateType.PARAMETER Then
                     .SchedulesConfigInfo.StartDateInfo.StartDate = ParamStartDate
                 End If
-                If .SchedulesConfigInfo.EndDateInfo.Type = CLS_eSchedulesConfig_Info.eDateType.UserDefined Then
+                If .SchedulesConfigInfo.EndDateInfo.Type = CLS_eSchedulesConfig_Info.eDateType.PARAMETER Then
                     .SchedulesConfigInfo.EndDateInfo.AptEndDate = ParamEndDate
                 End If
 

@@ -1,0 +1,87 @@
+Namespace eBook.Forms
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class xEBC410011
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.FieldsListBoxControl = New DevExpress.XtraEditors.ListBoxControl()
+        Me.BuildFiltersXtraUserControl1 = New LORVAVEX.MINETRA.WinForms.eBook.Controls.BuildFiltersXtraUserControl()
+        Me.OkSimpleButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.CancelSimpleButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.SuspendLayout()
+        '
+        'FieldsListBoxControl
+        '
+        Me.FieldsListBoxControl.Name = "FieldsListBoxControl"
+        Me.FieldsListBoxControl.Location = New System.Drawing.Point(12, 12)
+        Me.FieldsListBoxControl.Size = New System.Drawing.Size(210, 360)
+        Me.FieldsListBoxControl.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.FieldsListBoxControl.TabIndex = 0
+        '
+        'BuildFiltersXtraUserControl1
+        '
+        Me.BuildFiltersXtraUserControl1.Name = "BuildFiltersXtraUserControl1"
+        Me.BuildFiltersXtraUserControl1.Location = New System.Drawing.Point(228, 12)
+        Me.BuildFiltersXtraUserControl1.Size = New System.Drawing.Size(760, 360)
+        Me.BuildFiltersXtraUserControl1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.BuildFiltersXtraUserControl1.TabIndex = 1
+        '
+        'OkSimpleButton
+        '
+        Me.OkSimpleButton.Name = "OkSimpleButton"
+        Me.OkSimpleButton.Location = New System.Drawing.Point(822, 384)
+        Me.OkSimpleButton.Size = New System.Drawing.Size(80, 24)
+        Me.OkSimpleButton.Text = "Aceptar"
+        Me.OkSimpleButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.OkSimpleButton.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.OkSimpleButton.TabIndex = 2
+        '
+        'CancelSimpleButton
+        '
+        Me.CancelSimpleButton.Name = "CancelSimpleButton"
+        Me.CancelSimpleButton.Location = New System.Drawing.Point(908, 384)
+        Me.CancelSimpleButton.Size = New System.Drawing.Size(80, 24)
+        Me.CancelSimpleButton.Text = "Cancelar"
+        Me.CancelSimpleButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.CancelSimpleButton.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.CancelSimpleButton.TabIndex = 3
+        '
+        'xEBC410011
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1000, 420)
+        Me.Controls.Add(Me.CancelSimpleButton)
+        Me.Controls.Add(Me.OkSimpleButton)
+        Me.Controls.Add(Me.BuildFiltersXtraUserControl1)
+        Me.Controls.Add(Me.FieldsListBoxControl)
+        Me.AcceptButton = Me.OkSimpleButton
+        Me.CancelButton = Me.CancelSimpleButton
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Name = "xEBC410011"
+        Me.Text = "Captura de criterios"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+    End Sub
+    Friend WithEvents FieldsListBoxControl As DevExpress.XtraEditors.ListBoxControl
+    Public WithEvents BuildFiltersXtraUserControl1 As LORVAVEX.MINETRA.WinForms.eBook.Controls.BuildFiltersXtraUserControl
+    Friend WithEvents OkSimpleButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents CancelSimpleButton As DevExpress.XtraEditors.SimpleButton
+End Class
+End Namespace

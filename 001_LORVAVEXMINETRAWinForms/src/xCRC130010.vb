@@ -1,0 +1,49 @@
+Imports LORVAVEX.MINETRA.CoreFoundation.CRM.BusinessLayer
+Imports LORVAVEX.MINETRA.CoreFoundation.CRM.EntityObjects
+''' <summary>
+''' Campaigns of the CRM: the list, with the selected one edited at the right and saved with the ribbon button.
+''' </summary>
+Public Class xCRC130010
+
+    Private Sub xCRC130010_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        If bStart Then
+            bStart = False
+            FormNameBarStaticItem.Caption = Me.Name
+            LoadData()
+        End If
+    End Sub
+
+    Private Sub LoadData()
+        Try
+            ListGridControl.DataSource = CLS_CampainBAL.FindBy(New CLS_CampainInfo)
+            ListGridView.PopulateColumns()
+            InfoPropertyGrid.SelectedObject = ListGridView.GetFocusedRow()
+        Catch ex As Exception
+            MessageBox.Show(String.Format("xCRC130010.LoadData: {0}", ex.Message))
+        End Try
+    End Sub
+
+    Private Sub ListGridView_FocusedRowChanged(sender As Object, e As DevExpress.XtraGrid.Views.Base.FocusedRowChangedEventArgs) Handles ListGridView.FocusedRowChanged
+        InfoPropertyGrid.SelectedObject = ListGridView.GetFocusedRow()
+    End Sub
+
+    Private Sub AddBarButtonItem_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles AddBarButtonItem.ItemClick
+        InfoPropertyGrid.SelectedObject = New CLS_CampainInfo
+    End Sub
+
+    Private Sub SaveBarButtonItem_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles SaveBarButtonItem.ItemClick
+        Dim info As CLS_CampainInfo = TryCast(InfoPropertyGrid.SelectedObject, CLS_CampainInfo)
+        If info Is Nothing Then Return
+        Try
+            CLS_CampainBAL.Save(info)
+            LoadData()
+        Catch ex As Exception
+            MessageBox.Show(String.Format("xCRC130010.Save: {0}", ex.Message))
+        End Try
+    End Sub
+
+    Private Sub RefreshBarButtonItem_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles RefreshBarButtonItem.ItemClick
+        LoadData()
+    End Sub
+
+End Class

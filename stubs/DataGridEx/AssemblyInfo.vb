@@ -1,1 +1,0 @@
-' Stand-in for ECsoft DataGridEx (see README).

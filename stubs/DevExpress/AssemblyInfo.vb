@@ -1,1 +1,0 @@
-' Stand-in for DevExpress (see README): the types the suite uses, built on Mono's Windows Forms.

@@ -1,0 +1,588 @@
+' Stand-in for DevExpress (DevExpress.XtraEditors: forms, panels, labels, buttons), see README.
+' Each control stands on the nearest Windows Forms control and adds the members the suite uses.
+Imports System.ComponentModel
+Imports DevExpress.LookAndFeel
+Imports DevExpress.Utils
+Imports DevExpress.XtraEditors.Controls
+
+Namespace DevExpress.XtraEditors
+
+    Public Enum ImageLocation
+        [Default] = 0
+        TopLeft = 1
+        TopCenter = 2
+        TopRight = 3
+        MiddleLeft = 4
+        MiddleCenter = 5
+        MiddleRight = 6
+        BottomLeft = 7
+        BottomCenter = 8
+        BottomRight = 9
+    End Enum
+
+    Public Enum ImageAlignToText
+        None = 0
+        LeftTop = 1
+        LeftCenter = 2
+        LeftBottom = 3
+        RightTop = 4
+        RightCenter = 5
+        RightBottom = 6
+        TopLeft = 7
+        TopCenter = 8
+        TopRight = 9
+        BottomLeft = 10
+        BottomCenter = 11
+        BottomRight = 12
+    End Enum
+
+    Public Enum LabelAutoSizeMode
+        [Default] = 0
+        None = 1
+        Horizontal = 2
+        Vertical = 3
+    End Enum
+
+    Public Enum LineLocation
+        [Default] = 0
+        Top = 1
+        Bottom = 2
+        Left = 3
+        Right = 4
+        Center = 5
+    End Enum
+
+    Public Enum CheckMode
+        Multiple = 0
+        [Single] = 1
+    End Enum
+
+    Public Enum FormatCondition
+        None = 0
+        Equal = 1
+        NotEqual = 2
+        Between = 3
+        NotBetween = 4
+        Less = 5
+        Greater = 6
+        GreaterOrEqual = 7
+        LessOrEqual = 8
+        Expression = 9
+    End Enum
+
+    ' What a LayoutControl offers the editors placed on it.
+    Public Interface IStyleController
+    End Interface
+
+    Public Class FormatConditionRuleValue
+        Public Property Appearance As New AppearanceObject
+        Public Property Condition As FormatCondition
+        Public Property Expression As String = ""
+        Public Property Value1 As Object
+        Public Property Value2 As Object
+    End Class
+
+    Public Class FormatConditionRuleExpression
+        Public Property Appearance As New AppearanceObject
+        Public Property Expression As String = ""
+    End Class
+
+    Public Class FormIconOptions
+        Private ReadOnly m_Form As Form
+        Friend Sub New(ByVal form As Form)
+            m_Form = form
+        End Sub
+
+        Public Property Icon As Icon
+            Get
+                Return m_Form.Icon
+            End Get
+            Set(value As Icon)
+                If value IsNot Nothing Then m_Form.Icon = value
+            End Set
+        End Property
+
+        Public Property ShowIcon As Boolean
+            Get
+                Return m_Form.ShowIcon
+            End Get
+            Set(value As Boolean)
+                m_Form.ShowIcon = value
+            End Set
+        End Property
+
+        Public Property Image As Image
+    End Class
+
+    Public Class XtraForm
+        Inherits Form
+
+        Public ReadOnly Property LookAndFeel As New UserLookAndFeel
+        Public ReadOnly Property Appearance As New AppearanceObject
+        Public ReadOnly Property IconOptions As FormIconOptions
+        Public Property AllowFormSkin As Boolean = True
+
+        Public Sub New()
+            IconOptions = New FormIconOptions(Me)
+            AddHandler Appearance.Changed, Sub(s, e) Appearance.ApplyTo(Me)
+        End Sub
+    End Class
+
+    Public Class XtraUserControl
+        Inherits UserControl
+
+        Public ReadOnly Property LookAndFeel As New UserLookAndFeel
+        Public ReadOnly Property Appearance As New AppearanceObject
+
+        Public Sub New()
+            AddHandler Appearance.Changed, Sub(s, e) Appearance.ApplyTo(Me)
+        End Sub
+    End Class
+
+    Public Class PanelControl
+        Inherits Panel
+
+        Private m_BorderStyle As BorderStyles
+
+        Public ReadOnly Property Appearance As New AppearanceObject
+        Public ReadOnly Property LookAndFeel As New UserLookAndFeel
+        Public Property ContentImage As Image
+        Public Property ContentImageAlignment As ContentAlignment = ContentAlignment.MiddleCenter
+
+        Public Sub New()
+            AddHandler Appearance.Changed, Sub(s, e) Appearance.ApplyTo(Me)
+            MyBase.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        End Sub
+
+        Public Shadows Property BorderStyle As BorderStyles
+            Get
+                Return m_BorderStyle
+            End Get
+            Set(value As BorderStyles)
+                m_BorderStyle = value
+                MyBase.BorderStyle = EditorHelper.PanelBorder(value)
+            End Set
+        End Property
+
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            If ContentImage IsNot Nothing Then
+                Dim r = ClientRectangle
+                Dim s = ContentImage.Size
+                Dim x = If(ContentImageAlignment.ToString().EndsWith("Left"), 0, If(ContentImageAlignment.ToString().EndsWith("Right"), r.Width - s.Width, (r.Width - s.Width) \ 2))
+                Dim y = If(ContentImageAlignment.ToString().StartsWith("Top"), 0, If(ContentImageAlignment.ToString().StartsWith("Bottom"), r.Height - s.Height, (r.Height - s.Height) \ 2))
+                e.Graphics.DrawImage(ContentImage, x, y, s.Width, s.Height)
+            End If
+        End Sub
+    End Class
+
+    Public Class GroupControl
+        Inherits GroupBox
+
+        Public ReadOnly Property Appearance As New AppearanceObject
+        Public ReadOnly Property AppearanceCaption As New AppearanceObject
+        Public ReadOnly Property LookAndFeel As New UserLookAndFeel
+        Public Property ShowCaption As Boolean = True
+        Public Property CaptionLocation As Locations
+
+        Public Sub New()
+            AddHandler Appearance.Changed, Sub(s, e) Appearance.ApplyTo(Me)
+            AddHandler AppearanceCaption.Changed, Sub(s, e) If AppearanceCaption.Font IsNot Nothing Then Font = AppearanceCaption.Font
+        End Sub
+    End Class
+
+    Public Class XtraScrollableControl
+        Inherits Panel
+
+        Public ReadOnly Property Appearance As New AppearanceObject
+        Public ReadOnly Property LookAndFeel As New UserLookAndFeel
+
+        Public Sub New()
+            AutoScroll = True
+        End Sub
+    End Class
+
+    Public Class PopupContainerControl
+        Inherits Panel
+
+        Public Property OwnerEdit As PopupContainerEdit
+    End Class
+
+    ' Panel1 and Panel2 side by side (Horizontal, the default) or one above the other.
+    Public Class SplitContainerControl
+        Inherits SplitContainer
+
+        Private m_Position As Integer = -1
+        Private m_Horizontal As Boolean = True
+
+        Public ReadOnly Property Appearance As New AppearanceObject
+        Public ReadOnly Property LookAndFeel As New UserLookAndFeel
+        Public Property FixedPanel As SplitFixedPanel = SplitFixedPanel.Panel1
+        Public Property ShowCaption As Boolean
+        Public Property CollapsePanel As SplitCollapsePanel
+        Public Property PanelVisibility As SplitPanelVisibility = SplitPanelVisibility.Both
+
+        Public Property Horizontal As Boolean
+            Get
+                Return m_Horizontal
+            End Get
+            Set(value As Boolean)
+                m_Horizontal = value
+                Orientation = If(value, Orientation.Vertical, Orientation.Horizontal)
+                ApplyPosition()
+            End Set
+        End Property
+
+        Public Property SplitterPosition As Integer
+            Get
+                Return If(m_Position >= 0, m_Position, SplitterDistance)
+            End Get
+            Set(value As Integer)
+                m_Position = value
+                ApplyPosition()
+            End Set
+        End Property
+
+        Public Property Collapsed As Boolean
+            Get
+                Return Panel1Collapsed OrElse Panel2Collapsed
+            End Get
+            Set(value As Boolean)
+                If CollapsePanel = SplitCollapsePanel.Panel2 Then Panel2Collapsed = value Else Panel1Collapsed = value
+            End Set
+        End Property
+
+        Private Sub ApplyPosition()
+            If m_Position < 0 Then Return
+            Dim total = If(Orientation = Orientation.Vertical, Width, Height)
+            If m_Position > 0 AndAlso m_Position < total - SplitterWidth Then
+                Try
+                    SplitterDistance = m_Position
+                Catch ex As Exception
+                End Try
+            End If
+        End Sub
+
+        Protected Overrides Sub OnSizeChanged(e As EventArgs)
+            MyBase.OnSizeChanged(e)
+            ApplyPosition()
+        End Sub
+    End Class
+
+    Public Enum SplitFixedPanel
+        None = 0
+        Panel1 = 1
+        Panel2 = 2
+    End Enum
+
+    Public Enum SplitCollapsePanel
+        None = 0
+        Panel1 = 1
+        Panel2 = 2
+    End Enum
+
+    Public Enum SplitPanelVisibility
+        Both = 0
+        Panel1 = 1
+        Panel2 = 2
+    End Enum
+
+    Public Class SplitterControl
+        Inherits Splitter
+    End Class
+
+    Public Class LabelControl
+        Inherits Label
+
+        Private m_AutoSizeMode As LabelAutoSizeMode
+
+        Public ReadOnly Property Appearance As New AppearanceObject
+        Public Property StyleController As IStyleController
+        Public Property AllowHtmlString As Boolean
+        Public Property LineLocation As LineLocation
+        Public Property LineStyle As Drawing2D.DashStyle
+        Public Property LineVisible As Boolean
+        Public Property LineOrientation As Integer
+        Public Property SuperTip As SuperToolTip
+        Public Property ToolTip As String = ""
+        Public Property ImageAlignToText As ImageAlignToText
+        Public ReadOnly Property ImageOptions As New EditorButtonImageOptions
+
+        Public Event HyperlinkClick As HyperlinkClickEventHandler
+
+        Public Sub New()
+            AutoSize = True
+            AddHandler Appearance.Changed, AddressOf ApplyAppearance
+        End Sub
+
+        Public Shadows Property AutoSizeMode As LabelAutoSizeMode
+            Get
+                Return m_AutoSizeMode
+            End Get
+            Set(value As LabelAutoSizeMode)
+                m_AutoSizeMode = value
+                AutoSize = value = LabelAutoSizeMode.Default OrElse value = LabelAutoSizeMode.Horizontal
+            End Set
+        End Property
+
+        Private Sub ApplyAppearance(sender As Object, e As EventArgs)
+            Appearance.ApplyTo(Me)
+            TextAlign = Appearance.TextOptions.ToContentAlignment(TextAlign)
+        End Sub
+
+        ' A label that shows a link (<href=...>) raises HyperlinkClick when clicked.
+        Protected Overrides Sub OnClick(e As EventArgs)
+            MyBase.OnClick(e)
+            If AllowHtmlString AndAlso Text.IndexOf("<href", StringComparison.OrdinalIgnoreCase) >= 0 Then
+                Dim m = System.Text.RegularExpressions.Regex.Match(Text, "<href\s*=\s*([^>]*)>(.*?)</href>", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+                If m.Success Then RaiseEvent HyperlinkClick(Me, New HyperlinkClickEventArgs With {.Link = m.Groups(1).Value.Trim(""""c), .Text = m.Groups(2).Value})
+            End If
+        End Sub
+
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            If AllowHtmlString AndAlso Text.Contains("<") Then
+                ' The markup is not drawn: the plain text is.
+                Dim plain = System.Text.RegularExpressions.Regex.Replace(Text, "<[^>]+>", "")
+                e.Graphics.Clear(BackColor)
+                TextRenderer.DrawText(e.Graphics, plain, Font, ClientRectangle, ForeColor, TextFormatFlags.WordBreak)
+                Return
+            End If
+            MyBase.OnPaint(e)
+        End Sub
+
+        Public Function CalcBestSize() As Size
+            Return PreferredSize
+        End Function
+    End Class
+
+    Public Class SimpleButtonImageOptions
+        Private ReadOnly m_Button As Button
+        Friend Sub New(ByVal button As Button)
+            m_Button = button
+        End Sub
+
+        Public Property Image As Image
+            Get
+                Return m_Button.Image
+            End Get
+            Set(value As Image)
+                m_Button.Image = value
+            End Set
+        End Property
+
+        Public Property ImageList As Object
+            Get
+                Return m_Button.ImageList
+            End Get
+            Set(value As Object)
+                Dim il = TryCast(value, ImageList)
+                If il IsNot Nothing Then m_Button.ImageList = il
+                m_Images = value
+                ApplyIndex()
+            End Set
+        End Property
+
+        Public Property ImageIndex As Integer
+            Get
+                Return m_Index
+            End Get
+            Set(value As Integer)
+                m_Index = value
+                ApplyIndex()
+            End Set
+        End Property
+
+        Public Property ImageToTextAlignment As ImageAlignToText
+            Get
+                Return m_Align
+            End Get
+            Set(value As ImageAlignToText)
+                m_Align = value
+                Select Case value
+                    Case ImageAlignToText.TopCenter, ImageAlignToText.TopLeft, ImageAlignToText.TopRight : m_Button.TextImageRelation = TextImageRelation.ImageAboveText
+                    Case ImageAlignToText.LeftCenter, ImageAlignToText.LeftTop, ImageAlignToText.LeftBottom : m_Button.TextImageRelation = TextImageRelation.ImageBeforeText
+                    Case ImageAlignToText.RightCenter, ImageAlignToText.RightTop, ImageAlignToText.RightBottom : m_Button.TextImageRelation = TextImageRelation.TextBeforeImage
+                    Case ImageAlignToText.BottomCenter, ImageAlignToText.BottomLeft, ImageAlignToText.BottomRight : m_Button.TextImageRelation = TextImageRelation.TextAboveImage
+                End Select
+            End Set
+        End Property
+
+        Public Property Location As ImageLocation
+        Public Property ImageToTextIndent As Integer
+        Public Property SvgImage As Object
+
+        Private m_Images As Object
+        Private m_Index As Integer = -1
+        Private m_Align As ImageAlignToText
+
+        Private Sub ApplyIndex()
+            Dim img = ImageCollection.GetImageListImage(m_Images, m_Index)
+            If img IsNot Nothing Then m_Button.Image = img
+        End Sub
+    End Class
+
+    Public Class SimpleButton
+        Inherits Button
+
+        Public ReadOnly Property Appearance As New AppearanceObject
+        Public ReadOnly Property ImageOptions As SimpleButtonImageOptions
+        Public ReadOnly Property LookAndFeel As New UserLookAndFeel
+        Public Property StyleController As IStyleController
+        Public Property SuperTip As SuperToolTip
+        Public Property ToolTip As String = ""
+        Public Property ButtonStyle As BorderStyles
+        Public Property AllowFocus As Boolean = True
+        Public Property AllowHtmlDraw As DefaultBoolean
+        Public Property PaintStyle As Integer
+
+        Public Sub New()
+            ImageOptions = New SimpleButtonImageOptions(Me)
+            AddHandler Appearance.Changed, Sub(s, e)
+                                               Appearance.ApplyTo(Me)
+                                               If Appearance.Image IsNot Nothing Then Image = Appearance.Image
+                                           End Sub
+        End Sub
+
+        Public Property ImageLocation As ImageLocation
+            Get
+                Return ImageOptions.Location
+            End Get
+            Set(value As ImageLocation)
+                ImageOptions.Location = value
+                If value = ImageLocation.MiddleLeft Then
+                    ImageAlign = ContentAlignment.MiddleLeft
+                    TextImageRelation = TextImageRelation.ImageBeforeText
+                ElseIf value = ImageLocation.TopCenter Then
+                    TextImageRelation = TextImageRelation.ImageAboveText
+                ElseIf value = ImageLocation.MiddleCenter Then
+                    ImageAlign = ContentAlignment.MiddleCenter
+                End If
+            End Set
+        End Property
+
+        Public Function CalcBestSize() As Size
+            Return PreferredSize
+        End Function
+    End Class
+
+    Public Class CheckButton
+        Inherits SimpleButton
+
+        Private m_Checked As Boolean
+        Public Event CheckedChanged As EventHandler
+
+        Public Property Checked As Boolean
+            Get
+                Return m_Checked
+            End Get
+            Set(value As Boolean)
+                If m_Checked = value Then Return
+                m_Checked = value
+                FlatStyle = If(value, FlatStyle.Flat, FlatStyle.Standard)
+                RaiseEvent CheckedChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
+
+        Protected Overrides Sub OnClick(e As EventArgs)
+            Checked = Not Checked
+            MyBase.OnClick(e)
+        End Sub
+    End Class
+
+    Public Class HyperLinkEdit
+        Inherits LinkLabel
+
+        Private m_EditValue As Object
+
+        Public ReadOnly Property Properties As New Repository.RepositoryItemHyperLinkEdit
+        Public Property StyleController As IStyleController
+        Public Property MenuManager As DevExpress.Utils.Menu.IDXMenuManager
+        Public Event OpenLink As EventHandler
+
+        Public Property EditValue As Object
+            Get
+                Return If(m_EditValue, Text)
+            End Get
+            Set(value As Object)
+                m_EditValue = value
+                Text = Convert.ToString(value)
+            End Set
+        End Property
+
+        Public Function CalcBestSize() As Size
+            Return PreferredSize
+        End Function
+
+        Protected Overrides Sub OnLinkClicked(e As LinkLabelLinkClickedEventArgs)
+            MyBase.OnLinkClicked(e)
+            RaiseEvent OpenLink(Me, EventArgs.Empty)
+        End Sub
+    End Class
+
+    Public Class XtraMessageBox
+        Private Sub New()
+        End Sub
+
+        Public Shared Property AllowHtmlText As Boolean
+        Public Shared Property SmartTextWrap As Boolean
+
+        Public Shared Function Show(ByVal text As String) As DialogResult
+            Return MessageBox.Show(text)
+        End Function
+
+        Public Shared Function Show(ByVal text As String, ByVal caption As String) As DialogResult
+            Return MessageBox.Show(text, caption)
+        End Function
+
+        Public Shared Function Show(ByVal text As String, ByVal caption As String, ByVal buttons As MessageBoxButtons) As DialogResult
+            Return MessageBox.Show(text, caption, buttons)
+        End Function
+
+        Public Shared Function Show(ByVal text As String, ByVal caption As String, ByVal buttons As MessageBoxButtons, ByVal icon As MessageBoxIcon) As DialogResult
+            Return MessageBox.Show(text, caption, buttons, icon)
+        End Function
+
+        Public Shared Function Show(ByVal text As String, ByVal caption As String, ByVal buttons As MessageBoxButtons, ByVal icon As MessageBoxIcon, ByVal defaultButton As MessageBoxDefaultButton) As DialogResult
+            Return MessageBox.Show(text, caption, buttons, icon, defaultButton)
+        End Function
+
+        Public Shared Function Show(ByVal owner As IWin32Window, ByVal text As String) As DialogResult
+            Return MessageBox.Show(owner, text)
+        End Function
+
+        Public Shared Function Show(ByVal owner As IWin32Window, ByVal text As String, ByVal caption As String) As DialogResult
+            Return MessageBox.Show(owner, text, caption)
+        End Function
+
+        Public Shared Function Show(ByVal owner As IWin32Window, ByVal text As String, ByVal caption As String, ByVal buttons As MessageBoxButtons) As DialogResult
+            Return MessageBox.Show(owner, text, caption, buttons)
+        End Function
+
+        Public Shared Function Show(ByVal owner As IWin32Window, ByVal text As String, ByVal caption As String, ByVal buttons As MessageBoxButtons, ByVal icon As MessageBoxIcon) As DialogResult
+            Return MessageBox.Show(owner, text, caption, buttons, icon)
+        End Function
+
+        Public Shared Function Show(ByVal owner As IWin32Window, ByVal text As String, ByVal caption As String, ByVal buttons As MessageBoxButtons, ByVal icon As MessageBoxIcon, ByVal defaultButton As MessageBoxDefaultButton) As DialogResult
+            Return MessageBox.Show(owner, text, caption, buttons, icon, defaultButton)
+        End Function
+    End Class
+
+    Friend Module EditorHelper
+        Public Function PanelBorder(ByVal style As BorderStyles) As System.Windows.Forms.BorderStyle
+            Select Case style
+                Case BorderStyles.NoBorder : Return System.Windows.Forms.BorderStyle.None
+                Case BorderStyles.Style3D : Return System.Windows.Forms.BorderStyle.Fixed3D
+                Case Else : Return System.Windows.Forms.BorderStyle.FixedSingle
+            End Select
+        End Function
+
+        ' Two edit values are the same when equal or when both are empty.
+        Public Function SameValue(ByVal a As Object, ByVal b As Object) As Boolean
+            Dim ea = a Is Nothing OrElse IsDBNull(a)
+            Dim eb = b Is Nothing OrElse IsDBNull(b)
+            If ea OrElse eb Then Return ea AndAlso eb
+            Return Object.Equals(a, b)
+        End Function
+    End Module
+
+End Namespace

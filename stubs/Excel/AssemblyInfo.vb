@@ -1,1 +1,0 @@
-' Stand-in for the Excel.Application COM object (see README): writes workbooks through ClosedXML.

@@ -1,1 +1,0 @@
-' Stand-in for Bestcode MathParser (see README).

@@ -1,1 +1,0 @@
-' Stand-in for Oracle.ManagedDataAccess (see README).

@@ -1,1 +1,0 @@
-' Stand-in for SQL Server Management Objects (see README): lists the server of the settings.

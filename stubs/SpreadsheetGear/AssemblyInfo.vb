@@ -1,1 +1,0 @@
-' Stand-in for SpreadsheetGear (see README): reads workbooks through ExcelDataReader.
