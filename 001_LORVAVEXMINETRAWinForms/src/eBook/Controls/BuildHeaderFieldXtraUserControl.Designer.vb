@@ -1,7 +1,7 @@
 Namespace eBook.Controls
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class BuildHeaderFieldXtraUserControl
-    Inherits DevExpress.XtraEditors.XtraUserControl
+    Inherits LORVAVEX.MINETRA.WinForms.CLS_CoreUserControl
 
     'UserControl overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

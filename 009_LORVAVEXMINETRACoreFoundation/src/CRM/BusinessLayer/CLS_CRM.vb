@@ -142,7 +142,7 @@ Public Class CLS_CRM
                 ' Agregamos el menu
                 Dim Id As Integer = Bal.CreateMenuItem(0, _AssemblyName, "", _AssemblyName)
                 ' Obtenemos los id del Book 
-                Dim balBook As New CLS_Book
+                Dim balBook As New eBOOK.BusinessLayer.CLS_Book
                 ' Opciones de configuración
                 Dim ConfigId As Integer = Bal.CreateMenuItem(Id, "Configuración", "", _AssemblyName)
                 ' EXE options launch the executable with this argument string. The two-letter code
@@ -386,7 +386,7 @@ Public Class CLS_CRM
             End With
             Fields.Add(Field)
 
-            Dim Template As New CLS_Template
+            Dim Template As New eBOOK.BusinessLayer.CLS_Template
             With Template
                 ' The template takes the book name as its description.
                 .Description = Book.Name
@@ -474,7 +474,7 @@ Public Class CLS_CRM
             End With
             Fields.Add(Field)
 
-            Dim Template As New CLS_Template
+            Dim Template As New eBOOK.BusinessLayer.CLS_Template
             With Template
                 .Description = Book.Name
                 .Fields = Fields

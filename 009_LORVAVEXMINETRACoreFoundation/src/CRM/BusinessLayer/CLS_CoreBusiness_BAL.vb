@@ -82,7 +82,7 @@ Public Class CLS_CoreBusiness_BAL
             End With
             MyCLS_Template_Fields_Collection.Add(MyCLS_Template_Fields)
 
-            Dim MyCLS_Template As New CLS_Template
+            Dim MyCLS_Template As New eBOOK.BusinessLayer.CLS_Template
             With MyCLS_Template
                 .Description = MyCLS_BookInfo.Name
                 .Fields = MyCLS_Template_Fields_Collection
@@ -109,7 +109,7 @@ Public Class CLS_CoreBusiness_BAL
             Dim BookId As Integer = BL.GetBookId(BookName)
             Dim TableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
             If (BookId > 0) Then
-                Dim HELP As New CLS_HELP
+                Dim HELP As New eBOOK.BusinessLayer.CLS_HELP
                 Dim Filter As New CLS_TabEstInfo
                 Filter.Description = "AYUDA-Giro"
                 Dim list As List(Of CLS_TabEstInfo) = HELP.FindBy(Filter)

@@ -1098,9 +1098,9 @@ Public Class CLS_ChkLibrary_BAL
     Public Function GetOrCreateDefaultSubset(Id As Integer, OldConnectionString As String, NewConnectionString As String, OverWrite As Boolean) As Integer
         Try
             If Id <= 0 Then Return 0
-            Dim SubSetBAL As Object = New CLS_SubSet() With {.ConnectionString = OldConnectionString}
+            Dim SubSetBAL As Object = New InternalBooks.CLS_SubSet() With {.ConnectionString = OldConnectionString}
             Dim SubSetInfo As CLS_SubsetInfo = SubSetBAL.GetSubSetConfiguration(Id)
-            Dim NewSubSetBAL As Object = New CLS_SubSet() With {.ConnectionString = NewConnectionString}
+            Dim NewSubSetBAL As Object = New InternalBooks.CLS_SubSet() With {.ConnectionString = NewConnectionString}
             ' Subsets are matched by Code, and an existing one is returned regardless of
             ' OverWrite.
             Dim OldSetInfo = NewSubSetBAL.GetSubSetConfiguration(SubSetInfo.Code)
@@ -1185,7 +1185,7 @@ Public Class CLS_ChkLibrary_BAL
     Public Function GetOrCreateTaskList(Id As Integer, OldConnectionString As String, NewConnectionString As String, OverWrite As Boolean)
         Try
             PROCNASA.GLOBAL.CONFIG.WelraviaConnectionString = OldConnectionString
-            Dim Task As New CLS_TaskList(Id)
+            Dim Task As New Welravia.BusinessLayer.CLS_TaskList(Id)
             If Task Is Nothing OrElse Not Task.Id > 0 Then Throw New Exception(String.Format("No se encontró la configuración de la tarea [{0}]", Id))
 
             PROCNASA.GLOBAL.CONFIG.WelraviaConnectionString = NewConnectionString
@@ -1194,7 +1194,7 @@ Public Class CLS_ChkLibrary_BAL
 
             If Not OverWrite AndAlso TaskId > 0 Then Return TaskId
 
-            Dim NewTask As New CLS_TaskList
+            Dim NewTask As New Welravia.BusinessLayer.CLS_TaskList
             Task.Id = NewTask.GetTaskListId(Task.Name)
             PROCNASA.GLOBAL.gUsuario = PROCNASA.GLOBAL.gUsuario
             Task.SaveTaskList()

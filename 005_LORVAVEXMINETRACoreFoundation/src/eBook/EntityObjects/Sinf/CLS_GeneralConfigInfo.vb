@@ -48,5 +48,16 @@ Namespace eBook.EntityObjects.Sinf
         Public Property lValidarUsuariosConectados As String = ""
         Public Property lValidaConsolidado_CierreApertura As String = ""
 
+        Public Property CveFlujoPagosClientes As String = ""
+        Public Property CveFlujoPagosProv As String = ""
+        Public Property CMBanco As String = ""
+        Public Property CMRefBancaria As String = ""
+        Public Property CMDirectorio As String = ""
+        Public Property CMResponseWaitTime As Integer = 1
+        Public Property CxCContabilizaCtasOrden As String = ""
+        Public Property CtaClienteOrden As String = ""
+        Public Property CtaDevengarOrden As String = ""
+        Public Property CtaBancoOrden As String = ""
+        Public Property CtaChequeraDefault As Integer
     End Class
 End Namespace

@@ -2048,7 +2048,7 @@ Public Class CLS_SaldoBAL
         Dim oBookInfo As New CLS_BookInfo
         Dim oCatConfigBAL As New CLS_CatalogoConfigBAL
         Dim oCatConfigInfo As New CLS_CatalogoConfigInfo
-        Dim oBookTreeStructCfg As New CLS_BookTreeStructCfg
+        Dim oBookTreeStructCfg As New InternalBooks.CLS_BookTreeStructCfg
         Dim oBookTreeStructCfgInfo As New CLS_BookTreeStructCfgInfo
 
         oCatConfigInfo = oCatConfigBAL.GetEntityObject(IdBook)

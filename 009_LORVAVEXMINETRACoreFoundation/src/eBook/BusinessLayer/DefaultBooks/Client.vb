@@ -1671,7 +1671,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
 
         Public Function GetOrCreateDefaultSubset() As CLS_SubsetInfo
             Dim Subset As CLS_SubsetInfo = Nothing
-            Dim SubsetBal As New CLS_SubSet()
+            Dim SubsetBal As New InternalBooks.CLS_SubSet()
             Dim ObjSubset As CLS_SubsetInfo = SubsetBal.GetSubSetConfiguration(m_DefaultSubsetCode)
 
             If ObjSubset IsNot Nothing Then

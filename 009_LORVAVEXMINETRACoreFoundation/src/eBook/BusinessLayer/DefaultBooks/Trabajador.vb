@@ -1190,7 +1190,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
 
         Public Function GetOrCreateDefaultSubset() As CLS_SubsetInfo
             Dim lreturn As CLS_SubsetInfo = Nothing
-            Dim lBal As New CLS_SubSet
+            Dim lBal As New InternalBooks.CLS_SubSet
             ' The subset is found by m_DefaultSubsetCode. If that constant changes, a new subset
             ' is created next to the old one.
             Dim lSubSet As CLS_SubsetInfo = lBal.GetSubSetConfiguration(m_DefaultSubsetCode)
