@@ -33,24 +33,29 @@ lvx_start_services() {
         mariadb-admin --no-defaults --socket="$RUN/mariadb.sock" -uroot ping >/dev/null 2>&1 && break
         sleep 0.5
     done
-    # The SQL Server stand-in (stubs/SqlServer): its port is in SqlServerStandIn.exe.config; it is up once the port answers.
-    if [ -f "${BIN}SqlServerStandIn.exe" ]; then
-        LVX_MARIADB_PORT="$MARIADB_PORT" mono "${BIN}SqlServerStandIn.exe" >"$RUN/sqlserver.log" 2>&1 &
-        echo $! >"$RUN/sqlserver.pid"
-        local port
-        port="$(sed -n 's/.*key="Port" value="\([0-9]*\)".*/\1/p' "${BIN}SqlServerStandIn.exe.config")"
-        for _ in $(seq 1 60); do
-            (exec 3<>"/dev/tcp/127.0.0.1/${LVX_SQLSERVER_PORT:-$port}") 2>/dev/null && break
-            sleep 0.5
-        done
-    fi
+    # The stand-ins (stubs/SqlServer, stubs/LicenseService): each port is in its .exe.config; a stand-in is up once its port answers.
+    LVX_MARIADB_PORT="$MARIADB_PORT" lvx_start_standin SqlServerStandIn sqlserver "${LVX_SQLSERVER_PORT:-}"
+    lvx_start_standin LicenseServiceStandIn license ""
+}
+
+lvx_start_standin() { # EXE-NAME RUN-NAME [PORT]
+    [ -f "${BIN}$1.exe" ] || return 0
+    mono "${BIN}$1.exe" >"$RUN/$2.log" 2>&1 &
+    echo $! >"$RUN/$2.pid"
+    local port="${3:-$(sed -n 's/.*key="Port" value="\([0-9]*\)".*/\1/p' "${BIN}$1.exe.config")}"
+    for _ in $(seq 1 60); do
+        (exec 3<>"/dev/tcp/127.0.0.1/$port") 2>/dev/null && break
+        sleep 0.5
+    done
 }
 
 lvx_stop_services() {
-    if [ -f "$RUN/sqlserver.pid" ]; then
-        kill "$(cat "$RUN/sqlserver.pid")" 2>/dev/null
-        tail --pid="$(cat "$RUN/sqlserver.pid")" -f /dev/null 2>/dev/null
-        rm -f "$RUN/sqlserver.pid"
-    fi
+    local p
+    for p in sqlserver license; do
+        [ -f "$RUN/$p.pid" ] || continue
+        kill "$(cat "$RUN/$p.pid")" 2>/dev/null
+        tail --pid="$(cat "$RUN/$p.pid")" -f /dev/null 2>/dev/null
+        rm -f "$RUN/$p.pid"
+    done
     mariadb-admin --no-defaults --socket="$RUN/mariadb.sock" -uroot shutdown >/dev/null 2>&1 || true
 }

@@ -109,7 +109,7 @@ Public Class CLS_CoreBusiness_BAL
             Dim BookId As Integer = BL.GetBookId(BookName)
             Dim TableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
             If (BookId > 0) Then
-                Dim HELP As New eBOOK.BusinessLayer.CLS_HELP
+                Dim HELP As New eBOOK.DataLayer.CLS_HELP
                 Dim Filter As New CLS_TabEstInfo
                 Filter.Description = "AYUDA-Giro"
                 Dim list As List(Of CLS_TabEstInfo) = HELP.FindBy(Filter)

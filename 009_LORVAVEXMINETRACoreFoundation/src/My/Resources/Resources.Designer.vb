@@ -635,5 +635,158 @@ Namespace My.Resources
                 Return ResourceManager.GetString("TRIGGER_iCicloDocDevueltoDet_AI", resourceCulture)
             End Get
         End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to the SQL script AltaCuentasContables.
+        '''</summary>
+        Friend ReadOnly Property AltaCuentasContables() As String
+            Get
+                Return ResourceManager.GetString("AltaCuentasContables", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to the SQL script CreateDetailTable.
+        '''</summary>
+        Friend ReadOnly Property CreateDetailTable() As String
+            Get
+                Return ResourceManager.GetString("CreateDetailTable", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to the SQL script CreateHeaderTable.
+        '''</summary>
+        Friend ReadOnly Property CreateHeaderTable() As String
+            Get
+                Return ResourceManager.GetString("CreateHeaderTable", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to the SQL script dbeBOOK.
+        '''</summary>
+        Friend ReadOnly Property dbeBOOK() As String
+            Get
+                Return ResourceManager.GetString("dbeBOOK", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to the SQL script dbMINETRA.
+        '''</summary>
+        Friend ReadOnly Property dbMINETRA() As String
+            Get
+                Return ResourceManager.GetString("dbMINETRA", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to the SQL script dbPASS.
+        '''</summary>
+        Friend ReadOnly Property dbPASS() As String
+            Get
+                Return ResourceManager.GetString("dbPASS", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to the SQL script dbSTUDER.
+        '''</summary>
+        Friend ReadOnly Property dbSTUDER() As String
+            Get
+                Return ResourceManager.GetString("dbSTUDER", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to the SQL script SCRIPTGENERAL_dbMINETRA.
+        '''</summary>
+        Friend ReadOnly Property SCRIPTGENERAL_dbMINETRA() As String
+            Get
+                Return ResourceManager.GetString("SCRIPTGENERAL_dbMINETRA", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to the SQL script SCRIPTGENERAL_EBOOK.
+        '''</summary>
+        Friend ReadOnly Property SCRIPTGENERAL_EBOOK() As String
+            Get
+                Return ResourceManager.GetString("SCRIPTGENERAL_EBOOK", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to the SQL script SCRIPTGENERAL_PASS.
+        '''</summary>
+        Friend ReadOnly Property SCRIPTGENERAL_PASS() As String
+            Get
+                Return ResourceManager.GetString("SCRIPTGENERAL_PASS", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to the SQL script SCRIPTGENERAL_STUDER.
+        '''</summary>
+        Friend ReadOnly Property SCRIPTGENERAL_STUDER() As String
+            Get
+                Return ResourceManager.GetString("SCRIPTGENERAL_STUDER", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to the SQL script usp_CLS_IDRELACIONAL_ACTUALIZAR.
+        '''</summary>
+        Friend ReadOnly Property usp_CLS_IDRELACIONAL_ACTUALIZAR() As String
+            Get
+                Return ResourceManager.GetString("usp_CLS_IDRELACIONAL_ACTUALIZAR", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to the SQL script usp_CLS_IDRELACIONAL_GUARDAR.
+        '''</summary>
+        Friend ReadOnly Property usp_CLS_IDRELACIONAL_GUARDAR() As String
+            Get
+                Return ResourceManager.GetString("usp_CLS_IDRELACIONAL_GUARDAR", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to the SQL script usp_GetFileAttach.
+        '''</summary>
+        Friend ReadOnly Property usp_GetFileAttach() As String
+            Get
+                Return ResourceManager.GetString("usp_GetFileAttach", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to the SQL script Usp_GetLogoFileData.
+        '''</summary>
+        Friend ReadOnly Property Usp_GetLogoFileData() As String
+            Get
+                Return ResourceManager.GetString("Usp_GetLogoFileData", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to the SQL script usp_SINF_ActualizaNivelesCuenta.
+        '''</summary>
+        Friend ReadOnly Property usp_SINF_ActualizaNivelesCuenta() As String
+            Get
+                Return ResourceManager.GetString("usp_SINF_ActualizaNivelesCuenta", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string similar to the SQL script UTILfn_SPLIT.
+        '''</summary>
+        Friend ReadOnly Property UTILfn_SPLIT() As String
+            Get
+                Return ResourceManager.GetString("UTILfn_SPLIT", resourceCulture)
+            End Get
+        End Property
     End Module
 End Namespace

@@ -1052,14 +1052,14 @@ Public Class CLS_ClientDAL
             book.ConnectionString = Me.ConnectionString
 
             Dim ClientsTableName As String = book.GetHeaderTableName(BookName)
-            Dim eClientEndUserTableName As String = book.GetHeaderTableName(CLS_EndUserInfo.BookName)
-            Dim eClientCoreBusinessTableName As String = book.GetHeaderTableName(CLS_CrmCoreBusinessInfo.BookName)
-            Dim eSysUserTableName As String = book.GetHeaderTableName(CLS_UserInfo.BookName)
-            Dim eMarketSegmentTableName As String = book.GetHeaderTableName(CLS_CrmSegmentInfo.BookName)
-            Dim eClientStatusTableName As String = book.GetHeaderTableName(CLS_CrmStatusInfo.BookName)
-            Dim eClientCountryTableName As String = book.GetHeaderTableName(CLS_CountryInfo.BookName)
-            Dim eClientEstateTableName As String = book.GetHeaderTableName(CLS_StateInfo.BookName)
-            Dim CampainDetailTableName As String = book.GetHeaderTableName(CLS_CampainDetailInfo.BookName)
+            Dim eClientEndUserTableName As String = book.GetHeaderTableName(CLS_EndUserDAL.BookName)
+            Dim eClientCoreBusinessTableName As String = book.GetHeaderTableName(CRM.DataLayer.CLS_CoreBusiness_DAL.BookName)
+            Dim eSysUserTableName As String = book.GetHeaderTableName(ABCP.EntityObjects.CLS_UserInfo.BookName)
+            Dim eMarketSegmentTableName As String = book.GetHeaderTableName(CRM.DataLayer.CLS_MarketSegmentDAL.BookName)
+            Dim eClientStatusTableName As String = book.GetHeaderTableName(CRM.DataLayer.CLS_StatusDAL.BookName)
+            Dim eClientCountryTableName As String = book.GetHeaderTableName(Country.BookName)
+            Dim eClientEstateTableName As String = book.GetHeaderTableName(State.BookName)
+            Dim CampainDetailTableName As String = book.GetHeaderTableName(CRM.DataLayer.CLS_CampainDetailDAL.BookName)
 
             If Not String.IsNullOrEmpty(ClientsTableName) AndAlso _
                Not String.IsNullOrEmpty(eClientEndUserTableName) AndAlso _
@@ -1115,10 +1115,10 @@ Public Class CLS_ClientDAL
                     If Not String.IsNullOrEmpty(sqlWhere.ToString.Trim) Then sqlWhere.Append(" and ")
                     sqlWhere.Append(String.Format("emp.{0} in ", CLS_ClientInfo.NumDocField))
                     sqlWhere.Append(String.Format("(select con.{0} from {1} con ", _
-                                                  CLS_EndUserInfo.ClientIdField, eClientEndUserTableName))
+                                                  CLS_EmployeeUserInfo.FieldName.ClientId, eClientEndUserTableName))
                     sqlWhere.Append(String.Format("where con.{0} like '%{1}%' and con.{2} > 0)", _
-                                                  CLS_EndUserInfo.NameField, sqlEscape(ContactName), _
-                                                  CLS_EndUserInfo.NumDocField))
+                                                  CLS_EmployeeUserInfo.FieldName.Name, sqlEscape(ContactName), _
+                                                  CLS_EmployeeUserInfo.FieldName.Id))
                 End If
 
                 If CountryId > 0 Then
@@ -1142,9 +1142,9 @@ Public Class CLS_ClientDAL
                 If CampainId > 0 Then
                     If Not String.IsNullOrEmpty(sqlWhere.ToString.Trim) Then sqlWhere.Append(" and ")
                     sqlWhere.Append(String.Format("emp.{0} in (select campain.{1} from {2} campain ", _
-                                                  CLS_ClientInfo.NumDocField, CLS_CampainDetailInfo.CompanyIdField, CampainDetailTableName))
+                                                  CLS_ClientInfo.NumDocField, CRM.EntityObjects.CLS_CampainDetailInfo.FieldName.Company, CampainDetailTableName))
                     sqlWhere.Append(String.Format("where campain.{0} = {1} and campain.{2} > 0)", _
-                                                  CLS_CampainDetailInfo.CampainIdField, CampainId, CLS_CampainDetailInfo.NumDocField))
+                                                  CRM.EntityObjects.CLS_CampainDetailInfo.FieldName.Campain, CampainId, CRM.EntityObjects.CLS_CampainDetailInfo.FieldName.IdField))
                 End If
 
 
@@ -1158,11 +1158,11 @@ Public Class CLS_ClientDAL
                                          CLS_ClientInfo.NumDocField, _
                                          CLS_ClientInfo.ClaveField))
                 sql.Append(String.Format("emp.{0}, ", CLS_ClientInfo.NombreComercialField))
-                sql.Append(String.Format("emp.{0}, g.{1}, ", CLS_ClientInfo.RFCField, CLS_CrmCoreBusinessInfo.CoreBusinessField))
+                sql.Append(String.Format("emp.{0}, g.{1}, ", CLS_ClientInfo.RFCField, CRM.EntityObjects.CLS_CoreBusiness_Info.Field_CoreBusiness))
                 sql.Append(String.Format("e.nombrepw, est.{0}, ", State.NameField))
                 sql.Append(String.Format("country.{0} as Country, ", Country.NameField))
-                sql.Append(String.Format("seg.{0} as MarketSegment, ", CLS_CrmSegmentInfo.NameField))
-                sql.Append(String.Format("status.{0} as Status ", CLS_CrmStatusInfo.NameField))
+                sql.Append(String.Format("seg.{0} as MarketSegment, ", "Name"))
+                sql.Append(String.Format("status.{0} as Status ", "Name"))
                 sql.Append(String.Format("from {0} emp ", ClientsTableName))
 
                 sql.Append(String.Format("left outer join {0} g on emp.{1} = g.num_doc ", _
@@ -1172,11 +1172,11 @@ Public Class CLS_ClientDAL
 
                 sql.Append(String.Format("left outer join {0} seg on emp.{1} = seg.{2} ", _
                                          eMarketSegmentTableName, CLS_ClientInfo.MarketSegmentIdField, _
-                                         CLS_CrmSegmentInfo.NumDocField))
+                                         "num_doc"))
 
                 sql.Append(String.Format("left outer join {0} status on emp.{1} = status.{2} ", _
                                          eClientStatusTableName, CLS_ClientInfo.StatusIdField, _
-                                         CLS_CrmStatusInfo.NumDocField))
+                                         "num_doc"))
                 sql.Append(String.Format("left outer join {0} country on emp.{1} = country.num_doc ", _
                                          eClientCountryTableName, CLS_ClientInfo.IdPaisField))
                 sql.Append(String.Format("left outer join {0} est on emp.{1} = est.num_doc ", _
@@ -1216,7 +1216,7 @@ Public Class CLS_ClientDAL
 
             Dim clientstable As String = book.GetHeaderTableName(BookName)
             Dim prodtable As String = book.GetHeaderTableName(config.FR240010BookId)
-            Dim systable As String = book.GetHeaderTableName(CLS_UserInfo.BookName)
+            Dim systable As String = book.GetHeaderTableName(ABCP.EntityObjects.CLS_UserInfo.BookName)
 
             sql.AppendLine("create table #Report(Id int, ParentId int, Code nvarchar(10), [Description] nvarchar(100), Rooms int, Rate decimal, Executive int)")
             sql.AppendLine("-- Inserto la producción de empresas corporativas...")
@@ -1265,7 +1265,7 @@ Public Class CLS_ClientDAL
 
             Dim book As New CLS_MAESTRA
             book.ConnectionString = Me.ConnectionString
-            Dim bookId As String = CLS_UserInfo.BookName
+            Dim bookId As String = ABCP.EntityObjects.CLS_UserInfo.BookName
             Dim SysUserTable As String = book.GetHeaderTableName(bookId)
 
             If Not String.IsNullOrEmpty(SysUserTable) Then
@@ -1275,21 +1275,21 @@ Public Class CLS_ClientDAL
                 sql.AppendLine(String.Format("convert(bigint, emp.{0}) as parentid, ", CLS_ClientInfo.EmpresaPadreField))
                 sql.AppendLine(String.Format("emp.{0} as code, ", CLS_ClientInfo.ClaveField))
                 sql.AppendLine(String.Format("emp.{0} as [description], ", CLS_ClientInfo.NombreComercialField))
-                sql.AppendLine(String.Format("ej.{0} as ejecutivo, ", CLS_UserInfo.NamePwField))
+                sql.AppendLine(String.Format("ej.{0} as ejecutivo, ", ABCP.EntityObjects.CLS_UserInfo.NamePwField))
                 sql.AppendLine(String.Format("emp.{0} as rfc, ", CLS_ClientInfo.RFCField))
-                sql.AppendLine(String.Format("g.{0} as giro, ", CLS_CrmCoreBusinessInfo.CoreBusinessField))
+                sql.AppendLine(String.Format("g.{0} as giro, ", CRM.EntityObjects.CLS_CoreBusiness_Info.Field_CoreBusiness))
                 sql.AppendLine(String.Format("e.{0} as estado ", State.NameField))
                 sql.AppendLine(String.Format("from {0} emp ", GetHeaderTableName(BookName)))
                 sql.AppendLine(String.Format("left outer join {0} ej on (emp.{1} = ej.{2}) ", _
                                              SysUserTable, CLS_ClientInfo.ExecutiveIdField, _
-                                             CLS_UserInfo.TabpassIdField))
+                                             ABCP.EntityObjects.CLS_UserInfo.TabpassIdField))
                 sql.AppendLine(String.Format("left outer join {0} g on emp.{1} = g.{2} ", _
-                                             GetHeaderTableName(CLS_CrmCoreBusinessInfo.BookName), _
+                                             GetHeaderTableName(CRM.DataLayer.CLS_CoreBusiness_DAL.BookName), _
                                              CLS_ClientInfo.CoreBusinessIdField, _
-                                             CLS_CrmCoreBusinessInfo.NumDocField))
+                                             CRM.EntityObjects.CLS_CoreBusiness_Info.Field_Id))
                 sql.AppendLine(String.Format("left outer join {0} e on emp.{1} = e.{2} ", _
-                                             GetHeaderTableName(CLS_StateInfo.BookName), _
-                                             CLS_ClientInfo.IdEstadoField, CLS_StateInfo.NumDocField))
+                                             GetHeaderTableName(State.BookName), _
+                                             CLS_ClientInfo.IdEstadoField, "num_doc"))
 
                 sql.AppendLine(String.Format("where emp.{0} > 0 and emp.{1} = 1 order by emp.{2};", _
                                              CLS_ClientInfo.NumDocField, CLS_ClientInfo.IsActiveField, _
@@ -1324,9 +1324,9 @@ Public Class CLS_ClientDAL
                     Dim tabconftable As String = book.GetHeaderTableName(config.TabConfBookId)
                     Dim prodtable As String = book.GetHeaderTableName(config.FR240010BookId)
                     Dim statstable As String = book.GetHeaderTableName(config.Tab_EstBookId)
-                    Dim hotelstable As String = book.GetHeaderTableName(CLS_HotelInfo.BookName)
+                    Dim hotelstable As String = book.GetHeaderTableName(CRM.DataLayer.CLS_HotelDAL.BookName)
                     Dim clientstable As String = book.GetHeaderTableName(BookName)
-                    Dim systable As String = book.GetHeaderTableName(CLS_UserInfo.BookName)
+                    Dim systable As String = book.GetHeaderTableName(ABCP.EntityObjects.CLS_UserInfo.BookName)
 
 
                     If Not String.IsNullOrEmpty(tabconftable) AndAlso Not String.IsNullOrEmpty(prodtable) Then

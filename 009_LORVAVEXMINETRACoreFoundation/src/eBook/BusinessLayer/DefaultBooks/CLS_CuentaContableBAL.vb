@@ -1163,7 +1163,7 @@ Public Class CLS_CuentaContableBAL
         Dim CuentaTableName As String = "ContaNET_CodAgrupCuentasSAT"
 
         Try
-            Dim HeaderTableName As String = Functions.GetHeaderTableName(CuentaTableName)
+            Dim HeaderTableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(CuentaTableName)
 
             Dim sSqlStatement As String = "SELECT * FROM " & HeaderTableName
             sSqlStatement = sSqlStatement & " WHERE num_doc > 0"
@@ -1186,7 +1186,7 @@ Public Class CLS_CuentaContableBAL
         Dim CuentaTableName As String = "ContaNET_CodAgrupCuentasSAT"
 
         Try
-            Dim HeaderTableName As String = Functions.GetHeaderTableName(CuentaTableName)
+            Dim HeaderTableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(CuentaTableName)
 
             Dim sSqlStatement As String = "SELECT * FROM " & HeaderTableName
             ' Apostrophes are doubled so that a code containing one still forms a valid SQL

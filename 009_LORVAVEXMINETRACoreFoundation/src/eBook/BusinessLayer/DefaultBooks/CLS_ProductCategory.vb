@@ -237,7 +237,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
             ' GetId must return more than zero for an existing book. Otherwise nothing is searched
             ' or inserted and Result stays 0, so 0 means no help id is available.
             If IdBook > 0 Then
-                Dim oHelpHDR As New CLS_HELP
+                Dim oHelpHDR As New eBOOK.DataLayer.CLS_HELP
                 Dim oHelpInfo As New CLS_TabEstInfo()
                 ' The help record is found by this Description alone, and this same object is then
                 ' filled and inserted when none exists. The new record therefore carries this
@@ -636,7 +636,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
             Dim sTableName As String = DataLayer.Functions.GetHeaderTableName(BookName)
             ' Same flow as the category help: search by Description, else insert with one column.
             If IdBook > 0 Then
-                Dim oHelpHDR As New CLS_HELP
+                Dim oHelpHDR As New eBOOK.DataLayer.CLS_HELP
                 Dim oHelpInfo As New CLS_TabEstInfo()
                 oHelpInfo.Description = "AYUDA-eCountry"
 

@@ -130,11 +130,11 @@ Namespace eBook.BusinessLayer.DefaultBooks
         Public Shared Function GetOrCreateHelp() As Integer
             Dim BookBAL As New CLS_Book()
             Dim BookId As Integer = BookBAL.GetId(BookName)
-            Dim HeaderTableName As String = Functions.GetHeaderTableName(BookName)
+            Dim HeaderTableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
 
             Dim FieldHelpId As Integer
             If BookId > 0 Then
-                Dim HelpDal As New CLS_HELP()
+                Dim HelpDal As New eBOOK.DataLayer.CLS_HELP()
                 Dim Help As New CLS_TabEstInfo()
                 Help.Description = "AYUDA-Empresas"
                 Dim Helps As List(Of CLS_TabEstInfo) = HelpDal.FindBy(Help)
@@ -166,11 +166,11 @@ Namespace eBook.BusinessLayer.DefaultBooks
             Try
                 Dim BookBAL As New CLS_Book()
                 Dim BookId As Integer = BookBAL.GetId(BookName)
-                Dim HeaderTableName As String = Functions.GetHeaderTableName(BookName)
+                Dim HeaderTableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
 
                 Dim FieldHelpId As Integer
                 If BookId > 0 Then
-                    Dim HelpDal As New CLS_HELP()
+                    Dim HelpDal As New eBOOK.DataLayer.CLS_HELP()
                     Dim Help As New CLS_TabEstInfo()
                     Help.Description = "AYUDA-Empresas2"
                     Dim Helps As List(Of CLS_TabEstInfo) = HelpDal.FindBy(Help)

@@ -797,9 +797,9 @@ http://www.webportal.example/publecom/clients/demo/aspnet/activar.asp?ID={@userI
 			Try
 				Dim BookMgr As New CLS_Book
 				Dim BookId As Integer = BookMgr.GetId(BookName)
-				Dim HeaderTableName As String = Functions.GetHeaderTableName(BookName)
+				Dim HeaderTableName As String = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
 				If BookId > 0 Then
-					Dim HelpMgr As New CLS_HELP
+					Dim HelpMgr As New eBOOK.DataLayer.CLS_HELP
 					Dim _help As New CLS_TabEstInfo
 					_help.Description = "AYUDA-eEndUser"
 					Dim MyHelp = HelpMgr.FindBy(_help)

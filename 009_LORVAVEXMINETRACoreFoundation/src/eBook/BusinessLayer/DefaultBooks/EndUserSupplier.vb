@@ -819,9 +819,9 @@ Public Class EndUserSupplier
         Try
             Dim book As New CLS_Book()
             Dim bookId = book.GetId(BookName)
-            Dim table = Functions.GetHeaderTableName(BookName)
+            Dim table = eBOOK.DataLayer.Functions.GetHeaderTableName(BookName)
             If bookId > 0 Then
-                Dim dal As New CLS_HELP()
+                Dim dal As New eBOOK.DataLayer.CLS_HELP()
                 Dim help As New CLS_TabEstInfo()
                 help.Description = "AYUDA-" & BookName
                 Dim results = dal.FindBy(help)

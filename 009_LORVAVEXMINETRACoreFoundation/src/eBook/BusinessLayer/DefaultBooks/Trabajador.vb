@@ -123,7 +123,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
             ' Integer default. There is no Try here, so errors from CLS_Book or CLS_HELP reach the
             ' caller unwrapped.
             If lBookId > 0 Then
-                Dim ldal As New CLS_HELP
+                Dim ldal As New eBOOK.DataLayer.CLS_HELP
                 Dim lval As New CLS_TabEstInfo
                 ' The help is found by Description alone, so any help named AYUDA-Empresas is
                 ' reused, whatever its Code or table. The first match wins.
@@ -154,7 +154,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                 Dim lTableName As String = GetHeaderTableName(BookName)
                 ' Returns 0 when the book is not registered.
                 If lBookId > 0 Then
-                    Dim ldal As New CLS_HELP
+                    Dim ldal As New eBOOK.DataLayer.CLS_HELP
                     Dim lval As New CLS_TabEstInfo
                     ' This help is told apart from AYUDA-Empresas only by its Description. It
                     ' lists RFC and NombreComercial as two columns.
