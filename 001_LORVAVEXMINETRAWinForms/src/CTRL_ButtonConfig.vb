@@ -95,7 +95,7 @@ Public Class CTRL_ButtonConfig
     Private Sub FullPathExeButtonEdit_DoubleClick(sender As Object, e As System.EventArgs) Handles FullPathExeButtonEdit.DoubleClick
         ' This always offers the .exe filter whatever the process type, while the button click
         ' picks .dll for type 4.
-        FullPathExeButtonEdit.Text = CLS_FileAccess.PerformOpenFileDialog("Seleccionar",
+        FullPathExeButtonEdit.Text = LORVAVEX.MINETRA.WinForms.Common.Classes.CLS_FileAccess.PerformOpenFileDialog("Seleccionar",
                                                                           "Archivo Ejecutable (*.exe)|*.exe",
                                                                           "(*.exe)|*.exe")
 
@@ -110,11 +110,11 @@ Public Class CTRL_ButtonConfig
     Private Sub FullPathExeButtonEdit_ButtonClick(ByVal sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles FullPathExeButtonEdit.ButtonClick
         ' Index 4 is the DLL process type, the same one the layout labels as "Ubicación del DLL".
         If ProcessComboBoxEdit.SelectedIndex = 4 Then
-            FullPathExeButtonEdit.Text = CLS_FileAccess.PerformOpenFileDialog("Seleccionar",
+            FullPathExeButtonEdit.Text = LORVAVEX.MINETRA.WinForms.Common.Classes.CLS_FileAccess.PerformOpenFileDialog("Seleccionar",
                                                                            "Biblioteca de enlaces dinámicos (*.dll)|*.dll",
                                                                            "(*.dll)|*.dll")
         Else
-            FullPathExeButtonEdit.Text = CLS_FileAccess.PerformOpenFileDialog("Seleccionar",
+            FullPathExeButtonEdit.Text = LORVAVEX.MINETRA.WinForms.Common.Classes.CLS_FileAccess.PerformOpenFileDialog("Seleccionar",
                                                                           "Archivo Ejecutable (*.exe)|*.exe",
                                                                           "(*.exe)|*.exe")
         End If

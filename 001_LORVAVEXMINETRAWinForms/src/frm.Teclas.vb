@@ -18,7 +18,7 @@ Partial Public Class xfrm_Teclas
         End Set
     End Property
 
-    Private Sub frm_Teclas_Activated(sender As Object, e As EventArgs)
+    Private Sub frm_Teclas_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         ' The setup runs at most once. bStart is cleared before the bEnableEvents check, so a
         ' first activation that finds events disabled skips the setup and never retries it.
         If Not bStart Then

@@ -130,9 +130,9 @@ Public Class xCRC190010
 
     End Sub
 
-    Private Function GetDragNode(data As IDataObject) As Nodes.TreeListNode
+    Private Function GetDragNode(data As IDataObject) As DevExpress.XtraTreeList.Nodes.TreeListNode
         ' This returns Nothing when the dragged data is not a tree node.
-        Return TryCast(data.GetData(GetType(Nodes.TreeListNode)), Nodes.TreeListNode)
+        Return TryCast(data.GetData(GetType(DevExpress.XtraTreeList.Nodes.TreeListNode)), DevExpress.XtraTreeList.Nodes.TreeListNode)
     End Function
 
     '======================================================================================
@@ -382,12 +382,12 @@ Public Class xCRC190010
     ''' <summary>
     ''' A parent stays visible if any child is visible or if it matches the filters itself.
     ''' </summary>
-    Private Function FilterNode(Node As Nodes.TreeListNode) As Boolean
+    Private Function FilterNode(Node As DevExpress.XtraTreeList.Nodes.TreeListNode) As Boolean
         Try
             If Node IsNot Nothing Then
                 If Node.Nodes.Count > 0 Then
                     Dim KeepParentNode As Boolean
-                    For Each CurrentNode As Nodes.TreeListNode In Node.Nodes
+                    For Each CurrentNode As DevExpress.XtraTreeList.Nodes.TreeListNode In Node.Nodes
                         ' The recursive call comes before the check, so every child gets its
                         ' visibility set even after a visible one has been found.
                         Dim KeepNodeAsVisible As Boolean = FilterNode(CurrentNode)
@@ -427,7 +427,7 @@ Public Class xCRC190010
     ''' Every filter box that has text must match, as a case-insensitive substring of the displayed
     ''' text. For example, "ab" matches "LAB SA". Empty boxes are ignored.
     ''' </summary>
-    Private Function NodeShouldBeDisplayed(Node As Nodes.TreeListNode) As Boolean
+    Private Function NodeShouldBeDisplayed(Node As DevExpress.XtraTreeList.Nodes.TreeListNode) As Boolean
         Try
             If Not String.IsNullOrEmpty(NombreComercialBarEditItem.EditValue) Then
                 If Not InStr(Node.GetDisplayText(DescriptionTreeListColumn).Trim.ToUpper,

@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class CC130010
-    Inherits LORVAVEX.MINETRA.WinForms.Chk_Net.MinetraGeneralXtraForm
+    Inherits LORVAVEX.MINETRA.WinForms.MinetraGeneralXtraForm
 
     'Form reemplaza a Dispose para limpiar la lista de componentes.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -413,7 +413,7 @@ Namespace DevExpress.XtraGrid
             Dim cv = TryCast(view, ColumnView)
             If cv Is Nothing Then Return
             Dim cols = cv.VisibleColumns.ToList()
-            Using w As New IO.StreamWriter(path, False, Text.Encoding.UTF8)
+            Using w As New IO.StreamWriter(path, False, System.Text.Encoding.UTF8)
                 w.WriteLine(String.Join(vbTab, cols.Select(Function(c) c.GetCaption())))
                 For h = 0 To cv.RowCount - 1
                     Dim row = h

@@ -19,7 +19,7 @@ Public Class HTMLEditor
     ''' <summary>The body as plain text, without the HTML tags.</summary>
     Public Property BodyInnerText As String
         Get
-            Return Text.RegularExpressions.Regex.Replace(SourceTextBox.Text, "<[^>]*>", "")
+            Return System.Text.RegularExpressions.Regex.Replace(SourceTextBox.Text, "<[^>]*>", "")
         End Get
         Set(value As String)
             SourceTextBox.Text = Net.WebUtility.HtmlEncode(If(value, ""))

@@ -183,7 +183,7 @@ Partial Public Class xEBC110014
                     ' The Alt shortcuts in KeyDown click buttons on this instance, which is only
                     ' assigned here during first activation.
                     XtraMinetraToolBar1 = New XtraMinetraToolBar
-                    BitacoraBAL = New CLS_Bitacora
+                    BitacoraBAL = New LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
                     LoadSessionVariables()
                     LoadBookConfig()
                     getTableSchema()

@@ -2245,7 +2245,7 @@ Public Class CLS_TABLEROCONTROL
 
                 ' A negative result from Save2ExcelFile counts as failure. In that case the id is
                 ' not recorded and annexes are not processed.
-                Dim result As Integer = BusinessLayer.CLS_Excel.Save2ExcelFile(dataSource, dirplantillas & CStr(board.Id) & "_" & board.NOMBRE)
+                Dim result As Integer = PROCNASA.BusinessLayer.CLS_Excel.Save2ExcelFile(dataSource, dirplantillas & CStr(board.Id) & "_" & board.NOMBRE)
 
                 If Not result < 0 Then
 
@@ -2294,7 +2294,7 @@ Public Class CLS_TABLEROCONTROL
                         ' This file is written in addition to the plain one above. Its name is
                         ' prefixed with the first four characters of ActualPrompts, so both
                         ' exports can exist side by side.
-                        BusinessLayer.CLS_Excel.Save2ExcelFile(resultDataSource, dirplantillas & Mid(board.WorkSpace.SessionWorkSpaceInfo.ActualPrompts, 1, 4).Trim & "_" & CStr(board.Id) & "_" & board.NOMBRE)
+                        PROCNASA.BusinessLayer.CLS_Excel.Save2ExcelFile(resultDataSource, dirplantillas & Mid(board.WorkSpace.SessionWorkSpaceInfo.ActualPrompts, 1, 4).Trim & "_" & CStr(board.Id) & "_" & board.NOMBRE)
 
                     End If
 

@@ -13,7 +13,7 @@ Namespace Classes
             Dim r As String = ""
 
             'Encriptado estándar con Rijndael
-            r = RIJNDAEL.CLS_RIJNDAEL.Encrypt(Datos,
+            r = CLS_RIJNDAEL.Encrypt(Datos,
                     "PASSPHRASE_PLACEHOLDER",
                     "SALT_PLACEHOLDER",
                     "SHA1",

@@ -13,6 +13,7 @@ Imports System.IO
 Imports LORVAVEX.EVRERA
 Imports LORVAVEX.EVRERA.Controls
 Imports LORVAVEX.MINETRA.WinForms.Chk_Net.Classes
+Imports CLS_SatelliteInfo = LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo
 Imports LORVAVEX.MINETRA.WinForms.Chk_Net.Forms
 Imports Ionic.Zip
 #End Region

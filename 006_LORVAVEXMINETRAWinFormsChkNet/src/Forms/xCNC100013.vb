@@ -14,7 +14,6 @@ Namespace Forms
 ''' proxy through to the install panel.
 ''' </summary>
 Public Class xCNC100013
-    Inherits eBookGeneralRibbonForm
 
 
     Dim GridCheckSelection As GridCheckMarksSelection

@@ -6,7 +6,6 @@ Imports LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects
 Namespace Forms
 Public Class xCNC120011
-    Inherits eBookGeneralRibbonForm
 
     Public Property ProjectInfo As CLS_ProjectInfo
 

@@ -4,7 +4,6 @@ Imports LORVAVEX.MINETRA.WinForms.Chk_Net.BaseClasses
 
 Namespace Forms
 Public Class xCNC140010
-    Inherits eBookGeneralRibbonForm
     Private m_LicenseInfo As CLS_LicenseInfo
     ''' <summary>
     ''' Stays Nothing until Accept succeeds with a valid license.

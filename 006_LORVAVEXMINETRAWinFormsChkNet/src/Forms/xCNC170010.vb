@@ -10,7 +10,6 @@ Namespace Forms
 ''' code. LicenseInfo and LicenseServiceProxy must be set before the form is shown.
 ''' </summary>
 Public Class xCNC170010
-    Inherits eBookGeneralRibbonForm
 
 #Region " Core Services Configuration "
     Private m_LicenseInfo As CLS_LicenseInfo

@@ -13,7 +13,6 @@ Namespace Forms
 ''' project name, database connection, administrator user, add-on programs, completion.
 ''' </summary>
 Public Class xCNC230010
-    Inherits eBookGeneralRibbonForm
 
     ''' <summary>
     ''' There is no backing field; the value lives on CreateProjectXtraUserControl1. It must be set

@@ -1,6 +1,7 @@
 Imports System.Threading
 
 Imports LORVAVEX.MINETRA.CoreFoundation.CHK_NET
+Imports LORVAVEX.MINETRA.WinForms.Chk_Net.Classes
 Imports LORVAVEX.MINETRA.WinForms.Chk_Net.Classes.CLS_SatelliteInstaller
 Imports LORVAVEX.MINETRA.WinForms.Chk_Net.Classes.CLS_Process
 Imports LORVAVEX.EVRERA.Controls

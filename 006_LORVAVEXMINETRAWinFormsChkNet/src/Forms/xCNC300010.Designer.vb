@@ -4,7 +4,7 @@ Imports DevExpress.XtraBars.Docking
 Namespace Forms
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class xCNC300010
-    Inherits LORVAVEX.EVRERA.Controls.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     'Form reemplaza a Dispose para limpiar la lista de componentes.
     <System.Diagnostics.DebuggerNonUserCode()>

@@ -47,7 +47,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://licensing.example/licenseservice/service.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:14380/licenseservice/service.asmx")>  _
         Public ReadOnly Property CHK_NETWinForms_LicenseService_Service() As String
             Get
                 Return CType(Me("CHK_NETWinForms_LicenseService_Service"),String)
@@ -57,7 +57,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://licensing.example/ProductsService/Service.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:14380/ProductsService/Service.asmx")>  _
         Public ReadOnly Property CHK_NETWinForms_v5_1_ProductsService_Service() As String
             Get
                 Return CType(Me("CHK_NETWinForms_v5_1_ProductsService_Service"),String)
@@ -67,7 +67,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://licensing.example/LicenseService2012/Service.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:14380/LicenseService2012/Service.asmx")>  _
         Public ReadOnly Property CHK_NETWinForms_v5_1_0_9_LicenseService2012_Service() As String
             Get
                 Return CType(Me("CHK_NETWinForms_v5_1_0_9_LicenseService2012_Service"),String)

@@ -30,7 +30,7 @@ Public Class xPWC250010
                     Me.Cursor = Cursors.WaitCursor
                     SetProgramMessage("Espre un momento...")
                     FormNameBarStaticItem.Caption = Me.Name
-                    dtUSUARIOS = Classes.CLS_USUARIO.GetAllUsuario_()
+                    dtUSUARIOS = LORVAVEX.EVRERA.Classes.CLS_USUARIO.GetAllUsuario_()
                     If m_MessageInfo Is Nothing Then
                         MessageInfo = New LORVAVEX.MINETRA.CoreFoundation.ABCP.EntityObjects.CLS_MessageInfo
                     End If

@@ -384,7 +384,7 @@ Public Class xESC200011
         End Try
     End Sub
 
-    Private Sub GroupsLookUpEdit_Properties_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles GroupsLookUpEdit.Properties.ButtonClick
+    Private Sub GroupsLookUpEdit_Properties_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles GroupsLookUpEdit.ButtonClick
         Try
             If e.Button.Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Delete Then
                 GroupsLookUpEdit.EditValue = Nothing

@@ -86,7 +86,7 @@ Public Class BuildHeaderFieldXtraUserControl
     ''' Hide only stores the flag and hides the Control.Hide method. AddControl, HideControl and
     ''' ShowControl apply it to Visible.
     ''' </summary>
-    Public Property Hide() As Boolean
+    Public Property Hide() As Boolean Implements iField.Hide
         Get
             Return _IsHide
         End Get
@@ -127,7 +127,7 @@ Public Class BuildHeaderFieldXtraUserControl
     ''' TabIndex hides the Windows Forms property and only stores _TabOrder. The tab-order spin edit
     ''' reads and writes MyBase.TabIndex instead, so the two values are separate.
     ''' </summary>
-    Public Property TabIndex As Integer
+    Public Property TabIndex As Integer Implements iField.TabIndex
         Get
             Return _TabOrder
         End Get

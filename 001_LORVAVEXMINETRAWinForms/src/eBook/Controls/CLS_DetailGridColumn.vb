@@ -35,7 +35,7 @@ Namespace eBook.Controls
         ''' so they hide those members. Code holding the object as GridColumn, the grid included,
         ''' sees the base values and never the ones kept here.
         ''' </summary>
-        Public Property DisplayFormat As String
+        Public Property DisplayFormat As String Implements iField.DisplayFormat
             Get
                 Return _DisplayFormatString
             End Get
@@ -49,7 +49,7 @@ Namespace eBook.Controls
         ''' Setting this stores the book field name only. The grid binds by the base FieldName,
         ''' which changes only when set through a GridColumn reference.
         ''' </summary>
-        Public Property FieldName As String
+        Public Property FieldName As String Implements iField.FieldName
             Get
                 Return _DBFieldName
             End Get
@@ -100,7 +100,7 @@ Namespace eBook.Controls
         Public Property TemplateId As Integer Implements iField.TemplateId
         Public Property Unique As Boolean Implements iField.Unique
         Public Property Validation As String Implements iField.Validation
-        Public Property View As Integer
+        Public Property View As Integer Implements iField.View
             Get
                 Return _LinkToView
             End Get

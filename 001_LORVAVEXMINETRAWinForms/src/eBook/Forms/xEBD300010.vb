@@ -1,4 +1,3 @@
-Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer
 
 Namespace eBook.Forms
@@ -29,9 +28,9 @@ Public Class xEBD300010
     Private Sub AddSimpleButton_Click(sender As Object, e As EventArgs) Handles AddSimpleButton.Click
         If InicialesTextEdit.Text.Trim = "" Then Return
         Try
-            Dim values As New List(Of CLS_FieldValues) From {
-                New CLS_FieldValues("IdGrupo", GrupoId.ToString, ModEnums.FieldType.Numero),
-                New CLS_FieldValues("Iniciales", InicialesTextEdit.Text.Trim, ModEnums.FieldType.Texto)}
+            Dim values As New List(Of CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
+                New CoreFoundation.Common.DataLayer.CLS_FieldValues("IdGrupo", GrupoId.ToString, ModEnums.FieldType.Numero),
+                New CoreFoundation.Common.DataLayer.CLS_FieldValues("Iniciales", InicialesTextEdit.Text.Trim, ModEnums.FieldType.Texto)}
             Functions.InsertinBook(UsersBookName, values)
             InicialesTextEdit.Text = ""
             LoadUsers()

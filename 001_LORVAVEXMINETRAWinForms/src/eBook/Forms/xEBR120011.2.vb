@@ -1,6 +1,7 @@
 Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
 Imports LORVAVEX.MINETRA.WinForms.eBook.Controls
+Imports LORVAVEX.MINETRA.WinForms.eBook.Reports
 
 Namespace eBook.Forms
 Partial Class xEBR120011

@@ -9,6 +9,7 @@ Imports DevExpress.XtraGrid.Views.Grid
 Imports LORVAVEX.MINETRA.Core.BusinessObjects
 Imports LORVAVEX.MINETRA.WinForms.eBook.Controls
 Imports LORVAVEX.EVRERA.BusinessLayer
+Imports LORVAVEX.MINETRA.WinForms.eBook.Reports
 
 Namespace eBook.Forms
     Partial Public Class xEBR120011

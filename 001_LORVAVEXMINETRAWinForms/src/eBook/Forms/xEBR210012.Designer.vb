@@ -6,6 +6,9 @@ Namespace eBook.Forms
 Partial Class xEBR210012
     Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
     'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
     'Se puede modificar usando el Diseñador de Windows Forms.  
     'No lo modifique con el editor de código.

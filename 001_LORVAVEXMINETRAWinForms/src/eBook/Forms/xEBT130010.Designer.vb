@@ -2,6 +2,9 @@ Namespace eBook.Forms
 Partial Class xEBT130010
     Inherits eBookGeneralRibbonForm
 
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.

@@ -363,7 +363,7 @@ Namespace CHK_NET.DataLayer
                     .WelraviaServer = CStr(row("CONFIGSERVER"))
                     .WelraviaUser = CStr(row("CONFIGUSER"))
 
-                    .RalriRabase = CStr(row("RALRIRABASE"))
+                    .MinetraDatabase = CStr(row("MINETRADATABASE"))
                     .MinetraPassword = CStr(row("MINETRAPASSWORD"))
                     .MinetraServer = CStr(row("MINETRASERVER"))
                     .MinetraUser = CStr(row("MINETRAUSER"))
@@ -467,7 +467,7 @@ Namespace CHK_NET.DataLayer
                     .WelraviaServer = PROCNASA.Components.CLS_AES.Decrypt(CStr(row("CONFIGSERVER")))
                     .WelraviaUser = PROCNASA.Components.CLS_AES.Decrypt(CStr(row("CONFIGUSER")))
 
-                    .RalriRabase = PROCNASA.Components.CLS_AES.Decrypt(CStr(row("RALRIRABASE")))
+                    .MinetraDatabase = PROCNASA.Components.CLS_AES.Decrypt(CStr(row("MINETRADATABASE")))
                     .MinetraPassword = PROCNASA.Components.CLS_AES.Decrypt(CStr(row("MINETRAPASSWORD")))
                     .MinetraServer = PROCNASA.Components.CLS_AES.Decrypt(CStr(row("MINETRASERVER")))
                     .MinetraUser = PROCNASA.Components.CLS_AES.Decrypt(CStr(row("MINETRAUSER")))

@@ -67,7 +67,7 @@ Public Class CLS_DOC_GRL01
     ''' empty strings, and FindBy trims DefValue of an instance built here.
     ''' </summary>
     Public Sub New()
-        Me.ConnectionString = SystemConnectionString
+        Me.ConnectionString = CONFIG.SystemConnectionString
         Me.m_DefValue = ""
         Me.m_DisplayFormat = ""
     End Sub
@@ -79,7 +79,7 @@ Public Class CLS_DOC_GRL01
     ''' with Id_Dato01 = 0.
     ''' </summary>
     Public Sub New(ByVal Id_Grl01 As Integer)
-        Me.ConnectionString = SystemConnectionString
+        Me.ConnectionString = CONFIG.SystemConnectionString
         Me.m_DefValue = ""
         Me.m_DisplayFormat = ""
         Call GetData(Id_Grl01)
@@ -90,7 +90,7 @@ Public Class CLS_DOC_GRL01
     ''' A missing column makes the DataRow indexer throw, and a Nothing row is rejected.
     ''' </summary>
     Public Sub New(ByVal Row As DataRow)
-        Me.ConnectionString = SystemConnectionString
+        Me.ConnectionString = CONFIG.SystemConnectionString
         Me.m_DefValue = ""
         Me.m_DisplayFormat = ""
         Call GetData(Row)

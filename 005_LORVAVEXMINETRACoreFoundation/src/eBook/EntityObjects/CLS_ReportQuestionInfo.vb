@@ -45,5 +45,14 @@ Namespace eBook.EntityObjects
             Public Const FiltroPadre = "FiltroPadre"
             Public Const AyudaMultiple = "AyudaMultiple"
         End Class
+
+        ''' <summary>
+        ''' The variables a question can take its value from (EnvironmentVariable): the Sinf process
+        ''' month and year.
+        ''' </summary>
+        Public Enum eEnviromentVariable
+            Mes = Common.EntityObjects.CLS_EnvironmentVariables.eVariable.MesProceso
+            Anio = Common.EntityObjects.CLS_EnvironmentVariables.eVariable.AnioProceso
+        End Enum
     End Class
 End Namespace

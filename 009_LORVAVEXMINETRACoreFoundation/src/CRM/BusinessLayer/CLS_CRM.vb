@@ -101,8 +101,8 @@ Public Class CLS_CRM
             CoreFoundation.eBook.BusinessLayer.DefaultBooks.Country.VerifyCountryData()
             CoreFoundation.eBook.BusinessLayer.DefaultBooks.State.VerifyStateData()
 
-            Dim mScheduleBal As New CLS_ScheduleBAL
-            mScheduleBal.VerifyDefaultSchedule()
+            Dim mScheduleBal As New eBook.BusinessLayer.InternalBooks.CLS_ScheduleConfigBAL
+            mScheduleBal.GetOrInstallDefaultSchedule()
 
             ' Base reports are verified before VerifyMenu runs, because VerifyMenu looks up report
             ' ids by name when it builds the Reportes branch.
@@ -216,7 +216,7 @@ Public Class CLS_CRM
             FieldBal.FieldName = "Ayuda1"
             FieldBal.SectionType = "E"c
             FieldBal.TemplateId = Book.TemplateId
-            Dim FCol As CLS_Template_Field_Collection = FieldBal.FindBy()
+            Dim FCol As CLS_Template_Field_Collection = CLS_Template_Fields.FindBy(FieldBal)
             If Not FCol Is Nothing AndAlso FCol.Count > 0 Then
                 FieldBal = FCol.Item(0)
                 ' An existing help link is never overwritten; only a field whose HelpId is still 0

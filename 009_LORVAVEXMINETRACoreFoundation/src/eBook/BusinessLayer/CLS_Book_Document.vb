@@ -550,7 +550,7 @@ Namespace eBook.BusinessLayer
                         If Not IsDBNull(Me.dtEnc.Rows(0).Item("cve_enc")) AndAlso
                                 IsNumeric(Me.dtEnc.Rows(0).Item("cve_enc")) AndAlso
                                 CInt(Me.dtEnc.Rows(0).Item("cve_enc")) > 0 Then
-                            Return CLS_IDRELACIONAL.DocumentisUsedinHelp(m_Book.HeaderTableName, CInt(Me.dtEnc.Rows(0).Item("cve_enc")))
+                            Return DataLayer.CLS_IDRELACIONAL.DocumentisUsedinHelp(m_Book.HeaderTableName, CInt(Me.dtEnc.Rows(0).Item("cve_enc")))
                         End If
                     End If
                 End If

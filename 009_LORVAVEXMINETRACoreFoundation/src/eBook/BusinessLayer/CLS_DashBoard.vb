@@ -283,8 +283,8 @@ Public Class CLS_DashBoard
                     WorkSpaceId = .Cvebloq20
                     Prompt = .Prompt20
                     CrystalReport = .crystalReports
-                    maximoDetalleElnoroERP = .maximoDetalleElnoroERP
-                    idReportElnoroERP = .idReportElnoroERP
+                    maximoDetalleElnoroERP = .maximoDetalleCaroneERP
+                    idReportElnoroERP = .idReportCaroneERP
                 End With
             End If
         Catch ex As Exception

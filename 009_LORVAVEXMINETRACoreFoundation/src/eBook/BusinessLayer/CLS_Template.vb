@@ -180,22 +180,22 @@ Public Class CLS_Template
 
 
     Sub New()
-        ConnectionString = SystemConnectionString
+        ConnectionString = CONFIG.SystemConnectionString
     End Sub
     ''' <summary>
     ''' The id and name overloads read through the data layer's own connection; only the
     ''' two-argument overload reads through the given connection string.
     ''' </summary>
     Sub New(ByVal Template_Id As Integer)
-        ConnectionString = SystemConnectionString
+        ConnectionString = CONFIG.SystemConnectionString
         getTemplate(Template_Id)
     End Sub
     Sub New(ByVal Template_Name As String)
-        ConnectionString = SystemConnectionString
+        ConnectionString = CONFIG.SystemConnectionString
         getTemplate(Template_Name)
     End Sub
     Sub New(ByVal Template As LORVAVEX.MINETRA.CoreFoundation.eBook.DataLayer.CLS_Template)
-        ConnectionString = SystemConnectionString
+        ConnectionString = CONFIG.SystemConnectionString
         getTemplate(Template)
     End Sub
     Sub New(ByVal Template_Id As Integer, ByVal pConnectionString As String)

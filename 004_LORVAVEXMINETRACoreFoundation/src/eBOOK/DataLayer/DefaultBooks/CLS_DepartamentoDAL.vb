@@ -21,5 +21,13 @@ Namespace eBOOK.DataLayer.DefaultBooks
             Return SqlHelper.ExecuteDatatable(String.Format("select NUM_DOC as Id, CveCtaContable, Descripcion from [{0}] where NUM_DOC > 0 order by CveCtaContable", TableName), ConnectionString)
         End Function
 
+        ''' <summary>
+        ''' Id of the help that binds FieldName of the departments book (BookName), created on first
+        ''' use with FieldDescription.
+        ''' </summary>
+        Public Shared Function GetBindingDepartamentos(ByVal BookName As String, ByVal FieldName As String, ByVal FieldDescription As String) As Integer
+            Return New CLS_TAB_EST().GetBindingId(BookName, FieldName, FieldDescription)
+        End Function
+
     End Class
 End Namespace

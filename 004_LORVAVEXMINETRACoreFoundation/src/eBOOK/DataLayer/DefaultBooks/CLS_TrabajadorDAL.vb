@@ -163,10 +163,10 @@ Namespace eBOOK.DataLayer.DefaultBooks
                         Dim oFieldValues As New List(Of CLS_FieldValues)
 
                         With Client
-                            oFieldValues.Add(New CLS_FieldValues("Calle", .Calle, Common.ModEnums.FieldType.Texto))
-                            oFieldValues.Add(New CLS_FieldValues("Clave", .Clave, Common.ModEnums.FieldType.Texto))
-                            oFieldValues.Add(New CLS_FieldValues("CodigoPostal", .CodigoPostal, Common.ModEnums.FieldType.Numero))
-                            oFieldValues.Add(New CLS_FieldValues("Colonia", .Colonia, Common.ModEnums.FieldType.Texto))
+                            oFieldValues.Add(New CLS_FieldValues("Calle", .Calle, ModEnums.FieldType.Texto))
+                            oFieldValues.Add(New CLS_FieldValues("Clave", .Clave, ModEnums.FieldType.Texto))
+                            oFieldValues.Add(New CLS_FieldValues("CodigoPostal", .CodigoPostal, ModEnums.FieldType.Numero))
+                            oFieldValues.Add(New CLS_FieldValues("Colonia", .Colonia, ModEnums.FieldType.Texto))
                             oFieldValues.Add(New CLS_FieldValues("CoreBusinessId", .CoreBusinessId, ModEnums.FieldType.Numero))
                             oFieldValues.Add(New CLS_FieldValues("Email", .Email, ModEnums.FieldType.Texto))
                             oFieldValues.Add(New CLS_FieldValues("Estado", .Estado, ModEnums.FieldType.Texto))
@@ -216,7 +216,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                             oFieldValues.Add(New CLS_FieldValues("num_doc", .Id, ModEnums.FieldType.Numero))
                             oFieldValues.Add(New CLS_FieldValues("Calle", .Calle, ModEnums.FieldType.Texto))
                             oFieldValues.Add(New CLS_FieldValues("Clave", .Clave, ModEnums.FieldType.Texto))
-                            oFieldValues.Add(New CLS_FieldValues("CodigoPostal", .CodigoPostal, Common.ModEnums.FieldType.Numero))
+                            oFieldValues.Add(New CLS_FieldValues("CodigoPostal", .CodigoPostal, ModEnums.FieldType.Numero))
                             oFieldValues.Add(New CLS_FieldValues("Colonia", .Colonia, ModEnums.FieldType.Texto))
                             oFieldValues.Add(New CLS_FieldValues("CoreBusinessId", .CoreBusinessId, ModEnums.FieldType.Numero))
                             oFieldValues.Add(New CLS_FieldValues("Email", .Email, ModEnums.FieldType.Texto))

@@ -20,6 +20,14 @@ Namespace eBOOK.DataLayer.DefaultBooks
 
         Public Const BookName As String = "eCountry"
 
+        ''' <summary>
+        ''' Search order (BaseField) of the country fields: the name, then the abbreviation.
+        ''' </summary>
+        Public Enum eFields
+            Name = 1
+            Abbreviation = 2
+        End Enum
+
 #Region "Propiedades"
         Protected m_Id As Integer
         Public Property Id() As Integer

@@ -2878,7 +2878,7 @@ Public Class CLS_CuentaContableBAL
 
             ' The wait form is shown modally over a throwaway parent form. The Finally block below
             ' is what guarantees it closes.
-            SplashScreenManager.ShowForm(New System.Windows.Forms.Form(), GetType(WaitForm1), True, True, False)
+            SplashScreenManager.ShowForm(New System.Windows.Forms.Form(), GetType(DevExpress.XtraWaitForm.WaitForm), True, True, False)
             If SplashScreenManager.Default IsNot Nothing Then SplashScreenManager.Default.SetWaitFormDescription("Creando Books CFDI Versión 3.3")
             '================================================
             'eConfigGral

@@ -1,4 +1,5 @@
 Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
 
 
 Namespace eBook.BusinessLayer.DefaultBooks

@@ -204,7 +204,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' </summary>
         Public Function DownloadLayoutFile(ByVal OlapCube As CLS_OLAPCubeInfo, ByVal TempDirectory As String) As String
             Try
-                Dim fa As New BusinessLayer.InternalBooks.CLS_FileAttach
+                Dim fa As New BusinessLayer.CLS_FileAttach
                 fa.ConnectionString = ConnectionString
                 Dim fileInfo = fa.GetFileAttach(LayoutSectionName, OlapCube.Id, False)
 
