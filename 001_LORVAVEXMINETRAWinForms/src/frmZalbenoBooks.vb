@@ -116,24 +116,24 @@ Public Class frmZalbenoBooks
                 lblInfo.Text = "Cargando información: " & bookName
                 Application.DoEvents()
             End If
-            Dim oBook As New eBOOK.BusinessLayer.CLS_Book
-            Dim bookInfo As New eBook.EntityObjects.CLS_BookInfo
+            Dim oBook As New CoreFoundation.eBook.BusinessLayer.CLS_Book
+            Dim bookInfo As New CoreFoundation.eBook.EntityObjects.CLS_BookInfo
             bookInfo = Nothing
             bookInfo = oBook.GetBook(bookName)
 
             If bookInfo Is Nothing Then 'creando nuevo libro
 
                 Dim plantillaID As Integer = 0
-                Dim oPlan As New eBook.BusinessLayer.CLS_Template(bookName)
+                Dim oPlan As New CoreFoundation.eBook.BusinessLayer.CLS_Template(bookName)
                 ' A template Id of 0 is taken as none found under this name, so a new one is
                 ' inserted; otherwise the existing Id is reused.
                 If oPlan IsNot Nothing AndAlso oPlan.Id = 0 Then
-                    Dim oPlantilla As New eBOOK.DataLayer.CLS_CONF_DOC
+                    Dim oPlantilla As New CoreFoundation.eBook.DataLayer.CLS_CONF_DOC
                     oPlantilla.Desc_Doc = bookName
                     oPlantilla.Estatus = "A"c
                     oPlantilla.Version = "1.0.0.0"
                     oPlantilla.Alto_Pnlenc = 256
-                    oPlantilla.Tipo_Doc = eBook.EntityObjects.CLS_TemplateInfo.eType.Separated
+                    oPlantilla.Tipo_Doc = CoreFoundation.eBook.EntityObjects.CLS_TemplateInfo.eType.Separated
                     plantillaID = oPlantilla.Insert()
                 Else 'ya existe plantilla
                     plantillaID = oPlan.Id
@@ -142,9 +142,9 @@ Public Class frmZalbenoBooks
 
                 Dim BloqId As Integer = 0
 
-                Dim oBloq As New eBOOK.DataLayer.CLS_Conf_Bloq
+                Dim oBloq As New CoreFoundation.eBook.DataLayer.CLS_Conf_Bloq
 
-                bookInfo = New eBook.EntityObjects.CLS_BookInfo
+                bookInfo = New CoreFoundation.eBook.EntityObjects.CLS_BookInfo
                 With bookInfo
                     .Description = bookName
                     .HeaderTableName = bookName
@@ -222,7 +222,7 @@ Public Class frmZalbenoBooks
                 Result = 0
                 ' Block 57, for example, gives dbDETdbDET57's name as "dbDET57".
                 Dim detailTable = String.Format("dbDET{0}", BloqId)
-                Dim oMaestra As New eBOOK.DataLayer.CLS_MAESTRA
+                Dim oMaestra As New CoreFoundation.eBook.DataLayer.CLS_MAESTRA
                 Result = oMaestra.CreateTabDet(detailTable, plantillaID)
 
 
@@ -230,7 +230,7 @@ Public Class frmZalbenoBooks
                 Dim Result As Integer = 0
 
 
-                Dim oBloq As New eBOOK.DataLayer.CLS_Conf_Bloq
+                Dim oBloq As New CoreFoundation.eBook.DataLayer.CLS_Conf_Bloq
 
                 bookInfo.IsForModule = True
                 bookInfo.ModuleName = "Zalbeno"
@@ -247,16 +247,16 @@ Public Class frmZalbenoBooks
                 End If
 
                 ''va la plantilla
-                Dim oPlan As New eBook.BusinessLayer.CLS_Template(bookInfo.TemplateId)
+                Dim oPlan As New CoreFoundation.eBook.BusinessLayer.CLS_Template(bookInfo.TemplateId)
                 Dim Result2 As Integer = 0
                 If oPlan IsNot Nothing Then
                     ' Only a stored template (Id above 0) is updated and has its fields rebuilt.
                     If oPlan.Id > 0 Then
-                        Dim oPlantilla As New eBOOK.DataLayer.CLS_CONF_DOC
+                        Dim oPlantilla As New CoreFoundation.eBook.DataLayer.CLS_CONF_DOC
                         oPlantilla.Cve_Doc = oPlan.Id
                         oPlantilla.Desc_Doc = oPlan.Description
                         oPlantilla.Version = "1.0.0.0"
-                        oPlantilla.Tipo_Doc = eBook.EntityObjects.CLS_TemplateInfo.eType.Separated
+                        oPlantilla.Tipo_Doc = CoreFoundation.eBook.EntityObjects.CLS_TemplateInfo.eType.Separated
                         Result2 = oPlantilla.Update()
                         conviertePlantilla(oPlan, bookInfo)
                     End If
@@ -271,7 +271,7 @@ Public Class frmZalbenoBooks
     ''' Rebuilds the template's fields from the current header and detail columns. The old rows are
     ''' deleted first, so a rerun does not duplicate fields.
     ''' </summary>
-    Private Sub conviertePlantilla(ByVal TemplateInfo As eBook.BusinessLayer.CLS_Template, ByVal bookInfo As eBook.EntityObjects.CLS_BookInfo)
+    Private Sub conviertePlantilla(ByVal TemplateInfo As CoreFoundation.eBook.BusinessLayer.CLS_Template, ByVal bookInfo As CoreFoundation.eBook.EntityObjects.CLS_BookInfo)
         Dim Str_Query As String = ""
         Dim headerTable As DataTable = Nothing, detailTable As DataTable = Nothing
 
@@ -304,7 +304,7 @@ Public Class frmZalbenoBooks
                        nameField = "BLQPADRE" Or nameField = "CONT_ENC" Then
                     Else
                         Dim agregó As Boolean = True
-                        Dim tField As New eBook.BusinessLayer.CLS_Template_Fields
+                        Dim tField As New CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields
                         ' Header fields stack 20 apart from Y=20, so the third sits at 60.
                         ' TabIndex equals Y, so tab order follows column order.
                         cCoordY += 20
@@ -363,7 +363,7 @@ Public Class frmZalbenoBooks
                        nameField = "USUARIO" Or nameField = "CONT_DET" Then
                     Else
                         Dim agregó As Boolean = True
-                        Dim tField As New eBook.BusinessLayer.CLS_Template_Fields
+                        Dim tField As New CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields
 
                         ' Detail fields all share position 0,0, TabIndex 5 and width 112.
                         tField.Coord_X = 0
@@ -412,7 +412,7 @@ Public Class frmZalbenoBooks
     ''' Numbers rows that lack NUM_DOC, sets the next folio, and installs the insert trigger that
     ''' keeps numbering.
     ''' </summary>
-    Private Sub FieldNumDoc(ByVal bookInfo As eBook.EntityObjects.CLS_BookInfo)
+    Private Sub FieldNumDoc(ByVal bookInfo As CoreFoundation.eBook.EntityObjects.CLS_BookInfo)
         Try
             ' Names are matched case-sensitively after trimming.
             If bookInfo.Name.ToString.Trim = "dbBITACORA_USUARIOS" Or bookInfo.Name.ToString.Trim = "dbTBCHECADAS" Or bookInfo.Name.ToString.Trim = "dbTRABNOMI_HIST" Or bookInfo.Name.ToString.Trim = "dbTBCHECA" Or bookInfo.Name.ToString.Trim = "dbTRABACUM_M" Or bookInfo.Name.ToString.Trim = "dbTRABAJAD_HIST" Then
@@ -486,8 +486,8 @@ Public Class frmZalbenoBooks
     ''' not found. They share one Try, so a failure stops the remaining ones.
     ''' </summary>
     Private Sub revisaBooksDuplicados()
-        Dim oBook As New eBOOK.BusinessLayer.CLS_Book
-        Dim bookInfo As New eBook.EntityObjects.CLS_BookInfo
+        Dim oBook As New CoreFoundation.eBook.BusinessLayer.CLS_Book
+        Dim bookInfo As New CoreFoundation.eBook.EntityObjects.CLS_BookInfo
         Try
 
             bookInfo = Nothing
@@ -496,9 +496,9 @@ Public Class frmZalbenoBooks
                 Dim Result As Integer = 0
 
 
-                Dim oBloq As New eBOOK.DataLayer.CLS_Conf_Bloq
+                Dim oBloq As New CoreFoundation.eBook.DataLayer.CLS_Conf_Bloq
                 bookInfo.Name = "xHijos"
-                bookInfo.Status = eBook.EntityObjects.CLS_BookInfo.eStatus.Disabled
+                bookInfo.Status = CoreFoundation.eBook.EntityObjects.CLS_BookInfo.eStatus.Disabled
                 bookInfo.IsForModule = True
                 bookInfo.ModuleName = "Zalbeno"
                 Result = oBloq.Update(bookInfo)
@@ -510,9 +510,9 @@ Public Class frmZalbenoBooks
                 Dim Result As Integer = 0
 
 
-                Dim oBloq As New eBOOK.DataLayer.CLS_Conf_Bloq
+                Dim oBloq As New CoreFoundation.eBook.DataLayer.CLS_Conf_Bloq
                 bookInfo.Name = "xtipo curso"
-                bookInfo.Status = eBook.EntityObjects.CLS_BookInfo.eStatus.Disabled
+                bookInfo.Status = CoreFoundation.eBook.EntityObjects.CLS_BookInfo.eStatus.Disabled
                 bookInfo.IsForModule = True
                 bookInfo.ModuleName = "Zalbeno"
                 Result = oBloq.Update(bookInfo)
@@ -524,9 +524,9 @@ Public Class frmZalbenoBooks
                 Dim Result As Integer = 0
 
 
-                Dim oBloq As New eBOOK.DataLayer.CLS_Conf_Bloq
+                Dim oBloq As New CoreFoundation.eBook.DataLayer.CLS_Conf_Bloq
                 bookInfo.Name = "xTipo de Movimiento"
-                bookInfo.Status = eBook.EntityObjects.CLS_BookInfo.eStatus.Disabled
+                bookInfo.Status = CoreFoundation.eBook.EntityObjects.CLS_BookInfo.eStatus.Disabled
                 bookInfo.IsForModule = True
                 bookInfo.ModuleName = "Zalbeno"
                 Result = oBloq.Update(bookInfo)

@@ -8,7 +8,7 @@ Imports LORVAVEX.MINETRA.WinForms.eBook
 ''' one return record with a detail per document and advances the series folio.
 ''' </summary>
 Public Class xEBD530010
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Public ReportBAL As New BusinessLayer.CLS_ReportBAL
 

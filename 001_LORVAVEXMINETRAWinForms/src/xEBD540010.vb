@@ -13,7 +13,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 Imports LORVAVEX.MINETRA.WinForms.ABCP.Forms
 Public Class xEBD540010
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Private PasosFlujoTrabajoBAL As New CLS_PasosFlujoDeTrabajoBAL
     Private FirmaDelDocumento As eBook.CLS_FIrmaDeDocumento

@@ -21,6 +21,8 @@ Namespace DevExpress.XtraBars
         [Default] = 0
         Left = 1
         Right = 2
+        Near = 3
+        Far = 4
     End Enum
 
     Public Enum BarDockStyle
@@ -333,7 +335,7 @@ Namespace DevExpress.XtraBars
         Friend Function MakeView(ByVal link As BarItemLink, ByVal inMenu As Boolean, ByVal large As Boolean, ByVal images As Object, ByVal largeImages As Object) As ToolStripItem
             Dim v = CreateView(link, inMenu, large)
             v.Tag = New ViewInfo With {.Link = link, .Images = images, .LargeImages = largeImages, .Large = large, .InMenu = inMenu}
-            If Alignment = BarItemLinkAlignment.Right AndAlso Not inMenu Then v.Alignment = ToolStripItemAlignment.Right
+            If (Alignment = BarItemLinkAlignment.Right OrElse Alignment = BarItemLinkAlignment.Far) AndAlso Not inMenu Then v.Alignment = ToolStripItemAlignment.Right
             If Not TypeOf v Is ToolStripControlHost AndAlso Not TypeOf v Is ToolStripDropDownItem Then
                 AddHandler v.Click, Sub(s, e) OnClick(link)
             ElseIf TypeOf v Is ToolStripMenuItem Then
@@ -805,6 +807,11 @@ Namespace DevExpress.XtraBars
         Friend Sub OnChanged()
             RaiseEvent Changed(Me, EventArgs.Empty)
         End Sub
+
+        ' As in the product, For Each gives its links as Object.
+        Public Shadows Function GetEnumerator() As IEnumerator
+            Return MyBase.GetEnumerator()
+        End Function
 
         Public Overloads Function Add(ByVal item As BarItem) As BarItemLink
             Return Insert(Count, item)

@@ -701,9 +701,8 @@ Namespace DevExpress.XtraEditors
         Private Sub ShowValue()
             m_Setting = True
             Try
-                Dim rows = TryCast(DataSource, IList)
                 Dim index = -1
-                If rows IsNot Nothing AndAlso m_EditValue IsNot Nothing AndAlso Not IsDBNull(m_EditValue) Then
+                If DataSource IsNot Nothing AndAlso m_EditValue IsNot Nothing AndAlso Not IsDBNull(m_EditValue) Then
                     Dim row = m_Properties.GetDataSourceRowByKeyValue(m_EditValue)
                     If row IsNot Nothing Then index = Items.IndexOf(row)
                     If index < 0 AndAlso row IsNot Nothing Then
@@ -1421,8 +1420,21 @@ Namespace DevExpress.XtraEditors
         Public Property CheckStyle As CheckStyles
         Public Property CheckMode As CheckMode
 
+        ' Raised once the item shows its new state (the Windows Forms event comes before).
+        Public Shadows Event ItemCheck As DevExpress.XtraEditors.Controls.ItemCheckEventHandler
+
         Public Sub New()
             CheckOnClick = True
+        End Sub
+
+        Protected Overrides Sub OnItemCheck(ice As System.Windows.Forms.ItemCheckEventArgs)
+            MyBase.OnItemCheck(ice)
+            Dim e As New DevExpress.XtraEditors.Controls.ItemCheckEventArgs(ice.Index, ice.NewValue)
+            If IsHandleCreated Then
+                BeginInvoke(New Action(Sub() RaiseEvent ItemCheck(Me, e)))
+            Else
+                RaiseEvent ItemCheck(Me, e)
+            End If
         End Sub
 
         Public ReadOnly Property CheckedItemsCount As Integer

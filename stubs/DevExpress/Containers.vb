@@ -1445,13 +1445,27 @@ Namespace DevExpress.XtraBars.Docking
             End Get
         End Property
 
+        Public Event RegisterDockPanel As DockPanelEventHandler
+
         Public Function AddPanel(ByVal dock As DockingStyle) As DockPanel
-            Dim p As New DockPanel With {.DockManager = Me}
-            p.Dock = dock
-            Form?.Controls.Add(p)
-            RootPanels.Add(p)
-            Return p
+            Return AddPanel(dock, New DockPanel)
         End Function
+
+        ' Docks a panel on the form, raising RegisterDockPanel.
+        Public Function AddPanel(ByVal dock As DockingStyle, ByVal panel As DockPanel) As DockPanel
+            panel.DockManager = Me
+            panel.Dock = dock
+            Form?.Controls.Add(panel)
+            If Not RootPanels.Contains(panel) Then RootPanels.Add(panel)
+            RaiseEvent RegisterDockPanel(Me, New DockPanelEventArgs(panel))
+            Return panel
+        End Function
+
+        Public Sub RemovePanel(ByVal panel As DockPanel)
+            If panel Is Nothing Then Return
+            RootPanels.Remove(panel)
+            panel.Parent?.Controls.Remove(panel)
+        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub

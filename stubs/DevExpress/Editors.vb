@@ -208,19 +208,54 @@ Namespace DevExpress.XtraEditors
         Public Property OwnerEdit As PopupContainerEdit
     End Class
 
-    ' Panel1 and Panel2 side by side (Horizontal, the default) or one above the other.
-    Public Class SplitContainerControl
-        Inherits SplitContainer
-
-        Private m_Position As Integer = -1
-        Private m_Horizontal As Boolean = True
+    Public Class SplitGroupPanel
+        Inherits Panel
 
         Public ReadOnly Property Appearance As New AppearanceObject
+        Public Property ShowCaption As Boolean
+
+        Public Sub New()
+            AddHandler Appearance.Changed, Sub(s, e) Appearance.ApplyTo(Me)
+        End Sub
+    End Class
+
+    ' Panel1 and Panel2 side by side (Horizontal, the default) or one above the other, with a splitter
+    ' between; SplitterPosition is the size of the fixed panel.
+    Public Class SplitContainerControl
+        Inherits Panel
+        Implements ISupportInitialize
+
+        Private ReadOnly m_Splitter As New Splitter
+        Private m_Position As Integer = 100
+        Private m_Horizontal As Boolean = True
+        Private m_FixedPanel As SplitFixedPanel = SplitFixedPanel.Panel1
+        Private m_Visibility As SplitPanelVisibility = SplitPanelVisibility.Both
+        Private m_Arranging As Boolean
+
+        Public ReadOnly Property Panel1 As New SplitGroupPanel
+        Public ReadOnly Property Panel2 As New SplitGroupPanel
+        Public ReadOnly Property Appearance As New AppearanceObject
         Public ReadOnly Property LookAndFeel As New UserLookAndFeel
-        Public Property FixedPanel As SplitFixedPanel = SplitFixedPanel.Panel1
         Public Property ShowCaption As Boolean
         Public Property CollapsePanel As SplitCollapsePanel
-        Public Property PanelVisibility As SplitPanelVisibility = SplitPanelVisibility.Both
+        Public Property IsSplitterFixed As Boolean
+
+        Public Event SplitterPositionChanged As EventHandler
+        Public Event SplitterMoved As EventHandler
+
+        Public Sub New()
+            Controls.Add(Panel2)
+            Controls.Add(m_Splitter)
+            Controls.Add(Panel1)
+            AddHandler m_Splitter.SplitterMoved, Sub(s, e)
+                                                     If m_Arranging Then Return
+                                                     Dim fixedPanel = If(m_FixedPanel = SplitFixedPanel.Panel2, Panel2, Panel1)
+                                                     m_Position = If(m_Horizontal, fixedPanel.Width, fixedPanel.Height)
+                                                     RaiseEvent SplitterMoved(Me, EventArgs.Empty)
+                                                     RaiseEvent SplitterPositionChanged(Me, EventArgs.Empty)
+                                                 End Sub
+            Arrange()
+        End Sub
 
         Public Property Horizontal As Boolean
             Get
@@ -228,44 +263,93 @@ Namespace DevExpress.XtraEditors
             End Get
             Set(value As Boolean)
                 m_Horizontal = value
-                Orientation = If(value, Orientation.Vertical, Orientation.Horizontal)
-                ApplyPosition()
+                Arrange()
             End Set
         End Property
 
         Public Property SplitterPosition As Integer
             Get
-                Return If(m_Position >= 0, m_Position, SplitterDistance)
+                Return m_Position
             End Get
             Set(value As Integer)
-                m_Position = value
-                ApplyPosition()
+                m_Position = Math.Max(0, value)
+                Arrange()
+                RaiseEvent SplitterPositionChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
+
+        Public Property FixedPanel As SplitFixedPanel
+            Get
+                Return m_FixedPanel
+            End Get
+            Set(value As SplitFixedPanel)
+                m_FixedPanel = value
+                Arrange()
+            End Set
+        End Property
+
+        Public Property PanelVisibility As SplitPanelVisibility
+            Get
+                Return m_Visibility
+            End Get
+            Set(value As SplitPanelVisibility)
+                m_Visibility = value
+                Arrange()
             End Set
         End Property
 
         Public Property Collapsed As Boolean
             Get
-                Return Panel1Collapsed OrElse Panel2Collapsed
+                Return m_Visibility <> SplitPanelVisibility.Both
             End Get
             Set(value As Boolean)
-                If CollapsePanel = SplitCollapsePanel.Panel2 Then Panel2Collapsed = value Else Panel1Collapsed = value
+                PanelVisibility = If(Not value, SplitPanelVisibility.Both, If(CollapsePanel = SplitCollapsePanel.Panel1, SplitPanelVisibility.Panel2, SplitPanelVisibility.Panel1))
             End Set
         End Property
 
-        Private Sub ApplyPosition()
-            If m_Position < 0 Then Return
-            Dim total = If(Orientation = Orientation.Vertical, Width, Height)
-            If m_Position > 0 AndAlso m_Position < total - SplitterWidth Then
-                Try
-                    SplitterDistance = m_Position
-                Catch ex As Exception
-                End Try
-            End If
+        Private Sub Arrange()
+            If m_Arranging Then Return
+            m_Arranging = True
+            SuspendLayout()
+            Try
+                Dim fixedPanel As SplitGroupPanel = If(m_FixedPanel = SplitFixedPanel.Panel2, Panel2, Panel1)
+                Dim other As SplitGroupPanel = If(fixedPanel Is Panel1, Panel2, Panel1)
+                Dim side As DockStyle
+                If m_Horizontal Then
+                    side = If(fixedPanel Is Panel1, DockStyle.Left, DockStyle.Right)
+                Else
+                    side = If(fixedPanel Is Panel1, DockStyle.Top, DockStyle.Bottom)
+                End If
+                Panel1.Visible = m_Visibility <> SplitPanelVisibility.Panel2
+                Panel2.Visible = m_Visibility <> SplitPanelVisibility.Panel1
+                m_Splitter.Visible = m_Visibility = SplitPanelVisibility.Both
+                If m_Visibility = SplitPanelVisibility.Both Then
+                    other.Dock = DockStyle.Fill
+                    fixedPanel.Dock = side
+                    m_Splitter.Dock = side
+                    If m_Horizontal Then fixedPanel.Width = m_Position Else fixedPanel.Height = m_Position
+                    Controls.SetChildIndex(other, 0)
+                    Controls.SetChildIndex(m_Splitter, 1)
+                    Controls.SetChildIndex(fixedPanel, 2)
+                Else
+                    Panel1.Dock = DockStyle.Fill
+                    Panel2.Dock = DockStyle.Fill
+                End If
+                m_Splitter.Enabled = Not IsSplitterFixed
+            Finally
+                ResumeLayout()
+                m_Arranging = False
+            End Try
         End Sub
 
-        Protected Overrides Sub OnSizeChanged(e As EventArgs)
-            MyBase.OnSizeChanged(e)
-            ApplyPosition()
+        Public Sub SwapPanels()
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            Arrange()
         End Sub
     End Class
 
@@ -372,11 +456,9 @@ Namespace DevExpress.XtraEditors
 
         Public Property ImageList As Object
             Get
-                Return m_Button.ImageList
+                Return m_Images
             End Get
             Set(value As Object)
-                Dim il = TryCast(value, ImageList)
-                If il IsNot Nothing Then m_Button.ImageList = il
                 m_Images = value
                 ApplyIndex()
             End Set
@@ -457,6 +539,24 @@ Namespace DevExpress.XtraEditors
                 ElseIf value = ImageLocation.MiddleCenter Then
                     ImageAlign = ContentAlignment.MiddleCenter
                 End If
+            End Set
+        End Property
+
+        Public Shadows Property ImageList As Object
+            Get
+                Return ImageOptions.ImageList
+            End Get
+            Set(value As Object)
+                ImageOptions.ImageList = value
+            End Set
+        End Property
+
+        Public Shadows Property ImageIndex As Integer
+            Get
+                Return ImageOptions.ImageIndex
+            End Get
+            Set(value As Integer)
+                ImageOptions.ImageIndex = value
             End Set
         End Property
 

@@ -361,6 +361,16 @@ Namespace DevExpress.XtraGrid
 
     Public Class GridGroupSummaryItemCollection
         Inherits GridSummaryItemCollection
+
+        Public Overloads Function Add(ByVal summaryType As SummaryItemType, ByVal fieldName As String, ByVal showInGroupColumnFooter As GridColumn) As GridGroupSummaryItem
+            Return Add(summaryType, fieldName, showInGroupColumnFooter, "")
+        End Function
+
+        Public Overloads Function Add(ByVal summaryType As SummaryItemType, ByVal fieldName As String, ByVal showInGroupColumnFooter As GridColumn, ByVal displayFormat As String) As GridGroupSummaryItem
+            Dim i As New GridGroupSummaryItem(summaryType, fieldName, showInGroupColumnFooter, displayFormat)
+            Add(i)
+            Return i
+        End Function
     End Class
 
     Public Class GridColumnSummaryItemCollection
@@ -731,6 +741,12 @@ Namespace DevExpress.XtraGrid.Columns
             Next
         End Sub
 
+        Public Overloads Function Add() As GridColumn
+            Dim c = m_View.CreateColumn()
+            Add(c)
+            Return c
+        End Function
+
         Public Function AddField(ByVal fieldName As String) As GridColumn
             Dim c = m_View.CreateColumn()
             c.FieldName = fieldName
@@ -850,6 +866,24 @@ Namespace DevExpress.XtraGrid.Columns
 
         Public Property LayoutViewField As DevExpress.XtraGrid.Views.Layout.LayoutViewField
         Public ReadOnly Property OptionsField As New DevExpress.XtraGrid.Views.Layout.OptionsField
+    End Class
+
+End Namespace
+
+Namespace DevExpress.XtraEditors.Repository
+
+    ' A lookup whose popup is a grid view; the stand-in's editor shows DisplayMember like LookUpEdit.
+    Public Class RepositoryItemGridLookUpEdit
+        Inherits RepositoryItemLookUpEditBase
+
+        Public Property View As DevExpress.XtraGrid.Views.Grid.GridView = New DevExpress.XtraGrid.Views.Grid.GridView
+        Public Property PopupView As DevExpress.XtraGrid.Views.Base.ColumnView
+        Public Property ImmediatePopup As Boolean
+        Public Property PopupFilterMode As Integer
+    End Class
+
+    Public Class RepositoryItemSearchLookUpEdit
+        Inherits RepositoryItemGridLookUpEdit
     End Class
 
 End Namespace

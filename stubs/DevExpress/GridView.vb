@@ -304,6 +304,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property ScrollStyle As Integer
         Public Property LevelIndent As Integer = -1
         Public Property ChildGridLevelName As String = ""
+        Public Property BestFitMaxRowCount As Integer = -1
 
         Public Event RowStyle As RowStyleEventHandler
         Public Event RowCellStyle As RowCellStyleEventHandler

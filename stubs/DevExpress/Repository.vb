@@ -107,6 +107,7 @@ Namespace DevExpress.XtraEditors.Controls
         Search = 17
         Clear = 18
         Separator = 19
+        [Default] = 20
     End Enum
 
     Public Enum PictureStoreMode
@@ -1371,6 +1372,15 @@ Namespace DevExpress.XtraEditors.Repository
                 Return Me.FirstOrDefault(Function(r) r.Name = name)
             End Get
         End Property
+
+        ' A new repository item of the editor named ("CheckEdit", "LookUpEdit" ...).
+        Public Overloads Function Add(ByVal editorName As String) As RepositoryItem
+            Dim t = GetType(RepositoryItem).Assembly.GetType("DevExpress.XtraEditors.Repository.RepositoryItem" & editorName, False, True)
+            If t Is Nothing OrElse Not GetType(RepositoryItem).IsAssignableFrom(t) Then Throw New ArgumentException("Unknown editor: " & editorName)
+            Dim item = DirectCast(Activator.CreateInstance(t), RepositoryItem)
+            Add(item)
+            Return item
+        End Function
     End Class
 
     Public Class PersistentRepository

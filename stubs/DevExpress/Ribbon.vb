@@ -511,6 +511,10 @@ Namespace DevExpress.XtraBars.Ribbon
             Return Pages.GetPageByName(name)
         End Function
 
+        Public Sub SelectPage(ByVal page As RibbonPage)
+            SelectedPage = page
+        End Sub
+
         Friend Sub RequestRebuild()
             If m_Init > 0 OrElse m_Pending Then Return
             If IsHandleCreated Then

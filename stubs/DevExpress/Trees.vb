@@ -472,6 +472,14 @@ Namespace DevExpress.XtraTreeList
             ExportToXls(filePath)
         End Sub
 
+        Public Sub ExportToXls(ByVal filePath As String, ByVal options As Object)
+            ExportToXls(filePath)
+        End Sub
+
+        Public Sub ExportToXlsx(ByVal filePath As String, ByVal options As Object)
+            ExportToXls(filePath)
+        End Sub
+
         Friend Sub OnColumnsChanged()
             If m_Init > 0 Then Return
             For Each n In AllNodes()

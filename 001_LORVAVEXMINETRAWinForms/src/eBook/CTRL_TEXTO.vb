@@ -14,13 +14,13 @@ Public Class CTRL_TEXTO
 #End Region
 
 #Region "   NEW"
-    Public Sub New(ByVal Field As MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields, ByVal DocumentUI As BusinessLayer.CLS_Book_Document)
+    Public Sub New(ByVal Field As MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields, ByVal DocumentUI As CLS_Book_Document)
         MyBase.New(DocumentUI)
         InitializeComponent()
         Me.m_objField = Field
     End Sub
 
-    Public Sub New(ByVal Id As Integer, ByVal DocumentUI As BusinessLayer.CLS_Book_Document)
+    Public Sub New(ByVal Id As Integer, ByVal DocumentUI As CLS_Book_Document)
         MyBase.New(DocumentUI)
         InitializeComponent()
         Me.setFieldConfig(Id)

@@ -1,6 +1,6 @@
 Namespace eBook
 Partial Class EC200020
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     'Form reemplaza a Dispose para limpiar la lista de componentes.
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

@@ -11,7 +11,7 @@ Imports System.Text
 
 Namespace eBook
 Public Class xEBB140017
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
 #Region "Eventos secundarios"
 #Region "Form"

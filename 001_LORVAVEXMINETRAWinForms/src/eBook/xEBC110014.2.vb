@@ -12,7 +12,7 @@ Imports DevExpress.XtraWaitForm
 
 Namespace eBook
 Partial Public Class xEBC110014
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
 #Region "Variables"
     Protected m_objBook As CLS_BookInfo

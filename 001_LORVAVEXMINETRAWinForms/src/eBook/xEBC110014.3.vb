@@ -12,7 +12,7 @@ Imports LORVAVEX.EVRERA.EventArguments
 
 Namespace eBook
 Partial Public Class xEBC110014
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Protected m_Template As CLS_Template
     Public tbcEncabezado As DevExpress.XtraTab.XtraTabControl

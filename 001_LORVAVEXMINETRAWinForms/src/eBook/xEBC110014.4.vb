@@ -14,7 +14,7 @@ Imports LORVAVEX.MINETRA.BusinessLayer.Finance
 
 Namespace eBook
 Partial Public Class xEBC110014
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
 #Region "Declaraciones de Variables"
 

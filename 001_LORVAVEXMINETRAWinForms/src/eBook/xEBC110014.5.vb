@@ -15,7 +15,7 @@ Imports LORVAVEX.MINETRA.Utils
 
 Namespace eBook
 Partial Public Class xEBC110014
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
 #Region "Declaración de Variables"
 

@@ -13,7 +13,7 @@ Imports LORVAVEX.EVRERA.[GLOBAL]
 
 Namespace eBook
 Partial Public Class xEBC110014
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
 #Region "Members"
     'El objeto de negocios

@@ -7,7 +7,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer
 
 Namespace eBook
 Partial Public Class xEBC110014
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Friend WithEvents pnlDetail As System.Windows.Forms.Panel
     Friend WithEvents dgvSummatories As System.Windows.Forms.DataGridView

@@ -19,7 +19,7 @@ Namespace eBook
 ''' the same template, or moves them there.
 ''' </summary>
 Public Class xEBP160011
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
 #Region " Constants "
 

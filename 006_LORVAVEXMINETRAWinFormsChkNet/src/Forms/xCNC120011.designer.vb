@@ -65,7 +65,7 @@ Partial Class xCNC120011
         'RibbonControl
         '
         Me.RibbonControl.ExpandCollapseItem.Id = 0
-        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.ExitBarButtonItem, Me.Skin_Colors_RibbonGalleryBarItem, Me.SelectionBarButtonItem})
+        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.ExitBarButtonItem, Me.SelectionBarButtonItem})
         Me.RibbonControl.LargeImages = Me.LargeImageCollection
         Me.RibbonControl.MaxItemId = 10
         Me.RibbonControl.Pages.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPage() {Me.PrincipalRibbonPage})

@@ -208,15 +208,15 @@ Public Class xCNC270010
             If config IsNot Nothing Then
                 Select Case config.BackupFrecuency
 
-                    Case CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo.backupsFrecuency.Disabled
+                    Case CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo.backupsFrecuency.Nunca
                         ' Checked raises CheckedChanged only when the value changes, so doBackup
                         ' is also set directly.
                         doBackupCheckEdit.Checked = False
                         InstalProcess.doBackup = False
-                    Case CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo.backupsFrecuency.EveryUpdate
+                    Case CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo.backupsFrecuency.Siempre
                         doBackupCheckEdit.Checked = True
                         InstalProcess.doBackup = True
-                    Case CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo.backupsFrecuency.Daily
+                    Case CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo.backupsFrecuency.PorDia
                         Dim serviceProxy As New CoreFoundation.Chk_Net.BusinessLayer.CLS_LicenseServiceProxy
                         serviceProxy.LicenseServiceActive()
                         Dim _projectInfo = serviceProxy.GetProject(CInt(PROCNASA.GLOBAL.CONFIG.ProjectCode))

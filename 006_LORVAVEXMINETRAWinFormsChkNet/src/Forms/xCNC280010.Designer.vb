@@ -438,7 +438,7 @@ Partial Class xCNC280010
         Me.KeyPreview = True
         Me.Name = "xCNC280010"
         Me.ProgramadorAutor = "Pedro Ramos"
-        Me.ProgramadorUltimaModificación = "Mario Soto"
+        Me.ProgramadorUltimaModificacion = "Mario Soto"
         Me.SizeGripStyle = System.Windows.Forms.SizeGripStyle.Hide
         Me.Text = "Asistente de Actualización  Producto"
         CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).EndInit()

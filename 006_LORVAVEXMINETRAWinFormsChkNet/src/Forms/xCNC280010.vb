@@ -153,15 +153,15 @@ Public Class xCNC280010
                 ' A missing config, or a frequency not listed here, leaves the checkbox at its
                 ' designer default (unchecked) and doBackup untouched.
                 Select Case ClientConfig.BackupFrecuency
-                    Case CLS_WelraviaConfigurationInfo.backupsFrecuency.never
+                    Case CLS_WelraviaConfigurationInfo.backupsFrecuency.Nunca
                         ' doBackup is set explicitly as well, because CheckedChanged does not fire
                         ' when Checked already has the assigned value.
                         doBackupCheckEdit.Checked = False
                         InstalProcess.doBackup = False
-                    Case CLS_WelraviaConfigurationInfo.backupsFrecuency.always
+                    Case CLS_WelraviaConfigurationInfo.backupsFrecuency.Siempre
                         doBackupCheckEdit.Checked = True
                         InstalProcess.doBackup = True
-                    Case CLS_WelraviaConfigurationInfo.backupsFrecuency.daily
+                    Case CLS_WelraviaConfigurationInfo.backupsFrecuency.PorDia
                         Dim LicProxy = New CLS_LicenseServiceProxy()
                         LicProxy.LicenseServiceActive()
                         ' A ProjectCode that is not numeric throws here, and Load's catch shows

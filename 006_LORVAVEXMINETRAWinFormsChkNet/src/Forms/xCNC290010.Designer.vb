@@ -80,7 +80,7 @@ Partial Class xCNC290010
         Me.KeyPreview = True
         Me.Name = "xCNC290010"
         Me.ProgramadorAutor = "Carlos Mendez"
-        Me.ProgramadorUltimaModificación = "Carlos Mendez"
+        Me.ProgramadorUltimaModificacion = "Carlos Mendez"
         Me.Text = "Historial de Actualizaciones"
         CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ClientPanel, System.ComponentModel.ISupportInitialize).EndInit()

@@ -46,7 +46,6 @@ Public Class xCNM100011
             End If
             gCONFIG = PROCNASA.[GLOBAL].CONFIG
             LicenseServiceProxy = New CLS_LicenseServiceProxy
-            LicenseServiceProxy.LicenseServiceActive()
         Catch ex As Exception
             MessageBox.Show(String.Format("{0}: {1}", NameOf(xCNM100011_Load), ex.Message))
         Finally

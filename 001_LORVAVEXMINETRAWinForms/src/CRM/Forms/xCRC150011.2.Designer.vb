@@ -1,6 +1,6 @@
 Namespace CRM.Forms
 Partial Class xCRC150011
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Friend WithEvents FirstSplitterControl As DevExpress.XtraEditors.SplitterControl
     Friend WithEvents StatsLayoutControl As DevExpress.XtraLayout.LayoutControl

@@ -17,7 +17,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.HES.Sucede.EntityObjects
 Imports DevExpress.XtraBars.Ribbon
 Namespace CRM.Forms
 Partial Public Class xCRC150011
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     ''' <summary>
     ''' identificador unico del cliente 'schema vs'

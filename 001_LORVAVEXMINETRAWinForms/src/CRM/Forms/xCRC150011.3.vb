@@ -1,6 +1,6 @@
 Namespace CRM.Forms
 Partial Public Class xCRC150011
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Private Sub SaveBarButtonItem_ItemClick_1(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles SaveBarButtonItem.ItemClick
         ' The flag blocks re-entry while a save is running, such as a second click or a change

@@ -6,7 +6,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.CRM.EntityObjects
 Namespace CRM.Forms
 
 Partial Public Class xCRC150011
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
 #Region " Methods "
 

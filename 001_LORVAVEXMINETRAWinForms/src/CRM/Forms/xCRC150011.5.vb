@@ -13,7 +13,7 @@ Imports LORVAVEX.MINETRA.WinForms.Procesos.Controls
 
 Namespace CRM.Forms
 Partial Public Class xCRC150011
-     Inherits eBookGeneralRibbonForm
+     Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
      Private Const ProgramName As String = "CRM"
      Private Const SectionName As String = "ClientEdit"

@@ -4,7 +4,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.CRM.EntityObjects
 Namespace CRM.Forms
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Public Class xCRC150011
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer

@@ -1,7 +1,7 @@
 Namespace Welravia.Forms
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class xESC320010
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
 
     'Form reemplaza a Dispose para limpiar la lista de componentes.

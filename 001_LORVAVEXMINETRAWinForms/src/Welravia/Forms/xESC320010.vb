@@ -164,13 +164,13 @@ Public Class xESC320010
                         'aqui se le asocia el logo en la clase logo minetra 
                         'Cuando solo se quiera modificar la imgen del logo 
                         If Not String.IsNullOrEmpty(m_objConfig.LogoFileName) AndAlso Not m_objConfig.LogoFileData Is Nothing Then
-                            Dim objFileAttach As New eBook.BusinessLayer.CLS_FileAttach
+                            Dim objFileAttach As New CoreFoundation.eBook.BusinessLayer.CLS_FileAttach
                             ' There is a single attachment under key "LogoMinetra" with Id 1. It
                             ' is created on first use and updated in place afterwards.
-                            Dim objComunicado As eBook.EntityObjects.CLS_FileAttachInfo = objFileAttach.GetFileAttach("LogoMinetra", 1, False)
+                            Dim objComunicado As CoreFoundation.eBook.EntityObjects.CLS_FileAttachInfo = objFileAttach.GetFileAttach("LogoMinetra", 1, False)
 
                             If objComunicado Is Nothing Then
-                                objComunicado = New eBook.EntityObjects.CLS_FileAttachInfo With
+                                objComunicado = New CoreFoundation.eBook.EntityObjects.CLS_FileAttachInfo With
                                     {
                                     .ProgramSec = "LogoMinetra",
                                     .IdSec = "1",

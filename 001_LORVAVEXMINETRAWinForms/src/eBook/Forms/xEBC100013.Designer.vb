@@ -5,6 +5,8 @@ Imports DevExpress.Utils
 Namespace eBook.Forms
 Partial Class xEBC100013
     Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
+    ' The container of the components InitializeComponent creates (not declared in the sources).
+    Private components As System.ComponentModel.IContainer
 
     'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
     'Se puede modificar usando el Diseñador de Windows Forms.  

@@ -6,7 +6,7 @@ Imports DevExpress.XtraEditors
 Imports LORVAVEX.MINETRA.CoreFoundation.MinetraToolService
 Namespace eBook.Forms
 Partial Public Class xEBC850010
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Friend WithEvents FirstSplitterControl As DevExpress.XtraEditors.SplitterControl
     Friend WithEvents StatsLayoutControl As DevExpress.XtraLayout.LayoutControl

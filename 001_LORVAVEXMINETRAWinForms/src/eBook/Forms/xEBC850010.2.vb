@@ -8,7 +8,7 @@ Imports DevExpress.XtraBars
 
 Namespace eBook.Forms
     Partial Public Class xEBC850010
-        Inherits eBookGeneralRibbonForm
+        Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
         Private ContactDataset As CLS_BookDataset 'The contact dataset
         Private IntegradorConfig As CLS_IntegradorConfigInfo

@@ -11,7 +11,7 @@ Imports LORVAVEX.EVRERA.EventArguments
 
 Namespace eBook.Forms
 Partial Public Class xEBC850010
-	Inherits eBookGeneralRibbonForm
+	Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
 #Region "Variables locales"
 

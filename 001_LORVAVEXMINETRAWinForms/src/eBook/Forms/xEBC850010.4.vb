@@ -9,7 +9,7 @@ Namespace eBook.Forms
 
 
 Partial Public Class xEBC850010
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
 
 #Region " Special Events "

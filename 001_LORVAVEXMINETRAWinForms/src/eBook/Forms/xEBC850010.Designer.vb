@@ -5,7 +5,9 @@ Imports DevExpress.XtraEditors
 Namespace eBook.Forms
 Partial Class xEBC850010
 
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
+    ' The container of the components InitializeComponent creates (not declared in the sources).
+    Private components As System.ComponentModel.IContainer
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.

@@ -13,7 +13,7 @@ Imports LORVAVEX.MINETRA.WinForms.Schedule.Forms
 
 Namespace eBook.Forms
 Partial Public Class xEBC850010
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
 #Region "Propiedades"
 

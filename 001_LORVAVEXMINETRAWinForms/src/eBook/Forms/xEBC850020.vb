@@ -6,7 +6,7 @@ Namespace eBOOK.Forms
 ''' </summary>
 ''' <remarks></remarks>
 Partial Public Class xEBC850020
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     'Capas
     Private IntegratorConfigBal As New CoreFoundation.eBOOK.BusinessLayer.InternalBooks.CLS_IntegratorConfig_BAL

@@ -8,7 +8,7 @@ Imports LORVAVEX.MINETRA.WinForms.eBOOK.Ribbon
 
 Namespace eBOOK.Forms
 Public Class xEBC860020
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
 #Region "Eventos"
 

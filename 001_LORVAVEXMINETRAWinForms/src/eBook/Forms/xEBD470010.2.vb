@@ -72,7 +72,7 @@ Partial Public Class xEBD470010
 #End Region
 
 #Region "Barra de Herramientas"
-    Private Sub SaveBarButtonItem_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub SaveBarButtonItem_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles SaveBarButtonItem.ItemClick
         If bEnableEvents = True Then
             Try
                 bEnableEvents = False
@@ -185,7 +185,7 @@ Partial Public Class xEBD470010
         End If
     End Sub
 
-    Private Sub tsbAcceptParameter_Click(sender As Object, e As EventArgs)
+    Private Sub tsbAcceptParameter_Click(sender As Object, e As EventArgs) Handles tsbAcceptParameter.Click
         Try
             'Validamos los cambios realizados al parámetro antes de aceptarlos
             If Not ParameterConfigurationIsValid() Then Exit Sub
@@ -221,7 +221,7 @@ Partial Public Class xEBD470010
         End Try
     End Sub
 
-    Private Sub tsbCancelParameter_Click(sender As Object, e As EventArgs)
+    Private Sub tsbCancelParameter_Click(sender As Object, e As EventArgs) Handles tsbCancelParameter.Click
         Try
             'Revertimos los cambios que están pendientes
             Me.CancelControlCurrentEdit(Me.ParameterNameTextEdit, "Text")
@@ -316,15 +316,15 @@ Partial Public Class xEBD470010
         End Try
     End Sub
 
-    Private Sub XMLFileButtonEdit_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub XMLFileButtonEdit_DoubleClick(sender As Object, e As EventArgs) Handles XMLFileButtonEdit.DoubleClick
         SelectFile()
     End Sub
 
-    Private Sub XMLFileButtonEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs)
+    Private Sub XMLFileButtonEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles XMLFileButtonEdit.ButtonClick
         SelectFile()
     End Sub
 
-    Private Sub DesignerBarButtonItem_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub DesignerBarButtonItem_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles DesignerBarButtonItem.ItemClick
         If bEnableEvents = True Then
             Try
                 bEnableEvents = False
@@ -377,7 +377,7 @@ Partial Public Class xEBD470010
             End Try
         End If
     End Sub
-    Private Sub ParamsBarButtonItem_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub ParamsBarButtonItem_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles ParamsBarButtonItem.ItemClick
         If bEnableEvents = True Then
             Try
                 bEnableEvents = False

@@ -111,19 +111,19 @@ Public Class xEBD560020
     Public Sub CargarCamposPadre()
         Try
             Dim _Book As New CLS_Book
-            Dim _BookInfo As eBook.EntityObjects.CLS_BookInfo = _Book.GetBook(Me.IntegratorConfigInfo.BookName)
-            Dim _Template As New eBook.BusinessLayer.CLS_Template(_BookInfo.TemplateId)
+            Dim _BookInfo As CoreFoundation.eBook.EntityObjects.CLS_BookInfo = _Book.GetBook(Me.IntegratorConfigInfo.BookName)
+            Dim _Template As New CoreFoundation.eBook.BusinessLayer.CLS_Template(_BookInfo.TemplateId)
             Dim _BookFields As CLS_Template_Field_Collection = CLS_Template_Field_Collection.SortFieldsByTabIndex(CLS_Template_Field_Collection.getTemplateFields(_Template.Id))
             Dim _TemplateFields As CLS_Template_Field_Collection = CLS_Template_Field_Collection.getBaseFields(_Template.Fields)
             Dim _FixedFields As CLS_Template_Field_Collection = _Book.GetFixedFields("E")
             ' Without template fields the lookup keeps whatever source it had.
             If _BookFields Is Nothing Then Exit Sub
-            Dim _lstFields = New List(Of eBook.BusinessLayer.CLS_Template_Fields)
+            Dim _lstFields = New List(Of CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields)
             ' The first fixed header field is always listed first, ahead of the template's header
             ' fields.
             _lstFields.Add(_FixedFields(0))
             'Agrego las secciones de tipo encabezado
-            For Each _Field As eBook.BusinessLayer.CLS_Template_Fields In _BookFields
+            For Each _Field As CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields In _BookFields
                 If _Field.SectionType = "E" Then _lstFields.Add(_Field)
             Next
             With Me.ParentFieldNameLookUpEdit.Properties
@@ -143,7 +143,7 @@ Public Class xEBD560020
         Try
             ' Clearing the selection also clears the related list, so a stale related choice
             ' cannot stay selectable.
-            Dim _ParentField As eBook.BusinessLayer.CLS_Template_Fields = CType(Me.ParentFieldNameLookUpEdit.GetSelectedDataRow(), eBook.BusinessLayer.CLS_Template_Fields)
+            Dim _ParentField As CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields = CType(Me.ParentFieldNameLookUpEdit.GetSelectedDataRow(), CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields)
             If _ParentField Is Nothing Then
                 Me.FieldNameLookUpEdit.Properties.DataSource = Nothing
                 Return
@@ -152,22 +152,22 @@ Public Class xEBD560020
             ' time to match the help table's lower-case column names.
             Me.FieldNameLookUpEdit.Properties.Columns(0).FieldName = "fieldname"
             Me.FieldNameLookUpEdit.Properties.Columns(1).FieldName = "fielddescription"
-            Dim _FieldType As eBook.BusinessLayer.CLS_Template_Fields.eFieldTypes
+            Dim _FieldType As CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields.eFieldTypes
             ' Any other type string leaves _FieldType at its default enum value.
             Select Case _ParentField.FieldType
                 Case "TEXTO"
-                    _FieldType = eBook.BusinessLayer.CLS_Template_Fields.eFieldTypes.Carateres
+                    _FieldType = CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields.eFieldTypes.Carateres
                 Case "NUMERO"
-                    _FieldType = eBook.BusinessLayer.CLS_Template_Fields.eFieldTypes.Numero
+                    _FieldType = CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields.eFieldTypes.Numero
                 Case "FECHA"
-                    _FieldType = eBook.BusinessLayer.CLS_Template_Fields.eFieldTypes.Fecha
+                    _FieldType = CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields.eFieldTypes.Fecha
                 Case "CLAVE"
-                    _FieldType = eBook.BusinessLayer.CLS_Template_Fields.eFieldTypes.Clave
+                    _FieldType = CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields.eFieldTypes.Clave
             End Select
             Dim m_Book As New CLS_Book
-            Dim _Book As eBook.EntityObjects.CLS_BookInfo = m_Book.GetBook(Me.IntegratorPageInfo.BookName)
+            Dim _Book As CoreFoundation.eBook.EntityObjects.CLS_BookInfo = m_Book.GetBook(Me.IntegratorPageInfo.BookName)
             If _Book IsNot Nothing Then
-                Dim _HelpBasic As DataTable = CLS_BasicHelps.GetFieldHelpTable(_Book.TemplateId, eBook.BusinessLayer.Mod_Enums.eSectionType.Encabezado, _FieldType, False)
+                Dim _HelpBasic As DataTable = CLS_BasicHelps.GetFieldHelpTable(_Book.TemplateId, CoreFoundation.eBook.BusinessLayer.Mod_Enums.eSectionType.Encabezado, _FieldType, False)
                 'Buscar los encabezados que no han sido utilizados en el libro de integración
                 Dim _NewHelpFields As DataTable = Nothing
                 ' Rows are only filtered when there is help data and FieldsRelations exists.
@@ -202,7 +202,7 @@ Public Class xEBD560020
     End Sub
     Public Sub CargarCamposRelacionalesReporte()
         Try
-            Dim _ParentField As eBook.BusinessLayer.CLS_Template_Fields = CType(Me.ParentFieldNameLookUpEdit.GetSelectedDataRow(), eBook.BusinessLayer.CLS_Template_Fields)
+            Dim _ParentField As CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields = CType(Me.ParentFieldNameLookUpEdit.GetSelectedDataRow(), CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields)
             If _ParentField Is Nothing Then
                 Me.FieldNameLookUpEdit.Properties.DataSource = Nothing
                 Return
@@ -210,15 +210,15 @@ Public Class xEBD560020
             Me.FieldNameLookUpEdit.Properties.Columns(0).FieldName = "FilterName"
             Me.FieldNameLookUpEdit.Properties.Columns(1).FieldName = "FilterPrompt"
             'Cargar los parametros del reporte
-            Dim _ReportBal As New eBook.BusinessLayer.CLS_ReportBAL
+            Dim _ReportBal As New CoreFoundation.eBook.BusinessLayer.CLS_ReportBAL
             Dim _ReportId As Integer = _ReportBal.GetId(Me.IntegratorPageInfo.ReportKey)
-            Dim _ReportVariables As List(Of eBook.EntityObjects.CLS_ReportQuestionInfo) = _ReportBal.GetReportVariables(_ReportId)
-            Dim _HelpFields As New List(Of eBook.EntityObjects.CLS_ReportQuestionInfo)
+            Dim _ReportVariables As List(Of CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo) = _ReportBal.GetReportVariables(_ReportId)
+            Dim _HelpFields As New List(Of CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo)
             ' With no variables or no FieldsRelations, _HelpFields stays empty but is still bound
             ' below, so the related list empties. The book path keeps its old list in that case.
             If _ReportVariables IsNot Nothing AndAlso _ReportVariables.Count > 0 AndAlso Me.IntegratorPageInfo.FieldsRelations IsNot Nothing Then
                 'Buscar los encabezados que no han sido utilizados en el libro de integración
-                For Each _ReportVariable As eBook.EntityObjects.CLS_ReportQuestionInfo In _ReportVariables
+                For Each _ReportVariable As CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo In _ReportVariables
                     Dim _AlreadyExists = Me.IntegratorPageInfo.FieldsRelations.Find(Function(x) Not String.IsNullOrWhiteSpace(x.FieldName) AndAlso
                                                                                                   Not String.IsNullOrWhiteSpace(_ReportVariable.FilterName) AndAlso
                                                                                                       x.FieldName.Trim().Equals(_ReportVariable.FilterName.Trim(), StringComparison.OrdinalIgnoreCase))

@@ -1,7 +1,7 @@
 Namespace eBOOK.Forms
     <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
     Partial Public Class xEBD600010
-        Inherits eBookGeneralRibbonForm
+        Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
         'Form overrides dispose to clean up the component list.
         <System.Diagnostics.DebuggerNonUserCode()>

@@ -21,7 +21,7 @@ Imports System.Drawing.Imaging
 
 Namespace eBOOK.Forms
     Partial Public Class xEBD600010
-        Inherits eBookGeneralRibbonForm
+        Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
         Public Sub New()
 

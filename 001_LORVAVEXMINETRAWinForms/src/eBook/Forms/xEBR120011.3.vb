@@ -2,6 +2,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
 Imports LORVAVEX.MINETRA.WinForms.eBook.Controls
+Imports LORVAVEX.MINETRA.WinForms.eBook.Reports
 
 Namespace eBook.Forms
 Partial Public Class xEBR120011

@@ -85,6 +85,9 @@ Partial Public Class xEBR210012
                         ReportDescriptionTextEdit.EditValue = m_ReportInfo.Description
                         GenerateXlsCheckEdit.Checked = m_ReportInfo.GenerateXls
                         ActualizarPorChkCheckEdit.EditValue = m_ReportInfo.ActualizarPorChk
+                        ' Save writes SQLStatement back from this editor, so it starts with the
+                        ' report's statement.
+                        SqlStatementMemoEdit.Text = m_ReportInfo.SQLStatement
 
                         ' The refresh-by-checkbox option is shown only for Lista and Estandar
                         ' reports.
@@ -184,7 +187,9 @@ Partial Public Class xEBR210012
         GetHelp(sender)
     End Sub
 
-    Private Sub ParameterHelpTextEdit_DoubleClick(sender As Object, e As EventArgs) Handles ParameterHelpTextEdit.DoubleClick
+    ' HelpTextEdit_DoubleClick handles the double click (guarded by bEnableEvents); joining this one too
+    ' opened the help twice.
+    Private Sub ParameterHelpTextEdit_DoubleClick(sender As Object, e As EventArgs)
         GetHelp(sender)
     End Sub
 

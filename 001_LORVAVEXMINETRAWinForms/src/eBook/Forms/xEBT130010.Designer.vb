@@ -1,6 +1,6 @@
 Namespace eBook.Forms
 Partial Class xEBT130010
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     'Requerido por el Diseñador de Windows Forms
     Private components As System.ComponentModel.IContainer

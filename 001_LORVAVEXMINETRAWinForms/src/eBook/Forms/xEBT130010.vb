@@ -5,7 +5,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 
 Namespace eBook.Forms
 Partial Public Class xEBT130010
-    Inherits eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Friend WithEvents ObligatorioGridColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents ReadOnlyGridColumn As DevExpress.XtraGrid.Columns.GridColumn
@@ -260,7 +260,9 @@ Partial Public Class xEBT130010
         GetHelp(sender)
     End Sub
 
-    Private Sub ParameterHelpTextEdit_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ParameterHelpTextEdit.DoubleClick
+    ' HelpTextEdit_DoubleClick handles the double click (guarded by bEnableEvents); joining this one too
+    ' opened the help twice.
+    Private Sub ParameterHelpTextEdit_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
         GetHelp(sender)
     End Sub
 

@@ -1203,7 +1203,7 @@ Public Class CLS_DOC_GRL01
                     Where = " where " & Where
                 End If
                 strsql = "select * from dbDoc_grl01 " & Where
-                dt = SqlHelper.ExecuteDatatable(strsql, SystemConnectionString)
+                dt = SqlHelper.ExecuteDatatable(strsql, CONFIG.SystemConnectionString)
                 If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                     ' ReDim col(-1) creates an empty array. Each row then grows it by one with
                     ' ReDim Preserve, which copies the array, so three rows pass through lengths
@@ -1799,7 +1799,7 @@ Public Class CLS_DOC_GRL01
                 ' The column list has to match the properties filled in the loop below; any other
                 ' column named here is ignored.
                 strsql = "select id_dato01, dato_gen, nombre, idx_tab, tipo_sec, f_obs, multiple from dbDoc_grl01 " & Where
-                dt = SqlHelper.ExecuteDatatable(strsql, SystemConnectionString)
+                dt = SqlHelper.ExecuteDatatable(strsql, CONFIG.SystemConnectionString)
                 If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                     ReDim col(-1)
                     For Each row As DataRow In dt.Rows

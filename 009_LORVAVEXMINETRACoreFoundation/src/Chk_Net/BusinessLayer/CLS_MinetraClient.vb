@@ -22,7 +22,7 @@ Namespace Chk_Net.BusinessLayer
 
             Try
                 Dim LicenseService As New BusinessLayer.CLS_LicenseServiceProxy
-                Dim LicenseOwner As MinetraLicenseService.CLS_ClientInfo = LicenseService.GetLicenseOwner(LicenseId)
+                Dim LicenseOwner As CHK_NET.EntityObjects.CLS_ClientInfo = LicenseService.GetLicenseOwner(LicenseId)
                 If LicenseOwner IsNot Nothing Then
                     ReturnVal = New CLS_ClientInfo
                     With LicenseOwner

@@ -302,7 +302,7 @@ Public Class CLS_iDigitalizador_DoctosDAL
 
     Public Function AttachFile(ByVal DigitalDocumentsInfo As eBook.EntityObjects.InternalBooks.CLS_iDigitalizador_DoctosInfo) As Integer
         Dim ProcnasaFileAttachInfo As New eBook.EntityObjects.CLS_FileAttachInfo
-        Dim ProcnasaFileAttach As New eBook.BusinessLayer.CLS_FileAttach
+        Dim ProcnasaFileAttach As New DataLayer.CLS_FileAttach
 
         Try
             Dim strProgramSec As String = "@Digitalizacion"

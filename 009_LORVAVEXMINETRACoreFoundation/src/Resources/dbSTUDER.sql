@@ -1,0 +1,135 @@
+-- Welravia (configuration) database: system tables.
+-- Written from the tables and columns the CoreFoundation data classes read and write.
+
+CREATE TABLE [dbo].[JOINTIPOS] (
+    [ID] int NOT NULL,
+    [IDPADRE01] int NULL,
+    [TIPO01] int NULL,
+    [ARCHIVO01] nvarchar(80) NULL,
+    [DESCCT01] nvarchar(30) NULL,
+    [DESCLG01] nvarchar(200) NULL,
+    [PARAM01] nvarchar(50) NULL,
+    [RUTA02] nvarchar(80) NULL,
+    [ICON02] nvarchar(80) NULL
+);
+
+CREATE TABLE [dbo].[dbDBEXEC02] (
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [TIPO02] nvarchar(10) NULL,
+    [RUTA02] nvarchar(80) NULL,
+    [ICON02] nvarchar(80) NULL,
+    CONSTRAINT [PK_dbDBEXEC02] PRIMARY KEY ([ID])
+);
+
+CREATE TABLE [dbo].[dbDBFILE01] (
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [IDPADRE01] int NULL,
+    [TIPO01] int NULL,
+    [ARCHIVO01] nvarchar(300) NULL,
+    [DESCCT01] nvarchar(50) NULL,
+    [DESCLG01] nvarchar(200) NULL,
+    [PARAM01] nvarchar(50) NULL,
+    [ICONO01] image NULL,
+    [FHAALTA01] datetime NULL,
+    [FHAMOD01] datetime NULL,
+    [USRALTA01] nvarchar(50) NULL,
+    [USRMOD01] nvarchar(50) NULL,
+    [FHAFILE01] datetime NULL,
+    [FILELEN01] int NULL,
+    [FILE01] image NULL,
+    CONSTRAINT [PK_dbDBFILE01] PRIMARY KEY ([ID])
+);
+
+CREATE TABLE [dbo].[dbNIVMEN00] (
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [IDPADRE00] int NULL,
+    [CLAVES00] nvarchar(10) NULL,
+    [OPCION00] nvarchar(35) NULL,
+    [DESCRI00] nvarchar(50) NULL,
+    [ACTIVA00] bit NOT NULL,
+    [SISTEM00] int NULL,
+    [PERMIT00] int NULL,
+    [ACCESO00] bit NULL,
+    CONSTRAINT [PK_dbNIVMEN00] PRIMARY KEY ([ID])
+);
+
+CREATE TABLE [dbo].[dbBITACORA] (
+    [ID] numeric(18,0) IDENTITY(1,1) NOT NULL,
+    [USERBITA] numeric(18,0) NULL,
+    [HORABITA] nvarchar(14) NULL,
+    [FHABITA] smalldatetime NULL,
+    [TIPOBITA] numeric(18,0) NULL,
+    [DESCBITA] nvarchar(150) NULL,
+    [NETBITA] nvarchar(50) NULL,
+    CONSTRAINT [PK_dbBITACORA] PRIMARY KEY ([ID])
+);
+
+CREATE TABLE [dbo].[dbCONFIG99] (
+    [ID] numeric(18,0) IDENTITY(1,1) NOT NULL,
+    [NOMBRE] nvarchar(50) NULL,
+    [DIRECCION] nvarchar(50) NULL,
+    [EMPRESA] nvarchar(50) NULL,
+    [NOMBREIMG] nvarchar(20) NULL,
+    [IMAGEN] image NULL,
+    [LogoFileName] nvarchar(500) NULL,
+    [LogoFileData] varbinary(max) NULL,
+    [smtpserver] nvarchar(100) NULL,
+    [smtpport] int NULL,
+    [smtplogin] nvarchar(50) NULL,
+    [smtppass] nvarchar(50) NULL,
+    [adminemail] nvarchar(300) NULL,
+    [respavisos] int NULL,
+    [respdias] int NULL,
+    [respdirect] nvarchar(100) NULL,
+    [BackupFrecuency] int NULL,
+    [smtpssl] bit NULL,
+    [isproxy] bit NULL,
+    [proxyserver] nvarchar(100) NULL,
+    [proxyport] int NULL,
+    [proxydomain] nvarchar(100) NULL,
+    [proxylogin] nvarchar(50) NULL,
+    [proxypass] nvarchar(50) NULL,
+    [optiontypeid] int NULL,
+    [istraining] bit NULL,
+    [LastProductionProjectId] int NULL,
+    [username] nvarchar(50) NULL,
+    CONSTRAINT [PK_dbCONFIG99] PRIMARY KEY ([ID])
+);
+
+CREATE TABLE [dbo].[dbPERMITMENU] (
+    [ID] numeric(18,0) IDENTITY(1,1) NOT NULL,
+    [INICPW] nvarchar(10) NULL,
+    [ID_ITEM] numeric(18,0) NULL,
+    [permiso] bit NULL,
+    CONSTRAINT [PK_dbPERMITMENU] PRIMARY KEY ([ID])
+);
+
+CREATE TABLE [dbo].[dbPPOSITIONMENU] (
+    [ID] numeric(18,0) IDENTITY(1,1) NOT NULL,
+    [CVEPUESS] nvarchar(6) NULL,
+    [ID_ITEM] numeric(18,0) NULL,
+    [permiso] bit NULL,
+    CONSTRAINT [PK_dbPPOSITIONMENU] PRIMARY KEY ([ID])
+);
+
+CREATE TABLE [dbo].[dbGROUPMENU] (
+    [ID] numeric(18,0) IDENTITY(1,1) NOT NULL,
+    [GROUP_NAME] nvarchar(50) NULL,
+    [ID_ITEM] numeric(18,0) NULL,
+    [permiso] bit NULL,
+    CONSTRAINT [PK_dbGROUPMENU] PRIMARY KEY ([ID])
+);
+
+CREATE TABLE [dbo].[dbCONF_ACCESODIREC] (
+    [ID] numeric(18,0) IDENTITY(1,1) NOT NULL,
+    [NOMBRE] nvarchar(50) NULL,
+    [DESCRIPCION] nvarchar(200) NULL,
+    [ARCHIVO] nvarchar(200) NULL,
+    [FILENAME] nvarchar(50) NULL,
+    [PARAMETROS] nvarchar(100) NULL,
+    [IDFILE] int NULL,
+    [COORDX] int NULL,
+    [COORDY] int NULL,
+    [USUARIO] nvarchar(50) NULL,
+    CONSTRAINT [PK_dbCONF_ACCESODIREC] PRIMARY KEY ([ID])
+);

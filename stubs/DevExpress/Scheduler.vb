@@ -1,0 +1,1232 @@
+' Stand-in for DevExpress (DevExpress.XtraScheduler and its .UI, .Drawing parts), see README.
+' A plain stand-in: the storage makes its appointments from the rows of Appointments.DataSource (by the
+' mappings), and the scheduler lists them (start, end, subject) so that its forms open and the code runs.
+' The calendar views, drawing and the product's appointment forms are not made.
+Imports System.ComponentModel
+Imports DevExpress.Utils
+Imports DevExpress.XtraEditors
+Imports DevExpress.XtraEditors.Repository
+
+Namespace DevExpress.XtraScheduler
+
+    Public Enum UsedAppointmentType
+        None = 0
+        All = 1
+        Custom = 2
+        NonRecurring = 3
+        Recurring = 4
+    End Enum
+
+    Public Enum AppointmentConflictsMode
+        Allowed = 0
+        Forbidden = 1
+        Custom = 2
+    End Enum
+
+    Public Enum AllowDisplayAppointmentForm
+        [Auto] = 0
+        Always = 1
+        Never = 2
+    End Enum
+
+    Public Enum AllowDisplayAppointmentDependencyForm
+        [Auto] = 0
+        Always = 1
+        Never = 2
+    End Enum
+
+    Public Enum SchedulerGroupType
+        None = 0
+        [Date] = 1
+        Resource = 2
+    End Enum
+
+    Public Enum SchedulerViewType
+        Day = 0
+        Week = 1
+        Month = 2
+        WorkWeek = 3
+        Timeline = 4
+        FullWeek = 5
+        Gantt = 6
+        Agenda = 7
+        Year = 8
+    End Enum
+
+    Public Enum FieldValueType
+        [Object] = 0
+        [String] = 1
+        [Integer] = 2
+        [Decimal] = 3
+        [DateTime] = 4
+        [Boolean] = 5
+        Duration = 6
+        Text = 7
+    End Enum
+
+    Public Enum DXColorSavingType
+        [Default] = 0
+        OleColor = 1
+        ArgbColor = 2
+        ColorString = 3
+        ColorInstance = 4
+    End Enum
+
+    Public Enum AppointmentType
+        Normal = 0
+        Pattern = 1
+        Occurrence = 2
+        ChangedOccurrence = 3
+        DeletedOccurrence = 4
+    End Enum
+
+    Public Enum AppointmentStatusType
+        Free = 0
+        Tentative = 1
+        Busy = 2
+        OutOfOffice = 3
+        WorkingElsewhere = 4
+        Custom = 5
+    End Enum
+
+    Public Enum SchedulerMenuItemId
+        DefaultMenu = 0
+        AppointmentMenu = 1
+        RulerMenu = 2
+        Custom = 3
+    End Enum
+
+    Public Enum AppointmentSnapToCellsMode
+        [Auto] = 0
+        Always = 1
+        Never = 2
+        Disabled = 3
+    End Enum
+
+    Public Class TimeInterval
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal start As Date, ByVal [end] As Date)
+            Me.Start = start
+            Me.End = [end]
+        End Sub
+        Public Property Start As Date
+        Public Property [End] As Date
+        Public ReadOnly Property Duration As TimeSpan
+            Get
+                Return [End] - Start
+            End Get
+        End Property
+    End Class
+
+    Public Class TimeOfDayInterval
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal start As TimeSpan, ByVal [end] As TimeSpan)
+            Me.Start = start
+            Me.End = [end]
+        End Sub
+        Public Property Start As TimeSpan
+        Public Property [End] As TimeSpan
+    End Class
+
+    Public Class Reminder
+        Public Property TimeBeforeStart As TimeSpan = TimeSpan.FromMinutes(15)
+    End Class
+
+    Public Class CustomFieldCollection
+        Private ReadOnly m_Values As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
+        Default Public Property Item(ByVal name As String) As Object
+            Get
+                Dim v As Object = Nothing
+                m_Values.TryGetValue(name, v)
+                Return v
+            End Get
+            Set(value As Object)
+                m_Values(name) = value
+            End Set
+        End Property
+    End Class
+
+    Public Class Appointment
+        Public Property Id As Object
+        Public Property Subject As String = ""
+        Public Property Description As String = ""
+        Public Property Location As String = ""
+        Public Property Start As Date
+        Public Property [End] As Date
+        Public Property AllDay As Boolean
+        Public Property LabelKey As Object
+        Public Property StatusKey As Object
+        Public Property ResourceId As Object
+        Public Property HasReminder As Boolean
+        Public Property PercentComplete As Integer
+        Public Property Type As AppointmentType
+        Public ReadOnly Property Reminder As New Reminder
+        Public Property CustomFields As New CustomFieldCollection
+        Friend Property Row As Object
+
+        Public Property Duration As TimeSpan
+            Get
+                Return [End] - Start
+            End Get
+            Set(value As TimeSpan)
+                [End] = Start + value
+            End Set
+        End Property
+
+        Public Function GetRow(ByVal storage As Object) As Object
+            Return Row
+        End Function
+
+        Public Function GetValue(ByVal storage As Object, ByVal columnName As String) As Object
+            Dim drv = TryCast(Row, DataRowView)
+            If drv IsNot Nothing AndAlso drv.Row.Table.Columns.Contains(columnName) Then Return drv(columnName)
+            Return CustomFields(columnName)
+        End Function
+
+        Public Sub BeginUpdate()
+        End Sub
+
+        Public Sub EndUpdate()
+        End Sub
+
+        Public Sub CancelUpdate()
+        End Sub
+
+        Public Function Copy() As Appointment
+            Dim a = DirectCast(MemberwiseClone(), Appointment)
+            a.CustomFields = CustomFields
+            Return a
+        End Function
+
+        Public Overrides Function ToString() As String
+            Return $"{Start:g} - {[End]:g}  {Subject}"
+        End Function
+    End Class
+
+    Public Class AppointmentMappingInfo
+        Public Property AppointmentId As String = ""
+        Public Property Start As String = ""
+        Public Property [End] As String = ""
+        Public Property Subject As String = ""
+        Public Property Description As String = ""
+        Public Property Location As String = ""
+        Public Property AllDay As String = ""
+        Public Property Label As String = ""
+        Public Property Status As String = ""
+        Public Property ResourceId As String = ""
+        Public Property ReminderInfo As String = ""
+        Public Property RecurrenceInfo As String = ""
+        Public Property Type As String = ""
+        Public Property PercentComplete As String = ""
+        Public Property TimeZoneId As String = ""
+    End Class
+
+    Public Class ResourceMappingInfo
+        Public Property Id As String = ""
+        Public Property Caption As String = ""
+        Public Property Color As String = ""
+        Public Property Image As String = ""
+        Public Property ParentId As String = ""
+    End Class
+
+    Public Class CustomFieldMappingBase
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal name As String, ByVal member As String)
+            Me.Name = name
+            Me.Member = member
+        End Sub
+        Public Sub New(ByVal name As String, ByVal member As String, ByVal valueType As FieldValueType)
+            Me.New(name, member)
+            Me.ValueType = valueType
+        End Sub
+        Public Property Name As String = ""
+        Public Property Member As String = ""
+        Public Property ValueType As FieldValueType
+    End Class
+
+    Public Class AppointmentCustomFieldMapping
+        Inherits CustomFieldMappingBase
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal name As String, ByVal member As String)
+            MyBase.New(name, member)
+        End Sub
+        Public Sub New(ByVal name As String, ByVal member As String, ByVal valueType As FieldValueType)
+            MyBase.New(name, member, valueType)
+        End Sub
+    End Class
+
+    Public Class ResourceCustomFieldMapping
+        Inherits CustomFieldMappingBase
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal name As String, ByVal member As String)
+            MyBase.New(name, member)
+        End Sub
+    End Class
+
+    Public Class CustomFieldMappingCollection(Of T As CustomFieldMappingBase)
+        Inherits ObjectModel.Collection(Of T)
+        Public Sub AddRange(ByVal items As T())
+            For Each i In items
+                Add(i)
+            Next
+        End Sub
+    End Class
+
+    Public Class AppointmentLabel
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal displayName As String)
+            Me.DisplayName = displayName
+            MenuCaption = displayName
+        End Sub
+        Public Property Id As Object
+        Public Property DisplayName As String = ""
+        Public Property MenuCaption As String = ""
+        Public Property Color As Color
+    End Class
+
+    Public Class AppointmentStatus
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal displayName As String)
+            Me.DisplayName = displayName
+            MenuCaption = displayName
+        End Sub
+        Public Property Id As Object
+        Public Property DisplayName As String = ""
+        Public Property MenuCaption As String = ""
+        Public Property Type As AppointmentStatusType
+        Public Property Brush As Brush
+        Public Property Color As Color
+    End Class
+
+    Public Class AppointmentLabelCollection
+        Inherits ObjectModel.Collection(Of AppointmentLabel)
+
+        Public Function CreateNewLabel(ByVal displayName As String) As AppointmentLabel
+            Return New AppointmentLabel(displayName) With {.Id = Count}
+        End Function
+
+        Public Function CreateNewLabel(ByVal id As Object, ByVal displayName As String) As AppointmentLabel
+            Return New AppointmentLabel(displayName) With {.Id = id}
+        End Function
+
+        Public Sub AddRange(ByVal items As IEnumerable(Of AppointmentLabel))
+            For Each i In items.ToList()
+                Add(i)
+            Next
+        End Sub
+
+        Public Function Find(ByVal match As Predicate(Of AppointmentLabel)) As AppointmentLabel
+            Return Me.FirstOrDefault(Function(l) match(l))
+        End Function
+
+        Public Function GetById(ByVal id As Object) As AppointmentLabel
+            Return Me.FirstOrDefault(Function(l) Object.Equals(l.Id, id))
+        End Function
+    End Class
+
+    Public Class AppointmentStatusCollection
+        Inherits ObjectModel.Collection(Of AppointmentStatus)
+
+        Public Function CreateNewStatus(ByVal displayName As String) As AppointmentStatus
+            Return New AppointmentStatus(displayName) With {.Id = Count}
+        End Function
+
+        Public Function CreateNewStatus(ByVal id As Object, ByVal displayName As String) As AppointmentStatus
+            Return New AppointmentStatus(displayName) With {.Id = id}
+        End Function
+
+        Public Sub AddRange(ByVal items As IEnumerable(Of AppointmentStatus))
+            For Each i In items.ToList()
+                Add(i)
+            Next
+        End Sub
+
+        Public Function Find(ByVal match As Predicate(Of AppointmentStatus)) As AppointmentStatus
+            Return Me.FirstOrDefault(Function(l) match(l))
+        End Function
+
+        Public Function GetById(ByVal id As Object) As AppointmentStatus
+            Return Me.FirstOrDefault(Function(l) Object.Equals(l.Id, id))
+        End Function
+    End Class
+
+    Public Class AppointmentCollection
+        Inherits ObjectModel.Collection(Of Appointment)
+    End Class
+
+    Public Class PersistentObjectStorageBase
+        Private m_DataSource As Object
+        Friend Owner As SchedulerStorageBase
+
+        Public Property DataMember As String = ""
+        Public Property ColorSaving As DXColorSavingType
+        Public Property AutoReload As Boolean = True
+
+        Public Property DataSource As Object
+            Get
+                Return m_DataSource
+            End Get
+            Set(value As Object)
+                m_DataSource = value
+                Owner?.OnDataChanged()
+            End Set
+        End Property
+
+        Friend Function Rows() As IList
+            If m_DataSource Is Nothing Then Return New ArrayList
+            Try
+                Return If(TryCast(ListBindingHelper.GetList(m_DataSource, DataMember), IList), New ArrayList)
+            Catch ex As ArgumentException
+                Return New ArrayList
+            End Try
+        End Function
+
+        Friend Shared Function Read(ByVal row As Object, ByVal member As String) As Object
+            If row Is Nothing OrElse String.IsNullOrEmpty(member) Then Return Nothing
+            Dim p = TypeDescriptor.GetProperties(row).Find(member, True)
+            Dim v = p?.GetValue(row)
+            Return If(IsDBNull(v), Nothing, v)
+        End Function
+    End Class
+
+    Public Class AppointmentStorage
+        Inherits PersistentObjectStorageBase
+
+        Private m_Items As List(Of Appointment)
+
+        Public ReadOnly Property Mappings As New AppointmentMappingInfo
+        Public ReadOnly Property CustomFieldMappings As New CustomFieldMappingCollection(Of AppointmentCustomFieldMapping)
+        Public ReadOnly Property Labels As New AppointmentLabelCollection
+        Public ReadOnly Property Statuses As New AppointmentStatusCollection
+        Public Property ResourceSharing As Boolean
+        Public Property CommitIdToDataSource As Boolean = True
+
+        ' The appointments made from the data source's rows.
+        Public ReadOnly Property Items As List(Of Appointment)
+            Get
+                If m_Items Is Nothing Then Reload()
+                Return m_Items
+            End Get
+        End Property
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Items.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(ByVal index As Integer) As Appointment
+            Get
+                Return Items(index)
+            End Get
+        End Property
+
+        Friend Sub Reload()
+            m_Items = New List(Of Appointment)
+            For Each r In Rows()
+                Dim a As New Appointment With {.Row = r}
+                a.Id = Read(r, Mappings.AppointmentId)
+                a.Subject = Convert.ToString(Read(r, Mappings.Subject))
+                a.Description = Convert.ToString(Read(r, Mappings.Description))
+                a.Location = Convert.ToString(Read(r, Mappings.Location))
+                Dim s = Read(r, Mappings.Start)
+                If TypeOf s Is Date Then a.Start = CDate(s)
+                Dim e = Read(r, Mappings.End)
+                a.End = If(TypeOf e Is Date, CDate(e), a.Start)
+                a.LabelKey = Read(r, Mappings.Label)
+                a.StatusKey = Read(r, Mappings.Status)
+                a.ResourceId = Read(r, Mappings.ResourceId)
+                Dim ad = Read(r, Mappings.AllDay)
+                If TypeOf ad Is Boolean Then a.AllDay = CBool(ad)
+                For Each m In CustomFieldMappings
+                    a.CustomFields(m.Name) = Read(r, m.Member)
+                Next
+                m_Items.Add(a)
+            Next
+        End Sub
+
+        Public Function CreateAppointment(ByVal type As AppointmentType) As Appointment
+            Return New Appointment With {.Type = type}
+        End Function
+
+        Public Sub Add(ByVal appointment As Appointment)
+            Items.Add(appointment)
+            Owner?.OnAppointmentsInserted(appointment)
+        End Sub
+
+        Public Sub Remove(ByVal appointment As Appointment)
+            Items.Remove(appointment)
+        End Sub
+
+        Public Function IsNewAppointment(ByVal appointment As Appointment) As Boolean
+            Return appointment IsNot Nothing AndAlso appointment.Row Is Nothing
+        End Function
+
+        Public Function GetObjectValue(ByVal appointment As Appointment, ByVal columnName As String) As Object
+            Return appointment?.GetValue(Owner, columnName)
+        End Function
+
+        Public Sub SetObjectValue(ByVal appointment As Appointment, ByVal columnName As String, ByVal value As Object)
+            If appointment Is Nothing Then Return
+            Dim drv = TryCast(appointment.Row, DataRowView)
+            If drv IsNot Nothing AndAlso drv.Row.Table.Columns.Contains(columnName) Then drv.Row(columnName) = If(value, DBNull.Value) Else appointment.CustomFields(columnName) = value
+        End Sub
+    End Class
+
+    Public Class Resource
+        Public Property Id As Object
+        Public Property Caption As String = ""
+        Public Property Color As Color
+        Public Property CustomFields As New CustomFieldCollection
+        Friend Property Row As Object
+        Public Function GetRow(ByVal storage As Object) As Object
+            Return Row
+        End Function
+    End Class
+
+    Public Class ResourceStorage
+        Inherits PersistentObjectStorageBase
+
+        Public ReadOnly Property Mappings As New ResourceMappingInfo
+        Public ReadOnly Property CustomFieldMappings As New CustomFieldMappingCollection(Of ResourceCustomFieldMapping)
+
+        Public ReadOnly Property Items As List(Of Resource)
+            Get
+                Return Rows().Cast(Of Object)().Select(Function(r) New Resource With {.Row = r, .Id = Read(r, Mappings.Id), .Caption = Convert.ToString(Read(r, Mappings.Caption))}).ToList()
+            End Get
+        End Property
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Rows().Count
+            End Get
+        End Property
+    End Class
+
+    Public Class AppointmentLabelDataStorage
+        Inherits PersistentObjectStorageBase
+        Public ReadOnly Property Mappings As New ResourceMappingInfo
+    End Class
+
+    Public Class AppointmentStatusDataStorage
+        Inherits PersistentObjectStorageBase
+        Public ReadOnly Property Mappings As New ResourceMappingInfo
+    End Class
+
+    Public Class AppointmentDependencyStorage
+        Inherits PersistentObjectStorageBase
+    End Class
+
+    Public Class PersistentObjectCancelEventArgs
+        Inherits CancelEventArgs
+        Public Sub New(ByVal obj As Object)
+            [Object] = obj
+        End Sub
+        Public ReadOnly Property [Object] As Object
+    End Class
+
+    Public Delegate Sub PersistentObjectCancelEventHandler(sender As Object, e As PersistentObjectCancelEventArgs)
+
+    Public Class PersistentObjectsEventArgs
+        Inherits EventArgs
+        Public Sub New(ByVal objects As IList)
+            Me.Objects = objects
+        End Sub
+        Public ReadOnly Property Objects As IList
+    End Class
+
+    Public Delegate Sub PersistentObjectsEventHandler(sender As Object, e As PersistentObjectsEventArgs)
+
+    Public MustInherit Class SchedulerStorageBase
+        Inherits Component
+        Implements ISupportInitialize
+
+        Public ReadOnly Property Appointments As New AppointmentStorage
+        Public ReadOnly Property Resources As New ResourceStorage
+        Public ReadOnly Property AppointmentDependencies As New AppointmentDependencyStorage
+        Public Property EnableReminders As Boolean = True
+        Public Property TimeZoneId As String = ""
+        Friend Event DataChanged As EventHandler
+
+        Public Event AppointmentInserting As PersistentObjectCancelEventHandler
+        Public Event AppointmentChanging As PersistentObjectCancelEventHandler
+        Public Event AppointmentDeleting As PersistentObjectCancelEventHandler
+        Public Event AppointmentsInserted As PersistentObjectsEventHandler
+        Public Event AppointmentsChanged As PersistentObjectsEventHandler
+        Public Event AppointmentsDeleted As PersistentObjectsEventHandler
+
+        Protected Sub New()
+            Appointments.Owner = Me
+            Resources.Owner = Me
+            AppointmentDependencies.Owner = Me
+        End Sub
+
+        Friend Sub OnDataChanged()
+            Appointments.Reload()
+            RaiseEvent DataChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Friend Sub OnAppointmentsInserted(ByVal a As Appointment)
+            Dim c As New PersistentObjectCancelEventArgs(a)
+            RaiseEvent AppointmentInserting(Me, c)
+            If c.Cancel Then
+                Appointments.Items.Remove(a)
+                Return
+            End If
+            RaiseEvent AppointmentsInserted(Me, New PersistentObjectsEventArgs(New List(Of Appointment) From {a}))
+            RaiseEvent DataChanged(Me, EventArgs.Empty)
+        End Sub
+
+        ' False when a handler of AppointmentChanging refuses the change.
+        Public Function ChangeAppointment(ByVal a As Appointment) As Boolean
+            Dim c As New PersistentObjectCancelEventArgs(a)
+            RaiseEvent AppointmentChanging(Me, c)
+            If c.Cancel Then Return False
+            RaiseEvent AppointmentsChanged(Me, New PersistentObjectsEventArgs(New List(Of Appointment) From {a}))
+            Return True
+        End Function
+
+        Public Function GetObjectValue(ByVal obj As Object, ByVal columnName As String) As Object
+            Return TryCast(obj, Appointment)?.GetValue(Me, columnName)
+        End Function
+
+        Public Sub RefreshData()
+            OnDataChanged()
+        End Sub
+
+        Public Sub BeginUpdate()
+        End Sub
+
+        Public Sub EndUpdate()
+            OnDataChanged()
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            OnDataChanged()
+        End Sub
+    End Class
+
+    Public Class SchedulerStorage
+        Inherits SchedulerStorageBase
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal container As IContainer)
+            container?.Add(Me)
+        End Sub
+    End Class
+
+    Public Class SchedulerDataStorage
+        Inherits SchedulerStorageBase
+
+        Public ReadOnly Property Labels As New AppointmentLabelDataStorage
+        Public ReadOnly Property Statuses As New AppointmentStatusDataStorage
+
+        Public Sub New()
+            Labels.Owner = Me
+            Statuses.Owner = Me
+        End Sub
+
+        Public Sub New(ByVal container As IContainer)
+            Me.New()
+            container?.Add(Me)
+        End Sub
+    End Class
+
+    '--- views and options ---
+
+    Public Class TimeRuler
+        Public Property Caption As String = ""
+        Public Property Visible As Boolean = True
+        Public Property TimeZoneId As String = ""
+    End Class
+
+    Public Class TimeRulerCollection
+        Inherits ObjectModel.Collection(Of TimeRuler)
+    End Class
+
+    Public Class AppointmentDisplayOptions
+        Public Property SnapToCellsMode As AppointmentSnapToCellsMode
+        Public Property ShowRecurrence As Boolean = True
+        Public Property ShowReminder As Boolean = True
+        Public Property StartTimeVisibility As Integer
+        Public Property EndTimeVisibility As Integer
+    End Class
+
+    Public Class SchedulerViewBase
+        Public Property Enabled As Boolean = True
+        Public Property DisplayName As String = ""
+        Public Property ShortDisplayName As String = ""
+        Public Property ResourcesPerPage As Integer
+        Public Property ShowWorkTimeOnly As Boolean
+        Public Property TimeScale As TimeSpan = TimeSpan.FromMinutes(30)
+        Public ReadOnly Property WorkTime As New TimeOfDayInterval(TimeSpan.FromHours(8), TimeSpan.FromHours(17))
+        Public ReadOnly Property TimeRulers As New TimeRulerCollection
+        Public ReadOnly Property AppointmentDisplayOptions As New AppointmentDisplayOptions
+    End Class
+
+    Public Class SchedulerViewRepository
+        Public ReadOnly Property DayView As New SchedulerViewBase
+        Public ReadOnly Property WeekView As New SchedulerViewBase
+        Public ReadOnly Property WorkWeekView As New SchedulerViewBase
+        Public ReadOnly Property FullWeekView As New SchedulerViewBase
+        Public ReadOnly Property MonthView As New SchedulerViewBase
+        Public ReadOnly Property TimelineView As New SchedulerViewBase
+        Public ReadOnly Property GanttView As New SchedulerViewBase
+        Public ReadOnly Property AgendaView As New SchedulerViewBase
+        Public ReadOnly Property YearView As New SchedulerViewBase
+    End Class
+
+    Public Class SchedulerOptionsCustomization
+        Public Property AllowAppointmentConflicts As AppointmentConflictsMode
+        Public Property AllowAppointmentCopy As UsedAppointmentType = UsedAppointmentType.All
+        Public Property AllowAppointmentCreate As UsedAppointmentType = UsedAppointmentType.All
+        Public Property AllowAppointmentDelete As UsedAppointmentType = UsedAppointmentType.All
+        Public Property AllowAppointmentDrag As UsedAppointmentType = UsedAppointmentType.All
+        Public Property AllowAppointmentDragBetweenResources As UsedAppointmentType = UsedAppointmentType.All
+        Public Property AllowAppointmentEdit As UsedAppointmentType = UsedAppointmentType.All
+        Public Property AllowAppointmentMultiSelect As Boolean = True
+        Public Property AllowAppointmentResize As UsedAppointmentType = UsedAppointmentType.All
+        Public Property AllowDisplayAppointmentDependencyForm As AllowDisplayAppointmentDependencyForm
+        Public Property AllowDisplayAppointmentForm As AllowDisplayAppointmentForm
+        Public Property AllowInplaceEditor As UsedAppointmentType = UsedAppointmentType.All
+    End Class
+
+    Public Class SchedulerOptionsBehavior
+        Public Property SelectOnRightClick As Boolean
+        Public Property ShowRemindersForm As Boolean = True
+        Public Property RecurrentAppointmentEditAction As Integer
+    End Class
+
+    Public Class SchedulerOptionsView
+        Public Property ShowOnlyResourceAppointments As Boolean
+        Public Property FirstDayOfWeek As Integer
+        Public Property NavigationButtons As Object
+    End Class
+
+    Public Class SchedulerColorSchema
+        Public Property Cell As Color
+        Public Property CellBorder As Color
+        Public Property CellBorderDark As Color
+        Public Property CellLight As Color
+        Public Property CellLightBorder As Color
+        Public Property CellLightBorderDark As Color
+    End Class
+
+    Public Class SchedulerColorSchemaCollection
+        Inherits ObjectModel.Collection(Of SchedulerColorSchema)
+    End Class
+
+    Public Class AppointmentBaseCollection
+        Inherits ObjectModel.Collection(Of Appointment)
+    End Class
+
+    '--- event args ---
+
+    Public Class AppointmentEventArgs
+        Inherits EventArgs
+        Public Sub New(ByVal appointment As Appointment)
+            Me.Appointment = appointment
+        End Sub
+        Public ReadOnly Property Appointment As Appointment
+    End Class
+
+    Public Class AppointmentOperationEventArgs
+        Inherits AppointmentEventArgs
+        Public Sub New(ByVal appointment As Appointment)
+            MyBase.New(appointment)
+        End Sub
+        Public Property Allow As Boolean = True
+        Public Property Recurring As Boolean
+    End Class
+
+    Public Delegate Sub AppointmentOperationEventHandler(sender As Object, e As AppointmentOperationEventArgs)
+
+    Public Class AppointmentConflictEventArgs
+        Inherits AppointmentEventArgs
+        Public Sub New(ByVal appointment As Appointment, ByVal clone As Appointment, ByVal conflicts As AppointmentBaseCollection)
+            MyBase.New(appointment)
+            AppointmentClone = clone
+            Me.Conflicts = conflicts
+        End Sub
+        Public ReadOnly Property AppointmentClone As Appointment
+        Public ReadOnly Property Conflicts As AppointmentBaseCollection
+        Public Property Interval As TimeInterval
+    End Class
+
+    Public Delegate Sub AppointmentConflictEventHandler(sender As Object, e As AppointmentConflictEventArgs)
+
+    Public Class AppointmentFormEventArgs
+        Inherits AppointmentEventArgs
+        Public Sub New(ByVal appointment As Appointment)
+            MyBase.New(appointment)
+        End Sub
+        Public Property Handled As Boolean
+        Public Property DialogResult As DialogResult
+        Public Property OpenRecurrenceForm As Boolean
+        Public Property [ReadOnly] As Boolean
+        Public Property CommandSourceObject As Object
+    End Class
+
+    Public Delegate Sub AppointmentFormEventHandler(sender As Object, e As AppointmentFormEventArgs)
+
+    Public Interface IAppointmentFlyoutData
+        ReadOnly Property Appointment As Appointment
+        Property ShowLocation As Boolean
+        Property ShowReminder As Boolean
+        Property Subject As String
+    End Interface
+
+    Public Class AppointmentFlyoutData
+        Implements IAppointmentFlyoutData
+        Public Sub New(ByVal appointment As Appointment)
+            Me.Appointment = appointment
+        End Sub
+        Public ReadOnly Property Appointment As Appointment Implements IAppointmentFlyoutData.Appointment
+        Public Property ShowLocation As Boolean = True Implements IAppointmentFlyoutData.ShowLocation
+        Public Property ShowReminder As Boolean = True Implements IAppointmentFlyoutData.ShowReminder
+        Public Property Subject As String = "" Implements IAppointmentFlyoutData.Subject
+    End Class
+
+    Public Class AppointmentFlyoutShowingEventArgs
+        Inherits EventArgs
+        Public Sub New(ByVal data As IAppointmentFlyoutData)
+            FlyoutData = data
+        End Sub
+        Public ReadOnly Property FlyoutData As IAppointmentFlyoutData
+        Public Property Control As Control
+        Public Property Cancel As Boolean
+    End Class
+
+    Public Delegate Sub AppointmentFlyoutShowingEventHandler(sender As Object, e As AppointmentFlyoutShowingEventArgs)
+
+    Public Class AppointmentImagesEventArgs
+        Inherits EventArgs
+        Public Sub New(ByVal viewInfo As Object)
+            Me.ViewInfo = viewInfo
+        End Sub
+        Public ReadOnly Property ViewInfo As Object
+        Public ReadOnly Property ImageInfoList As New List(Of Object)
+        Public ReadOnly Property Appointment As Appointment
+            Get
+                Return TryCast(ViewInfo, Drawing.AppointmentViewInfo)?.Appointment
+            End Get
+        End Property
+    End Class
+
+    Public Delegate Sub AppointmentImagesEventHandler(sender As Object, e As AppointmentImagesEventArgs)
+
+    Public Class AppointmentViewInfoCustomizingEventArgs
+        Inherits EventArgs
+        Public Sub New(ByVal viewInfo As Drawing.AppointmentViewInfo)
+            Me.ViewInfo = viewInfo
+        End Sub
+        Public Property ViewInfo As Drawing.AppointmentViewInfo
+    End Class
+
+    Public Delegate Sub AppointmentViewInfoCustomizingEventHandler(sender As Object, e As AppointmentViewInfoCustomizingEventArgs)
+
+    Public Class GraphicsCache
+        Private ReadOnly m_Graphics As Graphics
+        Public Sub New(ByVal g As Graphics)
+            m_Graphics = g
+        End Sub
+        Public ReadOnly Property Graphics As Graphics
+            Get
+                Return m_Graphics
+            End Get
+        End Property
+        Public Sub FillRectangle(ByVal brush As Brush, ByVal rect As Rectangle)
+            m_Graphics?.FillRectangle(brush, rect)
+        End Sub
+        Public Sub FillRectangle(ByVal color As Color, ByVal rect As Rectangle)
+            Using b As New SolidBrush(color)
+                m_Graphics?.FillRectangle(b, rect)
+            End Using
+        End Sub
+        Public Function GetSolidBrush(ByVal color As Color) As Brush
+            Return New SolidBrush(color)
+        End Function
+    End Class
+
+    Public Class CustomDrawObjectEventArgs
+        Inherits EventArgs
+        Public Sub New(ByVal objectInfo As Object, ByVal bounds As Rectangle, ByVal cache As GraphicsCache)
+            Me.ObjectInfo = objectInfo
+            Me.Bounds = bounds
+            Me.Cache = cache
+        End Sub
+        Public ReadOnly Property ObjectInfo As Object
+        Public ReadOnly Property Bounds As Rectangle
+        Public ReadOnly Property Cache As GraphicsCache
+        Public ReadOnly Property Graphics As Graphics
+            Get
+                Return Cache?.Graphics
+            End Get
+        End Property
+        Public Property Handled As Boolean
+        Public Sub DrawDefault()
+        End Sub
+    End Class
+
+    Public Delegate Sub CustomDrawObjectEventHandler(sender As Object, e As CustomDrawObjectEventArgs)
+
+    Public Class SchedulerPopupMenu
+        Inherits DevExpress.Utils.Menu.DXPopupMenu
+        Public Property Id As SchedulerMenuItemId
+    End Class
+
+    Public Class PopupMenuShowingEventArgs
+        Inherits EventArgs
+        Public Sub New(ByVal menu As SchedulerPopupMenu)
+            Me.Menu = menu
+        End Sub
+        Public Property Menu As SchedulerPopupMenu
+    End Class
+
+    Public Delegate Sub PopupMenuShowingEventHandler(sender As Object, e As PopupMenuShowingEventArgs)
+
+    ' Lists the storage's appointments; double-click raises EditAppointmentFormShowing.
+    Public Class SchedulerControl
+        Inherits UserControl
+        Implements ISupportInitialize
+
+        Private ReadOnly m_List As New ListBox With {.Dock = DockStyle.Fill, .IntegralHeight = False}
+        Private m_Storage As SchedulerStorageBase
+        Private m_Updating As Integer
+
+        Public ReadOnly Property Views As New SchedulerViewRepository
+        Public ReadOnly Property OptionsCustomization As New SchedulerOptionsCustomization
+        Public ReadOnly Property OptionsBehavior As New SchedulerOptionsBehavior
+        Public ReadOnly Property OptionsView As New SchedulerOptionsView
+        Public ReadOnly Property LimitInterval As New TimeInterval(Date.MinValue, Date.MaxValue)
+        Public ReadOnly Property ResourceColorSchemas As New SchedulerColorSchemaCollection
+        Public Property Start As Date = Date.Today
+        Public Property GroupType As SchedulerGroupType
+        Public Property ActiveViewType As SchedulerViewType
+        Public Property MenuManager As DevExpress.Utils.Menu.IDXMenuManager
+
+        Public Event AllowAppointmentConflicts As AppointmentConflictEventHandler
+        Public Event AllowAppointmentEdit As AppointmentOperationEventHandler
+        Public Event AllowAppointmentResize As AppointmentOperationEventHandler
+        Public Event AllowAppointmentDelete As AppointmentOperationEventHandler
+        Public Event AppointmentFlyoutShowing As AppointmentFlyoutShowingEventHandler
+        Public Event AppointmentViewInfoCustomizing As AppointmentViewInfoCustomizingEventHandler
+        Public Event CustomDrawTimeCell As CustomDrawObjectEventHandler
+        Public Event EditAppointmentFormShowing As AppointmentFormEventHandler
+        Public Event InitAppointmentImages As AppointmentImagesEventHandler
+        Public Event PopupMenuShowing As PopupMenuShowingEventHandler
+        Public Event SelectionChanged As EventHandler
+
+        Public Sub New()
+            Controls.Add(m_List)
+            AddHandler m_List.SelectedIndexChanged, Sub(s, e) RaiseEvent SelectionChanged(Me, EventArgs.Empty)
+            AddHandler m_List.DoubleClick, AddressOf OnListDoubleClick
+        End Sub
+
+        Public ReadOnly Property DayView As SchedulerViewBase
+            Get
+                Return Views.DayView
+            End Get
+        End Property
+        Public ReadOnly Property WeekView As SchedulerViewBase
+            Get
+                Return Views.WeekView
+            End Get
+        End Property
+        Public ReadOnly Property WorkWeekView As SchedulerViewBase
+            Get
+                Return Views.WorkWeekView
+            End Get
+        End Property
+        Public ReadOnly Property FullWeekView As SchedulerViewBase
+            Get
+                Return Views.FullWeekView
+            End Get
+        End Property
+        Public ReadOnly Property MonthView As SchedulerViewBase
+            Get
+                Return Views.MonthView
+            End Get
+        End Property
+        Public ReadOnly Property TimelineView As SchedulerViewBase
+            Get
+                Return Views.TimelineView
+            End Get
+        End Property
+        Public ReadOnly Property AgendaView As SchedulerViewBase
+            Get
+                Return Views.AgendaView
+            End Get
+        End Property
+        Public ReadOnly Property GanttView As SchedulerViewBase
+            Get
+                Return Views.GanttView
+            End Get
+        End Property
+
+        Public Property DataStorage As SchedulerStorageBase
+            Get
+                Return m_Storage
+            End Get
+            Set(value As SchedulerStorageBase)
+                If m_Storage IsNot Nothing Then RemoveHandler m_Storage.DataChanged, AddressOf OnStorageChanged
+                m_Storage = value
+                If value IsNot Nothing Then AddHandler value.DataChanged, AddressOf OnStorageChanged
+                RefreshData()
+            End Set
+        End Property
+
+        Public Property Storage As SchedulerStorageBase
+            Get
+                Return m_Storage
+            End Get
+            Set(value As SchedulerStorageBase)
+                DataStorage = value
+            End Set
+        End Property
+
+        Private Sub OnStorageChanged(sender As Object, e As EventArgs)
+            RefreshData()
+        End Sub
+
+        Public ReadOnly Property SelectedAppointments As AppointmentBaseCollection
+            Get
+                Dim c As New AppointmentBaseCollection
+                For Each a In m_List.SelectedItems.OfType(Of Appointment)()
+                    c.Add(a)
+                Next
+                Return c
+            End Get
+        End Property
+
+        Public Sub RefreshData()
+            If m_Updating > 0 Then Return
+            m_List.BeginUpdate()
+            m_List.Items.Clear()
+            If m_Storage IsNot Nothing Then
+                For Each a In m_Storage.Appointments.Items.OrderBy(Function(x) x.Start)
+                    If a.Start >= LimitInterval.Start AndAlso a.Start <= LimitInterval.End Then m_List.Items.Add(a)
+                Next
+            End If
+            m_List.EndUpdate()
+        End Sub
+
+        Private Sub OnListDoubleClick(sender As Object, e As EventArgs)
+            Dim a = TryCast(m_List.SelectedItem, Appointment)
+            If a Is Nothing Then Return
+            Dim allow As New AppointmentOperationEventArgs(a)
+            If OptionsCustomization.AllowAppointmentEdit = UsedAppointmentType.Custom Then RaiseEvent AllowAppointmentEdit(Me, allow)
+            If Not allow.Allow OrElse OptionsCustomization.AllowAppointmentEdit = UsedAppointmentType.None Then Return
+            RaiseEvent EditAppointmentFormShowing(Me, New AppointmentFormEventArgs(a))
+        End Sub
+
+        Public Sub BeginUpdate()
+            m_Updating += 1
+        End Sub
+
+        Public Sub EndUpdate()
+            m_Updating = Math.Max(0, m_Updating - 1)
+            RefreshData()
+        End Sub
+
+        Public Sub CancelUpdate()
+            m_Updating = Math.Max(0, m_Updating - 1)
+        End Sub
+
+        Public Sub GoToToday()
+            Start = Date.Today
+        End Sub
+
+        Public Sub ShowPrintPreview()
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            RefreshData()
+        End Sub
+    End Class
+
+    Public Class DateNavigator
+        Inherits MonthCalendar
+        Implements ISupportInitialize
+
+        Public Property SchedulerControl As SchedulerControl
+        Public Property CellPadding As System.Windows.Forms.Padding
+        Public Property ShowFooter As Boolean = True
+        Public Property ShowHeader As Boolean = True
+        Public Property ShowTodayButton As Boolean = True
+        Public Property StyleController As IStyleController
+        Public Property EditValue As Object
+        Public ReadOnly Property CalendarTimeProperties As New RepositoryItemTimeEdit
+        Public ReadOnly Property CalendarAppearance As New CalendarAppearance
+
+        Public Event DisableCalendarDate As DevExpress.XtraEditors.Calendar.DisableCalendarDateEventHandler
+
+        Public Property DateTime As Date
+            Get
+                Return SelectionStart
+            End Get
+            Set(value As Date)
+                If value >= MinDate AndAlso value <= MaxDate Then SetDate(value)
+            End Set
+        End Property
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+    End Class
+
+    Public Class CalendarAppearance
+        Public ReadOnly Property DayCellSpecial As New AppearanceObject
+        Public ReadOnly Property DayCell As New AppearanceObject
+        Public ReadOnly Property Header As New AppearanceObject
+    End Class
+
+End Namespace
+
+Namespace DevExpress.XtraScheduler.Drawing
+
+    Public Class SchedulerViewCellBase
+        Public Property Interval As DevExpress.XtraScheduler.TimeInterval
+        Public Property Bounds As Rectangle
+        Public Property Selected As Boolean
+    End Class
+
+    Public Class TimeCell
+        Inherits SchedulerViewCellBase
+    End Class
+
+    Public Class HorizontalSingleWeekCell
+        Inherits SchedulerViewCellBase
+    End Class
+
+    Public Class MonthSingleWeekCell
+        Inherits SchedulerViewCellBase
+    End Class
+
+    Public Class AppointmentViewInfo
+        Public Property Appointment As DevExpress.XtraScheduler.Appointment
+        Public Property Status As DevExpress.XtraScheduler.AppointmentStatus
+        Public ReadOnly Property Appearance As New AppearanceObject
+        Public ReadOnly Property StatusItems As New List(Of Object)
+    End Class
+
+    Public Class TimeLineAppointmentViewInfo
+        Inherits AppointmentViewInfo
+    End Class
+
+End Namespace
+
+Namespace DevExpress.XtraScheduler.UI
+
+    Public Class SchedulerBarController
+        Inherits Component
+
+        Public Property Control As DevExpress.XtraScheduler.SchedulerControl
+        Public ReadOnly Property BarItems As New List(Of Object)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal container As IContainer)
+            container?.Add(Me)
+        End Sub
+    End Class
+
+    Public Class ResourceCheckedListBoxItem
+        Public Property Resource As DevExpress.XtraScheduler.Resource
+        Public Overrides Function ToString() As String
+            Return If(Resource?.Caption, "")
+        End Function
+    End Class
+
+    ' The storage's resources with check boxes.
+    Public Class ResourcesCheckedListBoxControl
+        Inherits DevExpress.XtraEditors.CheckedListBoxControl
+
+        Private m_Scheduler As DevExpress.XtraScheduler.SchedulerControl
+
+        Public Event ItemChecking As DevExpress.XtraEditors.Controls.ItemCheckingEventHandler
+
+        Public Property SchedulerControl As DevExpress.XtraScheduler.SchedulerControl
+            Get
+                Return m_Scheduler
+            End Get
+            Set(value As DevExpress.XtraScheduler.SchedulerControl)
+                m_Scheduler = value
+                Items.Clear()
+                If value?.DataStorage IsNot Nothing Then
+                    For Each r In value.DataStorage.Resources.Items
+                        Items.Add(New ResourceCheckedListBoxItem With {.Resource = r}, True)
+                    Next
+                End If
+            End Set
+        End Property
+
+        Protected Overrides Sub OnItemCheck(ice As System.Windows.Forms.ItemCheckEventArgs)
+            Dim e As New DevExpress.XtraEditors.Controls.ItemCheckingEventArgs(ice.Index, ice.NewValue, ice.CurrentValue)
+            RaiseEvent ItemChecking(Me, e)
+            If e.Cancel Then ice.NewValue = ice.CurrentValue
+            MyBase.OnItemCheck(ice)
+        End Sub
+    End Class
+
+    Public Class AppointmentLabelEdit
+        Inherits DevExpress.XtraEditors.ComboBoxEdit
+        Public Property Storage As DevExpress.XtraScheduler.SchedulerStorageBase
+    End Class
+
+    Public Class AppointmentStatusEdit
+        Inherits DevExpress.XtraEditors.ComboBoxEdit
+        Public Property Storage As DevExpress.XtraScheduler.SchedulerStorageBase
+
+        Public Sub SelectItemByDescription(ByVal description As String)
+            For i = 0 To Items.Count - 1
+                If Convert.ToString(Items(i)) = description Then SelectedIndex = i
+            Next
+        End Sub
+    End Class
+
+    Public Class AppointmentResourceEdit
+        Inherits DevExpress.XtraEditors.ComboBoxEdit
+        Public Property Storage As DevExpress.XtraScheduler.SchedulerStorageBase
+        Public Property ResourceId As Object
+    End Class
+
+    Public Class RepositoryItemDuration
+        Inherits RepositoryItemComboBox
+        Public Property DisabledStateText As String = ""
+        Public Property ShowEmptyItem As Boolean
+    End Class
+
+    Public Class DurationEdit
+        Inherits DevExpress.XtraEditors.ComboBoxEdit
+
+        Protected Overrides Function CreateProperties() As RepositoryItemComboBox
+            Return New RepositoryItemDuration
+        End Function
+
+        Public Shadows ReadOnly Property Properties As RepositoryItemDuration
+            Get
+                Return DirectCast(MyBase.Properties, RepositoryItemDuration)
+            End Get
+        End Property
+    End Class
+
+End Namespace
