@@ -126,7 +126,7 @@ Public Class CTRL_ButtonConfig
     End Sub
 
     Private Sub IconPathButtonEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles IconPathButtonEdit.ButtonClick
-        IconPathButtonEdit.Text = CLS_FileAccess.PerformOpenFileDialog("Seleccionar",
+        IconPathButtonEdit.Text = LORVAVEX.MINETRA.WinForms.Common.Classes.CLS_FileAccess.PerformOpenFileDialog("Seleccionar",
                                                                              "Archivo Imagen (*.*)|*.*", "")
 
         If IconPathButtonEdit.Text = String.Empty Then

@@ -213,7 +213,9 @@ Public Class eBookGeneralRibbonForm
             If LargeImageCollection.Images.Keys.Contains(ImageName) Then
                 LargeImageIndex = LargeImageCollection.Images.Keys.IndexOf(ImageName)
             Else
-                LargeImageIndex = LargeImageCollection.Images.Add(ImageIcon, ImageName)
+                ' The index is read back by name, as in the branch above.
+                LargeImageCollection.Images.Add(ImageIcon, ImageName)
+                LargeImageIndex = LargeImageCollection.Images.Keys.IndexOf(ImageName)
             End If
             Return LargeImageIndex
         Catch ex As Exception

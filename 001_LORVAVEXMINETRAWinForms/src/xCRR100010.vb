@@ -97,7 +97,7 @@ Public Class xCRR100010
 
             Try
                 Me.SetProgramMessage("Exportando a Excel. Espere un momento por favor...")
-                CLS_Excel.ExportAndOpenExcelFile(Me.ReplicationReportGridControl)
+                LORVAVEX.MINETRA.WinForms.Common.Classes.CLS_Excel.ExportAndOpenExcelFile(Me.ReplicationReportGridControl)
             Catch ex As Exception
                 MessageBox.Show(String.Format("ExportExcelBarLargeButtonItem_ItemClick: {0}", ex.Message))
             Finally

@@ -110,7 +110,7 @@ Public Class xCRR120010
             Try
                 SetProgramMessage("Exportando a Excel. Espere un momento por favor...")
 
-                CLS_Excel.ExportAndOpenExcelFile(Me.ClientTreeList)
+                LORVAVEX.MINETRA.WinForms.Common.Classes.CLS_Excel.ExportAndOpenExcelFile(Me.ClientTreeList)
             Catch ex As Exception
                 MessageBox.Show(String.Format("ExportExcelBarLargeButtonItem_ItemClick: {0}", ex.Message))
             Finally

@@ -332,7 +332,7 @@ Public Class xEBD440010
 
         For Each Id As Integer In docId
 
-            Dim Bitacora As New CLS_Bitacora
+            Dim Bitacora As New CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
             ' An attempt is logged for every document before any group is chosen, so documents
             ' that later fail still leave an attempt entry.
             Bitacora.PushBitacora(gUsuario.ID, CLS_BitacoraInfo.eType.Create, $"Intento de firmado del documento [{Id}] por el usuario [{gUsuario.Iniciales}]{If(m_GrupoFirmanteId > 0, $", grupofirmanteId [{m_GrupoFirmanteId}]", "")}.")
@@ -624,7 +624,7 @@ Public Class xEBD440010
 
                     ' This is logged only after the signature and its history were saved. Any
                     ' earlier failure goes to the Catch instead.
-                    Dim Bitacora As New CLS_Bitacora
+                    Dim Bitacora As New CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
                     Bitacora.PushBitacora(gUsuario.ID, CLS_BitacoraInfo.eType.Create, $"Se guardó correctamente la firma del documento [{docId}] con iniciales [{iniciales}]{If(m_GrupoFirmanteId > 0, $", grupofirmanteId [{m_GrupoFirmanteId}]", "")}.")
 
                 Else

@@ -298,7 +298,7 @@ Public Class xEBD530010
                             If reportQuestions IsNot Nothing AndAlso reportQuestions.Count = 1 Then
                                 values.Add(CicloDocDevueltoInfo.DescripcionDevuelto)
                                 Try
-                                    ReportForm.PerformReport(report.Id, values, CoreFoundation.enumReportSourceType.ReportDesign)
+                                    ReportForm.PerformReport(report.Id, values, 0)  ' no session: the third argument is the session id (the sources passed enumReportSourceType.ReportDesign, which no code defines)
                                 Catch ex As Exception
                                     MessageBox.Show("El reporte debe esperar el valor de la descripcuón del lote.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 End Try

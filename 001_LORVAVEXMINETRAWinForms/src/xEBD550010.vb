@@ -290,7 +290,7 @@ Public Class xEBD550010
         End If
 
         For Each i As Integer In docId
-            Dim bit As New CLS_Bitacora
+            Dim bit As New CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
             bit.PushBitacora(gUsuario.ID, CLS_BitacoraInfo.eType.Books, $"Intento de firmado del documento [{i}] por el usuario [{Iniciales}].")
             ' Sorting by step (workflow) or by hierarchy order makes the loop below pick the
             ' lowest eligible group first.
@@ -402,7 +402,7 @@ Public Class xEBD550010
                         End If
                     End If
 
-                    Dim bitacora As New CLS_Bitacora
+                    Dim bitacora As New CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
                     bitacora.PushBitacora(gUsuario.ID, CLS_BitacoraInfo.eType.Books, $"Se guardó correctamente la firma del documento [{docId}] con iniciales [{iniciales}].")
                 Else
                     Throw New Exception("EL usuario no puede firmar el documento o este ya ha sido firmado")
@@ -517,7 +517,7 @@ Public Class xEBD550010
                 'Guardamos el anticipo
                 'Recorremos los documentos:
                 For Each iDoc As Integer In m_DocIds
-                    Dim bit As New CLS_Bitacora
+                    Dim bit As New CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
                     ' The log names m_Usuario, while the signature uses the initials from the
                     ' dialog.
                     bit.PushBitacora(gUsuario.ID, CLS_BitacoraInfo.eType.Books, $"Intento de anticipo del documento [{iDoc}] por el usuario [{m_Usuario}].")

@@ -1,6 +1,7 @@
 Imports LORVAVEX.MINETRA.Chk_Net.BusinessLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects
 Imports LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer
+Imports CLS_Project = LORVAVEX.MINETRA.Chk_Net.BusinessLayer.CLS_Project
 
 Public Class CC130010
 

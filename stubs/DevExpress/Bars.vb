@@ -1336,7 +1336,7 @@ Namespace DevExpress.XtraBars
     ' A context menu of links, shown at a point.
     Public Class PopupMenu
         Inherits Component
-        Implements IDXMenuManager
+        Implements IDXMenuManager, ISupportInitialize
 
         Private m_Strip As ContextMenuStrip
 
@@ -1420,6 +1420,12 @@ Namespace DevExpress.XtraBars
         Protected Overrides Sub Dispose(disposing As Boolean)
             If disposing AndAlso m_Strip IsNot Nothing Then m_Strip.Dispose()
             MyBase.Dispose(disposing)
+        End Sub
+
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
     End Class
 

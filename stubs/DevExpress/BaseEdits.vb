@@ -1404,16 +1404,24 @@ Namespace DevExpress.XtraEditors
 
     Public Class ListBoxControl
         Inherits ListBox
+        Implements ISupportInitialize
 
         Public Property StyleController As IStyleController
         Public Property SuperTip As SuperToolTip
         Public Property MenuManager As IDXMenuManager
         Public ReadOnly Property Appearance As New AppearanceObject
         Public ReadOnly Property LookAndFeel As New UserLookAndFeel
+
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 
     Public Class CheckedListBoxControl
         Inherits CheckedListBox
+        Implements ISupportInitialize
 
         Public Property StyleController As IStyleController
         Public Property SuperTip As SuperToolTip
@@ -1466,6 +1474,12 @@ Namespace DevExpress.XtraEditors
             Dim c = TryCast(item, CheckedListBoxItem)
             Return If(c IsNot Nothing, c.Value, item)
         End Function
+
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 
     ' Shows an image (or the bytes of one) as its EditValue.
@@ -1958,6 +1972,7 @@ Namespace DevExpress.XtraEditors.DXErrorProvider
     ' Checks each control against its rule and shows the rule's error text beside the failing ones.
     Public Class DXValidationProvider
         Inherits Component
+        Implements ISupportInitialize
 
         Private ReadOnly m_Rules As New Dictionary(Of Control, ValidationRuleBase)
         Private ReadOnly m_Errors As New ErrorProvider
@@ -2009,6 +2024,12 @@ Namespace DevExpress.XtraEditors.DXErrorProvider
         Protected Overrides Sub Dispose(disposing As Boolean)
             If disposing Then m_Errors.Dispose()
             MyBase.Dispose(disposing)
+        End Sub
+
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
     End Class
 

@@ -141,6 +141,7 @@ Namespace DevExpress.XtraEditors
 
     Public Class PanelControl
         Inherits Panel
+        Implements ISupportInitialize
 
         Private m_BorderStyle As BorderStyles
 
@@ -174,10 +175,17 @@ Namespace DevExpress.XtraEditors
                 e.Graphics.DrawImage(ContentImage, x, y, s.Width, s.Height)
             End If
         End Sub
+
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 
     Public Class GroupControl
         Inherits GroupBox
+        Implements ISupportInitialize
 
         Public ReadOnly Property Appearance As New AppearanceObject
         Public ReadOnly Property AppearanceCaption As New AppearanceObject
@@ -189,16 +197,29 @@ Namespace DevExpress.XtraEditors
             AddHandler Appearance.Changed, Sub(s, e) Appearance.ApplyTo(Me)
             AddHandler AppearanceCaption.Changed, Sub(s, e) If AppearanceCaption.Font IsNot Nothing Then Font = AppearanceCaption.Font
         End Sub
+
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 
     Public Class XtraScrollableControl
         Inherits Panel
+        Implements ISupportInitialize
 
         Public ReadOnly Property Appearance As New AppearanceObject
         Public ReadOnly Property LookAndFeel As New UserLookAndFeel
 
         Public Sub New()
             AutoScroll = True
+        End Sub
+
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
     End Class
 
@@ -377,6 +398,7 @@ Namespace DevExpress.XtraEditors
 
     Public Class LabelControl
         Inherits Label
+        Implements ISupportInitialize
 
         Private m_AutoSizeMode As LabelAutoSizeMode
 
@@ -437,6 +459,12 @@ Namespace DevExpress.XtraEditors
         Public Function CalcBestSize() As Size
             Return PreferredSize
         End Function
+
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 
     Public Class SimpleButtonImageOptions
@@ -505,6 +533,7 @@ Namespace DevExpress.XtraEditors
 
     Public Class SimpleButton
         Inherits Button
+        Implements ISupportInitialize
 
         Public ReadOnly Property Appearance As New AppearanceObject
         Public ReadOnly Property ImageOptions As SimpleButtonImageOptions
@@ -563,6 +592,12 @@ Namespace DevExpress.XtraEditors
         Public Function CalcBestSize() As Size
             Return PreferredSize
         End Function
+
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 
     Public Class CheckButton

@@ -719,6 +719,7 @@ Namespace DevExpress.XtraVerticalGrid
 
     Public Class PropertyGridControl
         Inherits PropertyGrid
+        Implements ISupportInitialize
 
         Public Property MenuManager As DevExpress.Utils.Menu.IDXMenuManager
         Public ReadOnly Property RepositoryItems As New RepositoryItemCollection
@@ -730,11 +731,18 @@ Namespace DevExpress.XtraVerticalGrid
         Public Sub RetrieveFields(ByVal canAddRows As Boolean)
             Refresh()
         End Sub
+
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 
     ' Shows its rows as caption / value pairs.
     Public Class VGridControl
         Inherits UserControl
+        Implements ISupportInitialize
 
         Private ReadOnly m_Grid As New DataGridView With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False, .RowHeadersVisible = False}
 
@@ -773,6 +781,12 @@ Namespace DevExpress.XtraVerticalGrid
 
         Public Sub BestFit()
             m_Grid.AutoResizeColumns()
+        End Sub
+
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
     End Class
 
@@ -950,6 +964,7 @@ Namespace DevExpress.XtraToolbox
     ' The items of the selected group, listed; a click raises ItemClick.
     Public Class ToolboxControl
         Inherits UserControl
+        Implements ISupportInitialize
 
         Private ReadOnly m_List As New ListBox With {.Dock = DockStyle.Fill, .IntegralHeight = False}
         Private m_SelectedGroupIndex As Integer
@@ -1018,6 +1033,12 @@ Namespace DevExpress.XtraToolbox
         Public Sub EndUpdate()
             m_Updating = Math.Max(0, m_Updating - 1)
             ShowItems()
+        End Sub
+
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
     End Class
 

@@ -1137,6 +1137,7 @@ Namespace DevExpress.XtraScheduler.UI
 
     Public Class SchedulerBarController
         Inherits Component
+        Implements ISupportInitialize
 
         Public Property Control As DevExpress.XtraScheduler.SchedulerControl
         Public ReadOnly Property BarItems As New List(Of Object)
@@ -1146,6 +1147,12 @@ Namespace DevExpress.XtraScheduler.UI
 
         Public Sub New(ByVal container As IContainer)
             container?.Add(Me)
+        End Sub
+
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
     End Class
 

@@ -302,6 +302,7 @@ Namespace DevExpress.Utils
     ' Shows the tooltip that GetActiveObjectInfo gives for the control under the mouse.
     Public Class ToolTipController
         Inherits Component
+        Implements ISupportInitialize
 
         Private ReadOnly m_Tip As New ToolTip
         Private ReadOnly m_Controls As New List(Of Control)
@@ -336,6 +337,12 @@ Namespace DevExpress.Utils
         Protected Overrides Sub Dispose(disposing As Boolean)
             If disposing Then m_Tip.Dispose()
             MyBase.Dispose(disposing)
+        End Sub
+
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
     End Class
 
@@ -552,12 +559,19 @@ Namespace DevExpress.Utils.Behaviors
 
     Public Class BehaviorManager
         Inherits Component
+        Implements ISupportInitialize
 
         Public Sub New()
         End Sub
 
         Public Sub New(ByVal container As IContainer)
             container?.Add(Me)
+        End Sub
+
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
     End Class
 
@@ -601,6 +615,7 @@ Namespace DevExpress.LookAndFeel
 
     Public Class DefaultLookAndFeel
         Inherits Component
+        Implements ISupportInitialize
 
         Public Sub New()
         End Sub
@@ -614,6 +629,12 @@ Namespace DevExpress.LookAndFeel
                 Return UserLookAndFeel.Default
             End Get
         End Property
+
+        Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 
 End Namespace

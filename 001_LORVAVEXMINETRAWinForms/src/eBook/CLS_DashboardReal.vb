@@ -115,7 +115,7 @@ Namespace eBOOK
 
                             Next
 
-                            Dim tmpBitacora As New CLS_Bitacora
+                            Dim tmpBitacora As New CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
 
                             With New Forms.xEBD460010
                                 ' A Nothing name throws here and is reported by the catch, which

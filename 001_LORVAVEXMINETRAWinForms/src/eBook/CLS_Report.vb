@@ -213,7 +213,7 @@ Namespace eBook
                     Exit Function
                 End If
 
-                Dim objBitacora As New CLS_Bitacora()
+                Dim objBitacora As New CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora()
 
                 ' Sendes reporte interno, genero las pantallas que 
                 ' preguntan variables 

@@ -62,6 +62,13 @@ Public Class CLS_TextBoxColumn
     Public Property DisplayFormat As String = ""
     Public Property EnvironmentVariable As CLS_EnvironmentVariables.eVariable
     Public Property TabIndex As Integer
+    ''' <summary>"Si" when the field refreshes the checks (Checa) when it changes; the properties form shows and sets the text.</summary>
+    Public Property ActualizaCheca As String = "Si"
+    ''' <summary>Set when the length of a stored text field was changed, so saving the template alters its column.</summary>
+    Public Property CambiaLongitud As Boolean
+
+    ''' <summary>The width the column had before OcultaColumna hid it.</summary>
+    Private m_VisibleWidth As Integer
 
     Public Sub New(ByVal esVista As Boolean)
         MyBase.New()
@@ -90,6 +97,19 @@ Public Class CLS_TextBoxColumn
     Public Sub CambiaPropiedades()
         HeaderText = Descripcion
         NullText = ""
+    End Sub
+
+    ''' <summary>Hides the column in the design grid (width 0) and marks the field hidden (Oculto "Si").</summary>
+    Public Sub OcultaColumna()
+        Oculto = "Si"
+        If Width > 0 Then m_VisibleWidth = Width
+        Width = 0
+    End Sub
+
+    ''' <summary>Shows the column again with the width it had (or the grid's default) and marks the field visible.</summary>
+    Public Sub MuestraColumna()
+        Oculto = "No"
+        If Width <= 0 Then Width = If(m_VisibleWidth > 0, m_VisibleWidth, If(DataGridTableStyle IsNot Nothing AndAlso DataGridTableStyle.PreferredColumnWidth > 0, DataGridTableStyle.PreferredColumnWidth, 75))
     End Sub
 
     Public Sub ShowMenu(ByVal Sender As Control, ByVal Position As Drawing.Point)
@@ -129,7 +149,7 @@ Public Class CLS_TextBoxColumn
             .FuncionAutomatica = FuncionAutomatica : .DefValue = DefValue : .HourType = HourType : .Password = Password
             .TablaPassword = TablaPassword : .WebService = WebService : .Validacion = Validacion : .Formula = Formula
             .OrdenCalculo = OrdenCalculo : .Letra = Letra : .LinkaVista = LinkaVista
-            .TabIndex = TabIndex : .Width = Width
+            .TabIndex = TabIndex : .Width = Width : .ActualizaChecka = ActualizaCheca
         End With
         Return field
     End Function

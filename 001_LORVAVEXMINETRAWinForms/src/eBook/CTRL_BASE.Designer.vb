@@ -22,7 +22,7 @@ Partial Class CTRL_BASE
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Me.lblFieldDescription = New System.Windows.Forms.Label()
-        Me.txtField = New DevExpress.XtraEditors.TextEdit()
+        Me.txtField = New DevExpress.XtraEditors.ButtonEdit()
         Me.PicComment = New System.Windows.Forms.PictureBox()
         Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         CType(Me.txtField.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -44,6 +44,8 @@ Partial Class CTRL_BASE
         '
         Me.txtField.Location = New System.Drawing.Point(122, 1)
         Me.txtField.Name = "txtField"
+        ' A ButtonEdit so that key fields (CTRL_CLAVE) can show their help button; the others have none.
+        Me.txtField.Properties.Buttons.Clear()
         Me.txtField.Size = New System.Drawing.Size(125, 20)
         Me.txtField.TabIndex = 1
         '
@@ -74,7 +76,7 @@ Partial Class CTRL_BASE
 
     End Sub
     Public WithEvents lblFieldDescription As System.Windows.Forms.Label
-    Public WithEvents txtField As DevExpress.XtraEditors.TextEdit
+    Public WithEvents txtField As DevExpress.XtraEditors.ButtonEdit
     Public WithEvents PicComment As System.Windows.Forms.PictureBox
     Public WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
 

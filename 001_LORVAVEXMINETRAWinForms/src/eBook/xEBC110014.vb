@@ -166,7 +166,7 @@ Partial Public Class xEBC110014
 #End Region
 
 
-    Private Sub EC110013_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EC110013_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         ' bStart is cleared before the Try, so the setup below runs only on the first activation.
         ' If any step throws, the error is shown once and later activations do not retry it.
         If bStart Then
@@ -213,11 +213,11 @@ Partial Public Class xEBC110014
         End If
     End Sub
 
-    Private Sub EC110013_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub EC110013_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
     End Sub
 
-    Private Sub EC110013_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub EC110013_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If bEnableEvents Then
             Try
                 ' This blocks a second KeyDown from being handled while a shortcut is still

@@ -75,7 +75,7 @@ Partial Class xEBC670010
         Me.SearchBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
         Me.LargeImageCollection = New DevExpress.Utils.ImageCollection(Me.components)
         Me.SmallImageCollection = New DevExpress.Utils.ImageCollection(Me.components)
-        Me.CtrL_Organigrama1 = New LORVAVEX.MINETRA.WinForms.eBook.CTRL_Organigrama()
+        Me.CtrL_Organigrama1 = New LORVAVEX.MINETRA.WinForms.CTRL_Organigrama()
         CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ClientPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ClientPanel.SuspendLayout()

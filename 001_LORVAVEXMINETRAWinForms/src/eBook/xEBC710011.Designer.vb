@@ -68,7 +68,7 @@ Partial Class xEBC710011
         Me.ReportSourceLayoutControlItem = New DevExpress.XtraLayout.LayoutControlItem()
         Me.LayoutControlItem1 = New DevExpress.XtraLayout.LayoutControlItem()
         Me.LayoutControlItem2 = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.OlapCubeXtraUserControl1 = New LORVAVEX.MINETRA.WinForms.eBook.OLAPCubeXtraUserControl()
+        Me.OlapCubeXtraUserControl1 = New LORVAVEX.MINETRA.WinForms.OLAPCubeXtraUserControl()
         Me.OlapCubsRibbonPage = New DevExpress.XtraBars.Ribbon.RibbonPage()
         Me.PrincipalRibbonPageGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
         Me.SaveBarButtonItem = New DevExpress.XtraBars.BarButtonItem()

@@ -1,4 +1,4 @@
-Imports LORVAVEX.MINETRA.WinForms.eBook.OLAPCubeXtraUserControl
+Imports LORVAVEX.MINETRA.WinForms.OLAPCubeXtraUserControl
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer

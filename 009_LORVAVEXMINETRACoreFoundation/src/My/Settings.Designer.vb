@@ -26,7 +26,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1/LicenseService2012/Service.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:14380/LicenseService2012/Service.asmx")>  _
         Public ReadOnly Property PrivoRia_MinetraLicenseService_Service() As String
             Get
                 Return CType(Me("PrivoRia_MinetraLicenseService_Service"),String)
@@ -36,7 +36,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1/LicenseServiceMx2012/Service.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:14380/LicenseServiceMx2012/Service.asmx")>  _
         Public ReadOnly Property PrivoRia_MinetraMxLicenseService_Service() As String
             Get
                 Return CType(Me("PrivoRia_MinetraMxLicenseService_Service"),String)

@@ -36,12 +36,12 @@ CREATE TABLE [dbo].[dbCONF_BLOQ] (
     [BOOKVIRTUAL] int DEFAULT (0) NOT NULL,
     [AREATRABAJO] bit DEFAULT (0) NULL,
     [INTERNO] bit DEFAULT (0) NULL,
-    [EXCEL ] bit DEFAULT (0) NULL,
-    [PARTIAL1 ] varchar(10) NULL,
-    [PARTIAL2 ] varchar(10) NULL,
-    [PARTIAL3 ] varchar(10) NULL,
-    [PARTIAL4 ] varchar(10) NULL,
-    [PARTIAL5 ] varchar(10) NULL,
+    [EXCEL] bit DEFAULT (0) NULL,
+    [PARTIAL1] varchar(10) NULL,
+    [PARTIAL2] varchar(10) NULL,
+    [PARTIAL3] varchar(10) NULL,
+    [PARTIAL4] varchar(10) NULL,
+    [PARTIAL5] varchar(10) NULL,
     CONSTRAINT [PK_dbCONF_BLOQ] PRIMARY KEY ([CVE_BLOQ])
 );
 
@@ -292,7 +292,7 @@ CREATE TABLE [dbo].[dbFILESUPLOADED] (
     [FILENAME] nvarchar(255) NOT NULL,
     [FileSize] real NOT NULL,
     [FileData] image NOT NULL,
-    [UploadDate] datetime DEFAULT ('getdate(') NULL,
+    [UploadDate] datetime DEFAULT (getdate()) NULL,
     [ContentType] nvarchar(30) NULL,
     [Cve_Bloq] int NULL,
     [Enc_Det] int NULL,
@@ -392,7 +392,7 @@ CREATE TABLE [dbo].[dbFILESATTACH] (
     [FILENAME] nvarchar(255) NOT NULL,
     [FILESIZE] real NOT NULL,
     [FILEDATA] image NOT NULL,
-    [ATTACHDATE] datetime DEFAULT ('getdate(') NULL,
+    [ATTACHDATE] datetime DEFAULT (getdate()) NULL,
     [CONTENTTYPE] nvarchar(30) NULL,
     [PROGRAMSEC] nvarchar(50) NULL,
     [IDSEC] int NULL,
@@ -401,17 +401,17 @@ CREATE TABLE [dbo].[dbFILESATTACH] (
 
 IF OBJECT_ID(N'dbo.dbEXCELIMPORTCONF', N'U') IS NULL
 CREATE TABLE [dbo].[dbEXCELIMPORTCONF] (
-    [ID ] numeric(18,0) IDENTITY(1,1) NOT NULL,
-    [CVE_BLOQ ] numeric(18,0) NULL,
-    [ID_DOC ] numeric(18,0) NULL,
-    [HOJA_TRABAJO ] nvarchar(1000) NULL,
-    [DES_BLOQ ] nvarchar(50) NULL,
-    [ULT_IMPORT ]  datetime  NULL,
-    [ULT_ARCHIVO ]  nvarchar(1000) NULL,
-    [INC_COL ]  nvarchar(20) NULL,
-    [NOM_COL ]  nvarchar(20) NULL,
-    [TIP_COL ]  nvarchar(20) NULL,
-    CONSTRAINT [PK_dbEXCELIMPORTCONF] PRIMARY KEY ([ID ])
+    [ID] numeric(18,0) IDENTITY(1,1) NOT NULL,
+    [CVE_BLOQ] numeric(18,0) NULL,
+    [ID_DOC] numeric(18,0) NULL,
+    [HOJA_TRABAJO] nvarchar(1000) NULL,
+    [DES_BLOQ] nvarchar(50) NULL,
+    [ULT_IMPORT] datetime NULL,
+    [ULT_ARCHIVO] nvarchar(1000) NULL,
+    [INC_COL] nvarchar(20) NULL,
+    [NOM_COL] nvarchar(20) NULL,
+    [TIP_COL] nvarchar(20) NULL,
+    CONSTRAINT [PK_dbEXCELIMPORTCONF] PRIMARY KEY ([ID])
 );
 
 IF OBJECT_ID(N'dbo.dbSESS_WS', N'U') IS NULL

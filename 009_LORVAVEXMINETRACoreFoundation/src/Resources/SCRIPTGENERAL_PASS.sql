@@ -159,7 +159,7 @@ CREATE TABLE [dbo].[dbTABPASS] (
     [DIAS] nvarchar(7) NULL,
     [EMAIL] nvarchar(30) NULL,
     [CODIGO] nvarchar(20) NULL,
-    [IDJEFE] int NOT NULL,
+    [IDJEFE] int DEFAULT (0) NOT NULL,
     [USAR_EMAIL] int NULL,
     CONSTRAINT [PK_dbTABPASS] PRIMARY KEY ([ID])
 );
@@ -233,7 +233,7 @@ CREATE TABLE [dbo].[dbCAT_SEC] (
 
 IF OBJECT_ID(N'dbo.dbCOMMENTS', N'U') IS NULL
 CREATE TABLE [dbo].[dbCOMMENTS] (
-    [ID]  numeric (18,0) IDENTITY(1,1) NOT NULL,
+    [ID] numeric(18,0) IDENTITY(1,1) NOT NULL,
     [FOLIO] float NOT NULL,
     [USER] nvarchar(10) NULL,
     [FECHA_ALTA] datetime NULL,
@@ -243,30 +243,30 @@ CREATE TABLE [dbo].[dbCOMMENTS] (
 
 IF OBJECT_ID(N'dbo.dbGROUPS', N'U') IS NULL
 CREATE TABLE [dbo].[dbGROUPS] (
-    [ID]  int  IDENTITY(1,1) NOT NULL,
-    [GROUP_NAME] nvarchar (50) NULL,
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [GROUP_NAME] nvarchar(50) NULL,
     [GROUP_DESCRIPTION] nvarchar(200) NULL,
-    [STATUS] int NOT NULL,
-    [CVEORIGEN] nvarchar (8) NULL,
-    [DIAS] nvarchar (7) NULL,
-    [HORAINI] nvarchar (10) NULL,
-    [HORAFIN] nvarchar (10) NULL,
+    [STATUS] int DEFAULT (0) NOT NULL,
+    [CVEORIGEN] nvarchar(8) NULL,
+    [DIAS] nvarchar(7) NULL,
+    [HORAINI] nvarchar(10) NULL,
+    [HORAFIN] nvarchar(10) NULL,
     [NIVEL] int NULL,
     [DIAINI] int NULL,
     [DIAFIN] int NULL,
     [CREATE_DATE] datetime NULL,
-    [CREATE_USER] int  NULL,
+    [CREATE_USER] int NULL,
     CONSTRAINT [PK_dbGROUPS] PRIMARY KEY ([ID])
 );
 
 IF OBJECT_ID(N'dbo.dbREL_GROUP_USER', N'U') IS NULL
 CREATE TABLE [dbo].[dbREL_GROUP_USER] (
-    [ID]  int  IDENTITY(1,1) NOT NULL,
-    [GROUP_ID] int  NULL,
-    [USER_ID] int  NULL,
-    [STATUS] int NOT NULL,
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [GROUP_ID] int NULL,
+    [USER_ID] int NULL,
+    [STATUS] int DEFAULT (0) NOT NULL,
     [CREATE_DATE] datetime NULL,
-    [CREATE_USER] int  NULL,
+    [CREATE_USER] int NULL,
     CONSTRAINT [PK_dbREL_GROUP_USER] PRIMARY KEY ([ID])
 );
 

@@ -148,7 +148,7 @@ CREATE TABLE [dbo].[dbTABPASS] (
     [DIAS] nvarchar(7) NULL,
     [EMAIL] nvarchar(30) NULL,
     [CODIGO] nvarchar(20) NULL,
-    [IDJEFE] int NOT NULL,
+    [IDJEFE] int DEFAULT (0) NOT NULL,
     [USAR_EMAIL] int NULL,
     CONSTRAINT [PK_dbTABPASS] PRIMARY KEY ([ID])
 );
@@ -215,7 +215,7 @@ CREATE TABLE [dbo].[dbCAT_SEC] (
 );
 
 CREATE TABLE [dbo].[dbCOMMENTS] (
-    [ID]  numeric (18,0) IDENTITY(1,1) NOT NULL,
+    [ID] numeric(18,0) IDENTITY(1,1) NOT NULL,
     [FOLIO] float NOT NULL,
     [USER] nvarchar(10) NULL,
     [FECHA_ALTA] datetime NULL,
@@ -224,29 +224,29 @@ CREATE TABLE [dbo].[dbCOMMENTS] (
 );
 
 CREATE TABLE [dbo].[dbGROUPS] (
-    [ID]  int  IDENTITY(1,1) NOT NULL,
-    [GROUP_NAME] nvarchar (50) NULL,
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [GROUP_NAME] nvarchar(50) NULL,
     [GROUP_DESCRIPTION] nvarchar(200) NULL,
-    [STATUS] int NOT NULL,
-    [CVEORIGEN] nvarchar (8) NULL,
-    [DIAS] nvarchar (7) NULL,
-    [HORAINI] nvarchar (10) NULL,
-    [HORAFIN] nvarchar (10) NULL,
+    [STATUS] int DEFAULT (0) NOT NULL,
+    [CVEORIGEN] nvarchar(8) NULL,
+    [DIAS] nvarchar(7) NULL,
+    [HORAINI] nvarchar(10) NULL,
+    [HORAFIN] nvarchar(10) NULL,
     [NIVEL] int NULL,
     [DIAINI] int NULL,
     [DIAFIN] int NULL,
     [CREATE_DATE] datetime NULL,
-    [CREATE_USER] int  NULL,
+    [CREATE_USER] int NULL,
     CONSTRAINT [PK_dbGROUPS] PRIMARY KEY ([ID])
 );
 
 CREATE TABLE [dbo].[dbREL_GROUP_USER] (
-    [ID]  int  IDENTITY(1,1) NOT NULL,
-    [GROUP_ID] int  NULL,
-    [USER_ID] int  NULL,
-    [STATUS] int NOT NULL,
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [GROUP_ID] int NULL,
+    [USER_ID] int NULL,
+    [STATUS] int DEFAULT (0) NOT NULL,
     [CREATE_DATE] datetime NULL,
-    [CREATE_USER] int  NULL,
+    [CREATE_USER] int NULL,
     CONSTRAINT [PK_dbREL_GROUP_USER] PRIMARY KEY ([ID])
 );
 

@@ -131,6 +131,12 @@ Namespace Classes
     ''' Ids of every group the user belongs to.
     ''' </summary>
     Public Property GroupsIds As New List(Of Integer)
+    ''' <summary>The groups the user belongs to (GroupsIds).</summary>
+    Public ReadOnly Property GroupsInfo As List(Of CLS_GROUP)
+        Get
+            Return GroupsIds.Select(Function(id) CLS_GROUP.GetGroupById_(id)).Where(Function(g) g IsNot Nothing).ToList()
+        End Get
+    End Property
     Public Property Existe As Boolean
     Public Property ADUserGUID As String
     Public Property IsSuperUser As Boolean

@@ -34,7 +34,7 @@ Namespace Common.Classes
                     _EmailTemplateInfo = _BC_MailTemplate.GetEmailTemplate(EmailTemplateId)
                 Else
                     Dim _WelraviaConfiguration As New CLS_ClientConfiguration
-                    Using _MailTemplate As New Forms.xFrmMailTemplate
+                    Using _MailTemplate As New eBook.Forms.xFrmMailTemplate
                         Dim _UsuarioInfo = CLS_USUARIO.GetUsuaurioByLogin_([GLOBAL].gUsuario.Login)
                         With _MailTemplate
                             .SenderEmailAddress = CType(_UsuarioInfo, CLS_ELEMENTO).Correo.Trim
@@ -81,7 +81,7 @@ Namespace Common.Classes
                 For Each _Destino As String In EmailTemplate.Destinatarios
                     _Destinatarios += If(_Destinatarios = "", _Destino, "; " & _Destino)
                 Next
-                Using _MailTemplate As New Forms.xFrmMailTemplate
+                Using _MailTemplate As New eBook.Forms.xFrmMailTemplate
                     With _MailTemplate
                         .SenderEmailAddress = EmailTemplate.EmailSender
                         If .SenderEmailAddress.Trim <> "" Then
@@ -128,7 +128,7 @@ Namespace Common.Classes
             ' DestinosList and are read back on OK, unlike the other overload.
             Dim _Oreturn As CLS_EmailTemplateInfo = Nothing
             Try
-                Using _MailTemplate As New Forms.xFrmMailTemplate
+                Using _MailTemplate As New eBook.Forms.xFrmMailTemplate
                     With _MailTemplate
                         .SenderEmailAddress = EmailTemplate.EmailSender
                         If .SenderEmailAddress.Trim <> "" Then
@@ -201,7 +201,7 @@ Namespace Common.Classes
             ' exception is caught.
             Dim _Oreturn As CLS_EmailTemplateInfo = Nothing
             Try
-                Using _MailTemplate As New Forms.xFrmMailTemplate
+                Using _MailTemplate As New eBook.Forms.xFrmMailTemplate
                     With _MailTemplate
                         .SenderEmailAddress = EmailTemplate.EmailSender
                         If .SenderEmailAddress.Trim <> "" Then

@@ -16,6 +16,10 @@ Public Class BookRelationXtraUserControl
     Public Property dtMasterBookRelations As DataTable
     Public Property ServerNameByExternalBook As String = ""
     Public Property DbNameByExternalBook As String = ""
+    ''' <summary>The master book (read by AddControl); the report SQL takes its header and detail table names.</summary>
+    Public Property MasterBookInfo As CLS_BookInfo
+    ''' <summary>The complementary book (read by AddControl).</summary>
+    Public Property ComplementaryBookInfo As CLS_BookInfo
 
     Public Sub New(ByVal MasterBookId As Integer, ByVal ComplementaryBookId As Integer)
         InitializeComponent()
@@ -23,9 +27,10 @@ Public Class BookRelationXtraUserControl
         Me.ComplementaryBookId = ComplementaryBookId
     End Sub
 
-    Private Shared Function BookFields(ByVal BookId As Integer, ByVal ConnectionString As String, ByVal Caption As Control) As List(Of CLS_Template_Fields)
+    Private Shared Function BookFields(ByVal BookId As Integer, ByVal ConnectionString As String, ByVal Caption As Control, ByRef BookInfo As CLS_BookInfo) As List(Of CLS_Template_Fields)
         Dim bookBal As New CLS_Book
         Dim book As CLS_BookInfo = bookBal.GetBook(BookId)
+        BookInfo = book
         Caption.Text = book.Name
         Dim fields As CLS_Template_Field_Collection = bookBal.GetFixedFields("E")
         Dim templateFields As CLS_Template_Field_Collection = If(String.IsNullOrEmpty(ConnectionString),
@@ -46,8 +51,8 @@ Public Class BookRelationXtraUserControl
     ''' the container.
     ''' </summary>
     Public Sub AddControl(ByVal Container As Control, ByVal MasterEditValue As String, ByVal ComplementaryEditValue As String)
-        ShowFields(MasterBookFieldsLookUpEdit, BookFields(MasterBookId, MasterConnectionString, MasterBookLabelControl))
-        ShowFields(ComplementaryBookFieldsLookUpEdit, BookFields(ComplementaryBookId, ComplementaryConnectionString, ComplementaryBookLabelControl))
+        ShowFields(MasterBookFieldsLookUpEdit, BookFields(MasterBookId, MasterConnectionString, MasterBookLabelControl, MasterBookInfo))
+        ShowFields(ComplementaryBookFieldsLookUpEdit, BookFields(ComplementaryBookId, ComplementaryConnectionString, ComplementaryBookLabelControl, ComplementaryBookInfo))
         If Not String.IsNullOrEmpty(MasterEditValue) Then MasterBookFieldsLookUpEdit.EditValue = MasterEditValue
         If Not String.IsNullOrEmpty(ComplementaryEditValue) Then ComplementaryBookFieldsLookUpEdit.EditValue = ComplementaryEditValue
         Dock = DockStyle.Top

@@ -244,7 +244,7 @@ Public Class CTRL_Processes
             Try
                 SetProgramMessage("Exportando a Excel. Espere un momento por favor...")
 
-                CLS_Excel.ExportAndOpenExcelFile(ProcessGridControl)
+                LORVAVEX.MINETRA.WinForms.Common.Classes.CLS_Excel.ExportAndOpenExcelFile(ProcessGridControl)
 
             Catch ex As Exception
                 MessageBox.Show($"ExportBarLargeButtonItem_ItemClick: {ex.Message}", "Información", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -31,7 +31,7 @@ Partial Class CTRL_TabularBookCapture
         Me.CancelarSimpleButton = New DevExpress.XtraEditors.SimpleButton()
         Me.GeneralLayoutControl = New DevExpress.XtraLayout.LayoutControl()
         Me.AceptarSimpleButton = New DevExpress.XtraEditors.SimpleButton()
-        Me.CtrL_BookCaptureDoc = New LORVAVEX.MINETRA.WinForms.eBOOK.Controls.CTRL_BookCapture()
+        Me.CtrL_BookCaptureDoc = New LORVAVEX.MINETRA.WinForms.eBOOK.CTRL_BookCapture()
         Me.BorrarSimpleButton = New DevExpress.XtraEditors.SimpleButton()
         Me.EditarSimpleButton = New DevExpress.XtraEditors.SimpleButton()
         Me.AgregarSimpleButton = New DevExpress.XtraEditors.SimpleButton()

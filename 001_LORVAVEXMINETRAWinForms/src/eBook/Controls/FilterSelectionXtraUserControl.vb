@@ -69,7 +69,7 @@ Public Class FilterSelectionXtraUserControl
     ''' call, because the operator list and visibility are decided here. Returns False after showing
     ''' the error.
     ''' </summary>
-    Public Function AddControl(ByVal FilterContainer As XtraScrollableControl) As Boolean
+    Public Function AddControl(ByVal FilterContainer As Control) As Boolean
         Try
             Me.LoadOperators()
 

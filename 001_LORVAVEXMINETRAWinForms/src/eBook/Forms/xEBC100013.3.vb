@@ -228,7 +228,7 @@ Partial Public Class xEBC100013
 
     Private Sub Labels_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim oFrmProp As FrmPropiedades
-        oFrmProp = New FrmPropiedades(sender, Me.tbcEncabezado, Me.dgDetalle)
+        oFrmProp = New FrmPropiedades(DirectCast(sender, CLS_Controles), Me.tbcEncabezado, Me.dgDetalle)
 
         oFrmProp.Location = tbcEncabezado.PointToClient(MousePosition)
         'Inhabilitar Propiedades
@@ -357,7 +357,7 @@ Partial Public Class xEBC100013
                 ' Results are written back only when the dialog returns OK. CalculationOrder is
                 ' read from the returned fields, because it is not filled in when the list is
                 ' built.
-                If (oFormulaSumarizer.ShowDialog() = Windows.Forms.DialogResult.OK) Then
+                If (oFormulaSumarizer.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
                     For Each fl As CLS_Template_Fields In oFormulaSumarizer.Fields
                         ' Any section other than "E", in any letter case, is applied to the detail
                         ' columns.
@@ -420,7 +420,7 @@ Partial Public Class xEBC100013
         Columna = p.Column
 
         If Columna <> -1 Then
-            If e.Button = Windows.Forms.MouseButtons.Right Then
+            If e.Button = System.Windows.Forms.MouseButtons.Right Then
                 ' Muestra el menú contextual 
                 CType(TableStyle1.GridColumnStyles(Columna), CLS_TextBoxColumn).PnlNumero = Me.tbcEncabezado
                 CType(TableStyle1.GridColumnStyles(Columna), CLS_TextBoxColumn).ShowMenu(sender, sender.PointToClient(MousePosition))

@@ -38,9 +38,9 @@ Namespace eBook.Forms
                             For Each ctl As System.Windows.Forms.Control In PnlEncabezado_.Controls
                                 ' The type must match exactly, so controls of subclasses of
                                 ' CLS_Controles are not listed.
-                                If GetType(LORVAVEX.MINETRA.WinForms.eBook.CLS_Controles).Equals(ctl.GetType) Then
+                                If GetType(LORVAVEX.MINETRA.WinForms.CLS_Controles).Equals(ctl.GetType) Then
                                     ' The "Si" comparison ignores case.
-                                    If String.Compare(CType(ctl, LORVAVEX.MINETRA.WinForms.eBook.CLS_Controles).Oculto, "Si", True) = 0 Then
+                                    If String.Compare(CType(ctl, LORVAVEX.MINETRA.WinForms.CLS_Controles).Oculto, "Si", True) = 0 Then
                                         Dim lvi As New LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem(True)
                                         lvi.setPropertiesAsThisControl(ctl)
                                         lvi.addItem(Me.lsvCampos)
@@ -52,8 +52,8 @@ Namespace eBook.Forms
                             ' nested containers are not listed.
                             For Each tab As System.Windows.Forms.TabPage In CType(PnlEncabezado_, System.Windows.Forms.TabControl).TabPages
                                 For Each ctl As System.Windows.Forms.Control In tab.Controls
-                                    If GetType(LORVAVEX.MINETRA.WinForms.eBook.CLS_Controles).Equals(ctl.GetType) Then
-                                        If String.Compare(CType(ctl, LORVAVEX.MINETRA.WinForms.eBook.CLS_Controles).Oculto, "Si", True) = 0 Then
+                                    If GetType(LORVAVEX.MINETRA.WinForms.CLS_Controles).Equals(ctl.GetType) Then
+                                        If String.Compare(CType(ctl, LORVAVEX.MINETRA.WinForms.CLS_Controles).Oculto, "Si", True) = 0 Then
                                             Dim lvi As New LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem(True)
                                             lvi.setPropertiesAsThisControl(ctl)
                                             lvi.addItem(Me.lsvCampos)
@@ -98,14 +98,14 @@ Namespace eBook.Forms
                     If CType(Me.lsvCampos.FocusedItem, LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem).TipoSec = "E" Then
                         If GetType(System.Windows.Forms.Panel).Equals(PnlEncabezado_.GetType) Then
                             For Each ctl As System.Windows.Forms.Control In PnlEncabezado_.Controls
-                                If GetType(LORVAVEX.MINETRA.WinForms.eBook.CLS_Controles).Equals(ctl.GetType) Then
+                                If GetType(LORVAVEX.MINETRA.WinForms.CLS_Controles).Equals(ctl.GetType) Then
                                     ' A control matches only when the trimmed description, name
                                     ' and field type all equal the item's; the first match is
                                     ' shown.
-                                    If CType(ctl, LORVAVEX.MINETRA.WinForms.eBook.CLS_Controles).Descripcion.Trim = CType(Me.lsvCampos.FocusedItem, LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem).Descripcion.Trim AndAlso _
-                                        CType(ctl, LORVAVEX.MINETRA.WinForms.eBook.CLS_Controles).Nombre.Trim = CType(Me.lsvCampos.FocusedItem, LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem).Nombre.Trim AndAlso _
-                                        CType(ctl, LORVAVEX.MINETRA.WinForms.eBook.CLS_Controles).TipoCampo.Trim = CType(Me.lsvCampos.FocusedItem, LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem).TipoCampo.Trim Then
-                                        CType(ctl, LORVAVEX.MINETRA.WinForms.eBook.CLS_Controles).MuestraControl()
+                                    If CType(ctl, LORVAVEX.MINETRA.WinForms.CLS_Controles).Descripcion.Trim = CType(Me.lsvCampos.FocusedItem, LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem).Descripcion.Trim AndAlso _
+                                        CType(ctl, LORVAVEX.MINETRA.WinForms.CLS_Controles).Nombre.Trim = CType(Me.lsvCampos.FocusedItem, LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem).Nombre.Trim AndAlso _
+                                        CType(ctl, LORVAVEX.MINETRA.WinForms.CLS_Controles).TipoCampo.Trim = CType(Me.lsvCampos.FocusedItem, LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem).TipoCampo.Trim Then
+                                        CType(ctl, LORVAVEX.MINETRA.WinForms.CLS_Controles).MuestraControl()
                                         Exit For
                                     End If
                                 End If
@@ -113,11 +113,11 @@ Namespace eBook.Forms
                         ElseIf GetType(System.Windows.Forms.TabControl).Equals(PnlEncabezado_.GetType) Then
                             For Each tab As System.Windows.Forms.TabPage In CType(PnlEncabezado_, System.Windows.Forms.TabControl).TabPages
                                 For Each ctl As System.Windows.Forms.Control In tab.Controls
-                                    If GetType(LORVAVEX.MINETRA.WinForms.eBook.CLS_Controles).Equals(ctl.GetType) Then
-                                        If CType(ctl, LORVAVEX.MINETRA.WinForms.eBook.CLS_Controles).Descripcion.Trim = CType(Me.lsvCampos.FocusedItem, LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem).Descripcion.Trim AndAlso _
-                                            CType(ctl, LORVAVEX.MINETRA.WinForms.eBook.CLS_Controles).Nombre.Trim = CType(Me.lsvCampos.FocusedItem, LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem).Nombre.Trim AndAlso _
-                                            CType(ctl, LORVAVEX.MINETRA.WinForms.eBook.CLS_Controles).TipoCampo.Trim = CType(Me.lsvCampos.FocusedItem, LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem).TipoCampo.Trim Then
-                                            CType(ctl, LORVAVEX.MINETRA.WinForms.eBook.CLS_Controles).MuestraControl()
+                                    If GetType(LORVAVEX.MINETRA.WinForms.CLS_Controles).Equals(ctl.GetType) Then
+                                        If CType(ctl, LORVAVEX.MINETRA.WinForms.CLS_Controles).Descripcion.Trim = CType(Me.lsvCampos.FocusedItem, LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem).Descripcion.Trim AndAlso _
+                                            CType(ctl, LORVAVEX.MINETRA.WinForms.CLS_Controles).Nombre.Trim = CType(Me.lsvCampos.FocusedItem, LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem).Nombre.Trim AndAlso _
+                                            CType(ctl, LORVAVEX.MINETRA.WinForms.CLS_Controles).TipoCampo.Trim = CType(Me.lsvCampos.FocusedItem, LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem).TipoCampo.Trim Then
+                                            CType(ctl, LORVAVEX.MINETRA.WinForms.CLS_Controles).MuestraControl()
                                             ' Exit For leaves only this tab page's loop, so later
                                             ' tab pages are still searched and a matching control
                                             ' there is also shown.

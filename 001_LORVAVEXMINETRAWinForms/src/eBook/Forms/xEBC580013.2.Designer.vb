@@ -33,7 +33,7 @@ Partial Class xEBC580013
     Friend WithEvents SourceTypeLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents SourceIdLayoutControlItem As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents Clave As DevExpress.XtraLayout.LayoutControlItem
-    Friend WithEvents SubsetConfigXtraUserControl1 As LORVAVEX.MINETRA.WinForms.eBook.Forms.SubsetConfigXtraUserControl
+    Friend WithEvents SubsetConfigXtraUserControl1 As LORVAVEX.MINETRA.WinForms.SubsetConfigXtraUserControl
     Friend WithEvents LargeImageCollection As DevExpress.Utils.ImageCollection
     Friend WithEvents SaveBarButtonItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents SubsetConfigRibbonPage As DevExpress.XtraBars.Ribbon.RibbonPage

@@ -125,7 +125,7 @@ Public Class xEBC700011
         bEnableEvents = False
         Try
             SetProgramMessage("Exportando a Excel...")
-            CLS_Excel.ExportAndOpenExcelFile(OLAPCubesGridControl)
+            LORVAVEX.MINETRA.WinForms.Common.Classes.CLS_Excel.ExportAndOpenExcelFile(OLAPCubesGridControl)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally

@@ -197,7 +197,7 @@ Public Class xEBC720012
                 SetProgramMessage("Exportando a Excel. Espere un momento por favor...")
                 If SplashScreenManager1.IsSplashFormVisible Then SplashScreenManager1.SetWaitFormDescription("Exportando a Excel. Espere un momento por favor...")
 
-                CLS_Excel.ExportAndOpenExcelFile(OLAPCubePivotGridControl)
+                LORVAVEX.MINETRA.WinForms.Common.Classes.CLS_Excel.ExportAndOpenExcelFile(OLAPCubePivotGridControl)
             Catch ex As Exception
                 MessageBox.Show(String.Format("ExportExcelBarLargeButtonItem_ItemClick: {0}", ex.Message))
             Finally
@@ -230,7 +230,7 @@ Public Class xEBC720012
 
                 ' The success message appears only when the call returns True. A False result
                 ' shows nothing to the user.
-                If CLS_Email.ExportToExcelAndSendByMail(OLAPCubePivotGridControl,
+                If LORVAVEX.MINETRA.WinForms.Common.Classes.CLS_Email.ExportToExcelAndSendByMail(OLAPCubePivotGridControl,
                                                         Text, m_ReportConfiguration, 0) Then
                     MessageBox.Show("Reporte enviado correctamente.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If

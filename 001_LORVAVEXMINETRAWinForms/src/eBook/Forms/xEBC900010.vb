@@ -147,7 +147,7 @@ Public Class xEBC900010
             ' An Id of 0 means no row is focused. The option window receives this form and the Id.
             If iId > 0 Then
 
-                Dim lProcess As New Common.Classes.CLS_Process
+                Dim lProcess As New eBook.CLS_Process
                 lProcess.OpenOptionProcesses(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonInfo.eProgramName.xEBC900010.ToString,
                                              CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonInfo.eSectionProgramName.Procesos.ToString, iId, Me, Nothing, True)
 

@@ -274,7 +274,7 @@ Public Class xEBD450010
 
                 SetProgramMessage("Exportando a Excel...")
                 'Exportar a Excel
-                CLS_Excel.ExportAndOpenExcelFile(DashboardGridControl)
+                LORVAVEX.MINETRA.WinForms.Common.Classes.CLS_Excel.ExportAndOpenExcelFile(DashboardGridControl)
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message())

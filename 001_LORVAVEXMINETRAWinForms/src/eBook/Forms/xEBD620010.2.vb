@@ -161,7 +161,7 @@ Partial Public Class xEBD620010
         End Try
     End Sub
 
-    Private Sub GridView_CellValueChanged(sender As Object, e As CellValueChangedEventArgs) Handles AptGridView.CellValueChanged, StaGridView.CellValueChanged, ResGridView.CellValueChanged, LblGridView.CellValueChanged, ResStaGridView.CellValueChanged
+    Private Sub GridView_CellValueChanged(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles AptGridView.CellValueChanged, StaGridView.CellValueChanged, ResGridView.CellValueChanged, LblGridView.CellValueChanged, ResStaGridView.CellValueChanged
         Try
             Dim view = TryCast(sender, GridView)
             ' Whitespace-only values count as empty, the same as Nothing.

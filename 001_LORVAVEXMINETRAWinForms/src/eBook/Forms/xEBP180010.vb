@@ -8,5 +8,14 @@ Public Class xEBP180010
 
     Public Property UrlDocumentation As String
 
+    ''' <summary>The task list is given afterwards through TaskList_Id (CLS_EXEC_MENU_OPTIONS does so).</summary>
+    Public Sub New()
+        MyBase.New(0)
+    End Sub
+
+    Public Sub New(ByVal TaskList_Id As Integer)
+        MyBase.New(TaskList_Id)
+    End Sub
+
 End Class
 End Namespace

@@ -218,8 +218,10 @@ Public Class xEBR140011
             If ReportGridView.GetFocusedRow() Is Nothing = False Then
                 IdSelected = CInt(ReportGridView.GetFocusedRowCellValue("Id"))
                 clsReport = New CLS_Report
-                ' Runs the focused report with an empty parameter list.
-                clsReport.PerformReport(IdSelected, New ArrayList, eRepFunByAllFu.FuncionalidadSelectAmbos)
+                ' Runs the focused report with an empty parameter list, outside any session (the
+                ' third argument of PerformReport is the session id; the sources passed a
+                ' functionality flag, eRepFunByAllFu, that no code defines).
+                clsReport.PerformReport(IdSelected, New ArrayList, 0)
             End If
 
         Catch ex As Exception

@@ -78,10 +78,9 @@ Namespace Chk_Net.BusinessLayer
         End Function
 
         ''' <summary>
-        ''' True when the service knows the licence and reports nothing about its expiration.
+        ''' True when the service reports nothing about the expiration of the licence.
         ''' </summary>
         Public Function ValidateLicense(ByVal LicenseInfo As CLS_LicenseInfo) As Boolean
-            If LicenseInfo Is Nothing OrElse String.IsNullOrEmpty(LicenseInfo.SerialKey) Then Return False
             Dim Message As String = CStr(Service.VerifyLicenseExpiration(LicenseInfo.SerialKey))
             Return String.IsNullOrEmpty(Message)
         End Function

@@ -1,5 +1,5 @@
 Imports System.Text
-Imports Config = LORVAVEX.EVRERA.GLOBAL.Config
+Imports LORVAVEX.EVRERA.[GLOBAL]
 Imports SQLEnums = LORVAVEX.EVRERA.DataAccess.SqlHelper
 Imports Sql = LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema
 
