@@ -390,7 +390,7 @@ Public Class EB140016
                     Campo = TryCast(cboField1.SelectedItem, CLS_Template_Fields)
                     If Not Campo Is Nothing AndAlso Campo.FieldType.Trim.ToUpper = "NUMERO" Then
                         Dim bTmp As Short = CShort(Asc(e.KeyChar))
-                        bTmp = SoloNumeros(bTmp, DirectCast(sender, TextBox).Text)
+                        bTmp = eBook.ModFunciones.SoloNumeros(bTmp, DirectCast(sender, TextBox).Text)
                         If bTmp = 0 Then
                             e.Handled = True
                         End If
@@ -416,7 +416,7 @@ Public Class EB140016
                     Campo = TryCast(cboField2.SelectedItem, CLS_Template_Fields)
                     If Not Campo Is Nothing AndAlso Campo.FieldType.Trim.ToUpper = "NUMERO" Then
                         Dim bTmp As Short = CShort(Asc(e.KeyChar))
-                        bTmp = SoloNumeros(bTmp, DirectCast(sender, TextBox).Text)
+                        bTmp = eBook.ModFunciones.SoloNumeros(bTmp, DirectCast(sender, TextBox).Text)
                         If bTmp = 0 Then
                             e.Handled = True
                         End If
@@ -442,7 +442,7 @@ Public Class EB140016
                     Campo = TryCast(cboField3.SelectedItem, CLS_Template_Fields)
                     If Not Campo Is Nothing AndAlso Campo.FieldType.Trim.ToUpper = "NUMERO" Then
                         Dim bTmp As Short = CShort(Asc(e.KeyChar))
-                        bTmp = SoloNumeros(bTmp, DirectCast(sender, TextBox).Text)
+                        bTmp = eBook.ModFunciones.SoloNumeros(bTmp, DirectCast(sender, TextBox).Text)
                         If bTmp = 0 Then
                             e.Handled = True
                         End If

@@ -53,7 +53,8 @@ Public Class MinetraMainMenuRibbonMDIForm
         GetCenterPanelImage()
     End Sub
 
-    Public Sub SetProgramMessage(ByVal Message As String)
+    ''' <summary>Shows a message in the status bar; called without one it clears it.</summary>
+    Public Sub SetProgramMessage(Optional ByVal Message As String = "")
         ProgramMessageBarStaticItem.Caption = Message
     End Sub
 

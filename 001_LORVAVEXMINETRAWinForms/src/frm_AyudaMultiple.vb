@@ -275,7 +275,7 @@ Public Class frm_AyudaMultiple
             'SI LA AYUDA CORRESPONDE A UN LIBRO MULTIPLE
             If m_objHelp IsNot Nothing AndAlso m_objHelp.Field1.Trim <> "" Then
                 With m_objHelp
-                    lsvAyuda.Columns.Add(.Header1, AutoSizeCol(.Field1, .Header1), HorizontalAlignment.Left)
+                    lsvAyuda.Columns.Add(.Header1, CInt(AutoSizeCol(.Field1, .Header1)), HorizontalAlignment.Left)
                     ' ReDim Preserve with the current length as the upper bound grows the array by
                     ' one, e.g. from length 0 to 1. This keeps aFields, aHeaders and nCOLUMNAS in
                     ' step with the columns added.
@@ -285,7 +285,7 @@ Public Class frm_AyudaMultiple
                     aHeaders(aHeaders.Length - 1) = .Header1
                     nCOLUMNAS += 1
                     If .Field2.Trim <> "" Then
-                        lsvAyuda.Columns.Add(.Header2, AutoSizeCol(.Field2, .Header2), HorizontalAlignment.Left)
+                        lsvAyuda.Columns.Add(.Header2, CInt(AutoSizeCol(.Field2, .Header2)), HorizontalAlignment.Left)
                         ReDim Preserve aFields(aFields.Length)
                         aFields(aFields.Length - 1) = .Field2
                         ReDim Preserve aHeaders(aHeaders.Length)
@@ -293,7 +293,7 @@ Public Class frm_AyudaMultiple
                         nCOLUMNAS += 1
                     End If
                     If .Field3.Trim <> "" Then
-                        lsvAyuda.Columns.Add(.Header3, AutoSizeCol(.Field3, .Header3), HorizontalAlignment.Left)
+                        lsvAyuda.Columns.Add(.Header3, CInt(AutoSizeCol(.Field3, .Header3)), HorizontalAlignment.Left)
                         ReDim Preserve aFields(aFields.Length)
                         aFields(aFields.Length - 1) = .Field3
                         ReDim Preserve aHeaders(aHeaders.Length)
@@ -301,7 +301,7 @@ Public Class frm_AyudaMultiple
                         nCOLUMNAS += 1
                     End If
                     If .Field4.Trim <> "" Then
-                        lsvAyuda.Columns.Add(.Header4, AutoSizeCol(.Field4, .Header4), HorizontalAlignment.Left)
+                        lsvAyuda.Columns.Add(.Header4, CInt(AutoSizeCol(.Field4, .Header4)), HorizontalAlignment.Left)
                         ReDim Preserve aFields(aFields.Length)
                         aFields(aFields.Length - 1) = .Field4
                         ReDim Preserve aHeaders(aHeaders.Length)

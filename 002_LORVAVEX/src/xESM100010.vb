@@ -41,7 +41,7 @@ Public Class xESM100010
     Private dtPermisos As DataTable
     Private SelectedLink As DevExpress.XtraNavBar.NavBarItemLink
     Private WelraviaOption As CLS_EXEC_MENU_OPTIONS
-    Private m_PermitionBAL As CLS_MenuPermitions
+    Private m_PermitionBAL As MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MenuPermitions
     Private m_MenuBAL As CLS_MENU
     Private m_objConfig As CLS_WelraviaConfigurationInfo
     Private m_GeneralConfigBAL As CLS_ClientConfiguration
@@ -625,7 +625,7 @@ Public Class xESM100010
                 If Not RibbonControl.Items.Contains(ActualTimeBarStaticItem) Then RibbonControl.Items.Add(ActualTimeBarStaticItem)
             End With
             'Recuperar los permisos de acceso a menu del usuario, por posicion y por grupo
-            m_PermitionBAL = New CLS_MenuPermitions
+            m_PermitionBAL = New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MenuPermitions
             ' Permissions are merged from the user's initials, position and group. They must be
             ' loaded before LoadApplicationMenu, because HasPermision reads dtPermisos.
             dtPermisos = m_PermitionBAL.GetAllUserPermitions(gUsuario.Iniciales, gUsuario.PositionCode, gUsuario.GroupCode)

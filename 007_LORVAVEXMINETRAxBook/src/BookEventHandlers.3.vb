@@ -1,6 +1,8 @@
 Imports System.Windows.Forms
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer
+Imports CLS_Book = LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book
+Imports CLS_Book_Document = LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book_Document
 
 Partial Public Class BookEventHandlers
 

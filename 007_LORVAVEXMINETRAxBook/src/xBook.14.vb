@@ -124,7 +124,7 @@ Partial Public Class xBook
                 Dim clsBook As New CLS_Book
                 ' The document type ids come from the first row of document 1 of the
                 ' INV_Config_General book. ID_EC is the type searched for the entry document.
-                Dim BookAux As eBOOK.BusinessLayer.CLS_Book = clsBook.GetBook("INV_Config_General")
+                Dim BookAux As eBOOK.EntityObjects.CLS_BookInfo = clsBook.GetBook("INV_Config_General")
                 Dim objDoc As New CLS_Book_Document(BookAux)
                 objDoc.SetNumDocto(1)
                 Dim idDocEntrada As Integer = objDoc.dtEnc.Rows(0).Item("ID_EC")
@@ -165,7 +165,7 @@ Partial Public Class xBook
             If docStr <> "" Then
 
                 Dim clsBook As New CLS_Book
-                Dim BookAux As eBOOK.BusinessLayer.CLS_Book = clsBook.GetBook("INV_Config_General")
+                Dim BookAux As eBOOK.EntityObjects.CLS_BookInfo = clsBook.GetBook("INV_Config_General")
                 Dim objDoc As New CLS_Book_Document(BookAux)
                 objDoc.SetNumDocto(1)
                 ' ID_SC is the document type searched for the referenced outgoing document. A

@@ -4,6 +4,8 @@ Imports LORVAVEX.EVRERA.DataAccess
 Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.FocusOne
 Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
+Imports CLS_Book = LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book
+Imports CLS_Book_Document = LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book_Document
 Partial Public Class xBook
 #Region "METODOS COMPRAS"
 

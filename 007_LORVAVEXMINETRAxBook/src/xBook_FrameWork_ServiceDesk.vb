@@ -25,9 +25,9 @@ Partial Public Class xBook
         Dim Blnvalido As Boolean = True
         Try
             ''Recupera configuraciones del Formato
-            Dim Cls As New eBook.BusinessLayer.CLS_Book(CONFIG.SystemConnectionString, "DBMAESTRA")
+            Dim Cls As New eBook.BusinessLayer.CLS_Book With {.ConnectionString = CONFIG.SystemConnectionString}
             Dim Book As New eBook.BusinessLayer.CLS_Book_Document(Cls.GetBook("INV_Config_General"))
-            Book.SetNumDocto()
+            Book.SetNumDocto(1)
             Dim ClaveDeProveedor As String = ClientForm.objDocumentUI.GetFieldValue("ClaveProveedor").ToString.Trim()
             Dim FACTURA As String = ClientForm.objDocumentUI.GetFieldValue("Factura").ToString.Trim()
             Dim Documento As Integer = ClientForm.objDocumentUI.GetFieldValue("Documento").ToString.Trim()

@@ -1170,7 +1170,7 @@ Namespace eBOOK
 
                         Dim objBook As CLS_BookInfo = Maestra.GetBook(Book.Id)
                         If Not objBook Is Nothing Then
-                            Dim oDoc As New CLS_Book_Document(objBook, m_HeaderConnectionString)
+                            Dim oDoc As New CoreFoundation.eBook.BusinessLayer.CLS_Book_Document(objBook, m_HeaderConnectionString)
                             Call oDoc.SetNumDocto(Id)
                             Call oDoc.Delete()
                             MessageBox.Show("Registro eliminado correctamente.", "Informacion", MessageBoxButtons.OK, MessageBoxIcon.Information)

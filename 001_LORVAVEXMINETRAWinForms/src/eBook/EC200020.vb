@@ -135,7 +135,7 @@ Public Class EC200020
                                     ' Same Tag/Text split as the reports; an id of 0 leaves the
                                     ' box empty.
                                     txtTaskList1.Tag = .TaskList1
-                                    Dim tl As New CLS_TaskList
+                                    Dim tl As New CoreFoundation.Welravia.BusinessLayer.CLS_TaskList
                                     If .TaskList1 > 0 Then txtTaskList1.Text = tl.GetTaskListName(.TaskList1)
                                     txtTaskList2.Tag = .TaskList2
                                     If .TaskList2 > 0 Then txtTaskList2.Text = tl.GetTaskListName(.TaskList2)

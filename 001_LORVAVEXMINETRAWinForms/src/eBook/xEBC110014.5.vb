@@ -143,7 +143,7 @@ Partial Public Class xEBC110014
     ''' <remarks></remarks>
     Private Sub ExecuteTaskLists()
         Dim GlobalVariables As LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_BOOK_GLOVALVARIABLES()
-        Dim i_TaskList As Integer = 0, Data As DataTable, BLL As CLS_TaskList
+        Dim i_TaskList As Integer = 0, Data As DataTable, BLL As CoreFoundation.Welravia.BusinessLayer.CLS_TaskList
         Dim Global_Variables() As String, Global_Variable As CLS_BOOK_GLOVALVARIABLES
 
         Try
@@ -209,7 +209,7 @@ Partial Public Class xEBC110014
                         Data = New DataTable("TaskLists")
                         Data.Columns.Add("Id", GetType(Integer))
                         Data.Columns.Add("TaskList", GetType(String))
-                        BLL = New CLS_TaskList
+                        BLL = New CoreFoundation.Welravia.BusinessLayer.CLS_TaskList
                         Dim Row As DataRow = Data.NewRow
                         Row.Item("Id") = m_objBook.TaskList1
                         Row.Item("TaskList") = BLL.GetTaskListName(m_objBook.TaskList1)

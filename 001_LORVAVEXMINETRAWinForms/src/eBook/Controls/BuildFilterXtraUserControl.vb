@@ -76,8 +76,8 @@ Public Class BuildFilterXtraUserControl
     End Function
 
     ''' <summary>The condition as the filter detail that CLS_TemplateFilters saves and turns into SQL.</summary>
-    Public Function ToDetail() As CLS_TemplateFilters_Detail
-        Dim detail As New CLS_TemplateFilters_Detail
+    Public Function ToDetail() As CoreFoundation.eBook.BusinessLayer.CLS_TemplateFilters_Detail
+        Dim detail As New CoreFoundation.eBook.BusinessLayer.CLS_TemplateFilters_Detail
         With detail
             .VariableName = If(FilterName, "")
             .Concatena = If(FilterUnionComboBoxEdit.Visible, FilterUnionComboBoxEdit.Text.Trim.ToUpper, "")

@@ -28,8 +28,8 @@ Public Class BuildFiltersXtraUserControl
         Next
     End Sub
 
-    Public Function ConvertFiltersToLogic() As List(Of CLS_TemplateFilters_Detail)
-        Dim details As New List(Of CLS_TemplateFilters_Detail)
+    Public Function ConvertFiltersToLogic() As List(Of CoreFoundation.eBook.BusinessLayer.CLS_TemplateFilters_Detail)
+        Dim details As New List(Of CoreFoundation.eBook.BusinessLayer.CLS_TemplateFilters_Detail)
         For Each filter As BuildFilterXtraUserControl In Filters()
             details.Add(filter.ToDetail())
         Next
@@ -45,9 +45,9 @@ Public Class BuildFiltersXtraUserControl
     ''' TablesAlias gives to its book's table ("[table]" as key).
     ''' </summary>
     Public Function GenerateFilterString(ByVal TablesAlias As Hashtable) As String
-        Dim details As New List(Of CLS_TemplateFilters_Detail)
+        Dim details As New List(Of CoreFoundation.eBook.BusinessLayer.CLS_TemplateFilters_Detail)
         For Each filter As BuildFilterXtraUserControl In Filters()
-            Dim detail As CLS_TemplateFilters_Detail = filter.ToDetail()
+            Dim detail As CoreFoundation.eBook.BusinessLayer.CLS_TemplateFilters_Detail = filter.ToDetail()
             Dim key As String = String.Format("[{0}]", filter.HelpTableName)
             If TablesAlias IsNot Nothing AndAlso TablesAlias.ContainsKey(key) Then detail.FieldName = String.Format("{0}.{1}", TablesAlias(key), detail.FieldName)
             details.Add(detail)

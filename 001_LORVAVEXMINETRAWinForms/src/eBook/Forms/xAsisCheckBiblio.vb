@@ -158,7 +158,7 @@ Partial Public Class xAsisCheckBiblio
                         'FILTROS.
                         LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString = ConnectionStringBiblioteca
                         Dim FiltersBAL As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_TemplateFilters
-                        dtFiltros_Origen = CLS_TemplateFilters.GetSimpleHelpTableActualizarProyectobyBiblioteca
+                        dtFiltros_Origen = LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_TemplateFilters.GetSimpleHelpTableActualizarProyectobyBiblioteca
                         GridControl_Filtros.DataSource = dtFiltros_Origen
                         'AYUDAS
                         LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString = ConnectionStringBiblioteca

@@ -203,7 +203,7 @@ Partial Public Class xEBC850010
 
 					If .ParentField <> "" AndAlso .FilterField <> "" Then
 						If GetType(TabPage).Equals(Parent.GetType()) OrElse GetType(DevExpress.XtraTab.XtraTabPage).Equals(Parent.GetType()) Then
-							For Each tab In CObj(Parent.Parent).TabPages
+							For Each tab As Control In CObj(Parent.Parent).TabPages
 								For Each ctrl As Control In tab.Controls
 									If ctrl.Name.Trim.ToUpper = .ParentField.Trim.ToUpper Then
 										' Direct cast: a matching control that is not a CTRL_BASE

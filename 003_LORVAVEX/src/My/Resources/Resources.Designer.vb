@@ -9,7 +9,7 @@ Namespace My.Resources
 
         Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
             Get
-                If resourceMan Is Nothing Then resourceMan = New Global.System.Resources.ResourceManager("LORVAVEX.My.Resources.Resources", GetType(Resources).Assembly)
+                If resourceMan Is Nothing Then resourceMan = New Global.System.Resources.ResourceManager("LORVAVEX.Resources", GetType(Resources).Assembly)
                 Return resourceMan
             End Get
         End Property

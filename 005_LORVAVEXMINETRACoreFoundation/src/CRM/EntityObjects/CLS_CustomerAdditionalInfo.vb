@@ -20,6 +20,11 @@ Public Class CLS_CustomerAdditionalInfo
     Public Enum eRelationType As Integer
         OneToOne = 0
         OneToMany = 1
+        ' Other names the callers use: a header book or a child (detail) table.
+        Header = OneToOne
+        eHeader = OneToOne
+        ChildTable = OneToMany
+        eTable = OneToMany
     End Enum
 
     

@@ -413,6 +413,7 @@ Public Class CLS_BookInfo
         Online = Active
         Editable = Active
         Deleted = Inactive
+        Disabled = Inactive
     End Enum
 
 

@@ -55,6 +55,10 @@ Namespace eBook.EntityObjects
       [Function] = ReportesDeLosModulos
       Query = ReportesDeLosModulos
       WorkSpace = ReportesDeUsuario
+      Lista = ReportesDeUsuario
+      Estandar = ReportesDeUsuario
+      Administrativo = ReportesInternos
+      SoloEdicio = ReportesDeLosModulos
     End Enum
 
 #Region "Propiedades"

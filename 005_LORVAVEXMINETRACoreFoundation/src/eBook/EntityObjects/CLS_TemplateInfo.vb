@@ -24,6 +24,7 @@ Public Class CLS_TemplateInfo
         DefaultBook = DeModulo
         UsuarioEmpleado = DeModulo
         Encuesta = DeModulo
+        Separated = Usuario
     End Enum
 
 End Class

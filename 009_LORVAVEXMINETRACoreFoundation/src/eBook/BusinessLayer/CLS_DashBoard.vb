@@ -20,6 +20,7 @@ Public Class CLS_DashBoard
     Public Enum eMenuType
         Menu
         DashBoard
+        Charts = DashBoard
     End Enum
 
     Public Enum eStatus

@@ -47,6 +47,7 @@ Namespace eBook.EntityObjects.InternalBooks
 			Report
 			Book
 			View
+			XmlFile
 		End Enum
 
 	End Class

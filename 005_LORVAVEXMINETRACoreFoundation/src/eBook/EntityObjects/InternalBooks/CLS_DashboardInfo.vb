@@ -121,6 +121,11 @@ Namespace eBook.EntityObjects.InternalBooks
 			DashboardsDeUsuario
 			DashboardsDeLosModulos
 			DashboardsInternos
+			' Other names the callers use; Original is a dashboard saved by a user.
+			User = DashboardsDeUsuario
+			Original = DashboardsDeUsuario
+			TemplateDashboard = DashboardsDeLosModulos
+			Internal = DashboardsInternos
 		End Enum
 
 	End Class

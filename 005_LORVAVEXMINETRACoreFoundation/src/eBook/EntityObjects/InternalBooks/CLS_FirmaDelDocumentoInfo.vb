@@ -41,5 +41,38 @@ Public Class CLS_FirmaDelDocumentoInfo
     ''' Holds Date.MinValue until set, since Date cannot be Nothing.
     ''' </summary>
     Public Property FechaDevolucion As Date
+
+    ''' <summary>
+    ''' DocId under the name of its column.
+    ''' </summary>
+    Public ReadOnly Property IdDocumento As Integer
+        Get
+            Return DocId
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Hierarchical order of the signing group, as the signature queries return it (column Orden).
+    ''' </summary>
+    Public Property Orden As Integer
+
+    ''' <summary>
+    ''' The columns of the book, by name (filters over its tables read them as text).
+    ''' </summary>
+    Public Enum eSchema
+        NUM_DOC
+        FechaFirmado
+        Iniciales
+        GrupoFirmante
+        IdDocumento
+        IdCiclo
+        FirmaEncriptada
+        Cancelada
+        FechaCancelacion
+        GrupoOrden
+        DocumentoBookId
+        Devuelto
+        FechaDevolucion
+    End Enum
 End Class
 End Namespace

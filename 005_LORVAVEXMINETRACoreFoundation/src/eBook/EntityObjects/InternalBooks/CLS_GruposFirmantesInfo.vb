@@ -51,5 +51,26 @@ Public Class CLS_GruposFirmantesInfo
     Public Property ActivarSustitucion As Boolean
     Public Property DeleteDigiFile As Boolean
 
+    ''' <summary>
+    ''' The columns of the book, by name (sorts and filters over its tables read them as text).
+    ''' </summary>
+    Public Enum eSchema
+        NUM_DOC
+        Clave
+        Nombre
+        Descripcion
+        OrdenJerarquico
+        CicloId
+        PasoFlujoTrabajo
+        FiltroId
+        DirDigitalizador
+        ActivarFirma
+        ActivarCancelar
+        ActivarDescartar
+        ActivarAnticipar
+        ActivarSustitucion
+        DigiFileDelete
+    End Enum
+
 End Class
 End Namespace

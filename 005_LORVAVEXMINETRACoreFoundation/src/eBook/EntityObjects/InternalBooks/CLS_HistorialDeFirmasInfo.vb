@@ -43,5 +43,14 @@ Public Class CLS_HistorialDeFirmasInfo
     Public Property OrdenPaso As Integer
     Public Property Devuelto As Boolean
 
+    ''' <summary>
+    ''' Id under the name of its column.
+    ''' </summary>
+    Public ReadOnly Property NUM_DOC As Integer
+        Get
+            Return Id
+        End Get
+    End Property
+
 End Class
 End Namespace

@@ -101,6 +101,12 @@ Namespace eBOOK.EntityObjects.InternalBooks
             <Description("Consulta")>
             QUERY = 1
 
+            ' Other names the callers use: a capture page shows a book, a query page a report.
+            Captura = CAPTURE
+            BOOK = CAPTURE
+            Consulta = QUERY
+            REPORT = QUERY
+
         End Enum
 
         Public Enum eRelationType
@@ -112,6 +118,9 @@ Namespace eBOOK.EntityObjects.InternalBooks
 
             <Description("Uno a Muchos")>
             ONE_TO_MANY = 1
+
+            OneToOne = ONE_TO_ONE
+            OneToMany = ONE_TO_MANY
 
         End Enum
 

@@ -21,6 +21,9 @@ Public Class CLS_MenuVisualBotonInfo
         Verde
         Rojo
         Naranja
+        Cyan
+        Negro
+        Purpura = Morado
     End Enum
     Public Class FieldName
         Public Const Id As String = "NUM_DOC"

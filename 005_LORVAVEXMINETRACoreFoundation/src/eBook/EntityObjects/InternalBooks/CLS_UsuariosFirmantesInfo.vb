@@ -12,6 +12,17 @@ Public Class CLS_UsuariosFirmantesInfo
         public const Nombre As String = "Nombre"
         public const IdGrupo As String = "IdGrupo"
     End Class
+
+    ''' <summary>
+    ''' The columns of the book, by name (filters over its tables read them as text).
+    ''' </summary>
+    Public Enum eSchema
+        NUM_DOC
+        IdUsuario
+        Iniciales
+        Nombre
+        IdGrupo
+    End Enum
     
     ''' <summary>
     ''' These attributes only silence a code-analysis rule; they have no effect at run time.
