@@ -121,10 +121,26 @@ Namespace DevExpress.XtraEditors
             If m_Setting Then Return
             If m_EditValue Is Nothing AndAlso Text = "" Then Return
             If TypeOf m_EditValue Is String AndAlso CStr(m_EditValue) = Text Then Return
-            m_EditValue = Text
+            m_EditValue = ValueFromText()
             IsModified = True
             OnEditValueChanged()
         End Sub
+
+        ' The value that typed text gives: a number under a numeric mask (of the type the value had), else the text.
+        Private Function ValueFromText() As Object
+            If m_Properties.Mask.MaskType <> DevExpress.XtraEditors.Mask.MaskType.Numeric Then Return Text
+            Dim d As Decimal
+            Dim clean = Text.Replace(Globalization.CultureInfo.CurrentCulture.NumberFormat.CurrencySymbol, "").Replace(Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberGroupSeparator, "").Replace("%", "").Trim()
+            If clean = "" Then Return Nothing
+            If Not Decimal.TryParse(clean, d) Then Return Text
+            If m_EditValue IsNot Nothing AndAlso Not TypeOf m_EditValue Is String AndAlso TypeOf m_EditValue Is IConvertible Then
+                Try
+                    Return Convert.ChangeType(d, m_EditValue.GetType())
+                Catch ex As Exception
+                End Try
+            End If
+            Return d
+        End Function
 
         Protected Overridable Sub ApplyProperties()
             Dim p = m_Properties

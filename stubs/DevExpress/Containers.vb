@@ -474,13 +474,25 @@ Namespace DevExpress.XtraWizard
     Public Class TextWizardPage
         Inherits BaseWizardPage
 
-        Private ReadOnly m_Label As New Label With {.Dock = DockStyle.Top, .AutoSize = False, .Height = 80}
+        Private ReadOnly m_Title As New Label With {.Dock = DockStyle.Top, .AutoSize = False, .Height = 32, .Font = New Font(SystemFonts.DefaultFont.FontFamily, 12, FontStyle.Bold)}
+        Private ReadOnly m_Label As New Label With {.Dock = DockStyle.Top, .AutoSize = False, .Height = 64}
         Private ReadOnly m_Proceed As New Label With {.Dock = DockStyle.Bottom, .AutoSize = False, .Height = 24}
 
         Public Sub New()
             Controls.Add(m_Label)
+            Controls.Add(m_Title)
             Controls.Add(m_Proceed)
         End Sub
+
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(value As String)
+                MyBase.Text = value
+                m_Title.Text = value
+            End Set
+        End Property
 
         Protected Property PageText As String
             Get
@@ -556,7 +568,7 @@ Namespace DevExpress.XtraWizard
         Private ReadOnly m_Header As New Panel With {.Dock = DockStyle.Top, .Height = 56, .BackColor = SystemColors.Window}
         Private ReadOnly m_Title As New Label With {.Left = 12, .Top = 8, .AutoSize = True, .Font = New Font(SystemFonts.DefaultFont, FontStyle.Bold)}
         Private ReadOnly m_Description As New Label With {.Left = 24, .Top = 28, .AutoSize = True}
-        Private ReadOnly m_Buttons As New Panel With {.Dock = DockStyle.Bottom, .Height = 44}
+        Private ReadOnly m_Buttons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 40, .FlowDirection = FlowDirection.RightToLeft, .Padding = New System.Windows.Forms.Padding(4, 6, 4, 4)}
         Private ReadOnly m_Back As New Button With {.Text = "< Back", .Width = 80}
         Private ReadOnly m_Next As New Button With {.Text = "Next >", .Width = 80}
         Private ReadOnly m_Cancel As New Button With {.Text = "Cancel", .Width = 80}
@@ -593,8 +605,7 @@ Namespace DevExpress.XtraWizard
             Pages = New WizardPageCollection(Me)
             m_Header.Controls.Add(m_Title)
             m_Header.Controls.Add(m_Description)
-            m_Buttons.Controls.AddRange({m_Back, m_Next, m_Cancel})
-            AddHandler m_Buttons.Resize, Sub(s, e) PlaceButtons()
+            m_Buttons.Controls.AddRange({m_Cancel, m_Next, m_Back})
             AddHandler m_Back.Click, Sub(s, e) GoBack()
             AddHandler m_Next.Click, Sub(s, e) GoNext()
             AddHandler m_Cancel.Click, Sub(s, e) DoCancel()
@@ -602,16 +613,6 @@ Namespace DevExpress.XtraWizard
             Controls.Add(m_Buttons)
             Dock = DockStyle.Fill
             UpdateButtons()
-        End Sub
-
-        Private Sub PlaceButtons()
-            Dim x = m_Buttons.Width - 8
-            For Each b In {m_Cancel, m_Next, m_Back}
-                If Not b.Visible Then Continue For
-                x -= b.Width
-                b.Location = New Point(x, 10)
-                x -= 6
-            Next
         End Sub
 
         Public Property NextText As String
@@ -739,7 +740,6 @@ Namespace DevExpress.XtraWizard
             m_Next.Enabled = p IsNot Nothing AndAlso If(last, p.AllowFinish, p.AllowNext)
             m_Cancel.Enabled = p Is Nothing OrElse p.AllowCancel
             m_Cancel.Visible = m_UseCancel
-            PlaceButtons()
         End Sub
 
         ' Next: NextClick, the page's validation and commit, then the next page (or Finish on the last one).
@@ -913,7 +913,7 @@ Namespace DevExpress.XtraSplashScreen
         Inherits Component
 
         Private Shared s_Default As SplashScreenManager
-        Private ReadOnly m_Parent As Form
+        Private ReadOnly m_Parent As ContainerControl
         Private ReadOnly m_Type As Type
         Private m_Form As Form
 
@@ -924,16 +924,16 @@ Namespace DevExpress.XtraSplashScreen
         Public Sub New()
         End Sub
 
-        Public Sub New(ByVal parentForm As Form, ByVal splashFormType As Type, ByVal useFadeIn As Boolean, ByVal useFadeOut As Boolean)
+        Public Sub New(ByVal parentForm As ContainerControl, ByVal splashFormType As Type, ByVal useFadeIn As Boolean, ByVal useFadeOut As Boolean)
             m_Parent = parentForm
             m_Type = splashFormType
         End Sub
 
-        Public Sub New(ByVal parentForm As Form, ByVal splashFormType As Type, ByVal useFadeIn As Boolean, ByVal useFadeOut As Boolean, ByVal userControlType As Type)
+        Public Sub New(ByVal parentForm As ContainerControl, ByVal splashFormType As Type, ByVal useFadeIn As Boolean, ByVal useFadeOut As Boolean, ByVal userControlType As Type)
             Me.New(parentForm, splashFormType, useFadeIn, useFadeOut)
         End Sub
 
-        Public Sub New(ByVal parentForm As Form, ByVal splashFormType As Type, ByVal useFadeIn As Boolean, ByVal useFadeOut As Boolean, ByVal throwExceptionIfAlreadyOpened As Boolean)
+        Public Sub New(ByVal parentForm As ContainerControl, ByVal splashFormType As Type, ByVal useFadeIn As Boolean, ByVal useFadeOut As Boolean, ByVal throwExceptionIfAlreadyOpened As Boolean)
             Me.New(parentForm, splashFormType, useFadeIn, useFadeOut)
         End Sub
 
@@ -956,9 +956,10 @@ Namespace DevExpress.XtraSplashScreen
             If IsSplashFormVisible Then Throw New InvalidOperationException("Splash Form has already been opened.")
             m_Form = CreateForm(m_Type)
             If m_Form Is Nothing Then Return
-            If m_Parent IsNot Nothing AndAlso m_Parent.Visible Then
+            Dim owner = If(TryCast(m_Parent, Form), m_Parent?.FindForm())
+            If owner IsNot Nothing AndAlso owner.Visible Then
                 m_Form.StartPosition = FormStartPosition.CenterParent
-                m_Form.Show(m_Parent)
+                m_Form.Show(owner)
             Else
                 m_Form.Show()
             End If

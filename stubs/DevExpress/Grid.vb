@@ -562,7 +562,22 @@ Namespace DevExpress.XtraGrid.Columns
         Public Property SortIndex As Integer = -1
         Public Property SortMode As Integer
         Public Property FilterMode As Integer
-        Public Property FilterInfo As New ColumnFilterInfo
+        Private m_FilterInfo As New ColumnFilterInfo
+
+        ' A column filter narrows the rows the view shows (with the other columns' filters).
+        Public Property FilterInfo As ColumnFilterInfo
+            Get
+                Return m_FilterInfo
+            End Get
+            Set(value As ColumnFilterInfo)
+                m_FilterInfo = If(value, New ColumnFilterInfo)
+                View?.ApplyColumnFilters()
+            End Set
+        End Property
+
+        Public Sub ClearFilter()
+            FilterInfo = Nothing
+        End Sub
         Public Property ShowButtonMode As Integer
         Public Property ColVIndex As Integer
         Public ReadOnly Property OptionsColumn As New OptionsColumn

@@ -142,6 +142,7 @@ Namespace DevExpress.XtraLayout
         Public Property AllowHotTrack As Boolean = True
         Public Property ShowInCustomizationForm As Boolean = True
         Public Property StartNewLine As Boolean
+        Public Property TextAlignMode As TextAlignModeItem
         Public ReadOnly Property AppearanceItemCaption As New AppearanceObject
         Public ReadOnly Property OptionsToolTip As New BaseLayoutItemOptionsToolTip
         Public Property Parent As LayoutGroup
@@ -300,7 +301,6 @@ Namespace DevExpress.XtraLayout
         Private m_Control As Control
 
         Public Property ControlAlignment As ContentAlignment = ContentAlignment.TopLeft
-        Public Property TextAlignMode As TextAlignModeItem
         Public Property ContentVisible As Boolean = True
         Public Property FillControlToClientArea As Boolean = True
         Public Property ImageOptions As New GroupCaptionImageOptions

@@ -858,6 +858,15 @@ Namespace DevExpress.XtraEditors.Repository
                 OnPropertiesChanged()
             End Set
         End Property
+
+        ' A number under a numeric mask ("n2", "c", "p0" ...) shows in the mask's format.
+        Public Overrides Function GetDisplayText(editValue As Object) As String
+            If DisplayFormat.FormatType = FormatType.None AndAlso Mask.MaskType = MaskType.Numeric AndAlso TypeOf editValue Is IFormattable AndAlso
+                System.Text.RegularExpressions.Regex.IsMatch(If(Mask.EditMask, ""), "^[nNcCdDfFpP]\d{0,2}$") Then
+                Return DirectCast(editValue, IFormattable).ToString(Mask.EditMask, Nothing)
+            End If
+            Return MyBase.GetDisplayText(editValue)
+        End Function
     End Class
 
     Public Class RepositoryItemButtonEdit

@@ -572,7 +572,6 @@ Namespace DevExpress.XtraBars.Ribbon
             End If
             m_Tabs.ResumeLayout()
             Height = If(pages.Count = 0, 0, 96)
-            Visible = pages.Count > 0 OrElse Visible
             StatusBar?.Rebuild()
         End Sub
 

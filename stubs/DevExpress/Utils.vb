@@ -479,7 +479,7 @@ Namespace DevExpress.Utils
             Images.Add(image, key)
         End Sub
 
-        Public Sub InsertImage(ByVal image As Image, ByVal key As String, ByVal index As Integer)
+        Public Sub InsertImage(ByVal image As Image, ByVal key As String, ByVal resourceType As Type, ByVal index As Integer)
             Images.Insert(index, image)
             While Images.Keys.Count < index
                 Images.Keys.Add("")

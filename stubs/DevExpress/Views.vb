@@ -1278,7 +1278,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 End Try
                 SyncGridFocus()
             End If
-            If ActiveFilterString <> "" OrElse m_FindText <> "" Then ApplyFilter()
+            If ActiveFilterString <> "" OrElse m_FindText <> "" OrElse Columns.Any(Function(c) c.FilterInfo.FilterString <> "") Then ApplyFilter()
             MyBase.OnDataSourceChanged()
             Dim now = FocusedRowHandle
             If now <> prev Then RaiseFocusedRowChanged(prev, now)
@@ -1366,8 +1366,16 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Get
         End Property
 
+        Friend Sub ApplyColumnFilters()
+            ApplyFilter()
+            RaiseEvent ColumnFilterChanged(Me, EventArgs.Empty)
+        End Sub
+
         Public Sub ClearColumnsFilter()
             m_ActiveFilter = ""
+            For Each c In Columns
+                c.FilterInfo.FilterString = ""
+            Next
             ApplyFilter()
             RaiseEvent ColumnFilterChanged(Me, EventArgs.Empty)
         End Sub
@@ -1411,6 +1419,11 @@ Namespace DevExpress.XtraGrid.Views.Base
             If dv Is Nothing Then Return
             Dim parts As New List(Of String)
             If m_ActiveFilterEnabled AndAlso m_ActiveFilter <> "" Then parts.Add("(" & m_ActiveFilter.Replace("==", "=") & ")")
+            If m_ActiveFilterEnabled Then
+                For Each c In Columns.Where(Function(x) x.FilterInfo.FilterString <> "")
+                    parts.Add("(" & c.FilterInfo.FilterString.Replace("==", "=") & ")")
+                Next
+            End If
             If m_FindText.Trim() <> "" Then
                 Dim words = m_FindText.Trim().Replace("'", "''").Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]")
                 Dim cols = VisibleColumns.Where(Function(c) Not c.IsUnbound AndAlso dv.Table.Columns.Contains(c.FieldName)).

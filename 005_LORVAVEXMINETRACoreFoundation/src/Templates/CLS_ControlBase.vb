@@ -85,10 +85,22 @@ Namespace Templates
         End Function
 
         Protected Function InsertField(ByVal section As Char, ByVal columnName As String) As Integer
+            Return StoreField(section, columnName, False)
+        End Function
+
+        ''' <summary>
+        ''' Rewrites the stored field whose id is ID_Datos in the given section.
+        ''' </summary>
+        Protected Function UpdateField(ByVal section As Char, ByVal columnName As String) As Integer
+            Return StoreField(section, columnName, True)
+        End Function
+
+        Private Function StoreField(ByVal section As Char, ByVal columnName As String, ByVal isUpdate As Boolean) As Integer
             Select Case Me.TipoCampo.Trim().ToUpper()
                 Case "NUMERO"
                     Dim num As New CLS_Doc_Num03
                     With num
+                        .Id_Num = Me.ID_Datos
                         .Cve_Doc = Me.ID_Plantilla
                         .Tipo_Sec = section
                         .Dato_Num = Me.Descripcion
@@ -121,10 +133,11 @@ Namespace Templates
                         .LinkVista = Me.LinkaVista
                         .DefValue = Me.DefValue
                     End With
-                    Return num.Insert()
+                    Return If(isUpdate, num.Update(), num.Insert())
                 Case "CLAVE"
                     Dim info As New CLS_TemplateFieldInfo
                     With info
+                        .Id = Me.ID_Datos
                         .TemplateId = Me.ID_Plantilla
                         .SectionType = section
                         .Description = Me.Descripcion
@@ -154,10 +167,11 @@ Namespace Templates
                         .AutomaticSpecialFunction = (Me.FuncionAutomatica.ToUpper() = "SI")
                         .DefaultValue = Me.DefValue
                     End With
-                    Return New CLS_DOC_CVE02().Insert(info)
+                    Return If(isUpdate, New CLS_DOC_CVE02().Update(info), New CLS_DOC_CVE02().Insert(info))
                 Case Else
                     Dim grl As New CLS_DOC_GRL01
                     With grl
+                        .Id_Dato01 = Me.ID_Datos
                         .Cve_Doc = Me.ID_Plantilla
                         .Tipo_Sec = section
                         .Dato_Gen = Me.Descripcion
@@ -198,7 +212,7 @@ Namespace Templates
                         .Multilinea = Me.Multilinea
                         .Field_is_Email = Me.FieldIsEmail
                     End With
-                    Return grl.Insert()
+                    Return If(isUpdate, grl.Update(), grl.Insert())
             End Select
         End Function
 
@@ -214,6 +228,10 @@ Namespace Templates
 
         Public Function Insert_() As Integer
             Return InsertField("D"c, If(Me.NombreColumna <> "", Me.NombreColumna, Me.Nombre))
+        End Function
+
+        Public Function Update_() As Integer
+            Return UpdateField("D"c, If(Me.NombreColumna <> "", Me.NombreColumna, Me.Nombre))
         End Function
 
     End Class

@@ -477,7 +477,7 @@ Public Class CLS_SatelliteInstaller
 
                 Dim ProcessResult As Boolean = False
                 Try
-                    Dim directorySecurity As Security.AccessControl.DirectorySecurity = Directory.GetAccessControl(Application.StartupPath)
+                    Dim directorySecurity As System.Security.AccessControl.DirectorySecurity = Directory.GetAccessControl(Application.StartupPath)
                     ProcessResult = True
                 Catch ex As Exception
                     ProcessResult = False

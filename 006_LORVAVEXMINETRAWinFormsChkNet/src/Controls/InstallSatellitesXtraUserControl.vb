@@ -7,6 +7,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects
 Imports LORVAVEX.MINETRA.Chk_Net.BusinessLayer
 Imports CLS_Project = LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer.CLS_Project
+Imports CLS_SatelliteInfo = LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo
 Imports LORVAVEX.MINETRA.WinForms.Chk_Net.Classes
 Imports LORVAVEX.MINETRA.WinForms.Chk_Net.Forms
 

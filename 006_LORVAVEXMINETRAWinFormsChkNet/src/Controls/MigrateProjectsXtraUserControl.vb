@@ -135,13 +135,13 @@ Public Class MigrateProjectsXtraUserControl
         Try
             ' Inicializamos CallBacks
             CallBackProjects = New PROCNASA.BackgroundTask.CLS_BackgroundCallBack()
-            AddHandler CallBackProjects.GralCallBack, New EventHandler(Of PROCNASA.BackgroundTask.CLS_BackgroundResponse)(AddressOf CallBack_LoadProjects)
+            AddHandler CallBackProjects.GralCallBack, AddressOf CallBack_LoadProjects
 
             CallBackGetData = New PROCNASA.BackgroundTask.CLS_BackgroundCallBack()
-            AddHandler CallBackGetData.GralCallBack, New EventHandler(Of PROCNASA.BackgroundTask.CLS_BackgroundResponse)(AddressOf CallBack_DownloadData)
+            AddHandler CallBackGetData.GralCallBack, AddressOf CallBack_DownloadData
 
             CallBackImport = New PROCNASA.BackgroundTask.CLS_BackgroundCallBack()
-            AddHandler CallBackImport.GralCallBack, New EventHandler(Of PROCNASA.BackgroundTask.CLS_BackgroundResponse)(AddressOf CallBack_ImportData)
+            AddHandler CallBackImport.GralCallBack, AddressOf CallBack_ImportData
 
             'inicializar splash
             SplashDownload = New PROCNASA.Controls.CTRL_LoadingSplash(Me, PROCNASA.Controls.CTRL_LoadingSplash.eLoadingType.KBar, DevExpress.Utils.HorzAlignment.Center)
@@ -1073,7 +1073,7 @@ Public Class MigrateProjectsXtraUserControl
 
                                             If responsePuesto > 0 Then
                                                 Puestoinfo("NewId") = responsePuesto
-                                                puestos.ImportToDbConsfotWS(PuestosWSInfo, DbConsWS, License)
+                                                puestos.SaveInDbMinetraWS(PuestosWSInfo, DbConsWS, License)
                                             End If
                                         Catch ex As Exception
                                             Puestoinfo("NewId") = 0

@@ -29,8 +29,8 @@ Public Class xCNC300010
     Private ProjectBAL As New CoreFoundation.Chk_Net.BusinessLayer.CLS_Project
     Private ProjectInfo As CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo
     Private MinetraWs As New CoreFoundation.DbMinetraWS.Minetra
-    Private licenseInfoWs As New CoreFoundation.DbMinetraWS.CLS_LicenseInfo
-    Private Connection As CoreFoundation.DbMinetraWS.CLS_SQLConnectionInfo
+    Private licenseInfoWs As New CoreFoundation.CHK_NET.EntityObjects.CLS_LicenseInfo
+    Private Connection As LORVAVEX.EVRERA.DataAccess.EntityObjects.CLS_SQLConnectionInfo
     ''' <summary>
     ''' It stays 0 until the service registers the connection. A positive value means the
     ''' registration succeeded.
@@ -90,7 +90,7 @@ Public Class xCNC300010
                 ' Catch below shows that message and keeps the page.
                 ConfigurationMinetraIsValid()
 
-                Connection = New CoreFoundation.DbMinetraWS.CLS_SQLConnectionInfo
+                Connection = New LORVAVEX.EVRERA.DataAccess.EntityObjects.CLS_SQLConnectionInfo
                 With Connection
                     .Server = ServerHostTextEdit.Text.Trim
                     .UserName = ServerUserTextEdit.Text.Trim
@@ -378,7 +378,7 @@ Public Class xCNC300010
     Private Sub SaveRootUser(CallBack As PROCNASA.BackgroundTask.CLS_BackgroundCallBack)
         Try
             CallBack.FireEvent(New PROCNASA.BackgroundTask.CLS_BackgroundResponseInfo() With {.StepCustom = "SHOWLOADING"})
-            Dim rootUserInfo As New CoreFoundation.DbMinetraWS.CLS_SuperUserInfo
+            Dim rootUserInfo As New CoreFoundation.ABCP.EntityObjects.CLS_SuperUserInfo
             With rootUserInfo
                 .Initials = BasicCreateSuperUserUserControl1.InitialsTextEdit.Text
                 .Name = BasicCreateSuperUserUserControl1.NameTextEdit.Text

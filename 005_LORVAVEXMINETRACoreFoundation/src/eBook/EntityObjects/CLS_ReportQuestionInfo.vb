@@ -25,6 +25,15 @@ Namespace eBook.EntityObjects
         Public Property FiltroPadre As String = ""
         Public Property AyudaMultiple As Boolean
 
+        ''' <summary>
+        ''' FilterName under the name of its column (VARIABLE).
+        ''' </summary>
+        Public ReadOnly Property Variable As String
+            Get
+                Return FilterName
+            End Get
+        End Property
+
         Public Class FieldsNames
             Public Const Id = "ID"
             Public Const FilterNAme = "VARIABLE"

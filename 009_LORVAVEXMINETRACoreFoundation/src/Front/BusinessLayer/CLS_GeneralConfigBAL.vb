@@ -15,7 +15,7 @@ Namespace Front.BusinessLayer
         ''' This constant is the book's Name and also the template's Description in
         ''' GetBookStructure. Changing it changes both.
         ''' </summary>
-        Public Const BookName As String = "CRM_GeneralConfig"
+        Public Const BookName As String = CLS_GeneralConfigDAL.BookName
 
         Public Shared Function GetEntityObject() As EntityObjects.CLS_GeneralConfigInfo
             Return CLS_GeneralConfigDAL.GetEntityObject

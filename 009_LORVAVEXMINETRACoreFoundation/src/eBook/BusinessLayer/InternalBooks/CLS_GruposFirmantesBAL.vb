@@ -15,6 +15,17 @@ Namespace eBook.BusinessLayer.InternalBooks
 Public Class CLS_GruposFirmantesBAL : Inherits CLS_InternalBook
         Implements IInternalBook
 
+    ''' <summary>
+    ''' The kind of signature screen a signer group is working in (the TipoFirma the signature
+    ''' screens pass): 2 signed documents, 3 pending signatures, 4 signature history.
+    ''' </summary>
+    Public Enum TipoFirma
+        Acumulativa = 1
+        Administrador = 2
+        Individual = 3
+        Genérica = 4
+    End Enum
+
 #Region " Variables "
     Public Const m_BookName As String = "iGruposFirmantes" 'eBook name
     Public Const m_BookDescription As String = "Configuracion de Grupos de firmantes." 'eBook description.
