@@ -9,7 +9,7 @@ Imports System.Windows.Forms
 ''' and a tab-order box, all placed side by side in the host panel.
 ''' </summary>
 Public Class CLS_Controles
-	Inherits CLS_ControlBase
+	Inherits CoreFoundation.Templates.CLS_ControlBase
 
     ''' <summary>
     ''' True from a non-right mouse down on the label until mouse up. While true, moves drag the

@@ -130,7 +130,7 @@ Public Class RR120010
                     Dim objBo As New CLS_BookInfo
                     objBo = boo.GetBook(BookId)
                     If Not objBo Is Nothing Then
-                        Dim bd As New CLS_Book_Document(objBo)
+                        Dim bd As New CoreFoundation.eBook.BusinessLayer.CLS_Book_Document(objBo)
                         bd.SetNumDocto(DocNumber)
                         If bd.dtEnc.Columns.Contains(EmailField) Then
                             emailAddr = bd.dtEnc(0).Item(EmailField).ToString.Trim

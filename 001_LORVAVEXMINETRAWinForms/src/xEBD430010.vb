@@ -1,3 +1,4 @@
+Imports LORVAVEX.MINETRA.WinForms.eBook.Forms
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
 Imports LORVAVEX.EVRERA.Classes
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks

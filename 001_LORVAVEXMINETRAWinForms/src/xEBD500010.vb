@@ -1,3 +1,4 @@
+Imports LORVAVEX.MINETRA.WinForms.eBook.Forms
 Imports LORVAVEX.EVRERA.BusinessLayer
 Imports LORVAVEX.EVRERA.Classes
 Imports LORVAVEX.EVRERA

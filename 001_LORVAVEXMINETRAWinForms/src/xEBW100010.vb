@@ -1,6 +1,7 @@
 Imports System.IO
 Imports DevExpress.XtraBars
 Imports DevExpress.XtraTreeList.Nodes
+Imports DevExpress.XtraTreeList
 Imports LORVAVEX.MINETRA.CoreFoundation
 Imports LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects

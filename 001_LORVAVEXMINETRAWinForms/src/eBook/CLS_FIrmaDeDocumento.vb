@@ -1,3 +1,4 @@
+Imports LORVAVEX.MINETRA.WinForms.eBook.Forms
 Namespace eBook
 Public Class CLS_FIrmaDeDocumento
     Dim m_CiclodeFirmasBAL As CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_CicloDeFirmasBAL = New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_CicloDeFirmasBAL

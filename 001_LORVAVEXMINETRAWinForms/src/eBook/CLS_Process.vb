@@ -27,7 +27,7 @@ Public Class CLS_Process
             If ParameterValues IsNot Nothing AndAlso ParameterValues.ContainsKey("&SESSIONID") Then
 
               Dim sessionId As Integer = ParameterValues.Item("&SESSIONID")
-              Dim mSession As New CoreFoundation.eBook.CLS_SESS_VARS(sessionId)
+              Dim mSession As New CoreFoundation.eBook.BusinessLayer.CLS_SESS_VARS(sessionId)
               If ParameterValues IsNot Nothing AndAlso ParameterValues.Count > 0 Then
                 For I As Integer = 0 To ParameterValues.Count - 1
                   mSession.putVar(String.Format("{0}{1}", "EXE.", ParameterValues.Keys(I)), ParameterValues.Item(ParameterValues.Keys(I)))
@@ -53,7 +53,7 @@ Public Class CLS_Process
               Case CoreFoundation.Welravia.EntityObjects.CLS_OptionTypeInfo.eMinetraElement.Subconjunto
 
                 Dim sessionId As Integer = 0
-                Dim NewSession As New CoreFoundation.eBook.CLS_SESS_VARS
+                Dim NewSession As New CoreFoundation.eBook.BusinessLayer.CLS_SESS_VARS
 
                 sessionId = NewSession.getSessionId
 
@@ -71,7 +71,7 @@ Public Class CLS_Process
               Case CoreFoundation.Welravia.EntityObjects.CLS_OptionTypeInfo.eMinetraElement.Reporte
 
                 Dim sessionId As Integer = 0
-                Dim NewSession As New CoreFoundation.eBook.CLS_SESS_VARS
+                Dim NewSession As New CoreFoundation.eBook.BusinessLayer.CLS_SESS_VARS
 
                 sessionId = NewSession.getSessionId
 
@@ -139,7 +139,7 @@ Public Class CLS_Process
 
               Case CoreFoundation.Welravia.EntityObjects.CLS_OptionTypeInfo.eMinetraElement.Procedimiento
                 Dim sessionId As Integer = 0
-                Dim NewSession As New CoreFoundation.eBook.CLS_SESS_VARS
+                Dim NewSession As New CoreFoundation.eBook.BusinessLayer.CLS_SESS_VARS
 
                 sessionId = NewSession.getSessionId
 
@@ -184,7 +184,7 @@ Public Class CLS_Process
               Case CoreFoundation.Welravia.EntityObjects.CLS_OptionTypeInfo.eMinetraElement.ListaTareas
                 ' Ejecución de una lista de tareas
                 Dim sessionId As Integer = 0
-                Dim NewSession As New CoreFoundation.eBook.CLS_SESS_VARS
+                Dim NewSession As New CoreFoundation.eBook.BusinessLayer.CLS_SESS_VARS
 
                 sessionId = NewSession.getSessionId
 
@@ -292,7 +292,7 @@ Public Class CLS_Process
 #Region " Crear sesión "
         Dim sessionId As Integer = ParameterValues.Item("&SESSIONID")
 
-        Dim mSession As New CoreFoundation.eBook.CLS_SESS_VARS(sessionId)
+        Dim mSession As New CoreFoundation.eBook.BusinessLayer.CLS_SESS_VARS(sessionId)
         If ParameterValues IsNot Nothing AndAlso ParameterValues.Count > 0 Then
           For I As Integer = 0 To ParameterValues.Count - 1
             mSession.putVar(String.Format("{0}{1}", "DLL.", ParameterValues.Keys(I)), ParameterValues.Item(ParameterValues.Keys(I)))

@@ -27,7 +27,7 @@ Partial Public Class xEBC110014
     ''' When empty, the help lookup uses its default connection.
     ''' </summary>
     Public ConnectionString As String
-    Protected m_BookDoc As CLS_Book_Document
+    Protected m_BookDoc As CoreFoundation.eBook.BusinessLayer.CLS_Book_Document
 
 #End Region
 

@@ -1,3 +1,4 @@
+Imports LORVAVEX.MINETRA.WinForms.eBook.Forms
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
 Imports LORVAVEX.MINETRA.Components.DevExpress

@@ -458,7 +458,7 @@ Public Class xEBP160011
                                     ' visible by the find panel.
                                     For Each drHeader As DataRow In BookDataset.HeaderTable.Rows
                                         drProgress("Message") = String.Format("Actualizando registro {0} de {1}...", drProgress("Value"), BookDataset.HeaderTable.Rows.Count)
-                                        With New CLS_Book_Document(bookInfo)
+                                        With New CoreFoundation.eBook.BusinessLayer.CLS_Book_Document(bookInfo)
                                             ' The source book is read again from the book
                                             ' selector, so it must still hold the book the grid
                                             ' rows were loaded from.

@@ -484,7 +484,7 @@ Namespace Classes
 
                 ' add archivos from historial DLLs os Satellites of Minetra
                 Dim bal_sat = New CoreFoundation.Chk_Net.BusinessLayer.CLS_SatelliteBAL()
-                For Each sat As CLS_SatelliteInfo In bal_sat.GetSatellites()
+                For Each sat As CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo In bal_sat.GetSatellites()
                     ' The product being removed is skipped, so its old files cannot protect
                     ' themselves.
                     If sat.ProgramCode <> programCode Then

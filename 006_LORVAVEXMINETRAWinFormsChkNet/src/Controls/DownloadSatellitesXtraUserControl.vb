@@ -606,10 +606,10 @@ Public Class DownloadSatellitesXtraUserControl
     Private Function UnistallSatellite(satelliteInfo As CLS_SatelliteInfo) As Boolean
         Try
             'Desinstalamos su menu
-            Dim menuBAL As New Welravia.BusinessLayer.CLS_MENU()
+            Dim menuBAL As New CoreFoundation.Welravia.BusinessLayer.CLS_MENU()
             menuBAL.DeleteSatelliteMenu(satelliteInfo.ProgramCode)
             'Desinstalamos su opcion de configuracion
-            Dim configBal As New Welravia.BusinessLayer.CLS_ClientConfiguration()
+            Dim configBal As New CoreFoundation.Welravia.BusinessLayer.CLS_ClientConfiguration()
             Dim optionType As Integer = configBal.GetOptionType()
             If optionType > 0 Then
                 Dim optionTypeId As Integer = menuBAL.GetIdNIVMEN00(CObj(optionType))

@@ -273,7 +273,7 @@ Public Class xCNC180010
             SetProgramMessage("Eliminando el proyecto...")
             ' The grid reloads only when the service reports success. A False result shows no
             ' message.
-            If LicenseServiceProxy.DeleteProject(Project) Then
+            If LicenseServiceProxy.DeleteProject(Project.Id) Then
                 Dim SelectHandle As Integer = ProjectsGridView.GetRowHandle(ProjectsGridView.GetFocusedDataSourceRowIndex)
                 LoadProjects()
                 ProjectsGridView.MoveBy(SelectHandle)

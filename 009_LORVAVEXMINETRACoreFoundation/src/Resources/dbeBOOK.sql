@@ -300,7 +300,30 @@ CREATE TABLE [dbo].[dbCONF_TRANSFVIRTUAL] (
     [UTABEQUIV] nvarchar(50) NULL,
     [USTOREDPROCEDURE] nvarchar(500) NULL,
     [UAVANCEACT] int NULL,
+    [UUSE_FILE] int NULL,
+    [UFILE_NAME] nvarchar(1000) NULL,
+    [UWORK_SHEET] nvarchar(1000) NULL,
+    [SERVICE_NAME] nvarchar(100) NULL,
+    [PROTOCOLO] nvarchar(20) NULL,
+    [PUERTO] int NULL,
+    [PROVEEDORBD] int NULL,
     CONSTRAINT [PK_dbCONF_TRANSFVIRTUAL] PRIMARY KEY ([UID])
+);
+
+CREATE TABLE [dbo].[dbFILEVIRTUALCONF] (
+    [ID] numeric(18,0) IDENTITY(1,1) NOT NULL,
+    [CVE_BLOQ] numeric(18,0) NULL,
+    [ID_DOC] numeric(18,0) NULL,
+    [HOJA_TRABAJO] nvarchar(1000) NULL,
+    [DES_BLOQ] nvarchar(50) NULL,
+    [ULT_IMPORT] datetime NULL,
+    [ULT_ARCHIVO] nvarchar(1000) NULL,
+    [INC_COL] nvarchar(20) NULL,
+    [NOM_COL] nvarchar(50) NULL,
+    [TIP_COL] nvarchar(20) NULL,
+    [KEY_COL] nvarchar(20) NULL,
+    [ORG_COL] nvarchar(50) NULL,
+    CONSTRAINT [PK_dbFILEVIRTUALCONF] PRIMARY KEY ([ID])
 );
 
 CREATE TABLE [dbo].[dbCONF_NIVEL] (

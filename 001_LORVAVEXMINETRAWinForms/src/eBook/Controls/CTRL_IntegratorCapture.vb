@@ -441,7 +441,7 @@ Public Class CTRL_IntegratorCapture
 
             If nChangedValues > 0 Then
                 If tblControlledRels.Rows.Count > 0 Then
-                    Dim CtrlRels As New CoreFoundation.eBOOK.BusinessLayer.CLS_INTEGRATOR
+                    Dim CtrlRels As New CoreFoundation.eBOOK.DataLayer.CLS_INTEGRATOR
                     CtrlRels.SaveRelationalFieldValue(PageInfo.BookName, tblControlledRels)
                 End If
             End If
@@ -688,7 +688,7 @@ Public Class CTRL_IntegratorCapture
                 ' matches.
                 Filter = "0>1"
             End If
-            Dim CtrlData As New CoreFoundation.eBOOK.BusinessLayer.CLS_INTEGRATOR
+            Dim CtrlData As New CoreFoundation.eBOOK.DataLayer.CLS_INTEGRATOR
             Dim DocumentId As Integer = CtrlData.GetDocumentId(PageInfo.BookName, Filter)
 
             Dim bookControl As New CTRL_BookCapture

@@ -664,7 +664,7 @@ Public Class CTRL_ScheduleViewer
                             End If
 
                             If (_Questions > 0) Then
-                                Dim _Env As New eBookCore.CLS_SESS_VARS(CStr(_Questions))
+                                Dim _Env As New eBookCore.BusinessLayer.CLS_SESS_VARS(CStr(_Questions))
                                 Dim _TmpValue As String = _Env.getVar($"{sFuente}.FILTER_PARM0{n}", bFound)
                                 If Not String.IsNullOrEmpty(_TmpValue) Then
                                     it.DefValue = _TmpValue

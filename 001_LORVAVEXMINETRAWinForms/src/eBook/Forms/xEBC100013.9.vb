@@ -4,6 +4,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.Common
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
 Imports LORVAVEX.EVRERA.DataAccess
+Imports LORVAVEX.MINETRA.CoreFoundation.Templates
 
 Namespace eBook.Forms
     Partial Public Class xEBC100013

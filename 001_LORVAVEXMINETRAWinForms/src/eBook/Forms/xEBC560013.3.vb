@@ -180,7 +180,7 @@ Namespace eBOOK.Forms
                                         Case "&PASS"
                                             ProcessParameters.Add(LocalParameter, gUsuario.Password)
                                         Case "&SESSIONID"
-                                            Dim varsession As New CLS_SESS_VARS
+                                            Dim varsession As New BusinessLayer.CLS_SESS_VARS
 
                                             Dim result As Integer = varsession.getSessionId()
 

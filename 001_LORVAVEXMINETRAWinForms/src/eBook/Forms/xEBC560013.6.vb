@@ -337,7 +337,7 @@ Namespace eBOOK.Forms
                                     Case "A1", "A2"  ' Radica A1 / A2 PROCNASA 2.0
                                         ParamsHash.Add(CurrentParameterItem, CurrentParameterItem)
                                     Case "&SESSIONID"
-                                        Dim _sVARS As New CLS_SESS_VARS()
+                                        Dim _sVARS As New BusinessLayer.CLS_SESS_VARS()
                                         Dim _sId As Integer = _sVARS.getSessionId()
                                         ParamsHash.Add(CurrentParameterItem, _sId)
                                     Case Else

@@ -2,7 +2,7 @@ Imports DevExpress.LookAndFeel
 Imports DevExpress.XtraBars
 Imports DevExpress.XtraBars.Ribbon
 Imports DevExpress.XtraEditors
-Imports LORVAVEX.MINETRA.CoreFoundation.CLS_ProcessButtons
+Imports LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ProcessButtons
 Imports LORVAVEX.MINETRA.CoreFoundation.MinetraToolService
 Imports LORVAVEX.MINETRA.WinForms.eBOOK.Ribbon
 

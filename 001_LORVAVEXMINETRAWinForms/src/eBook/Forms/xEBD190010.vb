@@ -179,7 +179,7 @@ Public Class xEBD190010
     Public Function RegisterOutParameters(ByVal OutParameters As Hashtable) As Boolean
         Try
             If SessionId > 0 AndAlso OutParameters IsNot Nothing AndAlso OutParameters.Count > 0 Then
-                Dim oSessVars As New CLS_SESS_VARS(SessionId.ToString)
+                Dim oSessVars As New BusinessLayer.CLS_SESS_VARS(SessionId.ToString)
 
                 For count As Integer = 0 To OutParameters.Count - 1
                     'filtro de prevencion 

@@ -9,7 +9,7 @@ Public Class xEBP190010
 
     Public Property SourceBookId As Integer
     Public Property DocumentId As String
-    Public Property BookDocument As CLS_Book_Document
+    Public Property BookDocument As CoreFoundation.eBook.BusinessLayer.CLS_Book_Document
     Public Property SelectedDocument As Integer
     Public Property ClearScreen As Boolean
 
