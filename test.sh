@@ -6,12 +6,14 @@ source "$(dirname "$0")/scripts/services.sh"
 # One test run at a time on this machine: the services listen on fixed local ports.
 exec 9>/tmp/lvx-test.lock
 flock 9
+export LVX_LOCKED=1
 lvx_install
 lvx_build || { echo "0 passed, 1 failed"; exit 1; }
 lvx_start_services
 trap lvx_stop_services EXIT
 RUNNER="$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)"
-OUT="$(xvfb-run -a mono "$RUNNER" "${BIN}LORVAVEX.Tests.dll" -noshadow -parallel none 2>&1)"
+# A run that still hangs is stopped (its tests count as failed).
+OUT="$(timeout 1800 xvfb-run -a mono "$RUNNER" "${BIN}LORVAVEX.Tests.dll" -noshadow -noappdomain -parallel none 2>&1)"
 echo "$OUT" | grep -vE '^\s*$' | tail -40
 TOTAL=$(echo "$OUT" | sed -n 's/.*Total: \([0-9]*\).*/\1/p' | tail -1)
 FAILED=$(echo "$OUT" | sed -n 's/.*Failed: \([0-9]*\).*/\1/p' | tail -1)

@@ -21,6 +21,12 @@ lvx_build() {
 }
 
 lvx_start_services() {
+    # One set of services at a time on this machine: they listen on fixed local ports. The lock is held until the shell ends.
+    if [ -z "${LVX_LOCKED:-}" ]; then
+        exec 9>/tmp/lvx-test.lock
+        flock 9
+        export LVX_LOCKED=1
+    fi
     mkdir -p "$RUN"
     if [ ! -d "$RUN/mariadb/mysql" ]; then
         mkdir -p "$RUN/mariadb"

@@ -96,7 +96,7 @@ Public Class CTRL_SQLDatabaseConnectionXtraUserControl
                 ProgramSectionNameTextEdit.DataBindings.Add("Text", ConnectionInfo, "ProgramSectionName")
 
                 ' Every bound object is forced to the SQL Server type, whatever it held before.
-                ConnectionInfo.DatabaseType = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DatabaseConnectionInfo.eDatabaseType.Sql_Server
+                ConnectionInfo.DatabaseType = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DatabaseConnectionInfo.eDatabaseType.SQLServer
 
                 ServerTextEdit.DataBindings.Add("Text", ConnectionInfo, "Server")
                 DatabaseTextEdit.DataBindings.Add("Text", ConnectionInfo, "Database")

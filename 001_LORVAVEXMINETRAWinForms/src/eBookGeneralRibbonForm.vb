@@ -169,7 +169,7 @@ Public Class eBookGeneralRibbonForm
         System.GC.Collect()
     End Sub
 
-    Sub SetProgramMessage(ByVal Message As String)
+    Sub SetProgramMessage(Optional ByVal Message As String = "")
         ' The status item may be absent, so the message is only written when it exists.
         If Me.ProgramMessageBarStaticItem IsNot Nothing Then
             Me.ProgramMessageBarStaticItem.Caption = Message

@@ -84,7 +84,7 @@ Partial Public Class xCRC150410
     ''' Runs on every activation, but the setup runs only once: bStart is cleared before anything
     ''' else, so a failure here is not retried on later activations.
     ''' </summary>
-    Private Sub ClientEditForm_Activated(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ClientEditForm_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
         If bStart Then
             bStart = False
             ' bEnableEvents stays off for the whole setup, so handlers that check it ignore the

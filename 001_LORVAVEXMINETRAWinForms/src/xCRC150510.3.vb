@@ -32,7 +32,7 @@ Partial Public Class xCRC150510
     ''' bEnableEvents stays false during setup so that handlers fired by binding do not run their
     ''' own logic.
     ''' </summary>
-    Private Sub SAFIClientEditForm_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SAFIClientEditForm_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
 
         If bStart Then
             bStart = False

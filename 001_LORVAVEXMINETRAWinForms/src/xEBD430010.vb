@@ -172,7 +172,7 @@ Public Class xEBD430010
 
                         ' Workflow cycles look up the user's steps, and other cycles look up the
                         ' user's signing groups. Both results are handled the same way below.
-                        If m_CicloDeFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.CicloFlujoDeTrabajo Then
+                        If m_CicloDeFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo Then
                             esPasoFlujoDeTrabajo = True
 
                             'Query for paso de flujo de trabajo del ciclo de firmas
@@ -282,7 +282,7 @@ Public Class xEBD430010
                 If Not m_CicloDeFirmasInfo Is Nothing Then
                     If m_CicloId > 0 Then
 
-                        If m_CicloDeFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.CicloFlujoDeTrabajo Then
+                        If m_CicloDeFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo Then
                             esPasoFlujoDeTrabajo = True
 
                             'Query for paso de flujo de trabajo del ciclo de firmas
@@ -385,7 +385,7 @@ Public Class xEBD430010
                     ' cycle.
                     If m_CicloDeFirmasInfo.Id > 0 Then
 
-                        If m_CicloDeFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.CicloFlujoDeTrabajo Then
+                        If m_CicloDeFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo Then
                             esPasoFlujoDeTrabajo = True
 
                             'Query for paso de flujo de trabajo del ciclo de firmas

@@ -269,7 +269,7 @@ Public Class xEBD440010
                     .CicloFirmaId = CicloFirmasInfo.Id
                     ' Workflow cycles store the group's PasoFlujoTrabajo as the step, and other
                     ' cycles store its OrdenJerarquico. Either way GF must be set.
-                    .Paso = If(CicloFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.WorkFlow, GF.PasoFlujoTrabajo, GF.OrdenJerarquico)
+                    .Paso = If(CicloFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo, GF.PasoFlujoTrabajo, GF.OrdenJerarquico)
                     .Detalle = FirmasInfoArray
 
                 End With
@@ -326,7 +326,7 @@ Public Class xEBD440010
 
         ' Workflow cycles load only the groups tied to the signer's initials. Other cycles load
         ' every group of the cycle. Both overloads throw when no group is found.
-        Dim grupos As DataTable = If(Ciclo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.WorkFlow,
+        Dim grupos As DataTable = If(Ciclo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo,
                                      getGruposFirmantes(Ciclo.Id, iniciales),
                                      getGruposFirmantes(Ciclo.Id))
 
@@ -340,7 +340,7 @@ Public Class xEBD440010
             ' Groups are tried in ascending PasoFlujoTrabajo order for workflow cycles, or
             ' OrdenJerarquico order otherwise. The first eligible group found below is therefore
             ' the earliest one in that order.
-            grupos.DefaultView.Sort = If(Ciclo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.WorkFlow,
+            grupos.DefaultView.Sort = If(Ciclo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo,
                 String.Format("{0} ASC", "PasoFlujoTrabajo"),
                 String.Format("{0} ASC", "OrdenJerarquico"))
 
@@ -558,7 +558,7 @@ Public Class xEBD440010
                 If GetUsuarioFirmante(grupoFirmante.Id, iniciales) IsNot Nothing And Not IsDocFirmado(Ciclo.Id, grupoFirmante.Id, docId, iniciales, campoTexto) Or cancelar = 1 Then
 
                     FirmasBAL.Save(
-                             If(Ciclo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.WorkFlow,
+                             If(Ciclo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo,
                              FirmasBAL.CreateFirmaWF(Ciclo.Id, grupoFirmante.Id, docId, iniciales, cancelar, campoTexto, grupoFirmante.PasoFlujoTrabajo, Ciclo.BookId),
                              FirmasBAL.CreateFirma(Ciclo.Id, grupoFirmante.Id, docId, iniciales, cancelar, campoTexto)
                              )
@@ -1164,7 +1164,7 @@ Public Class xEBD440010
                 FiltroTextEdit.Text = m_MatriculaInfo.NextFol
             Else
                 If m_CicloFirmasInfo IsNot Nothing Then
-                    Throw New Exception($"No se encontró una serie asignada a este {If(m_CicloFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.WorkFlow, "paso de flujo de trabajo", "Grupo firmante")}")
+                    Throw New Exception($"No se encontró una serie asignada a este {If(m_CicloFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo, "paso de flujo de trabajo", "Grupo firmante")}")
                 Else
                     Throw New Exception("No se encontró el ciclo de firmas")
                 End If

@@ -117,7 +117,7 @@ Public Class xEBD530010
             Dim CicloDeFirmaId As Integer = Me.m_CicloDeFirmas.Id
             ' A multi-step cycle offers every step of the cycle. Any other type offers only the
             ' groups of the logged-in user's initials.
-            If Me.m_CicloDeFirmas.TipodeCiclo = EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.MULTIPASO Then
+            If Me.m_CicloDeFirmas.TipodeCiclo = EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo Then
                 bMultiPaso = True
                 Dim pasosFlujoBAL As New BusinessLayer.InternalBooks.CLS_PasosFlujoDeTrabajoBAL
                 workFlowStepsTable = pasosFlujoBAL.GetEntityObject_dt(Me.m_CicloDeFirmas.Id)

@@ -115,7 +115,7 @@ Public Class xEBD550010
             Dim CicloId = m_CicloDeFirmas.Id
             ' A workflow cycle offers all of its steps; other cycles offer only the groups of the
             ' logged-in user.
-            If m_CicloDeFirmas.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.workflow Then
+            If m_CicloDeFirmas.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo Then
                 PasoActual = True
                 Dim pBall As New CLS_PasosFlujoDeTrabajoBAL
                 dt = pBall.GetEntityObject_dt(m_CicloDeFirmas.Id)
@@ -283,7 +283,7 @@ Public Class xEBD550010
         Dim new_fob As New CLS_FirmaDelDocumentoBAL
         Dim dt As DataTable
 
-        If Ciclo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.workflow Then
+        If Ciclo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo Then
             dt = getGruposFirmantes(Ciclo.Id, Iniciales)
         Else
             dt = getGruposFirmantes(Ciclo.Id)
@@ -294,11 +294,11 @@ Public Class xEBD550010
             bit.PushBitacora(gUsuario.ID, CLS_BitacoraInfo.eType.Books, $"Intento de firmado del documento [{i}] por el usuario [{Iniciales}].")
             ' Sorting by step (workflow) or by hierarchy order makes the loop below pick the
             ' lowest eligible group first.
-            dt.DefaultView.Sort = If(Ciclo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.workflow,
+            dt.DefaultView.Sort = If(Ciclo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo,
                 $"{"PasoFlujoTrabajo"} ASC",
                 $"{"OrdenJerarquico"} ASC")
 
-            If Ciclo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.grupal Or Ciclo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.workflow Then
+            If Ciclo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.Mancomunada Or Ciclo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo Then
 
                 For Each drv As DataRowView In dt.DefaultView
                     Dim fir = GetFirmas(Ciclo.Id, drv("NUM_DOC"), i)
@@ -367,7 +367,7 @@ Public Class xEBD550010
                     IsDocFirmado(Ciclo.Id, grupoFirmante.Id, docId, iniciales, id) = False Or
                     cancelar = 1 Then
 
-                    newFirma.Save(If(Ciclo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.workflow,
+                    newFirma.Save(If(Ciclo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo,
                                      newFirma.CreateFirmaWF(Ciclo.Id, grupoFirmante.Id, docId, iniciales, cancelar, id, grupoFirmante.PasoFlujoTrabajo, Ciclo.BookId),
                                      newFirma.CreateFirma(Ciclo.Id, grupoFirmante.Id, docId, iniciales, cancelar, id)))
 

@@ -4,6 +4,7 @@ Partial Class xfrm_Teclas
     ' the controls the code declares and lays them out plainly.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.LayoutControl1 = New DevExpress.XtraLayout.LayoutControl()
         Me.PermissionConfigPanelControl = New DevExpress.XtraEditors.PanelControl()
         Me.DocumentationSimpleButton = New DevExpress.XtraEditors.SimpleButton()

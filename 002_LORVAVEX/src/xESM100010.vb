@@ -20,6 +20,7 @@ Imports LORVAVEX.MINETRA.Chk_Net
 Imports LORVAVEX.MINETRA.WinForms.Chk_Net
 Imports LORVAVEX.MINETRA.WinForms.DevExpressExtends
 Imports LORVAVEX.EVRERA.Classes
+Imports LORVAVEX.EVRERA.Components
 Imports LORVAVEX.EVRERA.BusinessLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.ABCP.BusinessLayer
 Imports LORVAVEX.MINETRA.WinForms.Welravia

@@ -435,11 +435,11 @@ Public Class MenuOptions
 
         Dim balC As New CoreFoundation.eBook.BusinessLayer.DefaultBooks.CLS_CuentaContableBAL
 
-        Dim IdReporte As Integer = balC.GetOrCreateAuxiliarMensualDeptoReport("cxcAuxiliarDeCuentasDepto", "ECUENTACONTABLE", "EDEPARTAMENTOCONTABLE", "ESALDO", "EPOLIZA")
+        Dim IdReporte As Integer = balC.GetOrCreateAuxiliarMensualDeptoReport("cxcAuxiliarDeCuentasDepto", "ECUENTACONTABLE", "EDEPARTAMENTOCONTABLE", "ESALDO", "EPOLIZA").Id
 
-        Dim IdReporte2 As Integer = balC.GetOrCreateAuxiliarAnualDeptoNivelReport("cxcAuxiliarDeCuentasAnioDeptoNivel", "ECUENTACONTABLE", "EDEPARTAMENTOCONTABLE", "ESALDO", "EPOLIZA")
+        Dim IdReporte2 As Integer = balC.GetOrCreateAuxiliarAnualDeptoNivelReport("cxcAuxiliarDeCuentasAnioDeptoNivel", "ECUENTACONTABLE", "EDEPARTAMENTOCONTABLE", "ESALDO", "EPOLIZA").Id
 
-        Dim IdReporte1 As Integer = balC.GetOrCreateAuxiliarMensualDeptoNivelReport("cxcAuxiliarDeCuentasDeptoNivel", "ECUENTACONTABLE", "EDEPARTAMENTOCONTABLE", "ESALDO", "EPOLIZA")
+        Dim IdReporte1 As Integer = balC.GetOrCreateAuxiliarMensualDeptoNivelReport("cxcAuxiliarDeCuentasDeptoNivel", "ECUENTACONTABLE", "EDEPARTAMENTOCONTABLE", "ESALDO", "EPOLIZA").Id
 
 
         MessageBox.Show("teRMINA", "")
@@ -498,7 +498,7 @@ Public Class MenuOptions
 
     Private Sub PerformNewAccessVirtualBookForm()
 
-        Dim bookid As Integer = WinForms.eBook.CLS_VirtualBook.CreateVirtualBook(WinForms.eBook.CLS_VirtualBook.eSourceType.Access)
+        Dim bookid As Integer = WinForms.eBook.CLS_VirtualBook.CreateVirtualBook(WinForms.eBook.CLS_VirtualBook.eSourceType.MS_Access)
 
         If bookid > 0 Then
             Using frm As New WinForms.eBook.Forms.xEBC100013(bookid)
@@ -636,7 +636,7 @@ Public Class MenuOptions
     End Sub
     Private Sub PerformSQLtriggers()
 
-        PerformForm(New WinForms.eBook.Forms.TriggersMinetra())
+        PerformForm(New WinForms.eBook.Forms.xEBT130010())
 
     End Sub
     Private Sub PerformActualizaProyectoConBiblioteca()
@@ -693,7 +693,7 @@ Public Class MenuOptions
         PerformForm(New WinForms.eBook.xEBP170010)
     End Sub
     Private Sub PerformTaskListManagerForm()
-        PerformForm(New WinForms.eBook.xEBC760010)
+        PerformForm(New WinForms.eBook.xEBC770010)
     End Sub
     Private Sub PerformAccountConsolidationForm()
         PerformForm(New LORVAVEX.eBOOK.frmConsolidation())

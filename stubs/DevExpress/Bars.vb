@@ -788,6 +788,13 @@ Namespace DevExpress.XtraBars
         End Sub
     End Class
 
+    Public Class BarSubItemLink
+        Inherits BarItemLink
+        Public Sub New(ByVal item As BarItem)
+            MyBase.New(item)
+        End Sub
+    End Class
+
     Public Class BarItemLinkCollection
         Inherits ObjectModel.Collection(Of BarItemLink)
 
@@ -831,7 +838,7 @@ Namespace DevExpress.XtraBars
         End Function
 
         Public Overloads Function Insert(ByVal index As Integer, ByVal item As BarItem) As BarItemLink
-            Dim l = If(TypeOf item Is BarButtonItem, New BarButtonItemLink(item), New BarItemLink(item))
+            Dim l = If(TypeOf item Is BarButtonItem, New BarButtonItemLink(item), If(TypeOf item Is BarSubItem, New BarSubItemLink(item), New BarItemLink(item)))
             MyBase.Insert(Math.Max(0, Math.Min(index, Count)), l)
             Return l
         End Function
@@ -844,6 +851,10 @@ Namespace DevExpress.XtraBars
             For Each i In items
                 Add(i)
             Next
+        End Sub
+
+        Public Sub AddRange(ByVal items As IEnumerable(Of BarItem))
+            AddRange(items.ToArray())
         End Sub
 
         Public Overloads Sub Remove(ByVal item As BarItem)
@@ -1465,6 +1476,12 @@ Namespace DevExpress.XtraBars.Alerter
         Public Property Tag As Object
     End Class
 
+    Public Class AlertButton
+        Public Property Name As String = ""
+        Public Property Hint As String = ""
+        Public Property Image As Image
+    End Class
+
     Public Class AlertClickEventArgs
         Inherits EventArgs
         Public Sub New(ByVal info As AlertInfo)
@@ -1481,6 +1498,8 @@ Namespace DevExpress.XtraBars.Alerter
 
         Public Event AlertClick As AlertClickEventHandler
 
+        ' Buttons the alert windows would show beside the pin and close buttons (the code only clears them).
+        Public ReadOnly Property Buttons As New ObjectModel.Collection(Of AlertButton)
         Public Property AutoFormDelay As Integer = 7000
         Public Property ShowPinButton As Boolean = True
         Public Property ShowCloseButton As Boolean = True

@@ -165,6 +165,27 @@ Namespace DevExpress.XtraEditors
         Public Function CalcBestSize() As Size
             Return PreferredSize
         End Function
+
+        Private m_ErrorText As String = ""
+        Private m_ErrorIcon As ErrorProvider
+
+        ' Shown as an error icon beside the editor, with the text as its tip, until set to "".
+        Public Property ErrorText As String
+            Get
+                Return m_ErrorText
+            End Get
+            Set(value As String)
+                m_ErrorText = If(value, "")
+                If m_ErrorIcon Is Nothing AndAlso m_ErrorText = "" Then Return
+                If m_ErrorIcon Is Nothing Then m_ErrorIcon = New ErrorProvider With {.BlinkStyle = ErrorBlinkStyle.NeverBlink}
+                m_ErrorIcon.SetError(Me, m_ErrorText)
+            End Set
+        End Property
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then m_ErrorIcon?.Dispose()
+            MyBase.Dispose(disposing)
+        End Sub
     End Class
 
     ' A text box with buttons at its side; a click of one raises ButtonClick with that button.

@@ -126,6 +126,25 @@ Namespace DevExpress.XtraEditors
             IconOptions = New FormIconOptions(Me)
             AddHandler Appearance.Changed, Sub(s, e) Appearance.ApplyTo(Me)
         End Sub
+
+        ' The names under which the designer sets the form's background image and its layout.
+        Public Property BackgroundImageStore As Image
+            Get
+                Return BackgroundImage
+            End Get
+            Set(value As Image)
+                BackgroundImage = value
+            End Set
+        End Property
+
+        Public Property BackgroundImageLayoutStore As ImageLayout
+            Get
+                Return BackgroundImageLayout
+            End Get
+            Set(value As ImageLayout)
+                BackgroundImageLayout = value
+            End Set
+        End Property
     End Class
 
     Public Class XtraUserControl

@@ -153,6 +153,13 @@ Namespace DevExpress.XtraGrid
             End Get
         End Property
 
+        ' The views shown: the stand-in shows no detail views, so its main view only.
+        Public ReadOnly Property Views As ObjectModel.ReadOnlyCollection(Of BaseView)
+            Get
+                Return New List(Of BaseView) From {MainView}.AsReadOnly()
+            End Get
+        End Property
+
         Public Property FocusedView As BaseView
             Get
                 Return MainView
@@ -408,6 +415,10 @@ Namespace DevExpress.XtraGrid
 
         Public Function Find(ByVal name As String) As GridFormatRule
             Return Me.FirstOrDefault(Function(r) r.Name = name)
+        End Function
+
+        Public Function Find(ByVal match As Predicate(Of GridFormatRule)) As GridFormatRule
+            Return Me.FirstOrDefault(Function(r) match(r))
         End Function
 
         Default Public Overloads ReadOnly Property Item(ByVal name As String) As GridFormatRule

@@ -450,6 +450,12 @@ Namespace DevExpress.XtraLayout
             Changed()
         End Sub
 
+        Default Public ReadOnly Property Item(ByVal index As Integer) As BaseLayoutItem
+            Get
+                Return Items(index)
+            End Get
+        End Property
+
         Friend Sub RaiseShown()
             RaiseEvent Shown(Me, EventArgs.Empty)
         End Sub
@@ -770,11 +776,11 @@ Namespace DevExpress.XtraLayout
         End Property
 
         ' Every item of the layout, nested ones included.
-        Public ReadOnly Property Items As IEnumerable(Of BaseLayoutItem)
+        Public ReadOnly Property Items As ReadOnlyItemCollection
             Get
                 Dim list As New List(Of BaseLayoutItem)
                 If m_Root IsNot Nothing Then Collect(m_Root, list)
-                Return list
+                Return New ReadOnlyItemCollection(list)
             End Get
         End Property
 
@@ -800,6 +806,14 @@ Namespace DevExpress.XtraLayout
 
         Public Function AddItem(ByVal text As String, ByVal control As Control) As LayoutControlItem
             Return Root.AddItem(text, control)
+        End Function
+
+        Public Function AddTabbedGroup() As TabbedControlGroup
+            Return Root.AddTabbedGroup()
+        End Function
+
+        Public Function AddTabbedGroup(ByVal group As TabbedGroup) As TabbedGroup
+            Return Root.AddTabbedGroup(group)
         End Function
 
         Public Sub Remove(ByVal item As BaseLayoutItem)
@@ -838,13 +852,37 @@ Namespace DevExpress.XtraLayout
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
             m_Init = Math.Max(0, m_Init - 1)
+            If m_Init = 0 AndAlso m_Default Is Nothing Then SetDefaultLayout()
             Arrange()
         End Sub
 
+        ' The default layout: where each item was and whether it showed, as the designer left it or SetDefaultLayout saw it.
+        Private m_Default As Dictionary(Of BaseLayoutItem, Tuple(Of LayoutGroup, Point, Size, LayoutVisibility))
+
+        Public Event DefaultLayoutLoaded As EventHandler
+
         Public Sub SetDefaultLayout()
+            m_Default = Items.ToDictionary(Function(i) i, Function(i) Tuple.Create(i.Parent, i.Location, i.Size, i.Visibility))
         End Sub
 
         Public Sub RestoreDefaultLayout()
+            If m_Default Is Nothing Then Return
+            BeginUpdate()
+            Try
+                For Each kv In m_Default
+                    Dim item = kv.Key
+                    If kv.Value.Item1 IsNot Nothing AndAlso item.Parent IsNot kv.Value.Item1 Then
+                        item.Parent?.Items.Remove(item)
+                        kv.Value.Item1.Items.Add(item)
+                    End If
+                    item.Location = kv.Value.Item2
+                    item.Size = kv.Value.Item3
+                    item.Visibility = kv.Value.Item4
+                Next
+            Finally
+                EndUpdate()
+            End Try
+            RaiseEvent DefaultLayoutLoaded(Me, EventArgs.Empty)
         End Sub
 
         Public Sub BestFit()
@@ -1025,6 +1063,18 @@ Namespace DevExpress.XtraLayout
 
     Public Class LayoutControlItemCollection
         Inherits LayoutItemCollection
+    End Class
+
+    Public Class ReadOnlyItemCollection
+        Inherits ObjectModel.ReadOnlyCollection(Of BaseLayoutItem)
+
+        Public Sub New(ByVal items As IList(Of BaseLayoutItem))
+            MyBase.New(items)
+        End Sub
+
+        Public Function FindByName(ByVal name As String) As BaseLayoutItem
+            Return Me.FirstOrDefault(Function(i) i.Name = name)
+        End Function
     End Class
 
 End Namespace

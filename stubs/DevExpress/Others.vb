@@ -1,7 +1,7 @@
 ' Stand-in for DevExpress (pivot grid, dashboards, data access, reports, rich edit, vertical grid,
 ' toolbox, printing), see README. Plain stand-ins: they keep what the code sets and let their forms open;
 ' the pivot grid shows its data source as a table, the vertical grid its rows, the toolbox its items.
-' Dashboards and reports are not rendered: loading one keeps its file name only.
+' Dashboards and reports are not rendered: loading one keeps its file name and its XML, which SaveToXml writes back.
 Imports System.ComponentModel
 Imports DevExpress.Utils
 Imports DevExpress.XtraEditors.Repository
@@ -338,20 +338,32 @@ Namespace DevExpress.DashboardCommon
         End Sub
     End Class
 
+    Public Enum DashboardExportFormat
+        Pdf = 0
+        Image = 1
+        Excel = 2
+    End Enum
+
     Public Class Dashboard
         Implements IDisposable
 
         Public ReadOnly Property DataSources As New List(Of Object)
         Public Property Title As Object
         Friend Property FileName As String = ""
+        Friend Property Xml As XElement
 
         Public Sub LoadFromXml(ByVal fileName As String)
             Me.FileName = fileName
+            Xml = If(IO.File.Exists(fileName), XElement.Load(fileName), Nothing)
         End Sub
 
-        ' Writes what the stand-in keeps: the file the dashboard came from.
+        Public Sub LoadFromXml(ByVal stream As IO.Stream)
+            Xml = XElement.Load(stream)
+        End Sub
+
+        ' Writes what the stand-in keeps: the dashboard's XML as loaded, else the file it came from.
         Public Sub SaveToXml(ByVal fileName As String)
-            Dim doc As New XElement("Dashboard", New XAttribute("Source", Me.FileName))
+            Dim doc = If(Xml, New XElement("Dashboard", New XAttribute("Source", Me.FileName)))
             doc.Save(fileName)
         End Sub
 
@@ -411,7 +423,33 @@ Namespace DevExpress.DashboardWin
             Dashboard = New DevExpress.DashboardCommon.Dashboard
             Dashboard.LoadFromXml(filePath)
             m_Label.Text = IO.Path.GetFileNameWithoutExtension(filePath)
-            RaiseEvent ConfigureDataConnection(Me, New DevExpress.DashboardCommon.DashboardConfigureDataConnectionEventArgs(m_Label.Text))
+            ConfigureConnections()
+        End Sub
+
+        Public Sub LoadDashboard(ByVal stream As IO.Stream)
+            Dashboard = New DevExpress.DashboardCommon.Dashboard
+            Dashboard.LoadFromXml(stream)
+            m_Label.Text = If(Dashboard.Xml.Element("Title")?.Attribute("Text")?.Value, "")
+            ConfigureConnections()
+        End Sub
+
+        ' As the product, asks for the connection of each SQL data source of the dashboard's XML.
+        Private Sub ConfigureConnections()
+            If Dashboard.Xml Is Nothing Then Return
+            For Each ds In Dashboard.Xml.Descendants("SqlDataSource")
+                Dim name = If(ds.Attribute("Name")?.Value, If(ds.Attribute("ComponentName")?.Value, ""))
+                Dim connection = ds.Element("Connection")
+                Dim p = connection?.Element("Parameters")?.Elements("Parameter").ToDictionary(Function(x) CStr(x.Attribute("Name")).ToLowerInvariant(), Function(x) CStr(x.Attribute("Value")))
+                Dim value = Function(k As String) As String
+                                Dim v As String = Nothing
+                                If p IsNot Nothing AndAlso p.TryGetValue(k, v) Then Return v
+                                Return ""
+                            End Function
+                Dim params As New DevExpress.DataAccess.ConnectionParameters.MsSqlConnectionParameters(value("server"), value("database"), value("userid"), value("password"),
+                    If(value("userid") = "", DevExpress.DataAccess.ConnectionParameters.MsSqlAuthorizationType.Windows, DevExpress.DataAccess.ConnectionParameters.MsSqlAuthorizationType.SqlServer))
+                RaiseEvent ConfigureDataConnection(Me, New DevExpress.DashboardCommon.DashboardConfigureDataConnectionEventArgs(name) With {
+                    .ConnectionName = If(connection?.Attribute("Name")?.Value, ""), .ConnectionParameters = params})
+            Next
         End Sub
 
         Public Sub ReloadData()
@@ -764,10 +802,18 @@ Namespace DevExpress.XtraVerticalGrid
 
         Friend Sub ShowRows()
             m_Grid.Rows.Clear()
-            For Each r In Rows
-                Dim i = m_Grid.Rows.Add(r.Properties.Caption, r.Properties.Value)
+            ShowRows(Rows, "")
+        End Sub
+
+        ' A category row shows as a bold caption, its child rows below it, indented.
+        Private Sub ShowRows(ByVal rows As Rows.VGridRows, ByVal indent As String)
+            For Each r In rows
+                Dim category = TypeOf r Is Rows.CategoryRow
+                Dim i = m_Grid.Rows.Add(indent & r.Properties.Caption, If(category, Nothing, r.Properties.Value))
                 m_Grid.Rows(i).Tag = r
-                m_Grid.Rows(i).Cells(1).ReadOnly = Not r.Properties.AllowEdit
+                m_Grid.Rows(i).Cells(1).ReadOnly = category OrElse Not r.Properties.AllowEdit
+                If category Then m_Grid.Rows(i).DefaultCellStyle.Font = New Font(Font, FontStyle.Bold)
+                ShowRows(r.ChildRows, indent & "    ")
             Next
         End Sub
 
@@ -803,28 +849,62 @@ Namespace DevExpress.XtraVerticalGrid.Rows
         Public Property [ReadOnly] As Boolean
     End Class
 
-    Public Class EditorRow
+    Public Class BaseRow
         Public Property Name As String = ""
         Public ReadOnly Property Properties As New RowProperties
+        Public ReadOnly Property ChildRows As VGridRows
+        Friend ParentRows As VGridRows
+
+        Public Sub New()
+            ChildRows = New VGridRows(Me)
+        End Sub
+    End Class
+
+    Public Class EditorRow
+        Inherits BaseRow
+    End Class
+
+    Public Class CategoryRow
+        Inherits BaseRow
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal caption As String)
+            Properties.Caption = caption
+        End Sub
     End Class
 
     Public Class VGridRows
-        Inherits ObjectModel.Collection(Of EditorRow)
+        Inherits ObjectModel.Collection(Of BaseRow)
 
         Private ReadOnly m_Owner As VGridControl
+        Private ReadOnly m_ParentRow As BaseRow
 
         Friend Sub New(ByVal owner As VGridControl)
             m_Owner = owner
         End Sub
 
-        Protected Overrides Sub InsertItem(index As Integer, item As EditorRow)
+        Friend Sub New(ByVal parentRow As BaseRow)
+            m_ParentRow = parentRow
+        End Sub
+
+        ' The grid that shows these rows (a row's child rows show in the grid of the row).
+        Private ReadOnly Property Grid As VGridControl
+            Get
+                Return If(m_Owner, m_ParentRow?.ParentRows?.Grid)
+            End Get
+        End Property
+
+        Protected Overrides Sub InsertItem(index As Integer, item As BaseRow)
             MyBase.InsertItem(index, item)
-            m_Owner.ShowRows()
+            item.ParentRows = Me
+            Grid?.ShowRows()
         End Sub
 
         Protected Overrides Sub ClearItems()
             MyBase.ClearItems()
-            m_Owner.ShowRows()
+            Grid?.ShowRows()
         End Sub
     End Class
 

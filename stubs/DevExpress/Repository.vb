@@ -1334,6 +1334,7 @@ Namespace DevExpress.XtraEditors.Repository
         Inherits RepositoryItemPopupBase
 
         Public Property StoreColorAsInteger As Boolean
+        Public Property ColorAlignment As HorzAlignment = HorzAlignment.Near
         Public Property ShowSystemColors As Boolean = True
         Public Property ShowWebColors As Boolean = True
         Public Property ShowCustomColors As Boolean = True

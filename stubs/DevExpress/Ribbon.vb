@@ -355,8 +355,22 @@ Namespace DevExpress.XtraBars.Ribbon
         Inherits BarButtonItem
     End Class
 
+    ' The ribbon's search box (not shown by the stand-in): its editor keeps the width the designer gives.
     Public Class RibbonSearchEditItem
         Inherits BarEditItem
+
+        Public Sub New()
+            MyBase.Edit = New Internal.RepositoryItemRibbonSearchEdit
+        End Sub
+
+        Public Shadows Property Edit As Internal.RepositoryItemRibbonSearchEdit
+            Get
+                Return TryCast(MyBase.Edit, Internal.RepositoryItemRibbonSearchEdit)
+            End Get
+            Set(value As Internal.RepositoryItemRibbonSearchEdit)
+                MyBase.Edit = value
+            End Set
+        End Property
     End Class
 
     Public Class RibbonBarManager
@@ -705,6 +719,16 @@ Namespace DevExpress.XtraBars.Ribbon
                 End If
             End Set
         End Property
+    End Class
+
+End Namespace
+
+Namespace DevExpress.XtraBars.Ribbon.Internal
+
+    Public Class RepositoryItemRibbonSearchEdit
+        Inherits RepositoryItemTextEdit
+
+        Public Property EditWidth As Integer = -1
     End Class
 
 End Namespace

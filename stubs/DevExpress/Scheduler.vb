@@ -148,8 +148,39 @@ Namespace DevExpress.XtraScheduler
         End Property
     End Class
 
+    ' Sets the identifier of a persistent object (an appointment once the database has given it one).
+    Public Interface IIdProvider
+        Sub SetId(ByVal id As Object)
+    End Interface
+
+    ' A persistent object's values in the data row it was made from.
+    Public Interface IPersistentObject
+        ReadOnly Property Id As Object
+        Function GetRow(ByVal storage As Object) As Object
+        Function GetValue(ByVal storage As Object, ByVal columnName As String) As Object
+        Sub SetValue(ByVal storage As Object, ByVal columnName As String, ByVal val As Object)
+    End Interface
+
+    ' The resource of an appointment that has none: its Id is what ResourceId holds then.
+    Public NotInheritable Class ResourceEmpty
+        Private Sub New()
+        End Sub
+        Public Shared ReadOnly Property Id As Object = New EmptyResourceId
+        Public Shared ReadOnly Property Resource As New Resource With {.Id = Id}
+    End Class
+
+    Public NotInheritable Class EmptyResourceId
+        Friend Sub New()
+        End Sub
+        Public Overrides Function ToString() As String
+            Return "ResourceEmpty"
+        End Function
+    End Class
+
     Public Class Appointment
-        Public Property Id As Object
+        Implements IIdProvider, IPersistentObject
+
+        Public Property Id As Object Implements IPersistentObject.Id
         Public Property Subject As String = ""
         Public Property Description As String = ""
         Public Property Location As String = ""
@@ -158,7 +189,7 @@ Namespace DevExpress.XtraScheduler
         Public Property AllDay As Boolean
         Public Property LabelKey As Object
         Public Property StatusKey As Object
-        Public Property ResourceId As Object
+        Public Property ResourceId As Object = ResourceEmpty.Id
         Public Property HasReminder As Boolean
         Public Property PercentComplete As Integer
         Public Property Type As AppointmentType
@@ -175,15 +206,25 @@ Namespace DevExpress.XtraScheduler
             End Set
         End Property
 
-        Public Function GetRow(ByVal storage As Object) As Object
+        Public Function GetRow(ByVal storage As Object) As Object Implements IPersistentObject.GetRow
             Return Row
         End Function
 
-        Public Function GetValue(ByVal storage As Object, ByVal columnName As String) As Object
+        Public Function GetValue(ByVal storage As Object, ByVal columnName As String) As Object Implements IPersistentObject.GetValue
             Dim drv = TryCast(Row, DataRowView)
             If drv IsNot Nothing AndAlso drv.Row.Table.Columns.Contains(columnName) Then Return drv(columnName)
             Return CustomFields(columnName)
         End Function
+
+        ' Into the appointment's data row when it has the column, else into its custom fields.
+        Public Sub SetValue(ByVal storage As Object, ByVal columnName As String, ByVal val As Object) Implements IPersistentObject.SetValue
+            Dim drv = TryCast(Row, DataRowView)
+            If drv IsNot Nothing AndAlso drv.Row.Table.Columns.Contains(columnName) Then drv.Row(columnName) = If(val, DBNull.Value) Else CustomFields(columnName) = val
+        End Sub
+
+        Private Sub SetId(ByVal id As Object) Implements IIdProvider.SetId
+            Me.Id = id
+        End Sub
 
         Public Sub BeginUpdate()
         End Sub
@@ -229,6 +270,18 @@ Namespace DevExpress.XtraScheduler
         Public Property Color As String = ""
         Public Property Image As String = ""
         Public Property ParentId As String = ""
+    End Class
+
+    Public Class AppointmentLabelMappingInfo
+        Public Property Id As String = ""
+        Public Property DisplayName As String = ""
+        Public Property MenuCaption As String = ""
+        Public Property Color As String = ""
+    End Class
+
+    Public Class AppointmentStatusMappingInfo
+        Inherits AppointmentLabelMappingInfo
+        Public Property Brush As String = ""
     End Class
 
     Public Class CustomFieldMappingBase
@@ -442,7 +495,7 @@ Namespace DevExpress.XtraScheduler
                 a.End = If(TypeOf e Is Date, CDate(e), a.Start)
                 a.LabelKey = Read(r, Mappings.Label)
                 a.StatusKey = Read(r, Mappings.Status)
-                a.ResourceId = Read(r, Mappings.ResourceId)
+                a.ResourceId = If(Read(r, Mappings.ResourceId), ResourceEmpty.Id)
                 Dim ad = Read(r, Mappings.AllDay)
                 If TypeOf ad Is Boolean Then a.AllDay = CBool(ad)
                 For Each m In CustomFieldMappings
@@ -474,9 +527,7 @@ Namespace DevExpress.XtraScheduler
         End Function
 
         Public Sub SetObjectValue(ByVal appointment As Appointment, ByVal columnName As String, ByVal value As Object)
-            If appointment Is Nothing Then Return
-            Dim drv = TryCast(appointment.Row, DataRowView)
-            If drv IsNot Nothing AndAlso drv.Row.Table.Columns.Contains(columnName) Then drv.Row(columnName) = If(value, DBNull.Value) Else appointment.CustomFields(columnName) = value
+            appointment?.SetValue(Owner, columnName, value)
         End Sub
     End Class
 
@@ -512,12 +563,12 @@ Namespace DevExpress.XtraScheduler
 
     Public Class AppointmentLabelDataStorage
         Inherits PersistentObjectStorageBase
-        Public ReadOnly Property Mappings As New ResourceMappingInfo
+        Public ReadOnly Property Mappings As New AppointmentLabelMappingInfo
     End Class
 
     Public Class AppointmentStatusDataStorage
         Inherits PersistentObjectStorageBase
-        Public ReadOnly Property Mappings As New ResourceMappingInfo
+        Public ReadOnly Property Mappings As New AppointmentStatusMappingInfo
     End Class
 
     Public Class AppointmentDependencyStorage

@@ -1,7 +1,8 @@
 ' Stand-in for SQL Server (see README): one client session. It runs each T-SQL statement on MariaDB (one MariaDB
 ' database per catalog) after the rewriting of TSqlRewriter, and runs itself what MariaDB has no statement for:
-' IF/ELSE, WHILE, DECLARE, EXEC, stored procedures and triggers (their T-SQL text is kept in master.tsql_procs
-' and run here when called), USE, CREATE/DROP DATABASE, and the transaction count.
+' IF/ELSE, WHILE, TRY/CATCH, DECLARE, cursors, table variables (temporary tables named `@t`), EXEC and
+' INSERT ... EXEC, stored procedures, triggers and table-valued functions (their T-SQL text is kept in
+' master.tsql_procs and run here when called), USE, CREATE/DROP DATABASE, and the transaction count.
 Imports System.Globalization
 Imports MySqlConnector
 
@@ -29,6 +30,12 @@ Friend Class Session
     Private tranId As Long
     Private noCount, fmtOnly, browse As Boolean
     Private procDepth As Integer
+    Friend ReadOnly HostName As String
+    Friend FetchStatus As Integer = -1
+    Private ReadOnly cursors As New Dictionary(Of String, Cursor)(StringComparer.OrdinalIgnoreCase)
+    Private ReadOnly tableVariables As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+    Private captureInto As String  ' INSERT ... EXEC: the INSERT that takes the rows of the EXEC's queries
+    Private captured As Long
     Private ReadOnly varTypes As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
     Private ReadOnly stringColumns As New Dictionary(Of String, Boolean)(StringComparer.OrdinalIgnoreCase)
     Private ReadOnly comments As New Dictionary(Of String, Dictionary(Of String, String))(StringComparer.OrdinalIgnoreCase)
@@ -40,6 +47,13 @@ Friend Class Session
 
     Private Class BreakSignal
         Inherits Exception
+    End Class
+
+    ''' <summary>A cursor: its query, and its rows once OPEN has read them.</summary>
+    Private Class Cursor
+        Friend Query As List(Of Tok)
+        Friend Rows As List(Of Object())
+        Friend Position As Integer
     End Class
 
     ''' <summary>The master database and the table of T-SQL procedures and triggers.</summary>
@@ -63,8 +77,9 @@ Friend Class Session
         Next
     End Sub
 
-    Sub New(tds As TdsConnection, catalog As String)
+    Sub New(tds As TdsConnection, catalog As String, host As String)
         Me.tds = tds
+        HostName = host
         rw = New TSqlRewriter(Me)
         conn = New MySqlConnection(MariaDbConnectionString)
         Try
@@ -102,18 +117,19 @@ Friend Class Session
 
     Sub RunBatch(text As String)
         Failed = False
-        stringColumns.Clear()
+        NewRequest()
         Try
             Run(TSqlParser.Parse(text))
         Catch ex As ReturnSignal
         Catch ex As Exception
             Report(ex)
+            LogRefusal(ex, text)
         End Try
     End Sub
 
     Sub RunRpc(name As String, params As List(Of RpcParameter))
         Failed = False
-        stringColumns.Clear()
+        NewRequest()
         Try
             If name.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase) Then
                 If params.Count > 1 Then DeclareTypes(CStr(params(1).Value))
@@ -135,7 +151,21 @@ Friend Class Session
             Next
         Catch ex As Exception
             Report(ex)
+            LogRefusal(ex, If(name.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase) AndAlso params.Count > 0, CStr(params(0).Value), name))
         End Try
+    End Sub
+
+    ''' <summary>As SQL Server's error log: each request that ends in an error, with its text, on the standard error.</summary>
+    Private Shared Sub LogRefusal(ex As Exception, text As String)
+        Dim oneLine = System.Text.RegularExpressions.Regex.Replace(If(text, ""), "\s+", " ").Trim()
+        Console.Error.WriteLine("{0:HH:mm:ss} error: {1} :: {2}", Date.Now, ex.Message, If(oneLine.Length > 600, oneLine.Substring(0, 600) & " ...", oneLine))
+    End Sub
+
+    ''' <summary>Cursors and table variables last one request (they are LOCAL to the batch).</summary>
+    Private Sub NewRequest()
+        stringColumns.Clear()
+        cursors.Clear()
+        tableVariables.Clear()
     End Sub
 
     Private Sub Report(ex As Exception)
@@ -244,6 +274,12 @@ Friend Class Session
                         Exit While
                     End Try
                 End While
+            Case StmtKind.Try
+                Try
+                    Run(s.Body)
+                Catch ex As Exception When Not (TypeOf ex Is ReturnSignal OrElse TypeOf ex Is BreakSignal)
+                    Run(s.ElsePart)
+                End Try
             Case Else : Simple(s.Tokens, s.Source)
         End Select
     End Sub
@@ -274,6 +310,7 @@ Friend Class Session
             Case "PRINT" : tds.Info(System.Convert.ToString(Scalar("SELECT " & Join(rw.Rewrite(t.GetRange(1, t.Count - 1)))), CultureInfo.InvariantCulture))
             Case "RAISERROR" : RaiseError(t)
             Case "BREAK" : Throw New BreakSignal
+            Case "OPEN", "FETCH", "CLOSE", "DEALLOCATE" : CursorStatement(t)
             Case Else : Throw TSqlException.Unsupported(Join(t))
         End Select
     End Sub
@@ -323,6 +360,10 @@ Friend Class Session
 
     ''' <summary>Runs a query and sends every result set it gives.</summary>
     Private Sub Query(sql As String)
+        If captureInto IsNot Nothing Then
+            captured += Exec(captureInto & " " & sql)
+            Return
+        End If
         Using cmd As New MySqlCommand(sql, conn) With {.CommandTimeout = 0}, reader = cmd.ExecuteReader()
             Do
                 If reader.FieldCount > 0 Then
@@ -346,7 +387,19 @@ Friend Class Session
                     statement.RemoveRange(defaults, 2)
                     statement.InsertRange(defaults, Tokenize("() VALUES ()"))
                 End If
-                If FindTop(statement, 2, "EXEC", "EXECUTE") > 0 Then Throw TSqlException.Unsupported("INSERT ... EXEC")
+                Dim execAt = FindTop(statement, 2, "EXEC", "EXECUTE")
+                If execAt > 0 Then
+                    ' INSERT t [(columns)] EXEC ...: the rows that the EXEC selects go into t instead of to the client.
+                    captureInto = Join(rw.Rewrite(statement.GetRange(0, execAt))) : captured = 0
+                    Try
+                        ExecStatement(statement.GetRange(execAt, statement.Count - execAt))
+                    Finally
+                        captureInto = Nothing
+                    End Try
+                    RowCount = captured
+                    If Not noCount Then tds.Done(DoneToken, &H11, &HC3, RowCount)
+                    Return
+                End If
             Case "UPDATE"
                 Dim from = FindTop(statement, 1, "FROM")
                 If from > 0 Then
@@ -493,6 +546,9 @@ Friend Class Session
     End Sub
 
     Private Sub DeclareStatement(t As List(Of Tok))
+        If t(1).Kind <> TK.Var Then DeclareCursor(t) : Return
+        Dim tableAt = If(t(2).IsWord("AS"), 3, 2)
+        If t(tableAt).IsWord("TABLE") Then DeclareTable(t(1).Value, t.GetRange(tableAt + 1, t.Count - tableAt - 1)) : Return
         Dim sets As New List(Of String)
         For Each item In SplitTop(t.GetRange(1, t.Count - 1))
             If item.Count < 2 OrElse item(0).Kind <> TK.Var Then Throw TSqlException.Unsupported(Join(t))
@@ -505,6 +561,57 @@ Friend Class Session
             sets.Add(item(0).Value & " = " & If(eq > 0, Join(rw.Rewrite(item.GetRange(eq + 1, item.Count - eq - 1))), "NULL"))
         Next
         Exec("SET " & String.Join(", ", sets))
+    End Sub
+
+    ''' <summary>DECLARE @t TABLE (...): a temporary table named `@t`, which the rewriter puts where @t is read or written.</summary>
+    Private Sub DeclareTable(name As String, definition As List(Of Tok))
+        tableVariables.Add(name)
+        Exec("DROP TEMPORARY TABLE IF EXISTS " & MkIdent(name).Sql())
+        Dim create As New List(Of Tok) From {MkWord("CREATE"), MkWord("TABLE"), MkIdent(name)}
+        create.AddRange(definition)
+        CreateTable(create, 2)
+    End Sub
+
+    Friend Function IsTableVariable(name As String) As Boolean
+        Return tableVariables.Contains(name)
+    End Function
+
+    ''' <summary>DECLARE name [options] CURSOR [options] FOR select.</summary>
+    Private Sub DeclareCursor(t As List(Of Tok))
+        Dim forAt = FindTop(t, 2, "FOR")
+        If forAt < 0 OrElse Not t.GetRange(2, forAt - 2).Any(Function(x) x.IsWord("CURSOR")) Then Throw TSqlException.Unsupported(Join(t))
+        If cursors.ContainsKey(t(1).Value) Then Throw New TSqlException(16915, String.Format("A cursor with the name '{0}' already exists.", t(1).Value))
+        cursors(t(1).Value) = New Cursor With {.Query = t.GetRange(forAt + 1, t.Count - forAt - 1)}
+    End Sub
+
+    ''' <summary>OPEN (which reads all the cursor's rows), FETCH [NEXT] [FROM] name INTO @v, ..., CLOSE and DEALLOCATE.</summary>
+    Private Sub CursorStatement(t As List(Of Tok))
+        Dim i = 1
+        While i < t.Count AndAlso t(i).IsWord("NEXT", "FROM", "GLOBAL") : i += 1 : End While
+        Dim c As Cursor = Nothing
+        If i >= t.Count OrElse Not cursors.TryGetValue(t(i).Value, c) Then Throw New TSqlException(16916, String.Format("A cursor with the name '{0}' does not exist.", If(i < t.Count, t(i).Value, "")))
+        Select Case t(0).Value.ToUpperInvariant()
+            Case "OPEN"
+                c.Rows = New List(Of Object())
+                c.Position = 0
+                Using cmd As New MySqlCommand(Join(rw.Rewrite(c.Query)), conn) With {.CommandTimeout = 0}, reader = cmd.ExecuteReader()
+                    While reader.Read()
+                        Dim row(reader.FieldCount - 1) As Object
+                        reader.GetValues(row)
+                        c.Rows.Add(row)
+                    End While
+                End Using
+            Case "FETCH"
+                If c.Rows Is Nothing Then Throw New TSqlException(16917, "Cursor is not open.")
+                If i + 1 >= t.Count OrElse Not t(i + 1).IsWord("INTO") Then Throw TSqlException.Unsupported("FETCH without INTO")
+                FetchStatus = If(c.Position < c.Rows.Count, 0, -1)
+                If FetchStatus <> 0 Then Return
+                Dim row = c.Rows(c.Position)
+                c.Position += 1
+                Bind(SplitTop(t.GetRange(i + 2, t.Count - i - 2)).Select(Function(v, k) Tuple.Create(v(0).Value, Literal(row(k)))))
+            Case "CLOSE" : c.Rows = Nothing
+            Case Else : cursors.Remove(t(i).Value)
+        End Select
     End Sub
 
     ''' <summary>The declared types of sp_executesql's parameters ("@a int, @b nvarchar(10)").</summary>
@@ -618,12 +725,14 @@ Friend Class Session
         End Try
     End Sub
 
-    ''' <summary>Runs a procedure created with CREATE PROCEDURE; returns its RETURN status.</summary>
-    Private Function CallProcedure(name As List(Of Tok), args As List(Of ProcArgument)) As Integer
+    ''' <summary>Runs a procedure created with CREATE PROCEDURE (or with kind TF a table-valued function, whose
+    ''' body begins with RETURNS @t TABLE (...) AS); returns its RETURN status.</summary>
+    Private Function CallProcedure(name As List(Of Tok), args As List(Of ProcArgument), Optional kind As String = "P") As Integer
         Dim procName = name.Where(Function(x) x.IsName()).Last().Value
         Dim params As String = Nothing, body As String = Nothing
-        Using cmd As New MySqlCommand("SELECT params, body FROM master.tsql_procs WHERE db = DATABASE() AND name = @n AND kind = 'P'", conn)
+        Using cmd As New MySqlCommand("SELECT params, body FROM master.tsql_procs WHERE db = DATABASE() AND name = @n AND kind = @k", conn)
             cmd.Parameters.AddWithValue("@n", procName)
+            cmd.Parameters.AddWithValue("@k", kind)
             Using reader = cmd.ExecuteReader()
                 If reader.Read() Then params = reader.GetString(0) : body = reader.GetString(1)
             End Using
@@ -657,6 +766,13 @@ Friend Class Session
         Bind(sets)
         Dim status = 0
         Dim savedNoCount = noCount
+        If kind = "TF" Then
+            Dim head = Tokenize(body)
+            Dim asAt = FindTop(head, 0, "AS")
+            DeclareTable(head(1).Value, head.GetRange(3, asAt - 3))
+            body = body.Substring(head(asAt + 1).Pos)
+            noCount = True
+        End If
         procDepth += 1
         Try
             Run(TSqlParser.Parse(body))
@@ -670,7 +786,33 @@ Friend Class Session
         Return status
     End Function
 
-    ''' <summary>The system procedures the suite calls: sp_rename, sp_helptext and sp_spaceused.</summary>
+    ''' <summary>A table-valued function read in FROM: its T-SQL runs here with the arguments' values and fills
+    ''' its result table, which the query then reads in its place; Nothing when there is no such function.</summary>
+    Friend Function TableFunction(name As Tok, args As List(Of List(Of Tok))) As Tok
+        Dim result = Scalar("SELECT tbl FROM master.tsql_procs WHERE db = DATABASE() AND kind = 'TF' AND name = " & Literal(name.Value))
+        If result Is Nothing Then Return Nothing
+        CallProcedure(New List(Of Tok) From {name}, args.Select(Function(a) New ProcArgument With {.Value = a}).ToList(), "TF")
+        Return MkIdent(CStr(result))
+    End Function
+
+    ''' <summary>INFORMATION_SCHEMA.PARAMETERS: a row for each parameter of the procedures and functions kept here.</summary>
+    Friend Function ParameterRows() As String
+        Dim rows As New List(Of String) From {"SELECT CAST(NULL AS CHAR) AS SPECIFIC_NAME, 0 AS ORDINAL_POSITION, CAST(NULL AS CHAR) AS PARAMETER_MODE, " &
+            "CAST(NULL AS CHAR) AS PARAMETER_NAME, CAST(NULL AS CHAR) AS DATA_TYPE FROM DUAL WHERE 1 = 0"}
+        Using cmd As New MySqlCommand("SELECT name, params FROM master.tsql_procs WHERE db = DATABASE() AND kind IN ('P', 'TF') AND params <> ''", conn), reader = cmd.ExecuteReader()
+            While reader.Read()
+                Dim declared = SplitTop(Tokenize(reader.GetString(1)))
+                For k = 0 To declared.Count - 1
+                    Dim d = declared(k).Where(Function(x) Not x.IsWord("AS")).ToList()
+                    rows.Add(String.Format("SELECT {0}, {1}, '{2}', {3}, {4}", Literal(reader.GetString(0)), k + 1, If(d.Any(Function(x) x.IsWord("OUTPUT", "OUT")), "INOUT", "IN"),
+                                           Literal(d(0).Value), Literal(d(1).Value.ToLowerInvariant())))
+                Next
+            End While
+        End Using
+        Return "(" & String.Join(" UNION ALL ", rows) & ")"
+    End Function
+
+    ''' <summary>The system procedures the suite calls: sp_rename, sp_helptext, sp_spaceused and sp_columns.</summary>
     Private Function SystemProcedure(name As String, args As List(Of ProcArgument)) As Boolean
         Select Case name.ToLowerInvariant()
             Case "sp_rename" : Rename(args)
@@ -681,6 +823,14 @@ Friend Class Session
                 If definition Is Nothing Then Throw New TSqlException(15009, String.Format("The object '{0}' does not exist in database '{1}' or is invalid for this operation.", objectName, database))
                 Dim lines = Text.RegularExpressions.Regex.Split(CStr(definition), "(?<=\n)").Where(Function(l) l <> "").ToList()
                 Query(String.Join(" UNION ALL ", lines.Select(Function(l, k) "SELECT " & Literal(l) & If(k = 0, " AS `Text`", ""))))
+            Case "sp_columns"
+                ' TYPE_NAME as SQL Server gives it: the declared type, with " identity" ("numeric() identity").
+                Const type = "IF(c.COLUMN_COMMENT <> '', SUBSTRING_INDEX(c.COLUMN_COMMENT, '(', 1), c.DATA_TYPE)"
+                Query("SELECT DATABASE() AS TABLE_QUALIFIER, 'dbo' AS TABLE_OWNER, " & TSqlRewriter.TableName & " AS TABLE_NAME, c.COLUMN_NAME, CONCAT(" & type & ", IF(c.EXTRA NOT LIKE '%auto_increment%', '', " &
+                      "IF(" & type & " IN ('numeric', 'decimal'), '() identity', ' identity'))) AS TYPE_NAME, IF(c.IS_NULLABLE = 'YES', 1, 0) AS NULLABLE, " &
+                      "CAST(c.ORDINAL_POSITION AS SIGNED) AS ORDINAL_POSITION FROM information_schema.COLUMNS c JOIN information_schema.TABLES t ON t.TABLE_SCHEMA = c.TABLE_SCHEMA AND t.TABLE_NAME = c.TABLE_NAME " &
+                      "WHERE c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME = " &
+                      Join(rw.Rewrite(args(0).Value)) & " ORDER BY c.ORDINAL_POSITION")
             Case "sp_spaceused"
                 Const tables = " FROM information_schema.TABLES WHERE TABLE_SCHEMA = DATABASE()"
                 Query("SELECT DATABASE() AS database_name, CONCAT(ROUND(IFNULL(SUM(DATA_LENGTH + INDEX_LENGTH + DATA_FREE), 0) / 1048576, 2), ' MB') AS database_size, " &
@@ -730,8 +880,19 @@ Friend Class Session
                 Exec("DROP " & If(temp, "TEMPORARY ", "") & "TABLE " & If(ifExists, "IF EXISTS ", "") & String.Join(", ", names.Select(Function(n) Join(rw.Rewrite(n)))))
                 If Not temp Then AfterDdl()
             Case "CREATE INDEX"
-                Dim close = Closing(t, t.FindIndex(FindTop(t, i, "ON"), Function(x) x.IsP("(")))
-                Exec("CREATE " & If(unique, "UNIQUE ", "") & "INDEX " & Join(rw.Rewrite(t.GetRange(i + 1, close - i))))
+                Dim onAt = FindTop(t, i, "ON")
+                Dim open = t.FindIndex(onAt, Function(x) x.IsP("("))
+                Dim close = Closing(t, open)
+                ' MariaDB indexes a text column (an nvarchar longer than 255) only by a prefix: its declared length.
+                Dim lengths As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+                Using cmd As New MySqlCommand("SHOW FULL COLUMNS FROM " & Join(rw.Rewrite(t.GetRange(onAt + 1, open - onAt - 1))), conn), reader = cmd.ExecuteReader()
+                    While reader.Read()
+                        Dim declared = Text.RegularExpressions.Regex.Match(reader.GetString(8), "char\((\d+)\)")
+                        If reader.GetString(1).EndsWith("text") AndAlso declared.Success Then lengths(reader.GetString(0)) = "(" & declared.Groups(1).Value & ")"
+                    End While
+                End Using
+                Dim columns = SplitTop(t.GetRange(open + 1, close - open - 1)).Select(Function(c) MkIdent(c(0).Value).Sql() & If(lengths.ContainsKey(c(0).Value), lengths(c(0).Value), "") & " " & Join(c.Skip(1)))
+                Exec("CREATE " & If(unique, "UNIQUE ", "") & "INDEX " & Join(rw.Rewrite(t.GetRange(i + 1, open - i - 1))) & " (" & String.Join(", ", columns) & ")")
                 AfterDdl()
             Case "DROP INDEX"
                 Dim rest = t.GetRange(i + 1, t.Count - i - 1)
@@ -749,8 +910,9 @@ Friend Class Session
                 AfterDdl()
             Case "DROP VIEW" : Exec(Join(rw.Rewrite(t))) : AfterDdl()
             Case "CREATE PROCEDURE", "ALTER PROCEDURE" : StoreProcedure(t, i + 1, verb = "ALTER", source)
+            Case "CREATE FUNCTION", "ALTER FUNCTION" : StoreFunction(t, i + 1, verb = "ALTER", source)
             Case "CREATE TRIGGER", "ALTER TRIGGER" : StoreTrigger(t, i + 1, verb = "ALTER", source)
-            Case "DROP PROCEDURE", "DROP TRIGGER"
+            Case "DROP PROCEDURE", "DROP TRIGGER", "DROP FUNCTION"
                 For Each n In SplitTop(t.GetRange(i + 1, t.Count - i - 1))
                     Dim procName = n.Where(Function(x) x.IsName()).Last().Value
                     Using cmd As New MySqlCommand("DELETE FROM master.tsql_procs WHERE db = DATABASE() AND name = @n", conn)
@@ -786,7 +948,7 @@ Friend Class Session
         Dim close = Closing(t, open)
         Dim nameTokens = rw.Rewrite(t.GetRange(at, open - at))
         Dim name = t(open - 1).Value
-        Dim temp = name.StartsWith("#")
+        Dim temp = name.StartsWith("#") OrElse name.StartsWith("@")
         Dim items As New List(Of String)
         Dim keys As New List(Of String)
         For Each def In SplitTop(t.GetRange(open + 1, close - open - 1))
@@ -855,6 +1017,17 @@ Friend Class Session
         Dim withAt = FindTop(paramTokens, 0, "WITH")
         If withAt >= 0 Then paramTokens = paramTokens.GetRange(0, withAt)
         Save(name, "P", "", "", Join(paramTokens), source.Substring(t(asAt + 1).Pos), source.Substring(t(0).Pos), alter)
+    End Sub
+
+    ''' <summary>CREATE/ALTER FUNCTION name (params) RETURNS @t TABLE (...) AS body: kept like a procedure, with its
+    ''' result table's name, and run where a query reads it (TableFunction). Other kinds of function are refused.</summary>
+    Private Sub StoreFunction(t As List(Of Tok), at As Integer, alter As Boolean, source As String)
+        Dim nameEnd = at + CountNameTokens(t, at)
+        Dim returnsAt = FindTop(t, nameEnd, "RETURNS")
+        If returnsAt < 0 OrElse t(returnsAt + 1).Kind <> TK.Var OrElse Not t(returnsAt + 2).IsWord("TABLE") Then Throw TSqlException.Unsupported("a function that is not a multi-statement table-valued function")
+        Dim paramTokens = t.GetRange(nameEnd, returnsAt - nameEnd)
+        If paramTokens.Count > 0 AndAlso paramTokens(0).IsP("(") Then paramTokens = paramTokens.GetRange(1, Closing(paramTokens, 0) - 1)
+        Save(t(nameEnd - 1).Value, "TF", t(returnsAt + 1).Value, "", Join(paramTokens), source.Substring(t(returnsAt).Pos), source.Substring(t(0).Pos), alter)
     End Sub
 
     ''' <summary>CREATE/ALTER TRIGGER name ON table AFTER|FOR events AS body: run after each such statement on the table.</summary>

@@ -1,18 +1,20 @@
 ' Stand-in for SQL Server (see README): splits a T-SQL batch into statements, with or without ";",
-' and into the control-of-flow blocks IF ... ELSE, BEGIN ... END and WHILE that the stand-in runs itself.
+' and into the control-of-flow blocks IF ... ELSE, BEGIN ... END, WHILE and BEGIN TRY ... END CATCH that the
+' stand-in runs itself.
 
 Friend Enum StmtKind
     Simple
     [If]
     Block
     [While]
+    [Try]
 End Enum
 
 Friend Class Stmt
     Friend Kind As StmtKind
     Friend Tokens As List(Of Tok)       ' the statement, or the condition of IF/WHILE
-    Friend Body As New List(Of Stmt)     ' BEGIN ... END
-    Friend ThenPart, ElsePart As Stmt
+    Friend Body As New List(Of Stmt)     ' BEGIN ... END, BEGIN TRY ... END TRY
+    Friend ThenPart, ElsePart As Stmt    ' ElsePart of a TRY: its CATCH block
     Friend Source As String              ' the text the tokens were read from
 End Class
 
@@ -78,8 +80,12 @@ Friend Class TSqlParser
             End If
             Return s
         End If
-        If first.IsWord("BEGIN") AndAlso pos + 1 < t.Count AndAlso t(pos + 1).IsWord("TRY", "CATCH") Then
-            Throw TSqlException.Unsupported("BEGIN TRY / BEGIN CATCH")
+        If first.IsWord("BEGIN") AndAlso pos + 1 < t.Count AndAlso t(pos + 1).IsWord("TRY") Then
+            Dim s As New Stmt With {.Kind = StmtKind.Try, .Body = TryPart("TRY")}
+            SkipSemicolons()
+            If Not (pos + 1 < t.Count AndAlso t(pos).IsWord("BEGIN") AndAlso t(pos + 1).IsWord("CATCH")) Then Throw New TSqlException(102, "Incorrect syntax: END TRY without BEGIN CATCH.")
+            s.ElsePart = New Stmt With {.Kind = StmtKind.Block, .Body = TryPart("CATCH")}
+            Return s
         End If
         If first.IsWord("BEGIN") AndAlso Not (pos + 1 < t.Count AndAlso t(pos + 1).IsWord("TRAN", "TRANSACTION", "DISTRIBUTED")) Then
             pos += 1
@@ -89,6 +95,15 @@ Friend Class TSqlParser
             Return s
         End If
         Return Simple()
+    End Function
+
+    ''' <summary>BEGIN TRY|CATCH statements END TRY|CATCH.</summary>
+    Private Function TryPart(word As String) As List(Of Stmt)
+        pos += 2
+        Dim body = Block(True)
+        If pos + 1 >= t.Count OrElse Not t(pos + 1).IsWord(word) Then Throw New TSqlException(102, "Incorrect syntax: BEGIN " & word & " without END " & word & ".")
+        pos += 2
+        Return body
     End Function
 
     ''' <summary>The condition of IF/WHILE: up to the first statement keyword outside parentheses.</summary>
@@ -144,7 +159,7 @@ Friend Class TSqlParser
 
     ''' <summary>Whether a statement keyword inside the statement that began with k belongs to it.</summary>
     Private Shared Function Continues(k As String, x As Tok, prev As Tok, ByRef sawSet As Boolean, ByRef sawRows As Boolean) As Boolean
-        If prev.IsWord("UNION", "ALL", "EXCEPT", "INTERSECT", "ON", "FOR", "AFTER", "OF", "INSTEAD") Then Return True
+        If prev.IsWord("UNION", "ALL", "EXCEPT", "INTERSECT", "ON", "FOR", "AFTER", "OF", "INSTEAD") AndAlso Not (k = "SET" AndAlso prev.IsWord("ON")) Then Return True
         Dim w = x.Value.ToUpperInvariant()
         Select Case k
             Case "INSERT"

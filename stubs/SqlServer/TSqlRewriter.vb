@@ -1,7 +1,8 @@
 ' Stand-in for SQL Server (see README): rewrites the T-SQL idioms that the suite's SQL uses into MariaDB SQL:
 ' TOP n, ISNULL, GETDATE, LEN, CHARINDEX, CONVERT/CAST, + on strings, [brackets], dbo. and db..table,
 ' IDENTITY columns, @@IDENTITY, SCOPE_IDENTITY(), @@ROWCOUNT, the T-SQL column types with COLLATE,
-' SELECT @v = ..., table hints, INFORMATION_SCHEMA and sysobjects/syscolumns look-ups.
+' SELECT @v = ..., table hints, LIKE '[a-c]%' classes, table variables and table-valued functions in FROM,
+' INFORMATION_SCHEMA and sysobjects/syscolumns look-ups.
 ' What it does not know stays as written, so that MariaDB answers it with an error.
 Imports System.Globalization
 
@@ -52,6 +53,14 @@ Friend Class TSqlRewriter
             If t.IsP("(") AndAlso prev IsNot Nothing AndAlso prev.IsName() AndAlso IsHints(src, i) Then
                 i = Closing(src, i) + 1 : Continue While
             End If
+            If t.IsName() AndAlso nxt IsNot Nothing AndAlso nxt.IsP("(") AndAlso prev IsNot Nothing AndAlso prev.IsWord("FROM", "JOIN") AndAlso Not IsHints(src, i + 1) Then
+                Dim close = Closing(src, i + 1)
+                Dim table = ctx.TableFunction(t, If(close = i + 2, New List(Of List(Of Tok)), SplitTop(src.GetRange(i + 2, close - i - 2))))
+                If table IsNot Nothing Then out.Add(table) : i = close + 1 : Continue While
+            End If
+            If t.IsWord("LIKE") AndAlso nxt IsNot Nothing AndAlso nxt.Kind = TK.Str AndAlso nxt.Value.Contains("[") Then
+                out.Add(MkWord("REGEXP")) : out.Add(MkStr(LikeRegex(nxt.Value))) : i += 2 : Continue While
+            End If
             Dim consumed = 0
             Dim view = CatalogView(src, i, out, consumed)
             If view IsNot Nothing Then
@@ -66,6 +75,9 @@ Friend Class TSqlRewriter
                 Dim close = Closing(src, i)
                 out.Add(t) : out.AddRange(Rewrite(src.GetRange(i + 1, close - i - 1))) : out.Add(src(close))
                 i = close + 1 : Continue While
+            End If
+            If t.Kind = TK.Var AndAlso ctx.IsTableVariable(t.Value) Then
+                out.Add(MkIdent(t.Value)) : i += 1 : Continue While
             End If
             If t.Kind = TK.Var AndAlso t.Value.StartsWith("@@") Then
                 out.AddRange(GlobalVariable(t.Value)) : i += 1 : Continue While
@@ -82,6 +94,24 @@ Friend Class TSqlRewriter
         SelectAssignments(out)
         Concatenations(out)
         Return out
+    End Function
+
+    ''' <summary>A LIKE pattern with [a-c] or [^a] classes as the regular expression that MariaDB's REGEXP reads
+    ''' (as LIKE, it matches the whole value, without regard to case).</summary>
+    Private Shared Function LikeRegex(pattern As String) As String
+        Dim sb As New Text.StringBuilder("^")
+        Dim inClass = False
+        For Each c In pattern
+            If inClass Then
+                sb.Append(If(c = "\"c, "\\", c.ToString()))
+                inClass = c <> "]"c
+            ElseIf c = "["c Then
+                sb.Append(c) : inClass = True
+            Else
+                sb.Append(If(c = "%"c, ".*", If(c = "_"c, ".", Text.RegularExpressions.Regex.Escape(c.ToString()))))
+            End If
+        Next
+        Return sb.Append("$").ToString()
     End Function
 
     Private Shared ReadOnly UsDate As New Text.RegularExpressions.Regex("^\d{1,2}/\d{1,2}/\d{4}( \d{1,2}:\d{2}(:\d{2}(\.\d+)?)?( ?[AaPp]\.? ?[Mm]\.?)?)?$")
@@ -116,6 +146,7 @@ Friend Class TSqlRewriter
             Case "@@TRANCOUNT" : Return {New Tok(TK.Num, ctx.TranCount.ToString(CultureInfo.InvariantCulture))}.ToList()
             Case "@@ERROR" : Return {New Tok(TK.Num, "0")}.ToList()
             Case "@@SPID" : Return Tokenize("CONNECTION_ID()")
+            Case "@@FETCH_STATUS" : Return {New Tok(TK.Num, ctx.FetchStatus.ToString(CultureInfo.InvariantCulture))}.ToList()
             Case "@@SERVERNAME" : Return Tokenize("@@hostname")
             Case "@@VERSION" : Return Tokenize("VERSION()")
             Case Else : Throw TSqlException.Unsupported(name)
@@ -190,6 +221,10 @@ Friend Class TSqlRewriter
     Private Sub Concatenations(list As List(Of Tok))
         Dim i = 0
         While i < list.Count
+            If list(i).IsWord("CASE") Then i = CaseConcatenations(list, i) Else i += 1
+        End While
+        i = 0
+        While i < list.Count
             Dim [end] = OperandEnd(list, i)
             If [end] < 0 Then i += 1 : Continue While
             Dim operands As New List(Of Tuple(Of Integer, Integer)) From {Tuple.Create(i, [end])}
@@ -214,6 +249,17 @@ Friend Class TSqlRewriter
             End If
         End While
     End Sub
+
+    ''' <summary>+ on strings inside the WHEN, THEN and ELSE parts of the CASE at i; returns the index after its END.</summary>
+    Private Function CaseConcatenations(list As List(Of Tok), i As Integer) As Integer
+        Dim [end] = AtomEnd(list, i)
+        If [end] < 0 Then Return i + 1
+        Dim inner = list.GetRange(i + 1, [end] - i - 2)
+        Concatenations(inner)
+        list.RemoveRange(i + 1, [end] - i - 2)
+        list.InsertRange(i + 1, inner)
+        Return i + inner.Count + 2
+    End Function
 
     ''' <summary>End (exclusive) of the operand of + that starts at i, or -1 when none starts there.</summary>
     Private Function OperandEnd(list As List(Of Tok), i As Integer) As Integer
@@ -269,7 +315,7 @@ Friend Class TSqlRewriter
         End If
         If t.IsWord("CASE") Then
             For j = start To [end] - 2
-                If list(j).IsWord("THEN", "ELSE") AndAlso list(j + 1).Kind = TK.Str Then Return True
+                If list(j).IsWord("THEN", "ELSE") AndAlso OperandEnd(list, j + 1) > 0 AndAlso IsStringy(list, j + 1, OperandEnd(list, j + 1)) Then Return True
             Next
             Return False
         End If
@@ -315,6 +361,11 @@ Friend Class TSqlRewriter
             Case "SCOPE_IDENTITY" : Return Tokenize("LAST_INSERT_ID()")
             Case "SUSER_SNAME", "USER_NAME", "SUSER_NAME" : Return Tokenize("CURRENT_USER()")
             Case "EOMONTH" : Return Fn("LAST_DAY", r(0))
+            Case "QUOTENAME" : Return Tokenize("CONCAT('[', REPLACE(" & Join(r(0)) & ", ']', ']]'), ']')")
+            Case "HOST_NAME" : Return {MkStr(ctx.HostName)}.ToList()
+            Case "SERVERPROPERTY"
+                If Not {"'SERVERNAME'", "'MACHINENAME'"}.Contains(Join(args(0)).ToUpperInvariant()) Then Throw TSqlException.Unsupported("SERVERPROPERTY(" & Join(args(0)) & ")")
+                Return Tokenize("@@hostname")
             Case "CHAR", "NCHAR"
                 Dim res = r(0) : res.Add(MkWord("USING")) : res.Add(MkWord("utf8mb4"))
                 Return Fn("CHAR", res)
@@ -369,7 +420,7 @@ Friend Class TSqlRewriter
                     Case Else : Throw TSqlException.Unsupported("COLUMNPROPERTY " & Join(args(2)))
                 End Select
                 Return Tokenize(String.Format("(CONCAT(({0}), '|', ({1})) IN (SELECT CONCAT((CRC32(LOWER(lvx_c.TABLE_NAME)) & 2147483647), '|', lvx_c.COLUMN_NAME) FROM information_schema.COLUMNS lvx_c WHERE lvx_c.TABLE_SCHEMA = DATABASE() AND {2}))", Join(r(0)), Join(r(1)), condition))
-            Case "IDENT_CURRENT", "FORMAT", "TRY_CONVERT", "OPENQUERY", "OPENROWSET", "OPENDATASOURCE", "FN_MY_PERMISSIONS", "HOST_NAME", "SERVERPROPERTY"
+            Case "IDENT_CURRENT", "FORMAT", "TRY_CONVERT", "OPENQUERY", "OPENROWSET", "OPENDATASOURCE", "FN_MY_PERMISSIONS"
                 Throw TSqlException.Unsupported(name.Value & "()")
             Case Else
                 Dim res As New List(Of Tok) From {name, MkPunct("(")}
@@ -498,7 +549,7 @@ Friend Class TSqlRewriter
 
     ' ---- catalog views ----
 
-    Private Const TableName As String = "IF(LOWER(t.TABLE_COMMENT) = t.TABLE_NAME, t.TABLE_COMMENT, t.TABLE_NAME)"
+    Friend Const TableName As String = "IF(LOWER(t.TABLE_COMMENT) = t.TABLE_NAME, t.TABLE_COMMENT, t.TABLE_NAME)"
 
     ' The objects of the current database; the lvx_ names keep the caller's own column names from being taken for these.
     Private Shared ReadOnly ObjectIds As String =
@@ -535,6 +586,7 @@ Friend Class TSqlRewriter
         {"syscolumns", "(SELECT (CRC32(LOWER(c.TABLE_NAME)) & 2147483647) AS id, c.COLUMN_NAME AS name, c.ORDINAL_POSITION AS colid FROM information_schema.COLUMNS c WHERE c.TABLE_SCHEMA = DATABASE())"},
         {"sys.columns", "(SELECT (CRC32(LOWER(c.TABLE_NAME)) & 2147483647) AS object_id, c.COLUMN_NAME AS name, c.ORDINAL_POSITION AS column_id FROM information_schema.COLUMNS c WHERE c.TABLE_SCHEMA = DATABASE())"},
         {"sysindexes", "(SELECT DISTINCT s.INDEX_NAME AS name, (CRC32(LOWER(s.TABLE_NAME)) & 2147483647) AS id FROM information_schema.STATISTICS s WHERE s.TABLE_SCHEMA = DATABASE())"},
+        {"sys.servers", "(SELECT 0 AS server_id, @@hostname AS name, 0 AS is_linked)"},
         {"sysdatabases", "(SELECT SCHEMA_NAME AS name, (CRC32(SCHEMA_NAME) & 2147483647) AS dbid FROM information_schema.SCHEMATA)"},
         {"sys.databases", "(SELECT SCHEMA_NAME AS name, (CRC32(SCHEMA_NAME) & 2147483647) AS database_id FROM information_schema.SCHEMATA)"}}
 
@@ -549,13 +601,14 @@ Friend Class TSqlRewriter
             key = t.Value & "." & src(i + 2).Value
             consumed = 3
         End If
-        If Not Views.ContainsKey(key) Then
+        Dim parameters = key.Equals("INFORMATION_SCHEMA.PARAMETERS", StringComparison.OrdinalIgnoreCase)
+        If Not Views.ContainsKey(key) AndAlso Not parameters Then
             If consumed = 3 AndAlso t.Value.Equals("INFORMATION_SCHEMA", StringComparison.OrdinalIgnoreCase) Then Throw TSqlException.Unsupported(key)
             Return Nothing
         End If
         If i + consumed < src.Count AndAlso src(i + consumed).IsP(".") Then Return Nothing ' a column qualified by the view's name
         If out.Count >= 2 AndAlso out(out.Count - 1).IsP(".") Then out.RemoveRange(out.Count - 2, 2) ' master..sysdatabases
-        Dim result = Tokenize(Views(key))
+        Dim result = Tokenize(If(parameters, ctx.ParameterRows(), Views(key)))
         Dim nxt = If(i + consumed < src.Count, src(i + consumed), Nothing)
         Dim hasAlias = nxt IsNot Nothing AndAlso (nxt.Kind = TK.Ident OrElse (nxt.Kind = TK.Word AndAlso (nxt.IsWord("AS") OrElse Not IsClauseWord(nxt.Value))))
         If Not hasAlias Then result.Add(MkIdent(key.Split("."c).Last()))

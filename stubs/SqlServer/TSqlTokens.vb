@@ -1,5 +1,5 @@
 ' Stand-in for SQL Server (see README): reads T-SQL text into tokens and writes tokens back as MariaDB text.
-' [x] and "x" become `x`, #temp names become `#temp`, N'..' becomes '..', comments are dropped.
+' [x] and "x" become `x` (without trailing blanks, which SQL Server ignores in names), #temp names become `#temp`, N'..' becomes '..', comments are dropped.
 Imports System.Text
 
 Friend Enum TK
@@ -40,7 +40,7 @@ Friend Class Tok
 
     Function Sql() As String
         Select Case Kind
-            Case TK.Ident : Return "`" & Value.Replace("`", "``") & "`"
+            Case TK.Ident : Return "`" & Value.TrimEnd(" "c).Replace("`", "``") & "`"
             Case TK.Str : Return "'" & Value.Replace("'", "''") & "'"
             Case Else : Return Value
         End Select

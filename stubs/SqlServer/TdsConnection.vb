@@ -213,10 +213,16 @@ Friend Class TdsConnection
         While reader.Read()
             rows += 1
             If Not sendRows Then Continue While
-            B(&HD1)
-            For i = 0 To columns.Count - 1
-                columns(i).WriteValue(outBuf, If(reader.IsDBNull(i), Nothing, reader.GetValue(i)))
-            Next
+            Dim rowStart = outBuf.Position
+            Try
+                B(&HD1)
+                For i = 0 To columns.Count - 1
+                    columns(i).WriteValue(outBuf, If(reader.IsDBNull(i), Nothing, reader.GetValue(i)))
+                Next
+            Catch
+                outBuf.SetLength(rowStart) ' the error then follows the whole rows, as SQL Server sends it
+                Throw
+            End Try
             If outBuf.Length > 1 << 20 Then FlushPart()
         End While
         Return rows
@@ -258,7 +264,7 @@ Friend Class TdsConnection
         Dim catalog = r.StringAt(68)
         If catalog = "" Then catalog = "master"
         Try
-            session = New Session(Me, catalog)
+            session = New Session(Me, catalog, r.StringAt(36))
         Catch ex As Exception
             SqlError(4060, 11, String.Format("Cannot open database ""{0}"" requested by the login. The login failed.", catalog))
             SqlError(18456, 14, String.Format("Login failed for user '{0}'.", user))
@@ -315,6 +321,7 @@ Friend Class TdsConnection
     Private Sub TransactionManager(r As TdsReader)
         r.SkipAllHeaders()
         Dim request = r.U16()
+        session.Failed = False
         Select Case request
             Case 5 : session.BeginTransaction(r.Byte())
             Case 7 : session.CommitTransaction()

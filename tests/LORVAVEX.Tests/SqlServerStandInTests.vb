@@ -1,6 +1,8 @@
 Imports System.Data.SqlClient
 Imports LORVAVEX.EVRERA
 Imports LORVAVEX.EVRERA.DataAccess
+Imports LORVAVEX.MINETRA.CoreFoundation
+Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL
 Imports Xunit
 
 ''' <summary>
@@ -127,16 +129,51 @@ Public Class SqlServerStandInTests
         End Using
     End Sub
 
+    ''' <summary>As CLS_BookVirtual.CreateVirtualBook runs it: a statement fails in the transaction, which is then
+    ''' rolled back; the caller gets the statement's own error and the connection goes on.</summary>
     <Fact>
-    Public Sub RolledBackTransaction_LeavesNoRow()
+    Public Sub RolledBackTransaction_AfterAFailedStatement_LeavesNoRow()
         CreateDatabaseWithBitacora()
         Using cn As New SqlConnection(Cs)
             cn.Open()
-            Dim t = cn.BeginTransaction()
+            Dim t = cn.BeginTransaction(IsolationLevel.ReadCommitted)
             Call New SqlCommand("INSERT INTO DBBITACORA (DESCBITA) VALUES ('deshacer')", cn, t).ExecuteNonQuery()
+            Dim failed = Assert.Throws(Of SqlException)(Function() New SqlCommand("INSERT INTO DBBITACORA (DESCBITA, NOEXISTE) VALUES ('x', 1); SELECT @@IDENTITY AS id;", cn, t).ExecuteScalar())
+            Assert.Equal(207, failed.Number)
             t.Rollback()
             Assert.Equal(0, CInt(New SqlCommand("SELECT COUNT(*) FROM DBBITACORA", cn).ExecuteScalar()))
         End Using
+    End Sub
+
+    ''' <summary>The dashboard's totals procedure as CLS_EFCONF20 writes it: each account of the configuration
+    ''' is split by UTILfn_Split (created by the code's own script) into the levels that filter the rows summed.</summary>
+    <Fact>
+    Public Sub DashboardProcedure_SplitsEachAccountIntoItsLevels_AndSumsTheirRows()
+        CreateDatabaseWithBitacora()
+        Dim saved = [GLOBAL].CONFIG
+        Try
+            Dim config As New BusinessLayer.CLS_Config99("Lorvavex")
+            config.Read()
+            config.DbSystem = Catalog
+            config.CONN_STRING_BOOK = config.SystemConnectionString
+            [GLOBAL].CONFIG = config
+            SQLDisconectedSchema.ExecuteNonQuery(CHK_NET.DataLayer.ModGlobal.SplitFunctionCreateScript, Cs, 999)
+            SqlHelper.ExecuteNonQuery("CREATE TABLE dbWS_T (N1 nvarchar(10), N2 nvarchar(10), IMPORTE float); " &
+                "INSERT INTO dbWS_T VALUES ('101', '20', 5); INSERT INTO dbWS_T VALUES ('101', '20', 2.5); INSERT INTO dbWS_T VALUES ('101', '30', 1); INSERT INTO dbWS_T VALUES ('102', '20', 7); " &
+                "CREATE TABLE dbCFG_T (RENGLON int, ENCABEZADO nvarchar(50), CNIVELD nvarchar(300), DEPARTAMENTO nvarchar(100), OPER1 nvarchar(10), C100 nvarchar(300), D100 nvarchar(100), NVAR int); " &
+                "INSERT INTO dbCFG_T VALUES (1, 'Ventas 101-20', '101|20', NULL, '+', NULL, NULL, 0); INSERT INTO dbCFG_T VALUES (2, 'Ventas 101', '101', NULL, '+', NULL, NULL, 0)", Cs)
+            Dim levels As New DataTable
+            levels.Columns.Add("COLUMNA") : levels.Columns.Add("TIPO") : levels.Columns.Add("ORDEN", GetType(Integer))
+            levels.Rows.Add("N1", "NIVEL", 1) : levels.Rows.Add("N2", "NIVEL", 2) : levels.Rows.Add("IMPORTE", "DATO", 3)
+            Call New Global.LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_EFCONF20().CreateBaseStoredProcedure(levels, "dbWS_T", "dbCFG_T", "usp_TAB_T")
+
+            Dim sums = SQLDisconectedSchema.GetTableFromStoredProcedure("usp_TAB_T", Cs)
+            Assert.Equal({"101|20", "101"}, sums.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("CUENTA99"))).ToArray())
+            Assert.Equal(7.5, CDbl(sums.Rows(0)("IMPORTE")))
+            Assert.Equal(8.5, CDbl(sums.Rows(1)("IMPORTE")))
+        Finally
+            [GLOBAL].CONFIG = saved
+        End Try
     End Sub
 
     <Fact>

@@ -92,6 +92,37 @@ Public Class WinFormsTests
         Assert.True(Dialog.IsDisposed)
     End Sub
 
+    ''' <summary>
+    ''' The Excel import wizard (xEP110021): its file page lets the user go on only once the file
+    ''' exists, and going on lists the sheets of that workbook in the order they are stored.
+    ''' </summary>
+    <Fact>
+    Public Sub ExcelImportWizard_FilePage_ListsTheSheetsOfAnExistingWorkbook()
+        Dim FileName As String = IO.Path.Combine(IO.Path.GetTempPath(), "WinFormsTests_Import.xlsx")
+        Using Book As New ClosedXML.Excel.XLWorkbook()
+            Book.AddWorksheet("Clientes").Cell(1, 1).Value = "Nombre"
+            Book.AddWorksheet("Saldos").Cell(1, 1).Value = "Importe"
+            Book.SaveAs(FileName)
+        End Using
+
+        Using Wizard As New LORVAVEX.MINETRA.WinForms.xEP110021()
+            Wizard.Show()
+            Application.DoEvents()
+            Dim Control = Find(Of DevExpress.XtraWizard.WizardControl)(Wizard, "WizardControl1")
+            Dim FilePage = Find(Of DevExpress.XtraWizard.WizardPage)(Wizard, "wpSeleccionArchivo")
+            Control.SelectedPage = FilePage
+            Assert.False(FilePage.AllowNext)
+
+            Find(Of DevExpress.XtraEditors.ButtonEdit)(Wizard, "ebtnArchivo").Text = FileName
+            Assert.True(FilePage.AllowNext)
+
+            Control.SetNextPage()
+            Assert.Same(Find(Of DevExpress.XtraWizard.WizardPage)(Wizard, "wpSeleccionWorksheet"), Control.SelectedPage)
+            Dim Sheets = Find(Of DevExpress.XtraEditors.ListBoxControl)(Wizard, "lboxWorksheets").Items.Cast(Of Object).Select(Function(i) i.ToString()).ToList()
+            Assert.Equal({"Clientes", "Saldos"}, Sheets)
+        End Using
+    End Sub
+
     ''' <summary>A form of the general status-bar kind (MinetraBaseXtraForm1) shows the signed user and the version when it loads.</summary>
     <Fact>
     Public Sub GeneralBarForm_ShowsTheSignedUserAndVersion()
@@ -103,6 +134,97 @@ Public Class WinFormsTests
             Form.SetProgramMessage("Cargando...")
             Assert.Equal("Cargando...", Form.ProgramMessageBarStaticItem.Caption)
         End Using
+    End Sub
+
+    ''' <summary>Raises a control's event through its own On method, as the control does when the user acts.</summary>
+    Private Shared Sub Raise(ByVal Target As Control, ByVal OnMethod As String)
+        Target.GetType().GetMethod(OnMethod, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {GetType(EventArgs)}, Nothing).Invoke(Target, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>A number field of a book's header, as the capture builds it from the template.</summary>
+    Private Shared Function NumberField(ByVal Document As LORVAVEX.MINETRA.WinForms.eBook.CLS_Book_Document, ByVal Header As Control, ByVal Letter As String, ByVal Formula As String, ByVal Order As Integer) As LORVAVEX.MINETRA.WinForms.eBook.CTRL_NUMERO
+        Dim Field As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields() With {
+            .FieldType = "NUMERO", .FieldName = "CAMPO_" & Letter, .Letter = Letter, .Formula = Formula, .CalculationOrder = Order}
+        Dim Ctrl As New LORVAVEX.MINETRA.WinForms.eBook.CTRL_NUMERO(Field, Document)
+        Header.Controls.Add(Ctrl)
+        Return Ctrl
+    End Function
+
+    ''' <summary>The header formulas of a captured document run in calculation order, each one seeing the results before it.</summary>
+    <Fact>
+    Public Sub BookDocument_HeaderFormulas_RunInCalculationOrder()
+        Dim Header As New Panel()
+        Dim Document As New LORVAVEX.MINETRA.WinForms.eBook.CLS_Book_Document(Header)
+        Dim Total = NumberField(Document, Header, "C", "A+B", 2)
+        Dim Amount = NumberField(Document, Header, "A", "", 0)
+        Dim Tax = NumberField(Document, Header, "B", "A*0.16", 1)
+        Amount.Editor.Text = "100"
+
+        Document.CalculateFields()
+
+        Assert.Equal(16.0, CDbl(Tax.EditValue), 6)
+        Assert.Equal(116.0, CDbl(Total.EditValue), 6)
+    End Sub
+
+    ''' <summary>A formula that can't be evaluated marks its field with the error and leaves it at 0.</summary>
+    <Fact>
+    Public Sub BookDocument_BrokenFormula_MarksTheFieldAndSetsZero()
+        Dim Header As New Panel()
+        Dim Document As New LORVAVEX.MINETRA.WinForms.eBook.CLS_Book_Document(Header)
+        Dim Amount = NumberField(Document, Header, "A", "", 0)
+        Dim Broken = NumberField(Document, Header, "B", "A*", 1)
+        Amount.Editor.Text = "100"
+        Broken.Editor.Text = "5"
+
+        Document.CalculateFields()
+
+        Assert.Equal(0.0, CDbl(Broken.EditValue))
+        Assert.StartsWith("La fórmula provoca un error", Broken.ErrorProvider1.GetError(Broken))
+    End Sub
+
+    ''' <summary>
+    ''' Issue 10: in the properties of a header number field, leaving the description copies it into
+    ''' the empty documentation, and a double-click on the formula offers the letters of the other
+    ''' number fields and adds the chosen one.
+    ''' </summary>
+    <Fact>
+    Public Sub FieldProperties_DescriptionLeave_AndFormulaHelpDoubleClick()
+        Dim Header As New Panel()
+        Dim Designer As New Form()
+        Designer.Controls.Add(Header)
+        Dim Total As New LORVAVEX.MINETRA.WinForms.CLS_Controles(False) With {.TipoCampo = "Numero", .Descripcion = "Total", .Nombre = "TOTAL", .Letra = "B"}
+        Total.addControl(Header, New Drawing.Point(10, 10))
+        Dim Amount As New LORVAVEX.MINETRA.WinForms.CLS_Controles(False) With {.TipoCampo = "Numero", .Descripcion = "Importe", .Nombre = "IMPORTE", .Letra = "A"}
+        Amount.addControl(Header, New Drawing.Point(10, 40))
+
+        Using Form As New LORVAVEX.MINETRA.WinForms.eBook.FrmPropiedades(Total, Header)
+            Form.Show()
+            Application.DoEvents()
+
+            Dim Description = Find(Of DevExpress.XtraEditors.TextEdit)(Form, "NUMDescriptionTextEdit")
+            Description.Text = "Total a pagar"
+            Raise(Description, "OnLeave")
+            Assert.Equal("Total a pagar", Find(Of Control)(Form, "NUMDocumentationMemoEdit").Text)
+
+            ' The help list opens modal: the test reads what it offers and accepts the first row.
+            Dim Offered As New List(Of String)
+            Dim Accept As New Timer With {.Interval = 100}
+            AddHandler Accept.Tick, Sub()
+                                        For Each Help In Application.OpenForms.OfType(Of LORVAVEX.EVRERA.Forms.ayudaF4x)().ToList()
+                                            Accept.Stop()
+                                            Offered.AddRange(Help.DataSource.Rows.Cast(Of DataRow).Select(Function(r) r("Letra").ToString()))
+                                            Help.DialogResult = DialogResult.OK
+                                        Next
+                                    End Sub
+            Accept.Start()
+            Dim Formula = Find(Of TextBox)(Form, "txtformula")
+            Raise(Formula, "OnDoubleClick")
+            Accept.Dispose()
+
+            Assert.Equal({"A"}, Offered)
+            Assert.Equal("A", Formula.Text)
+        End Using
+        Designer.Dispose()
     End Sub
 
 End Class

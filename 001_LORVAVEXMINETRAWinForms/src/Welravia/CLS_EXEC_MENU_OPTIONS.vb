@@ -635,11 +635,8 @@ Public Class CLS_EXEC_MENU_OPTIONS
         Try
             Dim ws As New CLS_WORKSPACE(WsId)
 
-            If ws.refresh Then
-                Return 0
-            Else
-                Return -1
-            End If
+            eBook.WorkSpace.Refresh(ws)
+            Return 0
         Catch ex As Exception
             MessageBox.Show("Error en funcion performRefreshWS: " & ex.Message)
             Return -1
@@ -650,11 +647,8 @@ Public Class CLS_EXEC_MENU_OPTIONS
         Try
             Dim ws As New CLS_WORKSPACE(WsId)
 
-            If ws.ModifyTables(Nothing, SessionId, arg1, arg2) Then
-                Return 0
-            Else
-                Return -1
-            End If
+            eBook.WorkSpace.ModifyTables(ws)
+            Return 0
         Catch ex As Exception
             MessageBox.Show("Error en funcion performModifyWS: " & ex.Message)
             Return -1
@@ -785,7 +779,7 @@ Public Class CLS_EXEC_MENU_OPTIONS
 
     Private Function PerformOLAPCube(ByVal mnu As CLS_MenuOptionInfo, InteractiveMode As Integer, sessionId As Integer) As Integer
         Try
-            With New CLS_OLAPCube()
+            With New eBOOK.CLS_OLAPCube()
                 .MdiParent = ParentForm
                 .OlapCubeId = CInt(mnu.Parameters)
                 .UrlDocumentation = mnu.UrlDocumentation

@@ -364,7 +364,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
 
 #Region "txtNumDoct"
 
-        Private Sub txtNumDocto_DoubleClick(sender As Object, e As EventArgs)
+        Private Sub txtNumDocto_DoubleClick(sender As Object, e As EventArgs) Handles txtNumAgrupacion.DoubleClick
             Doctos_Help()
         End Sub
 
@@ -372,7 +372,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
         ''' F4 opens the same lookup as a double-click. Enter moves focus on, which raises Leave and
         ''' loads the voucher.
         ''' </summary>
-        Private Sub txtNumDocto_KeyDown(sender As Object, e As KeyEventArgs)
+        Private Sub txtNumDocto_KeyDown(sender As Object, e As KeyEventArgs) Handles txtNumAgrupacion.KeyDown
             If e.KeyCode = Keys.F4 Then
                 txtNumDocto_DoubleClick(txtNumAgrupacion, New EventArgs)
             End If
@@ -385,7 +385,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
         ''' Only digits and control keys such as backspace are accepted, so typed input always
         ''' parses with CInt in the Leave handler.
         ''' </summary>
-        Private Sub txtNumDocto_KeyPress(sender As Object, e As KeyPressEventArgs)
+        Private Sub txtNumDocto_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtNumAgrupacion.KeyPress
             If Not Char.IsDigit(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then
                 e.Handled = True
             End If
@@ -397,7 +397,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
         ''' existed. In either case the box is cleared, and the permission and period steps are
         ''' skipped.
         ''' </summary>
-        Private Sub txtNumDocto_Leave(sender As Object, e As EventArgs)
+        Private Sub txtNumDocto_Leave(sender As Object, e As EventArgs) Handles txtNumAgrupacion.Leave
             Try
                 If txtNumAgrupacion.Text.Trim() <> "" Then
                     GrupoValue = CInt(txtNumAgrupacion.Text)
@@ -581,7 +581,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
 #End Region
 
 #Region "Botones de Menú"
-        Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
             Try
                 SaveInfo()
 
@@ -593,7 +593,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
         ''' Asks before clearing anything. The screen is then reset as a new voucher, and
         ''' SetUserPermissions(True) enables editing whatever the modify permission says.
         ''' </summary>
-        Private Sub btnNuevo_Click(sender As Object, e As EventArgs)
+        Private Sub btnNuevo_Click(sender As Object, e As EventArgs) Handles btnNuevo.Click
             Try
                 If MessageBox.Show("¿Desea inicializar toda la pantalla de captura?", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     Clear_Click(btnNew, New EventArgs)
@@ -609,7 +609,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
             End Try
         End Sub
 
-        Private Sub btnBuscar_Click(sender As Object, e As EventArgs)
+        Private Sub btnBuscar_Click(sender As Object, e As EventArgs) Handles btnBuscar.Click
             Try
                 txtNumDocto_DoubleClick(txtNumAgrupacion, New EventArgs)
             Catch ex As Exception
@@ -621,7 +621,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
         ''' The prompt shows GrupoValue, the voucher loaded last. The screen is cleared only when
         ''' DeleteInfo reports success.
         ''' </summary>
-        Private Sub btnBorra_Click(sender As Object, e As EventArgs)
+        Private Sub btnBorra_Click(sender As Object, e As EventArgs) Handles btnBorrar.Click
             Try
                 If MessageBox.Show("¿Desea eliminar la información de la Póliza: " & CStr(GrupoValue) & "?", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     If DeleteInfo() Then

@@ -8,7 +8,7 @@ Namespace eBook
 Partial Public Class BookHeaderDetail_CapturaControl
     Inherits System.Windows.Forms.UserControl
 
-    Private Sub btnImprimir_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnImprimir_Click(sender As System.Object, e As System.EventArgs) Handles btnImprimir.Click
         Try
             ' Printing requires a voucher folio greater than zero.
             If GrupoValue > 0 Then
@@ -132,7 +132,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
         End Try
     End Function
 
-    Private Sub Clear_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Clear_Click(sender As System.Object, e As System.EventArgs) Handles btnNew.Click
         Try
             Dim i As Object
             ' Clearing always returns the form to new-line mode, so the next Add appends rather
@@ -166,7 +166,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
         End Try
     End Sub
 
-    Private Sub Add_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Add_Click(sender As System.Object, e As System.EventArgs) Handles btnAdd.Click
         Try
             Dim ValorReferencia As String = ""
             Dim ValorCuenta As String = ""
@@ -296,7 +296,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
         End Try
     End Sub
 
-    Private Sub Edit_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Edit_Click(sender As System.Object, e As System.EventArgs) Handles btnEdit.Click
         Try
 
             ' Editing needs a bound source with at least one data row; otherwise nothing is loaded
@@ -338,7 +338,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
         End Try
     End Sub
 
-    Private Sub Delete_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Delete_Click(sender As System.Object, e As System.EventArgs) Handles btnDelete.Click
         Try
             If Not GridView1.DataSource Is Nothing AndAlso GridView1.DataRowCount > 0 Then
 
@@ -359,7 +359,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
         End Try
     End Sub
 
-    Private Sub DataGridControl_DoubleClick(sender As System.Object, e As System.EventArgs)
+    Private Sub DataGridControl_DoubleClick(sender As System.Object, e As System.EventArgs) Handles DataGridControl.DoubleClick
         ''Editar los datos de la partida seleccionada en el grid
         Edit_Click(btnEdit, New EventArgs)
     End Sub

@@ -407,7 +407,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
 
     End Sub
 
-    Private Sub btnZalrevik_Click(sender As Object, e As EventArgs)
+    Private Sub btnZalrevik_Click(sender As Object, e As EventArgs) Handles btnZalrevik.Click
         Cursor = Cursors.WaitCursor
         Try
             Dim BAL As CLS_ContabilidadElectronicaSINFbal = New CLS_ContabilidadElectronicaSINFbal

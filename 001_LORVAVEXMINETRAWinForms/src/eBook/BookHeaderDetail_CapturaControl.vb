@@ -139,5 +139,112 @@ Partial Public Class BookHeaderDetail_CapturaControl
         InitializeComponent()
     End Sub
 
+    ''' <summary>
+    ''' Id of the capture configuration (CLS_PolicyBAL) that names the book, its template and the
+    ''' roles of its fields; every saved row is stamped with it.
+    ''' </summary>
+    Public Property IdCaptura As Integer
+        Get
+            Return m_IdCaptura
+        End Get
+        Set(value As Integer)
+            m_IdCaptura = value
+        End Set
+    End Property
+
+    Public Property BookId As Integer
+        Get
+            Return m_BookId
+        End Get
+        Set(value As Integer)
+            m_BookId = value
+        End Set
+    End Property
+
+    Public Property TemplateId As Integer
+        Get
+            Return m_TemplateId
+        End Get
+        Set(value As Integer)
+            m_TemplateId = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Folio of the voucher on screen; zero for a new voucher.
+    ''' </summary>
+    Public Property GrupoValue As Integer
+        Get
+            Return m_GrupoValue
+        End Get
+        Set(value As Integer)
+            m_GrupoValue = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' True when the configuration belongs to an accounting system; the processing period is then
+    ''' read from that system's section.
+    ''' </summary>
+    Public Property IsAccountingSystem As Boolean
+        Get
+            Return m_IsAccountingSistem
+        End Get
+        Set(value As Boolean)
+            m_IsAccountingSistem = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Builds the capture for IdCaptura: configuration, editors and grid columns, processing period,
+    ''' then the voucher in GrupoValue, or a blank one when it is zero.
+    ''' </summary>
+    Public Sub LoadControls()
+        Try
+            loadConfiguracion()
+            LoadHeaderControls()
+            obtieneMesAnioProceso()
+            If GrupoValue > 0 Then
+                txtNumAgrupacion.Text = GrupoValue
+                If setNumDoctGrupo() Then
+                    avisaPolizaPeriodoAnterior()
+                    SetUserPermissions(False)
+                End If
+            Else
+                clearControls()
+                SetUserPermissions(True)
+            End If
+        Catch ex As Exception
+            MessageBox.Show("LoadControls: " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Reads the configuration of IdCaptura (book, template, the id-capture, group, charge and
+    ''' credit fields) and sets PredefinedFilter to the rows of the voucher in GrupoValue. The book
+    ''' and its dataset are made once, so the grid stays bound to the same table.
+    ''' </summary>
+    Private Sub loadConfiguracion()
+        PolicyConfigBAL = New CLS_PolicyBAL
+        PolicyConfigInfo = PolicyConfigBAL.GetPolicyInfo(IdCaptura)
+        PolicyFieldsConfig = PolicyConfigBAL.GetFieldsConfiguration(IdCaptura)
+        BookId = PolicyConfigInfo.BookId
+        TemplateId = PolicyConfigInfo.TemplateId
+        fieldIdCaptura = PolicyConfigBAL.GetIdCapturaField(PolicyFieldsConfig).FieldName
+        fieldGrupo = PolicyConfigBAL.GetGroupField(PolicyFieldsConfig).FieldName
+        fieldCargos = PolicyConfigBAL.GetChargeField(PolicyFieldsConfig).FieldName
+        fieldAbonos = PolicyConfigBAL.GetCreditField(PolicyFieldsConfig).FieldName
+        If Book Is Nothing Then Book = New CLS_Book().GetBook(BookId)
+        If BookDataset Is Nothing Then BookDataset = New CLS_BookDataset(BookId, PredefinedFilter)
+        PredefinedFilter = String.Format("{0} = {1} AND {2} = {3}", fieldIdCaptura, IdCaptura, fieldGrupo, GrupoValue)
+    End Sub
+
+    ''' <summary>
+    ''' Passes a field editor's message on to the form that hosts this control.
+    ''' </summary>
+    Private Sub ControlMessaging(ByVal sender As Object, ByVal e As LORVAVEX.EVRERA.EventArguments.CLS_MessageEventArgs)
+        RaiseEvent My_Message(sender, e)
+    End Sub
+
 End Class
 End Namespace

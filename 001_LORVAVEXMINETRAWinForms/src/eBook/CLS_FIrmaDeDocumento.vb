@@ -215,7 +215,7 @@ Public Class CLS_FIrmaDeDocumento
 
         ' Workflow cycles load only the groups linked to the login initials; other cycles load
         ' every group. An empty result throws out of this method before any document is logged.
-        Dim GruposFirmantes As DataTable = If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoTrabajo, getGruposFirmantes(Ciclo.Id, iniciales), getGruposFirmantes(Ciclo.Id))
+        Dim GruposFirmantes As DataTable = If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo, getGruposFirmantes(Ciclo.Id, iniciales), getGruposFirmantes(Ciclo.Id))
 
         For Each i As Integer In docId
             Dim m_Bitacora As CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora = New CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
@@ -228,14 +228,14 @@ Public Class CLS_FIrmaDeDocumento
             ' The loop below takes the first eligible group in this order, so the sort key decides
             ' who signs: workflow step for workflow cycles, hierarchy order otherwise. The sort is
             ' reapplied per document; the table itself is loaded once.
-            GruposFirmantes.DefaultView.Sort = If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoTrabajo, $"{NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.PasoFlujoTrabajo)} ASC", $"{NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.OrdenJerarquico)} ASC")
+            GruposFirmantes.DefaultView.Sort = If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo, $"{NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.PasoFlujoTrabajo)} ASC", $"{NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.OrdenJerarquico)} ASC")
 
             ' Only TipoFirma 1 asks for a group, and it asks once per document. GetPaso returns 0
             ' unless the user belongs to more than one step or group, which leaves the Orden = 0
             ' path.
             If TipoFirma = 1 Then Orden = GetPaso_Orden_FirmaCancelaDoc_FirmaGeneral(Ciclo, iniciales, loginFirmas.Usuario.Nombre)
 
-            If Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.NoJerarquico Or Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoTrabajo Then
+            If Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.Mancomunada Or Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo Then
                 For Each row As DataRowView In GruposFirmantes.DefaultView
                     Dim Table As DataTable = GetFirmas(Ciclo.Id, row.Item("NUM_DOC"), i)
                     Dim UsTable As DataTable = GetUsuariosFirmantes(row.Item("NUM_DOC"))
@@ -334,7 +334,7 @@ Public Class CLS_FIrmaDeDocumento
                 Next
 
                 If GrupoFirmante Is Nothing Then
-                    Throw New Exception($"{If(cancelar = 0, $"Imposible firmar el documento [{i}] por el usuario [{loginFirmas.Usuario.Nombre}]", If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoTrabajo, $"Imposible cancelar, el documento [{i}] ya ha sido firmado por un paso de flujo de trabajo superior al paso de flujo de trabajo del usuario [{loginFirmas.Usuario.Nombre}]", If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.NoJerarquico, $"Imposible cancelar, el documento [{i}] ya ha sido firmado por un orden jerárquico superior al paso del usuario [{loginFirmas.Usuario.Nombre}]", $"Imposible firmar el documento [{i}] por el usuario [{loginFirmas.Usuario.Nombre}]")))}")
+                    Throw New Exception($"{If(cancelar = 0, $"Imposible firmar el documento [{i}] por el usuario [{loginFirmas.Usuario.Nombre}]", If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo, $"Imposible cancelar, el documento [{i}] ya ha sido firmado por un paso de flujo de trabajo superior al paso de flujo de trabajo del usuario [{loginFirmas.Usuario.Nombre}]", If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.Mancomunada, $"Imposible cancelar, el documento [{i}] ya ha sido firmado por un orden jerárquico superior al paso del usuario [{loginFirmas.Usuario.Nombre}]", $"Imposible firmar el documento [{i}] por el usuario [{loginFirmas.Usuario.Nombre}]")))}")
                 End If
             Else
                 For Each row As DataRowView In GruposFirmantes.DefaultView
@@ -365,7 +365,7 @@ Public Class CLS_FIrmaDeDocumento
             ' The closing procedure is considered only for NoJerarquico cycles with
             ' AutoFinalizaProceso set. TerminaCiclo itself decides whether this signer is the last
             ' one.
-            If Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.NoJerarquico Then If Ciclo.AutoFinalizaProceso Then TerminaCiclo(Ciclo, iniciales, i, GrupoFirmante.Clave)
+            If Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.Mancomunada Then If Ciclo.AutoFinalizaProceso Then TerminaCiclo(Ciclo, iniciales, i, GrupoFirmante.Clave)
         Next
 
     End Sub
@@ -385,16 +385,16 @@ Public Class CLS_FIrmaDeDocumento
 
         iniciales = Login.Iniciales
 
-        Dim GruposFirmantes As DataTable = If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoTrabajo, getGruposFirmantes(Ciclo.Id, iniciales), getGruposFirmantes(Ciclo.Id))
+        Dim GruposFirmantes As DataTable = If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo, getGruposFirmantes(Ciclo.Id, iniciales), getGruposFirmantes(Ciclo.Id))
 
         For Each i As Integer In docId
             Dim m_Bitacora As CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora = New CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
 
             m_Bitacora.PushBitacora(PROCNASA.GLOBAL.gUsuario.ID, CoreFoundation.Welravia.EntityObjects.CLS_BitacoraInfo.eType.libro, $"Intento de firmado del documento [{i}] por el usuario [{Login.Iniciales}].")
 
-            GruposFirmantes.DefaultView.Sort = If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoTrabajo, $"{NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.PasoFlujoTrabajo)} ASC", $"{NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.OrdenJerarquico)} ASC")
+            GruposFirmantes.DefaultView.Sort = If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo, $"{NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.PasoFlujoTrabajo)} ASC", $"{NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.OrdenJerarquico)} ASC")
 
-            If Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.NoJerarquico Or Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoTrabajo Then
+            If Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.Mancomunada Or Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo Then
                 For Each row As DataRowView In GruposFirmantes.DefaultView
                     Dim Table As DataTable = GetFirmas(Ciclo.Id, row.Item("NUM_DOC"), i)
                     Dim UsTable As DataTable = GetUsuariosFirmantes(row.Item("NUM_DOC"))
@@ -475,7 +475,7 @@ Public Class CLS_FIrmaDeDocumento
                 Next
 
                 If GrupoFirmante Is Nothing Then
-                    Throw New Exception($"{If(cancelar = 0, $"Imposible firmar el documento [{i}] por el usuario [{Login.Nombre}]", If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoTrabajo, $"Imposible cancelar, el documento [{i}] ya ha sido firmado por un paso de flujo de trabajo superior al paso de flujo de trabajo del usuario [{Login.Nombre}]", If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.NoJerarquico, $"Imposible cancelar, el documento [{i}] ya ha sido firmado por un orden jerárquico superior al paso del usuario [{Login.Nombre}]", $"Imposible firmar el documento [{i}] por el usuario [{Login.Nombre}]")))}")
+                    Throw New Exception($"{If(cancelar = 0, $"Imposible firmar el documento [{i}] por el usuario [{Login.Nombre}]", If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo, $"Imposible cancelar, el documento [{i}] ya ha sido firmado por un paso de flujo de trabajo superior al paso de flujo de trabajo del usuario [{Login.Nombre}]", If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.Mancomunada, $"Imposible cancelar, el documento [{i}] ya ha sido firmado por un orden jerárquico superior al paso del usuario [{Login.Nombre}]", $"Imposible firmar el documento [{i}] por el usuario [{Login.Nombre}]")))}")
                 End If
             Else
                 For Each row As DataRowView In GruposFirmantes.DefaultView
@@ -497,7 +497,7 @@ Public Class CLS_FIrmaDeDocumento
             ActualFirmado(GrupoFirmante, Ciclo, i, iniciales, cancelar, True)
 
 
-            If Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.NoJerarquico Then If Ciclo.AutoFinalizaProceso Then TerminaCiclo(Ciclo, iniciales, i, GrupoFirmante.Clave)
+            If Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.Mancomunada Then If Ciclo.AutoFinalizaProceso Then TerminaCiclo(Ciclo, iniciales, i, GrupoFirmante.Clave)
         Next
 
     End Sub
@@ -515,7 +515,7 @@ Public Class CLS_FIrmaDeDocumento
                 ' as a message, even when cancelling, and IsDocFirmado always sets id before
                 ' CreateFirma uses it.
                 If GetUsuarioFirmante(grupoFirmante.Id, iniciales) IsNot Nothing And Not IsDocFirmado(Ciclo.Id, grupoFirmante.Id, docId, iniciales, id) Or cancelar = 1 Then
-                    m_FirmasDelDocBAL.Save(If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoTrabajo, m_FirmasDelDocBAL.CreateFirmaWF(Ciclo.Id, grupoFirmante.Id, docId, iniciales, cancelar, id, grupoFirmante.PasoFlujoTrabajo, Ciclo.BookId), m_FirmasDelDocBAL.CreateFirma(Ciclo.Id, grupoFirmante.Id, docId, iniciales, cancelar, id)))
+                    m_FirmasDelDocBAL.Save(If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo, m_FirmasDelDocBAL.CreateFirmaWF(Ciclo.Id, grupoFirmante.Id, docId, iniciales, cancelar, id, grupoFirmante.PasoFlujoTrabajo, Ciclo.BookId), m_FirmasDelDocBAL.CreateFirma(Ciclo.Id, grupoFirmante.Id, docId, iniciales, cancelar, id)))
 
                     Dim Table As DataTable = New DataTable
                     Dim m_HistorialDeFirmasBAL As CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_HistorialDeFirmasBAL = New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_HistorialDeFirmasBAL

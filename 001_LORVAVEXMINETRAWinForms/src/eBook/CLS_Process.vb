@@ -124,7 +124,7 @@ Public Class CLS_Process
                 ParentElement.ExecuteView(ProcessInfo.OptionTypeId, ParameterValues)
                 Exit Select
 
-              Case CoreFoundation.Welravia.EntityObjects.CLS_OptionTypeInfo.eMinetraElement.Cubo
+              Case CoreFoundation.Welravia.EntityObjects.CLS_OptionTypeInfo.eMinetraElement.CuboDeDatos
                 ParentElement.ExecuteCube(ProcessInfo.OptionTypeId)
                 Exit Select
 
@@ -181,7 +181,7 @@ Public Class CLS_Process
 
                 Exit Select
 
-              Case CoreFoundation.Welravia.EntityObjects.CLS_OptionTypeInfo.eMinetraElement.ListaTareas
+              Case CoreFoundation.Welravia.EntityObjects.CLS_OptionTypeInfo.eMinetraElement.ListaDeTareas
                 ' Ejecución de una lista de tareas
                 Dim sessionId As Integer = 0
                 Dim NewSession As New CoreFoundation.eBook.BusinessLayer.CLS_SESS_VARS

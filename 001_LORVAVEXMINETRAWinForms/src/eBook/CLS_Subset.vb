@@ -818,8 +818,8 @@ Namespace eBOOK
 
                     SubsetGridView.ViewCaption = Subset.Title
 
-                    Dim oBook As New CLS_Book
-                    Dim MyView As CLS_View
+                    Dim oBook As New CoreFoundation.eBook.BusinessLayer.CLS_Book
+                    Dim MyView As CoreFoundation.eBook.BusinessLayer.CLS_View
 
                     Select Case Subset.SourceType
                         Case CLS_SubsetInfo.eSubSetSourceType.Documental
@@ -832,7 +832,7 @@ Namespace eBOOK
                                     Book.TemplateId, "E", m_HeaderConnectionString))
 
                         Case CLS_SubsetInfo.eSubSetSourceType.ViewDocument
-                            MyView = New CLS_View(Subset.SourceId)
+                            MyView = New CoreFoundation.eBook.BusinessLayer.CLS_View(Subset.SourceId)
                             Book = oBook.GetBook(MyView.BookId)
 
                             oBook.CheckAndGetExternalBookData(Book, m_HeaderConnectionString)
@@ -904,7 +904,7 @@ Namespace eBOOK
 
                                     If oField.HelpId > 0 Then
                                         Dim riGrid As New DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit
-                                        Dim Hlp As New CLS_HELP
+                                        Dim Hlp As New CoreFoundation.eBook.BusinessLayer.CLS_HELP
                                         Hlp.ConnectionString = m_HeaderConnectionString
                                         Dim o = oField.Help(m_HeaderConnectionString)
                                         Dim DtHelp As DataTable = Hlp.GetHelpTable(o, "")
@@ -1163,7 +1163,7 @@ Namespace eBOOK
             Try
                 If SubsetGridView.RowCount > 0 Then
                     If Not m_Subset Is Nothing AndAlso Not Book Is Nothing AndAlso Book.Id > 0 AndAlso m_Subset.AllowEdit Then
-                        Dim Maestra As New CLS_Book() With
+                        Dim Maestra As New CoreFoundation.eBook.BusinessLayer.CLS_Book() With
                             {
                                 .ConnectionString = m_HeaderConnectionString
                             }
@@ -1490,8 +1490,8 @@ Namespace eBOOK
             Try
                 If Not Subset Is Nothing AndAlso Subset.SourceIdDetail > 0 Then
 
-                    Dim oBook As New CLS_Book
-                    Dim MyView As CLS_View
+                    Dim oBook As New CoreFoundation.eBook.BusinessLayer.CLS_Book
+                    Dim MyView As CoreFoundation.eBook.BusinessLayer.CLS_View
                     Select Case Subset.SourceTypeDetail
                         Case CLS_SubsetInfo.eSubSetSourceType.Documental
                             BookDetail = oBook.GetBook(Subset.SourceIdDetail)
@@ -1503,7 +1503,7 @@ Namespace eBOOK
                                 BookDetail.TemplateId, "E", m_DetailConnectionString))
                         Case CLS_SubsetInfo.eSubSetSourceType.ViewDocument
 
-                            MyView = New CLS_View(Subset.SourceIdDetail)
+                            MyView = New CoreFoundation.eBook.BusinessLayer.CLS_View(Subset.SourceIdDetail)
                             BookDetail = oBook.GetBook(MyView.BookId)
 
                             oBook.CheckAndGetExternalBookData(BookDetail, m_DetailConnectionString)
@@ -1579,7 +1579,7 @@ Namespace eBOOK
 
                                     If oField.HelpId > 0 Then
                                         Dim riGrid As New DevExpress.XtraEditors.Repository.RepositoryItemGridLookUpEdit
-                                        Dim Hlp As New CLS_HELP
+                                        Dim Hlp As New CoreFoundation.eBook.BusinessLayer.CLS_HELP
                                         Hlp.ConnectionString = m_DetailConnectionString
                                         Dim o = oField.Help(m_DetailConnectionString)
                                         Dim DtHelp As DataTable = Hlp.GetHelpTable(o, "")

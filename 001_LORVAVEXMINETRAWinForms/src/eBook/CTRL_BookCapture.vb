@@ -1121,10 +1121,10 @@ Public Class CTRL_BookCapture
 
     Private Sub FireDocumentSelectionChanged()
         Try
-            Dim DelName As String = GetDelegateNameForEvent(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.SeleccionDeDocumento)
+            Dim DelName As String = GetDelegateNameForEvent(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.AlSeleccionarDocumentoExistente)
             Dim DelEvent As CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo
             DelEvent = New CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo
-            DelEvent = GetEventHandler(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.SeleccionDeDocumento)
+            DelEvent = GetEventHandler(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.AlSeleccionarDocumentoExistente)
             ' Both lookups use the same criteria, so a non-empty name means DelEvent is the
             ' matching event.
             If Not String.IsNullOrEmpty(DelName) Then
@@ -1137,10 +1137,10 @@ Public Class CTRL_BookCapture
 
     Private Sub FireAfterDocumentIsSaved()
         Try
-            Dim DelName As String = GetDelegateNameForEvent(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.DespuesDeGuardar)
+            Dim DelName As String = GetDelegateNameForEvent(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.DespuesDeGuardarDocumento)
             Dim DelEvent As CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo
             DelEvent = New CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo
-            DelEvent = GetEventHandler(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.DespuesDeGuardar)
+            DelEvent = GetEventHandler(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.DespuesDeGuardarDocumento)
             If Not String.IsNullOrEmpty(DelName) Then
                 xBook.BookEventHandlers.ExecuteHandler(FormParent, DelName, DelEvent.InParameters, DelEvent.OutParameters)
             End If
@@ -1151,10 +1151,10 @@ Public Class CTRL_BookCapture
 
     Private Sub FireNewDocumentCreating()
         Try
-            Dim DelName As String = GetDelegateNameForEvent(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.AlCrearDocumento)
+            Dim DelName As String = GetDelegateNameForEvent(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.AlCrearDocumentoNuevo)
             Dim DelEvent As CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo
             DelEvent = New CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo
-            DelEvent = GetEventHandler(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.AlCrearDocumento)
+            DelEvent = GetEventHandler(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.AlCrearDocumentoNuevo)
             If Not String.IsNullOrEmpty(DelName) Then
                 xBook.BookEventHandlers.ExecuteHandler(FormParent, DelName, DelEvent.InParameters, DelEvent.OutParameters)
             End If
@@ -1168,10 +1168,10 @@ Public Class CTRL_BookCapture
     ''' True. Errors are not caught here. They reach formIsValid, which treats them as invalid.
     ''' </summary>
     Private Function FireBeforeSavingDocument() As Boolean
-        Dim DelName As String = GetDelegateNameForEvent(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.AntesDeGuardar)
+        Dim DelName As String = GetDelegateNameForEvent(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.AlIntentarGuardarDocumento)
         Dim DelEvent As CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo
         DelEvent = New CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo
-        DelEvent = GetEventHandler(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.AntesDeGuardar)
+        DelEvent = GetEventHandler(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.AlIntentarGuardarDocumento)
         If Not String.IsNullOrEmpty(DelName) Then
             Return xBook.BookEventHandlers.ExecuteHandler(FormParent, DelName, DelEvent.InParameters, DelEvent.OutParameters)
         Else
@@ -1223,7 +1223,7 @@ Public Class CTRL_BookCapture
                 Dim BusinessGrupos = New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_GruposFirmantesBAL
                 Dim JerarquiasDocumentoDt As DataTable = BusinessGrupos.GetEntityObjects(CicloFirmas.Id)
                 Dim index As Integer
-                If CicloFirmas.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.PorJerarquia Then
+                If CicloFirmas.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.Jerarquica Then
                     ' In a hierarchical cycle the groups are walked in ascending OrdenJerarquico.
                     ' The current level is the first group that has no signers or no signatures,
                     ' or fewer signatures than signers. That row's CicloId becomes index.

@@ -6,6 +6,7 @@ Partial Class FrmPropiedades
     ' the controls the code declares and lays them out plainly.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.cboFuncionAutomTXT = New System.Windows.Forms.ComboBox()
         Me.Label72 = New System.Windows.Forms.Label()
         Me.txtValidaEspTXT = New System.Windows.Forms.TextBox()
@@ -361,6 +362,7 @@ Partial Class FrmPropiedades
         Me.cboFuncionAutomTXT.Location = New System.Drawing.Point(167, 12)
         Me.cboFuncionAutomTXT.Size = New System.Drawing.Size(220, 20)
         Me.cboFuncionAutomTXT.Name = "cboFuncionAutomTXT"
+        Me.cboFuncionAutomTXT.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlTexto.Controls.Add(Me.cboFuncionAutomTXT)
         Dim lbl_txtValidaEspTXT As New System.Windows.Forms.Label With {.Text = "Valida Esp TXT", .Location = New System.Drawing.Point(402, 15), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlTexto.Controls.Add(lbl_txtValidaEspTXT)
@@ -379,12 +381,14 @@ Partial Class FrmPropiedades
         Me.cboFuncionAutomNUM.Location = New System.Drawing.Point(167, 12)
         Me.cboFuncionAutomNUM.Size = New System.Drawing.Size(220, 20)
         Me.cboFuncionAutomNUM.Name = "cboFuncionAutomNUM"
+        Me.cboFuncionAutomNUM.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlNumero.Controls.Add(Me.cboFuncionAutomNUM)
         Dim lbl_cboFuncionAutomFHA As New System.Windows.Forms.Label With {.Text = "Funcion Autom FHA", .Location = New System.Drawing.Point(12, 15), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlFecha.Controls.Add(lbl_cboFuncionAutomFHA)
         Me.cboFuncionAutomFHA.Location = New System.Drawing.Point(167, 12)
         Me.cboFuncionAutomFHA.Size = New System.Drawing.Size(220, 20)
         Me.cboFuncionAutomFHA.Name = "cboFuncionAutomFHA"
+        Me.cboFuncionAutomFHA.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlFecha.Controls.Add(Me.cboFuncionAutomFHA)
         Dim lbl_txtValidaEspFHA As New System.Windows.Forms.Label With {.Text = "Valida Esp FHA", .Location = New System.Drawing.Point(402, 15), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlFecha.Controls.Add(lbl_txtValidaEspFHA)
@@ -403,6 +407,7 @@ Partial Class FrmPropiedades
         Me.cboFuncionAutomCVE.Location = New System.Drawing.Point(167, 12)
         Me.cboFuncionAutomCVE.Size = New System.Drawing.Size(220, 20)
         Me.cboFuncionAutomCVE.Name = "cboFuncionAutomCVE"
+        Me.cboFuncionAutomCVE.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlClave.Controls.Add(Me.cboFuncionAutomCVE)
         Dim lbl_txtValidaEspCVE As New System.Windows.Forms.Label With {.Text = "Valida Esp CVE", .Location = New System.Drawing.Point(402, 15), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlClave.Controls.Add(lbl_txtValidaEspCVE)
@@ -427,18 +432,21 @@ Partial Class FrmPropiedades
         Me.TXTMultilineComboBoxEdit.Location = New System.Drawing.Point(167, 72)
         Me.TXTMultilineComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.TXTMultilineComboBoxEdit.Name = "TXTMultilineComboBoxEdit"
+        Me.TXTMultilineComboBoxEdit.Properties.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlTexto.Controls.Add(Me.TXTMultilineComboBoxEdit)
         Dim lbl_TXTReadOnlyComboBoxEdit As New System.Windows.Forms.Label With {.Text = "Read Only", .Location = New System.Drawing.Point(402, 75), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlTexto.Controls.Add(lbl_TXTReadOnlyComboBoxEdit)
         Me.TXTReadOnlyComboBoxEdit.Location = New System.Drawing.Point(557, 72)
         Me.TXTReadOnlyComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.TXTReadOnlyComboBoxEdit.Name = "TXTReadOnlyComboBoxEdit"
+        Me.TXTReadOnlyComboBoxEdit.Properties.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlTexto.Controls.Add(Me.TXTReadOnlyComboBoxEdit)
         Dim lbl_TXTIsEmailComboBoxEdit As New System.Windows.Forms.Label With {.Text = "Is Email", .Location = New System.Drawing.Point(12, 105), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlTexto.Controls.Add(lbl_TXTIsEmailComboBoxEdit)
         Me.TXTIsEmailComboBoxEdit.Location = New System.Drawing.Point(167, 102)
         Me.TXTIsEmailComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.TXTIsEmailComboBoxEdit.Name = "TXTIsEmailComboBoxEdit"
+        Me.TXTIsEmailComboBoxEdit.Properties.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlTexto.Controls.Add(Me.TXTIsEmailComboBoxEdit)
         Dim lbl_TXTDefaultValueTextEdit As New System.Windows.Forms.Label With {.Text = "Default Value", .Location = New System.Drawing.Point(402, 105), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlTexto.Controls.Add(lbl_TXTDefaultValueTextEdit)
@@ -530,12 +538,14 @@ Partial Class FrmPropiedades
         Me.SINOReadOnlyComboBoxEdit.Location = New System.Drawing.Point(167, 42)
         Me.SINOReadOnlyComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.SINOReadOnlyComboBoxEdit.Name = "SINOReadOnlyComboBoxEdit"
+        Me.SINOReadOnlyComboBoxEdit.Properties.Items.AddRange(New Object() {"No", "Si"})
         Me.pnlSINO.Controls.Add(Me.SINOReadOnlyComboBoxEdit)
         Dim lbl_SINOHideComboBoxEdit As New System.Windows.Forms.Label With {.Text = "Hide", .Location = New System.Drawing.Point(402, 45), .Size = New System.Drawing.Size(150, 16)}
         Me.pnlSINO.Controls.Add(lbl_SINOHideComboBoxEdit)
         Me.SINOHideComboBoxEdit.Location = New System.Drawing.Point(557, 42)
         Me.SINOHideComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.SINOHideComboBoxEdit.Name = "SINOHideComboBoxEdit"
+        Me.SINOHideComboBoxEdit.Properties.Items.AddRange(New Object() {"No", "Si"})
         Me.pnlSINO.Controls.Add(Me.SINOHideComboBoxEdit)
         Dim lbl_SINOTabIndexSpinEdit As New System.Windows.Forms.Label With {.Text = "Tab Index", .Location = New System.Drawing.Point(12, 75), .Size = New System.Drawing.Size(150, 16)}
         Me.pnlSINO.Controls.Add(lbl_SINOTabIndexSpinEdit)
@@ -572,6 +582,7 @@ Partial Class FrmPropiedades
         Me.SINOIsKeyFieldComboBoxEdit.Location = New System.Drawing.Point(557, 132)
         Me.SINOIsKeyFieldComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.SINOIsKeyFieldComboBoxEdit.Name = "SINOIsKeyFieldComboBoxEdit"
+        Me.SINOIsKeyFieldComboBoxEdit.Properties.Items.AddRange(New Object() {"No", "Si"})
         Me.pnlSINO.Controls.Add(Me.SINOIsKeyFieldComboBoxEdit)
         Dim lbl_SINOImportationFieldNameTextEdit As New System.Windows.Forms.Label With {.Text = "Importation Field Name", .Location = New System.Drawing.Point(12, 165), .Size = New System.Drawing.Size(150, 16)}
         Me.pnlSINO.Controls.Add(lbl_SINOImportationFieldNameTextEdit)
@@ -590,6 +601,7 @@ Partial Class FrmPropiedades
         Me.SINOIsAutomaticComboBoxEdit.Location = New System.Drawing.Point(167, 192)
         Me.SINOIsAutomaticComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.SINOIsAutomaticComboBoxEdit.Name = "SINOIsAutomaticComboBoxEdit"
+        Me.SINOIsAutomaticComboBoxEdit.Properties.Items.AddRange(New Object() {"No", "Si"})
         Me.pnlSINO.Controls.Add(Me.SINOIsAutomaticComboBoxEdit)
         Dim lbl_SINOSpecialFunctionTextEdit As New System.Windows.Forms.Label With {.Text = "Special Function", .Location = New System.Drawing.Point(402, 195), .Size = New System.Drawing.Size(150, 16)}
         Me.pnlSINO.Controls.Add(lbl_SINOSpecialFunctionTextEdit)
@@ -614,36 +626,42 @@ Partial Class FrmPropiedades
         Me.SINOactualizaCheckaComboBoxEdit.Location = New System.Drawing.Point(167, 252)
         Me.SINOactualizaCheckaComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.SINOactualizaCheckaComboBoxEdit.Name = "SINOactualizaCheckaComboBoxEdit"
+        Me.SINOactualizaCheckaComboBoxEdit.Properties.Items.AddRange(New Object() {"Si", "No"})
         Me.pnlSINO.Controls.Add(Me.SINOactualizaCheckaComboBoxEdit)
         Dim lbl_FHAactulizaCheckaComboBox As New System.Windows.Forms.Label With {.Text = "actuliza Checka", .Location = New System.Drawing.Point(402, 75), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlFecha.Controls.Add(lbl_FHAactulizaCheckaComboBox)
         Me.FHAactulizaCheckaComboBox.Location = New System.Drawing.Point(557, 72)
         Me.FHAactulizaCheckaComboBox.Size = New System.Drawing.Size(220, 20)
         Me.FHAactulizaCheckaComboBox.Name = "FHAactulizaCheckaComboBox"
+        Me.FHAactulizaCheckaComboBox.Items.AddRange(New Object() {"Si", "No"})
         Me.PnlFecha.Controls.Add(Me.FHAactulizaCheckaComboBox)
         Dim lbl_CVEactualizcheckaComboBoxEdit As New System.Windows.Forms.Label With {.Text = "actualizchecka", .Location = New System.Drawing.Point(402, 75), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlClave.Controls.Add(lbl_CVEactualizcheckaComboBoxEdit)
         Me.CVEactualizcheckaComboBoxEdit.Location = New System.Drawing.Point(557, 72)
         Me.CVEactualizcheckaComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.CVEactualizcheckaComboBoxEdit.Name = "CVEactualizcheckaComboBoxEdit"
+        Me.CVEactualizcheckaComboBoxEdit.Properties.Items.AddRange(New Object() {"Si", "No"})
         Me.PnlClave.Controls.Add(Me.CVEactualizcheckaComboBoxEdit)
         Dim lbl_NUMactualizcheckaComboBoxEdit As New System.Windows.Forms.Label With {.Text = "actualizchecka", .Location = New System.Drawing.Point(402, 45), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlNumero.Controls.Add(lbl_NUMactualizcheckaComboBoxEdit)
         Me.NUMactualizcheckaComboBoxEdit.Location = New System.Drawing.Point(557, 42)
         Me.NUMactualizcheckaComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.NUMactualizcheckaComboBoxEdit.Name = "NUMactualizcheckaComboBoxEdit"
+        Me.NUMactualizcheckaComboBoxEdit.Properties.Items.AddRange(New Object() {"Si", "No"})
         Me.PnlNumero.Controls.Add(Me.NUMactualizcheckaComboBoxEdit)
         Dim lbl_TXTactualizacheckaComboBoxEdit As New System.Windows.Forms.Label With {.Text = "actualizachecka", .Location = New System.Drawing.Point(12, 195), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlTexto.Controls.Add(lbl_TXTactualizacheckaComboBoxEdit)
         Me.TXTactualizacheckaComboBoxEdit.Location = New System.Drawing.Point(167, 192)
         Me.TXTactualizacheckaComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.TXTactualizacheckaComboBoxEdit.Name = "TXTactualizacheckaComboBoxEdit"
+        Me.TXTactualizacheckaComboBoxEdit.Properties.Items.AddRange(New Object() {"Si", "No"})
         Me.PnlTexto.Controls.Add(Me.TXTactualizacheckaComboBoxEdit)
         Dim lbl_cboDefValueFHA As New System.Windows.Forms.Label With {.Text = "Def Value FHA", .Location = New System.Drawing.Point(12, 105), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlFecha.Controls.Add(lbl_cboDefValueFHA)
         Me.cboDefValueFHA.Location = New System.Drawing.Point(167, 102)
         Me.cboDefValueFHA.Size = New System.Drawing.Size(220, 20)
         Me.cboDefValueFHA.Name = "cboDefValueFHA"
+        Me.cboDefValueFHA.Items.AddRange(New Object() {"", "HOY"})
         Me.PnlFecha.Controls.Add(Me.cboDefValueFHA)
         Me.PnlTexto.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PnlTexto.AutoScroll = True
@@ -660,6 +678,7 @@ Partial Class FrmPropiedades
         Me.cmbcampollaveTXT.Location = New System.Drawing.Point(167, 222)
         Me.cmbcampollaveTXT.Size = New System.Drawing.Size(220, 20)
         Me.cmbcampollaveTXT.Name = "cmbcampollaveTXT"
+        Me.cmbcampollaveTXT.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlTexto.Controls.Add(Me.cmbcampollaveTXT)
         Dim lbl_txtcampofiltroTXT As New System.Windows.Forms.Label With {.Text = "campofiltro TXT", .Location = New System.Drawing.Point(402, 225), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlTexto.Controls.Add(lbl_txtcampofiltroTXT)
@@ -676,6 +695,7 @@ Partial Class FrmPropiedades
         Me.cmbcampollaveCVE.Location = New System.Drawing.Point(167, 102)
         Me.cmbcampollaveCVE.Size = New System.Drawing.Size(220, 20)
         Me.cmbcampollaveCVE.Name = "cmbcampollaveCVE"
+        Me.cmbcampollaveCVE.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlClave.Controls.Add(Me.cmbcampollaveCVE)
         Dim lbl_txtcampofiltroCVE As New System.Windows.Forms.Label With {.Text = "campofiltro CVE", .Location = New System.Drawing.Point(402, 105), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlClave.Controls.Add(lbl_txtcampofiltroCVE)
@@ -712,6 +732,7 @@ Partial Class FrmPropiedades
         Me.cmbcampollaveNUM.Location = New System.Drawing.Point(167, 72)
         Me.cmbcampollaveNUM.Size = New System.Drawing.Size(220, 20)
         Me.cmbcampollaveNUM.Name = "cmbcampollaveNUM"
+        Me.cmbcampollaveNUM.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlNumero.Controls.Add(Me.cmbcampollaveNUM)
         Dim lbl_txttablabindingNUM As New System.Windows.Forms.Label With {.Text = "tablabinding NUM", .Location = New System.Drawing.Point(402, 75), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlNumero.Controls.Add(lbl_txttablabindingNUM)
@@ -743,12 +764,14 @@ Partial Class FrmPropiedades
         Me.cmbvisibleFHA.Location = New System.Drawing.Point(557, 102)
         Me.cmbvisibleFHA.Size = New System.Drawing.Size(220, 20)
         Me.cmbvisibleFHA.Name = "cmbvisibleFHA"
+        Me.cmbvisibleFHA.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlFecha.Controls.Add(Me.cmbvisibleFHA)
         Dim lbl_cmbcampollaveFHA As New System.Windows.Forms.Label With {.Text = "campollave FHA", .Location = New System.Drawing.Point(12, 135), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlFecha.Controls.Add(lbl_cmbcampollaveFHA)
         Me.cmbcampollaveFHA.Location = New System.Drawing.Point(167, 132)
         Me.cmbcampollaveFHA.Size = New System.Drawing.Size(220, 20)
         Me.cmbcampollaveFHA.Name = "cmbcampollaveFHA"
+        Me.cmbcampollaveFHA.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlFecha.Controls.Add(Me.cmbcampollaveFHA)
         Dim lbl_cmbcampopadreNUM As New System.Windows.Forms.Label With {.Text = "campopadre NUM", .Location = New System.Drawing.Point(402, 105), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlNumero.Controls.Add(lbl_cmbcampopadreNUM)
@@ -761,6 +784,7 @@ Partial Class FrmPropiedades
         Me.cmbUnicoNUM.Location = New System.Drawing.Point(167, 132)
         Me.cmbUnicoNUM.Size = New System.Drawing.Size(220, 20)
         Me.cmbUnicoNUM.Name = "cmbUnicoNUM"
+        Me.cmbUnicoNUM.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlNumero.Controls.Add(Me.cmbUnicoNUM)
         Dim lbl_txtAyudaNum As New System.Windows.Forms.Label With {.Text = "Ayuda Num", .Location = New System.Drawing.Point(402, 135), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlNumero.Controls.Add(lbl_txtAyudaNum)
@@ -779,6 +803,7 @@ Partial Class FrmPropiedades
         Me.cmbRelacionalNUM.Location = New System.Drawing.Point(557, 162)
         Me.cmbRelacionalNUM.Size = New System.Drawing.Size(220, 20)
         Me.cmbRelacionalNUM.Name = "cmbRelacionalNUM"
+        Me.cmbRelacionalNUM.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlNumero.Controls.Add(Me.cmbRelacionalNUM)
         Dim lbl_NumEnvironmentVariableComboBoxEdit As New System.Windows.Forms.Label With {.Text = "Num Environment Variable", .Location = New System.Drawing.Point(12, 195), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlNumero.Controls.Add(lbl_NumEnvironmentVariableComboBoxEdit)
@@ -815,6 +840,7 @@ Partial Class FrmPropiedades
         Me.CVEIsMandatoryComboBoxEdit.Location = New System.Drawing.Point(167, 222)
         Me.CVEIsMandatoryComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.CVEIsMandatoryComboBoxEdit.Name = "CVEIsMandatoryComboBoxEdit"
+        Me.CVEIsMandatoryComboBoxEdit.Properties.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlClave.Controls.Add(Me.CVEIsMandatoryComboBoxEdit)
         Dim lbl_CVESearchFieldComboBoxEdit As New System.Windows.Forms.Label With {.Text = "Search Field", .Location = New System.Drawing.Point(402, 225), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlClave.Controls.Add(lbl_CVESearchFieldComboBoxEdit)
@@ -839,12 +865,14 @@ Partial Class FrmPropiedades
         Me.CVEHideComboBoxEdit.Location = New System.Drawing.Point(167, 282)
         Me.CVEHideComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.CVEHideComboBoxEdit.Name = "CVEHideComboBoxEdit"
+        Me.CVEHideComboBoxEdit.Properties.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlClave.Controls.Add(Me.CVEHideComboBoxEdit)
         Dim lbl_CVEReadOnlyComboBoxEdit As New System.Windows.Forms.Label With {.Text = "Read Only", .Location = New System.Drawing.Point(402, 285), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlClave.Controls.Add(lbl_CVEReadOnlyComboBoxEdit)
         Me.CVEReadOnlyComboBoxEdit.Location = New System.Drawing.Point(557, 282)
         Me.CVEReadOnlyComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.CVEReadOnlyComboBoxEdit.Name = "CVEReadOnlyComboBoxEdit"
+        Me.CVEReadOnlyComboBoxEdit.Properties.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlClave.Controls.Add(Me.CVEReadOnlyComboBoxEdit)
         Dim lbl_CVEDefaultValueTextEdit As New System.Windows.Forms.Label With {.Text = "Default Value", .Location = New System.Drawing.Point(12, 315), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlClave.Controls.Add(lbl_CVEDefaultValueTextEdit)
@@ -875,6 +903,7 @@ Partial Class FrmPropiedades
         Me.NUMMandatoryComboBoxEdit.Location = New System.Drawing.Point(167, 222)
         Me.NUMMandatoryComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.NUMMandatoryComboBoxEdit.Name = "NUMMandatoryComboBoxEdit"
+        Me.NUMMandatoryComboBoxEdit.Properties.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlNumero.Controls.Add(Me.NUMMandatoryComboBoxEdit)
         Dim lbl_NUMLinkToBookButtonEdit As New System.Windows.Forms.Label With {.Text = "Link To Book", .Location = New System.Drawing.Point(402, 225), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlNumero.Controls.Add(lbl_NUMLinkToBookButtonEdit)
@@ -887,6 +916,7 @@ Partial Class FrmPropiedades
         Me.NUMUseColorComboBoxEdit.Location = New System.Drawing.Point(167, 252)
         Me.NUMUseColorComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.NUMUseColorComboBoxEdit.Name = "NUMUseColorComboBoxEdit"
+        Me.NUMUseColorComboBoxEdit.Properties.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlNumero.Controls.Add(Me.NUMUseColorComboBoxEdit)
         Dim lbl_NUMLinkToViewButtonEdit As New System.Windows.Forms.Label With {.Text = "Link To View", .Location = New System.Drawing.Point(402, 255), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlNumero.Controls.Add(lbl_NUMLinkToViewButtonEdit)
@@ -917,12 +947,14 @@ Partial Class FrmPropiedades
         Me.NUMReadOnlyComboBoxEdit.Location = New System.Drawing.Point(557, 312)
         Me.NUMReadOnlyComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.NUMReadOnlyComboBoxEdit.Name = "NUMReadOnlyComboBoxEdit"
+        Me.NUMReadOnlyComboBoxEdit.Properties.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlNumero.Controls.Add(Me.NUMReadOnlyComboBoxEdit)
         Dim lbl_NUMHideComboBoxEdit As New System.Windows.Forms.Label With {.Text = "Hide", .Location = New System.Drawing.Point(12, 345), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlNumero.Controls.Add(lbl_NUMHideComboBoxEdit)
         Me.NUMHideComboBoxEdit.Location = New System.Drawing.Point(167, 342)
         Me.NUMHideComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.NUMHideComboBoxEdit.Name = "NUMHideComboBoxEdit"
+        Me.NUMHideComboBoxEdit.Properties.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlNumero.Controls.Add(Me.NUMHideComboBoxEdit)
         Dim lbl_NUMWidthTextEdit As New System.Windows.Forms.Label With {.Text = "Width", .Location = New System.Drawing.Point(402, 345), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlNumero.Controls.Add(lbl_NUMWidthTextEdit)
@@ -965,6 +997,7 @@ Partial Class FrmPropiedades
         Me.TXTMandatoryComboBoxEdit.Location = New System.Drawing.Point(167, 282)
         Me.TXTMandatoryComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.TXTMandatoryComboBoxEdit.Name = "TXTMandatoryComboBoxEdit"
+        Me.TXTMandatoryComboBoxEdit.Properties.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlTexto.Controls.Add(Me.TXTMandatoryComboBoxEdit)
         Dim lbl_TXTSearchFieldComboBoxEdit As New System.Windows.Forms.Label With {.Text = "Search Field", .Location = New System.Drawing.Point(402, 285), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlTexto.Controls.Add(lbl_TXTSearchFieldComboBoxEdit)
@@ -989,6 +1022,7 @@ Partial Class FrmPropiedades
         Me.TXTHideComboBoxEdit.Location = New System.Drawing.Point(167, 342)
         Me.TXTHideComboBoxEdit.Size = New System.Drawing.Size(220, 20)
         Me.TXTHideComboBoxEdit.Name = "TXTHideComboBoxEdit"
+        Me.TXTHideComboBoxEdit.Properties.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlTexto.Controls.Add(Me.TXTHideComboBoxEdit)
         Dim lbl_txttablabindingFHA As New System.Windows.Forms.Label With {.Text = "tablabinding FHA", .Location = New System.Drawing.Point(12, 165), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlFecha.Controls.Add(lbl_txttablabindingFHA)
@@ -1031,6 +1065,7 @@ Partial Class FrmPropiedades
         Me.cmbPasswordCVE.Location = New System.Drawing.Point(167, 372)
         Me.cmbPasswordCVE.Size = New System.Drawing.Size(220, 20)
         Me.cmbPasswordCVE.Name = "cmbPasswordCVE"
+        Me.cmbPasswordCVE.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlClave.Controls.Add(Me.cmbPasswordCVE)
         Dim lbl_txtTablaBindingTXT As New System.Windows.Forms.Label With {.Text = "Tabla Binding TXT", .Location = New System.Drawing.Point(12, 375), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlTexto.Controls.Add(lbl_txtTablaBindingTXT)
@@ -1060,12 +1095,14 @@ Partial Class FrmPropiedades
         Me.cmbunicoCVE.Location = New System.Drawing.Point(557, 372)
         Me.cmbunicoCVE.Size = New System.Drawing.Size(220, 20)
         Me.cmbunicoCVE.Name = "cmbunicoCVE"
+        Me.cmbunicoCVE.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlClave.Controls.Add(Me.cmbunicoCVE)
         Dim lbl_cmbunicoTXT As New System.Windows.Forms.Label With {.Text = "unico TXT", .Location = New System.Drawing.Point(402, 405), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlTexto.Controls.Add(lbl_cmbunicoTXT)
         Me.cmbunicoTXT.Location = New System.Drawing.Point(557, 402)
         Me.cmbunicoTXT.Size = New System.Drawing.Size(220, 20)
         Me.cmbunicoTXT.Name = "cmbunicoTXT"
+        Me.cmbunicoTXT.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlTexto.Controls.Add(Me.cmbunicoTXT)
         Dim lbl_txtordencalculo As New System.Windows.Forms.Label With {.Text = "ordencalculo", .Location = New System.Drawing.Point(12, 435), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlTexto.Controls.Add(lbl_txtordencalculo)
@@ -1078,24 +1115,35 @@ Partial Class FrmPropiedades
         Me.cmbSoloLecturaFHA.Location = New System.Drawing.Point(167, 222)
         Me.cmbSoloLecturaFHA.Size = New System.Drawing.Size(220, 20)
         Me.cmbSoloLecturaFHA.Name = "cmbSoloLecturaFHA"
+        Me.cmbSoloLecturaFHA.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlFecha.Controls.Add(Me.cmbSoloLecturaFHA)
         Dim lbl_cmbRelacionalCVE As New System.Windows.Forms.Label With {.Text = "Relacional CVE", .Location = New System.Drawing.Point(12, 405), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlClave.Controls.Add(lbl_cmbRelacionalCVE)
         Me.cmbRelacionalCVE.Location = New System.Drawing.Point(167, 402)
         Me.cmbRelacionalCVE.Size = New System.Drawing.Size(220, 20)
         Me.cmbRelacionalCVE.Name = "cmbRelacionalCVE"
+        Me.cmbRelacionalCVE.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlClave.Controls.Add(Me.cmbRelacionalCVE)
+        Dim lbl_cmbmultiple As New System.Windows.Forms.Label With {.Text = "multiple", .Location = New System.Drawing.Point(402, 405), .Size = New System.Drawing.Size(150, 16)}
+        Me.PnlClave.Controls.Add(lbl_cmbmultiple)
+        Me.cmbmultiple.Location = New System.Drawing.Point(557, 402)
+        Me.cmbmultiple.Size = New System.Drawing.Size(220, 20)
+        Me.cmbmultiple.Name = "cmbmultiple"
+        Me.cmbmultiple.Items.AddRange(New Object() {"No", "Si"})
+        Me.PnlClave.Controls.Add(Me.cmbmultiple)
         Dim lbl_cmbRelacionalFHA As New System.Windows.Forms.Label With {.Text = "Relacional FHA", .Location = New System.Drawing.Point(402, 225), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlFecha.Controls.Add(lbl_cmbRelacionalFHA)
         Me.cmbRelacionalFHA.Location = New System.Drawing.Point(557, 222)
         Me.cmbRelacionalFHA.Size = New System.Drawing.Size(220, 20)
         Me.cmbRelacionalFHA.Name = "cmbRelacionalFHA"
+        Me.cmbRelacionalFHA.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlFecha.Controls.Add(Me.cmbRelacionalFHA)
         Dim lbl_cmbRelacionalTXT As New System.Windows.Forms.Label With {.Text = "Relacional TXT", .Location = New System.Drawing.Point(402, 435), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlTexto.Controls.Add(lbl_cmbRelacionalTXT)
         Me.cmbRelacionalTXT.Location = New System.Drawing.Point(557, 432)
         Me.cmbRelacionalTXT.Size = New System.Drawing.Size(220, 20)
         Me.cmbRelacionalTXT.Name = "cmbRelacionalTXT"
+        Me.cmbRelacionalTXT.Items.AddRange(New Object() {"No", "Si"})
         Me.PnlTexto.Controls.Add(Me.cmbRelacionalTXT)
         Dim lbl_txtNombreFHA As New System.Windows.Forms.Label With {.Text = "Nombre FHA", .Location = New System.Drawing.Point(12, 255), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlFecha.Controls.Add(lbl_txtNombreFHA)
@@ -1115,6 +1163,13 @@ Partial Class FrmPropiedades
         Me.cmbLlaveBookFHA.Size = New System.Drawing.Size(220, 20)
         Me.cmbLlaveBookFHA.Name = "cmbLlaveBookFHA"
         Me.PnlFecha.Controls.Add(Me.cmbLlaveBookFHA)
+        Dim lbl_cboHourType As New System.Windows.Forms.Label With {.Text = "Hour Type", .Location = New System.Drawing.Point(402, 285), .Size = New System.Drawing.Size(150, 16)}
+        Me.PnlFecha.Controls.Add(lbl_cboHourType)
+        Me.cboHourType.Location = New System.Drawing.Point(557, 282)
+        Me.cboHourType.Size = New System.Drawing.Size(220, 20)
+        Me.cboHourType.Name = "cboHourType"
+        Me.cboHourType.Items.AddRange(New Object() {"Fecha", "Hora"})
+        Me.PnlFecha.Controls.Add(Me.cboHourType)
         Dim lbl_txtValidaEspNUM As New System.Windows.Forms.Label With {.Text = "Valida Esp NUM", .Location = New System.Drawing.Point(12, 435), .Size = New System.Drawing.Size(150, 16)}
         Me.PnlNumero.Controls.Add(lbl_txtValidaEspNUM)
         Me.txtValidaEspNUM.Location = New System.Drawing.Point(167, 432)
@@ -1127,6 +1182,13 @@ Partial Class FrmPropiedades
         Me.txtFuncionEspNUM.Size = New System.Drawing.Size(220, 20)
         Me.txtFuncionEspNUM.Name = "txtFuncionEspNUM"
         Me.PnlNumero.Controls.Add(Me.txtFuncionEspNUM)
+        Dim lbl_cboCalcTots As New System.Windows.Forms.Label With {.Text = "Calc Tots", .Location = New System.Drawing.Point(12, 465), .Size = New System.Drawing.Size(150, 16)}
+        Me.PnlNumero.Controls.Add(lbl_cboCalcTots)
+        Me.cboCalcTots.Location = New System.Drawing.Point(167, 462)
+        Me.cboCalcTots.Size = New System.Drawing.Size(220, 20)
+        Me.cboCalcTots.Name = "cboCalcTots"
+        Me.cboCalcTots.Items.AddRange(New Object() {"No", "Si"})
+        Me.PnlNumero.Controls.Add(Me.cboCalcTots)
         Me.ButtonPanelControl.SendToBack()
         Me.ClientSize = New System.Drawing.Size(800, 560)
         Me.Name = "FrmPropiedades"

@@ -468,9 +468,9 @@ Partial Public Class xEBC110014
         Try
             ' The name and the parameter holder are looked up with the same rule, so they refer to
             ' the same event. The handler runs only when a name was found.
-            Dim NameOfFunction As String = GetDelegateNameForEvent(BookSpecialEventInfo.eEventType.DocumentSelectionChanged)
+            Dim NameOfFunction As String = GetDelegateNameForEvent(BookSpecialEventInfo.eEventType.AlSeleccionarDocumentoExistente)
             Dim ParametersSearchObject As New BookSpecialEventInfo
-            ParametersSearchObject = GetEventHandler(BookSpecialEventInfo.eEventType.DocumentSelectionChanged)
+            ParametersSearchObject = GetEventHandler(BookSpecialEventInfo.eEventType.AlSeleccionarDocumentoExistente)
 
             If Not String.IsNullOrEmpty(NameOfFunction) Then
                 xBook.BookEventHandlers.ExecuteHandler(Me, NameOfFunction, ParametersSearchObject.InParameters, ParametersSearchObject.OutParameters)
@@ -486,9 +486,9 @@ Partial Public Class xEBC110014
     Private Sub FireAfterDocumentIsSaved()
         Try
 
-            Dim NameOfFunction As String = GetDelegateNameForEvent(BookSpecialEventInfo.eEventType.AfterSavingDocument)
+            Dim NameOfFunction As String = GetDelegateNameForEvent(BookSpecialEventInfo.eEventType.DespuesDeGuardarDocumento)
             Dim ParametersSearchObject As New BookSpecialEventInfo
-            ParametersSearchObject = GetEventHandler(BookSpecialEventInfo.eEventType.AfterSavingDocument)
+            ParametersSearchObject = GetEventHandler(BookSpecialEventInfo.eEventType.DespuesDeGuardarDocumento)
 
             If Not String.IsNullOrEmpty(NameOfFunction) Then
                 xBook.BookEventHandlers.ExecuteHandler(Me, NameOfFunction, ParametersSearchObject.InParameters, ParametersSearchObject.OutParameters)
@@ -503,9 +503,9 @@ Partial Public Class xEBC110014
     Private Sub FireNewDocumentCreating()
 
         Try
-            Dim NameOfFunction As String = GetDelegateNameForEvent(BookSpecialEventInfo.eEventType.OnNewDocumentCreating)
+            Dim NameOfFunction As String = GetDelegateNameForEvent(BookSpecialEventInfo.eEventType.AlCrearDocumentoNuevo)
             Dim ParametersSearchObject As New BookSpecialEventInfo
-            ParametersSearchObject = GetEventHandler(BookSpecialEventInfo.eEventType.OnNewDocumentCreating)
+            ParametersSearchObject = GetEventHandler(BookSpecialEventInfo.eEventType.AlCrearDocumentoNuevo)
 
             If Not String.IsNullOrEmpty(NameOfFunction) Then
                 xBook.BookEventHandlers.ExecuteHandler(Me, NameOfFunction, ParametersSearchObject.InParameters, ParametersSearchObject.OutParameters)
@@ -525,9 +525,9 @@ Partial Public Class xEBC110014
     ''' </summary>
     Private Function FireBeforeSavingDocument() As Boolean
 
-        Dim NameOfFunction As String = GetDelegateNameForEvent(BookSpecialEventInfo.eEventType.BeforeSavingDocument)
+        Dim NameOfFunction As String = GetDelegateNameForEvent(BookSpecialEventInfo.eEventType.AlIntentarGuardarDocumento)
         Dim ParametersSearchObject As New BookSpecialEventInfo
-        ParametersSearchObject = GetEventHandler(BookSpecialEventInfo.eEventType.BeforeSavingDocument)
+        ParametersSearchObject = GetEventHandler(BookSpecialEventInfo.eEventType.AlIntentarGuardarDocumento)
 
         If Not String.IsNullOrEmpty(NameOfFunction) Then
             Return xBook.BookEventHandlers.ExecuteHandler(Me, NameOfFunction, ParametersSearchObject.InParameters, ParametersSearchObject.OutParameters)

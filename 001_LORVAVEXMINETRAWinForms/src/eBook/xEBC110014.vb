@@ -132,11 +132,11 @@ Partial Public Class xEBC110014
             m_objDocumentUI = Value
         End Set
     End Property
-    Public Property BookDataset() As CLS_Book_Document
+    Public Property BookDataset() As CoreFoundation.eBook.BusinessLayer.CLS_Book_Document
         Get
             Return m_BookDoc
         End Get
-        Set(ByVal Value As CLS_Book_Document)
+        Set(ByVal Value As CoreFoundation.eBook.BusinessLayer.CLS_Book_Document)
             m_BookDoc = Value
         End Set
     End Property

@@ -63,7 +63,7 @@ Public Class xEBC130010
                     .HeaderTableName = $"[{Project.EbookDatabase}].[dbo].[{headerName}]"
                     .DetailTableName = $"[{Project.EbookDatabase}].[dbo].[{detailName}]"
                     .projectId = Project.Id
-                    Dim blBook As New CLS_Book
+                    Dim blBook As New CoreFoundation.eBook.BusinessLayer.CLS_Book
                     Dim bookExists As Boolean = blBook.ChkifBookExists(.Name)
                     If bookExists Then
                         .Id = blBook.GetId(.Name)
@@ -115,7 +115,7 @@ Public Class xEBC130010
                 Return False
             End If
             'check if book exists
-            Dim bookDAL As New CLS_Book With {
+            Dim bookDAL As New CoreFoundation.eBook.BusinessLayer.CLS_Book With {
                     .ConnectionString = Connections.SystemConnectionString
                     }
             ' A value of zero or less means the book was not found.

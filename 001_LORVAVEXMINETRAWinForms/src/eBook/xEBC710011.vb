@@ -20,7 +20,7 @@ Public Class xEBC710011
     ''' <summary>
     ''' Objeto de accesoa datos.
     ''' </summary>
-    Private CubeBAL As CLS_OLAPCube
+    Private CubeBAL As CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_OLAPCube
     Public Property OLAPCubeCfg() As CLS_OLAPCubeInfo
     Public Property AvailableSources() As DataTable
 
@@ -45,7 +45,7 @@ Public Class xEBC710011
                     ' empty.
                     If OLAPCubeCfg IsNot Nothing Then
                         'Preparamos el objeto de acceso a datos
-                        CubeBAL = New CLS_OLAPCube
+                        CubeBAL = New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_OLAPCube
 
                         'Agregamos las propiedades a los campos a cargar.
                         Me.NameTextEdit.DataBindings.Add("Text", OLAPCubeCfg, "Name")

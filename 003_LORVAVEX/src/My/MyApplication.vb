@@ -1,9 +1,8 @@
-Imports LORVAVEX.MINETRA.WinForms.Chk_Net
-
 Namespace My
 
     ''' <summary>
-    ''' The start of eBOOK.exe, run by the suite as "eBOOK.exe login password [code [parameters]]".
+    ''' The start of eBOOK.exe, run by the suite as "eBOOK.exe login password [code [parameters]]"
+    ''' (002 on F6, CLS_EXEC_MENU_OPTIONS with an option's parameters); the same start as ABCP's.
     ''' </summary>
     Partial Friend Class MyApplication
 
@@ -17,13 +16,13 @@ Namespace My
         End Sub
 
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = My.Forms.xEBM100012
+            Me.MainForm = Global.LORVAVEX.xEBM100012
         End Sub
 
         ''' <summary>
-        ''' Reads the settings, checks the licence, signs in with the login and password of the
-        ''' arguments and, when a code follows them, runs that option of MenuOptions with the
-        ''' arguments after it and ends without opening the main window.
+        ''' Reads the settings, signs in with the login and password of the arguments and, when a
+        ''' code follows them, runs that option of MenuOptions with the arguments after it and ends
+        ''' without opening the main window.
         ''' </summary>
         Private Sub MyApplication_Startup(sender As Object, e As ApplicationServices.StartupEventArgs) Handles Me.Startup
             Try
@@ -34,25 +33,6 @@ Namespace My
                     .CONN_STRING_BOOK = .SystemConnectionString
                     .CLAVE_SISTEMA = SystemName
                 End With
-
-                'LICENCIA DE SISTEMA
-                Dim License As New PROCNASA.Classes.CLS_LIC_LOCAL With {.ConnectionString = PROCNASA.GLOBAL.CONFIG.CONN_STRING_BOOK}
-                If Not License.ReadLicInfo(PROCNASA.GLOBAL.CONFIG.LicenseObjectId) Then
-                    MessageBox.Show("El sistema no puede leer informacion de licenciamiento. ", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                    Call New CLS_ChkNet().ExecuteChkNet()
-                    End
-                End If
-                Dim LICValida As Integer = License.ValidateLicInfo()
-                Dim Reason As String = "", HostId As String = "", Act As Integer
-                If LICValida >= 1 AndAlso PROCNASA.Classes.CLS_LIC_LOCAL.LicenciaValida(PROCNASA.GLOBAL.CONFIG, SystemName, Val(PROCNASA.GLOBAL.CONFIG.LicenseCode), Reason, HostId, Act) <> 0 Then
-                    If LICValida = 1 Or LICValida = 2 Then
-                        MessageBox.Show("Hay actualizaciones del sistema disponibles. Favor de usar el sistema en una estacion con acceso a Internet.", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                    Else
-                        MessageBox.Show("Han pasado mas de 6 meses desde su ultima actualizacion. Favor de usar el sistema en una estacion con acceso a Internet.", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                        Call New CLS_ChkNet().ExecuteChkNet()
-                        End
-                    End If
-                End If
 
                 If Not PROCNASA.DataAccess.SqlHelper.VerifyDatabaseConnection(PROCNASA.GLOBAL.CONFIG.PassConnectionString) Then
                     MessageBox.Show("No se encuentra disponible la Base de Datos de Usuarios. Consulte con su administrador de sistemas", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Warning)

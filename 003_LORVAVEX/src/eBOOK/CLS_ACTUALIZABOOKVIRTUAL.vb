@@ -6,7 +6,6 @@ Namespace eBOOK
 Public Class CLS_ACTUALIZABOOKVIRTUAL
     Private connString As String
     Private dtSchemaOrigen As DataTable
-    Private daConfig As New CLS_DATA(CONFIG.SystemConnectionString)
     ''' <summary>
     ''' This builds the synchronization procedure for block cve_bloq from the local and source
     ''' schemas, installs it, optionally indexes the key columns, and records its name.

@@ -1,5 +1,6 @@
 Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
+Imports LORVAVEX.MINETRA.CoreFoundation.Common.EntityObjects
 
 Namespace Templates
 
@@ -76,12 +77,27 @@ Namespace Templates
         Public Property OrdenCalculo As Integer
         Public Property Letra As String = ""
         Public Property LinkaVista As Integer
+        Public Property LinkToBook As Integer
+        Public Property UseColor As Boolean
+        ''' <summary>The tab page of the template that holds the field (PAGE_INDEX).</summary>
+        Public Property PAGEINDEX As Integer
+        Public Property EnvironmentVariable As CLS_EnvironmentVariables.eVariable
+        Public Property DisplayFormat As String = ""
+        Public Property FunctionInParameters As String = ""
+        Public Property FunctionOutParameters As String = ""
 
         ''' <summary>
         ''' Stores the field in the header section of its template; returns the new id.
         ''' </summary>
         Public Function Insert() As Integer
             Return InsertField("E"c, Me.Nombre)
+        End Function
+
+        ''' <summary>
+        ''' Rewrites the stored header field whose id is ID_Datos.
+        ''' </summary>
+        Public Overridable Function Update_() As Integer
+            Return UpdateField("E"c, Me.Nombre)
         End Function
 
         Protected Function InsertField(ByVal section As Char, ByVal columnName As String) As Integer
@@ -132,6 +148,13 @@ Namespace Templates
                         .FuncionAutomatica = Me.FuncionAutomatica
                         .LinkVista = Me.LinkaVista
                         .DefValue = Me.DefValue
+                        .LinkBook = Me.LinkToBook
+                        .UseColor = Me.UseColor
+                        .Page_Index = Me.PAGEINDEX
+                        .EnvironmentVariable = Me.EnvironmentVariable
+                        .DisplayFormat = Me.DisplayFormat
+                        .FunctionInParameters = Me.FunctionInParameters
+                        .FunctionOutParameters = Me.FunctionOutParameters
                     End With
                     Return If(isUpdate, num.Update(), num.Insert())
                 Case "CLAVE"
@@ -166,6 +189,11 @@ Namespace Templates
                         .SpecialFunction = Me.FuncionEspecial
                         .AutomaticSpecialFunction = (Me.FuncionAutomatica.ToUpper() = "SI")
                         .DefaultValue = Me.DefValue
+                        .PageIndex = Me.PAGEINDEX
+                        .EnvironmentVariable = Me.EnvironmentVariable
+                        .DisplayFormat = Me.DisplayFormat
+                        .FunctionInParameters = Me.FunctionInParameters
+                        .FunctionOutParameters = Me.FunctionOutParameters
                     End With
                     Return If(isUpdate, New CLS_DOC_CVE02().Update(info), New CLS_DOC_CVE02().Insert(info))
                 Case Else
@@ -211,6 +239,11 @@ Namespace Templates
                         .HourType = Me.HourType
                         .Multilinea = Me.Multilinea
                         .Field_is_Email = Me.FieldIsEmail
+                        .Page_Index = Me.PAGEINDEX
+                        .EnvironmentVariable = Me.EnvironmentVariable
+                        .DisplayFormat = Me.DisplayFormat
+                        .FunctionInParameters = Me.FunctionInParameters
+                        .FunctionOutParameters = Me.FunctionOutParameters
                     End With
                     Return If(isUpdate, grl.Update(), grl.Insert())
             End Select
@@ -230,7 +263,7 @@ Namespace Templates
             Return InsertField("D"c, If(Me.NombreColumna <> "", Me.NombreColumna, Me.Nombre))
         End Function
 
-        Public Function Update_() As Integer
+        Public Overrides Function Update_() As Integer
             Return UpdateField("D"c, If(Me.NombreColumna <> "", Me.NombreColumna, Me.Nombre))
         End Function
 

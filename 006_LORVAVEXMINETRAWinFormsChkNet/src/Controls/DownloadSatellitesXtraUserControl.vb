@@ -357,7 +357,7 @@ Public Class DownloadSatellitesXtraUserControl
     Private Function CanInstallMinetraCorp() As Boolean
         Try
             Dim LicenseId As Integer = CONFIG.LicenseCode
-            Dim ServerURL As String = "http://www.vendor.example/LicenseDb/service.asmx"
+            Dim ServerURL As String = My.Settings.CHK_NETWinForms_LicenseDb_Service
             Dim soap As New PROCNASA.BusinessLayer.CLS_WebService.SOAP(ServerURL)
             Dim request As New PROCNASA.BusinessLayer.CLS_WebService.SOAP.WsRequestInfo() With {
                  .SoapAction = String.Format("http://tempuri.org/{0}", "GetDbMinetraConnection"),

@@ -73,6 +73,16 @@ Namespace My
                 Return CType(Me("CHK_NETWinForms_v5_1_0_9_LicenseService2012_Service"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:14380/LicenseDb/service.asmx")>  _
+        Public ReadOnly Property CHK_NETWinForms_LicenseDb_Service() As String
+            Get
+                Return CType(Me("CHK_NETWinForms_LicenseDb_Service"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

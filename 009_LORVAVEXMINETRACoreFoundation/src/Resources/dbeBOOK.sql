@@ -40,6 +40,15 @@ CREATE TABLE [dbo].[dbCONF_BLOQ] (
     [PARTIAL3] varchar(10) NULL,
     [PARTIAL4] varchar(10) NULL,
     [PARTIAL5] varchar(10) NULL,
+    [SOBRENOMBRE] nvarchar(50) NULL,
+    [NOM_LARGO] nvarchar(255) NULL,
+    [LIST_ID1] int DEFAULT (0) NULL,
+    [LIST_ID2] int DEFAULT (0) NULL,
+    [FOLDER] nvarchar(255) NULL,
+    [IsForModule] bit DEFAULT (0) NULL,
+    [ModuleName] nvarchar(100) NULL,
+    [IdObjetoObligatorio] int DEFAULT (0) NULL,
+    [ProjectId] int NULL,
     CONSTRAINT [PK_dbCONF_BLOQ] PRIMARY KEY ([CVE_BLOQ])
 );
 
@@ -55,6 +64,7 @@ CREATE TABLE [dbo].[dbCONF_DOC] (
     [CVE_BLOQ] int DEFAULT (0) NULL,
     [ESTATUS] char(1) DEFAULT ('A') NULL,
     [COMMON_TEMPLATE] int DEFAULT (0) NULL,
+    [VERSION] nvarchar(20) NULL,
     CONSTRAINT [PK_dbCONF_DOC] PRIMARY KEY ([CVE_DOC])
 );
 
@@ -119,6 +129,12 @@ CREATE TABLE [dbo].[dbDOC_CVE02] (
     [FUNCIONESP] nvarchar(100) NULL,
     [FUNCIONAUTOMATICA] nvarchar(2) NULL,
     [DEFVALUE] nvarchar(50) NULL,
+    [PAGE_INDEX] int DEFAULT (0) NULL,
+    [EnvironmentVariable] int DEFAULT (0) NULL,
+    [DisplayFormat] nvarchar(100) NULL,
+    [ActualizaChecka] nvarchar(2) NULL,
+    [FunctionInParameters] nvarchar(1000) NULL,
+    [FunctionOutParameters] nvarchar(1000) NULL,
     CONSTRAINT [PK_dbDOC_CVE02] PRIMARY KEY ([ID_CVE02])
 );
 
@@ -155,6 +171,14 @@ CREATE TABLE [dbo].[dbDOC_GRL01] (
     [FUNCIONAUTOMATICA] nvarchar(2) NULL,
     [DEFVALUE] nvarchar(50) NULL,
     [HOURTYPE] bit DEFAULT (0) NULL,
+    [MULTILINEA] bit DEFAULT (0) NULL,
+    [FIELD_IS_EMAIL] smallint DEFAULT (0) NULL,
+    [PAGE_INDEX] int DEFAULT (0) NULL,
+    [EnvironmentVariable] int DEFAULT (0) NULL,
+    [DisplayFormat] nvarchar(100) NULL,
+    [ActualizaChecka] nvarchar(2) NULL,
+    [FunctionInParameters] nvarchar(1000) NULL,
+    [FunctionOutParameters] nvarchar(1000) NULL,
     CONSTRAINT [PK_dbDOC_GRL01] PRIMARY KEY ([ID_DATO01])
 );
 
@@ -181,7 +205,7 @@ CREATE TABLE [dbo].[dbDOC_NUM03] (
     [FORMULA] char(100) NULL,
     [LETRA] char(1) NULL,
     [ORDENCALCULO] numeric(18,0) NULL,
-    [SOLOLECTURA] char(1) NULL,
+    [SOLOLECTURA] char(2) NULL,
     [CMPBASE] char(1) NULL,
     [REL_DEF] char(1) NULL,
     [NOMBRE] char(50) NULL,
@@ -191,6 +215,16 @@ CREATE TABLE [dbo].[dbDOC_NUM03] (
     [FUNCIONAUTOMATICA] nvarchar(2) NULL,
     [LINKVISTA] int DEFAULT (0) NULL,
     [DEFVALUE] nvarchar(50) NULL,
+    [UNICO] nvarchar(10) NULL,
+    [LINKBOOK] int DEFAULT (0) NULL,
+    [USECOLOR] int DEFAULT (0) NULL,
+    [TOTALIZABLE] int DEFAULT (0) NULL,
+    [PAGE_INDEX] int DEFAULT (0) NULL,
+    [EnvironmentVariable] int DEFAULT (0) NULL,
+    [DisplayFormat] nvarchar(100) NULL,
+    [ActualizaChecka] nvarchar(2) NULL,
+    [FunctionInParameters] nvarchar(1000) NULL,
+    [FunctionOutParameters] nvarchar(1000) NULL,
     CONSTRAINT [PK_dbDOC_NUM03] PRIMARY KEY ([ID_NUM])
 );
 

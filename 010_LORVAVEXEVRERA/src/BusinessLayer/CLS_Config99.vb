@@ -40,7 +40,8 @@ Public Class CLS_Config99
 
 #Region "Archivo"
     ''' <summary>
-    ''' File name of the settings; a name without a folder is taken from the programs' folder.
+    ''' File name of the settings; a name without a folder is taken from the programs' folder (the
+    ''' folder of this library, whichever process loads it).
     ''' </summary>
     Public Property ConfigFileName As String
         Get
@@ -57,7 +58,7 @@ Public Class CLS_Config99
     ''' </summary>
     Protected ReadOnly Property ConfigFilePath As String
         Get
-            Dim full As String = If(Path.IsPathRooted(m_ConfigFileName), m_ConfigFileName, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, m_ConfigFileName))
+            Dim full As String = If(Path.IsPathRooted(m_ConfigFileName), m_ConfigFileName, Path.Combine(Path.GetDirectoryName(GetType(CLS_Config99).Assembly.Location), m_ConfigFileName))
             Dim folder As String = Path.GetDirectoryName(full)
             If File.Exists(full) OrElse Not Directory.Exists(folder) Then Return full
             Dim same As String = Directory.GetFiles(folder).FirstOrDefault(Function(f) String.Equals(Path.GetFileName(f), Path.GetFileName(full), StringComparison.OrdinalIgnoreCase))

@@ -21,11 +21,14 @@ Public Class CLS_Email
                                             ByVal FromAddress As String, ByVal DisplayName As String, ByVal ToAddresses As Object,
                                             ByVal Subject As String, ByVal Body As String,
                                             Optional ByVal HighPriority As Boolean = False, Optional ByVal IsBodyHtml As Boolean = False,
-                                            Optional ByVal Attachments As Object = Nothing, Optional ByVal EnableSsl As Boolean = False) As Integer
+                                            Optional ByVal Attachments As Object = Nothing, Optional ByVal EnableSsl As Boolean = False, Optional ByVal CcAddresses As Object = Nothing) As Integer
         Using message As New MailMessage
             message.From = New MailAddress(FromAddress, DisplayName)
             For Each address In Addresses(ToAddresses)
                 message.To.Add(address)
+            Next
+            For Each address In Addresses(CcAddresses)
+                message.CC.Add(address)
             Next
             message.Subject = Subject
             message.Body = Body

@@ -77,6 +77,27 @@ Public Class CLS_EntityObject
                 End If
             Next
         End Sub
+
+        ''' <summary>
+        ''' Writes the mapped properties of Entity into the file's row (as Load reads them back),
+        ''' creating the file when it is missing.
+        ''' </summary>
+        Public Sub Save(ByVal Entity As Object)
+            Dim ds As New DataSet(m_DataSetName)
+            If IO.File.Exists(FileName) Then ds.ReadXml(FileName)
+            Dim table As DataTable = If(ds.Tables.Contains(m_TableName), ds.Tables(m_TableName), ds.Tables.Add(m_TableName))
+            For Each key As Object In FieldMapping.Keys
+                If Not table.Columns.Contains(CStr(FieldMapping(key))) Then table.Columns.Add(CStr(FieldMapping(key)), GetType(String))
+            Next
+            Dim row As DataRow = If(table.Rows.Count > 0, table.Rows(0), table.Rows.Add())
+            For Each key As Object In FieldMapping.Keys
+                Dim prop = Entity.GetType().GetProperty(CStr(key))
+                If prop Is Nothing OrElse Not prop.CanRead Then Continue For
+                Dim value As Object = prop.GetValue(Entity, Nothing)
+                row(CStr(FieldMapping(key))) = If(value Is Nothing, DBNull.Value, CObj(TypeDescriptor.GetConverter(prop.PropertyType).ConvertToInvariantString(value)))
+            Next
+            ds.WriteXml(FileName)
+        End Sub
     End Class
 
 End Class

@@ -71,6 +71,13 @@ Namespace Classes
         If rows > 0 Then m_PERMISOS.SetPermisosPuesto_(m_ID)
         Return rows
     End Function
+    ''' <summary>
+    ''' Removes the position and its permissions; returns the number of position rows removed.
+    ''' </summary>
+    Public Overridable Function Delete() As Integer
+        SqlHelper.ExecuteNonQuery("DELETE FROM dbROLPERMIT WHERE CVEPUES = @ID", New Hashtable From {{"@ID", m_ID}}, [GLOBAL].CONFIG.CONN_STRING_PASS, 30)
+        Return SqlHelper.ExecuteNonQuery("DELETE FROM dbTABPUESS WHERE ID = @ID", New Hashtable From {{"@ID", m_ID}}, [GLOBAL].CONFIG.CONN_STRING_PASS, 30)
+    End Function
 
 End Class
 End Namespace

@@ -126,6 +126,63 @@ Public Class Mensajes
 End Class
 
 ''' <summary>
+''' One flag of a user (a dbMENSAJES row of type A, by its ID) with buttons to step to the previous
+''' flag (action 0) or the next one (action 1); closing it any other way asks to return
+''' (ReturnRequested). The caller walks its list and sets firstRecord and lastRecord.
+''' </summary>
+Public Class mensajes_visor
+    Inherits Form
+
+    Private ReadOnly lblMensaje As New Label With {.Dock = DockStyle.Fill, .Padding = New Padding(6)}
+    Private ReadOnly pnlBotones As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 34, .FlowDirection = FlowDirection.RightToLeft}
+    Private ReadOnly btnRegresar As New Button With {.Text = "&Regresar"}
+    Private ReadOnly btnSiguiente As New Button With {.Text = "&Siguiente >"}
+    Private ReadOnly btnAnterior As New Button With {.Text = "< &Anterior"}
+    Private ReadOnly m_Usuario As CLS_USUARIO
+    Private ReadOnly m_Id As Integer
+
+    Public Property firstRecord As Boolean
+    Public Property lastRecord As Boolean
+    Public Property action As Integer
+    Public Property ReturnRequested As Boolean = True
+
+    Public Sub New(ByVal Usuario As CLS_USUARIO, ByVal Id As Integer)
+        m_Usuario = Usuario
+        m_Id = Id
+        Text = "Avisos"
+        Size = New Size(480, 260)
+        StartPosition = FormStartPosition.CenterParent
+        pnlBotones.Controls.AddRange({btnRegresar, btnSiguiente, btnAnterior})
+        Controls.Add(lblMensaje)
+        Controls.Add(pnlBotones)
+        AddHandler btnAnterior.Click, Sub() Paso(0)
+        AddHandler btnSiguiente.Click, Sub() Paso(1)
+        AddHandler btnRegresar.Click, Sub() Close()
+    End Sub
+
+    Private Sub Paso(ByVal Accion As Integer)
+        action = Accion
+        ReturnRequested = False
+        Close()
+    End Sub
+
+    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        btnAnterior.Enabled = Not firstRecord
+        btnSiguiente.Enabled = Not lastRecord
+        If m_Usuario IsNot Nothing Then
+            Dim dt As DataTable = SqlHelper.ExecuteDatatable("SELECT MFHAINI77, MHORAINI, MNOMORI77, MASUNTO, MLINEA177 FROM dbMENSAJES WHERE ID = @Id AND MCVEDES77 = @User",
+                                                             New Hashtable From {{"@Id", m_Id}, {"@User", m_Usuario.ID}}, [GLOBAL].CONFIG.PassConnectionString, 30)
+            If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
+                With dt.Rows(0)
+                    lblMensaje.Text = String.Format("{1} {2}{0}De: {3}{0}Asunto: {4}{0}{0}{5}", vbCrLf, .Item("MFHAINI77"), .Item("MHORAINI"), .Item("MNOMORI77"), .Item("MASUNTO"), .Item("MLINEA177"))
+                End With
+            End If
+        End If
+        MyBase.OnLoad(e)
+    End Sub
+End Class
+
+''' <summary>
 ''' Keyboard shortcuts of a screen: each key beside what it does.
 ''' </summary>
 Public Class Teclas

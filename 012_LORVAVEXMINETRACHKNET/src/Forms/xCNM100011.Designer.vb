@@ -20,7 +20,10 @@ Partial Class xCNM100011
     'No lo modifique con el editor de código.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.PrincipalRibbonPage = New DevExpress.XtraBars.Ribbon.RibbonPage()
+        Me.LicenseRibbonPage = New DevExpress.XtraBars.Ribbon.RibbonPage()
+        Me.SecurityRibbonPage = New DevExpress.XtraBars.Ribbon.RibbonPage()
+        Me.ProjectsRibbonPage = New DevExpress.XtraBars.Ribbon.RibbonPage()
+        Me.AdministrationRibbonPage = New DevExpress.XtraBars.Ribbon.RibbonPage()
         Me.LicenseRibbonPageGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
         Me.SecurityRibbonPageGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
         Me.ProjectsRibbonPageGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
@@ -51,7 +54,7 @@ Partial Class xCNM100011
         '
         Me.RibbonControl.ExpandCollapseItem.Id = 0
         Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.ValidateLicenseBarButtonItem, Me.LicenseProjectsBarButtonItem, Me.LicenseKeyProjectBarButtonItem, Me.SecurityCodeBarButtonItem, Me.SecurityProfileBarButtonItem, Me.SecurityAdmBarButtonItem, Me.InitialWizardBarButtonItem, Me.ProjectsBarButtonItem, Me.LibrariesBarButtonItem, Me.ProductsBarButtonItem, Me.PredefinedProgramsBarButtonItem, Me.InstallMinetraBarButtonItem, Me.LicenseAdmBarButtonItem, Me.LicenseReportsBarButtonItem, Me.SetAsLibraryBarButtonItem})
-        Me.RibbonControl.Pages.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPage() {Me.PrincipalRibbonPage})
+        Me.RibbonControl.Pages.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPage() {Me.LicenseRibbonPage, Me.SecurityRibbonPage, Me.ProjectsRibbonPage, Me.AdministrationRibbonPage})
         Me.RibbonControl.Size = New System.Drawing.Size(900, 132)
         Me.RibbonControl.Toolbar.ShowCustomizeItem = False
         '
@@ -60,11 +63,29 @@ Partial Class xCNM100011
         Me.ClientPanel.Location = New System.Drawing.Point(0, 132)
         Me.ClientPanel.Size = New System.Drawing.Size(900, 300)
         '
-        'PrincipalRibbonPage
+        'LicenseRibbonPage
         '
-        Me.PrincipalRibbonPage.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.LicenseRibbonPageGroup, Me.SecurityRibbonPageGroup, Me.ProjectsRibbonPageGroup, Me.ProductsRibbonPageGroup, Me.AdministrationRibbonPageGroup})
-        Me.PrincipalRibbonPage.Name = "PrincipalRibbonPage"
-        Me.PrincipalRibbonPage.Text = "Principal"
+        Me.LicenseRibbonPage.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.LicenseRibbonPageGroup})
+        Me.LicenseRibbonPage.Name = "LicenseRibbonPage"
+        Me.LicenseRibbonPage.Text = "Licencia"
+        '
+        'SecurityRibbonPage
+        '
+        Me.SecurityRibbonPage.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.SecurityRibbonPageGroup})
+        Me.SecurityRibbonPage.Name = "SecurityRibbonPage"
+        Me.SecurityRibbonPage.Text = "Seguridad"
+        '
+        'ProjectsRibbonPage
+        '
+        Me.ProjectsRibbonPage.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.ProjectsRibbonPageGroup, Me.ProductsRibbonPageGroup})
+        Me.ProjectsRibbonPage.Name = "ProjectsRibbonPage"
+        Me.ProjectsRibbonPage.Text = "Proyectos y productos"
+        '
+        'AdministrationRibbonPage
+        '
+        Me.AdministrationRibbonPage.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.AdministrationRibbonPageGroup})
+        Me.AdministrationRibbonPage.Name = "AdministrationRibbonPage"
+        Me.AdministrationRibbonPage.Text = "Administración"
         '
         'LicenseRibbonPageGroup
         '
@@ -209,7 +230,10 @@ Partial Class xCNM100011
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents PrincipalRibbonPage As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents LicenseRibbonPage As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents SecurityRibbonPage As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents ProjectsRibbonPage As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents AdministrationRibbonPage As DevExpress.XtraBars.Ribbon.RibbonPage
     Friend WithEvents LicenseRibbonPageGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
     Friend WithEvents SecurityRibbonPageGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
     Friend WithEvents ProjectsRibbonPageGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup

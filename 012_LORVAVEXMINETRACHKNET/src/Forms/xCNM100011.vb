@@ -81,7 +81,7 @@ Public Class xCNM100011
                     End Using
                 Case LicenseKeyProjectBarButtonItem.Name
                     Using Forma As New CC120010
-                        Forma.ShowDialog(Me)
+                        If Forma.ShowDialog(Me) = DialogResult.OK Then ProjectInfo = LicenseServiceProxy.GetProject(Forma.SelectedProject)
                     End Using
                 Case SecurityCodeBarButtonItem.Name
                     Using Forma As New xCNC160010 With {.LicenseInfo = LicenseInfo, .LicenseServiceProxy = LicenseServiceProxy}
@@ -117,9 +117,17 @@ Public Class xCNM100011
                         Forma.ShowDialog(Me)
                     End Using
                 Case InstallMinetraBarButtonItem.Name
+                    Dim OpenAdminProjects As Boolean
                     Using Forma As New xCNC300010 With {.LicenseInfo = LicenseInfo, .LicenseServiceProxy = LicenseServiceProxy}
                         Forma.ShowDialog(Me)
+                        OpenAdminProjects = Forma.OpenAdminProjects
                     End Using
+                    ' The installation asks whether the project administration opens afterwards.
+                    If OpenAdminProjects Then
+                        Using Forma As New xCNC180010 With {.LicenseInfo = LicenseInfo, .AdminMode = AdminMode, .UserLogin = My.Application.UserLogin, .LicenseServiceProxy = LicenseServiceProxy}
+                            Forma.ShowDialog(Me)
+                        End Using
+                    End If
                 Case LicenseAdmBarButtonItem.Name
                     Using Forma As New frmMenu02
                         Forma.ShowDialog(Me)

@@ -131,7 +131,7 @@ Partial Class MyApplication
 
             End Using
         Catch ex As Exception
-            MessageBox.Show($"VerifyTables: {ex.Message}")
+            MessageBox.Show($"ExecuteProductForm: {ex.Message}")
 
         End Try
     End Sub

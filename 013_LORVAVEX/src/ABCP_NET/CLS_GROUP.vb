@@ -90,7 +90,7 @@ Namespace ABCP_NET
             Dim book As CoreFoundation.eBOOK.BusinessLayer.CLS_Book = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book
             Dim bookdata As CoreFoundation.eBook.EntityObjects.CLS_BookInfo = book.GetBook(bookName)
 
-            If bookdata.Id > 0 Then
+            If bookdata IsNot Nothing AndAlso bookdata.Id > 0 Then
                 ' The row is read back by name so the book receives the values as stored.
                 sqlTmp = "select * from dbGroups where group_name='" & Replace(Clave, "'", "''") & "';"
                 data.SetDataAdapter_(sqlTmp)
@@ -197,7 +197,7 @@ Namespace ABCP_NET
 
             ' The whole table is sent in one call to refresh the book. Nothing happens if the book
             ' is not found.
-            If bookdata.Id > 0 Then
+            If bookdata IsNot Nothing AndAlso bookdata.Id > 0 Then
                 sqlTmp = "select * from dbGroups;"
                 data.SetDataAdapter_(sqlTmp)
                 data.DataAdapter.Fill(dt)

@@ -44,7 +44,7 @@ Namespace ABCP_NET
 
             ' The book copy is written only when the book is found and an ID came back. The header
             ' table name is taken from the book info.
-            If bookdata.Id > 0 And recID > 0 Then
+            If bookdata IsNot Nothing AndAlso bookdata.Id > 0 And recID > 0 Then
                 sqlTmp = "select * from dbTabPuess where id=" & recID & ";"
                 data.SetDataAdapter_(sqlTmp)
                 data.DataAdapter.Fill(dt)
@@ -83,7 +83,7 @@ Namespace ABCP_NET
             Dim book As CoreFoundation.eBOOK.BusinessLayer.CLS_Book = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book
             Dim bookdata As CoreFoundation.eBook.EntityObjects.CLS_BookInfo = book.GetBook(bookName)
 
-            If bookdata.Id > 0 Then
+            If bookdata IsNot Nothing AndAlso bookdata.Id > 0 Then
                 ' The row is read back by key so the book gets the values as stored.
                 sqlTmp = "select * from dbTabPuess where cvepuess='" & Replace(Clave, "'", "''") & "';"
                 data.SetDataAdapter_(sqlTmp)
@@ -164,7 +164,7 @@ Namespace ABCP_NET
 
             ' All positions are sent in one call to refresh the book. Nothing happens if the book
             ' is not found.
-            If bookdata.Id > 0 Then
+            If bookdata IsNot Nothing AndAlso bookdata.Id > 0 Then
                 sqlTmp = "select * from dbTabPuess;"
                 data.SetDataAdapter_(sqlTmp)
                 data.DataAdapter.Fill(dt)

@@ -58,7 +58,7 @@ Public Class CLS_USUARIO
             Dim bookType = New MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Book
             Dim book As MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo = bookType.GetBook(bookName)
 
-            If book.Id > 0 And tmp > 0 Then
+            If book IsNot Nothing AndAlso book.Id > 0 And tmp > 0 Then
                 QueryString = String.Format("select * from dbTabPass where id={0};", tmp)
 
                 datax.SetDataAdapter_(QueryString)
@@ -118,7 +118,7 @@ Public Class CLS_USUARIO
             Dim bookType = New MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Book
             Dim book As MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo = bookType.GetBook(bookName)
 
-            If book.Id > 0 Then
+            If book IsNot Nothing AndAlso book.Id > 0 Then
                 QueryString = String.Format("select * from dbTabPass where INICPW='{0}';", SqlText(m_INICIALES))
                 datax.SetDataAdapter_(QueryString)
                 datax.DataAdapter.Fill(tmpdt)
@@ -279,7 +279,7 @@ Public Class CLS_USUARIO
             Dim bookType = New MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Book
             Dim book As MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo = bookType.GetBook(bookName)
 
-            If book.Id > 0 Then
+            If book IsNot Nothing AndAlso book.Id > 0 Then
                 QueryString = "select * from dbTabPass where id=" & m_ID.ToString & ";"
                 datax.SetDataAdapter_(QueryString)
                 datax.DataAdapter.Fill(tmpdt)
@@ -306,7 +306,7 @@ Public Class CLS_USUARIO
             Dim bookType = New MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Book
             Dim book As MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo = bookType.GetBook(bookName)
 
-            If book.Id > 0 Then
+            If book IsNot Nothing AndAlso book.Id > 0 Then
                 QueryString = "select * from dbTabPass;"
 
                 datax.SetDataAdapter_(QueryString)

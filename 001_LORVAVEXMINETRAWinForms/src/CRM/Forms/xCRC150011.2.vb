@@ -63,7 +63,7 @@ Partial Public Class xCRC150011
     ''' <summary>
     ''' Execute action controls after form is active. It's used to specific branches of client data.
     ''' </summary>
-    Private Sub ClientEditForm_Activated(sender As Object, e As EventArgs)
+    Private Sub ClientEditForm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         ' bStart is cleared before the setup runs, so the setup runs only on the first activation.
         ' If it throws, later activations do not retry it.
         If bStart Then

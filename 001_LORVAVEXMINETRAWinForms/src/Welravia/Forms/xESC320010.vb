@@ -353,13 +353,13 @@ Public Class xESC320010
 
                     If m_objConfig IsNot Nothing Then
                         Select Case m_objConfig.BackupFrecuency
-                            Case CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo.backupsFrecuency.Never
+                            Case CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo.backupsFrecuency.Nunca
                                 Me.descriptionLabelControl.Text = "No se realizara el respaldo de la base de datos cada vez que se instale un producto."
 
-                            Case CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo.backupsFrecuency.Always
+                            Case CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo.backupsFrecuency.Siempre
                                 Me.descriptionLabelControl.Text = "Se realizara el respaldo de la base de datos cada vez que se instale un producto."
 
-                            Case CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo.backupsFrecuency.OnlyOneAday
+                            Case CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo.backupsFrecuency.PorDia
                                 Me.descriptionLabelControl.Text = "Se realizara el respaldo de la base de datos solo si no se ha realizado uno en el dia."
                         End Select
                     End If

@@ -743,7 +743,7 @@ Public Class BookHeaderXtraUserControl
                         Dim procInfo As CLS_ProceduresDbInfo = objectsDb.GetEntityObjects(m_Book.IdObjetoObligatorio)
 
                         If procInfo IsNot Nothing AndAlso procInfo.Id > 0 Then
-                            Dim newButtom As New CLS_ButtonInfo() With {.MinetraOptionType = CLS_OptionTypeInfo.eMinetraElement.StoredProcedure, _
+                            Dim newButtom As New CLS_ButtonInfo() With {.MinetraOptionType = CLS_OptionTypeInfo.eMinetraElement.Procedimiento, _
                                                                 .Description = procInfo.Description,
                                                                 .OptionTypeId = procInfo.Id, _
                                                                 .ProcessType = CLS_ButtonInfo.eType.Stored, _

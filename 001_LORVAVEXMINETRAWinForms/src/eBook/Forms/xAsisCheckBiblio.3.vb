@@ -113,7 +113,7 @@ Partial Class xAsisCheckBiblio
                         'FILTROS 
                         For i1 = 0 To TempGridCheckMarksSelectionBooks.SelectedCount - 1 Step 1
                             Dim BookId As Integer = CType(TempGridCheckMarksSelectionBooks.GetSelectedRow(i1), DataRowView)("CVE_BLOQ").ToString.Trim
-                            Dim bl As New CLS_Book
+                            Dim bl As New CoreFoundation.eBook.BusinessLayer.CLS_Book
                             Dim biU2 As CLS_BookInfo = bl.GetBook(BookId)
 
                             For fil = 0 To GridView_Filtros.DataRowCount - 1 Step 1
@@ -149,7 +149,7 @@ Partial Class xAsisCheckBiblio
                     If Tipo <> "F4" Then
                         For i4 = 0 To TempGridCheckMarksSelectionBooks.SelectedCount - 1 Step 1
                             Dim BookId As Integer = CType(TempGridCheckMarksSelectionBooks.GetSelectedRow(i4), DataRowView)("CVE_BLOQ").ToString.Trim
-                            Dim bl As New CLS_Book
+                            Dim bl As New CoreFoundation.eBook.BusinessLayer.CLS_Book
                             Dim biU2 As CLS_BookInfo = bl.GetBook(BookId)
                             Dim dt As New DataTable
                             dt.Columns.Add("cve_doc")
@@ -203,7 +203,7 @@ Partial Class xAsisCheckBiblio
                     If Tipo <> "Reportes" Then
                         For i3 = 0 To TempGridCheckMarksSelectionBooks.SelectedCount - 1 Step 1
                             Dim BookId As Integer = CType(TempGridCheckMarksSelectionBooks.GetSelectedRow(i3), DataRowView)("CVE_BLOQ").ToString.Trim
-                            Dim bl As New CLS_Book
+                            Dim bl As New CoreFoundation.eBook.BusinessLayer.CLS_Book
                             Dim biU2 As CLS_BookInfo = bl.GetBook(BookId)
                             For Filas = 0 To GridView_reportes.DataRowCount - 1 Step 1
 
@@ -440,7 +440,7 @@ Partial Class xAsisCheckBiblio
                             Dim Bookid As Integer = CargarBookID(CType(GridViewBooks.GetRowCellValue(j, "cve_bloq"), Integer))
                             Dim NombreBoook As String = CType(GridViewBooks.GetRowCellValue(j, "nom_largo"), String)
 
-                            Dim b As New CLS_Book
+                            Dim b As New CoreFoundation.eBook.BusinessLayer.CLS_Book
                             Dim bI As CLS_BookInfo = b.GetBook(Bookid)
                             If bI.TemplateId = Plantilla And Descripcion = NombreBoook Then
                                 TempGridCheckMarksSelectionBooks.SelectRow(ContadorV, True)
@@ -571,7 +571,7 @@ Partial Class xAsisCheckBiblio
                             Dim Bookid As Integer = CargarBookID(CType(GridViewBooks.GetRowCellValue(j, "cve_bloq"), Integer))
                             Dim NombreBoook As String = CType(GridViewBooks.GetRowCellValue(j, "nom_largo"), String)
 
-                            Dim b As New CLS_Book
+                            Dim b As New CoreFoundation.eBook.BusinessLayer.CLS_Book
                             Dim bI As CLS_BookInfo = b.GetBook(Bookid)
                             If Plantilla = bI.TemplateId And Descripcion = NombreBoook Then
                                 TempGridCheckMarksSelectionBooks.SelectRow(Contador, True)

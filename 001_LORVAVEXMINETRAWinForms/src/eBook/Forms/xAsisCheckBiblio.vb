@@ -59,7 +59,7 @@ Partial Public Class xAsisCheckBiblio
     ''' bEnableEvents is switched off during setup so that handlers guarded by it do nothing until
     ''' setup finishes.
     ''' </summary>
-    Private Sub xAsisCheckBiblio_Activated(sender As Object, e As EventArgs)
+    Private Sub xAsisCheckBiblio_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         If bStart Then
             bStart = False
             If bEnableEvents Then
@@ -207,7 +207,7 @@ Partial Public Class xAsisCheckBiblio
                         GridControl_Reportes.DataSource = dtReportesOrigen
 
                         LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString = ConnectionStringBiblioteca
-                        Dim bss As New CLS_SubSet
+                        Dim bss As New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_SubSet
 
                         dtSubconjuntosOrigen = bss.GetSimpleHelpTableActualizarProyectobyBiblioteca
                         GridControl_subconjunto.DataSource = dtSubconjuntosOrigen

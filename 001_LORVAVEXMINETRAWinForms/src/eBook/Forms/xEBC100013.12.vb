@@ -177,7 +177,7 @@ Partial Public Class xEBC100013
                     If dtCampos.Rows.Count > 0 Then
                         For Each row In dtCampos.Rows()
                             ' Columns for which isReservedName is true are left out of the list.
-                            If Not ModFunciones.isReservedName(row("COLUMN_NAME").ToString.Trim) Then
+                            If Not CoreFoundation.eBook.ModFunciones.isReservedName(row("COLUMN_NAME").ToString.Trim) Then
                                 ITEM = New CLS_ListViewItem(False)
                                 ITEM.Descripcion = row("COLUMN_NAME").Trim
                                 ITEM.ID_Datos = 0

@@ -154,7 +154,7 @@ Partial Public Class xEBC100013
                 ' new template it copies these tables to the new key.
                 If Not esVista_ Then
                     dtCommonConfig = CoreFoundation.eBook.CLS_CONFIGIMPORTEXCEL.getConfigTable2(txttipodoc.Text)
-                    dtImportConfig = CoreFoundation.eBook.CLS_EXCEL_IMPORT_CNF.getConfigInfo(txttipodoc.Text)
+                    dtImportConfig = CoreFoundation.eBook.BusinessLayer.CLS_EXCEL_IMPORT_CNF.getConfigInfo(txttipodoc.Text)
                 End If
             Else
                 ' With no matching row, modificar is False, so the next save inserts a new
@@ -476,7 +476,7 @@ Partial Public Class xEBC100013
                 ' Find_doc is copied to that key.
                 claveNueva = Agregar()
                 CoreFoundation.eBook.CLS_CONFIGIMPORTEXCEL.replaceConfigInfo(claveNueva, dtCommonConfig)
-                CoreFoundation.eBook.CLS_EXCEL_IMPORT_CNF.replaceConfigInfo(claveNueva, dtImportConfig)
+                CoreFoundation.eBook.BusinessLayer.CLS_EXCEL_IMPORT_CNF.replaceConfigInfo(claveNueva, dtImportConfig)
                 MessageBox.Show("Documento grabado exitosamente con clave " & claveNueva, "Documento Guardado", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ' nombreBook is set only on the insert path, so the create-book question below is
                 ' asked only for new templates.

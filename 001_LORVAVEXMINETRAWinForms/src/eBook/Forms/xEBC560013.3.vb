@@ -238,7 +238,7 @@ Namespace eBOOK.Forms
                                                     Dim ReportParameters As List(Of CLS_ReportQuestionInfo) = New List(Of CLS_ReportQuestionInfo)
 
                                                     'Reportes contables - toma de parametros
-                                                    If CurrentButtonInfo.MinetraOptionType = CLS_OptionTypeInfo.eMinetraElement.Report Then
+                                                    If CurrentButtonInfo.MinetraOptionType = CLS_OptionTypeInfo.eMinetraElement.Reporte Then
                                                         Dim ReportBal As New CLS_ReportBAL
                                                         ReportParameters = ReportBal.GetReportVariables(CurrentButtonInfo.OptionTypeId)
 

@@ -309,7 +309,7 @@ Namespace eBOOK.Forms
                     SetProgramMessage("Cargando los parametros...")
                     Dim CurrentParameters() As String
 
-                    If ProcessButtonInfo.ProcessType = eType.EXE Then
+                    If ProcessButtonInfo.ProcessType = eType.ExecutableFile Then
                         ' Parameters are split on single spaces, and doubled spaces yield empty
                         ' items, which are skipped below. A null ExeParameters or
                         ' MinetraParameters throws here and the click does nothing.

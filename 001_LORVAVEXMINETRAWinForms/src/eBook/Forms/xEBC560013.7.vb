@@ -67,7 +67,7 @@ Namespace eBOOK.Forms
 
                     SubSetGridView.BestFitColumns()
                     'cargar el datatable con la información de historial de firmas
-                    dt = If(m_CicloFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.WorkFlow, PasosFlujoDeTrabajoBAL.GetEntityObject_dt(m_CicloFirmasInfo.Id), BalPasosFlujoDeTrabajo.GetEntityObjects(m_CicloFirmasInfo.Id))
+                    dt = If(m_CicloFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo, PasosFlujoDeTrabajoBAL.GetEntityObject_dt(m_CicloFirmasInfo.Id), BalPasosFlujoDeTrabajo.GetEntityObjects(m_CicloFirmasInfo.Id))
 
 
                     If (Not dt Is Nothing) Then
@@ -75,7 +75,7 @@ Namespace eBOOK.Forms
                         ' modificar las columnas de fecha de firma y fecha visto para que se desplieguen con formato de fecha-time con sus componentes
                         For Each row As DataRow In dt.Rows
                             'obtener el identificador dinámico del acuse del usuario
-                            idCampo = CType(row(If(m_CicloFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.WorkFlow, "ClavePaso", "Clave")), String)
+                            idCampo = CType(row(If(m_CicloFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo, "ClavePaso", "Clave")), String)
                             SubSetGridView.Columns(idCampo & "_FechaVisto").DisplayFormat.FormatType = FormatType.DateTime
                             ' "h:mm:ss tt" uses a 12-hour clock with a culture-dependent AM/PM
                             ' marker. For example 14:05:09 shows as "2:05:09 PM" in an English
@@ -470,7 +470,7 @@ Namespace eBOOK.Forms
             Else
                 'Si el ciclo de firmas es por Flujo, se busca la permisología del grupo en turno para determinar
                 'si es digitalizador para entonces poner el check y poder cargar los archivos
-                If Me.m_CicloFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.WorkFlow Then
+                If Me.m_CicloFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo Then
                     Dim PermisoDigitalizador As Integer = 0
                     Dim PasosFlujoDeTrabajoBAL As New CLS_PasosFlujoDeTrabajoBAL
                     Dim PermisosFlujoDeTrabajoInfo As New CLS_PasosFlujoDeTrabajoInfo

@@ -12,7 +12,7 @@ Namespace eBook.Forms
 Public Class xEBC580012
 
 #Region "Declarations"
-    Private m_SubsetBAL As New CLS_SubSet
+    Private m_SubsetBAL As New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_SubSet
     Private m_Subset As CLS_SubsetInfo
 #End Region
 
@@ -51,7 +51,7 @@ Public Class xEBC580012
                     Dim sourceTypeList As String()
                     Dim sourceTypeItem As String
 
-                    Me.m_SubsetBAL = New CLS_SubSet                          'Instancia BAL de subconjunto
+                    Me.m_SubsetBAL = New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_SubSet                          'Instancia BAL de subconjunto
                     sourceTypeList = [Enum].GetNames(GetType(CLS_SubsetInfo.eSubSetSourceType))
                     For Each sourceTypeItem In sourceTypeList
                         Me.SourceTypeComboBoxEdit.Properties.Items.Add(sourceTypeItem)

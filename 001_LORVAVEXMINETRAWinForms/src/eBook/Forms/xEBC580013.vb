@@ -90,7 +90,7 @@ Partial Public Class xEBC580013
             FormNameBarStaticItem.Caption = Name
 
             ' Inicializar el componente de acceso a datos
-            m_SubsetBAL = New CLS_SubSet()
+            m_SubsetBAL = New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_SubSet()
 
             ' Enum.GetNames returns names ordered by value. The SelectedIndex assignments below
             ' and the Table comparison in SourceTypeComboBoxEdit_SelectedIndexChanged treat the

@@ -41,7 +41,7 @@ Public Class xEBC590011
                     SubsetGridView.ShowFindPanel()
 
                     '-- CARGAR LISTA DE SUBCONJUNTOS --
-                    Dim olSubset As New CLS_SubSet
+                    Dim olSubset As New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_SubSet
                     SubsetGridControl.DataSource = olSubset.FindBy _
                     (New CLS_SubsetInfo)
 
@@ -83,7 +83,7 @@ Public Class xEBC590011
 
                     If voForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
                         '-- CARGAR LISTA DE SUBCONJUNTOS --
-                        Dim olSubset As New CLS_SubSet
+                        Dim olSubset As New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_SubSet
                         SubsetGridControl.DataSource = olSubset.FindBy _
                         (New CLS_SubsetInfo)
                     End If
@@ -127,7 +127,7 @@ Public Class xEBC590011
 
                     If voForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
                         '-- CARGAR LISTA DE SUBCONJUNTOS --
-                        Dim olSubset As New CLS_SubSet
+                        Dim olSubset As New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_SubSet
                         SubsetGridControl.DataSource = olSubset.FindBy _
                         (New CLS_SubsetInfo)
                     End If
@@ -172,7 +172,7 @@ Public Class xEBC590011
 
                     If ldResult = DialogResult.Yes Then
                         '-- CASO FAVORABLE --
-                        Dim olSubset As New CLS_SubSet
+                        Dim olSubset As New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_SubSet
 
                         ' The grid is reloaded only when at least one row was deleted.
                         Dim nAffectedRows As Integer = olSubset.Delete(nSubsetId)
@@ -218,7 +218,7 @@ Public Class xEBC590011
                 Dim SubsetInfo As CLS_SubsetInfo = _
                     CType(SubsetGridView.GetFocusedRow, CLS_SubsetInfo)
 
-                Dim subsetService As New CLS_SubSet
+                Dim subsetService As New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_SubSet
                 ' Processes are fetched only when the row has none yet.
                 If SubsetInfo.Processes Is Nothing Then _
                 SubsetInfo.Processes = subsetService.GetSubsetProcessList(SubsetInfo.Id)

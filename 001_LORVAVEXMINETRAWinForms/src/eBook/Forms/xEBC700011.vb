@@ -12,7 +12,7 @@ Namespace eBook.Forms
 ''' </summary>
 Public Class xEBC700011
 
-    Private CubeBAL As CLS_OLAPCube
+    Private CubeBAL As CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_OLAPCube
     ''' <summary>
     ''' It can be set before the form loads. Load fetches it only when it is still Nothing, and the
     ''' same table is passed to every edit dialog.
@@ -151,7 +151,7 @@ Public Class xEBC700011
 
         Me.Cursor = Cursors.WaitCursor
         Try
-            CubeBAL = New CLS_OLAPCube
+            CubeBAL = New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_OLAPCube
             SetProgramMessage("Obteniendo la configuración de cubos configurados...")
             OLAPCubesGridControl.DataSource = CubeBAL.FindBy(New CLS_OLAPCubeInfo)
             SetProgramMessage("Obteniendo origenes de datos disponibles...")

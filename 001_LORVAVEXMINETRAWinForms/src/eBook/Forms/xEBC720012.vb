@@ -24,7 +24,7 @@ Public Class xEBC720012
     ''' Objeto sobre el cual se obtienen los elementos del cubo
     ''' </summary>
     Private OLAPCube As CLS_OLAPCubeInfo
-    Private CubeBAL As CLS_OLAPCube
+    Private CubeBAL As CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_OLAPCube
     Private m_ReportConfiguration As CLS_ReportInfo
     ''' <summary>
     ''' Must be set before the form is first activated, because it is read only then.
@@ -76,7 +76,7 @@ Public Class xEBC720012
                             SplashScreenManager1.SetWaitFormDescription("Cargando la configuración del cubo...")
                         End If
 
-                        CubeBAL = New CLS_OLAPCube
+                        CubeBAL = New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_OLAPCube
                         OLAPCube = CubeBAL.GetEntityObject(OLAPCubeId, True)
 
                         ' If the cube is not found, the form stays empty and no message is shown.

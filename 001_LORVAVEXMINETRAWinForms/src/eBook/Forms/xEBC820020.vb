@@ -301,7 +301,7 @@ Public Class xEBC820020
         If Me.AdditionalGridView.GetFocusedRow IsNot Nothing Then
             Using xfrm = New xEBC570011
                 ' ProgramSec receives the name of the enum member as text, not its numeric value.
-                xfrm.ProgramSec = [Enum].GetName(GetType(CLS_EmailTemplateInfo.MailTypes), CLS_EmailTemplateInfo.MailTypes.IntegratorConfig)
+                xfrm.ProgramSec = [Enum].GetName(GetType(CLS_EmailTemplateInfo.MailTypes), CLS_EmailTemplateInfo.MailTypes.Integrador)
                 xfrm.IdSec = CType(Me.AdditionalGridView.GetFocusedRowCellValue(Me.IdGridColumn), Integer)
                 xfrm.ShowDialog()
             End Using

@@ -28,7 +28,7 @@ Namespace eBook.Forms
             Dim templateBL As New CLS_EmailTemplate
             ' Only Business templates whose IdSec matches this integrator configuration are
             ' listed. No result, or an empty list, adds no buttons.
-            Dim templates As List(Of CLS_EmailTemplateInfo) = templateBL.FindBy(New CLS_EmailTemplateInfo With {.IdSec = IntegradorConfig.Id, .ProgramSec = CLS_EmailTemplateInfo.MailTypes.Business.ToString})
+            Dim templates As List(Of CLS_EmailTemplateInfo) = templateBL.FindBy(New CLS_EmailTemplateInfo With {.IdSec = IntegradorConfig.Id, .ProgramSec = CLS_EmailTemplateInfo.MailTypes.Integrador.ToString})
             If templates IsNot Nothing AndAlso templates.Count > 0 Then
                 For Each template As CLS_EmailTemplateInfo In templates
                     Dim bar As New DevExpress.XtraBars.BarButtonItem

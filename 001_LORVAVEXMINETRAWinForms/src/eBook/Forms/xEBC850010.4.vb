@@ -16,9 +16,9 @@ Partial Public Class xEBC850010
 
     Private Sub FireDocumentSelectionChanged()
         Try
-            Dim DelegateName As String = GetDelegateNameForEvent(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.DocumentSelectionChanged)
+            Dim DelegateName As String = GetDelegateNameForEvent(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.AlSeleccionarDocumentoExistente)
             Dim evInfo As New CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo
-            evInfo = GetEventHandler(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.DocumentSelectionChanged)
+            evInfo = GetEventHandler(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.AlSeleccionarDocumentoExistente)
             ' Errors from the lookup or the handler are shown to the user and not rethrown.
             If String.IsNullOrEmpty(DelegateName) = False Then BookEventHandlers.ExecuteHandler(Me, DelegateName, evInfo.InParameters, evInfo.OutParameters)
         Catch ex As Exception
@@ -32,9 +32,9 @@ Partial Public Class xEBC850010
     ''' </summary>
     Private Function FireBeforeSavingDocument() As Boolean
 
-        Dim DelegateName As String = GetDelegateNameForEvent(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.BeforeSavingDocument)
+        Dim DelegateName As String = GetDelegateNameForEvent(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.AlIntentarGuardarDocumento)
         Dim evInfo As New CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo
-        evInfo = GetEventHandler(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.BeforeSavingDocument)
+        evInfo = GetEventHandler(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.AlIntentarGuardarDocumento)
         ' With no handler configured, True is returned so the save goes ahead. Otherwise the
         ' handler's result is returned to the caller.
         If String.IsNullOrEmpty(DelegateName) = False Then Return BookEventHandlers.ExecuteHandler(Me, DelegateName, evInfo.InParameters, evInfo.OutParameters) Else Return True
@@ -44,9 +44,9 @@ Partial Public Class xEBC850010
     Private Sub FireNewDocumentCreating()
 
         Try
-            Dim DelegateName As String = GetDelegateNameForEvent(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.NewDocumentCreating)
+            Dim DelegateName As String = GetDelegateNameForEvent(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.AlCrearDocumentoNuevo)
             Dim evInfo As New CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo
-            evInfo = GetEventHandler(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.NewDocumentCreating)
+            evInfo = GetEventHandler(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.AlCrearDocumentoNuevo)
             If String.IsNullOrEmpty(DelegateName) = False Then BookEventHandlers.ExecuteHandler(Me, DelegateName, evInfo.InParameters, evInfo.OutParameters)
         Catch ex As Exception
             MessageBox.Show(String.Format("FireNewDocumentCreating: {0}", ex.Message))
@@ -55,9 +55,9 @@ Partial Public Class xEBC850010
 
     Private Sub FireAfterDocumentIsSaved()
         Try
-            Dim DelegateName As String = GetDelegateNameForEvent(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.DocumentSavedAfter)
+            Dim DelegateName As String = GetDelegateNameForEvent(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.DespuesDeGuardarDocumento)
             Dim evInfo As New CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo
-            evInfo = GetEventHandler(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.DocumentSavedAfter)
+            evInfo = GetEventHandler(CoreFoundation.eBook.EntityObjects.InternalBooks.BookSpecialEventInfo.eEventType.DespuesDeGuardarDocumento)
             If String.IsNullOrEmpty(DelegateName) = False Then BookEventHandlers.ExecuteHandler(Me, DelegateName, evInfo.InParameters, evInfo.OutParameters)
         Catch ex As Exception
             MessageBox.Show(String.Format("FireAfterDocumentIsSaved: {0}", ex.Message))

@@ -120,7 +120,7 @@ Partial Public Class xEBC850010
 
 #End Region
 
-    Private Sub ClientEditForm_Activated(sender As Object, e As EventArgs)
+    Private Sub ClientEditForm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         ' bStart is cleared first, so later activations, including any raised while the form
         ' loads, never rebuild the form.
         If bStart Then

@@ -110,7 +110,7 @@ Namespace eBOOK.Forms
 
 #Region "Form Events"
 
-    Private Sub xEBD480010_Activated(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub xEBD480010_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
       If Not WasActivate Then
         SetProgramMessage("Seleccione el reporte para el origen de datos")
         Try

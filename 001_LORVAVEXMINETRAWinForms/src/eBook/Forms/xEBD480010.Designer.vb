@@ -2,6 +2,100 @@ Namespace eBOOK.Forms
 Partial Class xEBD480010
     Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
+    ''' <summary>
+    ''' The dashboard designer filling the client panel, and its Home page: the Minetra group (pick a
+    ''' report as data source, save and apply) and the file group (new, open, save).
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.DashboardDesigner1 = New DevExpress.DashboardWin.DashboardDesigner()
+        Me.DashboardBarController1 = New DevExpress.DashboardWin.Bars.DashboardBarController()
+        Me.HomeRibbonPage1 = New DevExpress.DashboardWin.Bars.HomeRibbonPage()
+        Me.MinetraRibbonPageGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
+        Me.MinetraReportBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
+        Me.SaveAndApplyBarButtonItem1 = New DevExpress.XtraBars.BarButtonItem()
+        Me.FileRibbonPageGroup1 = New DevExpress.DashboardWin.Bars.FileRibbonPageGroup()
+        Me.FileNewBarItem1 = New DevExpress.DashboardWin.Bars.FileNewBarItem()
+        Me.FileOpenBarItem1 = New DevExpress.DashboardWin.Bars.FileOpenBarItem()
+        Me.FileSaveBarItem1 = New DevExpress.DashboardWin.Bars.FileSaveBarItem()
+        CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ClientPanel, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ClientPanel.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'RibbonControl
+        '
+        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.MinetraReportBarButtonItem, Me.SaveAndApplyBarButtonItem1, Me.FileNewBarItem1, Me.FileOpenBarItem1, Me.FileSaveBarItem1})
+        Me.RibbonControl.Pages.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPage() {Me.HomeRibbonPage1})
+        '
+        'ClientPanel
+        '
+        Me.ClientPanel.Controls.Add(Me.DashboardDesigner1)
+        '
+        'DashboardDesigner1
+        '
+        Me.DashboardDesigner1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DashboardDesigner1.Name = "DashboardDesigner1"
+        Me.DashboardDesigner1.TabIndex = 0
+        '
+        'DashboardBarController1
+        '
+        Me.DashboardBarController1.Control = Me.DashboardDesigner1
+        '
+        'HomeRibbonPage1
+        '
+        Me.HomeRibbonPage1.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.MinetraRibbonPageGroup, Me.FileRibbonPageGroup1})
+        Me.HomeRibbonPage1.Name = "HomeRibbonPage1"
+        Me.HomeRibbonPage1.Text = "Inicio"
+        '
+        'MinetraRibbonPageGroup
+        '
+        Me.MinetraRibbonPageGroup.ItemLinks.Add(Me.MinetraReportBarButtonItem)
+        Me.MinetraRibbonPageGroup.ItemLinks.Add(Me.SaveAndApplyBarButtonItem1)
+        Me.MinetraRibbonPageGroup.Name = "MinetraRibbonPageGroup"
+        Me.MinetraRibbonPageGroup.Text = "Minetra"
+        '
+        'MinetraReportBarButtonItem
+        '
+        Me.MinetraReportBarButtonItem.Caption = "Reporte Minetra"
+        Me.MinetraReportBarButtonItem.Name = "MinetraReportBarButtonItem"
+        Me.MinetraReportBarButtonItem.RibbonStyle = DevExpress.XtraBars.Ribbon.RibbonItemStyles.Large
+        '
+        'SaveAndApplyBarButtonItem1
+        '
+        Me.SaveAndApplyBarButtonItem1.Caption = "Guardar y aplicar"
+        Me.SaveAndApplyBarButtonItem1.Name = "SaveAndApplyBarButtonItem1"
+        Me.SaveAndApplyBarButtonItem1.RibbonStyle = DevExpress.XtraBars.Ribbon.RibbonItemStyles.Large
+        '
+        'FileRibbonPageGroup1
+        '
+        Me.FileRibbonPageGroup1.ItemLinks.Add(Me.FileNewBarItem1)
+        Me.FileRibbonPageGroup1.ItemLinks.Add(Me.FileOpenBarItem1)
+        Me.FileRibbonPageGroup1.ItemLinks.Add(Me.FileSaveBarItem1)
+        Me.FileRibbonPageGroup1.Name = "FileRibbonPageGroup1"
+        Me.FileRibbonPageGroup1.Text = "Archivo"
+        Me.FileNewBarItem1.Caption = "Nuevo"
+        Me.FileNewBarItem1.Name = "FileNewBarItem1"
+        Me.FileOpenBarItem1.Caption = "Abrir"
+        Me.FileOpenBarItem1.Name = "FileOpenBarItem1"
+        Me.FileSaveBarItem1.Caption = "Guardar"
+        Me.FileSaveBarItem1.Name = "FileSaveBarItem1"
+        '
+        'xEBD480010
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.ClientSize = New System.Drawing.Size(1000, 650)
+        Me.Name = "xEBD480010"
+        Me.Text = "Diseñador de tableros"
+        CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ClientPanel, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ClientPanel.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+
     Friend WithEvents DashboardDesigner1 As DevExpress.DashboardWin.DashboardDesigner
     Friend WithEvents DashboardBackstageViewControl1 As DevExpress.DashboardWin.Bars.DashboardBackstageViewControl
     Friend WithEvents BackstageViewClientControl1 As DevExpress.XtraBars.Ribbon.BackstageViewClientControl

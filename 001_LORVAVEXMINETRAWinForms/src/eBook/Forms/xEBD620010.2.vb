@@ -63,7 +63,7 @@ Partial Public Class xEBD620010
         End Try
     End Sub
 
-    Private Sub xEBD620010_Activated(sender As Object, e As EventArgs)
+    Private Sub xEBD620010_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         ' Activated fires each time the form regains focus, and the flag limits loading to the
         ' first time. The flag is cleared before loading, so a failed load is not tried again on a
         ' later activation.

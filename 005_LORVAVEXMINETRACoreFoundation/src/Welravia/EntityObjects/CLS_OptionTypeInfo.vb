@@ -41,6 +41,17 @@ Public Class CLS_OptionTypeInfo
         Integrador
         Procedimiento
         ListaDeTareas
+        ''' <summary>Control panel (Tablero); it and the members after it number from 9 on.</summary>
+        Tablero
+        ''' <summary>A book opened with the values of the button's Minetra parameters (BookFile, Template, Plantilla).</summary>
+        BookFile
+        Template
+        Plantilla
+        EXE
+        SqlExec
+        ProcessBook
+        ZOOM
+        DESCARGAS
     End Enum
 
     Private m_Id As Integer

@@ -80,6 +80,17 @@ Namespace eBook.BusinessLayer
             End Set
         End Property
 
+        ''' <summary>
+        ''' The workspace's book (its header table is TAB_ENC); read on first use for Id.
+        ''' </summary>
+        Public ReadOnly Property Book As CLS_BLOQUE
+            Get
+                If m_Book Is Nothing AndAlso Me.Id > 0 Then m_Book = New CLS_BLOQUE(Me.Id)
+                Return m_Book
+            End Get
+        End Property
+        Private m_Book As CLS_BLOQUE
+
         Public Sub New()
             'nothing
         End Sub

@@ -13,6 +13,9 @@ Public Class CLS_CicloDeFirmasInfo
 		Mancomunada = 0
 		Jerarquica = 1
 		FlujoDeTrabajo = 2
+		''' <summary>The signer is chosen by user; ByUsuario_ByGrupo loads only the groups of the signing user's initials.</summary>
+		ByUsuario = 3
+		ByUsuario_ByGrupo = 4
 	End Enum
 	Public Sub New()
 	End Sub

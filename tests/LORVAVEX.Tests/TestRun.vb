@@ -1,0 +1,36 @@
+Imports System.Reflection
+Imports Xunit.Abstractions
+Imports Xunit.Sdk
+
+<Assembly: Xunit.TestFramework("LORVAVEX.Tests.TestRun", "LORVAVEX.Tests")>
+
+''' <summary>
+''' The test run: xunit's own framework, plus a watch that closes a message box which the code under test
+''' left open for more than a few seconds (a modal box would otherwise stop the run under Xvfb).
+''' Its text goes to the console, so that the test that showed it can be found.
+''' </summary>
+Public Class TestRun
+    Inherits XunitTestFramework
+
+    Private Shared ReadOnly Watch As New Threading.Timer(AddressOf CloseLeftBoxes, Nothing, 3000, 3000)
+    Private Shared Seen As New List(Of Form)
+
+    Public Sub New(ByVal Sink As IMessageSink)
+        MyBase.New(Sink)
+    End Sub
+
+    Private Shared Sub CloseLeftBoxes(ByVal State As Object)
+        Try
+            Dim Boxes = Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList
+            For Each Box In Boxes.Where(Function(b) Seen.Contains(b))
+                Dim Text = Box.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box)
+                Console.WriteLine("Message box left open, closed: " & CStr(Text))
+                Box.BeginInvoke(New MethodInvoker(AddressOf Box.Close))
+            Next
+            Seen = Boxes
+        Catch ex As InvalidOperationException
+            ' The open forms changed while they were read: the next tick reads them again.
+        End Try
+    End Sub
+
+End Class
