@@ -94,8 +94,10 @@ Friend Class Session
         loginDatabase = catalog
     End Sub
 
+    ''' <summary>innodb_strict_mode off: a table may declare more nvarchar than fits in one InnoDB row (as SQL Server,
+    ''' whose rows hold the same columns in half the bytes, allows); long values of a row go off-page.</summary>
     Private Sub Setup()
-        Exec("SET NAMES utf8mb4 COLLATE utf8mb4_general_ci, sql_mode = '" & SqlMode & "'")
+        Exec("SET NAMES utf8mb4 COLLATE utf8mb4_general_ci, sql_mode = '" & SqlMode & "', innodb_strict_mode = 0")
     End Sub
 
     ''' <summary>A pooled connection taken again: a fresh session in the login database.</summary>
@@ -158,7 +160,7 @@ Friend Class Session
     ''' <summary>As SQL Server's error log: each request that ends in an error, with its text, on the standard error.</summary>
     Private Shared Sub LogRefusal(ex As Exception, text As String)
         Dim oneLine = System.Text.RegularExpressions.Regex.Replace(If(text, ""), "\s+", " ").Trim()
-        Console.Error.WriteLine("{0:HH:mm:ss} error: {1} :: {2}", Date.Now, ex.Message, If(oneLine.Length > 600, oneLine.Substring(0, 600) & " ...", oneLine))
+        Console.Error.WriteLine("{0:HH:mm:ss} error: {1} :: {2}", Date.Now, ex.Message, If(oneLine.Length > 3000, oneLine.Substring(0, 3000) & " ...", oneLine))
     End Sub
 
     ''' <summary>Cursors and table variables last one request (they are LOCAL to the batch).</summary>

@@ -2,7 +2,7 @@
 ' TOP n, ISNULL, GETDATE, LEN, CHARINDEX, CONVERT/CAST, + on strings, [brackets], dbo. and db..table,
 ' IDENTITY columns, @@IDENTITY, SCOPE_IDENTITY(), @@ROWCOUNT, the T-SQL column types with COLLATE,
 ' SELECT @v = ..., table hints, LIKE '[a-c]%' classes, table variables and table-valued functions in FROM,
-' INFORMATION_SCHEMA and sysobjects/syscolumns look-ups.
+' FULL OUTER JOIN of a table, INFORMATION_SCHEMA and sysobjects/syscolumns look-ups.
 ' What it does not know stays as written, so that MariaDB answers it with an error.
 Imports System.Globalization
 
@@ -93,8 +93,61 @@ Friend Class TSqlRewriter
         TopToLimit(out)
         SelectAssignments(out)
         Concatenations(out)
+        FullJoin(out)
         Return out
     End Function
+
+    ''' <summary>MariaDB has no FULL [OUTER] JOIN. SELECT ... FROM t a FULL JOIN u b ON c [joins] [WHERE w] becomes
+    ''' the rows of the LEFT JOIN, then (UNION ALL) those of the RIGHT JOIN whose u row matches no t row:
+    ''' ... RIGHT JOIN u b ON c [joins] WHERE (w) AND NOT EXISTS (SELECT 1 FROM t a WHERE c). Only with one table
+    ''' before the FULL JOIN and without grouping, ordering, limits or set operators; another form is refused.</summary>
+    Private Sub FullJoin(list As List(Of Tok))
+        Dim full = FindTop(list, 0, "FULL")
+        If full < 0 OrElse full + 1 >= list.Count OrElse Not list(full + 1).IsWord("OUTER", "JOIN") Then Return
+        Dim join = If(list(full + 1).IsWord("OUTER"), full + 2, full + 1)
+        Dim sel = -1
+        For k = 0 To full
+            If FindTop(list, k, "SELECT") = k Then sel = k
+        Next
+        Dim from = If(sel < 0, -1, FindTop(list, sel, "FROM"))
+        Dim [on] = FindTop(list, join, "ON")
+        Dim refuse = sel < 0 OrElse from < 0 OrElse from > full OrElse [on] < 0 OrElse FindTop(list, join, "FULL") >= 0 OrElse
+            FindTop(list, sel, "GROUP", "ORDER", "HAVING", "LIMIT", "UNION", "EXCEPT", "INTERSECT", "INTO") >= 0 OrElse
+            full - from - 1 < 1 OrElse full - from - 1 > 5 OrElse list.GetRange(from + 1, full - from - 1).Any(Function(t) t.IsP(",") OrElse t.IsP("("))
+        If refuse Then Throw TSqlException.Unsupported("FULL OUTER JOIN in this form")
+        ' The ON condition ends at the next join or at WHERE (LEFT/RIGHT followed by "(" are functions).
+        Dim condEnd = list.Count
+        Dim depth = 0
+        For k = [on] + 1 To list.Count - 1
+            If list(k).IsP("(") Then depth += 1
+            If list(k).IsP(")") Then depth -= 1
+            If depth = 0 AndAlso (list(k).IsWord("JOIN", "INNER", "CROSS", "WHERE", "OUTER") OrElse
+                (list(k).IsWord("LEFT", "RIGHT") AndAlso Not (k + 1 < list.Count AndAlso list(k + 1).IsP("(")))) Then condEnd = k : Exit For
+        Next
+        Dim where = FindTop(list, condEnd, "WHERE")
+        Dim notExists = Tokenize("NOT EXISTS (SELECT 1 FROM")
+        notExists.AddRange(list.GetRange(from + 1, full - from - 1))
+        notExists.Add(MkWord("WHERE"))
+        notExists.AddRange(list.GetRange([on] + 1, condEnd - [on] - 1))
+        notExists.Add(MkPunct(")"))
+        Dim unmatched As New List(Of Tok)(list.GetRange(sel, full - sel))
+        unmatched.Add(MkWord("RIGHT"))
+        If where < 0 Then
+            unmatched.AddRange(list.GetRange(join, list.Count - join))
+            unmatched.Add(MkWord("WHERE"))
+        Else
+            unmatched.AddRange(list.GetRange(join, where + 1 - join))
+            unmatched.Add(MkPunct("("))
+            unmatched.AddRange(list.GetRange(where + 1, list.Count - where - 1))
+            unmatched.Add(MkPunct(")"))
+            unmatched.Add(MkWord("AND"))
+        End If
+        unmatched.AddRange(notExists)
+        list.RemoveRange(full, join - full)
+        list.Insert(full, MkWord("LEFT"))
+        list.AddRange(Tokenize(If(sel + 1 < list.Count AndAlso list(sel + 1).IsWord("DISTINCT"), "UNION", "UNION ALL")))
+        list.AddRange(unmatched)
+    End Sub
 
     ''' <summary>A LIKE pattern with [a-c] or [^a] classes as the regular expression that MariaDB's REGEXP reads
     ''' (as LIKE, it matches the whole value, without regard to case).</summary>

@@ -12,7 +12,8 @@ Imports Xunit
 Public Class WinForms2Tests
     Implements IDisposable
 
-    Private Const TestDatabase As String = "WinForms2Tests"
+    Private Const PassDatabase As String = "WinForms2Pass"
+    Private Const WelraviaDatabase As String = "WinForms2Welravia"
     Private ReadOnly m_Config As CLS_Config99 = [GLOBAL].CONFIG
     Private ReadOnly m_User As Classes.CLS_USUARIO = [GLOBAL].gUsuario
 
@@ -21,39 +22,29 @@ Public Class WinForms2Tests
         [GLOBAL].gUsuario = m_User
     End Sub
 
-    ''' <summary>The shipped settings with the Welravia database pointed at a new, empty database.</summary>
-    Private Shared Function NewWelraviaDatabase() As String
-        Dim config As New CLS_Config99("Lorvavex")
-        config.Read()
-        Try
-            SqlHelper.DropDatabase(config.Server, config.Username, config.Password, TestDatabase)
-        Catch ex As Exception
-        End Try
-        SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, TestDatabase)
-        config.DbWelravia = TestDatabase
-        [GLOBAL].CONFIG = config
-        Return config.WelraviaConnectionString
-    End Function
-
     ''' <summary>
-    ''' The shipped settings with the users database pointed at a new database made by the suite's own
-    ''' script, as ABCP sets it past its licence check.
+    ''' The shipped settings with the users and Welravia databases pointed at new databases made by the
+    ''' suite's own scripts, as ABCP and the desktop set them past their licence checks.
     ''' </summary>
-    Private Shared Function NewUsersDatabase() As String
+    Private Shared Sub NewDatabases()
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
-        Try
-            SqlHelper.DropDatabase(config.Server, config.Username, config.Password, TestDatabase)
-        Catch ex As Exception
-        End Try
-        SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, TestDatabase)
-        config.DbPass = TestDatabase
+        For Each Db As String In {PassDatabase, WelraviaDatabase}
+            Try
+                SqlHelper.DropDatabase(config.Server, config.Username, config.Password, Db)
+            Catch ex As Exception
+            End Try
+            SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, Db)
+        Next
+        config.DbPass = PassDatabase
+        config.DbWelravia = WelraviaDatabase
         config.CONN_STRING_PASS = config.PassConnectionString
         config.CLAVE_SISTEMA = "ABCP"
         [GLOBAL].CONFIG = config
+        [GLOBAL].gUsuario = New Classes.CLS_USUARIO With {.ID = 1, .Iniciales = "ADM", .Nombre = "Administrador", .Login = "admin"}
         SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.PassUpgradeScript, config.PassConnectionString, 999)
-        Return config.PassConnectionString
-    End Function
+        SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.WelraviaUpgradeScript, config.WelraviaConnectionString, 999)
+    End Sub
 
     Private Shared Function Find(ByVal Screen As Control, ByVal Name As String) As Control
         Return Screen.Controls.Find(Name, True).Single
@@ -106,15 +97,14 @@ Public Class WinForms2Tests
     ''' </summary>
     <Fact>
     Public Sub MenuPermissions_OfAUser_AreSavedForEveryItem_AndUpdatedOnTheNextSave()
-        Dim cs As String = NewWelraviaDatabase()
-        SqlHelper.ExecuteNonQuery("CREATE TABLE dbPERMITMENU (ID numeric(18,0) IDENTITY(1,1) NOT NULL PRIMARY KEY, INICPW nvarchar(10) NULL, ID_ITEM numeric(18,0) NULL, permiso bit NULL)", cs)
+        NewDatabases()
         Dim User As New Classes.CLS_USUARIO With {.Iniciales = "ABC"}
         Dim Permitions As New LORVAVEX.MINETRA.WinForms.Welravia.CLS_MenuPermitions()
 
         Assert.True(Permitions.SetMenuPermitions(User, MenuTree((10, True), (11, False))))
         Assert.True(Permitions.SetMenuPermitions(User, MenuTree((10, False), (11, True))))
 
-        Dim Rows = SqlHelper.ExecuteDatatable("SELECT INICPW, ID_ITEM, permiso FROM dbPERMITMENU ORDER BY ID_ITEM", cs).Rows.Cast(Of DataRow).
+        Dim Rows = SqlHelper.ExecuteDatatable("SELECT INICPW, ID_ITEM, permiso FROM dbPERMITMENU ORDER BY ID_ITEM", [GLOBAL].CONFIG.WelraviaConnectionString).Rows.Cast(Of DataRow).
             Select(Function(r) $"{r("INICPW")} {CInt(r("ID_ITEM"))} {CBool(r("permiso"))}").ToList()
         Assert.Equal({"ABC 10 False", "ABC 11 True"}, Rows)
     End Sub
@@ -125,8 +115,7 @@ Public Class WinForms2Tests
     ''' </summary>
     <Fact>
     Public Sub Group_SavedOnItsScreen_IsStored_AndListedOnTheGroupsScreen()
-        NewUsersDatabase()
-        [GLOBAL].gUsuario = New Classes.CLS_USUARIO With {.ID = 1, .Iniciales = "ADM", .Nombre = "Administrador", .Login = "admin"}
+        NewDatabases()
         Using Screen As New LORVAVEX.MINETRA.WinForms.ABCP.Forms.xPWC170011()
             Screen.Show()
             Application.DoEvents()
@@ -156,8 +145,7 @@ Public Class WinForms2Tests
     ''' </summary>
     <Fact>
     Public Sub User_OpenedByItsInitials_IsEditedAndSaved_ThenItsPermissionSummaryOpens()
-        NewUsersDatabase()
-        [GLOBAL].gUsuario = New Classes.CLS_USUARIO With {.ID = 1, .Iniciales = "ADM", .Nombre = "Administrador", .Login = "admin"}
+        NewDatabases()
         Dim Puesto As Integer = New Classes.CLS_PUESTO With {.Clave = "VEN", .Descripcion = "Ventas", .Nivel = 99}.Insert()
         Dim Grupo As Integer = New Classes.CLS_GROUP With {.Clave = "CAJA", .Descripcion = "Cajeros", .Nivel = 99}.Insert()
         Dim Id As Integer = New Classes.CLS_USUARIO With {.Iniciales = "ANB", .Nombre = "Ana", .Login = "ANA", .Password = "CLAVE1", .Correo = "ana@example.com",
@@ -180,6 +168,37 @@ Public Class WinForms2Tests
         Assert.Equal(1, Saved.Nivel)
         Assert.Equal("CLAVE1", Saved.Password)
         Assert.Equal(Puesto, Saved.Puesto)
+    End Sub
+
+    ''' <summary>
+    ''' J08: the menu permissions screen of groups (xESC140011) opened on a group shows the menu with
+    ''' that group's grants; ticking an entry ticks its sub-entries, and saving stores the whole tree.
+    ''' </summary>
+    <Fact>
+    Public Sub GroupMenuPermissions_ShowTheGrants_AndSaveTheTickedTree()
+        NewDatabases()
+        Dim cs As String = [GLOBAL].CONFIG.WelraviaConnectionString
+        Assert.True(New Classes.CLS_GROUP With {.Clave = "CAJA", .Descripcion = "Cajeros"}.Insert() > 0)
+        SqlHelper.ExecuteNonQuery("INSERT INTO dbNIVMEN00 (IDPADRE00, CLAVES00, OPCION00, ACTIVA00) VALUES (0, 'A', 'Ventas', 1), (1, 'A1', 'Facturas', 1), (0, 'B', 'Compras', 1); " &
+                                  "INSERT INTO dbGROUPMENU (GROUP_NAME, ID_ITEM, permiso) VALUES ('CAJA', 3, 1)", cs)
+
+        Using Screen As New LORVAVEX.MINETRA.WinForms.Welravia.Forms.xESC140011() With {.suggestedUser = "caja "}
+            Screen.Show()
+            Application.DoEvents()
+            Dim Tree = CType(Find(Screen, "treeMenu"), TreeView)
+            Dim Root = Tree.Nodes(0)
+            Assert.Equal({"Ventas False", "Compras True"}, Root.Nodes.Cast(Of TreeNode).Select(Function(n) $"{n.Text} {n.Checked}"))
+            Assert.Equal("Cajeros", Find(Screen, "DescrTextEdit").Text)
+
+            Root.Nodes(0).Checked = True
+            Root.Nodes(1).Checked = False
+            Assert.True(Root.Nodes(0).Nodes(0).Checked)
+            Assert.Equal({"Permisivos actualizados"}, MessagesOf(Sub() Part(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()))
+        End Using
+
+        Dim Rows = SqlHelper.ExecuteDatatable("SELECT GROUP_NAME, ID_ITEM, permiso FROM dbGROUPMENU ORDER BY ID_ITEM", cs).Rows.Cast(Of DataRow).
+            Select(Function(r) $"{r("GROUP_NAME")} {CInt(r("ID_ITEM"))} {CBool(r("permiso"))}").ToList()
+        Assert.Equal({"CAJA 1 True", "CAJA 2 True", "CAJA 3 False"}, Rows)
     End Sub
 
 End Class

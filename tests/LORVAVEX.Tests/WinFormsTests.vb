@@ -6,8 +6,9 @@ Imports Xunit
 
 ''' <summary>
 ''' Screens of 001 (WinForms) opened under Xvfb through their own code: the task-list log of
-''' Welravia on a log in the SQL Server stand-in, the date dialog of the book capture, and a form of
-''' the general status-bar kind.
+''' Welravia on a log in the SQL Server stand-in, the date dialog of the book capture, a form of
+''' the general status-bar kind, the formulas of a captured document, the properties of a template
+''' field and the books page of the report wizard.
 ''' </summary>
 Public Class WinFormsTests
     Implements IDisposable
@@ -225,6 +226,67 @@ Public Class WinFormsTests
             Assert.Equal("A", Formula.Text)
         End Using
         Designer.Dispose()
+    End Sub
+
+    ''' <summary>Runs Action while every message box it opens is read and closed; returns their texts.</summary>
+    Private Shared Function MessagesOf(ByVal Action As Action) As List(Of String)
+        Dim Messages As New List(Of String)
+        Using Closer As New Timer With {.Interval = 200}
+            AddHandler Closer.Tick, Sub()
+                                        For Each Box As Form In Application.OpenForms.Cast(Of Form).ToList
+                                            If Box.GetType.Name = "MessageBoxForm" Then
+                                                Messages.Add(CStr(Box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box)))
+                                                Box.Close()
+                                            End If
+                                        Next
+                                    End Sub
+            Closer.Start()
+            Action()
+            Application.DoEvents()
+        End Using
+        Return Messages
+    End Function
+
+    ''' <summary>
+    ''' Issue 10: the books page of the report wizard (xEBR120011) lists the books of the project,
+    ''' doesn't let the user go on without a master book, and once one is chosen commits and opens
+    ''' the relations page.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportWizard_BooksPage_NeedsAMasterBook_ThenCommits()
+        Dim config As New CLS_Config99("Lorvavex")
+        config.Read()
+        Try
+            SqlHelper.DropDatabase(config.Server, config.Username, config.Password, TestDatabase)
+        Catch ex As Exception
+        End Try
+        SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, TestDatabase)
+        config.DbSystem = TestDatabase
+        config.CONN_STRING_BOOK = config.SystemConnectionString
+        [GLOBAL].CONFIG = config
+        LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, config.SystemConnectionString, 999)
+        SqlHelper.ExecuteNonQuery("INSERT INTO dbCONF_BLOQ (DES_BLOQ, CVE_DOC, FHA_CREA, FOL_INIT, FOL_ACT, ESTATUS) VALUES ('VENTAS', 1, GETDATE(), 1, 1, 'A')", config.SystemConnectionString)
+
+        Using Wizard As New LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBR120011()
+            Wizard.Show()
+            Application.DoEvents()
+            Dim Control = Wizard.Controls.Find("SeleccionDeBooksWizardPage", True).Single().Parent
+            Dim Steps = CType(Control, DevExpress.XtraWizard.WizardControl)
+            Dim BooksPage = Find(Of DevExpress.XtraWizard.WizardPage)(Wizard, "SeleccionDeBooksWizardPage")
+            Steps.SelectedPage = BooksPage
+            Application.DoEvents()
+            Raise(BooksPage, "OnEnter")
+
+            Assert.Equal({"Es necesario elegir el book maestro."}, MessagesOf(AddressOf Steps.SetNextPage))
+            Assert.Same(BooksPage, Steps.SelectedPage)
+
+            Dim MasterButton = CType(Wizard.GetType().GetProperty("MasterBookSimpleButton", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Wizard), Button)
+            MasterButton.PerformClick()
+            Assert.NotEqual(0, Wizard.MasterBookId)
+
+            Assert.Empty(MessagesOf(AddressOf Steps.SetNextPage))
+            Assert.Same(Find(Of DevExpress.XtraWizard.WizardPage)(Wizard, "RelationshipsWizardPage"), Steps.SelectedPage)
+        End Using
     End Sub
 
 End Class

@@ -146,7 +146,7 @@ CREATE TABLE [dbo].[dbTABCHECA] (
 IF OBJECT_ID(N'dbo.dbTABPASS', N'U') IS NULL
 CREATE TABLE [dbo].[dbTABPASS] (
     [ID] int IDENTITY(1,1) NOT NULL,
-    [INICPW] nvarchar(6) NULL,
+    [INICPW] nvarchar(10) NULL,
     [NOMBREPW] nvarchar(50) NULL,
     [LOGIN] nvarchar(10) NULL,
     [PASET] nvarchar(10) NULL,

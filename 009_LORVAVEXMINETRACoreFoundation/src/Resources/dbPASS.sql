@@ -135,7 +135,7 @@ CREATE TABLE [dbo].[dbTABCHECA] (
 
 CREATE TABLE [dbo].[dbTABPASS] (
     [ID] int IDENTITY(1,1) NOT NULL,
-    [INICPW] nvarchar(6) NULL,
+    [INICPW] nvarchar(10) NULL,
     [NOMBREPW] nvarchar(50) NULL,
     [LOGIN] nvarchar(10) NULL,
     [PASET] nvarchar(10) NULL,
@@ -257,3 +257,6 @@ CREATE TABLE [dbo].[dbGROUPPERMIT] (
     [PERMISO] int NULL,
     CONSTRAINT [PK_dbGROUPPERMIT] PRIMARY KEY ([ID])
 );
+
+-- The system user that the project verification and the internal books run as (login and initials LORVAVEX).
+INSERT INTO [dbo].[dbTABPASS] ([INICPW], [NOMBREPW], [LOGIN], [IDJEFE]) VALUES (N'LORVAVEX', N'LORVAVEX', N'LORVAVEX', 0);

@@ -137,7 +137,10 @@ Public Class xCNM100011
                         Forma.ShowDialog(Me)
                     End Using
                 Case SetAsLibraryBarButtonItem.Name
-                    Using Forma As New FrmSetAsLibrary
+                    ' The project selected and the licence validated here; no category is known for it yet.
+                    Using Forma As New FrmSetAsLibrary With {.projectName = If(ProjectInfo?.ConfigurationName, ""), .currentCategory = "",
+                                                             .defaultDescription = If(ProjectInfo?.Comment, ""), .defaultPrice = If(ProjectInfo Is Nothing, "0.00", ProjectInfo.LibraryPrice.ToString("0.00")),
+                                                             .projectId = If(ProjectInfo Is Nothing, "", CStr(ProjectInfo.Id)), .licenseId = If(LicenseInfo Is Nothing, "", CStr(LicenseInfo.Id))}
                         Forma.ShowDialog(Me)
                     End Using
             End Select

@@ -146,8 +146,14 @@ Namespace Chk_Net.BusinessLayer
             Return Service.RegisterSatelliteSerialKey(ProjectId, ProgramCode, SerialKey)
         End Function
 
-        Public Function GetTrainingSatellites() As CLS_SatelliteInfo()
-            Return Service.GetTrainingSatellites()
+        ''' <summary>
+        ''' The training programs the service offers, with the fields its answer carries (program
+        ''' code and creation date); Nothing when the service answers nothing.
+        ''' </summary>
+        Public Function GetTrainingSatellites() As List(Of CLS_TrainingSatelliteInfo)
+            Dim Satellites As CLS_SatelliteInfo() = Service.GetTrainingSatellites()
+            If Satellites Is Nothing Then Return Nothing
+            Return Satellites.Select(Function(s) New CLS_TrainingSatelliteInfo With {.ProgramCode = s.ProgramCode, .CreationDate = s.CreationDate.ToString()}).ToList()
         End Function
 
         Public Function CreateTrainingProject(ByVal TrainingProjectId As Integer, ByVal SerialKey As String) As Integer

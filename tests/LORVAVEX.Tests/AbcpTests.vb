@@ -1,0 +1,226 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports LORVAVEX.ABCP_NET
+Imports LORVAVEX.EVRERA
+Imports LORVAVEX.EVRERA.BusinessLayer
+Imports LORVAVEX.EVRERA.DataAccess
+Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL
+Imports Xunit
+
+''' <summary>
+''' ABCP (013) behind its licence check, which refuses here: users, positions and groups saved by
+''' ABCP's own classes into the users database and their books, the systems and permissions screens,
+''' and the menu options (BAA synchronises the books), on the SQL Server stand-in.
+''' </summary>
+Public Class AbcpTests
+    Implements IDisposable
+
+    Private ReadOnly m_Config As CLS_Config99 = [GLOBAL].CONFIG
+    Private ReadOnly m_User As Classes.CLS_USUARIO = [GLOBAL].gUsuario
+
+    Public Sub New()
+        [GLOBAL].gUsuario = New Classes.CLS_USUARIO With {.ID = 1, .Iniciales = "ADM", .Nombre = "Administrador", .Login = "admin"}
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        [GLOBAL].CONFIG = m_Config
+        [GLOBAL].gUsuario = m_User
+    End Sub
+
+    ''' <summary>
+    ''' The shipped settings with the users and eBook databases pointed at new databases made by the
+    ''' suite's own creation scripts, as ABCP's Sub Main sets them past its licence check. With Books,
+    ''' the eBook database holds the three books that mirror users, positions and groups.
+    ''' </summary>
+    Private Shared Function NewDatabases(ByVal Books As Boolean) As String
+        Dim config As New CLS_Config99("Lorvavex")
+        config.Read()
+        For Each Db As String In {"AbcpPass", "AbcpBook"}
+            Try
+                SqlHelper.DropDatabase(config.Server, config.Username, config.Password, Db)
+            Catch ex As Exception
+            End Try
+            SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, Db)
+        Next
+        config.DbPass = "AbcpPass"
+        config.DbSystem = "AbcpBook"
+        config.CONN_STRING_PASS = config.PassConnectionString
+        config.CONN_STRING_BOOK = config.SystemConnectionString
+        config.CLAVE_SISTEMA = "ABCP"
+        [GLOBAL].CONFIG = config
+        SQLDisconectedSchema.ExecuteNonQuery(MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.PassUpgradeScript, config.PassConnectionString, 999)
+        SQLDisconectedSchema.ExecuteNonQuery(MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, config.SystemConnectionString, 999)
+        If Books Then
+            Book(1, "TabPass_Sistema", "TabPass_ID int, INICPW nvarchar(6), NOMBREPW nvarchar(50), PUESTO int, NIVEL int, EMAIL nvarchar(30), CODIGO nvarchar(20), IDJEFE int, USAR_EMAIL int, [LOGIN] nvarchar(10)")
+            Book(2, "TabPuess_Sistema", "TabPues_ID int, CVEPUESS nvarchar(6), DESPUESS nvarchar(50), NIVEL int")
+            Book(3, "Groups_Sistema", "Group_ID int, GROUP_NAME nvarchar(50), GROUP_DESCRIPTION nvarchar(200), NIVEL int")
+        End If
+        Return config.PassConnectionString
+    End Function
+
+    Private Shared Sub Book(ByVal Id As Integer, ByVal Name As String, ByVal Columns As String)
+        SqlHelper.ExecuteNonQuery("INSERT INTO dbCONF_BLOQ (DES_BLOQ, CVE_DOC, FHA_CREA, FOL_INIT, FOL_ACT, ESTATUS) VALUES ('" & Name & "', 1, GETDATE(), 1, 1, 'A'); " &
+                                  "INSERT INTO dbMAESTRA (CVE_BLOQ, ID_DOC, TAB_ENC, TAB_DET) VALUES (" & Id & ", 1, 'dbENC" & Id & "', 'dbDET" & Id & "'); " &
+                                  "CREATE TABLE dbENC" & Id & " (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime, FHA_CAMBIO datetime, " &
+                                  "USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), NUMDOCPADRE numeric(9), BLQPADRE numeric(9), " & Columns & ")", [GLOBAL].CONFIG.SystemConnectionString)
+    End Sub
+
+    Private Shared Function BookRows(ByVal Id As Integer) As DataTable
+        Return SqlHelper.ExecuteDatatable("SELECT * FROM dbENC" & Id & " ORDER BY CVE_ENC", [GLOBAL].CONFIG.SystemConnectionString)
+    End Function
+
+    ''' <summary>
+    ''' Runs Action while every message box it opens is read and closed; returns their texts.
+    ''' </summary>
+    Private Shared Function MessagesOf(ByVal Action As Action) As List(Of String)
+        Dim Messages As New List(Of String)
+        Using Closer As New Timer With {.Interval = 200}
+            AddHandler Closer.Tick, Sub()
+                                        For Each Box As Form In Application.OpenForms.Cast(Of Form).ToList
+                                            If Box.GetType.Name = "MessageBoxForm" Then
+                                                Messages.Add(CStr(Box.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box)))
+                                                Box.Close()
+                                            End If
+                                        Next
+                                    End Sub
+            Closer.Start()
+            Action()
+            Application.DoEvents()
+        End Using
+        Return Messages
+    End Function
+
+    Private Shared Function Find(ByVal Screen As Control, ByVal Name As String) As Control
+        Return Screen.Controls.Find(Name, True).Single
+    End Function
+
+    ''' <summary>
+    ''' ABCP's MenuOptions (003 declares one of the same name), by reflection on ABCP.exe.
+    ''' </summary>
+    Private Shared Sub PerformOption(ByVal Code As String)
+        Dim OptionsType As Type = GetType(CLS_USUARIO).Assembly.GetType("LORVAVEX.MenuOptions", True)
+        Dim Options As Object = Activator.CreateInstance(OptionsType, Code)
+        OptionsType.GetMethod("PerformOption").Invoke(Options, Nothing)
+    End Sub
+
+    Private Shared Function NewPosition(ByVal Clave As String, ByVal Descripcion As String) As Integer
+        Return New CLS_POSITION With {.Clave = Clave, .Descripcion = Descripcion, .Nivel = 99, .Lunes = True}.Insert()
+    End Function
+
+    Private Shared Function NewGroup(ByVal Clave As String, ByVal Descripcion As String) As Integer
+        Return New CLS_GROUP With {.Clave = Clave, .Descripcion = Descripcion, .Nivel = 99, .Viernes = True}.Insert()
+    End Function
+
+    ''' <summary>J18: a position saved by ABCP's class gets its row and its copy in the positions book.</summary>
+    <Fact>
+    Public Sub Position_Inserted_IsStoredAndCopiedToItsBook()
+        NewDatabases(True)
+        Dim Id As Integer = NewPosition("VEN", "Ventas")
+
+        Assert.True(Id > 0)
+        Dim Read As CLS_POSITION = CLS_POSITION.GetPuestoByClave("VEN")
+        Assert.Equal(Id, Read.ID)
+        Assert.Equal("Ventas", Read.Descripcion)
+        Assert.True(Read.Lunes AndAlso Not Read.Martes)
+        Dim Copy As DataRow = BookRows(2).Rows.Cast(Of DataRow).Single
+        Assert.Equal(Id, CInt(Copy("TabPues_ID")))
+        Assert.Equal("VEN", Copy("CVEPUESS").ToString)
+    End Sub
+
+    ''' <summary>J19: a group saved by ABCP's class gets its row and its copy in the groups book.</summary>
+    <Fact>
+    Public Sub Group_Inserted_IsStoredAndCopiedToItsBook()
+        NewDatabases(True)
+        Dim Id As Integer = NewGroup("CAJA", "Cajeros")
+
+        Assert.True(Id > 0)
+        Dim Read As CLS_GROUP = CLS_GROUP.GetGroupByCode("CAJA")
+        Assert.Equal(Id, Read.ID)
+        Assert.Equal("Cajeros", Read.Descripcion)
+        Assert.True(Read.Viernes AndAlso Not Read.Lunes)
+        Dim Copy As DataRow = BookRows(3).Rows.Cast(Of DataRow).Single
+        Assert.Equal(Id, CInt(Copy("Group_ID")))
+        Assert.Equal("CAJA", Copy("GROUP_NAME").ToString)
+    End Sub
+
+    ''' <summary>
+    ''' J17 and J20: a system saved on the systems screen, a permission of it on the permissions
+    ''' screen, then a user of a position and a group saved by ABCP's class with that permission
+    ''' granted: the user signs in, is read back with position and group, holds the permission and
+    ''' is in the users book.
+    ''' </summary>
+    <Fact>
+    Public Sub User_WithPositionGroupAndASystemPermission_SignsInAndHoldsThePermission()
+        Dim cs As String = NewDatabases(True)
+        Using Systems As New PC160010
+            Systems.Show()
+            Find(Systems, "txtClave").Text = "ABCP"
+            Find(Systems, "txtNombre").Text = "Control de accesos"
+            Assert.Equal({"Registro actualizado"}, MessagesOf(Sub() CType(Find(Systems, "btnGrabar"), Button).PerformClick()))
+        End Using
+        Dim SystemId As Integer = Classes.CLS_SISTEMA.GetSistemaId("ABCP", cs)
+        Assert.True(SystemId > 0)
+        Using Permissions As New PC150010
+            Permissions.Show()
+            Find(Permissions, "txtPermiso").Text = "5"
+            Find(Permissions, "txtDescripcion").Text = "Alta de usuarios"
+            Assert.Equal({"Registro actualizado"}, MessagesOf(Sub() CType(Find(Permissions, "btnGrabar"), Button).PerformClick()))
+        End Using
+        Assert.Equal("Alta de usuarios", SqlHelper.ExecuteScalar("SELECT DESPERMIT FROM dbPERMISOS WHERE CVESIST = " & SystemId & " AND PERMISO = 5", cs).ToString)
+
+        Dim User As New CLS_USUARIO With {.Iniciales = "ANB", .Nombre = "Ana Beltrán", .Login = "ANA", .Password = "CLAVE1",
+                                          .Puesto = NewPosition("VEN", "Ventas"), .GroupId = NewGroup("CAJA", "Cajeros")}
+        User.Permisos.Sistema = CStr(SystemId)
+        User.Permisos(5) = True
+        Dim Id As Integer = User.Insert()
+
+        Assert.True(Id > 0)
+        Assert.True(Classes.CLS_USUARIO.ExistUsuario_("ANA", "CLAVE1"))
+        Dim Read As CLS_USUARIO = CLS_USUARIO.GetUsuarioByLogin_("ANA")
+        Assert.Equal("Ana Beltrán", Read.Nombre)
+        Assert.Equal("VEN", Read.PositionCode)
+        Assert.Equal("CAJA", Read.GroupCode)
+        Assert.True(Read.Permisos(5))
+        Assert.True(Classes.CLS_PERMISOS.GetPermissions("ANA", "ABCP", cs)(5))
+        Assert.False(Classes.CLS_PERMISOS.GetPermissions("ANA", "ABCP", cs)(4))
+        Assert.Equal(Id, CInt(BookRows(1).Rows.Cast(Of DataRow).Single()("TabPass_ID")))
+    End Sub
+
+    ''' <summary>J21: option BAA copies every user, position and group that the books lack, once.</summary>
+    <Fact>
+    Public Sub OptionBAA_SynchronisesUsersPositionsAndGroupsIntoTheirBooks()
+        Dim cs As String = NewDatabases(False)
+        Dim Puesto As Integer = NewPosition("VEN", "Ventas")
+        Dim Grupo As Integer = NewGroup("CAJA", "Cajeros")
+        Assert.True(New CLS_USUARIO With {.Iniciales = "ANB", .Nombre = "Ana", .Login = "ANA", .Password = "X", .Puesto = Puesto, .GroupId = Grupo}.Insert() > 0)
+        Book(1, "TabPass_Sistema", "TabPass_ID int, INICPW nvarchar(6), NOMBREPW nvarchar(50), PUESTO int, NIVEL int, EMAIL nvarchar(30), CODIGO nvarchar(20), IDJEFE int, USAR_EMAIL int, [LOGIN] nvarchar(10)")
+        Book(2, "TabPuess_Sistema", "TabPues_ID int, CVEPUESS nvarchar(6), DESPUESS nvarchar(50), NIVEL int")
+        Book(3, "Groups_Sistema", "Group_ID int, GROUP_NAME nvarchar(50), GROUP_DESCRIPTION nvarchar(200), NIVEL int")
+
+        Assert.Equal({"Sincronizacion terminada"}, MessagesOf(Sub() PerformOption("BAA")))
+        MessagesOf(Sub() PerformOption("baa "))
+
+        Assert.Equal("ANA", BookRows(1).Rows.Cast(Of DataRow).Single()("LOGIN").ToString)
+        Assert.Equal("VEN", BookRows(2).Rows.Cast(Of DataRow).Single()("CVEPUESS").ToString)
+        Assert.Equal("CAJA", BookRows(3).Rows.Cast(Of DataRow).Single()("GROUP_NAME").ToString)
+    End Sub
+
+    ''' <summary>J16 and J20: the main window's "B. Sistemas" opens the systems screen inside it.</summary>
+    <Fact>
+    Public Sub MainWindow_Systems_OpensTheSystemsScreenAsItsChild()
+        NewDatabases(False)
+        Using Main As New ABCP.Forms.xPWM100012
+            Main.Show()
+            Dim Item = CType(Main.GetType.GetProperty("SystemConfigBarButtonItem", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main), DevExpress.XtraBars.BarButtonItem)
+            Assert.Empty(MessagesOf(Sub() Item.PerformClick()))
+            Assert.IsType(Of PC160010)(Main.MdiChildren.Single)
+        End Using
+    End Sub
+
+    ''' <summary>J16: a code that ABCP doesn't know opens nothing and says so.</summary>
+    <Fact>
+    Public Sub UnknownOption_OpensNothingAndSaysSo()
+        Assert.Equal({"La opción especificada no es una opción válida para el programa."}, MessagesOf(Sub() PerformOption("ZZ")))
+    End Sub
+
+End Class
