@@ -33,8 +33,8 @@ lvx_start_services() {
         mariadb-install-db --no-defaults --datadir="$RUN/mariadb" --user="$(id -un)" --auth-root-authentication-method=normal >/dev/null
     fi
     mariadbd --no-defaults --datadir="$RUN/mariadb" --user="$(id -un)" --bind-address=127.0.0.1 --port="$MARIADB_PORT" \
-        --socket="$RUN/mariadb.sock" --pid-file="$RUN/mariadb.pid" --lower-case-table-names=1 --skip-log-bin \
-        >"$RUN/mariadb.log" 2>&1 &
+        --socket="$RUN/mariadb.sock" --pid-file="$RUN/mariadb.pid" --lower-case-table-names=1 --skip-log-bin --innodb-strict-mode=0 \
+        >"$RUN/mariadb.log" 2>&1 9>&- &
     for _ in $(seq 1 60); do
         mariadb-admin --no-defaults --socket="$RUN/mariadb.sock" -uroot ping >/dev/null 2>&1 && break
         sleep 0.5
@@ -46,7 +46,7 @@ lvx_start_services() {
 
 lvx_start_standin() { # EXE-NAME RUN-NAME [PORT]
     [ -f "${BIN}$1.exe" ] || return 0
-    mono "${BIN}$1.exe" >"$RUN/$2.log" 2>&1 &
+    mono "${BIN}$1.exe" >"$RUN/$2.log" 2>&1 9>&- &
     echo $! >"$RUN/$2.pid"
     local port="${3:-$(sed -n 's/.*key="Port" value="\([0-9]*\)".*/\1/p' "${BIN}$1.exe.config")}"
     for _ in $(seq 1 60); do

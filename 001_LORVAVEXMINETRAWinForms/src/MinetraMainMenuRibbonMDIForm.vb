@@ -29,6 +29,11 @@ Public Class MinetraMainMenuRibbonMDIForm
     Public Property AlertControl As eBook.Controls.CTRL_Alertas
 
     Private Sub MinetraMainMenuRibbonMDIForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' With no user signed in by the start (arguments, Active Directory), the user signs in on xLogin.
+        If [GLOBAL].gUsuario Is Nothing OrElse String.IsNullOrEmpty([GLOBAL].gUsuario.Login) Then
+            [GLOBAL].gUsuario = New PROCNASA.Classes.CLS_USUARIO
+            If Not New ABCP.Classes.CLS_User().Login([GLOBAL].gUsuario, Me) Then Environment.Exit(0)
+        End If
         RecognizeUser()
         ActualTimeBarStaticItem.Caption = Now.ToShortTimeString
         ActualTimeTimer.Start()

@@ -536,7 +536,7 @@ Public Class MenuOptions
 
 #Region "Proceso de Integradores"
     Private Sub PerformImportExcelForm()
-        Dim frm As New LORVAVEX.eBOOK.frmExcelImportTrad
+        Dim frm As New WinForms.xEP110021
         PerformForm(frm)
     End Sub
 
@@ -696,7 +696,7 @@ Public Class MenuOptions
         PerformForm(New WinForms.eBook.xEBC770010)
     End Sub
     Private Sub PerformAccountConsolidationForm()
-        PerformForm(New LORVAVEX.eBOOK.frmConsolidation())
+        PerformForm(New frmBookMerge())
     End Sub
 
 #End Region

@@ -314,8 +314,13 @@ Namespace DevExpress.XtraBars
         Protected Friend Overridable Sub OnClick(ByVal link As BarItemLink)
             If Not m_Enabled Then Return
             Dim e As New ItemClickEventArgs(Me, link)
-            RaiseEvent ItemPress(Me, e)
-            RaiseEvent ItemClick(Me, e)
+            ' As in DevExpress, the sender is the manager that owns the item (a ribbon's RibbonBarManager),
+            ' whose PressedLink is the clicked link.
+            Dim owner As BarManager = If(Ribbon IsNot Nothing, Ribbon.Manager, Manager)
+            If owner IsNot Nothing Then owner.PressedLink = link
+            Dim sender As Object = If(owner, CObj(Me))
+            RaiseEvent ItemPress(sender, e)
+            RaiseEvent ItemClick(sender, e)
             If Manager IsNot Nothing Then Manager.OnItemClick(e)
             If Ribbon IsNot Nothing Then Ribbon.OnItemClick(e)
         End Sub
@@ -946,7 +951,10 @@ Namespace DevExpress.XtraBars
         Protected Overrides Sub InsertItem(index As Integer, item As LinkPersistInfo)
             MyBase.InsertItem(index, item)
             If item?.Item Is Nothing Then Return
-            Dim l = m_Links.Add(item.Item, item.BeginGroup)
+            ' A link the code already added to ItemLinks for this item is taken, not doubled.
+            Dim made = Me.Where(Function(i) i IsNot item AndAlso i?.Item Is item.Item).Count()
+            Dim l = m_Links.Where(Function(x) x.Item Is item.Item).Skip(made).FirstOrDefault()
+            If l Is Nothing Then l = m_Links.Add(item.Item, item.BeginGroup) Else l.BeginGroup = item.BeginGroup
             l.UserCaption = item.Caption
             l.UserPaintStyle = item.PaintStyle
             l.KeyTip = item.KeyTip

@@ -244,8 +244,15 @@ Namespace DevExpress.XtraEditors
 
     Public Class PopupContainerControl
         Inherits Panel
+        Implements ISupportInitialize
 
         Public Property OwnerEdit As PopupContainerEdit
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 
     Public Class SplitGroupPanel

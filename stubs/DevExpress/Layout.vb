@@ -562,9 +562,9 @@ Namespace DevExpress.XtraLayout
             m_Owner = owner
         End Sub
 
-        Public Sub AddRange(ByVal groups As LayoutGroup())
+        Public Sub AddRange(ByVal groups As BaseLayoutItem())
             For Each g In groups
-                Add(g)
+                Add(DirectCast(g, LayoutGroup))
             Next
         End Sub
 

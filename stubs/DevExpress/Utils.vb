@@ -480,6 +480,9 @@ Namespace DevExpress.Utils
         End Sub
 
         Public Sub InsertImage(ByVal image As Image, ByVal key As String, ByVal resourceType As Type, ByVal index As Integer)
+            While Images.Count < index
+                Images.Add(Nothing)
+            End While
             Images.Insert(index, image)
             While Images.Keys.Count < index
                 Images.Keys.Add("")

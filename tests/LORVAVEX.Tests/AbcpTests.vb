@@ -28,14 +28,15 @@ Public Class AbcpTests
     End Sub
 
     ''' <summary>
-    ''' The shipped settings with the users and eBook databases pointed at new databases made by the
-    ''' suite's own creation scripts, as ABCP's Sub Main sets them past its licence check. With Books,
-    ''' the eBook database holds the three books that mirror users, positions and groups.
+    ''' The shipped settings with the users, eBook and Welravia (menus) databases pointed at new
+    ''' databases made by the suite's own creation scripts, as ABCP's Sub Main sets them past its
+    ''' licence check. With Books, the eBook database holds the books that mirror users, positions and
+    ''' groups.
     ''' </summary>
     Private Shared Function NewDatabases(ByVal Books As Boolean) As String
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
-        For Each Db As String In {"AbcpPass", "AbcpBook"}
+        For Each Db As String In {"AbcpPass", "AbcpBook", "AbcpWelravia"}
             Try
                 SqlHelper.DropDatabase(config.Server, config.Username, config.Password, Db)
             Catch ex As Exception
@@ -44,19 +45,24 @@ Public Class AbcpTests
         Next
         config.DbPass = "AbcpPass"
         config.DbSystem = "AbcpBook"
+        config.DbWelravia = "AbcpWelravia"
         config.CONN_STRING_PASS = config.PassConnectionString
         config.CONN_STRING_BOOK = config.SystemConnectionString
         config.CLAVE_SISTEMA = "ABCP"
         [GLOBAL].CONFIG = config
         SQLDisconectedSchema.ExecuteNonQuery(MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.PassUpgradeScript, config.PassConnectionString, 999)
         SQLDisconectedSchema.ExecuteNonQuery(MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, config.SystemConnectionString, 999)
-        If Books Then
-            Book(1, "TabPass_Sistema", "TabPass_ID int, INICPW nvarchar(6), NOMBREPW nvarchar(50), PUESTO int, NIVEL int, EMAIL nvarchar(30), CODIGO nvarchar(20), IDJEFE int, USAR_EMAIL int, [LOGIN] nvarchar(10)")
-            Book(2, "TabPuess_Sistema", "TabPues_ID int, CVEPUESS nvarchar(6), DESPUESS nvarchar(50), NIVEL int")
-            Book(3, "Groups_Sistema", "Group_ID int, GROUP_NAME nvarchar(50), GROUP_DESCRIPTION nvarchar(200), NIVEL int")
-        End If
+        SQLDisconectedSchema.ExecuteNonQuery(MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.WelraviaUpgradeScript, config.WelraviaConnectionString, 999)
+        If Books Then MirrorBooks()
         Return config.PassConnectionString
     End Function
+
+    ''' <summary>The books that mirror users (1), positions (2) and groups (3), with their header tables.</summary>
+    Private Shared Sub MirrorBooks()
+        Book(1, "TabPass_Sistema", "TabPass_ID int, INICPW nvarchar(6), NOMBREPW nvarchar(50), PUESTO int, NIVEL int, EMAIL nvarchar(30), CODIGO nvarchar(20), IDJEFE int, USAR_EMAIL int, [LOGIN] nvarchar(10)")
+        Book(2, "TabPuess_Sistema", "TabPues_ID int, CVEPUESS nvarchar(6), DESPUESS nvarchar(50), NIVEL int")
+        Book(3, "Groups_Sistema", "Group_ID int, GROUP_NAME nvarchar(50), GROUP_DESCRIPTION nvarchar(200), NIVEL int")
+    End Sub
 
     Private Shared Sub Book(ByVal Id As Integer, ByVal Name As String, ByVal Columns As String)
         SqlHelper.ExecuteNonQuery("INSERT INTO dbCONF_BLOQ (DES_BLOQ, CVE_DOC, FHA_CREA, FOL_INIT, FOL_ACT, ESTATUS) VALUES ('" & Name & "', 1, GETDATE(), 1, 1, 'A'); " &
@@ -189,13 +195,13 @@ Public Class AbcpTests
     ''' <summary>J21: option BAA copies every user, position and group that the books lack, once.</summary>
     <Fact>
     Public Sub OptionBAA_SynchronisesUsersPositionsAndGroupsIntoTheirBooks()
-        Dim cs As String = NewDatabases(False)
-        Dim Puesto As Integer = NewPosition("VEN", "Ventas")
-        Dim Grupo As Integer = NewGroup("CAJA", "Cajeros")
-        Assert.True(New CLS_USUARIO With {.Iniciales = "ANB", .Nombre = "Ana", .Login = "ANA", .Password = "X", .Puesto = Puesto, .GroupId = Grupo}.Insert() > 0)
-        Book(1, "TabPass_Sistema", "TabPass_ID int, INICPW nvarchar(6), NOMBREPW nvarchar(50), PUESTO int, NIVEL int, EMAIL nvarchar(30), CODIGO nvarchar(20), IDJEFE int, USAR_EMAIL int, [LOGIN] nvarchar(10)")
-        Book(2, "TabPuess_Sistema", "TabPues_ID int, CVEPUESS nvarchar(6), DESPUESS nvarchar(50), NIVEL int")
-        Book(3, "Groups_Sistema", "Group_ID int, GROUP_NAME nvarchar(50), GROUP_DESCRIPTION nvarchar(200), NIVEL int")
+        NewDatabases(False)
+        ' Saved while the books don't exist yet: each class saves its row, leaves the book alone and says nothing.
+        Dim UserId As Integer
+        Assert.Empty(MessagesOf(Sub() UserId = New CLS_USUARIO With {.Iniciales = "ANB", .Nombre = "Ana", .Login = "ANA", .Password = "X",
+                                                                      .Puesto = NewPosition("VEN", "Ventas"), .GroupId = NewGroup("CAJA", "Cajeros")}.Insert()))
+        Assert.True(UserId > 0)
+        MirrorBooks()
 
         Assert.Equal({"Sincronizacion terminada"}, MessagesOf(Sub() PerformOption("BAA")))
         MessagesOf(Sub() PerformOption("baa "))
@@ -205,15 +211,60 @@ Public Class AbcpTests
         Assert.Equal("CAJA", BookRows(3).Rows.Cast(Of DataRow).Single()("GROUP_NAME").ToString)
     End Sub
 
-    ''' <summary>J16 and J20: the main window's "B. Sistemas" opens the systems screen inside it.</summary>
+    ''' <summary>
+    ''' Runs Action while every window it opens (screens and message boxes) is closed as soon as it
+    ''' shows; returns the class names of the screens and the texts of the message boxes.
+    ''' </summary>
+    Private Shared Function WindowsOf(ByVal Action As Action) As (Screens As List(Of String), Messages As List(Of String))
+        Dim Screens As New List(Of String), Messages As New List(Of String)
+        Dim Before = Application.OpenForms.Cast(Of Form).ToList
+        Using Closer As New Timer With {.Interval = 300}
+            AddHandler Closer.Tick, Sub()
+                                        For Each Window As Form In Application.OpenForms.Cast(Of Form).Except(Before).ToList
+                                            If Window.GetType.Name = "MessageBoxForm" Then
+                                                Messages.Add(CStr(Window.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Window)))
+                                            ElseIf Window.Visible Then
+                                                Screens.Add(Window.GetType.Name)
+                                            Else
+                                                Continue For
+                                            End If
+                                            Window.Close()
+                                        Next
+                                    End Sub
+            Closer.Start()
+            Action()
+            Application.DoEvents()
+        End Using
+        Return (Screens, Messages)
+    End Function
+
+    ''' <summary>
+    ''' J16 to J21: the main window that Sub Main opens past its licence check; each ribbon entry opens
+    ''' its screen (the systems, permissions and menu screens inside it), and the synchronisation says
+    ''' it is done.
+    ''' </summary>
     <Fact>
-    Public Sub MainWindow_Systems_OpensTheSystemsScreenAsItsChild()
-        NewDatabases(False)
+    Public Sub MainWindow_EachRibbonEntry_OpensItsScreen()
+        SqlHelper.ExecuteNonQuery("INSERT INTO dbCONSIS99 (CVESIS99, DESSIS99) VALUES ('ABCP', 'Control de accesos')", NewDatabases(True))
         Using Main As New ABCP.Forms.xPWM100012
             Main.Show()
-            Dim Item = CType(Main.GetType.GetProperty("SystemConfigBarButtonItem", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main), DevExpress.XtraBars.BarButtonItem)
-            Assert.Empty(MessagesOf(Sub() Item.PerformClick()))
-            Assert.IsType(Of PC160010)(Main.MdiChildren.Single)
+            Application.DoEvents()
+            Dim Expected As New Dictionary(Of String, String) From {
+                {"UserConfigBarButtonItem", "xPWC270010"}, {"SystemConfigBarButtonItem", "PC160010"}, {"PermissionsBarButtonItem", "PC150010"},
+                {"PositionConfigBarButtonItem", "xPWC280010"}, {"GroupConfigBarButtonItem", "xPWC290010"}, {"MenuByUserBarButtonItem", "xESC120011"},
+                {"MenuByPositionBarButtonItem", "xESC150011"}, {"MenuByGroupBarButtonItem", "xESC140011"}, {"UserBookSincronizationBarButtonItem", "Sincronizacion terminada"}}
+            Dim Missed As New List(Of String)
+            For Each Entry In Expected
+                Dim Item = CType(Main.GetType.GetProperty(Entry.Key, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main), DevExpress.XtraBars.BarButtonItem)
+                Dim Opened = WindowsOf(Sub() Item.PerformClick())
+                ' A screen opened inside the main window stays open until it is closed here.
+                Dim Screens = Opened.Screens.Concat(Main.MdiChildren.Select(Function(Child) Child.GetType.Name)).ToList
+                For Each Child As Form In Main.MdiChildren
+                    Child.Close()
+                Next
+                If Not Screens.Concat(Opened.Messages).SequenceEqual({Entry.Value}) Then Missed.Add(String.Format("{0} opened [{1}], said [{2}]", Entry.Key, String.Join(", ", Screens), String.Join(" | ", Opened.Messages)))
+            Next
+            Assert.True(Missed.Count = 0, String.Join(Environment.NewLine, Missed))
         End Using
     End Sub
 

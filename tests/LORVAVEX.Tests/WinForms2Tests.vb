@@ -14,6 +14,7 @@ Public Class WinForms2Tests
 
     Private Const PassDatabase As String = "WinForms2Pass"
     Private Const WelraviaDatabase As String = "WinForms2Welravia"
+    Private Const BookDatabase As String = "WinForms2Book"
     Private ReadOnly m_Config As CLS_Config99 = [GLOBAL].CONFIG
     Private ReadOnly m_User As Classes.CLS_USUARIO = [GLOBAL].gUsuario
 
@@ -199,6 +200,41 @@ Public Class WinForms2Tests
         Dim Rows = SqlHelper.ExecuteDatatable("SELECT GROUP_NAME, ID_ITEM, permiso FROM dbGROUPMENU ORDER BY ID_ITEM", cs).Rows.Cast(Of DataRow).
             Select(Function(r) $"{r("GROUP_NAME")} {CInt(r("ID_ITEM"))} {CBool(r("permiso"))}").ToList()
         Assert.Equal({"CAJA 1 True", "CAJA 2 True", "CAJA 3 False"}, Rows)
+    End Sub
+
+    ''' <summary>J49: CRM option AB opens the client tree (xCRC190010); a code CRM doesn't know opens nothing and says so.</summary>
+    <Fact>
+    Public Sub CrmOptionAB_OpensTheClientTree_AndAnUnknownCodeSaysSo()
+        NewDatabases()
+        Assert.Equal({"[xCRC190010]"}, MessagesOf(Sub() Call New LORVAVEX.MINETRA.WinForms.CRM.MenuOptions(" ab").PerformOption()))
+        Assert.Equal({"La opción especificada no es una opción válida para el programa."}, MessagesOf(Sub() Call New LORVAVEX.MINETRA.WinForms.CRM.MenuOptions("ZZ").PerformOption()))
+    End Sub
+
+    ''' <summary>
+    ''' J36: the schedule configurations screen (xSCC120010) of a project whose eBook database lacks the
+    ''' schedule template asks for the table verification and lists nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub ScheduleConfigurations_WithoutTheScheduleTemplate_AskForTheTableVerification()
+        NewDatabases()
+        Dim config As CLS_Config99 = [GLOBAL].CONFIG
+        Try
+            SqlHelper.DropDatabase(config.Server, config.Username, config.Password, BookDatabase)
+        Catch ex As Exception
+        End Try
+        SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, BookDatabase)
+        config.DbSystem = BookDatabase
+        config.CONN_STRING_BOOK = config.SystemConnectionString
+        SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, config.SystemConnectionString, 999)
+
+        Using Screen As New LORVAVEX.MINETRA.WinForms.Schedule.Forms.xSCC120010()
+            Assert.Equal({"No se encontró la platilla de agenda. Favor de ejecutar la verificacion de tablas de Minetra."},
+                         MessagesOf(Sub()
+                                        Screen.Show()
+                                        Application.DoEvents()
+                                    End Sub))
+            Assert.Null(CType(Find(Screen, "SchedulesGridControl"), DevExpress.XtraGrid.GridControl).DataSource)
+        End Using
     End Sub
 
 End Class

@@ -8,7 +8,7 @@ Imports Xunit
 ''' Screens of 001 (WinForms) opened under Xvfb through their own code: the task-list log of
 ''' Welravia on a log in the SQL Server stand-in, the date dialog of the book capture, a form of
 ''' the general status-bar kind, the formulas of a captured document, the properties of a template
-''' field and the books page of the report wizard.
+''' field, the books page of the report wizard and the capture of a book.
 ''' </summary>
 Public Class WinFormsTests
     Implements IDisposable
@@ -287,6 +287,60 @@ Public Class WinFormsTests
             Assert.Empty(MessagesOf(AddressOf Steps.SetNextPage))
             Assert.Same(Find(Of DevExpress.XtraWizard.WizardPage)(Wizard, "RelationshipsWizardPage"), Steps.SelectedPage)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' The capture of a book (xEBC110014, as the menu and the linked fields open it, with only the
+    ''' book's id) reads the book from the project's database, takes its title from the book and
+    ''' builds a field for each header field of its template, without an error on the way.
+    ''' </summary>
+    <Fact>
+    Public Sub BookCapture_OpenedByItsId_ShowsTheFieldsOfItsTemplate()
+        Dim config As New CLS_Config99("Lorvavex")
+        config.Read()
+        For Each Name In {TestDatabase, TestDatabase & "Pass"}
+            Try
+                SqlHelper.DropDatabase(config.Server, config.Username, config.Password, Name)
+            Catch ex As Exception
+            End Try
+            SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, Name)
+        Next
+        config.DbSystem = TestDatabase
+        config.CONN_STRING_BOOK = config.SystemConnectionString
+        config.DbPass = TestDatabase & "Pass"
+        config.CONN_STRING_PASS = config.PassConnectionString
+        [GLOBAL].CONFIG = config
+        LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, config.SystemConnectionString, 999)
+        LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.PassCreateDatabaseScript, config.CONN_STRING_PASS, 999)
+        Dim Verification As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_InternalBook_StructVerification()
+        Verification.ExecuteBookVerification()
+        Dim Structure_ = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.CLS_ProductBAL().GetBookStructure("Minetra")
+        Dim BookId As Integer = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().CreateBook(Structure_)
+        Dim TemplateFields = Structure_.Template.Fields.Cast(Of LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields).Select(Function(f) f.FieldName.Trim.ToUpper).ToList()
+
+        Dim Shown As New List(Of String)
+        Dim Messages = MessagesOf(Sub()
+                                      Using Capture As New LORVAVEX.MINETRA.WinForms.eBook.xEBC110014() With {.BookId = BookId}
+                                          Capture.Show()
+                                          ' The capture builds itself when it is first activated.
+                                          GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Capture, {EventArgs.Empty})
+                                          Application.DoEvents()
+                                          Shown.Add(Capture.Text)
+                                          Dim Walk As Action(Of Control) = Nothing
+                                          Walk = Sub(c)
+                                                     If TypeOf c Is LORVAVEX.MINETRA.WinForms.eBook.CTRL_BASE Then Shown.Add(CType(c, LORVAVEX.MINETRA.WinForms.eBook.CTRL_BASE).Field.FieldName.Trim.ToUpper)
+                                                     For Each Child As Control In c.Controls
+                                                         Walk(Child)
+                                                     Next
+                                                 End Sub
+                                          Walk(Capture)
+                                      End Using
+                                  End Sub)
+
+        Assert.Empty(Messages)
+        Assert.Equal("CAPTURA DE PRODUCTOS", Shown(0))
+        Assert.NotEmpty(Shown.Skip(1))
+        Assert.All(Shown.Skip(1), Sub(f) Assert.Contains(f, TemplateFields))
     End Sub
 
 End Class

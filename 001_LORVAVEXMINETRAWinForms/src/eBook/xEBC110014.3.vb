@@ -352,9 +352,8 @@ Partial Public Class xEBC110014
             SetProgramMessage("Cargando la configuración principal del Book...")
 
             If m_BookId > 0 Then
-                Dim bBal As New CoreFoundation.eBOOK.BusinessLayer.CLS_Book With {
-                    .ConnectionString = ConnectionString
-                }
+                Dim bBal As New CoreFoundation.eBOOK.BusinessLayer.CLS_Book
+                If Not String.IsNullOrEmpty(ConnectionString) Then bBal.ConnectionString = ConnectionString
                 Dim bExter As Boolean
                 m_objBook = bBal.GetBook(m_BookId)
                 ' The external book data can replace the book id. Its template is used unless the

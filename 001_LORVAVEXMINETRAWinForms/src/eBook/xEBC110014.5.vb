@@ -35,7 +35,7 @@ Partial Public Class xEBC110014
     ' Manejo de CRM
 
     'Manejo de Bitácora
-    Private m_argsDocument As String
+    Private m_argsDocument As String = ""
     Private m_ParameterValues As Hashtable 'Tabla de parámetros 
 
 #End Region
@@ -313,7 +313,7 @@ Partial Public Class xEBC110014
                 ' Defaults are applied from the argument string first and then from the parameter
                 ' table.
                 Me.objDocumentUI.InitDefaultValues(Me.m_argsDocument)
-                Me.objDocumentUI.InitDefaultValues(Me.m_ParameterValues)
+                Me.objDocumentUI.InitDefaultValues(Me.ParameterValues)
                 Me.objDocumentUI.InitializeEnvironmentVariables()
                 Me.objDocumentUI.SetHelpDescription()
                 FireNewDocumentCreating()

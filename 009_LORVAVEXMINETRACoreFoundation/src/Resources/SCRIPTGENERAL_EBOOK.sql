@@ -58,7 +58,7 @@ IF OBJECT_ID(N'dbo.dbCONF_DOC', N'U') IS NULL
 CREATE TABLE [dbo].[dbCONF_DOC] (
     [CVE_DOC] numeric(18,0) IDENTITY(1,1) NOT NULL,
     [TIPO_DOC] smallint NOT NULL,
-    [DESC_DOC] char(50) NULL,
+    [DESC_DOC] char(100) NULL,
     [ULT_PASW] nvarchar(10) NULL,
     [ULT_ACC] datetime NULL,
     [ALTO_PNLENC] numeric(18,0) NULL,
@@ -485,4 +485,34 @@ CREATE TABLE [dbo].[dbSESS_WS] (
     [ADITIONAL_INFO2] nvarchar(1000) NULL,
     [ADITIONAL_INFO3] nvarchar(1000) NULL,
     CONSTRAINT [PK_dbSESS_WS] PRIMARY KEY ([ID])
+);
+
+IF OBJECT_ID(N'dbo.dbSessVars_HDR', N'U') IS NULL
+CREATE TABLE [dbo].[dbSessVars_HDR] (
+    [session_id] int IDENTITY(1,1) NOT NULL,
+    [create_date] datetime NULL,
+    [session_status] int NULL,
+    [create_user] nvarchar(10) NULL,
+    CONSTRAINT [PK_dbSessVars_HDR] PRIMARY KEY ([session_id])
+);
+
+IF OBJECT_ID(N'dbo.dbSessVars_DET', N'U') IS NULL
+CREATE TABLE [dbo].[dbSessVars_DET] (
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [session_id] int NOT NULL,
+    [var_name] nvarchar(50) NULL,
+    [var_value] nvarchar(max) NULL,
+    CONSTRAINT [PK_dbSessVars_DET] PRIMARY KEY ([ID])
+);
+
+IF OBJECT_ID(N'dbo.dbSatellites', N'U') IS NULL
+CREATE TABLE [dbo].[dbSatellites] (
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [ProgramCode] nvarchar(50) NULL,
+    [SerialKey] nvarchar(500) NULL,
+    [CreationDate] datetime NULL,
+    [IsActive] bit NULL,
+    [ExpirationDate] nvarchar(500) NULL,
+    [Version] nvarchar(50) NULL,
+    CONSTRAINT [PK_dbSatellites] PRIMARY KEY ([ID])
 );

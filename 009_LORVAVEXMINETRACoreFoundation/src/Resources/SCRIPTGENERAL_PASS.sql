@@ -278,3 +278,36 @@ CREATE TABLE [dbo].[dbGROUPPERMIT] (
     [PERMISO] int NULL,
     CONSTRAINT [PK_dbGROUPPERMIT] PRIMARY KEY ([ID])
 );
+
+IF OBJECT_ID(N'dbo.dbOPT_GRP', N'U') IS NULL
+CREATE TABLE [dbo].[dbOPT_GRP] (
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [CVEOPTION] nvarchar(50) NULL,
+    [CVEGROUP] nvarchar(50) NULL,
+    CONSTRAINT [PK_dbOPT_GRP] PRIMARY KEY ([ID])
+);
+
+IF OBJECT_ID(N'dbo.dbOPT_GRP_ITEM', N'U') IS NULL
+CREATE TABLE [dbo].[dbOPT_GRP_ITEM] (
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [CVEGROUP] nvarchar(50) NULL,
+    [TIPO] nvarchar(50) NULL,
+    [CLAVE] nvarchar(100) NULL,
+    CONSTRAINT [PK_dbOPT_GRP_ITEM] PRIMARY KEY ([ID])
+);
+
+IF OBJECT_ID(N'dbo.dbOPT_GRP_PERMIT', N'U') IS NULL
+CREATE TABLE [dbo].[dbOPT_GRP_PERMIT] (
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [CVEGROUP] nvarchar(50) NULL,
+    [CVESYSTEM] nvarchar(50) NULL,
+    [PERMIT] int NULL,
+    CONSTRAINT [PK_dbOPT_GRP_PERMIT] PRIMARY KEY ([ID])
+);
+
+IF OBJECT_ID(N'dbo.dbPROJECTPERMIT', N'U') IS NULL
+CREATE TABLE [dbo].[dbPROJECTPERMIT] (
+    [Iniciales] nvarchar(10) NOT NULL,
+    [ProjectId] int NOT NULL,
+    [Permit] bit NOT NULL
+);

@@ -258,5 +258,34 @@ CREATE TABLE [dbo].[dbGROUPPERMIT] (
     CONSTRAINT [PK_dbGROUPPERMIT] PRIMARY KEY ([ID])
 );
 
+CREATE TABLE [dbo].[dbOPT_GRP] (
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [CVEOPTION] nvarchar(50) NULL,
+    [CVEGROUP] nvarchar(50) NULL,
+    CONSTRAINT [PK_dbOPT_GRP] PRIMARY KEY ([ID])
+);
+
+CREATE TABLE [dbo].[dbOPT_GRP_ITEM] (
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [CVEGROUP] nvarchar(50) NULL,
+    [TIPO] nvarchar(50) NULL,
+    [CLAVE] nvarchar(100) NULL,
+    CONSTRAINT [PK_dbOPT_GRP_ITEM] PRIMARY KEY ([ID])
+);
+
+CREATE TABLE [dbo].[dbOPT_GRP_PERMIT] (
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [CVEGROUP] nvarchar(50) NULL,
+    [CVESYSTEM] nvarchar(50) NULL,
+    [PERMIT] int NULL,
+    CONSTRAINT [PK_dbOPT_GRP_PERMIT] PRIMARY KEY ([ID])
+);
+
+CREATE TABLE [dbo].[dbPROJECTPERMIT] (
+    [Iniciales] nvarchar(10) NOT NULL,
+    [ProjectId] int NOT NULL,
+    [Permit] bit NOT NULL
+);
+
 -- The system user that the project verification and the internal books run as (login and initials LORVAVEX).
 INSERT INTO [dbo].[dbTABPASS] ([INICPW], [NOMBREPW], [LOGIN], [IDJEFE]) VALUES (N'LORVAVEX', N'LORVAVEX', N'LORVAVEX', 0);

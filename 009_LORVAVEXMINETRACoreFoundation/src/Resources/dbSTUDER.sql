@@ -37,6 +37,9 @@ CREATE TABLE [dbo].[dbDBFILE01] (
     [FHAFILE01] datetime NULL,
     [FILELEN01] int NULL,
     [FILE01] image NULL,
+    [clave01] nvarchar(50) NULL,
+    [UrlDocumentation] nvarchar(500) NULL,
+    [ProgramCode] nvarchar(50) NULL,
     CONSTRAINT [PK_dbDBFILE01] PRIMARY KEY ([ID])
 );
 
@@ -50,6 +53,7 @@ CREATE TABLE [dbo].[dbNIVMEN00] (
     [SISTEM00] int NULL,
     [PERMIT00] int NULL,
     [ACCESO00] bit NULL,
+    [PROGRAMCODE00] nvarchar(50) NULL,
     CONSTRAINT [PK_dbNIVMEN00] PRIMARY KEY ([ID])
 );
 
@@ -132,4 +136,72 @@ CREATE TABLE [dbo].[dbCONF_ACCESODIREC] (
     [COORDY] int NULL,
     [USUARIO] nvarchar(50) NULL,
     CONSTRAINT [PK_dbCONF_ACCESODIREC] PRIMARY KEY ([ID])
+);
+
+CREATE TABLE [dbo].[dbProductInfo] (
+    [Id] int IDENTITY(1,1) NOT NULL,
+    [WelraviaVersion] nvarchar(50) NULL,
+    CONSTRAINT [PK_dbProductInfo] PRIMARY KEY ([Id])
+);
+
+CREATE TABLE [dbo].[dbTaskList_HDR] (
+    [tasklist_id] int IDENTITY(1,1) NOT NULL,
+    [Code] nvarchar(50) NULL,
+    [tasklist_name] nvarchar(100) NULL,
+    [Description] nvarchar(200) NULL,
+    [enabled_status] int NULL,
+    [create_date] datetime NULL,
+    [create_user] nvarchar(50) NULL,
+    [current_step] int NULL,
+    [silence_mode] bit NULL,
+    CONSTRAINT [PK_dbTaskList_HDR] PRIMARY KEY ([tasklist_id])
+);
+
+CREATE TABLE [dbo].[dbTaskList_DET] (
+    [tasklist_id] int NOT NULL,
+    [item_id] int NULL,
+    [item_desc] nvarchar(200) NULL,
+    [ItemTypeId] int NULL,
+    [ItemParam] nvarchar(200) NULL,
+    [item_order] int NOT NULL,
+    [next_item_succ] int NULL,
+    [next_item_fail] int NULL,
+    [enabled_status] int NULL,
+    [run_status] int NULL,
+    [last_run] datetime NULL,
+    [pre_proc] nvarchar(max) NULL,
+    [post_proc] nvarchar(max) NULL
+);
+
+CREATE TABLE [dbo].[dbTaskList_LOG] (
+    [tasklist_id] int NULL,
+    [tasklist_name] nvarchar(100) NULL,
+    [item_id] int NULL,
+    [item_desc] nvarchar(200) NULL,
+    [item_order] int NULL,
+    [event_type] int NULL,
+    [event_date] datetime NULL,
+    [event_user] nvarchar(50) NULL,
+    [event_desc] nvarchar(200) NULL,
+    [event_result] int NULL
+);
+
+CREATE TABLE [dbo].[dbRibbonConfiguration] (
+    [Id] int IDENTITY(1,1) NOT NULL,
+    [ParentId] int NULL,
+    [Description] nvarchar(100) NULL,
+    [MenuOptionId] int NULL,
+    [Order] int NULL,
+    [ItemType] int NULL,
+    [ProgramCode] nvarchar(50) NULL,
+    CONSTRAINT [PK_dbRibbonConfiguration] PRIMARY KEY ([Id])
+);
+
+CREATE TABLE [dbo].[dbSess_Vars_Cat] (
+    [module_name] nvarchar(50) NOT NULL,
+    [var_name] nvarchar(50) NOT NULL,
+    [var_desc] nvarchar(200) NULL,
+    [var_type] nvarchar(20) NULL,
+    [create_date] datetime NULL,
+    [var_mode] nvarchar(20) NULL
 );

@@ -55,7 +55,7 @@ CREATE TABLE [dbo].[dbCONF_BLOQ] (
 CREATE TABLE [dbo].[dbCONF_DOC] (
     [CVE_DOC] numeric(18,0) IDENTITY(1,1) NOT NULL,
     [TIPO_DOC] smallint NOT NULL,
-    [DESC_DOC] char(50) NULL,
+    [DESC_DOC] char(100) NULL,
     [ULT_PASW] nvarchar(10) NULL,
     [ULT_ACC] datetime NULL,
     [ALTO_PNLENC] numeric(18,0) NULL,
@@ -461,4 +461,31 @@ CREATE TABLE [dbo].[dbSESS_WS] (
     [ADITIONAL_INFO2] nvarchar(1000) NULL,
     [ADITIONAL_INFO3] nvarchar(1000) NULL,
     CONSTRAINT [PK_dbSESS_WS] PRIMARY KEY ([ID])
+);
+
+CREATE TABLE [dbo].[dbSessVars_HDR] (
+    [session_id] int IDENTITY(1,1) NOT NULL,
+    [create_date] datetime NULL,
+    [session_status] int NULL,
+    [create_user] nvarchar(10) NULL,
+    CONSTRAINT [PK_dbSessVars_HDR] PRIMARY KEY ([session_id])
+);
+
+CREATE TABLE [dbo].[dbSessVars_DET] (
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [session_id] int NOT NULL,
+    [var_name] nvarchar(50) NULL,
+    [var_value] nvarchar(max) NULL,
+    CONSTRAINT [PK_dbSessVars_DET] PRIMARY KEY ([ID])
+);
+
+CREATE TABLE [dbo].[dbSatellites] (
+    [ID] int IDENTITY(1,1) NOT NULL,
+    [ProgramCode] nvarchar(50) NULL,
+    [SerialKey] nvarchar(500) NULL,
+    [CreationDate] datetime NULL,
+    [IsActive] bit NULL,
+    [ExpirationDate] nvarchar(500) NULL,
+    [Version] nvarchar(50) NULL,
+    CONSTRAINT [PK_dbSatellites] PRIMARY KEY ([ID])
 );

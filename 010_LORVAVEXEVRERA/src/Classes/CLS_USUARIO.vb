@@ -154,13 +154,14 @@ Namespace Classes
 
     ''' <summary>
     ''' True when a user with this login exists and its stored password decodes to the one given.
+    ''' A user with no stored password (the system user of a new project) never signs in this way.
     ''' </summary>
     Public Shared Function ExistUsuario_(ByVal Login As String, ByVal Password As String) As Boolean
         Return ExistUsuario_(Login, Password, [GLOBAL].CONFIG.CONN_STRING_PASS)
     End Function
     Public Shared Function ExistUsuario_(ByVal Login As String, ByVal Password As String, ByVal PassConnectionString As String) As Boolean
         Dim pars As New Hashtable From {{"@Login", Login}}
-        Dim dt As DataTable = SqlHelper.ExecuteDatatable("SELECT PASET FROM dbTABPASS WHERE LOGIN = @Login", pars, PassConnectionString, 30)
+        Dim dt As DataTable = SqlHelper.ExecuteDatatable("SELECT PASET FROM dbTABPASS WHERE LOGIN = @Login AND PASET IS NOT NULL", pars, PassConnectionString, 30)
         For Each row As DataRow In dt.Rows
             If Funciones.Decodifica_(row("PASET").ToString.Trim) = Password Then Return True
         Next

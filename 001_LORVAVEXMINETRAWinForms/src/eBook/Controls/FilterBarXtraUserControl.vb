@@ -11,7 +11,7 @@ Public Class FilterBarXtraUserControl
     Private ReportBAL As CLS_ReportBAL
     Private Sub SearchBarButtonItem_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles SearchBarButtonItem.ItemClick
         If ValidateFilterValues() Then
-            ' The event is raised only after validation succeeds. The sender is the bar item, not
+            ' The event is raised only after validation succeeds. The sender is the bar manager, not
             ' this control.
             RaiseEvent SearchButtonClick(sender, New EventArgs)
         End If

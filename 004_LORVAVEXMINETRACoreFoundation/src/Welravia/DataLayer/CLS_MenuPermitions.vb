@@ -149,7 +149,12 @@ Namespace Welravia.DataLayer
                 Query = String.Format("select (-1) as ID_ITEM,CONVERT(bit, 0) as permiso, (-1) as ID_ITEM2,CONVERT(bit, 0) as permiso2,a.ID_ITEM as ID_ITEM3,a.permiso as permiso3 from dbGroupMENU a WHERE a.GROUP_NAME IN {0}", GroupStr)
             End If
 
-            DataTable3 = CreateDataObject().ExecuteDatatable(Query, GroupParamNames.ToArray(), GroupParamValues.ToArray())
+            ' A user in no group has no group permissions (an empty IN list is no valid SQL).
+            If GroupParamNames.Count = 0 Then
+                DataTable3 = DataTable.Clone()
+            Else
+                DataTable3 = CreateDataObject().ExecuteDatatable(Query, GroupParamNames.ToArray(), GroupParamValues.ToArray())
+            End If
             ' ImportRow matches columns by name, so all three queries must keep the same six
             ' column names.
             For i As Integer = 1 To DataTable2.Rows.Count

@@ -5,6 +5,7 @@ Namespace ABCP.EntityObjects
     ''' </summary>
     Public Class CLS_RelGroupUserInfo
 
+        <System.Xml.Serialization.XmlType("RelGroupUserStatus")>
         Public Enum eStatus
             Enabled = 1
         End Enum

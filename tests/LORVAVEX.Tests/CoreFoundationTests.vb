@@ -1,0 +1,174 @@
+Imports LORVAVEX.EVRERA
+Imports LORVAVEX.EVRERA.BusinessLayer
+Imports LORVAVEX.EVRERA.DataAccess
+Imports LORVAVEX.MINETRA.CoreFoundation
+Imports LORVAVEX.MINETRA.CoreFoundation.Common.BusinessLayer
+Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL
+Imports ClosedXML.Excel
+Imports Xunit
+
+''' <summary>
+''' CoreFoundation through its own code on the SQL Server stand-in: the eBook database a new project
+''' gets, a row written to a book, a report session saved and found again.
+''' </summary>
+Public Class CoreFoundationTests
+    Implements IDisposable
+
+    Private Const TestDatabase As String = "CoreFoundationTests"
+    Private ReadOnly m_Config As CLS_Config99 = [GLOBAL].CONFIG
+    Private ReadOnly m_User As LORVAVEX.EVRERA.Classes.CLS_USUARIO = [GLOBAL].gUsuario
+
+    ''' <summary>The signed-in user whose initials the books record, as the program sets it at login.</summary>
+    Public Sub New()
+        [GLOBAL].gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO With {.ID = 1, .Iniciales = "ABC", .Login = "ABC"}
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        [GLOBAL].CONFIG = m_Config
+        [GLOBAL].gUsuario = m_User
+    End Sub
+
+    ''' <summary>
+    ''' The shipped settings with the eBook (system) database pointed at a new database that holds
+    ''' the tables of the eBook creation script, as CLS_Project.CreateProjectDatabase runs it.
+    ''' </summary>
+    Private Shared Function NewEbookDatabase() As String
+        Dim config As New CLS_Config99("Lorvavex")
+        config.Read()
+        Try
+            SqlHelper.DropDatabase(config.Server, config.Username, config.Password, TestDatabase)
+        Catch ex As Exception
+        End Try
+        SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, TestDatabase)
+        config.DbSystem = TestDatabase
+        config.CONN_STRING_BOOK = config.SystemConnectionString
+        [GLOBAL].CONFIG = config
+        SQLDisconectedSchema.ExecuteNonQuery(CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, config.SystemConnectionString, 999)
+        Return config.SystemConnectionString
+    End Function
+
+    <Fact>
+    Public Sub GetDataTable_RefusesMissingStatementOrConnection()
+        Dim ex = Assert.Throws(Of Exception)(Function() ModCommonFunctions.GetDataTable("  ", "Data Source=127.0.0.1"))
+        Assert.Equal("No recibí los parámetros completos.", ex.Message)
+        Assert.Throws(Of Exception)(Function() ModCommonFunctions.GetDataTable("select 1", Nothing))
+    End Sub
+
+    <Fact>
+    Public Sub EbookDatabase_HasEveryTableOfTheStructure_AndTheUpgradeScriptRunsAgainOnIt()
+        Dim cs As String = NewEbookDatabase()
+        ' The verification runs the upgrade script on every start; on a complete database it changes nothing.
+        SQLDisconectedSchema.ExecuteNonQuery(CHK_NET.DataLayer.ModGlobal.eBookUpgradeScript, cs, 999)
+        Dim Tables As DataSet = MINETRA.CoreFoundation.eBook.CLS_EBOOKSTRUCT.getTableStruct()
+        Assert.True(Tables.Tables.Count > 20)
+        For Each Table As DataTable In Tables.Tables
+            Assert.True(SqlHelper.TableExists(Table.TableName, cs), Table.TableName)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub CrmStatus_WrittenToItsBook_TakesTheBooksFolioAndReadsBack()
+        Dim cs As String = NewEbookDatabase()
+        SqlHelper.ExecuteNonQuery("INSERT INTO dbCONF_BLOQ (DES_BLOQ, CVE_DOC, FHA_CREA, FOL_INIT, FOL_ACT, ESTATUS) VALUES ('iCRM_Status', 1, GETDATE(), 1, 5, 'A'); " &
+                                  "INSERT INTO dbMAESTRA (CVE_BLOQ, ID_DOC, TAB_ENC, TAB_DET) VALUES (1, 1, 'dbENC1', 'dbDET1'); " &
+                                  "CREATE TABLE dbENC1 (CVE_ENC numeric(9) IDENTITY PRIMARY KEY, CVE_BLOQ numeric(9), NUM_DOC numeric(9), FHA_ALTA datetime DEFAULT (getdate()), " &
+                                  "FHA_CAMBIO datetime, USUARIO nvarchar(50), ULTIMOUSR nvarchar(50), ACTUALIZADO bit, NUMDOCPADRE numeric(9) DEFAULT (0), BLQPADRE numeric(9) DEFAULT (0), " &
+                                  "CONT_ENC int DEFAULT (1), Code nvarchar(50), Name nvarchar(50), Description nvarchar(500))", cs)
+
+        Dim First As Integer = CRM.DataLayer.CLS_StatusDAL.Insert(New CRM.EntityObjects.CLS_StatusInfo With {.Code = "ACT", .Name = "Activo", .Description = "Cliente con operaciones"})
+        Dim Second As Integer = CRM.DataLayer.CLS_StatusDAL.Insert(New CRM.EntityObjects.CLS_StatusInfo With {.Code = "BAJ", .Name = "Baja"})
+
+        Assert.Equal(5, First)
+        Assert.Equal(6, Second)
+        Assert.Equal(7, CInt(SqlHelper.ExecuteScalar("SELECT FOL_ACT FROM dbCONF_BLOQ WHERE CVE_BLOQ = 1", cs)))
+        Dim Read As CRM.EntityObjects.CLS_StatusInfo = CRM.DataLayer.CLS_StatusDAL.GetEntityObject(First)
+        Assert.Equal("ACT", Read.Code)
+        Assert.Equal("Activo", Read.Name)
+        Assert.Equal("Cliente con operaciones", Read.Description)
+    End Sub
+
+    <Fact>
+    Public Sub ReportSession_SavedThenFoundByReport_AndSavedAgainInPlace()
+        NewEbookDatabase()
+        Dim Session As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_SessionWorkSpace With {.ReportId = 12, .UserInitials = "ABC", .SqlStatement = "select * from dbENC1", .FilterSelection = "Mes = 3"}
+        Dim Id As Integer = Session.Save()
+        Assert.True(Id > 0)
+
+        Dim Found As List(Of MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_SessionWorkSpace) = MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_SessionWorkSpace.FindBy(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_SessionWorkSpace With {.ReportId = 12, .UserInitials = "ABC"})
+        Assert.Single(Found)
+        Assert.Equal("Mes = 3", Found(0).FilterSelection)
+
+        Found(0).FilterSelection = "Mes = 4"
+        Found(0).Save()
+        Found = MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_SessionWorkSpace.FindBy(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_SessionWorkSpace With {.ReportId = 12})
+        Assert.Single(Found)
+        Assert.Equal(Id, Found(0).Id)
+        Assert.Equal("Mes = 4", Found(0).FilterSelection)
+        Assert.Null(MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_SessionWorkSpace.FindBy(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_SessionWorkSpace With {.ReportId = 13}))
+    End Sub
+
+    ''' <summary>
+    ''' A workbook of client rows (key, name, balance; no header row, as the import reads it) saved
+    ''' under the .xls name the import accepts.
+    ''' </summary>
+    Private Shared Function WriteClientsWorkbook(ByVal FileName As String, ByVal ParamArray Rows As Object()()) As String
+        Dim Path As String = IO.Path.Combine(IO.Path.GetTempPath(), FileName)
+        Using Workbook As New XLWorkbook
+            Dim Sheet = Workbook.Worksheets.Add("Clientes")
+            For r As Integer = 0 To Rows.Length - 1
+                For c As Integer = 0 To Rows(r).Length - 1
+                    Sheet.Cell(r + 1, c + 1).Value = XLCellValue.FromObject(Rows(r)(c))
+                Next
+            Next
+            Using Stream As New IO.FileStream(Path, IO.FileMode.Create)
+                Workbook.SaveAs(Stream)
+            End Using
+        End Using
+        Return Path
+    End Function
+
+    <Fact>
+    Public Sub ExcelOrDbfFile_IsValidOnlyWhenItOpensAsAWorkbook()
+        Dim Workbook As String = WriteClientsWorkbook("CoreFoundationTests_valid.xls", New Object() {"C01", "Acme", 10})
+        Dim NotAWorkbook As String = IO.Path.Combine(IO.Path.GetTempPath(), "CoreFoundationTests_text.xls")
+        IO.File.WriteAllText(NotAWorkbook, "Clave,Nombre,Saldo")
+        Assert.True(MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_EXCEL_SUPPORT_DATA.isValidExcelOrDbfFile(Workbook))
+        Assert.False(MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_EXCEL_SUPPORT_DATA.isValidExcelOrDbfFile(NotAWorkbook))
+    End Sub
+
+    <Fact>
+    Public Sub FileVirtualBook_TakesTheRowsOfItsSheet_AndOnTheNextUpdateKeepsMatchedKeysOnly()
+        Dim cs As String = NewEbookDatabase()
+        Dim FileName As String = WriteClientsWorkbook("CoreFoundationTests_clients.xls",
+                                                      New Object() {"C01", "Acme", 10.5}, New Object() {"C02", "Beta", 3})
+        Dim Virtual As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_BookVirtual With {.BookName = "vbClientes", .IsFileBased = True, .FileName = FileName, .WorkSheetName = "Clientes"}
+        For Each Column In {({"Clave", MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields.eFieldTypes.Clave, "True"}), ({"Nombre", MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields.eFieldTypes.Texto, "False"}), ({"Saldo", MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields.eFieldTypes.Numero, "False"})}
+            Virtual.FieldConfigurations.Add(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_VirtualBookField With {.ColumnName = CStr(Column(0)), .OriginalColumn = CStr(Column(0)), .ColumnType = CType(Column(1), MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields.eFieldTypes),
+                                                                                             .IsKeyColumn = CStr(Column(2)), .IncludeColumn = True, .LastFileName = FileName, .LastImportDate = Now})
+        Next
+        Assert.True(Virtual.Save() > 0)
+        Dim BookId As Integer = New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetId("vbClientes")
+        Dim Table As String = New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetBook(BookId).HeaderTableName
+
+        Assert.Equal(0, MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_BookVirtual.UpdateVirtualBook(BookId))
+        Dim Rows As DataTable = SqlHelper.ExecuteDatatable("select Clave, Nombre, Saldo from " & Table & " order by Clave", cs)
+        Assert.Equal(2, Rows.Rows.Count)
+        Assert.Equal("C01", Rows.Rows(0)("Clave").ToString.Trim)
+        Assert.Equal("Acme", Rows.Rows(0)("Nombre").ToString.Trim)
+        Assert.Equal(10.5, CDbl(Rows.Rows(0)("Saldo")))
+
+        WriteClientsWorkbook("CoreFoundationTests_clients.xls", New Object() {"C02", "Beta Nueva", 4}, New Object() {"C03", "Gamma", 1})
+        Assert.Equal(0, MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_BookVirtual.UpdateVirtualBook(BookId))
+        Rows = SqlHelper.ExecuteDatatable("select Clave, Nombre, Saldo from " & Table & " order by Clave", cs)
+        Assert.Equal({"C02", "C03"}, Rows.Rows.Cast(Of DataRow).Select(Function(r) r("Clave").ToString.Trim).ToArray)
+        Assert.Equal("Beta Nueva", Rows.Rows(0)("Nombre").ToString.Trim)
+    End Sub
+
+    <Fact>
+    Public Sub LicenceService_IsAskedAndItsRefusalReachesTheCaller()
+        Dim Proxy As New Chk_Net.BusinessLayer.CLS_LicenseServiceProxy
+        Assert.Throws(Of Exception)(Function() Proxy.LicenseServiceActive())
+        Assert.ThrowsAny(Of Exception)(Function() Proxy.ValidateLicense(New CHK_NET.EntityObjects.CLS_LicenseInfo With {.SerialKey = "LVX-0000-0000"}))
+    End Sub
+
+End Class

@@ -1,0 +1,120 @@
+Imports System.Windows.Forms
+Imports LORVAVEX.EVRERA
+Imports LORVAVEX.EVRERA.BusinessLayer
+Imports LORVAVEX.EVRERA.DataAccess
+Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL
+Imports Xunit
+
+''' <summary>
+''' eBOOK.exe (003): option codes of each group run through its own MenuOptions, as its main window
+''' and its start run them, on a new eBook database of the SQL Server stand-in. 003's MenuOptions is
+''' reached by reflection, since 013 declares a LORVAVEX.MenuOptions too.
+''' </summary>
+Public Class EBookProgramTests
+    Implements IDisposable
+
+    Private Const TestDatabase As String = "EBookProgramTests"
+    Private ReadOnly m_Config As CLS_Config99 = [GLOBAL].CONFIG
+    Private ReadOnly m_User As Classes.CLS_USUARIO = [GLOBAL].gUsuario
+    Private ReadOnly m_Main As New Form With {.IsMdiContainer = True}
+
+    Public Sub New()
+        Dim config As New CLS_Config99("Lorvavex")
+        config.Read()
+        Try
+            SqlHelper.DropDatabase(config.Server, config.Username, config.Password, TestDatabase)
+        Catch ex As Exception
+        End Try
+        SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, TestDatabase)
+        config.DbSystem = TestDatabase
+        config.CONN_STRING_BOOK = config.SystemConnectionString
+        config.CONN_STRING_PASS = config.PassConnectionString
+        config.CONN_STRING_SIST = config.WelraviaConnectionString
+        config.CLAVE_SISTEMA = "eBOOK"
+        [GLOBAL].CONFIG = config
+        SQLDisconectedSchema.ExecuteNonQuery(MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, config.SystemConnectionString, 999)
+        [GLOBAL].gUsuario = New Classes.CLS_USUARIO With {.ID = 1, .Iniciales = "ADM", .Nombre = "Administrador", .Login = "admin", .Nivel = 1}
+        m_Main.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_Main.Dispose()
+        [GLOBAL].CONFIG = m_Config
+        [GLOBAL].gUsuario = m_User
+    End Sub
+
+    ''' <summary>Runs a code as the main window does (ParentForm set) and returns the screen it opened.</summary>
+    Private Function Perform(ByVal Code As String) As Form
+        Dim MenuOptions As Type = Type.GetType("LORVAVEX.MenuOptions, eBOOK", True)
+        Dim Options As Object = Activator.CreateInstance(MenuOptions, Code)
+        MenuOptions.GetProperty("ParentForm").SetValue(Options, m_Main)
+        MenuOptions.GetMethod("PerformOption").Invoke(Options, Nothing)
+        Application.DoEvents()
+        Return m_Main.MdiChildren.Single()
+    End Function
+
+    ''' <summary>J23: configuration, code AAB opens the book configuration; codes are trimmed and upper-cased.</summary>
+    <Fact>
+    Public Sub ConfigurationCode_OpensBookConfiguration_WhateverItsCaseAndSpaces()
+        Dim Screen As Form = Perform(" aab ")
+        Assert.IsType(Of MINETRA.WinForms.eBook.Forms.xEBC120013)(Screen)
+        Assert.Same(m_Main, Screen.MdiParent)
+    End Sub
+
+    ''' <summary>J32: code ABG opens the task-list configuration (not the parameter builder of a button).</summary>
+    <Fact>
+    Public Sub TaskListCode_OpensTheTaskListConfiguration()
+        Assert.IsType(Of MINETRA.WinForms.eBook.xEBC770010)(Perform("ABG"))
+    End Sub
+
+    ''' <summary>D. Configuración SQL Triggers: code CDD opens the trigger configuration.</summary>
+    <Fact>
+    Public Sub TriggersCode_OpensTheSqlTriggerConfiguration()
+        Assert.IsType(Of MINETRA.WinForms.eBook.Forms.xEBT130010)(Perform("CDD"))
+    End Sub
+
+    ''' <summary>Capture: BA edits documents, BB the same screen in table mode.</summary>
+    <Fact>
+    Public Sub CaptureCodes_OpenDocumentAndTableEdition()
+        Dim Table = Assert.IsType(Of MINETRA.WinForms.eBook.Forms.xEBC280012)(Perform("BB"))
+        Assert.True(Table.UseTabularView)
+    End Sub
+
+    ''' <summary>Reports: CA opens the report administrator.</summary>
+    <Fact>
+    Public Sub ReportCode_OpensTheReportAdministrator()
+        Assert.IsType(Of MINETRA.WinForms.eBook.Forms.xEBR140011)(Perform("CA"))
+    End Sub
+
+    ''' <summary>Dashboards: CCB opens eBOOK's dashboard screen in advanced mode.</summary>
+    <Fact>
+    Public Sub AdvancedDashboardCode_OpensTheDashboardsInAdvancedMode()
+        Dim Screen As Form = Perform("CCB")
+        Assert.Equal("LORVAVEX.eBOOK.frmTablerosdeControl", Screen.GetType.FullName)
+        Assert.True(CBool(Screen.GetType.GetProperty("AdvancedMode").GetValue(Screen)))
+    End Sub
+
+    ''' <summary>Utilities: DA opens the deletion of book records.</summary>
+    <Fact>
+    Public Sub UtilityCode_OpensRecordDeletion()
+        Assert.IsType(Of MINETRA.WinForms.eBook.xEBP160011)(Perform("DA"))
+    End Sub
+
+    ''' <summary>Users and permissions: XPWC120011 opens the positions.</summary>
+    <Fact>
+    Public Sub PositionsCode_OpensThePositions()
+        Assert.IsType(Of MINETRA.WinForms.ABCP.Forms.xPWC280010)(Perform("XPWC120011"))
+    End Sub
+
+    ''' <summary>Issue 10: a ribbon item of the main window xEBM100012 opens its screen inside the window.</summary>
+    <Fact>
+    Public Sub MainWindowRibbonItem_OpensItsScreenInsideTheWindow()
+        Using Main As Form = CType(Activator.CreateInstance(Type.GetType("LORVAVEX.xEBM100012, eBOOK", True)), Form)
+            Dim Item = CType(Main.GetType.GetProperty("BookConfigurationBarButtonItem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Main), DevExpress.XtraBars.BarButtonItem)
+            Item.PerformClick()
+            Application.DoEvents()
+            Assert.IsType(Of MINETRA.WinForms.eBook.Forms.xEBC120013)(Main.MdiChildren.Single())
+        End Using
+    End Sub
+
+End Class

@@ -1,0 +1,263 @@
+Imports System.Globalization
+Imports System.Threading
+Imports LORVAVEX.MINETRA.xBook
+Imports Xunit
+
+''' <summary>
+''' xBook (007): the book event handlers that the capture screens run by name, and the special
+''' functions and validations of their fields, on a book's data.
+''' </summary>
+Public Class XBookTests
+
+    ''' <summary>The header row of a book, read and written the way the capture screen's document does.</summary>
+    Public Class BookDocument
+        Public ReadOnly Header As New DataTable("Header")
+        Public ReadOnly ReadOnlyFields As New List(Of String)
+        Public EditControlsReadOnly As Boolean
+
+        Public Sub New(ParamArray FieldsAndValues() As Object)
+            For i As Integer = 0 To FieldsAndValues.Length - 1 Step 2
+                Header.Columns.Add(CStr(FieldsAndValues(i)), GetType(Object))
+            Next
+            Dim Row As DataRow = Header.NewRow
+            For i As Integer = 0 To FieldsAndValues.Length - 1 Step 2
+                Row(CStr(FieldsAndValues(i))) = FieldsAndValues(i + 1)
+            Next
+            Header.Rows.Add(Row)
+        End Sub
+
+        Public Function GetFieldValue(ByVal FieldName As String) As Object
+            Return Header.Rows(0)(FieldName)
+        End Function
+
+        Public Sub WriteinHeaderField(ByVal FieldName As String, ByVal Value As Object)
+            Header.Rows(0)(FieldName) = Value
+        End Sub
+
+        Public Sub ChangeHeaderControlReadOnlyProperty(ByVal FieldName As String, ByVal bReadOnly As Boolean)
+            If bReadOnly Then ReadOnlyFields.Add(FieldName) Else ReadOnlyFields.Remove(FieldName)
+        End Sub
+
+        Public Sub ChangeHeaderControlMandatoryProperty(ByVal FieldName As String, ByVal bMandatory As Boolean)
+        End Sub
+
+        Public Sub SetEditControlsAsReadonly()
+            EditControlsReadOnly = True
+        End Sub
+    End Class
+
+    Public Class CaptureForm
+        Inherits Form
+        Public objDocumentUI As BookDocument
+        Public SaveBarButtonItem As New ToolStripButton
+    End Class
+
+    ''' <summary>A line of a contract (a sub-book) with its document and the rows of its book.</summary>
+    Public Class ContractLine
+        Inherits UserControl
+        Public objDocumentUI As BookDocument
+        Public BookDataset As New LineDataset
+        Public ReadOnly Field As New TextBox
+
+        Public Sub New()
+            Dim FieldPanel As New Panel
+            FieldPanel.Controls.Add(Field)
+            Controls.Add(FieldPanel)
+        End Sub
+    End Class
+
+    Public Class LineDataset
+        Public HeaderTable As New DataTable("Lines")
+    End Class
+
+    Public Class FieldControl
+        Public Editor As New TextBox
+    End Class
+
+    <Fact>
+    Public Sub Funcion_Avanzada_CalculatesTheContractLineAmount()
+        Dim Line As New ContractLine With {.objDocumentUI = New BookDocument("Cantidad", "3", "PrecioXUnidad", "250.5", "Unidades", "PZA", "TipoDeCargo", "FIJO", "TipoDeConcepto", "RENTA", "Importe", 0)}
+        Using New CultureScope
+            xBook.Funcion_Avanzada_(Nothing, Line.Field, "GSM_ContratosRentas_CalculaImporte")
+        End Using
+        Assert.Equal(751.5, CDbl(Line.objDocumentUI.GetFieldValue("Importe")))
+        Assert.Contains("Importe", Line.objDocumentUI.ReadOnlyFields)
+    End Sub
+
+    <Fact>
+    Public Sub Funcion_Avanzada_TakesAPercentageOfTheFixedRent()
+        Dim Line As New ContractLine With {.objDocumentUI = New BookDocument("Cantidad", "5", "PrecioXUnidad", "", "Unidades", "PCTE%", "TipoDeCargo", "FIJO", "TipoDeConcepto", "CUOTA", "Importe", 0)}
+        With Line.BookDataset.HeaderTable
+            .Columns.Add("TipoDeCargo") : .Columns.Add("TipoDeConcepto") : .Columns.Add("Importe", GetType(Double))
+            .Rows.Add("FIJO", "RENTA", 12000.0)
+        End With
+        Using New CultureScope
+            xBook.Funcion_Avanzada_(Nothing, Line.Field, "GSM_ContratosRentas_CalculaImporte")
+        End Using
+        Assert.Equal(12000.0, CDbl(Line.objDocumentUI.GetFieldValue("PrecioXUnidad")))
+        Assert.Equal(600.0, CDbl(Line.objDocumentUI.GetFieldValue("Importe")))
+    End Sub
+
+    <Fact>
+    Public Sub Funcion_Avanzada_RunsTheFunctionUnderItsCatalogueName()
+        ' The name the designer picks is the one Get_Funcion_Avanzada_ lists.
+        Dim Catalogue = xBook.Get_Funcion_Avanzada_("").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("NOMBRE"))).ToList
+        Assert.Contains("Aldevia_NoFacturar", Catalogue)
+        Dim Capture As New CaptureForm With {.objDocumentUI = New BookDocument("Facturado", "NO", "Total", 250)}
+        xBook.Funcion_Avanzada_(Capture, Nothing, "Aldevia_NoFacturar")
+        Assert.Equal(1, CInt(Capture.objDocumentUI.GetFieldValue("Total")))
+        Assert.Contains("Total", Capture.objDocumentUI.ReadOnlyFields)
+    End Sub
+
+    <Fact>
+    Public Sub Validacion_Avanzada_RunsTheValidationNamedInTheCatalogue()
+        Assert.Contains("Sinf_FormatoDecimal", xBook.Get_Validacion_Avanzada_("").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("NOMBRE"))))
+        Dim Field As New FieldControl
+        Field.Editor.Text = "2.345"
+        Using New CultureScope
+            Assert.True(xBook.Validacion_Avanzada_(Nothing, Field, "Sinf_FormatoDecimal"))
+        End Using
+        Assert.Equal("2.34", Field.Editor.Text)
+    End Sub
+
+    ''' <summary>The numbers of these books are written with a decimal point.</summary>
+    <Fact>
+    Public Sub ExecuteHandler_RunsTheHandlerNamedInTheBookEvents()
+        Dim Capture As New CaptureForm With {.objDocumentUI = New BookDocument("Estatus", "A ")}
+        Assert.True(BookEventHandlers.ExecuteHandler(Capture, " InventariosDeshabilitaControles ", "", ""))
+        Assert.True(Capture.objDocumentUI.EditControlsReadOnly)
+        Assert.False(Capture.SaveBarButtonItem.Enabled)
+
+        ' An open document (any other status) stays editable.
+        Dim OpenForm As New CaptureForm With {.objDocumentUI = New BookDocument("Estatus", "P")}
+        BookEventHandlers.ExecuteHandler(OpenForm, "inventariosdeshabilitacontroles", "", "")
+        Assert.False(OpenForm.objDocumentUI.EditControlsReadOnly)
+        Assert.True(OpenForm.SaveBarButtonItem.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub ExecuteHandler_HidesTheIntegratorFieldsWhenTheConditionHolds()
+        Using Integrator As New xEBC850010
+            Integrator.BookHeaderXtraUserControlPrincipal.objDocumentUI = New BookDocument("ESTATUS", "Cancelado")
+            Integrator.Show()
+            Assert.True(Integrator.MotivoCancelacion.Visible)
+            BookEventHandlers.ExecuteHandler(Integrator, "IntegradorOcultarCamposConCondicion", "[ESTATUS] = Cancelado [MotivoCancelacion]", "")
+            Assert.False(Integrator.MotivoCancelacion.Visible)
+            BookEventHandlers.ExecuteHandler(Integrator, "IntegradorMostrarCamposConCondicion", "[ESTATUS] = Cancelado [MotivoCancelacion]", "")
+            Assert.True(Integrator.MotivoCancelacion.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GetAvailableHandlers_ListsTheHandlersByName()
+        Dim Handlers As DataTable = BookEventHandlers.GetAvailableHandlers(0)
+        Assert.NotNull(Handlers)
+        Dim Names = Handlers.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(1))).ToList
+        Assert.Contains("InventariosDeshabilitaControles", Names)
+        Assert.Contains("IntegradorOcultarCamposConCondicion", Names)
+    End Sub
+
+
+    Private Class CultureScope
+        Implements IDisposable
+        Private ReadOnly Previous As CultureInfo = Thread.CurrentThread.CurrentCulture
+        Public Sub New()
+            Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Thread.CurrentThread.CurrentCulture = Previous
+        End Sub
+    End Class
+
+End Class
+
+''' <summary>The integrator capture form, as the integrator handlers find it by its type name.</summary>
+Public Class xEBC850010
+    Inherits Form
+    Public BookHeaderXtraUserControlPrincipal As New IntegratorHeader
+    Public ReadOnly MotivoCancelacion As New TextBox With {.Name = "MotivoCancelacion"}
+
+    Public Sub New()
+        Dim FieldsPanel As New Panel
+        FieldsPanel.Controls.Add(MotivoCancelacion)
+        BookHeaderXtraUserControlPrincipal.Controls.Add(FieldsPanel)
+        Controls.Add(BookHeaderXtraUserControlPrincipal)
+        ShowInTaskbar = False
+    End Sub
+
+    Public Class IntegratorHeader
+        Inherits UserControl
+        Public objDocumentUI As XBookTests.BookDocument
+    End Class
+End Class
+
+''' <summary>
+''' The Chk_Net business layer (011): the verification of a project's databases on the SQL Server
+''' stand-in, as CHK_NET VERIFYTABLES runs it.
+''' </summary>
+Public Class ChkNetBusinessLayerTests
+    Implements IDisposable
+
+    Private ReadOnly m_Config As LORVAVEX.EVRERA.BusinessLayer.CLS_Config99 = LORVAVEX.EVRERA.[GLOBAL].CONFIG
+    Private ReadOnly m_User As LORVAVEX.EVRERA.Classes.CLS_USUARIO = LORVAVEX.EVRERA.[GLOBAL].gUsuario
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        LORVAVEX.EVRERA.[GLOBAL].CONFIG = m_Config
+        LORVAVEX.EVRERA.[GLOBAL].gUsuario = m_User
+    End Sub
+
+    ''' <summary>A project whose three databases are on the stand-in of the shipped settings.</summary>
+    Private Shared Function TestProject(ByVal Prefix As String) As LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo
+        Dim Shipped As New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99("Lorvavex")
+        Shipped.Read()
+        Return New LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo With {
+            .Id = 1, .ClientId = 1, .ConfigurationName = Prefix, .ProjectKey = Prefix, .Exe_Version = "5.2.0.7",
+            .IdSerial = 1, .LicenseObjectId = "1", .LicenseSerial = "AAAA-BBBB-CCCC-DDDD",
+            .EbookServer = Shipped.Server, .EbookUser = Shipped.Username, .EbookPassword = Shipped.Password, .EbookDatabase = Prefix & "eBook",
+            .PasswordServer = Shipped.Server, .PasswordUser = Shipped.Username, .PasswordPassword = Shipped.Password, .PasswordDatabase = Prefix & "Pass",
+            .WelraviaServer = Shipped.Server, .WelraviaUser = Shipped.Username, .WelraviaPassword = Shipped.Password, .WelraviaDatabase = Prefix & "Welravia"}
+    End Function
+
+    Private Shared Sub DropDatabases(ByVal Project As LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo)
+        For Each Database As String In {Project.EbookDatabase, Project.PasswordDatabase, Project.WelraviaDatabase}
+            Try
+                LORVAVEX.EVRERA.DataAccess.SqlHelper.DropDatabase(Project.EbookServer, Project.EbookUser, Project.EbookPassword, Database)
+            Catch ex As Exception
+            End Try
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub VerifyProjectDatabases_ChecksTheDatabasesOfANewProject()
+        Dim Project = TestProject("XBookChk")
+        DropDatabases(Project)
+        Dim ProjectBAL As New LORVAVEX.MINETRA.Chk_Net.BusinessLayer.CLS_Project
+        Assert.True(ProjectBAL.ImportLibrary(Project, False))
+        Assert.All(ProjectBAL.ImportLibraryProgressTable.Rows.Cast(Of LORVAVEX.EVRERA.Data.GeneralTables.StepProgressTableRow),
+                   Sub(r) Assert.True(r.StepResult, r.StepDescription & " " & r.StepMessage))
+
+        Assert.True(ProjectBAL.VerifyProjectDatabases(Project))
+        ' A new instance starts at step 0; each of the 14 steps advances it once.
+        Assert.Equal(14, ProjectBAL.Step)
+        ' The permissions of the integrator are registered in the project's Pass database.
+        Assert.Equal(Project.PasswordDatabase, LORVAVEX.EVRERA.[GLOBAL].CONFIG.DbPass)
+        Dim Integrator = New LORVAVEX.MINETRA.CoreFoundation.ABCP.BusinessLayer.CLS_System().GetEntityObject("INTEGRADOR")
+        Assert.NotNull(Integrator)
+        Assert.True(Integrator.Id > 0)
+    End Sub
+
+    <Fact>
+    Public Sub VerifyProjectDatabases_StopsAtTheStepThatFails()
+        Dim Project = TestProject("XBookNone")
+        DropDatabases(Project)
+        Dim ProjectBAL As New LORVAVEX.MINETRA.Chk_Net.BusinessLayer.CLS_Project
+        Dim ex = Assert.Throws(Of Exception)(Function() ProjectBAL.VerifyProjectDatabases(Project))
+        Assert.Equal("No fue posible conectar con las bases de datos de este proyecto.", ex.Message)
+        Assert.StartsWith("Paso 3/14:", ProjectBAL.ProgressRow.Message)
+        ' The same instance takes the verification up again where it stopped, and stops there again.
+        Assert.Throws(Of Exception)(Function() ProjectBAL.VerifyProjectDatabases(Project))
+        Assert.StartsWith("Paso 3/14:", ProjectBAL.ProgressRow.Message)
+        Assert.Equal(3, ProjectBAL.Step)
+    End Sub
+
+End Class
