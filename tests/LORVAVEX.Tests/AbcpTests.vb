@@ -76,31 +76,6 @@ Public Class AbcpTests
     End Function
 
     ''' <summary>
-    ''' Runs Action while every message box it opens is read and closed; returns their texts.
-    ''' </summary>
-    Private Shared Function MessagesOf(ByVal Action As Action) As List(Of String)
-        Dim Messages As New List(Of String)
-        Using Closer As New Timer With {.Interval = 200}
-            AddHandler Closer.Tick, Sub()
-                                        For Each Box As Form In Application.OpenForms.Cast(Of Form).ToList
-                                            If Box.GetType.Name = "MessageBoxForm" Then
-                                                Messages.Add(CStr(Box.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box)))
-                                                Box.Close()
-                                            End If
-                                        Next
-                                    End Sub
-            Closer.Start()
-            Action()
-            Application.DoEvents()
-        End Using
-        Return Messages
-    End Function
-
-    Private Shared Function Find(ByVal Screen As Control, ByVal Name As String) As Control
-        Return Screen.Controls.Find(Name, True).Single
-    End Function
-
-    ''' <summary>
     ''' ABCP's MenuOptions (003 declares one of the same name), by reflection on ABCP.exe.
     ''' </summary>
     Private Shared Sub PerformOption(ByVal Code As String)

@@ -13,24 +13,6 @@ Imports TemplateField = LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_
 Public Class OutsideTests
 
     ''' <summary>Runs Action while every message box it opens is read and closed; returns their texts.</summary>
-    Private Shared Function MessagesOf(ByVal Action As Action) As List(Of String)
-        Dim Messages As New List(Of String)
-        Using Closer As New Timer With {.Interval = 200}
-            AddHandler Closer.Tick, Sub()
-                                        For Each Box As Form In Application.OpenForms.Cast(Of Form).ToList
-                                            If Box.GetType.Name = "MessageBoxForm" Then
-                                                Messages.Add(CStr(Box.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box)))
-                                                Box.Close()
-                                            End If
-                                        Next
-                                    End Sub
-            Closer.Start()
-            Action()
-            Application.DoEvents()
-        End Using
-        Return Messages
-    End Function
-
     ''' <summary>ModFunctions' grid export: the visible columns, headers in capitals, into the workbook
     ''' that Excel shows (the stand-in writes it to the temp folder when it is made visible).</summary>
     <Fact>

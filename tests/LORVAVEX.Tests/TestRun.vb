@@ -34,3 +34,38 @@ Public Class TestRun
     End Sub
 
 End Class
+
+''' <summary>
+''' What the tests do with the screens they open.
+''' </summary>
+Public Module Screens
+
+    ''' <summary>
+    ''' Runs Action while every message box it opens is read and closed; returns their texts.
+    ''' </summary>
+    Public Function MessagesOf(ByVal Action As Action) As List(Of String)
+        Dim Messages As New List(Of String)
+        Using Closer As New Timer With {.Interval = 200}
+            AddHandler Closer.Tick, Sub()
+                                        For Each Box As Form In Application.OpenForms.Cast(Of Form).ToList
+                                            If Box.GetType.Name = "MessageBoxForm" Then
+                                                Messages.Add(CStr(Box.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box)))
+                                                Box.Close()
+                                            End If
+                                        Next
+                                    End Sub
+            Closer.Start()
+            Action()
+            Application.DoEvents()
+        End Using
+        Return Messages
+    End Function
+
+    ''' <summary>
+    ''' A control of a screen by its designer name (the designer's fields are not visible here).
+    ''' </summary>
+    Public Function Find(ByVal Screen As Control, ByVal Name As String) As Control
+        Return Screen.Controls.Find(Name, True).Single
+    End Function
+
+End Module

@@ -47,10 +47,6 @@ Public Class WinForms2Tests
         SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.WelraviaUpgradeScript, config.WelraviaConnectionString, 999)
     End Sub
 
-    Private Shared Function Find(ByVal Screen As Control, ByVal Name As String) As Control
-        Return Screen.Controls.Find(Name, True).Single
-    End Function
-
     ''' <summary>A component of a screen (a bar item, a grid view), by the name the designer gives it.</summary>
     Private Shared Function Part(Of T)(ByVal Screen As Object, ByVal Name As String) As T
         Return CType(Screen.GetType.GetProperty(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(Screen, Nothing), T)
