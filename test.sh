@@ -15,6 +15,8 @@ RUNNER="$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.
 # A run that still hangs is stopped (its tests count as failed).
 OUT="$(timeout 1800 xvfb-run -a mono "$RUNNER" "${BIN}LORVAVEX.Tests.dll" -noshadow -noappdomain -parallel none 2>&1)"
 echo "$OUT" | grep -vE '^\s*$' | tail -40
+# The names of the failed tests, whatever the length of the output.
+echo "$OUT" | grep -E '\[FAIL\]' || true
 TOTAL=$(echo "$OUT" | sed -n 's/.*Total: \([0-9]*\).*/\1/p' | tail -1)
 FAILED=$(echo "$OUT" | sed -n 's/.*Failed: \([0-9]*\).*/\1/p' | tail -1)
 ERRORS=$(echo "$OUT" | sed -n 's/.*Errors: \([0-9]*\).*/\1/p' | tail -1)

@@ -240,7 +240,7 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Sub ApplyProperties()
             MyBase.ApplyProperties()
-            If Properties.TextEditStyle <> TextEditStyles.Standard Then MyBase.ReadOnly = True
+            If Properties.TextEditStyle <> TextEditStyles.Standard Then DirectCast(Me, TextBox).ReadOnly = True
             RebuildButtons()
         End Sub
 
@@ -769,7 +769,9 @@ Namespace DevExpress.XtraEditors
                     ValueMember = ""
                     If p.DataSource IsNot Nothing Then
                         Try
-                            DataSource = p.DataSource
+                            ' A plain collection (an ICollection of the code's) is listed as it enumerates.
+                            DataSource = If(TypeOf p.DataSource Is IList OrElse TypeOf p.DataSource Is IListSource OrElse Not TypeOf p.DataSource Is IEnumerable,
+                                            p.DataSource, CType(p.DataSource, IEnumerable).Cast(Of Object)().ToList())
                             DisplayMember = p.DisplayMember
                         Catch ex As ArgumentException
                         End Try

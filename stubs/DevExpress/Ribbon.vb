@@ -2,6 +2,7 @@
 ' The ribbon is a tab control along the top of the form: one tab per visible page, and on it a tool strip
 ' with the items of the page's visible groups, a separator between groups. It is made again when pages,
 ' groups or links change; items keep their captions, images, state and clicks up to date themselves.
+' The application menu (ApplicationButtonDropDownControl) is a drop-down button above the tabs.
 Imports System.ComponentModel
 Imports DevExpress.Utils
 Imports DevExpress.Utils.Menu
@@ -398,6 +399,9 @@ Namespace DevExpress.XtraBars.Ribbon
         Implements ISupportInitialize, IDXMenuManager
 
         Private ReadOnly m_Tabs As New TabControl With {.Dock = DockStyle.Fill}
+        Private ReadOnly m_AppStrip As New ToolStrip With {.Dock = DockStyle.Top, .GripStyle = ToolStripGripStyle.Hidden, .Visible = False}
+        Private ReadOnly m_AppButton As New ToolStripDropDownButton("≡") With {.Name = "ApplicationButton"}
+        Private m_AppMenu As Object
         Private m_Init As Integer
         Private m_Pending As Boolean
         Private m_Built As Boolean
@@ -431,7 +435,6 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Property LargeImages As Object
         Public Property MaxItemId As Integer
         Public Property ApplicationIcon As Bitmap
-        Public Property ApplicationButtonDropDownControl As Object
         Public Property ApplicationCaption As String = ""
         Public Property ApplicationDocumentCaption As String = ""
         Public Property RibbonStyle As RibbonControlStyle
@@ -467,7 +470,29 @@ Namespace DevExpress.XtraBars.Ribbon
             Height = 28
             Controls.Add(m_Tabs)
             AddHandler m_Tabs.SelectedIndexChanged, AddressOf OnTabChanged
+            ' The menu's items are made each time it opens, so that they show its links as they are then.
+            m_AppButton.DropDownItems.Add(New ToolStripMenuItem("..."))
+            AddHandler m_AppButton.DropDownOpening, Sub(s, e)
+                                                        Dim menu = TryCast(m_AppMenu, PopupMenu)
+                                                        If menu Is Nothing Then Return
+                                                        If menu.Ribbon Is Nothing Then menu.Ribbon = Me
+                                                        menu.FillItems(m_AppButton.DropDownItems)
+                                                    End Sub
+            m_AppStrip.Items.Add(m_AppButton)
+            Controls.Add(m_AppStrip)
         End Sub
+
+        ' The application menu: a PopupMenu (ApplicationMenu) shows as the drop-down of the application button.
+        Public Property ApplicationButtonDropDownControl As Object
+            Get
+                Return m_AppMenu
+            End Get
+            Set(value As Object)
+                m_AppMenu = value
+                m_AppStrip.Visible = TypeOf value Is PopupMenu
+                RequestRebuild()
+            End Set
+        End Property
 
         Friend Sub OnItemClick(ByVal e As ItemClickEventArgs)
             RaiseEvent ItemPress(Me, e)
@@ -585,7 +610,8 @@ Namespace DevExpress.XtraBars.Ribbon
                 Next
             End If
             m_Tabs.ResumeLayout()
-            Height = If(pages.Count = 0, 0, 96)
+            m_AppButton.Image = If(ApplicationButtonImageOptions.Image, ApplicationIcon)
+            Height = If(pages.Count = 0, 0, 96) + If(TypeOf m_AppMenu Is PopupMenu, m_AppStrip.PreferredSize.Height, 0)
             StatusBar?.Rebuild()
         End Sub
 

@@ -157,6 +157,7 @@ Namespace DevExpress.XtraTreeList
         Private m_Init As Integer
         Private m_LastFocused As TreeListNode
         Private m_NextId As Integer
+        Private m_BoundList As IBindingList
 
         Public ReadOnly Property Columns As TreeListColumnCollection
         Public ReadOnly Property Nodes As TreeListNodes
@@ -234,16 +235,22 @@ Namespace DevExpress.XtraTreeList
         ' Makes the nodes again from the rows of DataSource.
         Public Sub RefreshDataSource()
             If m_Init > 0 Then Return
+            Dim rows As IList = Nothing
+            Try
+                If m_DataSource IsNot Nothing Then rows = TryCast(ListBindingHelper.GetList(m_DataSource, DataMember), IList)
+            Catch ex As ArgumentException
+                rows = Nothing
+            End Try
+            ' The tree follows its list: rows that a Fill or the code adds, changes or removes later show.
+            If TryCast(rows, IBindingList) IsNot m_BoundList Then
+                If m_BoundList IsNot Nothing Then RemoveHandler m_BoundList.ListChanged, AddressOf OnListChanged
+                m_BoundList = TryCast(rows, IBindingList)
+                If m_BoundList IsNot Nothing Then AddHandler m_BoundList.ListChanged, AddressOf OnListChanged
+            End If
             If m_DataSource Is Nothing Then
                 Nodes.Clear()
                 Return
             End If
-            Dim rows As IList
-            Try
-                rows = TryCast(ListBindingHelper.GetList(m_DataSource, DataMember), IList)
-            Catch ex As ArgumentException
-                rows = Nothing
-            End Try
             If rows Is Nothing Then Return
             Dim props = ListBindingHelper.GetListItemProperties(rows)
             If Columns.Count = 0 AndAlso OptionsBehavior.AutoPopulateColumns Then
@@ -288,6 +295,27 @@ Namespace DevExpress.XtraTreeList
             Finally
                 EndUpdate()
             End Try
+        End Sub
+
+        ' A changed row updates its node; any other change makes the nodes again, the focused one kept.
+        Private Sub OnListChanged(ByVal sender As Object, ByVal e As ListChangedEventArgs)
+            If e.ListChangedType = ListChangedType.ItemChanged AndAlso e.NewIndex >= 0 AndAlso e.NewIndex < m_BoundList.Count Then
+                Dim record = m_BoundList(e.NewIndex)
+                Dim n = AllNodes().FirstOrDefault(Function(x) Equals(x.DataRecord, record))
+                If n IsNot Nothing Then
+                    For Each p As PropertyDescriptor In ListBindingHelper.GetListItemProperties(m_BoundList)
+                        n.Values(p.Name) = p.GetValue(record)
+                    Next
+                    n.RefreshText()
+                    Return
+                End If
+            End If
+            Dim focusedKey = FocusedNode?.GetValue(m_KeyFieldName)
+            RefreshDataSource()
+            If focusedKey IsNot Nothing Then
+                Dim n = FindNodeByKeyID(focusedKey)
+                If n IsNot Nothing Then FocusedNode = n
+            End If
         End Sub
 
         Public Function GetDataRecordByNode(ByVal node As TreeListNode) As Object
@@ -350,8 +378,11 @@ Namespace DevExpress.XtraTreeList
             Return n
         End Function
 
+        ' A bound node's row is deleted with it.
         Public Sub DeleteNode(ByVal node As TreeListNode)
-            node?.Remove()
+            Dim drv = TryCast(node?.DataRecord, DataRowView)
+            If drv IsNot Nothing Then drv.Row.Delete()
+            If node?.TreeView IsNot Nothing Then node.Remove()
         End Sub
 
         Public Sub ClearNodes()

@@ -770,7 +770,8 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
         Public Sub MoveBy(ByVal delta As Integer)
-            FocusedRowHandle = Math.Max(0, FocusedRowHandle + delta)
+            ' With no row focused (InvalidRowHandle) the move starts from the first row.
+            FocusedRowHandle = Math.Max(0, Math.Max(0, FocusedRowHandle) + delta)
         End Sub
 
         Public Sub MoveLastVisible()

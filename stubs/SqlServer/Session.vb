@@ -560,10 +560,19 @@ Friend Class Session
             Dim eq = item.FindIndex(Function(x) x.IsP("="))
             Dim typeEnd = If(eq > 0, eq, item.Count)
             varTypes(item(0).Value) = String.Join("", item.GetRange(i, typeEnd - i).Select(Function(x) x.Value)).ToLowerInvariant()
-            sets.Add(item(0).Value & " = " & If(eq > 0, Join(rw.Rewrite(item.GetRange(eq + 1, item.Count - eq - 1))), "NULL"))
+            sets.Add(item(0).Value & " = " & If(eq > 0, Join(rw.Rewrite(item.GetRange(eq + 1, item.Count - eq - 1))), TypedNull(item.GetRange(i, typeEnd - i))))
         Next
         Exec("SET " & String.Join(", ", sets))
     End Sub
+
+    ''' <summary>The NULL that a declared variable holds until it is set, of its declared type (an untyped NULL reads back as binary).</summary>
+    Private Function TypedNull(type As List(Of Tok)) As String
+        Try
+            Return Join(rw.Rewrite(Tokenize("CAST(NULL AS " & Join(type) & ")")))
+        Catch ex As TSqlException
+            Return "NULL"
+        End Try
+    End Function
 
     ''' <summary>DECLARE @t TABLE (...): a temporary table named `@t`, which the rewriter puts where @t is read or written.</summary>
     Private Sub DeclareTable(name As String, definition As List(Of Tok))

@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Runtime.InteropServices
 Imports Xunit.Abstractions
 Imports Xunit.Sdk
 
@@ -67,5 +68,63 @@ Public Module Screens
     Public Function Find(ByVal Screen As Control, ByVal Name As String) As Control
         Return Screen.Controls.Find(Name, True).Single
     End Function
+
+End Module
+
+''' <summary>
+''' The X display of the run, for the tests that start a program as its own process and read or answer its windows.
+''' </summary>
+Public Module XDisplay
+
+    <DllImport("libX11.so.6")> Private Function XOpenDisplay(ByVal Name As IntPtr) As IntPtr
+    End Function
+    <DllImport("libX11.so.6")> Private Function XCloseDisplay(ByVal Display As IntPtr) As Integer
+    End Function
+    <DllImport("libX11.so.6")> Private Function XDefaultRootWindow(ByVal Display As IntPtr) As IntPtr
+    End Function
+    <DllImport("libX11.so.6")> Private Function XQueryTree(ByVal Display As IntPtr, ByVal Window As IntPtr, ByRef Root As IntPtr, ByRef Parent As IntPtr, ByRef Children As IntPtr, ByRef Count As Integer) As Integer
+    End Function
+    <DllImport("libX11.so.6")> Private Function XFetchName(ByVal Display As IntPtr, ByVal Window As IntPtr, ByRef Name As IntPtr) As Integer
+    End Function
+    <DllImport("libX11.so.6")> Private Function XFree(ByVal Data As IntPtr) As Integer
+    End Function
+    <DllImport("libX11.so.6")> Private Function XKeysymToKeycode(ByVal Display As IntPtr, ByVal Keysym As IntPtr) As Byte
+    End Function
+    <DllImport("libX11.so.6")> Private Function XFlush(ByVal Display As IntPtr) As Integer
+    End Function
+    <DllImport("libXtst.so.6")> Private Function XTestFakeKeyEvent(ByVal Display As IntPtr, ByVal Keycode As UInteger, ByVal IsPress As Boolean, ByVal Delay As IntPtr) As Integer
+    End Function
+
+    ''' <summary>The titles of the top windows on the display (another process's windows among them).</summary>
+    Public Function WindowTitles() As List(Of String)
+        Dim Titles As New List(Of String)
+        Dim Display As IntPtr = XOpenDisplay(IntPtr.Zero)
+        Try
+            Dim Root, Parent, Children As IntPtr
+            Dim Count As Integer
+            XQueryTree(Display, XDefaultRootWindow(Display), Root, Parent, Children, Count)
+            For i As Integer = 0 To Count - 1
+                Dim Name As IntPtr
+                If XFetchName(Display, Marshal.ReadIntPtr(Children, i * IntPtr.Size), Name) <> 0 AndAlso Name <> IntPtr.Zero Then
+                    Titles.Add(Marshal.PtrToStringAnsi(Name))
+                    XFree(Name)
+                End If
+            Next
+            If Children <> IntPtr.Zero Then XFree(Children)
+        Finally
+            XCloseDisplay(Display)
+        End Try
+        Return Titles
+    End Function
+
+    ''' <summary>Presses Enter on the display, as a user answers the window that has the focus.</summary>
+    Public Sub PressEnter()
+        Dim Display As IntPtr = XOpenDisplay(IntPtr.Zero)
+        Dim Code As Byte = XKeysymToKeycode(Display, New IntPtr(&HFF0D))
+        XTestFakeKeyEvent(Display, Code, True, IntPtr.Zero)
+        XTestFakeKeyEvent(Display, Code, False, IntPtr.Zero)
+        XFlush(Display)
+        XCloseDisplay(Display)
+    End Sub
 
 End Module

@@ -46,7 +46,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1/DbService/service.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:14380/DbService/service.asmx")>  _
         Public ReadOnly Property PrivoRia_v5_1_0_10_DbMinetraWS_Minetra() As String
             Get
                 Return CType(Me("PrivoRia_v5_1_0_10_DbMinetraWS_Minetra"),String)

@@ -85,8 +85,40 @@ CREATE TABLE [dbo].[dbCONF_REPORTES] (
     [STOREDPROC] nvarchar(50) NULL,
     [ESTATUS] nvarchar(2) DEFAULT ('A') NULL,
     [COMMON_TEMPLATE] bit DEFAULT (0) NULL,
+    [Description] nvarchar(200) NULL,
+    [ReportType] int DEFAULT (0) NULL,
+    [CADENA2] text NULL,
+    [CADENA3] text NULL,
+    [GENERATEXLS] bit DEFAULT (0) NULL,
+    [GENERATEXML] bit DEFAULT (0) NULL,
+    [IdHelpMail] int DEFAULT (0) NULL,
+    [ActualizarPorChk] bit DEFAULT (0) NULL,
     CONSTRAINT [PK_dbCONF_REPORTES] PRIMARY KEY ([ID])
 );
+
+IF NOT EXISTS (SELECT * FROM sys.columns WHERE object_id = OBJECT_ID(N'dbo.dbCONF_REPORTES') AND name = N'Description')
+ALTER TABLE [dbo].[dbCONF_REPORTES] ADD [Description] nvarchar(200) NULL;
+
+IF NOT EXISTS (SELECT * FROM sys.columns WHERE object_id = OBJECT_ID(N'dbo.dbCONF_REPORTES') AND name = N'ReportType')
+ALTER TABLE [dbo].[dbCONF_REPORTES] ADD [ReportType] int DEFAULT (0) NULL;
+
+IF NOT EXISTS (SELECT * FROM sys.columns WHERE object_id = OBJECT_ID(N'dbo.dbCONF_REPORTES') AND name = N'CADENA2')
+ALTER TABLE [dbo].[dbCONF_REPORTES] ADD [CADENA2] text NULL;
+
+IF NOT EXISTS (SELECT * FROM sys.columns WHERE object_id = OBJECT_ID(N'dbo.dbCONF_REPORTES') AND name = N'CADENA3')
+ALTER TABLE [dbo].[dbCONF_REPORTES] ADD [CADENA3] text NULL;
+
+IF NOT EXISTS (SELECT * FROM sys.columns WHERE object_id = OBJECT_ID(N'dbo.dbCONF_REPORTES') AND name = N'GENERATEXLS')
+ALTER TABLE [dbo].[dbCONF_REPORTES] ADD [GENERATEXLS] bit DEFAULT (0) NULL;
+
+IF NOT EXISTS (SELECT * FROM sys.columns WHERE object_id = OBJECT_ID(N'dbo.dbCONF_REPORTES') AND name = N'GENERATEXML')
+ALTER TABLE [dbo].[dbCONF_REPORTES] ADD [GENERATEXML] bit DEFAULT (0) NULL;
+
+IF NOT EXISTS (SELECT * FROM sys.columns WHERE object_id = OBJECT_ID(N'dbo.dbCONF_REPORTES') AND name = N'IdHelpMail')
+ALTER TABLE [dbo].[dbCONF_REPORTES] ADD [IdHelpMail] int DEFAULT (0) NULL;
+
+IF NOT EXISTS (SELECT * FROM sys.columns WHERE object_id = OBJECT_ID(N'dbo.dbCONF_REPORTES') AND name = N'ActualizarPorChk')
+ALTER TABLE [dbo].[dbCONF_REPORTES] ADD [ActualizarPorChk] bit DEFAULT (0) NULL;
 
 IF OBJECT_ID(N'dbo.dbCONF_VARIABLESX', N'U') IS NULL
 CREATE TABLE [dbo].[dbCONF_VARIABLESX] (

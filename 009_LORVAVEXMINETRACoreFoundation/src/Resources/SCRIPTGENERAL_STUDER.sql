@@ -17,7 +17,7 @@ CREATE TABLE [dbo].[JOINTIPOS] (
 IF OBJECT_ID(N'dbo.dbDBEXEC02', N'U') IS NULL
 CREATE TABLE [dbo].[dbDBEXEC02] (
     [ID] int IDENTITY(1,1) NOT NULL,
-    [TIPO02] nvarchar(10) NULL,
+    [TIPO02] nvarchar(20) NULL,
     [RUTA02] nvarchar(80) NULL,
     [ICON02] nvarchar(80) NULL,
     CONSTRAINT [PK_dbDBEXEC02] PRIMARY KEY ([ID])

@@ -15,7 +15,7 @@ CREATE TABLE [dbo].[JOINTIPOS] (
 
 CREATE TABLE [dbo].[dbDBEXEC02] (
     [ID] int IDENTITY(1,1) NOT NULL,
-    [TIPO02] nvarchar(10) NULL,
+    [TIPO02] nvarchar(20) NULL,
     [RUTA02] nvarchar(80) NULL,
     [ICON02] nvarchar(80) NULL,
     CONSTRAINT [PK_dbDBEXEC02] PRIMARY KEY ([ID])
@@ -205,3 +205,12 @@ CREATE TABLE [dbo].[dbSess_Vars_Cat] (
     [create_date] datetime NULL,
     [var_mode] nvarchar(20) NULL
 );
+
+-- The client configuration that the programs read at their start: one row, with no backups and no
+-- option to open; the set-up wizard fills in the client's name.
+INSERT INTO [dbo].[dbCONFIG99] ([BackupFrecuency], [optiontypeid]) VALUES (0, 0);
+
+-- The option types that CLS_EXEC_MENU_OPTIONS.ExecuteOptionMenu runs; a menu option names one by its ID (TIPO01).
+INSERT INTO [dbo].[dbDBEXEC02] ([TIPO02]) VALUES ('EXE'), ('BOOK'), ('CALCS'), ('REPORTE'), ('ERPT'), ('VISTA'), ('TABLERO'), ('WEB'), ('IMPORTAR'), ('TABLA'),
+    ('LISTA'), ('DELREC'), ('SUBSET'), ('OLAPCUBE'), ('REF_WS'), ('MOD_WS'), ('TAB_EX'), ('ACT_BV'), ('CAPTURA'), ('INTEGRADOR'), ('INTEGRADOR_V2'),
+    ('ARBOL'), ('SEMAFORO'), ('PROC'), ('MENUVISUAL'), ('PROCESO'), ('CICLOFIRMAS'), ('DASHBOARD'), ('CTRLCALENDARIO');

@@ -81,6 +81,14 @@ CREATE TABLE [dbo].[dbCONF_REPORTES] (
     [STOREDPROC] nvarchar(50) NULL,
     [ESTATUS] nvarchar(2) DEFAULT ('A') NULL,
     [COMMON_TEMPLATE] bit DEFAULT (0) NULL,
+    [Description] nvarchar(200) NULL,
+    [ReportType] int DEFAULT (0) NULL,
+    [CADENA2] text NULL,
+    [CADENA3] text NULL,
+    [GENERATEXLS] bit DEFAULT (0) NULL,
+    [GENERATEXML] bit DEFAULT (0) NULL,
+    [IdHelpMail] int DEFAULT (0) NULL,
+    [ActualizarPorChk] bit DEFAULT (0) NULL,
     CONSTRAINT [PK_dbCONF_REPORTES] PRIMARY KEY ([ID])
 );
 

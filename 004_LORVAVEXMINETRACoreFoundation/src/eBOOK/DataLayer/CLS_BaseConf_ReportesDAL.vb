@@ -159,7 +159,7 @@ Public Class CLS_BaseConf_ReportesDAL
         Return Report
     End Function
     Public Function HasQuestion(ByVal Id As Integer) As Boolean
-        Const StatementFormat = "if exists(select id from db_conf_variablex where id_conf = {0}) select 1; else select 0;"
+        Const StatementFormat = "if exists(select id from dbconf_variablesx where id_conf = {0}) select 1; else select 0;"
         Dim Statement As String = String.Format(StatementFormat, Id)
         Dim Result As Integer = SqlHelper.ExecuteScalar(Statement, ConnectionString)
         ' When the query yields anything other than 1, the function falls through and returns

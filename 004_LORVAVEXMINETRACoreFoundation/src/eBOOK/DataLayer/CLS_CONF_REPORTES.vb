@@ -317,8 +317,8 @@ Public Class CLS_CONF_REPORTES
 
     Public Function HasQuestion() As Boolean
         Try
-            ' True when at least one db_conf_variablex row points to this report's id.
-            Dim query As String = "if exists(select id from db_conf_variablex where id_conf = " & m_id & ") select 1; else select 0;"
+            ' True when at least one dbconf_variablesx row points to this report's id.
+            Dim query As String = "if exists(select id from dbconf_variablesx where id_conf = " & m_id & ") select 1; else select 0;"
             Dim result As Integer = CInt(Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteScalar(query, [GLOBAL].CONFIG.SystemConnectionString))
             ' When the result is 0, control reaches End Function and the default False is
             ' returned.
