@@ -1,3 +1,4 @@
+Imports System.IO
 Imports System.Windows.Forms
 Imports LORVAVEX.EVRERA
 Imports LORVAVEX.EVRERA.BusinessLayer
@@ -67,10 +68,12 @@ Public Class EBookProgramTests
         Assert.IsType(Of MINETRA.WinForms.eBook.xEBC770010)(Perform("ABG"))
     End Sub
 
-    ''' <summary>D. Configuración SQL Triggers: code CDD opens the trigger configuration.</summary>
+    ''' <summary>D. Configuración SQL Triggers: code CDD opens the trigger configuration, whose Load shows no error.</summary>
     <Fact>
     Public Sub TriggersCode_OpensTheSqlTriggerConfiguration()
-        Assert.IsType(Of MINETRA.WinForms.eBook.Forms.xEBT130010)(Perform("CDD"))
+        Dim Screen As Form = Nothing
+        Assert.Empty(MessagesOf(Sub() Screen = Perform("CDD")))
+        Assert.IsType(Of MINETRA.WinForms.eBook.Forms.xEBT130010)(Screen)
     End Sub
 
     ''' <summary>Capture: BA edits documents, BB the same screen in table mode.</summary>
@@ -104,6 +107,52 @@ Public Class EBookProgramTests
     <Fact>
     Public Sub PositionsCode_OpensThePositions()
         Assert.IsType(Of MINETRA.WinForms.ABCP.Forms.xPWC280010)(Perform("XPWC120011"))
+    End Sub
+
+    ''' <summary>
+    ''' Issue 13: "eBOOK.exe login password" on the project of the shipped settings (its databases made
+    ''' by CHK_NET's import, the client named as CHK_NET's wizard names it, the user saved by ABCP's
+    ''' class) signs the user in and opens the main window xEBM100012 with no message on the way.
+    ''' </summary>
+    <Fact>
+    Public Sub Start_WithLoginAndPassword_OpensTheMainWindow()
+        Dim config As New CLS_Config99("Lorvavex")
+        config.Read()
+        For Each Db As String In {config.DbSystem, config.DbPass, config.DbWelravia}
+            Try
+                SqlHelper.DropDatabase(config.Server, config.Username, config.Password, Db)
+            Catch ex As Exception
+            End Try
+        Next
+        Assert.True(New MINETRA.Chk_Net.BusinessLayer.CLS_Project().ImportLibrary(New MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo With {
+            .Id = CInt(config.ProjectCode), .ClientId = 1, .ConfigurationName = config.ProjectName, .ProjectKey = config.ProjectName, .Exe_Version = "5.2.0.7", .IdSerial = 1, .LicenseObjectId = "1", .LicenseSerial = "SIN LICENCIA",
+            .EbookServer = config.Server, .EbookUser = config.Username, .EbookPassword = config.Password, .EbookDatabase = config.DbSystem,
+            .PasswordServer = config.Server, .PasswordUser = config.Username, .PasswordPassword = config.Password, .PasswordDatabase = config.DbPass,
+            .WelraviaServer = config.Server, .WelraviaUser = config.Username, .WelraviaPassword = config.Password, .WelraviaDatabase = config.DbWelravia}, False))
+        config.CONN_STRING_PASS = config.PassConnectionString
+        [GLOBAL].CONFIG = config
+        Dim ClientConfiguration As New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_ClientConfiguration
+        Dim Client = ClientConfiguration.GetConfig()
+        Client.ClientName = "Comercial del Norte"
+        ClientConfiguration.Save(Client)
+        Assert.True(New Classes.CLS_USUARIO With {.Iniciales = "ANB", .Nombre = "Ana Beltrán", .Login = "ANA", .Password = "CLAVE1", .Nivel = 1}.Insert() > 0)
+
+        Dim Folder As String = Path.GetDirectoryName(GetType(EBookProgramTests).Assembly.Location)
+        Using Program As Process = Process.Start(New ProcessStartInfo("mono", "eBOOK.exe ANA CLAVE1") With {.WorkingDirectory = Folder, .UseShellExecute = False})
+            Try
+                Dim Deadline As Date = Now.AddSeconds(90)
+                While Not WindowTitles().Contains("eBook") AndAlso Not Program.HasExited AndAlso Now < Deadline
+                    Threading.Thread.Sleep(200)
+                End While
+                Threading.Thread.Sleep(2000)
+                Dim Titles As List(Of String) = WindowTitles()
+                Assert.Contains("eBook", Titles)
+                Assert.DoesNotContain("Aviso", Titles)
+                Assert.False(Program.HasExited)
+            Finally
+                If Not Program.HasExited Then Program.Kill()
+            End Try
+        End Using
     End Sub
 
     ''' <summary>Issue 10: a ribbon item of the main window xEBM100012 opens its screen inside the window.</summary>

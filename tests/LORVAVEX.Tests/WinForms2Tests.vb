@@ -47,6 +47,19 @@ Public Class WinForms2Tests
         SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.WelraviaUpgradeScript, config.WelraviaConnectionString, 999)
     End Sub
 
+    ''' <summary>The eBook database of the project pointed at a new database made by the suite's own script.</summary>
+    Private Shared Sub NewBookDatabase()
+        Dim config As CLS_Config99 = [GLOBAL].CONFIG
+        Try
+            SqlHelper.DropDatabase(config.Server, config.Username, config.Password, BookDatabase)
+        Catch ex As Exception
+        End Try
+        SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, BookDatabase)
+        config.DbSystem = BookDatabase
+        config.CONN_STRING_BOOK = config.SystemConnectionString
+        SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, config.SystemConnectionString, 999)
+    End Sub
+
     ''' <summary>A component of a screen (a bar item, a grid view), by the name the designer gives it.</summary>
     Private Shared Function Part(Of T)(ByVal Screen As Object, ByVal Name As String) As T
         Return CType(Screen.GetType.GetProperty(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(Screen, Nothing), T)
@@ -213,15 +226,7 @@ Public Class WinForms2Tests
     <Fact>
     Public Sub ScheduleConfigurations_WithoutTheScheduleTemplate_AskForTheTableVerification()
         NewDatabases()
-        Dim config As CLS_Config99 = [GLOBAL].CONFIG
-        Try
-            SqlHelper.DropDatabase(config.Server, config.Username, config.Password, BookDatabase)
-        Catch ex As Exception
-        End Try
-        SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, BookDatabase)
-        config.DbSystem = BookDatabase
-        config.CONN_STRING_BOOK = config.SystemConnectionString
-        SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, config.SystemConnectionString, 999)
+        NewBookDatabase()
 
         Using Screen As New LORVAVEX.MINETRA.WinForms.Schedule.Forms.xSCC120010()
             Assert.Equal({"No se encontró la platilla de agenda. Favor de ejecutar la verificacion de tablas de Minetra."},
@@ -230,6 +235,30 @@ Public Class WinForms2Tests
                                         Application.DoEvents()
                                     End Sub))
             Assert.Null(CType(Find(Screen, "SchedulesGridControl"), DevExpress.XtraGrid.GridControl).DataSource)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' J36: eBOOK's code ABI (its ribbon's Configuración de Agenda) opens the schedule configurations
+    ''' (xSCC120010) inside the main window, listing the system's agenda that the table verification installs.
+    ''' </summary>
+    <Fact>
+    Public Sub ScheduleCode_OpensTheScheduleConfigurations_WithTheSystemAgenda()
+        NewDatabases()
+        NewBookDatabase()
+        Call New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_InternalBook_StructVerification().ExecuteBookVerification()
+
+        Using Main As New Form With {.IsMdiContainer = True}
+            Main.Show()
+            ' 003's MenuOptions, by reflection (013 declares a LORVAVEX.MenuOptions too), run as its main window runs it.
+            Dim MenuOptions As Type = Type.GetType("LORVAVEX.MenuOptions, eBOOK", True)
+            Dim Options As Object = Activator.CreateInstance(MenuOptions, "ABI")
+            MenuOptions.GetProperty("ParentForm").SetValue(Options, Main)
+            Assert.Empty(MessagesOf(Sub() MenuOptions.GetMethod("PerformOption").Invoke(Options, Nothing)))
+
+            Dim Screen = Assert.IsType(Of LORVAVEX.MINETRA.WinForms.Schedule.Forms.xSCC120010)(Main.MdiChildren.Single())
+            Dim Rows = CType(CType(Find(Screen, "SchedulesGridControl"), DevExpress.XtraGrid.GridControl).DataSource, IEnumerable(Of LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo))
+            Assert.Equal({"Agenda del Sistema"}, Rows.Select(Function(r) r.Name))
         End Using
     End Sub
 

@@ -20,7 +20,7 @@ Namespace eBook
                 Select Case SourceType
                     Case eSourceType.MS_Access
                         Using EC As New EC290030
-                            EC.ShowDialog()
+                            If EC.ShowDialog() = DialogResult.OK Then X = EC.TemplateId
                         End Using
                     Case eSourceType.SQL
                     Case eSourceType.Excel

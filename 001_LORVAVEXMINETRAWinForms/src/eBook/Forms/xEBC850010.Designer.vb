@@ -3,6 +3,7 @@ Imports DevExpress.XtraBars
 Imports DevExpress.XtraEditors
 
 Namespace eBook.Forms
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class xEBC850010
 
     Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm

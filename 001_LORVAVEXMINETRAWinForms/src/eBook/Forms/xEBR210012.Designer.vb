@@ -3,6 +3,7 @@ Imports DevExpress.XtraEditors.Repository
 Imports DevExpress.Utils
 
 Namespace eBook.Forms
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class xEBR210012
     Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 

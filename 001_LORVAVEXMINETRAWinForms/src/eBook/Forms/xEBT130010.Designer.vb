@@ -1,4 +1,5 @@
 Namespace eBook.Forms
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class xEBT130010
     Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 

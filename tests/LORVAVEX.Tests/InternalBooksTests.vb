@@ -1,0 +1,56 @@
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
+Imports Xunit
+
+''' <summary>
+''' The suite's internal books (alerts, integrator, semaphore, processes, active users, subsets) are
+''' in no creation script: CHK_NET's verification of a project creates each from its own class
+''' (IInternalBook.GetTemplateFieldStruct), at the step "books internos" of VerifyProjectDatabases.
+''' </summary>
+Public Class InternalBooksTests
+    Implements IDisposable
+
+    Private ReadOnly m_Config As LORVAVEX.EVRERA.BusinessLayer.CLS_Config99 = LORVAVEX.EVRERA.[GLOBAL].CONFIG
+    Private ReadOnly m_User As LORVAVEX.EVRERA.Classes.CLS_USUARIO = LORVAVEX.EVRERA.[GLOBAL].gUsuario
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        LORVAVEX.EVRERA.[GLOBAL].CONFIG = m_Config
+        LORVAVEX.EVRERA.[GLOBAL].gUsuario = m_User
+    End Sub
+
+    ''' <summary>
+    ''' A project made by the scripts alone (ImportLibrary) has no alerts book, which the main
+    ''' window's alerts read; CHK_NET's verification then creates the internal books, and the
+    ''' alerts are read without an error.
+    ''' </summary>
+    <Fact>
+    Public Sub VerifyProjectDatabases_CreatesTheInternalBooksThatTheScriptsLack()
+        Dim Shipped As New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99("Lorvavex")
+        Shipped.Read()
+        Dim Project As New LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo With {
+            .Id = 1, .ClientId = 1, .ConfigurationName = "IBooks", .ProjectKey = "IBooks", .Exe_Version = "5.2.0.7",
+            .IdSerial = 1, .LicenseObjectId = "1", .LicenseSerial = "AAAA-BBBB-CCCC-DDDD",
+            .EbookServer = Shipped.Server, .EbookUser = Shipped.Username, .EbookPassword = Shipped.Password, .EbookDatabase = "IBookseBook",
+            .PasswordServer = Shipped.Server, .PasswordUser = Shipped.Username, .PasswordPassword = Shipped.Password, .PasswordDatabase = "IBooksPass",
+            .WelraviaServer = Shipped.Server, .WelraviaUser = Shipped.Username, .WelraviaPassword = Shipped.Password, .WelraviaDatabase = "IBooksWelravia"}
+        For Each Database As String In {Project.EbookDatabase, Project.PasswordDatabase, Project.WelraviaDatabase}
+            Try
+                LORVAVEX.EVRERA.DataAccess.SqlHelper.DropDatabase(Shipped.Server, Shipped.Username, Shipped.Password, Database)
+            Catch ex As Exception
+            End Try
+        Next
+        Dim ProjectBAL As New LORVAVEX.MINETRA.Chk_Net.BusinessLayer.CLS_Project
+        Assert.True(ProjectBAL.ImportLibrary(Project, False))
+        Dim Books As New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA With {
+            .ConnectionString = New LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer.CLS_Project().GetConnectionStringsObject(Project).SystemConnectionString}
+        Assert.Equal("", If(Books.GetHeaderTableName(CLS_AlertasConfigBAL.m_BookName), ""))
+
+        Assert.True(ProjectBAL.VerifyProjectDatabases(Project))
+        For Each BookName As String In {CLS_AlertasConfigBAL.m_BookName, CLS_IntegradorConfigBAL.m_BookName, CLS_SemaphoreConfigBAL.m_BookName,
+                                        CLS_Button.m_BookName, CLS_ActiveUsersBAL.m_BookName, New CLS_SubSet().BookName}
+            Assert.Equal(BookName, Books.GetHeaderTableName(BookName).Trim, ignoreCase:=True)
+        Next
+        ' With no alert yet, none is new (the list is Nothing, as coded).
+        Assert.Null(New CLS_AlertasConfigBAL().VerifyNewAlerts())
+    End Sub
+
+End Class

@@ -1,0 +1,353 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports LORVAVEX.EVRERA
+Imports LORVAVEX.EVRERA.BusinessLayer
+Imports LORVAVEX.EVRERA.DataAccess
+Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer
+Imports LORVAVEX.MINETRA.WinForms
+Imports DevExpress.XtraBars
+Imports Xunit
+
+''' <summary>
+''' The main program LORVAVEX.exe (002) on the project of the shipped settings, whose three databases
+''' are made by the suite's own creation scripts: its start, run as its own process, stops at the
+''' licence check, which refuses here, and hands over to CHK_NET; behind that check, with CONFIG as
+''' the start sets it and the user signed in on the main window's own login, the main window builds
+''' the menu and ribbon from the database and runs its menu options through CLS_EXEC_MENU_OPTIONS.
+''' </summary>
+Public Class MainProgramTests
+    Implements IDisposable
+
+    Private ReadOnly m_Config As CLS_Config99 = [GLOBAL].CONFIG
+    Private ReadOnly m_User As Classes.CLS_USUARIO = [GLOBAL].gUsuario
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        [GLOBAL].CONFIG = m_Config
+        [GLOBAL].gUsuario = m_User
+    End Sub
+
+    ''' <summary>
+    ''' A project on the databases of the shipped settings, made by CHK_NET's own creation of a
+    ''' project (the eBook, Pass and Welravia creation scripts); then the settings as the start reads them.
+    ''' </summary>
+    Private Shared Function NewProject() As CLS_Config99
+        Dim config As New CLS_Config99("Lorvavex")
+        config.Read()
+        Dim Project As New MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo With {
+            .Id = CInt(config.ProjectCode), .ClientId = 1, .ConfigurationName = config.ProjectName, .ProjectKey = config.ProjectName, .Exe_Version = "5.2.0.7", .IdSerial = 1, .LicenseObjectId = "1", .LicenseSerial = "SIN LICENCIA",
+            .EbookServer = config.Server, .EbookUser = config.Username, .EbookPassword = config.Password, .EbookDatabase = config.DbSystem,
+            .PasswordServer = config.Server, .PasswordUser = config.Username, .PasswordPassword = config.Password, .PasswordDatabase = config.DbPass,
+            .WelraviaServer = config.Server, .WelraviaUser = config.Username, .WelraviaPassword = config.Password, .WelraviaDatabase = config.DbWelravia}
+        For Each Db As String In {config.DbSystem, config.DbPass, config.DbWelravia}
+            Try
+                SqlHelper.DropDatabase(config.Server, config.Username, config.Password, Db)
+            Catch ex As Exception
+            End Try
+        Next
+        Dim ProjectBAL As New MINETRA.Chk_Net.BusinessLayer.CLS_Project
+        Assert.True(ProjectBAL.ImportLibrary(Project, False))
+        config.CONN_STRING_SIST = config.WelraviaConnectionString
+        config.CONN_STRING_PASS = config.PassConnectionString
+        config.CONN_STRING_BOOK = config.SystemConnectionString
+        Return config
+    End Function
+
+#Region "X display and processes"
+
+    ''' <summary>The command line of the first process started by Parent whose line names Program, or Nothing.</summary>
+    Private Shared Function ChildCommandLine(ByVal Parent As Process, ByVal Program As String) As String
+        For Each Folder As String In Directory.GetDirectories("/proc")
+            Dim Id As Integer
+            If Not Integer.TryParse(Path.GetFileName(Folder), Id) OrElse Id <= Parent.Id Then Continue For
+            Try
+                Dim Line As String = File.ReadAllText(Folder & "/cmdline").Replace(ControlChars.NullChar, " "c).Trim
+                If Line.Contains(Program) AndAlso File.ReadAllText(Folder & "/status").Contains("PPid:" & vbTab & Parent.Id & vbLf) Then
+                    Try
+                        Process.GetProcessById(Id).Kill()
+                    Catch ex As Exception
+                    End Try
+                    Return Line
+                End If
+            Catch ex As IOException
+            End Try
+        Next
+        Return Nothing
+    End Function
+
+#End Region
+
+    ''' <summary>
+    ''' J01: the start reads the shipped settings, finds the project's databases, and cannot read a
+    ''' licence: it says so, and once that is acknowledged it opens CHK_NET for the user (none is
+    ''' signed in yet, so "LORVAVEX") and ends without showing the main window.
+    ''' </summary>
+    <Fact>
+    Public Sub Start_WithoutLicence_SaysSoThenOpensChkNetAndEnds()
+        NewProject()
+        Dim Folder As String = Path.GetDirectoryName(GetType(MainProgramTests).Assembly.Location)
+        Using Program As Process = Process.Start(New ProcessStartInfo("mono", "LORVAVEX.exe") With {.WorkingDirectory = Folder, .UseShellExecute = False})
+            Try
+                Dim Deadline As Date = Now.AddSeconds(90)
+                While Not WindowTitles().Contains("Aviso") AndAlso Not Program.HasExited AndAlso Now < Deadline
+                    Threading.Thread.Sleep(200)
+                End While
+                Assert.Contains("Aviso", WindowTitles())
+                Assert.Null(ChildCommandLine(Program, "CHK_NET.exe"))
+
+                PressEnter()
+                Dim ChkNet As String = Nothing
+                Deadline = Now.AddSeconds(30)
+                While ChkNet Is Nothing AndAlso Not Program.HasExited AndAlso Now < Deadline
+                    ChkNet = ChildCommandLine(Program, "CHK_NET.exe")
+                End While
+                Assert.EndsWith(Path.Combine(Folder, "CHK_NET.exe") & " LORVAVEX", ChkNet)
+                Assert.True(Program.WaitForExit(30000))
+                Assert.DoesNotContain("Aviso", WindowTitles())
+            Finally
+                If Not Program.HasExited Then Program.Kill()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' J01, its other way out: when one of the project's databases cannot be opened, the start
+    ''' opens CHK_NET at once, before the licence is read and without a message, and ends.
+    ''' </summary>
+    <Fact>
+    Public Sub Start_WithADatabaseMissing_OpensChkNetWithoutReadingTheLicence()
+        Dim config As CLS_Config99 = NewProject()
+        SqlHelper.DropDatabase(config.Server, config.Username, config.Password, config.DbWelravia)
+        Dim Folder As String = Path.GetDirectoryName(GetType(MainProgramTests).Assembly.Location)
+        Using Program As Process = Process.Start(New ProcessStartInfo("mono", "LORVAVEX.exe") With {.WorkingDirectory = Folder, .UseShellExecute = False})
+            Try
+                Dim ChkNet As String = Nothing
+                Dim Deadline As Date = Now.AddSeconds(90)
+                While ChkNet Is Nothing AndAlso Not Program.HasExited AndAlso Now < Deadline
+                    ChkNet = ChildCommandLine(Program, "CHK_NET.exe")
+                End While
+                Assert.EndsWith(Path.Combine(Folder, "CHK_NET.exe") & " LORVAVEX", ChkNet)
+                Assert.DoesNotContain("Aviso", WindowTitles())
+                Assert.True(Program.WaitForExit(30000))
+            Finally
+                If Not Program.HasExited Then Program.Kill()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>A type of LORVAVEX.exe by its full name (003 and 013 share its root namespace).</summary>
+    Private Shared Function MainProgramType(ByVal Name As String) As Type
+        Dim Program As Assembly = Assembly.LoadFrom(Path.Combine(Path.GetDirectoryName(GetType(MainProgramTests).Assembly.Location), "LORVAVEX.exe"))
+        Return Program.GetType(Name, True)
+    End Function
+
+    ''' <summary>The captions of a menu's links, and of the links of its submenus after a "/".</summary>
+    Private Shared Function Captions(ByVal Links As BarItemLinkCollection) As List(Of String)
+        Dim List As New List(Of String)
+        For Each Link As BarItemLink In Links
+            List.Add(Link.Caption)
+            If TypeOf Link.Item Is BarSubItem Then
+                List.AddRange(Captions(CType(Link.Item, BarSubItem).ItemLinks).Select(Function(c) Link.Caption & "/" & c))
+            End If
+        Next
+        Return List
+    End Function
+
+    ''' <summary>
+    ''' CONFIG as the start leaves it behind its licence check, over a new project with its client
+    ''' configuration, and the user ANA (saved by the suite's own class, in group CAJA, allowed in
+    ''' on any day and hour), not signed in yet.
+    ''' </summary>
+    Private Shared Function NewProjectWithUser() As CLS_Config99
+        Dim config As CLS_Config99 = NewProject()
+        [GLOBAL].CONFIG = config
+        Dim User As New Classes.CLS_USUARIO With {.Iniciales = "ANB", .Nombre = "Ana Beltrán", .Login = "ANA", .Password = "CLAVE1", .Nivel = 2,
+                                                  .DiaInicio = 1, .DiaFin = 31, .HoraFinal = 23, .MinutoFinal = 59,
+                                                  .Lunes = True, .Martes = True, .Miercoles = True, .Jueves = True, .Viernes = True, .Sabado = True, .Domingo = True,
+                                                  .GroupId = New Classes.CLS_GROUP With {.Clave = "CAJA", .Descripcion = "Cajeros", .Nivel = 99}.Insert()}
+        Assert.True(User.Insert() > 0)
+        Dim ClientConfiguration As New CLS_ClientConfiguration
+        ClientConfiguration.Save(New MINETRA.CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo With {.ClientName = "Comercial del Norte"})
+        [GLOBAL].gUsuario = Nothing
+        Return config
+    End Function
+
+    ''' <summary>
+    ''' Runs Action on the main window; returns the screens that it opened (each closed once seen, a
+    ''' message box by its text). On the login, ANA signs in.
+    ''' </summary>
+    Private Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Action As Action) As List(Of String)
+        Dim Opened As New List(Of String)
+        Dim Children As Form() = Main.MdiChildren
+        Using Closer As New Timer With {.Interval = 300}
+            AddHandler Closer.Tick, Sub()
+                                        For Each Screen As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot Main AndAlso f.Modal).ToList
+                                            Dim Text = Screen.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(Screen)
+                                            Opened.Add(If(Text Is Nothing, Screen.GetType.Name, CStr(Text)))
+                                            If Screen.GetType.Name = "xLogin" Then
+                                                Find(Screen, "txtLogin").Text = "ANA"
+                                                Find(Screen, "txtPass").Text = "CLAVE1"
+                                                CType(Find(Screen, "btnAceptar"), Button).PerformClick()
+                                            Else
+                                                Screen.Close()
+                                            End If
+                                        Next
+                                    End Sub
+            Closer.Start()
+            Action()
+            Application.DoEvents()
+        End Using
+        For Each Child As Form In Main.MdiChildren.Except(Children)
+            Opened.Add(Child.GetType.Name)
+            Child.Dispose()
+        Next
+        Return Opened
+    End Function
+
+    ''' <summary>Clicks a link as DevExpress does: the sender is the ribbon's manager, whose PressedLink is the link.</summary>
+    Private Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Link As BarItemLink) As List(Of String)
+        Return ScreensOpenedBy(Main, Sub() Link.Item.PerformClick(Link))
+    End Function
+
+    ''' <summary>
+    ''' Opens the main window as the start does (ANA signs in on the login its Load shows); returns
+    ''' the screens its Load opened.
+    ''' </summary>
+    Private Shared Function OpenMainWindow(ByRef Main As MinetraMainMenuRibbonMDIForm) As List(Of String)
+        Main = CType(Activator.CreateInstance(MainProgramType("LORVAVEX.xESM100010")), MinetraMainMenuRibbonMDIForm)
+        Return ScreensOpenedBy(Main, AddressOf Main.Show)
+    End Function
+
+    ''' <summary>A menu option of the given type, as the eBook designer creates it, granted to every user.</summary>
+    Private Shared Function NewMenuOption(ByVal Caption As String, ByVal OptionType As String, Optional ByVal OptionId As Integer = 1) As Integer
+        Dim MenuId As Integer = New CLS_MENU().CreateMenuOption(0, Caption, Caption, OptionType, OptionId, Nothing, "", "")
+        MainProgramType("LORVAVEX.WELRAVIA.MOD_FUNCIONES").GetMethod("AgregaOpcionaTodos").Invoke(Nothing, New Object() {MenuId})
+        Return MenuId
+    End Function
+
+    ''' <summary>The link of the main window's application menu with the given caption.</summary>
+    Private Shared Function MenuLink(ByVal Main As MinetraMainMenuRibbonMDIForm, ByVal Caption As String) As BarItemLink
+        Return Main.MainApplicationMenu.ItemLinks.Cast(Of BarItemLink).Single(Function(l) l.Caption.EndsWith(". " & Caption))
+    End Function
+
+    ''' <summary>
+    ''' J04: the user signs in on the login the main window shows, and the window builds its
+    ''' application menu from dbNIVMEN00: the rows the user is permitted (granted here by the
+    ''' program's own AgregaOpcionaTodos up the option's menu path), in Claves00 order and with
+    ''' accelerators, then "Miscelaneos" and "Salir"; rows without permission are left out.
+    ''' </summary>
+    <Fact>
+    Public Sub MainWindow_SignsInAndBuildsTheMenuOfTheUserFromTheDatabase()
+        Dim config As CLS_Config99 = NewProjectWithUser()
+        SqlHelper.ExecuteNonQuery("INSERT INTO dbNIVMEN00 (IDPADRE00, CLAVES00, OPCION00, DESCRI00, ACTIVA00) VALUES " &
+                                  "(0, 'B', 'Reportes', 'Reportes del sistema', 0), (0, 'A', 'Ventas', 'Menu de ventas', 0), " &
+                                  "(2, 'AB', 'Precios', 'Lista de precios', 1), (2, 'AA', 'Clientes', 'Alta de clientes', 1)", config.WelraviaConnectionString)
+        MainProgramType("LORVAVEX.WELRAVIA.MOD_FUNCIONES").GetMethod("AgregaOpcionaTodos").Invoke(Nothing, New Object() {4})
+
+        Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
+        Assert.Equal("xLogin", OpenMainWindow(Main).First)
+        Using Main
+            Assert.Equal("Ana Beltrán", Main.blblUsuario.Caption)
+            Assert.Equal({"&A. Ventas", "&A. Ventas/&A. Clientes", "&W. Miscelaneos", "&W. Miscelaneos/&A. Cambiar Contraseña", "&W. Miscelaneos/&B. Acerca de este programa", "&Z. Salir"},
+                         Captions(Main.MainApplicationMenu.ItemLinks))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' J08: F2 on the main window opens the menu permissions screen for a user of level 1 only; for
+    ''' another user the key does nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub MainWindow_F2_OpensMenuPermissionsForLevelOneOnly()
+        NewProjectWithUser()
+        Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
+        OpenMainWindow(Main)
+        Using Main
+            Dim PressF2 As Action = Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, New Object() {New KeyEventArgs(Keys.F2)})
+            Assert.Empty(ScreensOpenedBy(Main, PressF2))
+            [GLOBAL].gUsuario.Nivel = 1
+            Assert.Equal({"xESC120011"}, ScreensOpenedBy(Main, PressF2).Distinct)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' J04: menu options of the types that open their own screen (OLAPCUBE, INTEGRADOR, SEMAFORO,
+    ''' CTRLCALENDARIO), clicked in the main window's menu, open it through CLS_EXEC_MENU_OPTIONS
+    ''' inside the main window.
+    ''' </summary>
+    <Fact>
+    Public Sub MenuOptions_OpenTheScreensOfTheirTypes()
+        NewProjectWithUser()
+        Dim Screens As New Dictionary(Of String, String) From {{"OLAPCUBE", "xEBC720012"}, {"INTEGRADOR", "xEBC860010"}, {"SEMAFORO", "xEBC920010"}, {"CTRLCALENDARIO", "xEBD610010"}}
+        For Each Type As String In Screens.Keys
+            NewMenuOption(Type, Type)
+        Next
+        Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
+        OpenMainWindow(Main)
+        Using Main
+            For Each Type As String In Screens.Keys
+                Assert.Contains(Screens(Type), ScreensOpenedBy(Main, MenuLink(Main, Type)))
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' J04: menu options of the types that first read what they show (VISTA, TABLERO, DASHBOARD,
+    ''' ARBOL, PROCESO) each say so when the project has no such view, panel, dashboard, tree or process.
+    ''' </summary>
+    <Fact>
+    Public Sub MenuOptions_WhoseConfigurationIsMissing_SaySo()
+        NewProjectWithUser()
+        Dim Messages As New Dictionary(Of String, String) From {
+            {"VISTA", "La vista especificada no se encuentra."},
+            {"TABLERO", "PerformDashBoard: CLS_EFCONF20.LoadObject: No pude encontrar el tablero especificado."},
+            {"DASHBOARD", "Id del Dashboard no existente, Id: (1)"},
+            {"ARBOL", "No fue posible ejecutar el Árbol jerarquico."},
+            {"PROCESO", "CLS_EXCE_MENU_OPTIONS.executeOptionMenu(ExecuteProcess): No se ha recibido una referencia de un objeto entidad proceso."}}
+        For Each Type As String In Messages.Keys
+            NewMenuOption(Type, Type)
+        Next
+        Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
+        OpenMainWindow(Main)
+        Using Main
+            For Each Type As String In Messages.Keys
+                Assert.Equal({Messages(Type)}, ScreensOpenedBy(Main, MenuLink(Main, Type)))
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' J04 through the ribbon (dbRibbonConfiguration): a button of a page's group, clicked as
+    ''' DevExpress clicks it, runs its menu option of type EXE, with &amp;USR and &amp;PASS given as the
+    ''' signed-in user's login and password.
+    ''' </summary>
+    <Fact>
+    Public Sub Ribbon_ExeOptionRunsItsProgramWithTheUsersLogin()
+        NewProjectWithUser()
+        Dim Program As String = Path.Combine(Path.GetTempPath(), "MainProgramTests.sh")
+        Dim Output As String = Program & ".out"
+        File.Delete(Output)
+        File.WriteAllText(Program, "#!/bin/sh" & vbLf & "echo ""$@"" > " & Output & vbLf)
+        Process.Start("chmod", "+x " & Program).WaitForExit()
+        Dim MenuId As Integer = New CLS_MENU().CreateMenuOption(0, "Tarifas", "Calculo de tarifas", "EXE", Program, "&USR &PASS", Nothing, "", "")
+        MainProgramType("LORVAVEX.WELRAVIA.MOD_FUNCIONES").GetMethod("AgregaOpcionaTodos").Invoke(Nothing, New Object() {MenuId})
+        Dim Ribbon As New CLS_RibbonConfiguration
+        Dim Page As Integer = Ribbon.InsertChild(New MINETRA.CoreFoundation.Welravia.EntityObjects.CLS_RibbonConfigurationInfo With {.Descripcion = "Ventas", .ProgramCode = ""})
+        Dim Group As Integer = Ribbon.InsertChild(New MINETRA.CoreFoundation.Welravia.EntityObjects.CLS_RibbonConfigurationInfo With {.ParentId = Page, .Descripcion = "Calculos", .ProgramCode = ""})
+        Ribbon.InsertChild(New MINETRA.CoreFoundation.Welravia.EntityObjects.CLS_RibbonConfigurationInfo With {.ParentId = Group, .Descripcion = "Tarifas", .MenuOptionId = MenuId, .ProgramCode = ""})
+
+        Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
+        Assert.Equal("xLogin", OpenMainWindow(Main).First)
+        Using Main
+            Dim Link As BarItemLink = Main.RibbonControl.Pages.Cast(Of DevExpress.XtraBars.Ribbon.RibbonPage).Single.Groups.Cast(Of DevExpress.XtraBars.Ribbon.RibbonPageGroup).Single.ItemLinks.Cast(Of BarItemLink).Single
+            Assert.Equal("&A. Tarifas", Link.Caption)
+            Assert.Empty(ScreensOpenedBy(Main, Link))
+        End Using
+        Dim Deadline As Date = Now.AddSeconds(10)
+        While Not File.Exists(Output) AndAlso Now < Deadline
+            Threading.Thread.Sleep(100)
+        End While
+        Assert.Equal("ANA CLAVE1", File.ReadAllText(Output).Trim)
+    End Sub
+
+End Class
