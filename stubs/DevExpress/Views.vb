@@ -1442,15 +1442,30 @@ Namespace DevExpress.XtraGrid.Views.Base
         '--- layout files ---
 
         Public Overrides Sub SaveLayoutToXml(xmlFile As String)
-            Dim doc As New XElement("Layout", Columns.Select(Function(c) New XElement("Column",
+            LayoutDocument().Save(xmlFile)
+        End Sub
+
+        ' The layout that CLS_ControlsLayouts keeps per user: the same document, through a stream.
+        Public Sub SaveLayoutToStream(stream As IO.Stream, Optional options As OptionsLayoutBase = Nothing)
+            LayoutDocument().Save(stream)
+        End Sub
+
+        Public Sub RestoreLayoutFromStream(stream As IO.Stream, Optional options As OptionsLayoutBase = Nothing)
+            RestoreLayout(XElement.Load(stream))
+        End Sub
+
+        Private Function LayoutDocument() As XElement
+            Return New XElement("Layout", Columns.Select(Function(c) New XElement("Column",
                 New XAttribute("Name", c.Name), New XAttribute("FieldName", c.FieldName),
                 New XAttribute("VisibleIndex", c.VisibleIndex), New XAttribute("Width", c.Width))))
-            doc.Save(xmlFile)
-        End Sub
+        End Function
 
         Public Overrides Sub RestoreLayoutFromXml(xmlFile As String)
             If Not IO.File.Exists(xmlFile) Then Return
-            Dim doc = XElement.Load(xmlFile)
+            RestoreLayout(XElement.Load(xmlFile))
+        End Sub
+
+        Private Sub RestoreLayout(doc As XElement)
             m_Binding = True
             Try
                 For Each e In doc.Elements("Column")

@@ -36,13 +36,7 @@ Public Class AbcpTests
     Private Shared Function NewDatabases(ByVal Books As Boolean) As String
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
-        For Each Db As String In {"AbcpPass", "AbcpBook", "AbcpWelravia"}
-            Try
-                SqlHelper.DropDatabase(config.Server, config.Username, config.Password, Db)
-            Catch ex As Exception
-            End Try
-            SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, Db)
-        Next
+        ResetDatabases(config, True, "AbcpPass", "AbcpBook", "AbcpWelravia")
         config.DbPass = "AbcpPass"
         config.DbSystem = "AbcpBook"
         config.DbWelravia = "AbcpWelravia"

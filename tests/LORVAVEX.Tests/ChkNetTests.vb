@@ -168,12 +168,7 @@ Public Class ChkNetTests
         Try
             Dim Server As New CLS_Config99("Lorvavex")
             Server.Read()
-            For Each Db In {"ChkNetPass", "ChkNetWelravia", "ChkNeteBook"}
-                Try
-                    SqlHelper.DropDatabase(Server.Server, Server.Username, Server.Password, Db)
-                Catch Missing As Exception
-                End Try
-            Next
+            ResetDatabases(Server, False, "ChkNetPass", "ChkNetWelravia", "ChkNeteBook")
             Dim Project As New CLS_ProjectInfo With {.ConfigurationName = "ChkNetTests", .ProjectKey = "CHKT", .CreationDate = Now, .Exe_Version = "5.2.0.7",
                 .EbookServer = Server.Server, .EbookUser = Server.Username, .EbookPassword = Server.Password, .EbookDatabase = "ChkNeteBook",
                 .WelraviaServer = Server.Server, .WelraviaUser = Server.Username, .WelraviaPassword = Server.Password, .WelraviaDatabase = "ChkNetWelravia",

@@ -39,13 +39,7 @@ Public Class DevExpressTests
     Private Shared Function NewDatabases(Optional ByVal InternalBooks As Boolean = False) As CLS_Config99
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
-        For Each Db In {BookDatabase, WelraviaDatabase, PassDatabase}
-            Try
-                SqlHelper.DropDatabase(config.Server, config.Username, config.Password, Db)
-            Catch ex As Exception
-            End Try
-            SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, Db)
-        Next
+        ResetDatabases(config, True, BookDatabase, WelraviaDatabase, PassDatabase)
         config.DbSystem = BookDatabase
         config.CONN_STRING_BOOK = config.SystemConnectionString
         config.DbWelravia = WelraviaDatabase

@@ -22,11 +22,7 @@ Public Class EBookProgramTests
     Public Sub New()
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
-        Try
-            SqlHelper.DropDatabase(config.Server, config.Username, config.Password, TestDatabase)
-        Catch ex As Exception
-        End Try
-        SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, TestDatabase)
+        ResetDatabases(config, True, TestDatabase)
         config.DbSystem = TestDatabase
         config.CONN_STRING_BOOK = config.SystemConnectionString
         config.CONN_STRING_PASS = config.PassConnectionString
@@ -118,12 +114,7 @@ Public Class EBookProgramTests
     Public Sub Start_WithLoginAndPassword_OpensTheMainWindow()
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
-        For Each Db As String In {config.DbSystem, config.DbPass, config.DbWelravia}
-            Try
-                SqlHelper.DropDatabase(config.Server, config.Username, config.Password, Db)
-            Catch ex As Exception
-            End Try
-        Next
+        ResetDatabases(config, False, config.DbSystem, config.DbPass, config.DbWelravia)
         Assert.True(New MINETRA.Chk_Net.BusinessLayer.CLS_Project().ImportLibrary(New MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo With {
             .Id = CInt(config.ProjectCode), .ClientId = 1, .ConfigurationName = config.ProjectName, .ProjectKey = config.ProjectName, .Exe_Version = "5.2.0.7", .IdSerial = 1, .LicenseObjectId = "1", .LicenseSerial = "SIN LICENCIA",
             .EbookServer = config.Server, .EbookUser = config.Username, .EbookPassword = config.Password, .EbookDatabase = config.DbSystem,

@@ -29,11 +29,7 @@ Public Class EvreraTests
     Private Shared Function FreshDatabase() As String
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
-        Try
-            SqlHelper.DropDatabase(config.Server, config.Username, config.Password, TestDatabase)
-        Catch ex As Exception
-        End Try
-        SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, TestDatabase)
+        ResetDatabases(config, True, TestDatabase)
         config.DbPass = TestDatabase
         config.CONN_STRING_PASS = config.PassConnectionString
         [GLOBAL].CONFIG = config

@@ -18,11 +18,7 @@ Public Class ImageListTests
     Public Sub New()
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
-        Try
-            SqlHelper.DropDatabase(config.Server, config.Username, config.Password, TestDatabase)
-        Catch ex As Exception
-        End Try
-        SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, TestDatabase)
+        ResetDatabases(config, True, TestDatabase)
         config.DbSystem = TestDatabase
         config.CONN_STRING_BOOK = config.SystemConnectionString
         [GLOBAL].CONFIG = config

@@ -32,12 +32,7 @@ Public Class InternalBooksTests
             .EbookServer = Shipped.Server, .EbookUser = Shipped.Username, .EbookPassword = Shipped.Password, .EbookDatabase = "IBookseBook",
             .PasswordServer = Shipped.Server, .PasswordUser = Shipped.Username, .PasswordPassword = Shipped.Password, .PasswordDatabase = "IBooksPass",
             .WelraviaServer = Shipped.Server, .WelraviaUser = Shipped.Username, .WelraviaPassword = Shipped.Password, .WelraviaDatabase = "IBooksWelravia"}
-        For Each Database As String In {Project.EbookDatabase, Project.PasswordDatabase, Project.WelraviaDatabase}
-            Try
-                LORVAVEX.EVRERA.DataAccess.SqlHelper.DropDatabase(Shipped.Server, Shipped.Username, Shipped.Password, Database)
-            Catch ex As Exception
-            End Try
-        Next
+        ResetDatabases(Shipped, False, Project.EbookDatabase, Project.PasswordDatabase, Project.WelraviaDatabase)
         Dim ProjectBAL As New LORVAVEX.MINETRA.Chk_Net.BusinessLayer.CLS_Project
         Assert.True(ProjectBAL.ImportLibrary(Project, False))
         Dim Books As New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA With {

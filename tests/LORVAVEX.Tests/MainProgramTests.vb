@@ -39,12 +39,7 @@ Public Class MainProgramTests
             .EbookServer = config.Server, .EbookUser = config.Username, .EbookPassword = config.Password, .EbookDatabase = config.DbSystem,
             .PasswordServer = config.Server, .PasswordUser = config.Username, .PasswordPassword = config.Password, .PasswordDatabase = config.DbPass,
             .WelraviaServer = config.Server, .WelraviaUser = config.Username, .WelraviaPassword = config.Password, .WelraviaDatabase = config.DbWelravia}
-        For Each Db As String In {config.DbSystem, config.DbPass, config.DbWelravia}
-            Try
-                SqlHelper.DropDatabase(config.Server, config.Username, config.Password, Db)
-            Catch ex As Exception
-            End Try
-        Next
+        ResetDatabases(config, False, config.DbSystem, config.DbPass, config.DbWelravia)
         Dim ProjectBAL As New MINETRA.Chk_Net.BusinessLayer.CLS_Project
         Assert.True(ProjectBAL.ImportLibrary(Project, False))
         config.CONN_STRING_SIST = config.WelraviaConnectionString

@@ -17,11 +17,7 @@ Public Class ReportQuestionTests
     Public Sub HasQuestions_OnlyForTheReportItsVariablesPointAt()
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
-        Try
-            SqlHelper.DropDatabase(config.Server, config.Username, config.Password, "ReportQuestionTests")
-        Catch ex As Exception
-        End Try
-        SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, "ReportQuestionTests")
+        ResetDatabases(config, True, "ReportQuestionTests")
         config.DbSystem = "ReportQuestionTests"
         [GLOBAL].CONFIG = config
         LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, config.SystemConnectionString, 999)

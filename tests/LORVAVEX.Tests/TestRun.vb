@@ -69,6 +69,19 @@ Public Module Screens
         Return Screen.Controls.Find(Name, True).Single
     End Function
 
+    ''' <summary>
+    ''' Drops the named databases of the settings' server (those left by an earlier run); with Create, makes them again, empty.
+    ''' </summary>
+    Public Sub ResetDatabases(ByVal Config As LORVAVEX.EVRERA.BusinessLayer.CLS_Config99, ByVal Create As Boolean, ByVal ParamArray Names As String())
+        For Each Name As String In Names
+            Try
+                LORVAVEX.EVRERA.DataAccess.SqlHelper.DropDatabase(Config.Server, Config.Username, Config.Password, Name)
+            Catch Missing As Exception
+            End Try
+            If Create Then LORVAVEX.EVRERA.DataAccess.SqlHelper.CreateDatabase(Config.Server, Config.Username, Config.Password, Name)
+        Next
+    End Sub
+
 End Module
 
 ''' <summary>

@@ -30,13 +30,7 @@ Public Class WinForms2Tests
     Private Shared Sub NewDatabases()
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
-        For Each Db As String In {PassDatabase, WelraviaDatabase}
-            Try
-                SqlHelper.DropDatabase(config.Server, config.Username, config.Password, Db)
-            Catch ex As Exception
-            End Try
-            SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, Db)
-        Next
+        ResetDatabases(config, True, PassDatabase, WelraviaDatabase)
         config.DbPass = PassDatabase
         config.DbWelravia = WelraviaDatabase
         config.CONN_STRING_PASS = config.PassConnectionString
@@ -50,11 +44,7 @@ Public Class WinForms2Tests
     ''' <summary>The eBook database of the project pointed at a new database made by the suite's own script.</summary>
     Private Shared Sub NewBookDatabase()
         Dim config As CLS_Config99 = [GLOBAL].CONFIG
-        Try
-            SqlHelper.DropDatabase(config.Server, config.Username, config.Password, BookDatabase)
-        Catch ex As Exception
-        End Try
-        SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, BookDatabase)
+        ResetDatabases(config, True, BookDatabase)
         config.DbSystem = BookDatabase
         config.CONN_STRING_BOOK = config.SystemConnectionString
         SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, config.SystemConnectionString, 999)

@@ -34,11 +34,7 @@ Public Class WinFormsTests
     Private Shared Function NewWelraviaDatabase() As String
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
-        Try
-            SqlHelper.DropDatabase(config.Server, config.Username, config.Password, TestDatabase)
-        Catch ex As Exception
-        End Try
-        SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, TestDatabase)
+        ResetDatabases(config, True, TestDatabase)
         config.DbWelravia = TestDatabase
         [GLOBAL].CONFIG = config
         SqlHelper.ExecuteNonQuery("CREATE TABLE dbTaskList_LOG (tasklist_id int, tasklist_name nvarchar(100), item_id int, item_desc nvarchar(200), " &
@@ -256,11 +252,7 @@ Public Class WinFormsTests
     Public Sub ReportWizard_BooksPage_NeedsAMasterBook_ThenCommits()
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
-        Try
-            SqlHelper.DropDatabase(config.Server, config.Username, config.Password, TestDatabase)
-        Catch ex As Exception
-        End Try
-        SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, TestDatabase)
+        ResetDatabases(config, True, TestDatabase)
         config.DbSystem = TestDatabase
         config.CONN_STRING_BOOK = config.SystemConnectionString
         [GLOBAL].CONFIG = config
@@ -298,13 +290,7 @@ Public Class WinFormsTests
     Public Sub BookCapture_OpenedByItsId_ShowsTheFieldsOfItsTemplate()
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
-        For Each Name In {TestDatabase, TestDatabase & "Pass"}
-            Try
-                SqlHelper.DropDatabase(config.Server, config.Username, config.Password, Name)
-            Catch ex As Exception
-            End Try
-            SqlHelper.CreateDatabase(config.Server, config.Username, config.Password, Name)
-        Next
+        ResetDatabases(config, True, TestDatabase, TestDatabase & "Pass")
         config.DbSystem = TestDatabase
         config.CONN_STRING_BOOK = config.SystemConnectionString
         config.DbPass = TestDatabase & "Pass"
