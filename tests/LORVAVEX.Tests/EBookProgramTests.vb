@@ -106,6 +106,64 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' Virtual books, one screen over each source: ABAA (SQL Server) lists the server's tables and saves the
+    ''' book of the chosen one; ABAB (Excel) lists the sheets of the chosen file and saves the book of one;
+    ''' ABAC asks for an MS Access file.
+    ''' </summary>
+    <Fact>
+    Public Sub VirtualBookCodes_SaveTheBookOfTheirSource()
+        Dim config As CLS_Config99 = [GLOBAL].CONFIG
+        SQLDisconectedSchema.ExecuteNonQuery("create table dbo.Clientes (Clave varchar(10), Saldo money)", config.SystemConnectionString, 999)
+        Dim Workbook As String = Path.Combine(Path.GetTempPath(), "EBookProgramTests_ventas.xlsx")
+        Using Book As New ClosedXML.Excel.XLWorkbook
+            Book.Worksheets.Add("Ventas").Cell(1, 1).Value = "Folio"
+            Book.SaveAs(Workbook)
+        End Using
+        Dim Seen As New List(Of String)
+        Using Worker As New Timer With {.Interval = 300}, Answer As New Timer With {.Interval = 300}
+            AddHandler Worker.Tick, Sub()
+                                        Dim Screen = Application.OpenForms.OfType(Of MINETRA.WinForms.eBook.EC290030).FirstOrDefault(Function(f) f.Visible)
+                                        If Screen Is Nothing Then Return
+                                        Worker.Stop()
+                                        Seen.Add(Screen.Text & "|" & Find(Screen, "lblTabla").Text & "|" & If(Find(Screen, "pnlServidor").Visible, "servidor", "") & If(Find(Screen, "pnlArchivo").Visible, "archivo", ""))
+                                        If Seen.Count = 1 Then
+                                            Find(Screen, "txtServidor").Text = config.Server
+                                            Find(Screen, "txtBase").Text = config.DbSystem
+                                            Find(Screen, "txtUsuario").Text = config.Username
+                                            Find(Screen, "txtPassword").Text = config.Password
+                                            CType(Find(Screen, "btnConectar"), Button).PerformClick()
+                                            CType(Find(Screen, "cboTabla"), ComboBox).SelectedItem = "dbo.Clientes"
+                                        ElseIf Seen.Count = 2 Then
+                                            ' The file dialog is answered as a user does: the file's name typed, then Open.
+                                            Dim Dialog = GetType(MINETRA.WinForms.eBook.EC290030).GetProperty("dlgArchivo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Screen)
+                                            AddHandler Answer.Tick, Sub()
+                                                                        Answer.Stop()
+                                                                        Dim Field = Function(Name As String) GetType(FileDialog).GetField(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Dialog)
+                                                                        CType(Field("fileNameComboBox"), ComboBox).Text = Workbook
+                                                                        CType(Field("openSaveButton"), Button).PerformClick()
+                                                                    End Sub
+                                            Answer.Start()
+                                            CType(Find(Screen, "btnArchivo"), Button).PerformClick()
+                                            CType(Find(Screen, "cboTabla"), ComboBox).SelectedItem = "Ventas"
+                                        Else
+                                            Screen.Close()
+                                            Return
+                                        End If
+                                        CType(Find(Screen, "btnGuardar"), Button).PerformClick()
+                                        Worker.Start()
+                                    End Sub
+            Worker.Start()
+            For Each Code As String In {"ABAA", "ABAB", "ABAC"}
+                Dim Options As Object = Activator.CreateInstance(Type.GetType("LORVAVEX.MenuOptions, eBOOK", True), Code)
+                Assert.Equal(If(Code = "ABAC", {}, {"Book virtual creado correctamente."}), MessagesOf(Sub() Options.GetType.GetMethod("PerformOption").Invoke(Options, Nothing)))
+            Next
+        End Using
+        Assert.Equal({"Book virtual de SQL Server|Tabla:|servidor", "Book virtual de archivo|Hoja:|archivo", "Book virtual de MS Access|Tabla:|archivo"}, Seen)
+        Assert.True(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetId("Clientes") > 0)
+        Assert.True(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetId("Ventas") > 0)
+    End Sub
+
+    ''' <summary>
     ''' Issue 13: "eBOOK.exe login password" on the project of the shipped settings (its databases made
     ''' by CHK_NET's import, the client named as CHK_NET's wizard names it, the user saved by ABCP's
     ''' class) signs the user in and opens the main window xEBM100012 with no message on the way.
