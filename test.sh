@@ -11,7 +11,9 @@ lvx_install
 lvx_build || { echo "0 passed, 1 failed"; exit 1; }
 lvx_start_services
 trap lvx_stop_services EXIT
-RUNNER="$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)"
+# The runner runs from the programs' folder, as the programs do: what the code starts from its own folder (F6, F8) is there.
+cp -n ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/* "$BIN"
+RUNNER="${BIN}xunit.console.exe"
 # A run that still hangs is stopped (its tests count as failed).
 OUT="$(timeout 1800 xvfb-run -a mono "$RUNNER" "${BIN}LORVAVEX.Tests.dll" -noshadow -noappdomain -parallel none 2>&1)"
 echo "$OUT" | grep -vE '^\s*$' | tail -40

@@ -317,7 +317,7 @@ Public Class xESM100010
                 If Not sender Is Nothing AndAlso sender.Tag IsNot Nothing Then
                     'Obtengo el objeto que tiene los datos del archivo a abrir
                     Dim ShortCutInfo As CLS_AccesoDirecto = CType(sender.Tag, CLS_AccesoDirecto)
-                    SetProgramMessage(String.Format("Ejecutando {0}...", ShortCutInfo.Name))
+                    SetProgramMessage(String.Format("Ejecutando {0}...", ShortCutInfo.NOMBRE))
                     'Reviso si se ejecuta desde el menu o es un archivo físico
                     With ShortCutInfo
                         If .IDFILE > 0 Then

@@ -374,7 +374,7 @@ Namespace DevExpress.Utils
 
     '--- images ---
 
-    ' What a designer hands to ImageCollection.ImageStream: the images it holds (none when the resource is blank).
+    ' What a designer hands to ImageCollection.ImageStream: the images it holds, stored in the form's resources.
     <Serializable>
     Public Class ImageCollectionStreamer
         Implements ISerializable
@@ -385,9 +385,12 @@ Namespace DevExpress.Utils
         End Sub
 
         Protected Sub New(ByVal info As SerializationInfo, ByVal context As StreamingContext)
+            Dim stored = TryCast(info.GetValue("Images", GetType(Image())), Image())
+            If stored IsNot Nothing Then Images.AddRange(stored)
         End Sub
 
         Public Sub GetObjectData(info As SerializationInfo, context As StreamingContext) Implements ISerializable.GetObjectData
+            info.AddValue("Images", Images.ToArray())
         End Sub
     End Class
 

@@ -13,18 +13,10 @@ Imports Xunit
 ''' and the menu options (BAA synchronises the books), on the SQL Server stand-in.
 ''' </summary>
 Public Class AbcpTests
-    Implements IDisposable
-
-    Private ReadOnly m_Config As CLS_Config99 = [GLOBAL].CONFIG
-    Private ReadOnly m_User As Classes.CLS_USUARIO = [GLOBAL].gUsuario
+    Inherits KeepsSettingsAndUser
 
     Public Sub New()
         [GLOBAL].gUsuario = New Classes.CLS_USUARIO With {.ID = 1, .Iniciales = "ADM", .Nombre = "Administrador", .Login = "admin"}
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        [GLOBAL].CONFIG = m_Config
-        [GLOBAL].gUsuario = m_User
     End Sub
 
     ''' <summary>

@@ -14,13 +14,7 @@ Imports Xunit
 ''' on the SQL Server stand-in and verified as CHK_NET VERIFYTABLES does, the payment behind its check.
 ''' </summary>
 Public Class ChkNetTests
-    Implements IDisposable
-
-    Private ReadOnly m_Config As CLS_Config99 = [GLOBAL].CONFIG
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        [GLOBAL].CONFIG = m_Config
-    End Sub
+    Inherits KeepsSettingsAndUser
 
     ''' <summary>
     ''' Runs Action while every window it opens (screens and message boxes) is closed as soon as it

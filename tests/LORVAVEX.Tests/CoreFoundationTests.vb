@@ -12,20 +12,13 @@ Imports Xunit
 ''' gets, a row written to a book, a report session saved and found again.
 ''' </summary>
 Public Class CoreFoundationTests
-    Implements IDisposable
+    Inherits KeepsSettingsAndUser
 
     Private Const TestDatabase As String = "CoreFoundationTests"
-    Private ReadOnly m_Config As CLS_Config99 = [GLOBAL].CONFIG
-    Private ReadOnly m_User As LORVAVEX.EVRERA.Classes.CLS_USUARIO = [GLOBAL].gUsuario
 
     ''' <summary>The signed-in user whose initials the books record, as the program sets it at login.</summary>
     Public Sub New()
         [GLOBAL].gUsuario = New LORVAVEX.EVRERA.Classes.CLS_USUARIO With {.ID = 1, .Iniciales = "ABC", .Login = "ABC"}
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        [GLOBAL].CONFIG = m_Config
-        [GLOBAL].gUsuario = m_User
     End Sub
 
     ''' <summary>

@@ -15,21 +15,14 @@ Imports Xunit
 ''' application menu of the ABCP main window.
 ''' </summary>
 Public Class DevExpressTests
-    Implements IDisposable
+    Inherits KeepsSettingsAndUser
 
     Private Const BookDatabase As String = "DevExpressBook"
     Private Const WelraviaDatabase As String = "DevExpressWelravia"
     Private Const PassDatabase As String = "DevExpressPass"
-    Private ReadOnly m_Config As CLS_Config99 = [GLOBAL].CONFIG
-    Private ReadOnly m_User As Classes.CLS_USUARIO = [GLOBAL].gUsuario
 
     Public Sub New()
         [GLOBAL].gUsuario = New Classes.CLS_USUARIO With {.ID = 1, .Iniciales = "ADM", .Nombre = "Administrador", .Login = "admin"}
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        [GLOBAL].CONFIG = m_Config
-        [GLOBAL].gUsuario = m_User
     End Sub
 
     ''' <summary>

@@ -12,11 +12,9 @@ Imports Xunit
 ''' reached by reflection, since 013 declares a LORVAVEX.MenuOptions too.
 ''' </summary>
 Public Class EBookProgramTests
-    Implements IDisposable
+    Inherits KeepsSettingsAndUser
 
     Private Const TestDatabase As String = "EBookProgramTests"
-    Private ReadOnly m_Config As CLS_Config99 = [GLOBAL].CONFIG
-    Private ReadOnly m_User As Classes.CLS_USUARIO = [GLOBAL].gUsuario
     Private ReadOnly m_Main As New Form With {.IsMdiContainer = True}
 
     Public Sub New()
@@ -34,10 +32,9 @@ Public Class EBookProgramTests
         m_Main.Show()
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         m_Main.Dispose()
-        [GLOBAL].CONFIG = m_Config
-        [GLOBAL].gUsuario = m_User
+        MyBase.Dispose()
     End Sub
 
     ''' <summary>Runs a code as the main window does (ParentForm set) and returns the screen it opened.</summary>

@@ -10,17 +10,16 @@ Imports Xunit
 ''' check, SqlHelper and the users on the SQL Server stand-in.
 ''' </summary>
 Public Class EvreraTests
-    Implements IDisposable
+    Inherits KeepsSettingsAndUser
 
     Private Const TestDatabase As String = "EvreraTests"
-    Private ReadOnly m_Config As CLS_Config99 = [GLOBAL].CONFIG
 
     ''' <summary>
-    ''' Gives the other tests back the settings they had.
+    ''' Gives the other tests back SqlHelper without a connections check, and the settings they had.
     ''' </summary>
-    Public Sub Dispose() Implements IDisposable.Dispose
-        [GLOBAL].CONFIG = m_Config
+    Public Overrides Sub Dispose()
         SqlHelper.CHKConnections = Nothing
+        MyBase.Dispose()
     End Sub
 
     ''' <summary>

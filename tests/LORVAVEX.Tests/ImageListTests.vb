@@ -9,11 +9,9 @@ Imports Xunit
 ''' A screen whose designer reads an ImageList's images from its .resx (blank placeholders) and names them.
 ''' </summary>
 Public Class ImageListTests
-    Implements IDisposable
+    Inherits KeepsSettingsAndUser
 
     Private Const TestDatabase As String = "ImageListTests"
-    Private ReadOnly m_Config As CLS_Config99 = [GLOBAL].CONFIG
-    Private ReadOnly m_User As Classes.CLS_USUARIO = [GLOBAL].gUsuario
 
     Public Sub New()
         Dim config As New CLS_Config99("Lorvavex")
@@ -24,11 +22,6 @@ Public Class ImageListTests
         [GLOBAL].CONFIG = config
         SQLDisconectedSchema.ExecuteNonQuery(MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, config.SystemConnectionString, 999)
         [GLOBAL].gUsuario = New Classes.CLS_USUARIO With {.ID = 1, .Iniciales = "ADM", .Nombre = "Administrador", .Login = "admin", .Nivel = 1}
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        [GLOBAL].CONFIG = m_Config
-        [GLOBAL].gUsuario = m_User
     End Sub
 
     ''' <summary>J24: eBOOK's template list (code AAA), button New: the template screen opens with its field icons.</summary>

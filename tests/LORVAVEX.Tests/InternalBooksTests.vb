@@ -7,15 +7,7 @@ Imports Xunit
 ''' (IInternalBook.GetTemplateFieldStruct), at the step "books internos" of VerifyProjectDatabases.
 ''' </summary>
 Public Class InternalBooksTests
-    Implements IDisposable
-
-    Private ReadOnly m_Config As LORVAVEX.EVRERA.BusinessLayer.CLS_Config99 = LORVAVEX.EVRERA.[GLOBAL].CONFIG
-    Private ReadOnly m_User As LORVAVEX.EVRERA.Classes.CLS_USUARIO = LORVAVEX.EVRERA.[GLOBAL].gUsuario
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        LORVAVEX.EVRERA.[GLOBAL].CONFIG = m_Config
-        LORVAVEX.EVRERA.[GLOBAL].gUsuario = m_User
-    End Sub
+    Inherits KeepsSettingsAndUser
 
     ''' <summary>
     ''' A project made by the scripts alone (ImportLibrary) has no alerts book, which the main

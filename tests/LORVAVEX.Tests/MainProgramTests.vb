@@ -17,19 +17,12 @@ Imports Xunit
 ''' the menu and ribbon from the database and runs its menu options through CLS_EXEC_MENU_OPTIONS.
 ''' </summary>
 Public Class MainProgramTests
-    Implements IDisposable
-
-    Private ReadOnly m_Config As CLS_Config99 = [GLOBAL].CONFIG
-    Private ReadOnly m_User As Classes.CLS_USUARIO = [GLOBAL].gUsuario
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        [GLOBAL].CONFIG = m_Config
-        [GLOBAL].gUsuario = m_User
-    End Sub
+    Inherits KeepsSettingsAndUser
 
     ''' <summary>
     ''' A project on the databases of the shipped settings, made by CHK_NET's own creation of a
-    ''' project (the eBook, Pass and Welravia creation scripts); then the settings as the start reads them.
+    ''' project (the eBook, Pass and Welravia creation scripts) and verified as CHK_NET verifies it
+    ''' (which creates the internal books); then the settings as the start reads them.
     ''' </summary>
     Private Shared Function NewProject() As CLS_Config99
         Dim config As New CLS_Config99("Lorvavex")
@@ -42,6 +35,7 @@ Public Class MainProgramTests
         ResetDatabases(config, False, config.DbSystem, config.DbPass, config.DbWelravia)
         Dim ProjectBAL As New MINETRA.Chk_Net.BusinessLayer.CLS_Project
         Assert.True(ProjectBAL.ImportLibrary(Project, False))
+        Assert.True(ProjectBAL.VerifyProjectDatabases(Project))
         config.CONN_STRING_SIST = config.WelraviaConnectionString
         config.CONN_STRING_PASS = config.PassConnectionString
         config.CONN_STRING_BOOK = config.SystemConnectionString
@@ -131,7 +125,7 @@ Public Class MainProgramTests
     End Sub
 
     ''' <summary>A type of LORVAVEX.exe by its full name (003 and 013 share its root namespace).</summary>
-    Private Shared Function MainProgramType(ByVal Name As String) As Type
+    Friend Shared Function MainProgramType(ByVal Name As String) As Type
         Dim Program As Assembly = Assembly.LoadFrom(Path.Combine(Path.GetDirectoryName(GetType(MainProgramTests).Assembly.Location), "LORVAVEX.exe"))
         Return Program.GetType(Name, True)
     End Function
@@ -153,7 +147,7 @@ Public Class MainProgramTests
     ''' configuration, and the user ANA (saved by the suite's own class, in group CAJA, allowed in
     ''' on any day and hour), not signed in yet.
     ''' </summary>
-    Private Shared Function NewProjectWithUser() As CLS_Config99
+    Friend Shared Function NewProjectWithUser() As CLS_Config99
         Dim config As CLS_Config99 = NewProject()
         [GLOBAL].CONFIG = config
         Dim User As New Classes.CLS_USUARIO With {.Iniciales = "ANB", .Nombre = "Ana Beltrán", .Login = "ANA", .Password = "CLAVE1", .Nivel = 2,
@@ -171,7 +165,7 @@ Public Class MainProgramTests
     ''' Runs Action on the main window; returns the screens that it opened (each closed once seen, a
     ''' message box by its text). On the login, ANA signs in.
     ''' </summary>
-    Private Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Action As Action) As List(Of String)
+    Friend Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Action As Action) As List(Of String)
         Dim Opened As New List(Of String)
         Dim Children As Form() = Main.MdiChildren
         Using Closer As New Timer With {.Interval = 300}
@@ -200,7 +194,7 @@ Public Class MainProgramTests
     End Function
 
     ''' <summary>Clicks a link as DevExpress does: the sender is the ribbon's manager, whose PressedLink is the link.</summary>
-    Private Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Link As BarItemLink) As List(Of String)
+    Friend Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Link As BarItemLink) As List(Of String)
         Return ScreensOpenedBy(Main, Sub() Link.Item.PerformClick(Link))
     End Function
 
@@ -208,20 +202,20 @@ Public Class MainProgramTests
     ''' Opens the main window as the start does (ANA signs in on the login its Load shows); returns
     ''' the screens its Load opened.
     ''' </summary>
-    Private Shared Function OpenMainWindow(ByRef Main As MinetraMainMenuRibbonMDIForm) As List(Of String)
+    Friend Shared Function OpenMainWindow(ByRef Main As MinetraMainMenuRibbonMDIForm) As List(Of String)
         Main = CType(Activator.CreateInstance(MainProgramType("LORVAVEX.xESM100010")), MinetraMainMenuRibbonMDIForm)
         Return ScreensOpenedBy(Main, AddressOf Main.Show)
     End Function
 
     ''' <summary>A menu option of the given type, as the eBook designer creates it, granted to every user.</summary>
-    Private Shared Function NewMenuOption(ByVal Caption As String, ByVal OptionType As String, Optional ByVal OptionId As Integer = 1) As Integer
+    Friend Shared Function NewMenuOption(ByVal Caption As String, ByVal OptionType As String, Optional ByVal OptionId As Integer = 1) As Integer
         Dim MenuId As Integer = New CLS_MENU().CreateMenuOption(0, Caption, Caption, OptionType, OptionId, Nothing, "", "")
         MainProgramType("LORVAVEX.WELRAVIA.MOD_FUNCIONES").GetMethod("AgregaOpcionaTodos").Invoke(Nothing, New Object() {MenuId})
         Return MenuId
     End Function
 
     ''' <summary>The link of the main window's application menu with the given caption.</summary>
-    Private Shared Function MenuLink(ByVal Main As MinetraMainMenuRibbonMDIForm, ByVal Caption As String) As BarItemLink
+    Friend Shared Function MenuLink(ByVal Main As MinetraMainMenuRibbonMDIForm, ByVal Caption As String) As BarItemLink
         Return Main.MainApplicationMenu.ItemLinks.Cast(Of BarItemLink).Single(Function(l) l.Caption.EndsWith(". " & Caption))
     End Function
 
@@ -296,17 +290,59 @@ Public Class MainProgramTests
         Dim Messages As New Dictionary(Of String, String) From {
             {"VISTA", "La vista especificada no se encuentra."},
             {"TABLERO", "PerformDashBoard: CLS_EFCONF20.LoadObject: No pude encontrar el tablero especificado."},
-            {"DASHBOARD", "Id del Dashboard no existente, Id: (1)"},
+            {"DASHBOARD", "Id del Dashboard no existente, Id: (99)"},
             {"ARBOL", "No fue posible ejecutar el Árbol jerarquico."},
             {"PROCESO", "CLS_EXCE_MENU_OPTIONS.executeOptionMenu(ExecuteProcess): No se ha recibido una referencia de un objeto entidad proceso."}}
         For Each Type As String In Messages.Keys
-            NewMenuOption(Type, Type)
+            NewMenuOption(Type, Type, 99)
         Next
         Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
         OpenMainWindow(Main)
         Using Main
             For Each Type As String In Messages.Keys
                 Assert.Equal({Messages(Type)}, ScreensOpenedBy(Main, MenuLink(Main, Type)))
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' J04: menu options on what they name, saved by the code's own classes (a book of journal
+    ''' entries made by CLS_Book, a grid report by CLS_ReportBAL, a capture over that book by
+    ''' CLS_PolicyBAL, a subset of it by CLS_SubSet): BOOK, REPORTE and SUBSET open their screens
+    ''' inside the main window, CAPTURA its capture as a dialog, each without an error.
+    ''' </summary>
+    <Fact>
+    Public Sub MenuOptions_OnTheirSavedConfiguration_OpenTheirScreens()
+        NewProjectWithUser()
+        Dim Fields As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Field_Collection
+        For Each Name As String In {"NumMovimiento", "IdCapturaContable", "FolioPoliza", "Cargo", "Credito", "UUIDxml"}
+            Fields.Add(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields With {.FieldName = Name, .Description = Name, .FieldType = "NUMERO", .SectionType = "E"c, .Length = 50, .Width = 112})
+        Next
+        Dim Books As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book
+        Dim BookId As Integer = Books.CreateBook(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_BookStructure("Minetra",
+            New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Name = "ePolizaDiario", .HeaderTableName = "ePolizaDiario", .Description = "Pólizas de diario"},
+            "Pólizas de diario", New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template With {.Description = "ePolizaDiario", .Fields = Fields}))
+        Dim Report As New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportInfo With {.Name = "EXISTENCIAS", .ReporteX = True, .IsActive = True, .SQLStatement = "SELECT 1 AS Uno"}
+        Dim Policy As New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_PolicyConfigInfo With {.Code = "DIARIO", .Name = "Pólizas de diario", .BookId = BookId, .TemplateId = Books.GetBook(BookId).TemplateId, .Status = 1}
+        Dim PolicyFields As New List(Of MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_PolicyFieldConfigInfo) From {
+            New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_PolicyFieldConfigInfo With {.FieldName = "IdCapturaContable", .SectionType = "E", .IsIdCaptura = True},
+            New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_PolicyFieldConfigInfo With {.FieldName = "FolioPoliza", .SectionType = "E", .IsGroup = True},
+            New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_PolicyFieldConfigInfo With {.FieldName = "Cargo", .SectionType = "D", .IsCharge = True},
+            New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_PolicyFieldConfigInfo With {.FieldName = "Credito", .SectionType = "D", .IsCredit = True}}
+        Dim Subset As New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo With {.Code = "POLIZAS", .Title = "Pólizas", .SourceType = 1, .SourceId = BookId}
+        Dim Screens As New Dictionary(Of String, KeyValuePair(Of Integer, String)) From {
+            {"BOOK", New KeyValuePair(Of Integer, String)(BookId, "xEBC110014")},
+            {"REPORTE", New KeyValuePair(Of Integer, String)(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_ReportBAL().Save(Report, Nothing), "xEBR100016")},
+            {"CAPTURA", New KeyValuePair(Of Integer, String)(New MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_PolicyBAL().Save(Policy, PolicyFields), "xEBC790010")},
+            {"SUBSET", New KeyValuePair(Of Integer, String)(New MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_SubSet().Save(Subset), "xEBC560013")}}
+        For Each Type As String In Screens.Keys
+            NewMenuOption(Type, Type, Screens(Type).Key)
+        Next
+        Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
+        OpenMainWindow(Main)
+        Using Main
+            For Each Type As String In Screens.Keys
+                Assert.Equal({Screens(Type).Value}, ScreensOpenedBy(Main, MenuLink(Main, Type)))
             Next
         End Using
     End Sub
@@ -343,6 +379,70 @@ Public Class MainProgramTests
             Threading.Thread.Sleep(100)
         End While
         Assert.Equal("ANA CLAVE1", File.ReadAllText(Output).Trim)
+    End Sub
+
+    ''' <summary>
+    ''' J04: menu options on what they name: CICLOFIRMAS opens its signature cycle's screen inside the
+    ''' main window; PROC runs its procedure (saved and created as the code's own CLS_ProceduresDbBAL
+    ''' does) and says so; WEB hands its address to the system to open (Process.Start). Mono on Linux
+    ''' opens no web address (it finds xdg-open but never runs it), so the address here is a local
+    ''' program, which the system runs.
+    ''' </summary>
+    <Fact>
+    Public Sub MenuOptions_CycleProcedureAndWeb_RunWhatTheyName()
+        NewProjectWithUser()
+        NewMenuOption("CICLOFIRMAS", "CICLOFIRMAS", New MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_CicloDeFirmasBAL().Save(
+                      New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo With {.Clave = "COMPRAS", .Nombre = "Compras"}))
+        Dim Procedures As New MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ProceduresDbBAL
+        Dim Procedure As New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProceduresDbInfo With {.Code = "CIERRE", .Name = "CIERRE", .StoredProcedure = "SELECT 1"}
+        Procedure.Id = Procedures.Save(Procedure)
+        Procedures.UpdateBaseStoredProcedure(Procedure)
+        NewMenuOption("PROC", "PROC", Procedure.Id)
+        Dim Page As String = Path.Combine(Path.GetTempPath(), "MainProgramTests.web")
+        File.WriteAllText(Page, "#!/bin/sh" & vbLf & "echo ""$0"" > " & Page & ".out" & vbLf)
+        Process.Start("chmod", "+x " & Page).WaitForExit()
+        File.Delete(Page & ".out")
+        MainProgramType("LORVAVEX.WELRAVIA.MOD_FUNCIONES").GetMethod("AgregaOpcionaTodos").Invoke(Nothing, New Object() {New CLS_MENU().CreateMenuOption(0, "WEB", "Portal", "WEB", Page, "", Nothing, "", "")})
+
+        Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
+        OpenMainWindow(Main)
+        Using Main
+            Assert.Equal({"xEBD430010"}, ScreensOpenedBy(Main, MenuLink(Main, "CICLOFIRMAS")))
+            Assert.Equal({"Proceso terminado correctamente."}, ScreensOpenedBy(Main, MenuLink(Main, "PROC")))
+            Assert.Empty(ScreensOpenedBy(Main, MenuLink(Main, "WEB")))
+        End Using
+        Dim Deadline As Date = Now.AddSeconds(10)
+        While Not File.Exists(Page & ".out") AndAlso Now < Deadline
+            Threading.Thread.Sleep(100)
+        End While
+        Assert.Equal(Page, File.ReadAllText(Page & ".out").Trim)
+    End Sub
+
+    ''' <summary>
+    ''' J08: F6 and F8 on the main window, for a user of level 1, start eBOOK.exe and ABCP.exe of the
+    ''' program's folder with the user's login and password (F6 waits until eBOOK ends); the test
+    ''' reads the command line that started each and ends it.
+    ''' </summary>
+    <Fact>
+    Public Sub MainWindow_F6AndF8_StartEBookAndAbcpWithTheUsersLogin()
+        NewProjectWithUser()
+        Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
+        OpenMainWindow(Main)
+        Using Main
+            [GLOBAL].gUsuario.Nivel = 1
+            For Each Program As KeyValuePair(Of Keys, String) In New Dictionary(Of Keys, String) From {{Keys.F6, "eBOOK.exe"}, {Keys.F8, "ABCP.exe"}}
+                Dim Child As Task(Of String) = Task.Run(Function()
+                                                            Dim Line As String = Nothing
+                                                            Dim Deadline As Date = Now.AddSeconds(30)
+                                                            While Line Is Nothing AndAlso Now < Deadline
+                                                                Line = ChildCommandLine(Process.GetCurrentProcess, Program.Value)
+                                                            End While
+                                                            Return Line
+                                                        End Function)
+                Assert.Empty(ScreensOpenedBy(Main, Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, New Object() {New KeyEventArgs(Program.Key)})))
+                Assert.EndsWith(Path.Combine(Application.StartupPath, Program.Value) & " ANA CLAVE1", Child.Result)
+            Next
+        End Using
     End Sub
 
 End Class

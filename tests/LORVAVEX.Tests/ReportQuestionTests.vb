@@ -5,13 +5,7 @@ Imports Xunit
 
 ''' <summary>A report asks questions before it runs when its variables (dbCONF_VARIABLESX) point at it.</summary>
 Public Class ReportQuestionTests
-    Implements IDisposable
-
-    Private ReadOnly m_Config As CLS_Config99 = [GLOBAL].CONFIG
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        [GLOBAL].CONFIG = m_Config
-    End Sub
+    Inherits KeepsSettingsAndUser
 
     <Fact>
     Public Sub HasQuestions_OnlyForTheReportItsVariablesPointAt()

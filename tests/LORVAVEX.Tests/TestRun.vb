@@ -37,6 +37,22 @@ Public Class TestRun
 End Class
 
 ''' <summary>
+''' A test class whose tests set the settings (CONFIG) and the signed-in user (gUsuario) as a start does:
+''' both are put back as they were after each test.
+''' </summary>
+Public MustInherit Class KeepsSettingsAndUser
+    Implements IDisposable
+
+    Private ReadOnly m_Config As LORVAVEX.EVRERA.BusinessLayer.CLS_Config99 = LORVAVEX.EVRERA.[GLOBAL].CONFIG
+    Private ReadOnly m_User As LORVAVEX.EVRERA.Classes.CLS_USUARIO = LORVAVEX.EVRERA.[GLOBAL].gUsuario
+
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        LORVAVEX.EVRERA.[GLOBAL].CONFIG = m_Config
+        LORVAVEX.EVRERA.[GLOBAL].gUsuario = m_User
+    End Sub
+End Class
+
+''' <summary>
 ''' What the tests do with the screens they open.
 ''' </summary>
 Public Module Screens

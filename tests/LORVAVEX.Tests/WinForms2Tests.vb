@@ -10,18 +10,11 @@ Imports Xunit
 ''' against the SQL Server stand-in.
 ''' </summary>
 Public Class WinForms2Tests
-    Implements IDisposable
+    Inherits KeepsSettingsAndUser
 
     Private Const PassDatabase As String = "WinForms2Pass"
     Private Const WelraviaDatabase As String = "WinForms2Welravia"
     Private Const BookDatabase As String = "WinForms2Book"
-    Private ReadOnly m_Config As CLS_Config99 = [GLOBAL].CONFIG
-    Private ReadOnly m_User As Classes.CLS_USUARIO = [GLOBAL].gUsuario
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        [GLOBAL].CONFIG = m_Config
-        [GLOBAL].gUsuario = m_User
-    End Sub
 
     ''' <summary>
     ''' The shipped settings with the users and Welravia databases pointed at new databases made by the

@@ -11,19 +11,12 @@ Imports Xunit
 ''' field, the books page of the report wizard and the capture of a book.
 ''' </summary>
 Public Class WinFormsTests
-    Implements IDisposable
+    Inherits KeepsSettingsAndUser
 
     Private Const TestDatabase As String = "WinFormsTests"
-    Private ReadOnly m_Config As CLS_Config99 = [GLOBAL].CONFIG
-    Private ReadOnly m_User As Classes.CLS_USUARIO = [GLOBAL].gUsuario
 
     Public Sub New()
         [GLOBAL].gUsuario = New Classes.CLS_USUARIO With {.ID = 3, .Iniciales = "PRU", .Nombre = "Usuario de Prueba", .Login = "prueba"}
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        [GLOBAL].CONFIG = m_Config
-        [GLOBAL].gUsuario = m_User
     End Sub
 
     Private Shared Function Find(Of T As Control)(ByVal Parent As Control, ByVal Name As String) As T

@@ -28,7 +28,7 @@ Public Class CLS_eBookElement
     End Function
 
     Public Function ExecuteSubSet(ByVal SubSetId As Integer, ByVal SessionId As Integer, Optional ByVal AllowEditLayout As Boolean = False) As Boolean
-        Dim clase_tablaeb As New LORVAVEX.MINETRA.WinForms.eBOOK.CLS_Subset
+        Dim clase_tablaeb As New LORVAVEX.MINETRA.WinForms.eBOOK.CLS_Subset With {.MdiParentForm = MdiParentForm}
         Return clase_tablaeb.PerformSubSet(SubSetId, SessionId, AllowEditLayout)
     End Function
 

@@ -301,7 +301,7 @@ Public Class CLS_Subset
                 Values.Add(New CLS_FieldValues("AllowEditOnGrid", IIf(.AllowEditOnGrid, 1, 0), FieldType.Numero))
                 Values.Add(New CLS_FieldValues("IdCicloDeFirmas", .IdCicloDeFirmas, FieldType.Numero))
                 Values.Add(New CLS_FieldValues("PermisoABC", .PermisoABC, FieldType.Numero))
-                Values.Add(New CLS_FieldValues("GenerateFile", .GenerateFile, FieldType.Numero))
+                Values.Add(New CLS_FieldValues("GenerateFile", IIf(.GenerateFile, 1, 0), FieldType.Numero))
                 Values.Add(New CLS_FieldValues("SourceTypeDetail", .SourceTypeDetail, FieldType.Numero))
                 Values.Add(New CLS_FieldValues("SourceIdDetail", .SourceIdDetail, FieldType.Numero))
                 Values.Add(New CLS_FieldValues("SourceDetail", IIf(.SourceDetail, 1, 0), FieldType.Numero))

@@ -1,0 +1,109 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports LORVAVEX.EVRERA
+Imports LORVAVEX.EVRERA.BusinessLayer
+Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer
+Imports LORVAVEX.MINETRA.WinForms
+Imports DevExpress.XtraBars
+Imports DevExpress.XtraNavBar
+Imports Xunit
+
+''' <summary>
+''' The static jobs of LORVAVEX.exe's main window (xESM100010) on a new project, with ANA signed in
+''' on the window's own login: the keys of a level-1 user, the Miscelaneos menu, the Minetra tool
+''' bar and the user's shortcut panel.
+''' </summary>
+Public Class MainWindowTests
+    Inherits KeepsSettingsAndUser
+
+    ''' <summary>Presses Key on the main window (no MDI child open); returns the screens it opened.</summary>
+    Private Shared Function Press(ByVal Main As Form, ByVal Key As Keys) As List(Of String)
+        Return MainProgramTests.ScreensOpenedBy(Main, Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, New Object() {New KeyEventArgs(Key)})).Distinct.ToList
+    End Function
+
+    ''' <summary>A designer member of a form or control, by its name.</summary>
+    Private Shared Function Member(Of T)(ByVal Owner As Object, ByVal Name As String) As T
+        Return CType(Owner.GetType.GetProperty(Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(Owner), T)
+    End Function
+
+    ''' <summary>
+    ''' J08: F12, F11, F5 and Ctrl+R open the menu configuration, the backup, the general
+    ''' configuration and the ribbon configuration for a user of level 1 only (for ANA, of level 2,
+    ''' they do nothing); after F12 the menu is rebuilt from the database.
+    ''' </summary>
+    <Fact>
+    Public Sub MainWindow_LevelOneKeys_OpenTheirScreens()
+        MainProgramTests.NewProjectWithUser()
+        Dim Screens As New Dictionary(Of Keys, String) From {{Keys.F12, "xESC100013"}, {Keys.F11, "xESP130011"}, {Keys.F5, "xESC320010"}, {Keys.Control Or Keys.R, "xESC300011"}}
+        Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
+        MainProgramTests.OpenMainWindow(Main)
+        Using Main
+            For Each Key As Keys In Screens.Keys
+                Assert.Empty(Press(Main, Key))
+            Next
+            MainProgramTests.NewMenuOption("Tarifas", "SEMAFORO")
+            [GLOBAL].gUsuario.Nivel = 1
+            For Each Key As Keys In Screens.Keys
+                Assert.Equal({Screens(Key)}, Press(Main, Key))
+            Next
+            Assert.Equal("&A. Tarifas", MainProgramTests.MenuLink(Main, "Tarifas").Caption)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' J08: the Minetra tool bar's keys help, mail and password buttons, and the application menu's
+    ''' "W. Miscelaneos" items (change of password, about this program), each open their screen.
+    ''' </summary>
+    <Fact>
+    Public Sub MainWindow_ToolBarAndMiscelaneosMenu_OpenTheirScreens()
+        MainProgramTests.NewProjectWithUser()
+        Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
+        MainProgramTests.OpenMainWindow(Main)
+        Using Main
+            Dim Buttons As New Dictionary(Of String, String) From {{"bbtnAyuda", "xfrm_Teclas"}, {"bbtnCorreo", "xPWC230011"}, {"bbtnPassword", "ChPass"}}
+            For Each Name As String In Buttons.Keys
+                Dim Button As BarItem = Member(Of BarItem)(Main.XtraMinetraToolBar1, Name)
+                Assert.Equal({Buttons(Name)}, MainProgramTests.ScreensOpenedBy(Main, Sub() Button.PerformClick()).Distinct)
+            Next
+            Dim Miscelaneos As BarItemLinkCollection = CType(MainProgramTests.MenuLink(Main, "Miscelaneos").Item, BarSubItem).ItemLinks
+            ' The about screen last: its Load asks the licence service, which refuses here.
+            Dim Items As New Dictionary(Of String, String) From {{"&A. Cambiar Contraseña", "ChPass"}, {"&B. Acerca de este programa", "frm_AcercaDe"}}
+            For Each Caption As String In Items.Keys
+                Dim Link As BarItemLink = Miscelaneos.Cast(Of BarItemLink).Single(Function(l) l.Caption = Caption)
+                Assert.Equal({Items(Caption)}, MainProgramTests.ScreensOpenedBy(Main, Link).Distinct)
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' J08: a shortcut of ANA to a menu option, saved by the program's own CLS_AccesoDirecto,
+    ''' appears in the window's shortcut panel and, clicked, runs its menu option, naming the
+    ''' shortcut in the status bar meanwhile; "Agregar Acceso Directo" opens the shortcut
+    ''' configuration.
+    ''' </summary>
+    <Fact>
+    Public Sub MainWindow_ShortcutPanel_ShowsTheUsersShortcutsAndRunsTheirOption()
+        MainProgramTests.NewProjectWithUser()
+        Dim MenuId As Integer = MainProgramTests.NewMenuOption("Cubo", "OLAPCUBE")
+        [GLOBAL].gUsuario = New Classes.CLS_USUARIO With {.Login = "ANA"}
+        Dim Shortcut As Object = Activator.CreateInstance(MainProgramTests.MainProgramType("LORVAVEX.WELRAVIA.CLS_AccesoDirecto"))
+        Shortcut.NOMBRE = "Mi cubo"
+        Shortcut.IDFILE = MenuId
+        Assert.True(Shortcut.Guardar() > 0)
+        [GLOBAL].gUsuario = Nothing
+
+        Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
+        MainProgramTests.OpenMainWindow(Main)
+        Using Main
+            Dim Links As List(Of NavBarItemLink) = Member(Of NavBarGroup)(Main, "UserShortcutNavBarGroup").ItemLinks.Cast(Of NavBarItemLink).ToList
+            Assert.Equal({"Mi cubo"}, Links.Select(Function(l) l.Caption))
+            Dim Statuses As New List(Of String)
+            AddHandler Main.MdiChildActivate, Sub() Statuses.Add(Main.ProgramMessageBarStaticItem.Caption)
+            Assert.Equal({"No encontré el Cubo de datos con id: [1].", "xEBC720012"}, MainProgramTests.ScreensOpenedBy(Main, Sub() Links.Single.PerformClick()).Distinct)
+            Assert.Contains("Ejecutando Mi cubo...", Statuses)
+            Dim Add As NavBarItem = Member(Of NavBarItem)(Main, "AddShortcutNavBarItem")
+            Assert.Equal({"frmConfigAccesoDirecto"}, MainProgramTests.ScreensOpenedBy(Main, Sub() Add.Links(0).PerformClick()).Distinct)
+        End Using
+    End Sub
+
+End Class
