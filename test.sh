@@ -15,7 +15,7 @@ trap lvx_stop_services EXIT
 cp -n ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/* "$BIN"
 RUNNER="${BIN}xunit.console.exe"
 # A run that still hangs is stopped (its tests count as failed).
-OUT="$(timeout 1800 xvfb-run -a mono "$RUNNER" "${BIN}LORVAVEX.Tests.dll" -noshadow -noappdomain -parallel none 2>&1)"
+OUT="$(timeout 2700 xvfb-run -a mono "$RUNNER" "${BIN}LORVAVEX.Tests.dll" -noshadow -noappdomain -parallel none 2>&1)"
 echo "$OUT" | grep -vE '^\s*$' | tail -40
 # The names of the failed tests, whatever the length of the output.
 echo "$OUT" | grep -E '\[FAIL\]' || true

@@ -308,8 +308,10 @@ Public Class MainProgramTests
     ''' <summary>
     ''' J04: menu options on what they name, saved by the code's own classes (a book of journal
     ''' entries made by CLS_Book, a grid report by CLS_ReportBAL, a capture over that book by
-    ''' CLS_PolicyBAL, a subset of it by CLS_SubSet): BOOK, REPORTE and SUBSET open their screens
-    ''' inside the main window, CAPTURA its capture as a dialog, each without an error.
+    ''' CLS_PolicyBAL, a subset of it by CLS_SubSet, a view of it by CLS_View, a dashboard by
+    ''' CLS_DashboardBAL, a tree over it by CLS_BookTreeStructCfg, a process running the report by
+    ''' CLS_Button): BOOK, REPORTE, SUBSET, VISTA and ARBOL open their screens inside the main window,
+    ''' CAPTURA, DASHBOARD and PROCESO theirs as dialogs, each without an error.
     ''' </summary>
     <Fact>
     Public Sub MenuOptions_OnTheirSavedConfiguration_OpenTheirScreens()
@@ -335,6 +337,15 @@ Public Class MainProgramTests
             {"REPORTE", New KeyValuePair(Of Integer, String)(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_ReportBAL().Save(Report, Nothing), "xEBR100016")},
             {"CAPTURA", New KeyValuePair(Of Integer, String)(New MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_PolicyBAL().Save(Policy, PolicyFields), "xEBC790010")},
             {"SUBSET", New KeyValuePair(Of Integer, String)(New MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_SubSet().Save(Subset), "xEBC560013")}}
+        Screens.Add("VISTA", New KeyValuePair(Of Integer, String)(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_View With {.Description = "Pólizas", .ParentTemplate = Policy.TemplateId, .BookId = BookId}.Save(), "xEBC110014"))
+        Screens.Add("DASHBOARD", New KeyValuePair(Of Integer, String)(New MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_DashboardBAL().Save(
+            New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_DashboardInfo With {.Name = "Ventas", .XMLName = "Ventas.xml", .XMLContent = "<Dashboard><DataSources /></Dashboard>"}, Nothing), "xEBD460010"))
+        Screens.Add("ARBOL", New KeyValuePair(Of Integer, String)(New MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_BookTreeStructCfg().Save(
+            New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_BookTreeStructCfgInfo With {.Code = "POLIZAS", .Title = "Pólizas", .BookId = BookId, .ParentFieldName = "IdPadre",
+            .FieldCfg = New List(Of MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_BookTreeStructFieldInfo) From {New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_BookTreeStructFieldInfo With {.FieldName = "FolioPoliza", .FieldDescription = "Folio", .Order = 1}}}), "xEBC670010"))
+        Screens.Add("PROCESO", New KeyValuePair(Of Integer, String)(New MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_Button().Save(
+            New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonInfo With {.ProgramName = "eBook", .ProgramSectionName = "Procesos", .Prompt = "Existencias",
+            .ProcessType = MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonInfo.eType.iBtnMinetra, .MinetraOptionType = MINETRA.CoreFoundation.Welravia.EntityObjects.CLS_OptionTypeInfo.eMinetraElement.Reporte, .OptionTypeId = CStr(Screens("REPORTE").Key)}), "xEBR100016"))
         For Each Type As String In Screens.Keys
             NewMenuOption(Type, Type, Screens(Type).Key)
         Next

@@ -6,6 +6,10 @@ Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer
 Imports LORVAVEX.MINETRA.WinForms
 Imports DevExpress.XtraBars
 Imports DevExpress.XtraNavBar
+Imports DevExpress.XtraLayout
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
+Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.EntityObjects
 Imports Xunit
 
 ''' <summary>
@@ -103,6 +107,34 @@ Public Class MainWindowTests
             Assert.Contains("Ejecutando Mi cubo...", Statuses)
             Dim Add As NavBarItem = Member(Of NavBarItem)(Main, "AddShortcutNavBarItem")
             Assert.Equal({"frmConfigAccesoDirecto"}, MainProgramTests.ScreensOpenedBy(Main, Sub() Add.Links(0).PerformClick()).Distinct)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' J08: an active alert, saved by the program's own CLS_AlertasConfigBAL, is announced at Load by
+    ''' the status bar's alert item while the alert panel stays hidden; clicking the item shows the
+    ''' panel with the alert's title, value and instructions, whose link runs the alert's process (here
+    ''' an OLAP cube, opened as a dialog).
+    ''' </summary>
+    <Fact>
+    Public Sub MainWindow_AlertPanel_ShowsTheActiveAlertFromTheStatusBar()
+        MainProgramTests.NewProjectWithUser()
+        Dim ProcessId As Integer = New CLS_Button().Save(New CLS_ButtonInfo With {.ProgramName = "MINETRA", .ProgramSectionName = "CIERRE", .Prompt = "Cubo de cierre",
+                                                         .ProcessType = CLS_ButtonInfo.eType.iBtnMinetra, .MinetraOptionType = CLS_OptionTypeInfo.eMinetraElement.CuboDeDatos, .OptionTypeId = "1"})
+        Assert.True(New CLS_AlertasConfigBAL().Save(New CLS_AlertasConfigInfo With {.Titulo = "Cierre de mes", .Valor = "Marzo de 2026", .Instrucciones = "Imprimir cierre", .Activo = 1, .IdProceso = ProcessId}) > 0)
+        Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
+        MainProgramTests.OpenMainWindow(Main)
+        Using Main
+            Dim Panel As Control = Main.AlertControl
+            Assert.Equal(BarItemVisibility.Always, Main.AlertBarStaticItem.Visibility)
+            Assert.False(Panel.Visible)
+            Main.AlertBarStaticItem.PerformClick()
+            Assert.True(Panel.Visible)
+            Assert.Equal(BarItemVisibility.Never, Main.AlertBarStaticItem.Visibility)
+            Dim Link As LinkLabel = Member(Of LinkLabel)(Panel, "ProcesoLinkLabel")
+            Assert.Equal({"Cierre de mes", "Marzo de 2026", "Imprimir cierre"},
+                         {Member(Of SimpleLabelItem)(Panel, "TituloLabelControl").Text, Member(Of SimpleLabelItem)(Panel, "ValorLabelControl").Text, Link.Text})
+            Assert.Equal({"xEBC720012"}, MainProgramTests.ScreensOpenedBy(Main, Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Link, New Object() {New LinkLabelLinkClickedEventArgs(Link.Links(0))})).Distinct)
         End Using
     End Sub
 

@@ -211,7 +211,7 @@ CREATE TABLE [dbo].[dbDOC_NUM03] (
     [TAB_BNG] numeric(18,0) NULL,
     [OCULTO] char(2) NULL,
     [FORMULA] char(100) NULL,
-    [LETRA] char(1) NULL,
+    [LETRA] varchar(2) NULL,
     [ORDENCALCULO] numeric(18,0) NULL,
     [SOLOLECTURA] char(2) NULL,
     [CMPBASE] char(1) NULL,
