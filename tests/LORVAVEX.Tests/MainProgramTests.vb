@@ -193,6 +193,11 @@ Public Class MainProgramTests
         Return Opened
     End Function
 
+    ''' <summary>Presses Key on the main window (no MDI child open); returns the screens it opened, each once.</summary>
+    Friend Shared Function Press(ByVal Main As Form, ByVal Key As Keys) As List(Of String)
+        Return ScreensOpenedBy(Main, Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, New Object() {New KeyEventArgs(Key)})).Distinct.ToList
+    End Function
+
     ''' <summary>Clicks a link as DevExpress does: the sender is the ribbon's manager, whose PressedLink is the link.</summary>
     Friend Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Link As BarItemLink) As List(Of String)
         Return ScreensOpenedBy(Main, Sub() Link.Item.PerformClick(Link))
@@ -252,10 +257,9 @@ Public Class MainProgramTests
         Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
         OpenMainWindow(Main)
         Using Main
-            Dim PressF2 As Action = Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, New Object() {New KeyEventArgs(Keys.F2)})
-            Assert.Empty(ScreensOpenedBy(Main, PressF2))
+            Assert.Empty(Press(Main, Keys.F2))
             [GLOBAL].gUsuario.Nivel = 1
-            Assert.Equal({"xESC120011"}, ScreensOpenedBy(Main, PressF2).Distinct)
+            Assert.Equal({"xESC120011"}, Press(Main, Keys.F2))
         End Using
     End Sub
 
@@ -450,7 +454,7 @@ Public Class MainProgramTests
                                                             End While
                                                             Return Line
                                                         End Function)
-                Assert.Empty(ScreensOpenedBy(Main, Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, New Object() {New KeyEventArgs(Program.Key)})))
+                Assert.Empty(Press(Main, Program.Key))
                 Assert.EndsWith(Path.Combine(Application.StartupPath, Program.Value) & " ANA CLAVE1", Child.Result)
             Next
         End Using

@@ -20,11 +20,6 @@ Imports Xunit
 Public Class MainWindowTests
     Inherits KeepsSettingsAndUser
 
-    ''' <summary>Presses Key on the main window (no MDI child open); returns the screens it opened.</summary>
-    Private Shared Function Press(ByVal Main As Form, ByVal Key As Keys) As List(Of String)
-        Return MainProgramTests.ScreensOpenedBy(Main, Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, New Object() {New KeyEventArgs(Key)})).Distinct.ToList
-    End Function
-
     ''' <summary>A designer member of a form or control, by its name.</summary>
     Private Shared Function Member(Of T)(ByVal Owner As Object, ByVal Name As String) As T
         Return CType(Owner.GetType.GetProperty(Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(Owner), T)
@@ -43,12 +38,12 @@ Public Class MainWindowTests
         MainProgramTests.OpenMainWindow(Main)
         Using Main
             For Each Key As Keys In Screens.Keys
-                Assert.Empty(Press(Main, Key))
+                Assert.Empty(MainProgramTests.Press(Main, Key))
             Next
             MainProgramTests.NewMenuOption("Tarifas", "SEMAFORO")
             [GLOBAL].gUsuario.Nivel = 1
             For Each Key As Keys In Screens.Keys
-                Assert.Equal({Screens(Key)}, Press(Main, Key))
+                Assert.Equal({Screens(Key)}, MainProgramTests.Press(Main, Key))
             Next
             Assert.Equal("&A. Tarifas", MainProgramTests.MenuLink(Main, "Tarifas").Caption)
         End Using
