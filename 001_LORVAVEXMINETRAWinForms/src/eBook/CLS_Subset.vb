@@ -356,7 +356,7 @@ Namespace eBOOK
 
                 End If
 
-                If m_Subset.SourceType = CLS_SubsetInfo.eSubSetSourceType.Reporte Then
+                If m_Subset.SourceType = CLS_SubsetInfo.eSubSetSourceType.ReportTable Then
                     Dim dtReportData As DataTable = Nothing
                     Dim ConnectionStringFail As Boolean = False
 
@@ -629,7 +629,7 @@ Namespace eBOOK
 
                 End If
 
-                If m_Subset.SourceType = CLS_SubsetInfo.eSubSetSourceType.Reporte Then
+                If m_Subset.SourceType = CLS_SubsetInfo.eSubSetSourceType.ReportTable Then
                     Dim dtReportData As DataTable = Nothing
                     Dim ConnectionStringFail As Boolean = False
 
@@ -840,7 +840,7 @@ Namespace eBOOK
                             Fields = oBook.GetFixedFields("E") + CLS_Template_Field_Collection.SortFieldsByTabIndex( _
                                     CLS_Template_Field_Collection.getTemplateFields( _
                                     Subset.SourceId, "E"))
-                        Case CLS_SubsetInfo.eSubSetSourceType.Reporte
+                        Case CLS_SubsetInfo.eSubSetSourceType.ReportTable
 
                         Case CLS_SubsetInfo.eSubSetSourceType.Ineditos
 
@@ -1088,7 +1088,7 @@ Namespace eBOOK
 
             Try
                 If SubsetGridViewDet.RowCount = 0 Then
-                    If Not m_Subset Is Nothing AndAlso m_Subset.AllowEdit AndAlso m_Subset.SourceDetail AndAlso m_Subset.SourceTypeDetail = CLS_SubsetInfo.eSubSetSourceType.Reporte Then
+                    If Not m_Subset Is Nothing AndAlso m_Subset.AllowEdit AndAlso m_Subset.SourceDetail AndAlso m_Subset.SourceTypeDetail = CLS_SubsetInfo.eSubSetSourceType.ReportTable Then
                         Dim nReportId As Integer = m_Subset.SourceIdDetail
                         Dim ReportBAL As New CLS_ReportBAL
                         Dim oReportInfo As CLS_ReportInfo
@@ -1310,7 +1310,7 @@ Namespace eBOOK
                 End If
 
                 'SUBSET DETALLE DE TIPO REPORTE
-                If m_Subset.SourceTypeDetail = CLS_SubsetInfo.eSubSetSourceType.Reporte Then
+                If m_Subset.SourceTypeDetail = CLS_SubsetInfo.eSubSetSourceType.ReportTable Then
                     Dim ConnectionStringFail As Boolean = False
                     Dim nReportId As Integer = m_Subset.SourceIdDetail
                     Dim ReportBAL As New CLS_ReportBAL
@@ -1414,7 +1414,7 @@ Namespace eBOOK
                 End If
 
                 'SUBSET DETALLE DE TIPO REPORTE
-                If m_Subset.SourceTypeDetail = CLS_SubsetInfo.eSubSetSourceType.Reporte Then
+                If m_Subset.SourceTypeDetail = CLS_SubsetInfo.eSubSetSourceType.ReportTable Then
                     Dim ConnectionStringFail As Boolean = False
                     Dim nReportId As Integer = m_Subset.SourceIdDetail
                     Dim ReportBAL As New CLS_ReportBAL
@@ -1511,7 +1511,7 @@ Namespace eBOOK
                             FieldsDet = oBook.GetFixedFields("E") + CLS_Template_Field_Collection.SortFieldsByTabIndex( _
                                     CLS_Template_Field_Collection.getTemplateFields( _
                                     Subset.SourceIdDetail, "E"))
-                        Case CLS_SubsetInfo.eSubSetSourceType.Reporte
+                        Case CLS_SubsetInfo.eSubSetSourceType.ReportTable
 
                         Case CLS_SubsetInfo.eSubSetSourceType.Ineditos
 

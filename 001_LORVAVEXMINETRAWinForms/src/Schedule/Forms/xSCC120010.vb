@@ -219,7 +219,7 @@ Public Class xSCC120010
                     Throw New Exception(String.Format("No fue posible encontrar él id del book {0}", "TiposAct_Sistema"))
                 End If
 
-                Using xEBC560013 As New eBook.Forms.xEBC560013(New CLS_SubsetInfo With {.SourceId = Id, .SourceType = CLS_SubsetInfo.eSubSetSourceType.Simple, .Title = "CONFIGURACION DE TIPOS DE ACTIVIDAD", .AllowEdit = True, .AllowNew = True, .DisplayExcelButton = True, .DisplayPreviewButton = True})
+                Using xEBC560013 As New eBook.Forms.xEBC560013(New CLS_SubsetInfo With {.SourceId = Id, .SourceType = CLS_SubsetInfo.eSubSetSourceType.Documental, .Title = "CONFIGURACION DE TIPOS DE ACTIVIDAD", .AllowEdit = True, .AllowNew = True, .DisplayExcelButton = True, .DisplayPreviewButton = True})
                     xEBC560013.ShowDialog()
                 End Using
 

@@ -539,19 +539,19 @@ Partial Public Class xAsisCheckBiblio
                     ' read from the library. Tabla and any other SourceType keep an empty name.
                     ' The type and name are resolved to an active SourceId before the save.
                     Select Case subSetInfo.SourceType
-                        Case Is = MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.Tabla
+                        Case Is = MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.Table
                             relatedObjectName = ""
-                        Case Is = MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.Libro
+                        Case Is = MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.Documental
                             Dim bookId As Integer = subSetInfo.SourceId
                             Dim cls_book As New MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Book
                             Dim bookBiblioteca As String = cls_book.GetBookName(bookId)
                             relatedObjectName = bookBiblioteca
-                        Case Is = MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.Reporte
+                        Case Is = MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.ReportTable
                             Dim reportId As Integer = subSetInfo.SourceId
                             Dim Rb As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_ReportBAL
                             Dim reportName As String = Rb.GetReportName(reportId)
                             relatedObjectName = reportName
-                        Case Is = MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.Caso
+                        Case Is = MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.ViewDocument
                             Dim ViewId As Integer = subSetInfo.SourceId
                             Dim vw As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_View(ViewId)
                             Dim caseName As String = CType(vw, MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template).Description

@@ -664,9 +664,9 @@ Public Class xCheckBiblio
                         ' The source is carried across as a name. jbNone, and any type not listed
                         ' here, leaves sSourceName empty.
                         Select Case view.SourceType
-                            Case CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.jbNone
+                            Case CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.[Nothing]
                                 sSourceName = ""
-                            Case CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.BookTable
+                            Case CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.Documental
                                 Dim BookId As Integer = view.SourceId
                                 Dim objBook = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book()
                                 Dim BookName As String = objBook.GetBookName(BookId)
@@ -676,7 +676,7 @@ Public Class xCheckBiblio
                                 Dim objReport = New CoreFoundation.eBook.BusinessLayer.CLS_ReportBAL()
                                 Dim ReportName As String = objReport.GetReportName(ReportId)
                                 sSourceName = ReportName
-                            Case CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.ViewTable
+                            Case CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.ViewDocument
                                 Dim VistaOrigenId As Integer = view.SourceId
                                 Dim vista = New CoreFoundation.eBook.BusinessLayer.CLS_View(VistaOrigenId)
                                 Dim NombreVista As String = vista.Description

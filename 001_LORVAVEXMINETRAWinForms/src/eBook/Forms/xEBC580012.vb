@@ -560,16 +560,16 @@ Public Class xEBC580012
             If Not (Me.m_Subset Is Nothing) Then
                 If Me.m_Subset.SourceType <> CLS_SubsetInfo.eSubSetSourceType.[Nothing] AndAlso Me.m_Subset.SourceId > 0 Then
                     Select Case Me.m_Subset.SourceType
-                        Case CLS_SubsetInfo.eSubSetSourceType.Book    'Libro
+                        Case CLS_SubsetInfo.eSubSetSourceType.Documental    'Libro
                             oBookBAL = New CLS_Book
                             oBook = oBookBAL.GetBook(Me.m_Subset.SourceId)
                             strSourceName = oBook.Name
 
-                        Case CLS_SubsetInfo.eSubSetSourceType.View    'Vista
+                        Case CLS_SubsetInfo.eSubSetSourceType.ViewDocument    'Vista
                             oView = New CLS_View(Me.m_Subset.SourceId)
                             strSourceName = oView.Description
 
-                        Case CLS_SubsetInfo.eSubSetSourceType.Report    'Reporte
+                        Case CLS_SubsetInfo.eSubSetSourceType.ReportTable    'Reporte
                             oReportBAL = New CLS_ReportBAL
                             strSourceName = oReportBAL.GetReportName(Me.m_Subset.SourceId)
 

@@ -319,7 +319,7 @@ Partial Public Class xEBC580013
                                     ' EndBindingControls copied from the detail controls, so stale
                                     ' detail ids and relation fields are not saved.
                                     m_Subset.SourceIdDetail = 0
-                                    m_Subset.SourceTypeDetail = CLS_SubsetInfo.eSubSetSourceType.None
+                                    m_Subset.SourceTypeDetail = CLS_SubsetInfo.eSubSetSourceType.[Nothing]
                                     m_Subset.RelationShipFieldDet = ""
                                     m_Subset.RelationShipFieldEnc = ""
 
@@ -500,18 +500,18 @@ Partial Public Class xEBC580013
         Dim strName As String = ""
 
         Try
-            If Not m_Subset Is Nothing AndAlso m_Subset.SourceType <> CLS_SubsetInfo.eSubSetSourceType.None AndAlso m_Subset.SourceId > 0 Then
+            If Not m_Subset Is Nothing AndAlso m_Subset.SourceType <> CLS_SubsetInfo.eSubSetSourceType.[Nothing] AndAlso m_Subset.SourceId > 0 Then
                 Select Case m_Subset.SourceType
-                    Case CLS_SubsetInfo.eSubSetSourceType.Book
+                    Case CLS_SubsetInfo.eSubSetSourceType.Documental
                         Dim objBookBAL As New CLS_Book
                         Dim objBook As CLS_BookInfo = objBookBAL.GetBook(m_Subset.SourceId)
                         strName = objBook.Name
 
-                    Case CLS_SubsetInfo.eSubSetSourceType.View
+                    Case CLS_SubsetInfo.eSubSetSourceType.ViewDocument
                         Dim objView As New CLS_View(m_Subset.SourceId)
                         strName = objView.Description
 
-                    Case CLS_SubsetInfo.eSubSetSourceType.Report
+                    Case CLS_SubsetInfo.eSubSetSourceType.ReportTable
                         Dim objReportBAL As New CLS_ReportBAL
                         strName = objReportBAL.GetReportName(m_Subset.SourceId)
 

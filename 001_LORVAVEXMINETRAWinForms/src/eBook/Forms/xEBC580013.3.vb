@@ -48,16 +48,16 @@ Partial Public Class xEBC580013
             ' a detail id above 0. Otherwise the name is empty.
             If Me.m_Subset IsNot Nothing AndAlso m_Subset.SourceType <> Nothing AndAlso m_Subset.SourceIdDetail > 0 Then
                 Select Case m_Subset.SourceTypeDetail
-                    Case CLS_SubsetInfo.eSubSetSourceType.Book
+                    Case CLS_SubsetInfo.eSubSetSourceType.Documental
                         Dim Bm As New CLS_Book()
                         Dim Book As CLS_BookInfo = Bm.GetBook(m_Subset.SourceIdDetail)
                         sSourceName = Book.Name
                         Return sSourceName
-                    Case CLS_SubsetInfo.eSubSetSourceType.View
+                    Case CLS_SubsetInfo.eSubSetSourceType.ViewDocument
                         Dim View As New CLS_View(m_Subset.SourceIdDetail)
                         sSourceName = View.Description
                         Return sSourceName
-                    Case CLS_SubsetInfo.eSubSetSourceType.Report
+                    Case CLS_SubsetInfo.eSubSetSourceType.ReportTable
                         Dim RBal As New CLS_ReportBAL()
                         sSourceName = RBal.GetReportName(m_Subset.SourceIdDetail)
                         Return sSourceName

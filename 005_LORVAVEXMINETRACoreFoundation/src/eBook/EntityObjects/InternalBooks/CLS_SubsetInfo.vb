@@ -1,32 +1,18 @@
 Namespace eBook.EntityObjects.InternalBooks
 
     ''' <summary>
-    ''' A subset (a filtered list over a book, a view or a report) and the buttons it shows. Callers name
-    ''' the same source types in Spanish and English, so those names share one value.
+    ''' A subset (a filtered list over a book, a view or a report) and the buttons it shows. xEBC580013
+    ''' lists these names and stores the position of the one chosen, so each value has one name.
     ''' </summary>
     Public Class CLS_SubsetInfo
 
         Public Enum eSubSetSourceType
             [Nothing] = 0
-            None = 0
-            jbNone = 0
-            Book = 1
-            Libro = 1
-            eLibro = 1
-            View = 2
-            Report = 3
-            Reporte = 3
+            Documental = 1
+            ViewDocument = 2
+            ReportTable = 3
             Table = 4
-            Tabla = 4
-            BookTable = 4
-            ViewTable = 5
-            ReportTable = 6
-            Documental = 7
-            ViewDocument = 8
-            Ineditos = 9
-            Caso = 10
-            Catalog = 11
-            Simple = 12
+            Ineditos = 5
         End Enum
 
         Public Property Id As Integer

@@ -871,7 +871,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                     .AllowNew = False
                     .Code = m_DefaultSubsetCode
                     .Title = "Empleados"
-                    .SourceType = eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.Libro
+                    .SourceType = eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.Documental
                     ' SourceId is the employee book's Id, read again through CLS_Book.GetId. It is
                     ' saved as whatever value that lookup returns.
                     .SourceId = New CLS_Book().GetId(BookName)

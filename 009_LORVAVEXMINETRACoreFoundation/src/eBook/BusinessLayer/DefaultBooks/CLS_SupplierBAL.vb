@@ -147,7 +147,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                         .DisplayExcelButton = True
                         .DisplayPreviewButton = True
                         .SourceId = BookId
-                        .SourceType = LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.eLibro
+                        .SourceType = LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.Documental
                         .Title = "Todos los Proveedores"
                     End With
                     ' The Id returned by Save is written back so the caller, and the integrador

@@ -1689,7 +1689,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                         .DisplayExcelButton = True
                         .DisplayPreviewButton = True
                         .SourceId = BookId
-                        .SourceType = CLS_SubsetInfo.eSubSetSourceType.Libro
+                        .SourceType = CLS_SubsetInfo.eSubSetSourceType.Documental
                         .Title = "Todos los Clientes"
                     End With
 

@@ -1215,7 +1215,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                         ' SourceId is the eTrabajador book id and SourceType is Catalog, so the
                         ' subset is built on this book's records.
                         .SourceId = lBookId
-                        .SourceType = CLS_SubsetInfo.eSubSetSourceType.Catalog
+                        .SourceType = CLS_SubsetInfo.eSubSetSourceType.Documental
                         .Title = "Todos los Clientes"
                     End With
                     lSubSet.Id = lBal.Save(lSubSet)

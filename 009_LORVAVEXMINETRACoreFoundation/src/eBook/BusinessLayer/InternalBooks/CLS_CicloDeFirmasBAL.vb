@@ -107,7 +107,7 @@ Public Class CLS_CicloDeFirmasBAL
                 .DisplayPreviewButton = True
                 .ReadOnly = True
                 .SourceId = ReporteBaseFirmas(CicloInfo)
-                .SourceType = EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.Report
+                .SourceType = EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.ReportTable
                 .Title = String.Format("Firmas de {0}", CicloInfo.Nombre)
             End With
             Dim VarIdSubs As Integer = _SubSetBALGen.Save(SubSetConfigGral)
@@ -272,7 +272,7 @@ Public Class CLS_CicloDeFirmasBAL
                 .SourceId = ReporteFirmas(CicloInfo, TipoFirma)
             End If
 
-            .SourceType = EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.Report
+            .SourceType = EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.ReportTable
             ' The title uses the cycle name with spaces removed. The subset code built above does
             ' the same.
             .Title = "Firmas " & strtipo & " de " & CicloInfo.Nombre.Replace(" ", "")

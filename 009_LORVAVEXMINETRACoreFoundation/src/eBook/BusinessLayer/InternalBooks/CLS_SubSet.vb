@@ -169,18 +169,18 @@ Namespace eBook.BusinessLayer.InternalBooks
             Select Case SourceType
                 Case CLS_SubsetInfo.eSubSetSourceType.Nothing
                     SourceId = 0
-                Case CLS_SubsetInfo.eSubSetSourceType.Book
+                Case CLS_SubsetInfo.eSubSetSourceType.Documental
                     ' For books the name is passed on as the book's external name.
                     Dim BookExternalName As String = SourceName
                     Dim _Book As New CLS_Book
                     Dim _BookId As Integer = _Book.GetId(BookExternalName)
                     SourceId = _BookId
-                Case CLS_SubsetInfo.eSubSetSourceType.Report
+                Case CLS_SubsetInfo.eSubSetSourceType.ReportTable
                     Dim ReportName As String = SourceName
                     Dim _Report As New CLS_ReportBAL
                     Dim _ReportId As Integer = _Report.GetId(ReportName)
                     SourceId = _ReportId
-                Case CLS_SubsetInfo.eSubSetSourceType.View
+                Case CLS_SubsetInfo.eSubSetSourceType.ViewDocument
                     Dim ViewName As String = SourceName
                     Dim _View As New CLS_View
                     Dim _ViewId As Integer = _View.GetId(ViewName)
