@@ -496,9 +496,10 @@ Namespace eBOOK.DataLayer
 
                                                 retval = CType(SqlHelper.ExecuteScalar(udScript, CONFIG.SystemConnectionString), Integer)
                                                 If retval >= 0 Then
+                                                    .UStoredProcedure = "usp_CLS_ACTUALIZA_" & m_Book.HeaderTableName
                                                     Using cnnUpd As New SqlConnection(CONFIG.SystemConnectionString)
                                                         Using cmdUpd As New SqlCommand("UPDATE dbCONF_TRANSFVIRTUAL Set USTOREDPROCEDURE = @sp WHERE UCVE_BLOQ = @bloq", cnnUpd)
-                                                            cmdUpd.Parameters.AddWithValue("@sp", "usp_CLS_ACTUALIZA_" & m_Book.HeaderTableName)
+                                                            cmdUpd.Parameters.AddWithValue("@sp", .UStoredProcedure)
                                                             cmdUpd.Parameters.AddWithValue("@bloq", m_Book.Id)
                                                             cnnUpd.Open()
                                                             retval = cmdUpd.ExecuteNonQuery()
