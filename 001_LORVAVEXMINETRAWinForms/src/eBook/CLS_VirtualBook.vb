@@ -13,6 +13,7 @@ Namespace eBook
             Excel
             DBF
             MS_Access
+            Oracle
         End Enum
         Public Shared Function CreateVirtualBook(ByVal SourceType As eSourceType) As Integer
             Dim X As Integer

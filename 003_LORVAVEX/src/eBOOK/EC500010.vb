@@ -1,12 +1,13 @@
 Namespace eBOOK
 ''' <summary>
-''' Book virtual de Oracle: CLS_BookVirtual saves no Oracle connection (protocol, port, service name), so the screen holds only its window.
+''' Creates a virtual book over a table of an Oracle database: EC290030 over an Oracle source.
 ''' </summary>
 Public Class EC500010
-    Inherits frmPlainOption
+    Inherits MINETRA.WinForms.eBook.EC290030
 
     Public Sub New()
-        Me.Text = "Book virtual de Oracle"
+        MyBase.New(MINETRA.WinForms.eBook.CLS_VirtualBook.eSourceType.Oracle)
     End Sub
+
 End Class
 End Namespace

@@ -56,6 +56,13 @@ Namespace eBook.BusinessLayer
         Public Property TableName As String = ""
 
         ''' <summary>
+        ''' Protocolo, puerto y servicio de un origen Oracle; vacíos en un origen SQL Server.
+        ''' </summary>
+        Public Property Protocolo As String = ""
+        Public Property Puerto As Integer
+        Public Property Service_Name As String = ""
+
+        ''' <summary>
         ''' Indica si tratará como si se tratara de un archivo (Excel, Access o simples) o lo tratará como BD. 
         ''' </summary>
         Public Property IsFileBased As Boolean
@@ -178,6 +185,9 @@ Namespace eBook.BusinessLayer
                                     .KeyCols(.KeyCols.Length - 1).UTable = Me.TableName()
                                     .KeyCols(.KeyCols.Length - 1).UTableSchema = Me.TableSchema
                                     .KeyCols(.KeyCols.Length - 1).UUsuario = Me.UserName
+                                    .KeyCols(.KeyCols.Length - 1).Protocolo = Me.Protocolo
+                                    .KeyCols(.KeyCols.Length - 1).Puerto = Me.Puerto
+                                    .KeyCols(.KeyCols.Length - 1).Service_Name = Me.Service_Name
                                     .KeyCols(.KeyCols.Length - 1).WorkSheet = WorkSheetName
                                 End If
 
