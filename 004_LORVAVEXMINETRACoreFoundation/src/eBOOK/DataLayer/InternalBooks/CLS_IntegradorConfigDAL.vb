@@ -271,7 +271,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                         Dim FieldValList As New List(Of CLS_FieldValues)
 
                         FieldValList.Add(New CLS_FieldValues("num_doc", .Id, FieldType.Numero))
-                        FieldValList.Add(New CLS_FieldValues("Clave", .Clave, FieldType.Numero))
+                        FieldValList.Add(New CLS_FieldValues("Clave", .Clave, FieldType.Texto))
                         FieldValList.Add(New CLS_FieldValues("Nombre", .Nombre, FieldType.Texto))
                         FieldValList.Add(New CLS_FieldValues("Descripcion", .Descripcion, FieldType.Texto))
                         FieldValList.Add(New CLS_FieldValues("BookId", .BookId, FieldType.Numero))
