@@ -290,7 +290,7 @@ Public Class MenuOptions
                 End Using
 
             Else
-                SqlHelper.ExecuteStoredProcedure(ProcedimientosInfo.Name, params, CONFIG.SystemConnectionString, 0)
+                SqlHelper.ExecuteStoredProcedure("usp_" & ProcedimientosInfo.Name, params, CONFIG.SystemConnectionString, 0)
                 MessageBox.Show("Proceso terminado correctamente.", "Informacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         End If
