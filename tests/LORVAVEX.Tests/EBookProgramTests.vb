@@ -39,13 +39,22 @@ Public Class EBookProgramTests
 
     ''' <summary>Runs a code as the main window does (ParentForm set) and returns the screen it opened.</summary>
     Private Function Perform(ByVal Code As String) As Form
-        Dim MenuOptions As Type = Type.GetType("LORVAVEX.MenuOptions, eBOOK", True)
-        Dim Options As Object = Activator.CreateInstance(MenuOptions, Code)
-        MenuOptions.GetProperty("ParentForm").SetValue(Options, m_Main)
-        MenuOptions.GetMethod("PerformOption").Invoke(Options, Nothing)
-        Application.DoEvents()
+        PerformOption(m_Main, Code)
         Return m_Main.MdiChildren.Single()
     End Function
+
+    ''' <summary>
+    ''' Runs a code of eBOOK's MenuOptions with its parameters, as its main window Main does (or, Main
+    ''' Nothing, as its start does with the command line's code and parameters).
+    ''' </summary>
+    Friend Shared Sub PerformOption(ByVal Main As Form, ByVal Code As String, ByVal ParamArray Parameters As String())
+        Dim MenuOptions As Type = Type.GetType("LORVAVEX.MenuOptions, eBOOK", True)
+        Dim Options As Object = Activator.CreateInstance(MenuOptions, Code)
+        MenuOptions.GetProperty("ParentForm").SetValue(Options, Main)
+        CType(MenuOptions.GetProperty("ParameterList").GetValue(Options), List(Of String)).AddRange(Parameters)
+        MenuOptions.GetMethod("PerformOption").Invoke(Options, Nothing)
+        Application.DoEvents()
+    End Sub
 
     ''' <summary>J23: configuration, code AAB opens the book configuration; codes are trimmed and upper-cased.</summary>
     <Fact>
@@ -151,8 +160,7 @@ Public Class EBookProgramTests
                                     End Sub
             Worker.Start()
             For Each Code As String In {"ABAA", "ABAB", "ABAC"}
-                Dim Options As Object = Activator.CreateInstance(Type.GetType("LORVAVEX.MenuOptions, eBOOK", True), Code)
-                Assert.Equal(If(Code = "ABAC", {}, {"Book virtual creado correctamente."}), MessagesOf(Sub() Options.GetType.GetMethod("PerformOption").Invoke(Options, Nothing)))
+                Assert.Equal(If(Code = "ABAC", {}, {"Book virtual creado correctamente."}), MessagesOf(Sub() PerformOption(Nothing, Code)))
             Next
         End Using
         Assert.Equal({"Book virtual de SQL Server|Tabla:|servidor", "Book virtual de archivo|Hoja:|archivo", "Book virtual de MS Access|Tabla:|archivo"}, Seen)

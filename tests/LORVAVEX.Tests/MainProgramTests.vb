@@ -163,20 +163,25 @@ Public Class MainProgramTests
 
     ''' <summary>
     ''' Runs Action on the main window; returns the screens that it opened (each closed once seen, a
-    ''' message box by its text). On the login, ANA signs in.
+    ''' message box by its text). On the login, ANA signs in; a screen that Answer answers (it returns
+    ''' True) is left to close itself. A screen that opens screens in its turn is answered by a call of
+    ''' its own (a timer does not tick again while its Tick runs).
     ''' </summary>
-    Friend Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Action As Action) As List(Of String)
+    Friend Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Action As Action, Optional ByVal Answer As Func(Of Form, Boolean) = Nothing) As List(Of String)
         Dim Opened As New List(Of String)
         Dim Children As Form() = Main.MdiChildren
+        Dim Seen As New List(Of Form)(Application.OpenForms.Cast(Of Form))
         Using Closer As New Timer With {.Interval = 300}
             AddHandler Closer.Tick, Sub()
-                                        For Each Screen As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot Main AndAlso f.Modal).ToList
+                                        For Each Screen As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot Main AndAlso f.Modal AndAlso Not Seen.Contains(f)).ToList
                                             Dim Text = Screen.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(Screen)
                                             Opened.Add(If(Text Is Nothing, Screen.GetType.Name, CStr(Text)))
                                             If Screen.GetType.Name = "xLogin" Then
                                                 Find(Screen, "txtLogin").Text = "ANA"
                                                 Find(Screen, "txtPass").Text = "CLAVE1"
                                                 CType(Find(Screen, "btnAceptar"), Button).PerformClick()
+                                            ElseIf Answer IsNot Nothing AndAlso Answer(Screen) Then
+                                                Seen.Add(Screen)
                                             Else
                                                 Screen.Close()
                                             End If
