@@ -161,12 +161,14 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 13: "eBOOK.exe login password" on the project of the shipped settings (its databases made
-    ''' by CHK_NET's import, the client named as CHK_NET's wizard names it, the user saved by ABCP's
-    ''' class) signs the user in and opens the main window xEBM100012 with no message on the way.
+    ''' Issues 13 and 21: "eBOOK.exe login password" on the project of the shipped settings (its databases
+    ''' made by CHK_NET's import, the client named as CHK_NET's wizard names it, the user saved by ABCP's
+    ''' class) stops at the licence check, which refuses here, and hands over to CHK_NET without signing
+    ''' in; behind that check, with the settings read and the user signed in as the start does, the main
+    ''' window xEBM100012 opens with no message on the way.
     ''' </summary>
     <Fact>
-    Public Sub Start_WithLoginAndPassword_OpensTheMainWindow()
+    Public Sub Start_WithoutLicence_OpensChkNet_BehindItTheUserOpensTheMainWindow()
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
         ResetDatabases(config, False, config.DbSystem, config.DbPass, config.DbWelravia)
@@ -175,7 +177,9 @@ Public Class EBookProgramTests
             .EbookServer = config.Server, .EbookUser = config.Username, .EbookPassword = config.Password, .EbookDatabase = config.DbSystem,
             .PasswordServer = config.Server, .PasswordUser = config.Username, .PasswordPassword = config.Password, .PasswordDatabase = config.DbPass,
             .WelraviaServer = config.Server, .WelraviaUser = config.Username, .WelraviaPassword = config.Password, .WelraviaDatabase = config.DbWelravia}, False))
+        config.CONN_STRING_SIST = config.WelraviaConnectionString
         config.CONN_STRING_PASS = config.PassConnectionString
+        config.CONN_STRING_BOOK = config.SystemConnectionString
         [GLOBAL].CONFIG = config
         Dim ClientConfiguration As New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_ClientConfiguration
         Dim Client = ClientConfiguration.GetConfig()
@@ -183,21 +187,12 @@ Public Class EBookProgramTests
         ClientConfiguration.Save(Client)
         Assert.True(New Classes.CLS_USUARIO With {.Iniciales = "ANB", .Nombre = "Ana Beltrán", .Login = "ANA", .Password = "CLAVE1", .Nivel = 1}.Insert() > 0)
 
-        Dim Folder As String = Path.GetDirectoryName(GetType(EBookProgramTests).Assembly.Location)
-        Using Program As Process = Process.Start(New ProcessStartInfo("mono", "eBOOK.exe ANA CLAVE1") With {.WorkingDirectory = Folder, .UseShellExecute = False})
-            Try
-                Dim Deadline As Date = Now.AddSeconds(90)
-                While Not WindowTitles().Contains("eBook") AndAlso Not Program.HasExited AndAlso Now < Deadline
-                    Threading.Thread.Sleep(200)
-                End While
-                Threading.Thread.Sleep(2000)
-                Dim Titles As List(Of String) = WindowTitles()
-                Assert.Contains("eBook", Titles)
-                Assert.DoesNotContain("Aviso", Titles)
-                Assert.False(Program.HasExited)
-            Finally
-                If Not Program.HasExited Then Program.Kill()
-            End Try
+        MainProgramTests.StartSaysSoThenOpensChkNetAndEnds("eBOOK.exe ANA CLAVE1")
+
+        Assert.True(Classes.CLS_USUARIO.ExistUsuario_("ANA", "CLAVE1"))
+        [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")
+        Using Main As Form = CType(Activator.CreateInstance(Type.GetType("LORVAVEX.xEBM100012, eBOOK", True)), Form)
+            Assert.Empty(MessagesOf(AddressOf Main.Show))
         End Using
     End Sub
 

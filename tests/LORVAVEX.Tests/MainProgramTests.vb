@@ -74,8 +74,17 @@ Public Class MainProgramTests
     <Fact>
     Public Sub Start_WithoutLicence_SaysSoThenOpensChkNetAndEnds()
         NewProject()
+        StartSaysSoThenOpensChkNetAndEnds("LORVAVEX.exe")
+    End Sub
+
+    ''' <summary>
+    ''' Starts a program of the suite (its name and arguments) as its own process, whose start cannot
+    ''' read a licence: it says so, and once that is acknowledged it opens CHK_NET for the user
+    ''' "LORVAVEX" (none is signed in yet) and ends.
+    ''' </summary>
+    Friend Shared Sub StartSaysSoThenOpensChkNetAndEnds(ByVal CommandLine As String)
         Dim Folder As String = Path.GetDirectoryName(GetType(MainProgramTests).Assembly.Location)
-        Using Program As Process = Process.Start(New ProcessStartInfo("mono", "LORVAVEX.exe") With {.WorkingDirectory = Folder, .UseShellExecute = False})
+        Using Program As Process = Process.Start(New ProcessStartInfo("mono", CommandLine) With {.WorkingDirectory = Folder, .UseShellExecute = False})
             Try
                 Dim Deadline As Date = Now.AddSeconds(90)
                 While Not WindowTitles().Contains("Aviso") AndAlso Not Program.HasExited AndAlso Now < Deadline
