@@ -497,6 +497,16 @@ Namespace DevExpress.XtraEditors
             SetFromUser(ValueOf(SelectedItem))
         End Sub
 
+        ' An index out of the list selects nothing, as in DevExpress.
+        Public Overrides Property SelectedIndex As Integer
+            Get
+                Return MyBase.SelectedIndex
+            End Get
+            Set(value As Integer)
+                MyBase.SelectedIndex = If(value < -1 OrElse value >= Items.Count, -1, value)
+            End Set
+        End Property
+
         Protected Overrides Sub OnTextChanged(e As EventArgs)
             MyBase.OnTextChanged(e)
             If m_Setting OrElse DropDownStyle = ComboBoxStyle.DropDownList OrElse SelectedIndex >= 0 Then Return
