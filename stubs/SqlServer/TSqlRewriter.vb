@@ -90,12 +90,51 @@ Friend Class TSqlRewriter
             End If
             out.Add(t) : i += 1
         End While
+        StarAfterItems(out)
         TopToLimit(out)
         SelectAssignments(out)
         Concatenations(out)
         FullJoin(out)
         Return out
     End Function
+
+    ''' <summary>SELECT a, * FROM t x JOIN u ...: MariaDB takes a bare * only first in the select list; after other
+    ''' items it becomes what it stands for there: x.*, u.* (each table source by its alias, or else its name).</summary>
+    Private Sub StarAfterItems(list As List(Of Tok))
+        Dim star = -1, depth = 0
+        For i = 1 To list.Count - 1
+            If list(i).IsP("(") Then depth += 1
+            If list(i).IsP(")") Then depth -= 1
+            If depth = 0 AndAlso list(i).IsP("*") AndAlso list(i - 1).IsP(",") Then star = i : Exit For
+        Next
+        Dim from = If(star < 0, -1, FindTop(list, star, "FROM"))
+        If from < 0 Then Return
+        Dim sources As New List(Of Tok)
+        Dim clauses = {"WHERE", "GROUP", "ORDER", "HAVING", "UNION", "EXCEPT", "INTERSECT", "FOR"}
+        Dim k = from + 1
+        While k < list.Count
+            Dim first = k
+            If list(k).IsP("(") Then k = Closing(list, k)
+            While k + 2 < list.Count AndAlso list(k + 1).IsP(".") : k += 2 : End While
+            Dim source = list.GetRange(first, k + 1 - first)
+            k += 1
+            If k < list.Count AndAlso list(k).IsWord("AS") Then k += 1
+            If k < list.Count AndAlso (list(k).Kind = TK.Ident OrElse (list(k).Kind = TK.Word AndAlso Not IsClauseWord(list(k).Value))) Then source = list.GetRange(k, 1)
+            If sources.Count > 0 Then sources.Add(MkPunct(","))
+            sources.AddRange(source) : sources.Add(MkPunct(".")) : sources.Add(MkPunct("*"))
+            ' The next source follows a comma or JOIN of this FROM, before the clauses after it.
+            Dim d = 0
+            While k < list.Count AndAlso Not (d = 0 AndAlso (list(k).IsP(",") OrElse list(k).IsWord("JOIN") OrElse list(k).IsWord(clauses)))
+                If list(k).IsP("(") Then d += 1
+                If list(k).IsP(")") Then d -= 1
+                k += 1
+            End While
+            If k >= list.Count OrElse list(k).IsWord(clauses) Then Exit While
+            k += 1
+        End While
+        list.RemoveAt(star)
+        list.InsertRange(star, sources)
+    End Sub
 
     ''' <summary>MariaDB has no FULL [OUTER] JOIN. SELECT ... FROM t a FULL JOIN u b ON c [joins] [WHERE w] becomes
     ''' the rows of the LEFT JOIN, then (UNION ALL) those of the RIGHT JOIN whose u row matches no t row:
