@@ -10,9 +10,10 @@ Imports MySqlConnector
 Module Program
 
     Friend MariaDbConnectionString As String
+    Friend Port As Integer
 
     Sub Main()
-        Dim port As Integer = CInt(If(Environment.GetEnvironmentVariable("LVX_SQLSERVER_PORT"), ConfigurationManager.AppSettings("Port")))
+        Port = CInt(If(Environment.GetEnvironmentVariable("LVX_SQLSERVER_PORT"), ConfigurationManager.AppSettings("Port")))
         Dim builder As New MySqlConnectionStringBuilder(ConfigurationManager.AppSettings("MariaDB"))
         Dim mariaPort = Environment.GetEnvironmentVariable("LVX_MARIADB_PORT")
         If Not String.IsNullOrEmpty(mariaPort) Then builder.Port = CUInt(mariaPort)
@@ -23,9 +24,9 @@ Module Program
         builder.Pooling = False
         MariaDbConnectionString = builder.ConnectionString
         Session.Prepare()
-        Dim listener As New TcpListener(IPAddress.Loopback, port)
+        Dim listener As New TcpListener(IPAddress.Loopback, Port)
         listener.Start()
-        Console.WriteLine("SQL Server stand-in listening on 127.0.0.1:" & port)
+        Console.WriteLine("SQL Server stand-in listening on 127.0.0.1:" & Port)
         Do
             Dim client = listener.AcceptTcpClient()
             Dim worker As New Thread(Sub() Call New TdsConnection(client).Run())

@@ -423,9 +423,9 @@ Friend Class Session
                 statement = UpdateVariables(statement)
             Case "DELETE"
                 Dim second = FindTop(statement, 2, "FROM")
-                If statement(1).IsWord("FROM") AndAlso second > 0 Then
-                    statement.RemoveAt(1)
-                    ' DELETE FROM t FROM t a JOIN ...: MariaDB names the target by its alias.
+                If second > 0 Then
+                    If statement(1).IsWord("FROM") Then statement.RemoveAt(1) Else second += 1
+                    ' DELETE [FROM] t FROM t a JOIN ...: MariaDB names the target by its alias.
                     For k = second To statement.Count - 2
                         If statement(k).IsName() AndAlso String.Equals(statement(k).Value, statement(1).Value, StringComparison.OrdinalIgnoreCase) AndAlso Not statement(k - 1).IsP(".") Then
                             Dim aliasAt = If(statement(k + 1).IsWord("AS"), k + 2, k + 1)

@@ -41,6 +41,11 @@ Friend Class TSqlRewriter
             If t.IsName() AndAlso String.Equals(t.Value, "dbo", StringComparison.OrdinalIgnoreCase) AndAlso nxt IsNot Nothing AndAlso nxt.IsP(".") Then
                 i += 2 : Continue While
             End If
+            If t.IsName() AndAlso Not (prev IsNot Nothing AndAlso prev.IsP(".")) AndAlso NameDots(src, i) = 3 Then
+                ' [server].[db].[schema].[table]: on this server itself, [db].[schema].[table]; there are no linked servers.
+                If Not IsOwnServer(t.Value) Then Throw New TSqlException(7202, String.Format("Could not find server '{0}' in sys.servers.", t.Value))
+                i += 2 : Continue While
+            End If
             If t.IsP(".") AndAlso nxt IsNot Nothing AndAlso nxt.IsP(".") Then
                 i += 1 : Continue While
             End If
@@ -220,6 +225,24 @@ Friend Class TSqlRewriter
         If t.Value.Contains(".") AndAlso t.Value.Split(":"c).Length = 3 Then Return t
         If Not Date.TryParseExact(text, formats, CultureInfo.InvariantCulture, DateTimeStyles.None, value) Then Return t
         Return MkStr(value.ToString(If(text.Contains(":"), "yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd"), CultureInfo.InvariantCulture))
+    End Function
+
+    ''' <summary>The dots of the dotted name at i: 3 for a four-part name server.db.schema.table (or server.db..table).</summary>
+    Private Shared Function NameDots(src As List(Of Tok), i As Integer) As Integer
+        Dim dots = 0, k = i + 1
+        While k < src.Count AndAlso src(k).IsP(".")
+            dots += 1
+            k += If(k + 1 < src.Count AndAlso src(k + 1).IsName(), 2, 1)
+        End While
+        Return dots
+    End Function
+
+    ''' <summary>Whether a four-part name's server is the stand-in itself, as SQL Server resolves its own name: this
+    ''' machine or a local address, with the stand-in's port when one is given (127.0.0.1,14330, as the settings write it).</summary>
+    Private Shared Function IsOwnServer(name As String) As Boolean
+        Dim parts = name.Split(","c)
+        If parts.Length > 2 OrElse (parts.Length = 2 AndAlso parts(1).Trim() <> Port.ToString(CultureInfo.InvariantCulture)) Then Return False
+        Return {"127.0.0.1", "localhost", ".", "(local)", Environment.MachineName}.Contains(parts(0).Trim(), StringComparer.OrdinalIgnoreCase)
     End Function
 
     Private Function IsHints(src As List(Of Tok), open As Integer) As Boolean
