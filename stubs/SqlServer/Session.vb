@@ -2,7 +2,8 @@
 ' database per catalog) after the rewriting of TSqlRewriter, and runs itself what MariaDB has no statement for:
 ' IF/ELSE, WHILE, TRY/CATCH, DECLARE, cursors, table variables (temporary tables named `@t`), EXEC and
 ' INSERT ... EXEC, stored procedures, triggers and table-valued functions (their T-SQL text is kept in
-' master.tsql_procs and run here when called), USE, CREATE/DROP DATABASE, and the transaction count.
+' master.tsql_procs and run here when called), USE, CREATE/DROP DATABASE, BACKUP/RESTORE DATABASE (with MariaDB's
+' client tools), and the transaction count.
 Imports System.Globalization
 Imports MySqlConnector
 
@@ -313,6 +314,7 @@ Friend Class Session
             Case "RAISERROR" : RaiseError(t)
             Case "BREAK" : Throw New BreakSignal
             Case "OPEN", "FETCH", "CLOSE", "DEALLOCATE" : CursorStatement(t)
+            Case "BACKUP", "RESTORE" : BackupOrRestore(t)
             Case Else : Throw TSqlException.Unsupported(Join(t))
         End Select
     End Sub
@@ -1078,6 +1080,67 @@ Friend Class Session
         tds.DatabaseChanged(name, database)
         database = name
         comments.Clear()
+    End Sub
+
+    ' ---- BACKUP and RESTORE ----
+
+    ''' <summary>BACKUP DATABASE name TO DISK = 'file' writes the database as an SQL script: a first line that names it,
+    ''' its tables and rows (mariadb-dump), then its procedures, triggers and functions (its rows of master.tsql_procs,
+    ''' as a table tsql_procs). RESTORE FILELISTONLY FROM DISK = 'file' lists the backup's data and log file as SQL
+    ''' Server does; RESTORE DATABASE name FROM DISK = 'file' [WITH MOVE ...] creates the database, runs the script in
+    ''' it (mariadb) and keeps its procedures under its name. A backslash of the file's path is the folder separator.</summary>
+    Private Sub BackupOrRestore(t As List(Of Tok))
+        Dim disk = FindTop(t, 1, "DISK")
+        If disk < 0 OrElse Not t(disk + 1).IsP("=") OrElse Not t(1).IsWord("DATABASE", "FILELISTONLY") Then Throw TSqlException.Unsupported(Join(t))
+        Dim file = CStr(Scalar("SELECT " & Join(rw.Rewrite(t.GetRange(disk + 2, 1))))).Replace("\"c, IO.Path.DirectorySeparatorChar)
+        Dim name = t(2).Value
+        If t(0).IsWord("BACKUP") Then
+            Using output = IO.File.Create(file)
+                Dim header = Text.Encoding.UTF8.GetBytes("-- BACKUP DATABASE " & name & vbLf)
+                output.Write(header, 0, header.Length)
+                MariaDbTool("mariadb-dump", "--single-transaction --hex-blob """ & name & """", Nothing, output)
+                MariaDbTool("mariadb-dump", "--single-transaction --hex-blob master tsql_procs ""--where=db = '" & name.ToLowerInvariant().Replace("'", "''") & "'""", Nothing, output)
+            End Using
+            Return
+        End If
+        Dim source = IO.File.ReadLines(file).FirstOrDefault()
+        If source Is Nothing OrElse Not source.StartsWith("-- BACKUP DATABASE ") Then Throw New TSqlException(3241, String.Format("The media family on device '{0}' is incorrectly formed. SQL Server cannot process this media family.", file))
+        source = source.Substring(19)
+        If t(1).IsWord("FILELISTONLY") Then
+            Query(String.Format("SELECT {0} AS LogicalName, CONCAT(@@datadir, {0}, '.mdf') AS PhysicalName, 'D' AS Type UNION ALL SELECT {1}, CONCAT(@@datadir, {1}, '.ldf'), 'L'", Literal(source), Literal(source & "_log")))
+            Return
+        End If
+        Exec("CREATE DATABASE " & MkIdent(name).Sql() & " " & Charset)
+        Try
+            Using input = IO.File.OpenRead(file)
+                MariaDbTool("mariadb", """" & name & """", input, Nothing)
+            End Using
+            Using cmd As New MySqlCommand("INSERT INTO master.tsql_procs (db, name, kind, tbl, events, params, body, source) SELECT @d, name, kind, tbl, events, params, body, source FROM " & MkIdent(name).Sql() & ".tsql_procs", conn)
+                cmd.Parameters.AddWithValue("@d", name.ToLowerInvariant())
+                cmd.ExecuteNonQuery()
+            End Using
+            Exec("DROP TABLE " & MkIdent(name).Sql() & ".tsql_procs")
+        Catch
+            Exec("DROP DATABASE " & MkIdent(name).Sql())
+            Throw
+        End Try
+    End Sub
+
+    ''' <summary>Runs a MariaDB client tool on the stand-in's MariaDB server, input as its standard input and its
+    ''' standard output into output; when it fails, its error output is the SQL error.</summary>
+    Private Shared Sub MariaDbTool(tool As String, arguments As String, input As IO.Stream, output As IO.Stream)
+        Dim server As New MySqlConnectionStringBuilder(MariaDbConnectionString)
+        Dim login = String.Format("--no-defaults --protocol=TCP --host={0} --port={1} --user={2} --default-character-set=utf8mb4 ", server.Server, server.Port, server.UserID)
+        If server.Password <> "" Then login &= "--password=""" & server.Password & """ "
+        Dim info As New ProcessStartInfo(tool, login & arguments) With {.UseShellExecute = False, .RedirectStandardInput = input IsNot Nothing,
+                                                                        .RedirectStandardOutput = output IsNot Nothing, .RedirectStandardError = True}
+        Using p = Process.Start(info)
+            Dim errors = p.StandardError.ReadToEndAsync()
+            If input IsNot Nothing Then input.CopyTo(p.StandardInput.BaseStream) : p.StandardInput.Close()
+            If output IsNot Nothing Then p.StandardOutput.BaseStream.CopyTo(output)
+            p.WaitForExit()
+            If p.ExitCode <> 0 Then Throw New TSqlException(3013, String.Format("{0} is terminating abnormally: {1}", tool, errors.Result.Trim()))
+        End Using
     End Sub
 
     ' ---- MariaDB ----

@@ -2,7 +2,8 @@
 ' TOP n, ISNULL, GETDATE, LEN, CHARINDEX, CONVERT/CAST, + on strings, [brackets], dbo. and db..table,
 ' IDENTITY columns, @@IDENTITY, SCOPE_IDENTITY(), @@ROWCOUNT, the T-SQL column types with COLLATE,
 ' SELECT @v = ..., table hints, LIKE '[a-c]%' classes, table variables and table-valued functions in FROM,
-' FULL OUTER JOIN of a table, INFORMATION_SCHEMA and sysobjects/syscolumns look-ups.
+' FULL OUTER JOIN of a table, INFORMATION_SCHEMA and sysobjects/syscolumns look-ups, a bare * after other select-list
+' items, four-part names on this server.
 ' What it does not know stays as written, so that MariaDB answers it with an error.
 Imports System.Globalization
 
@@ -479,6 +480,7 @@ Friend Class TSqlRewriter
             Case "QUOTENAME" : Return Tokenize("CONCAT('[', REPLACE(" & Join(r(0)) & ", ']', ']]'), ']')")
             Case "HOST_NAME" : Return {MkStr(ctx.HostName)}.ToList()
             Case "SERVERPROPERTY"
+                If Join(args(0)).ToUpperInvariant() = "'INSTANCEDEFAULTDATAPATH'" Then Return Tokenize("@@datadir")
                 If Not {"'SERVERNAME'", "'MACHINENAME'"}.Contains(Join(args(0)).ToUpperInvariant()) Then Throw TSqlException.Unsupported("SERVERPROPERTY(" & Join(args(0)) & ")")
                 Return Tokenize("@@hostname")
             Case "CHAR", "NCHAR"

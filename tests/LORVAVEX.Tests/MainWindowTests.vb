@@ -1,7 +1,9 @@
+Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports LORVAVEX.EVRERA
 Imports LORVAVEX.EVRERA.BusinessLayer
+Imports LORVAVEX.EVRERA.DataAccess
 Imports LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer
 Imports LORVAVEX.MINETRA.WinForms
 Imports DevExpress.XtraBars
@@ -131,6 +133,66 @@ Public Class MainWindowTests
                          {Member(Of SimpleLabelItem)(Panel, "TituloLabelControl").Text, Member(Of SimpleLabelItem)(Panel, "ValorLabelControl").Text, Link.Text})
             Assert.Equal({"xEBC720012"}, MainProgramTests.ScreensOpenedBy(Main, Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Link, New Object() {New LinkLabelLinkClickedEventArgs(Link.Links(0))})).Distinct)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' J10: Respaldar on the backup screen (xESP130011, which F11 opens), with the backup folder of
+    ''' the client configuration, backs up the project's three databases into that folder (two
+    ''' backups, a second apart: six files); CHK_NET's project restore (xCNC260010) loads the second
+    ''' backup into three new databases, with the menu option saved between the backups and the
+    ''' eBook database's procedures.
+    ''' </summary>
+    <Fact>
+    Public Sub Backup_TwoBackupsOfTheProject_ChkNetRestoresTheLatest()
+        Dim Config As CLS_Config99 = MainProgramTests.NewProjectWithUser()
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "MainWindowTests.Respaldos")
+        If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
+        Dim ClientConfiguration As New CLS_ClientConfiguration
+        Dim Settings As CLS_WelraviaConfigurationInfo = ClientConfiguration.GetConfig()
+        Settings.BackupDirectory = Folder
+        ClientConfiguration.Save(Settings)
+        Dim Databases As New Dictionary(Of String, String) From {{"Pass", Config.DbPass}, {"Welravia", Config.DbWelravia}, {"eBook", Config.DbSystem}}
+        ResetDatabases(Config, False, Databases.Values.Select(Function(d) "Respaldo" & d).ToArray)
+        Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
+        MainProgramTests.OpenMainWindow(Main)
+        Using Main
+            Dim Screen As New xESP130011 With {.MdiParent = Main}
+            Screen.Show()
+            Dim Respaldar As Button = CType(Find(Screen, "BackupSimpleButton"), Button)
+            Dim Said As String() = {"¿Desea ejecutar el respaldo de las bases de datos de este proyecto?", "Proyecto respaldado correctamente. Verifique en la carpeta " & Folder & " en el servidor de Base de Datos."}
+            Assert.Equal(Said, MessagesOf(AddressOf Respaldar.PerformClick, DialogResult.Yes))
+            ' The files are named by the second of the backup.
+            Threading.Thread.Sleep(1000)
+            MainProgramTests.NewMenuOption("Tarifas", "SEMAFORO")
+            Assert.Equal(Said, MessagesOf(AddressOf Respaldar.PerformClick, DialogResult.Yes))
+        End Using
+        Dim Files As String() = Directory.GetFiles(Folder).OrderBy(Function(f) f).ToArray
+        Assert.Equal(6, Files.Length)
+
+        Using Wizard As New Chk_Net.Forms.xCNC260010
+            Dim Pages = CType(Find(Wizard, "RestoreProjectWizardControl"), DevExpress.XtraWizard.WizardControl)
+            Dim Restore As Control = Find(Wizard, "RestoreProjectDatabaseXtraUserControl1")
+            Dim Shown = MessagesOf(Sub()
+                                       Wizard.Show()
+                                       Pages.SetNextPage()
+                                       Find(Restore, "UserNameTextEdit").Text = Config.Username
+                                       Find(Restore, "PasswordTextEdit").Text = Config.Password
+                                       For Each Database In Databases
+                                           Find(Restore, Database.Key & "DatabaseButtonEdit").Text = Files.Last(Function(f) Path.GetFileName(f).StartsWith(Database.Value))
+                                           Find(Restore, Database.Key & "DatabaseNameTextEdit").Text = "Respaldo" & Database.Value
+                                       Next
+                                       Pages.SetNextPage()
+                                   End Sub)
+            Assert.Contains("Bases de datos restauradas correctamente", Shown)
+        End Using
+        ' The restore's checks opened these databases before they existed: SqlClient's pool would give that failure again.
+        SqlClient.SqlConnection.ClearAllPools()
+        Dim Restored = Function(Database As String) SqlHelper.BuildSQLConnectionString(Config.Server, Config.Username, Config.Password, "Respaldo" & Database)
+        Assert.Equal(1, CInt(SqlHelper.ExecuteScalar("SELECT COUNT(*) FROM dbNIVMEN00 WHERE OPCION00 = 'Tarifas'", Restored(Config.DbWelravia))))
+        Dim Procedures = Function(ConnectionString As String) CInt(SqlHelper.ExecuteScalar("SELECT COUNT(*) FROM sysobjects WHERE xtype = 'P'", ConnectionString))
+        Assert.NotEqual(0, Procedures(Config.SystemConnectionString))
+        Assert.Equal(Procedures(Config.SystemConnectionString), Procedures(Restored(Config.DbSystem)))
+        Directory.Delete(Folder, True)
     End Sub
 
 End Class
