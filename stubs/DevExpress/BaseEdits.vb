@@ -1484,14 +1484,34 @@ Namespace DevExpress.XtraEditors
             CheckOnClick = True
         End Sub
 
+        Private m_Checking As Boolean
+
         Protected Overrides Sub OnItemCheck(ice As System.Windows.Forms.ItemCheckEventArgs)
             MyBase.OnItemCheck(ice)
+            If m_Checking Then Return
             Dim e As New DevExpress.XtraEditors.Controls.ItemCheckEventArgs(ice.Index, ice.NewValue)
             If IsHandleCreated Then
                 BeginInvoke(New Action(Sub() RaiseEvent ItemCheck(Me, e)))
             Else
                 RaiseEvent ItemCheck(Me, e)
             End If
+        End Sub
+
+        ' A check set by code raises ItemCheck at once, after the item shows it (a handler's own checks
+        ' run inside it), as DevExpress does.
+        Public Shadows Sub SetItemChecked(ByVal index As Integer, ByVal value As Boolean)
+            SetItemCheckState(index, If(value, CheckState.Checked, CheckState.Unchecked))
+        End Sub
+
+        Public Shadows Sub SetItemCheckState(ByVal index As Integer, ByVal value As CheckState)
+            Dim old = GetItemCheckState(index)
+            m_Checking = True
+            Try
+                MyBase.SetItemCheckState(index, value)
+            Finally
+                m_Checking = False
+            End Try
+            If GetItemCheckState(index) <> old Then RaiseEvent ItemCheck(Me, New DevExpress.XtraEditors.Controls.ItemCheckEventArgs(index, GetItemCheckState(index)))
         End Sub
 
         Public ReadOnly Property CheckedItemsCount As Integer

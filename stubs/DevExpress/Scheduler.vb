@@ -1035,7 +1035,7 @@ Namespace DevExpress.XtraScheduler
                 If m_Storage IsNot Nothing Then RemoveHandler m_Storage.DataChanged, AddressOf OnStorageChanged
                 m_Storage = value
                 If value IsNot Nothing Then AddHandler value.DataChanged, AddressOf OnStorageChanged
-                RefreshData()
+                OnStorageChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -1048,8 +1048,12 @@ Namespace DevExpress.XtraScheduler
             End Set
         End Property
 
+        ' Raised when the storage is set or its data change (the resources list follows it).
+        Friend Event StorageDataChanged As EventHandler
+
         Private Sub OnStorageChanged(sender As Object, e As EventArgs)
             RefreshData()
+            RaiseEvent StorageDataChanged(Me, EventArgs.Empty)
         End Sub
 
         Public ReadOnly Property SelectedAppointments As AppointmentBaseCollection
@@ -1101,6 +1105,17 @@ Namespace DevExpress.XtraScheduler
         End Sub
 
         Public Sub ShowPrintPreview()
+        End Sub
+
+        ' The layout that CLS_ControlsLayouts keeps (the active view and the grouping), through a stream.
+        Public Sub SaveLayoutToStream(ByVal stream As IO.Stream)
+            Call New XElement("Layout", New XAttribute("ActiveViewType", ActiveViewType), New XAttribute("GroupType", GroupType)).Save(stream)
+        End Sub
+
+        Public Sub RestoreLayoutFromStream(ByVal stream As IO.Stream)
+            Dim layout = XElement.Load(stream)
+            ActiveViewType = [Enum].Parse(GetType(SchedulerViewType), CStr(layout.Attribute("ActiveViewType")))
+            GroupType = [Enum].Parse(GetType(SchedulerGroupType), CStr(layout.Attribute("GroupType")))
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -1227,15 +1242,23 @@ Namespace DevExpress.XtraScheduler.UI
                 Return m_Scheduler
             End Get
             Set(value As DevExpress.XtraScheduler.SchedulerControl)
+                If m_Scheduler IsNot Nothing Then RemoveHandler m_Scheduler.StorageDataChanged, AddressOf FillResources
                 m_Scheduler = value
-                Items.Clear()
-                If value?.DataStorage IsNot Nothing Then
-                    For Each r In value.DataStorage.Resources.Items
-                        Items.Add(New ResourceCheckedListBoxItem With {.Resource = r}, True)
-                    Next
-                End If
+                If value IsNot Nothing Then AddHandler value.StorageDataChanged, AddressOf FillResources
+                FillResources(Me, EventArgs.Empty)
             End Set
         End Property
+
+        ' Lists the storage's resources, each checked, whenever they change (resources loaded after the
+        ' scheduler is built); loading appointments leaves the list and its checks as they are.
+        Private Sub FillResources(sender As Object, e As EventArgs)
+            Dim resources = If(m_Scheduler?.DataStorage?.Resources.Items, New List(Of DevExpress.XtraScheduler.Resource))
+            If resources.Select(Function(r) r.Id).SequenceEqual(Items.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem).Select(Function(i) DirectCast(i.Value, ResourceCheckedListBoxItem).Resource.Id)) Then Return
+            Items.Clear()
+            For Each r In resources
+                Items.Add(New DevExpress.XtraEditors.Controls.CheckedListBoxItem(New ResourceCheckedListBoxItem With {.Resource = r}), True)
+            Next
+        End Sub
 
         Protected Overrides Sub OnItemCheck(ice As System.Windows.Forms.ItemCheckEventArgs)
             Dim e As New DevExpress.XtraEditors.Controls.ItemCheckingEventArgs(ice.Index, ice.NewValue, ice.CurrentValue)
