@@ -80,6 +80,7 @@ Public Class xPWC250010
                             .InitialDate = Now
                             .Asunto = AsuntoTextEdit.Text
                             .HTMLField = BodyHtmlEditor.BodyInnerHTML
+                            .Message = BodyHtmlEditor.BodyInnerText
                             .MessageType = LORVAVEX.MINETRA.CoreFoundation.ABCP.EntityObjects.CLS_MessageInfo.eMessageType.Mensaje
 
                             .NeedReadConfirmation = ConfirmarCheckEdit.Checked
