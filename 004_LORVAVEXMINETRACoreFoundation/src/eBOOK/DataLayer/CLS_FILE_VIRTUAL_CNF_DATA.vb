@@ -39,10 +39,13 @@ Public Class CLS_FILE_VIRTUAL_CNF_DATA
     Private lastFileImported_ As String
 
     ''' <summary>
-    ''' Read once when the class is first used. A later replacement of GLOBAL.CONFIG is not seen
-    ''' here.
+    ''' The settings as they stand: GLOBAL.CONFIG is replaced when another project is opened.
     ''' </summary>
-    Private Shared CONFIG As CLS_Config99 = LORVAVEX.EVRERA.GLOBAL.CONFIG
+    Private Shared ReadOnly Property CONFIG As CLS_Config99
+        Get
+            Return LORVAVEX.EVRERA.GLOBAL.CONFIG
+        End Get
+    End Property
 
     Private Shared Function SqlText(ByVal value As String) As String
         Return If(value, "").Replace("'", "''")
