@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports LORVAVEX.EVRERA
 Imports LORVAVEX.EVRERA.BusinessLayer
@@ -33,18 +32,14 @@ Public Class EBookProject
 End Class
 
 ''' <summary>
-''' eBOOK.exe's designer jobs that rest on a project's internal books (subsets, integrators,
-''' procedures), each from its option code through the screens it opens, on one new project.
+''' A test class of eBOOK's screens: a main window (an MDI container, as eBOOK's own) shown for each test.
 ''' </summary>
-Public Class EBookJobsTests
+Public MustInherit Class EBookMainWindow
     Inherits KeepsSettingsAndUser
-    Implements IClassFixture(Of EBookProject)
 
-    Private ReadOnly m_Main As New Form With {.IsMdiContainer = True}
+    Protected ReadOnly m_Main As New Form With {.IsMdiContainer = True}
 
-    Public Sub New(ByVal Project As EBookProject)
-        [GLOBAL].CONFIG = Project.Config
-        [GLOBAL].gUsuario = Project.User
+    Public Sub New()
         m_Main.Show()
     End Sub
 
@@ -52,11 +47,19 @@ Public Class EBookJobsTests
         m_Main.Dispose()
         MyBase.Dispose()
     End Sub
+End Class
 
-    ''' <summary>Raises a screen's Activated, as a window manager does when it is shown (Xvfb has none).</summary>
-    Private Shared Sub Activate(ByVal Screen As Form)
-        GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Screen, {EventArgs.Empty})
-        Application.DoEvents()
+''' <summary>
+''' eBOOK.exe's designer jobs that rest on a project's internal books (subsets, integrators,
+''' procedures), each from its option code through the screens it opens, on one new project.
+''' </summary>
+Public Class EBookJobsTests
+    Inherits EBookMainWindow
+    Implements IClassFixture(Of EBookProject)
+
+    Public Sub New(ByVal Project As EBookProject)
+        [GLOBAL].CONFIG = Project.Config
+        [GLOBAL].gUsuario = Project.User
     End Sub
 
     ''' <summary>A book of text fields made by CLS_Book, with the rows given (one value per field) saved in its header table.</summary>
@@ -110,7 +113,7 @@ Public Class EBookJobsTests
                                  If Screen.Visible Then Screen.Close()
                              Case "xEBA210010"
                                  Dim Books = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Find(Screen, "SelectBookXtraUserControl1"), "BooksGridView")
-                                 Books.FocusedRowHandle = Books.LocateByValue("des_bloq", Book.Name)
+                                 Books.FocusedRowHandle = Enumerable.Range(0, Books.DataRowCount).Single(Function(i) Books.GetRowCellValue(i, "des_bloq").ToString.Trim = Book.Name)
                                  Screen.DialogResult = DialogResult.OK
                              Case "xEBC440013"
                                  Activate(Screen)
@@ -175,11 +178,11 @@ Public Class EBookJobsTests
         Dim Screen As MINETRA.WinForms.eBook.Forms.xEBC820010 = m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC820010).Single
         Activate(Screen)
         Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "AdditionalGridView")
-        Dim Dialog = Function(Change As Action(Of CLS_IntegradorConfigInfo)) Function(Dialogo As Form)
-                                                                                 If TypeOf Dialogo IsNot MINETRA.WinForms.eBook.Forms.xEBC870011 Then Return False
-                                                                                 Change(CType(Dialogo, MINETRA.WinForms.eBook.Forms.xEBC870011).AdditionalConfigBook)
-                                                                                 CType(Find(Dialogo, "OkSimpleButton"), Button).PerformClick()
-                                                                                 If Dialogo.Visible Then Dialogo.Close()
+        Dim Dialog = Function(Change As Action(Of CLS_IntegradorConfigInfo)) Function(Edit As Form)
+                                                                                 If TypeOf Edit IsNot MINETRA.WinForms.eBook.Forms.xEBC870011 Then Return False
+                                                                                 Change(CType(Edit, MINETRA.WinForms.eBook.Forms.xEBC870011).AdditionalConfigBook)
+                                                                                 CType(Find(Edit, "OkSimpleButton"), Button).PerformClick()
+                                                                                 If Edit.Visible Then Edit.Close()
                                                                                  Return True
                                                                              End Function
         For Each Integrator In {New With {.Clave = "INT0", .Book = Clients}, New With {.Clave = "INT1", .Book = Suppliers}}

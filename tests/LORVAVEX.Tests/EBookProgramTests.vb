@@ -12,10 +12,9 @@ Imports Xunit
 ''' reached by reflection, since 013 declares a LORVAVEX.MenuOptions too.
 ''' </summary>
 Public Class EBookProgramTests
-    Inherits KeepsSettingsAndUser
+    Inherits EBookMainWindow
 
     Private Const TestDatabase As String = "EBookProgramTests"
-    Private ReadOnly m_Main As New Form With {.IsMdiContainer = True}
 
     Public Sub New()
         Dim config As New CLS_Config99("Lorvavex")
@@ -29,12 +28,6 @@ Public Class EBookProgramTests
         [GLOBAL].CONFIG = config
         SQLDisconectedSchema.ExecuteNonQuery(MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, config.SystemConnectionString, 999)
         [GLOBAL].gUsuario = New Classes.CLS_USUARIO With {.ID = 1, .Iniciales = "ADM", .Nombre = "Administrador", .Login = "admin", .Nivel = 1}
-        m_Main.Show()
-    End Sub
-
-    Public Overrides Sub Dispose()
-        m_Main.Dispose()
-        MyBase.Dispose()
     End Sub
 
     ''' <summary>Runs a code as the main window does (ParentForm set) and returns the screen it opened.</summary>
@@ -112,18 +105,47 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' The text of the message box that a screen's own thread shows (waited for up to a minute), once
+    ''' closed as the user closes it.
+    ''' </summary>
+    Private Shared Function MessageOfThread() As String
+        Dim Deadline As Date = Now.AddMinutes(1)
+        While Now < Deadline
+            Application.DoEvents()
+            Try
+                Dim Box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "MessageBoxForm")
+                If Box IsNot Nothing Then
+                    Box.BeginInvoke(New MethodInvoker(AddressOf Box.Close))
+                    While Box.Visible AndAlso Now < Deadline
+                        Application.DoEvents()
+                    End While
+                    Return CStr(Box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box))
+                End If
+            Catch ex As InvalidOperationException
+                ' The thread opened its box while the open forms were read: they are read again.
+            End Try
+        End While
+        Return Nothing
+    End Function
+
+    ''' <summary>
     ''' Virtual books, one screen over each source: ABAA (SQL Server) lists the server's tables and saves the
-    ''' book of the chosen one; ABAB (Excel) lists the sheets of the chosen file and saves the book of one;
-    ''' ABAC asks for an MS Access file.
+    ''' book of the chosen one; ABAB (Excel) lists the sheets of the chosen .xls file and saves the book of
+    ''' one; ABAC asks for an MS Access file; FA (Oracle) tests its connection, which no Oracle server
+    ''' answers here. ABAD then updates the SQL Server and the Excel book, each chosen with F4, from its
+    ''' source (EP300010).
     ''' </summary>
     <Fact>
-    Public Sub VirtualBookCodes_SaveTheBookOfTheirSource()
+    Public Sub VirtualBookCodes_SaveTheBookOfTheirSource_WhichABADUpdates()
         Dim config As CLS_Config99 = [GLOBAL].CONFIG
-        SQLDisconectedSchema.ExecuteNonQuery("create table dbo.Clientes (Clave varchar(10), Saldo money)", config.SystemConnectionString, 999)
-        Dim Workbook As String = Path.Combine(Path.GetTempPath(), "EBookProgramTests_ventas.xlsx")
-        Using Book As New ClosedXML.Excel.XLWorkbook
-            Book.Worksheets.Add("Ventas").Cell(1, 1).Value = "Folio"
-            Book.SaveAs(Workbook)
+        SQLDisconectedSchema.ExecuteNonQuery("create table dbo.Clientes (Clave varchar(10), Saldo money); insert into dbo.Clientes values ('C01', 10), ('C02', 20)", config.SystemConnectionString, 999)
+        Dim Workbook As String = Path.Combine(Path.GetTempPath(), "EBookProgramTests_ventas.xls")
+        Using Book As New ClosedXML.Excel.XLWorkbook, File As New FileStream(Workbook, FileMode.Create)
+            Dim Sheet = Book.Worksheets.Add("Ventas")
+            Sheet.Cell(1, 1).Value = "Folio"
+            Sheet.Cell(2, 1).Value = "V01"
+            Sheet.Cell(3, 1).Value = "V02"
+            Book.SaveAs(File)
         End Using
         Dim Seen As New List(Of String)
         Using Worker As New Timer With {.Interval = 300}, Answer As New Timer With {.Interval = 300}
@@ -132,12 +154,16 @@ Public Class EBookProgramTests
                                         If Screen Is Nothing Then Return
                                         Worker.Stop()
                                         Seen.Add(Screen.Text & "|" & Find(Screen, "lblTabla").Text & "|" & If(Find(Screen, "pnlServidor").Visible, "servidor", "") & If(Find(Screen, "pnlArchivo").Visible, "archivo", ""))
-                                        If Seen.Count = 1 Then
+                                        If Seen.Count = 1 OrElse Seen.Count = 4 Then
                                             Find(Screen, "txtServidor").Text = config.Server
                                             Find(Screen, "txtBase").Text = config.DbSystem
                                             Find(Screen, "txtUsuario").Text = config.Username
                                             Find(Screen, "txtPassword").Text = config.Password
                                             CType(Find(Screen, "btnConectar"), Button).PerformClick()
+                                            If Seen.Count = 4 Then
+                                                Screen.Close()
+                                                Return
+                                            End If
                                             CType(Find(Screen, "cboTabla"), ComboBox).SelectedItem = "dbo.Clientes"
                                         ElseIf Seen.Count = 2 Then
                                             ' The file dialog is answered as a user does: the file's name typed, then Open.
@@ -153,19 +179,50 @@ Public Class EBookProgramTests
                                             CType(Find(Screen, "cboTabla"), ComboBox).SelectedItem = "Ventas"
                                         Else
                                             Screen.Close()
+                                            Worker.Start()
                                             Return
                                         End If
+                                        ' The first column (Clave, Folio) is the book's key.
+                                        CType(Find(Screen, "dgvColumnas"), DataGridView).Rows(0).Cells("Llave").Value = True
                                         CType(Find(Screen, "btnGuardar"), Button).PerformClick()
                                         Worker.Start()
                                     End Sub
             Worker.Start()
-            For Each Code As String In {"ABAA", "ABAB", "ABAC"}
-                Assert.Equal(If(Code = "ABAC", {}, {"Book virtual creado correctamente."}), MessagesOf(Sub() PerformOption(Nothing, Code)))
+            For Each Code As String In {"ABAA", "ABAB", "ABAC", "FA"}
+                Assert.Equal(If(Code = "ABAC", {}, If(Code = "FA", {"EC290030.btnConectar_Click: ORA-12541: TNS:No listener"}, {"Book virtual creado correctamente."})), MessagesOf(Sub() PerformOption(Nothing, Code)))
             Next
         End Using
-        Assert.Equal({"Book virtual de SQL Server|Tabla:|servidor", "Book virtual de archivo|Hoja:|archivo", "Book virtual de MS Access|Tabla:|archivo"}, Seen)
-        Assert.True(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetId("Clientes") > 0)
-        Assert.True(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetId("Ventas") > 0)
+        Assert.Equal({"Book virtual de SQL Server|Tabla:|servidor", "Book virtual de archivo|Hoja:|archivo", "Book virtual de MS Access|Tabla:|archivo", "Book virtual de Oracle|Tabla:|servidor"}, Seen)
+
+        PerformOption(m_Main, "ABAD")
+        Dim Update As MINETRA.WinForms.eBook.EC300013 = m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.EC300013).Single
+        Dim Rows As New List(Of String)
+        For Each Name As String In {"Clientes", "Ventas"}
+            ' The book's name typed, then F4: the help lists the virtual books of that name and the first is taken.
+            Dim Field As Control = Find(Update, "txtBook")
+            Field.Text = Name
+            Assert.Equal({"ayudaF4x"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Field, {New KeyEventArgs(Keys.F4)}),
+                                                                       Function(Help)
+                                                                           Dim List = CType(GetType(LORVAVEX.EVRERA.Forms.FRM_Lookup).GetField("grdDatos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Help), DataGridView)
+                                                                           List.CurrentCell = List.Rows(0).Cells(0)
+                                                                           Help.DialogResult = DialogResult.OK
+                                                                           Return True
+                                                                       End Function))
+            Assert.Equal(Name, Field.Text)
+            ' EP300010 updates the book on a thread of its own, which closes the window and then says so.
+            Dim Said As String = Nothing
+            Assert.Equal({"EP300010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() CType(Find(Update, "btnActualizar"), Button).PerformClick(),
+                                                                        Function(Progress)
+                                                                            If Progress.GetType.Name <> "EP300010" Then Return False
+                                                                            Activate(Progress)
+                                                                            Said = MessageOfThread()
+                                                                            Return True
+                                                                        End Function))
+            Assert.Equal("Book Actualizado correctamente.", Said)
+            Dim Table As String = New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetBook(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetId(Name)).HeaderTableName
+            Rows.AddRange(SqlHelper.ExecuteDatatable("select * from " & Table, config.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r(If(Name = "Clientes", "Clave", "Folio")).ToString.Trim))
+        Next
+        Assert.Superset(New HashSet(Of String) From {"C01", "C02", "V01", "V02"}, New HashSet(Of String)(Rows))
     End Sub
 
     ''' <summary>

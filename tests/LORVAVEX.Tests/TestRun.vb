@@ -79,6 +79,12 @@ Public Module Screens
         Return Messages
     End Function
 
+    ''' <summary>Raises a screen's Activated, as a window manager does when it is shown (Xvfb has none).</summary>
+    Public Sub Activate(ByVal Screen As Form)
+        GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Screen, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>
     ''' A control of a screen by its designer name (the designer's fields are not visible here).
     ''' </summary>
