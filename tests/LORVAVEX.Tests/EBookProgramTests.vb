@@ -39,13 +39,18 @@ Public Class EBookProgramTests
 
     ''' <summary>Runs a code as the main window does (ParentForm set) and returns the screen it opened.</summary>
     Private Function Perform(ByVal Code As String) As Form
-        Dim MenuOptions As Type = Type.GetType("LORVAVEX.MenuOptions, eBOOK", True)
-        Dim Options As Object = Activator.CreateInstance(MenuOptions, Code)
-        MenuOptions.GetProperty("ParentForm").SetValue(Options, m_Main)
-        MenuOptions.GetMethod("PerformOption").Invoke(Options, Nothing)
+        PerformOption(m_Main, Code)
         Application.DoEvents()
         Return m_Main.MdiChildren.Single()
     End Function
+
+    ''' <summary>Runs a code of eBOOK's MenuOptions as its main window Main does (ParentForm set).</summary>
+    Friend Shared Sub PerformOption(ByVal Main As Form, ByVal Code As String)
+        Dim MenuOptions As Type = Type.GetType("LORVAVEX.MenuOptions, eBOOK", True)
+        Dim Options As Object = Activator.CreateInstance(MenuOptions, Code)
+        MenuOptions.GetProperty("ParentForm").SetValue(Options, Main)
+        MenuOptions.GetMethod("PerformOption").Invoke(Options, Nothing)
+    End Sub
 
     ''' <summary>J23: configuration, code AAB opens the book configuration; codes are trimmed and upper-cased.</summary>
     <Fact>

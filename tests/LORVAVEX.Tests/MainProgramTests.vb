@@ -163,20 +163,34 @@ Public Class MainProgramTests
 
     ''' <summary>
     ''' Runs Action on the main window; returns the screens that it opened (each closed once seen, a
-    ''' message box by its text). On the login, ANA signs in.
+    ''' message box by its text). On the login, ANA signs in; a screen whose type Answers names is
+    ''' handed once to its answer instead (run after the tick, as the answer may open dialogs), which
+    ''' closes it (a failure of the answer is listed and the screen closed).
     ''' </summary>
-    Friend Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Action As Action) As List(Of String)
+    Friend Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Action As Action, Optional ByVal Answers As Dictionary(Of String, Action(Of Form)) = Nothing) As List(Of String)
         Dim Opened As New List(Of String)
         Dim Children As Form() = Main.MdiChildren
+        Dim Answered As New HashSet(Of Form)
         Using Closer As New Timer With {.Interval = 300}
             AddHandler Closer.Tick, Sub()
-                                        For Each Screen As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot Main AndAlso f.Modal).ToList
+                                        For Each Screen As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot Main AndAlso f.Modal AndAlso Not Answered.Contains(f)).ToList
                                             Dim Text = Screen.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(Screen)
                                             Opened.Add(If(Text Is Nothing, Screen.GetType.Name, CStr(Text)))
                                             If Screen.GetType.Name = "xLogin" Then
                                                 Find(Screen, "txtLogin").Text = "ANA"
                                                 Find(Screen, "txtPass").Text = "CLAVE1"
                                                 CType(Find(Screen, "btnAceptar"), Button).PerformClick()
+                                            ElseIf Answers IsNot Nothing AndAlso Answers.ContainsKey(Screen.GetType.Name) Then
+                                                Answered.Add(Screen)
+                                                Dim Answer As Action(Of Form) = Answers(Screen.GetType.Name)
+                                                Screen.BeginInvoke(Sub()
+                                                                       Try
+                                                                           Answer(Screen)
+                                                                       Catch ex As Exception
+                                                                           Opened.Add(ex.ToString)
+                                                                           Screen.Close()
+                                                                       End Try
+                                                                   End Sub)
                                             Else
                                                 Screen.Close()
                                             End If

@@ -21,7 +21,7 @@ Public Class MainWindowTests
     Inherits KeepsSettingsAndUser
 
     ''' <summary>A designer member of a form or control, by its name.</summary>
-    Private Shared Function Member(Of T)(ByVal Owner As Object, ByVal Name As String) As T
+    Friend Shared Function Member(Of T)(ByVal Owner As Object, ByVal Name As String) As T
         Return CType(Owner.GetType.GetProperty(Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(Owner), T)
     End Function
 

@@ -1,0 +1,116 @@
+Imports System.Windows.Forms
+Imports LORVAVEX.EVRERA
+Imports LORVAVEX.EVRERA.BusinessLayer
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
+Imports Xunit
+
+''' <summary>
+''' The seed that EBookJobsTests share: a new project made and verified as CHK_NET does (its
+''' internal books created), with the user ANA.
+''' </summary>
+Public Class NewEBookProject
+    Public ReadOnly Config As CLS_Config99
+
+    Public Sub New()
+        Dim Settings As CLS_Config99 = [GLOBAL].CONFIG
+        Dim User As Classes.CLS_USUARIO = [GLOBAL].gUsuario
+        Config = MainProgramTests.NewProjectWithUser()
+        [GLOBAL].CONFIG = Settings
+        [GLOBAL].gUsuario = User
+    End Sub
+End Class
+
+''' <summary>
+''' Jobs of eBOOK.exe (003) on a new project, each run from its option code through 003's
+''' MenuOptions with the settings and the user as "eBOOK.exe ANA CLAVE1" sets them, each with
+''' two items.
+''' </summary>
+Public Class EBookJobsTests
+    Inherits KeepsSettingsAndUser
+    Implements IClassFixture(Of NewEBookProject)
+
+    Public Sub New(ByVal Seed As NewEBookProject)
+        Seed.Config.CLAVE_SISTEMA = "eBOOK"
+        [GLOBAL].CONFIG = Seed.Config
+        [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")
+    End Sub
+
+    ''' <summary>
+    ''' J39: two signature cycles added on a book of purchase orders through XEBD270010 (its book
+    ''' chosen with F4); the menu option CICLOFIRMAS of one opens its menu (xEBD430010), whose
+    ''' "Firmas generales" shows the book's documents.
+    ''' </summary>
+    <Fact>
+    Public Sub SignatureCycles_TwoOnABook_GeneralSignaturesListItsDocuments()
+        Using Main As New Form With {.IsMdiContainer = True}
+            Main.Show()
+            Dim Fields As New CLS_Template_Field_Collection
+            For Each Name As String In {"Folio", "Proveedor"}
+                Fields.Add(New CLS_Template_Fields With {.FieldName = Name, .Description = Name, .FieldType = "TEXTO", .SectionType = "E"c, .Length = 50, .Width = 112})
+            Next
+            Dim BookId As Integer = New CLS_Book().CreateBook(New CLS_BookStructure("Minetra",
+                New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Name = "OrdenesCompra", .HeaderTableName = "OrdenesCompra", .Description = "Órdenes de compra"},
+                "Órdenes de compra", New CLS_Template With {.Description = "OrdenesCompra", .Fields = Fields}))
+            For Each Folio As String In {"OC-1", "OC-2"}
+                MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook(BookId, New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
+                    New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Folio", Folio, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
+            Next
+
+            Dim Cycles As New Queue(Of String)({"COMPRAS", "GASTOS"})
+            Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+                {"xEBD260010", Sub(Screen)
+                                   For i As Integer = 1 To 2
+                                       MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "AddBarButtonItem").PerformClick()
+                                   Next
+                                   Screen.Close()
+                               End Sub},
+                {"xEBD270010", Sub(Screen)
+                                   Dim Code As String = Cycles.Dequeue()
+                                   Find(Screen, "ClaveTextEdit").Text = Code
+                                   Find(Screen, "NombreTextEdit").Text = "Ciclo " & Code
+                                   GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Find(Screen, "BookIdButtonEdit"), {New KeyEventArgs(Keys.F4)})
+                                   CType(Find(Screen, "OkSimpleButton"), Button).PerformClick()
+                               End Sub},
+                {"xEBA210010", Sub(Screen)
+                                   Dim Books = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Find(Screen, "SelectBookXtraUserControl1"), "BooksGridView")
+                                   Books.FocusedRowHandle = Books.LocateByValue("des_bloq", "OrdenesCompra")
+                                   Screen.DialogResult = DialogResult.OK
+                               End Sub}}
+            Assert.Equal({"xEBD260010", "xEBD270010", "xEBA210010", "xEBD270010", "xEBA210010"},
+                         MainProgramTests.ScreensOpenedBy(Main, Sub() EBookProgramTests.PerformOption(Main, "XEBD270010"), Answers))
+            Dim Saved As DataTable = New CLS_CicloDeFirmasBAL().GetCiclosByBookId(BookId)
+            Assert.Equal({"COMPRAS", "GASTOS"}, Saved.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Clave")).Trim))
+
+            Dim CycleId As Integer = New CLS_CicloDeFirmasBAL().GetEntityObject("GASTOS").Id
+            Dim MenuId As Integer = MainProgramTests.NewMenuOption("Ciclo GASTOS", "CICLOFIRMAS", CycleId)
+            ' The user's setting first, as ABCP saves it: the permission "Ver Firmas Documentos (General)"
+            ' (0) of the system CICLOFIRMA, which the project's verification grants only to the users it found.
+            Dim Grant As New Classes.CLS_PERMISOS With {.Sistema = CStr(New MINETRA.CoreFoundation.ABCP.BusinessLayer.CLS_System().GetEntityObject("CICLOFIRMA").Id)}
+            Grant(0) = True
+            Grant.Save([GLOBAL].gUsuario.ID)
+            Dim Documents As New List(Of String)
+            Dim Opened = MainProgramTests.ScreensOpenedBy(Main,
+                Sub()
+                    Call New MINETRA.WinForms.Welravia.CLS_EXEC_MENU_OPTIONS With {.ParentForm = Main}.ExecuteOptionMenu(New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MENU_FILE().GetMenuOption(MenuId), 1, 0)
+                    Dim Menu As Form = Main.MdiChildren.Single()
+                    CType(Find(Menu, "FirmasGeneralesWF"), Button).PerformClick()
+                End Sub,
+                New Dictionary(Of String, Action(Of Form)) From {
+                {"xEBC560013", Sub(Screen)
+                                   ' The subset reads its rows in the background once activated (Xvfb activates no window).
+                                   GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Screen, {EventArgs.Empty})
+                                   Dim Grid = CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl)
+                                   Dim Deadline As Date = Now.AddSeconds(20)
+                                   While Grid.DataSource Is Nothing AndAlso Now < Deadline
+                                       Application.DoEvents()
+                                   End While
+                                   Documents.AddRange(CType(Grid.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Folio"))))
+                                   Screen.Close()
+                               End Sub}})
+            Assert.Equal({"xEBC560013", "xEBD430010"}, Opened)
+            Assert.Equal({"OC-1", "OC-2"}, Documents)
+        End Using
+    End Sub
+
+End Class
