@@ -113,4 +113,61 @@ Public Class EBookJobsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' J40: two visual menus made on XEBD350010: Agregar, the header (key, name, picture) at the
+    ''' right, Guardar, then a button placed on the designer (xEBD380010), named in its properties
+    ''' (xEBD390010) and saved; the list shows both, and the menu option MENUVISUAL of one opens it
+    ''' (xEBD370010) on its picture with its button.
+    ''' </summary>
+    <Fact>
+    Public Sub VisualMenus_TwoMade_MenuOptionShowsOneWithItsPictureAndButton()
+        Using Main As New Form With {.IsMdiContainer = True}
+            Main.Show()
+            Dim Picture As String = IO.Path.Combine(IO.Path.GetTempPath(), "EBookJobsTests_fondo.png")
+            Using Image As New Drawing.Bitmap(40, 30)
+                Image.Save(Picture, Drawing.Imaging.ImageFormat.Png)
+            End Using
+            Dim Menus As New Queue(Of String)({"VENTAS", "COMPRAS"})
+            Dim Listed As New List(Of String)
+            Dim NonPublic As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+                {"xEBD350010", Sub(Screen)
+                                   For Each Code As String In Menus.ToList
+                                       MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "AddBarButtonItem").PerformClick()
+                                       Dim Header = CType(CType(Find(Screen, "MenuPropertyGrid"), PropertyGrid).SelectedObject, MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_MenuVisualInfo)
+                                       Header.Clave = Code
+                                       Header.Nombre = "Menú de " & Code
+                                       Header.NombreImagen = Picture
+                                       MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()
+                                   Next
+                                   Listed.AddRange(CType(CType(Find(Screen, "MenusGridControl"), DevExpress.XtraGrid.GridControl).DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Nombre")).Trim))
+                                   Screen.Close()
+                               End Sub},
+                {"xEBD380010", Sub(Screen)
+                                   ' A button dragged from the ribbon onto the menu, then double-clicked for its properties.
+                                   GetType(MINETRA.WinForms.eBook.Forms.xEBD380010).GetField("bBoton", NonPublic).SetValue(Screen, True)
+                                   Dim Panel As Control = Find(Screen, "ClientPanel")
+                                   GetType(Control).GetMethod("OnDragDrop", NonPublic).Invoke(Panel, {New DragEventArgs(Nothing, 0, 10, 10, DragDropEffects.Copy, DragDropEffects.Copy)})
+                                   GetType(Control).GetMethod("OnDoubleClick", NonPublic).Invoke(Panel.Controls.Cast(Of Control).Last, {EventArgs.Empty})
+                                   MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()
+                               End Sub},
+                {"xEBD390010", Sub(Screen)
+                                   CType(CType(Find(Screen, "InfoPropertyGrid"), PropertyGrid).SelectedObject, MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_MenuVisualBotonInfo).Nombre = "Pedidos de " & Menus.Dequeue()
+                                   CType(Find(Screen, "OkSimpleButton"), Button).PerformClick()
+                               End Sub}}
+            Dim Saved As String = "Botones del menu visual guardados correctamente."
+            Assert.Equal({"xEBD350010", "xEBD380010", "xEBD390010", Saved, "xEBD380010", "xEBD390010", Saved},
+                         MainProgramTests.ScreensOpenedBy(Main, Sub() EBookProgramTests.PerformOption(Main, "XEBD350010"), Answers))
+            Assert.Equal({"Menú de COMPRAS", "Menú de VENTAS"}, Listed)
+
+            Dim MenuId As Integer = MainProgramTests.NewMenuOption("Menú de compras", "MENUVISUAL", CInt(New CLS_MenuVisualBAL().GetSimpleHelpTable().Select("Clave = 'COMPRAS'").Single()("Id")))
+            Call New MINETRA.WinForms.Welravia.CLS_EXEC_MENU_OPTIONS With {.ParentForm = Main}.ExecuteOptionMenu(New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MENU_FILE().GetMenuOption(MenuId), 1, 0)
+            Dim Menu As Form = Main.MdiChildren.Single()
+            Assert.Equal("Menú de COMPRAS", Menu.Text)
+            Dim Shown As Control = Find(Menu, "MenuPanelControl")
+            Assert.Equal(New Drawing.Size(40, 30), Shown.BackgroundImage.Size)
+            Assert.Equal({"Pedidos de COMPRAS"}, Shown.Controls.Cast(Of Control).Select(Function(c) c.Text))
+        End Using
+    End Sub
+
 End Class

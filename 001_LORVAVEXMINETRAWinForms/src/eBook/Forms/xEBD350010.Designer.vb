@@ -24,16 +24,18 @@ Partial Class xEBD350010
         Me.RibbonPageGroup1 = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
         Me.AddBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
         Me.EditBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
+        Me.SaveBarButtonItem = New DevExpress.XtraBars.BarButtonItem()
         Me.MenusGridControl = New DevExpress.XtraGrid.GridControl()
         Me.MenusGridView = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.MenuPropertyGrid = New System.Windows.Forms.PropertyGrid()
         CType(Me.RibbonControl, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ClientPanel.SuspendLayout()
         Me.SuspendLayout()
         '
         'RibbonControl
         '
-        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.AddBarButtonItem, Me.EditBarButtonItem})
-        Me.RibbonControl.MaxItemId = 22
+        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.AddBarButtonItem, Me.EditBarButtonItem, Me.SaveBarButtonItem})
+        Me.RibbonControl.MaxItemId = 23
         Me.RibbonControl.Pages.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPage() {Me.RibbonPage1})
         '
         'RibbonPage1
@@ -46,6 +48,7 @@ Partial Class xEBD350010
         '
         Me.RibbonPageGroup1.ItemLinks.Add(Me.AddBarButtonItem)
         Me.RibbonPageGroup1.ItemLinks.Add(Me.EditBarButtonItem)
+        Me.RibbonPageGroup1.ItemLinks.Add(Me.SaveBarButtonItem)
         Me.RibbonPageGroup1.Name = "RibbonPageGroup1"
         Me.RibbonPageGroup1.Text = "General"
         '
@@ -60,6 +63,12 @@ Partial Class xEBD350010
         Me.EditBarButtonItem.Caption = "Editar"
         Me.EditBarButtonItem.Id = 21
         Me.EditBarButtonItem.Name = "EditBarButtonItem"
+        '
+        'SaveBarButtonItem
+        '
+        Me.SaveBarButtonItem.Caption = "Guardar"
+        Me.SaveBarButtonItem.Id = 22
+        Me.SaveBarButtonItem.Name = "SaveBarButtonItem"
         '
         'MenusGridControl
         '
@@ -77,6 +86,15 @@ Partial Class xEBD350010
         Me.MenusGridView.OptionsBehavior.Editable = False
         Me.MenusGridView.OptionsView.ShowGroupPanel = False
         '
+        'MenuPropertyGrid
+        '
+        Me.MenuPropertyGrid.Name = "MenuPropertyGrid"
+        Me.MenuPropertyGrid.Dock = System.Windows.Forms.DockStyle.Right
+        Me.MenuPropertyGrid.Size = New System.Drawing.Size(300, 285)
+        Me.MenuPropertyGrid.ToolbarVisible = False
+        Me.MenuPropertyGrid.TabIndex = 1
+        Me.ClientPanel.Controls.Add(Me.MenuPropertyGrid)
+        '
         'xEBD350010
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -93,7 +111,9 @@ Partial Class xEBD350010
     Friend WithEvents RibbonPageGroup1 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
     Friend WithEvents AddBarButtonItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents EditBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents SaveBarButtonItem As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents MenusGridControl As DevExpress.XtraGrid.GridControl
     Friend WithEvents MenusGridView As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents MenuPropertyGrid As System.Windows.Forms.PropertyGrid
 End Class
 End Namespace

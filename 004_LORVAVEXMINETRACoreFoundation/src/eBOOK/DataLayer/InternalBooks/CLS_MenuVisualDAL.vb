@@ -1,3 +1,4 @@
+Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 
 Namespace eBOOK.DataLayer.InternalBooks
@@ -25,6 +26,24 @@ Namespace eBOOK.DataLayer.InternalBooks
                 .Nombre = Text(Row, CLS_MenuVisualInfo.FieldName.Nombre),
                 .Descripcion = Text(Row, CLS_MenuVisualInfo.FieldName.Descripcion),
                 .NombreImagen = Text(Row, CLS_MenuVisualInfo.FieldName.NombreImagen)}
+        End Function
+
+        Private Function GetFieldValues(ByVal Info As CLS_MenuVisualInfo) As List(Of CLS_FieldValues)
+            With Info
+                Return New List(Of CLS_FieldValues) From {
+                    New CLS_FieldValues(CLS_MenuVisualInfo.FieldName.Clave, .Clave, ModEnums.FieldType.Clave),
+                    New CLS_FieldValues(CLS_MenuVisualInfo.FieldName.Nombre, .Nombre, ModEnums.FieldType.Texto),
+                    New CLS_FieldValues(CLS_MenuVisualInfo.FieldName.Descripcion, .Descripcion, ModEnums.FieldType.Texto),
+                    New CLS_FieldValues(CLS_MenuVisualInfo.FieldName.NombreImagen, .NombreImagen, ModEnums.FieldType.Texto)}
+            End With
+        End Function
+
+        Public Function Insert(ByVal Info As CLS_MenuVisualInfo) As Integer
+            Return Functions.InsertinBook(BookName, GetFieldValues(Info), Nothing, ConnectionString)
+        End Function
+
+        Public Function Update(ByVal Info As CLS_MenuVisualInfo) As Integer
+            Return Functions.UpdateinBook(BookName, GetFieldValues(Info), Nothing, Info.Id, ConnectionString)
         End Function
 
         Public Function GetSimpleHelpTable() As DataTable

@@ -27,6 +27,23 @@ Namespace eBook.BusinessLayer.InternalBooks
         End Function
 
         ''' <summary>
+        ''' Saves the menu's header (a new one when Id is 0, whose Id it then holds) and returns its
+        ''' Id. When NombreImagen names a picture file, the picture goes to the file field and the
+        ''' header keeps the file's name.
+        ''' </summary>
+        Public Function Save(ByVal Info As CLS_MenuVisualInfo) As Integer
+            Dim Picture As String = Info.NombreImagen
+            If IO.File.Exists(Picture) Then Info.NombreImagen = IO.Path.GetFileName(Picture)
+            If Info.Id <= 0 Then
+                Info.Id = m_DAL.Insert(Info)
+            Else
+                m_DAL.Update(Info)
+            End If
+            If IO.File.Exists(Picture) Then Call New CLS_FileFieldAttachmentBAL().UploadFile(GetBookId(), "E", Info.Id, CLS_MenuVisualInfo.FieldName.NombreImagen, PROCNASA.GLOBAL.gUsuario.Iniciales, Picture)
+            Return Info.Id
+        End Function
+
+        ''' <summary>
         ''' The buttons placed on the menu.
         ''' </summary>
         Public Function GetBotones(ByVal IdMenuVisual As Integer) As List(Of CLS_MenuVisualBotonInfo)
@@ -37,9 +54,13 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' The background image stored in the file field of the menu; Nothing when it has none.
         ''' </summary>
         Public Function GetImagenFondo(ByVal IdMenuVisual As Integer) As Byte()
+            Return New CLS_FileFieldAttachmentBAL().GetFileData(GetBookId(), "E", IdMenuVisual, CLS_MenuVisualInfo.FieldName.NombreImagen)
+        End Function
+
+        Private Function GetBookId() As Integer
             Dim BookId As Integer = New eBOOK.BusinessLayer.CLS_Book().GetId(m_BookName)
             If BookId <= 0 Then Throw New Exception(String.Format("No pude encontrar el id del book {0}", m_BookName))
-            Return New CLS_FileFieldAttachmentBAL().GetFileData(BookId, "E", IdMenuVisual, CLS_MenuVisualInfo.FieldName.NombreImagen)
+            Return BookId
         End Function
 
         Public Function GetTemplateFieldCollection() As CLS_Template_Field_Collection
