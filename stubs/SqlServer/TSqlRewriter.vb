@@ -2,7 +2,8 @@
 ' TOP n, ISNULL, GETDATE, LEN, CHARINDEX, CONVERT/CAST, + on strings, [brackets], dbo. and db..table,
 ' IDENTITY columns, @@IDENTITY, SCOPE_IDENTITY(), @@ROWCOUNT, the T-SQL column types with COLLATE,
 ' SELECT @v = ..., table hints, LIKE '[a-c]%' classes, table variables and table-valued functions in FROM,
-' FULL OUTER JOIN of a table, INFORMATION_SCHEMA and sysobjects/syscolumns look-ups.
+' FULL OUTER JOIN of a table, INFORMATION_SCHEMA and sysobjects/syscolumns look-ups, a bare * after other select-list
+' items, four-part names on this server.
 ' What it does not know stays as written, so that MariaDB answers it with an error.
 Imports System.Globalization
 
@@ -39,6 +40,11 @@ Friend Class TSqlRewriter
             Dim nxt = If(i + 1 < src.Count, src(i + 1), Nothing)
             Dim prev = If(out.Count > 0, out(out.Count - 1), Nothing)
             If t.IsName() AndAlso String.Equals(t.Value, "dbo", StringComparison.OrdinalIgnoreCase) AndAlso nxt IsNot Nothing AndAlso nxt.IsP(".") Then
+                i += 2 : Continue While
+            End If
+            If t.IsName() AndAlso Not (prev IsNot Nothing AndAlso prev.IsP(".")) AndAlso NameDots(src, i) = 3 Then
+                ' [server].[db].[schema].[table]: on this server itself, [db].[schema].[table]; there are no linked servers.
+                If Not IsOwnServer(t.Value) Then Throw New TSqlException(7202, String.Format("Could not find server '{0}' in sys.servers.", t.Value))
                 i += 2 : Continue While
             End If
             If t.IsP(".") AndAlso nxt IsNot Nothing AndAlso nxt.IsP(".") Then
@@ -90,12 +96,51 @@ Friend Class TSqlRewriter
             End If
             out.Add(t) : i += 1
         End While
+        StarAfterItems(out)
         TopToLimit(out)
         SelectAssignments(out)
         Concatenations(out)
         FullJoin(out)
         Return out
     End Function
+
+    ''' <summary>SELECT a, * FROM t x JOIN u ...: MariaDB takes a bare * only first in the select list; after other
+    ''' items it becomes what it stands for there: x.*, u.* (each table source by its alias, or else its name).</summary>
+    Private Sub StarAfterItems(list As List(Of Tok))
+        Dim star = -1, depth = 0
+        For i = 1 To list.Count - 1
+            If list(i).IsP("(") Then depth += 1
+            If list(i).IsP(")") Then depth -= 1
+            If depth = 0 AndAlso list(i).IsP("*") AndAlso list(i - 1).IsP(",") Then star = i : Exit For
+        Next
+        Dim from = If(star < 0, -1, FindTop(list, star, "FROM"))
+        If from < 0 Then Return
+        Dim sources As New List(Of Tok)
+        Dim clauses = {"WHERE", "GROUP", "ORDER", "HAVING", "UNION", "EXCEPT", "INTERSECT", "FOR"}
+        Dim k = from + 1
+        While k < list.Count
+            Dim first = k
+            If list(k).IsP("(") Then k = Closing(list, k)
+            While k + 2 < list.Count AndAlso list(k + 1).IsP(".") : k += 2 : End While
+            Dim source = list.GetRange(first, k + 1 - first)
+            k += 1
+            If k < list.Count AndAlso list(k).IsWord("AS") Then k += 1
+            If k < list.Count AndAlso (list(k).Kind = TK.Ident OrElse (list(k).Kind = TK.Word AndAlso Not IsClauseWord(list(k).Value))) Then source = list.GetRange(k, 1)
+            If sources.Count > 0 Then sources.Add(MkPunct(","))
+            sources.AddRange(source) : sources.Add(MkPunct(".")) : sources.Add(MkPunct("*"))
+            ' The next source follows a comma or JOIN of this FROM, before the clauses after it.
+            Dim d = 0
+            While k < list.Count AndAlso Not (d = 0 AndAlso (list(k).IsP(",") OrElse list(k).IsWord("JOIN") OrElse list(k).IsWord(clauses)))
+                If list(k).IsP("(") Then d += 1
+                If list(k).IsP(")") Then d -= 1
+                k += 1
+            End While
+            If k >= list.Count OrElse list(k).IsWord(clauses) Then Exit While
+            k += 1
+        End While
+        list.RemoveAt(star)
+        list.InsertRange(star, sources)
+    End Sub
 
     ''' <summary>MariaDB has no FULL [OUTER] JOIN. SELECT ... FROM t a FULL JOIN u b ON c [joins] [WHERE w] becomes
     ''' the rows of the LEFT JOIN, then (UNION ALL) those of the RIGHT JOIN whose u row matches no t row:
@@ -181,6 +226,24 @@ Friend Class TSqlRewriter
         If t.Value.Contains(".") AndAlso t.Value.Split(":"c).Length = 3 Then Return t
         If Not Date.TryParseExact(text, formats, CultureInfo.InvariantCulture, DateTimeStyles.None, value) Then Return t
         Return MkStr(value.ToString(If(text.Contains(":"), "yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd"), CultureInfo.InvariantCulture))
+    End Function
+
+    ''' <summary>The dots of the dotted name at i: 3 for a four-part name server.db.schema.table (or server.db..table).</summary>
+    Private Shared Function NameDots(src As List(Of Tok), i As Integer) As Integer
+        Dim dots = 0, k = i + 1
+        While k < src.Count AndAlso src(k).IsP(".")
+            dots += 1
+            k += If(k + 1 < src.Count AndAlso src(k + 1).IsName(), 2, 1)
+        End While
+        Return dots
+    End Function
+
+    ''' <summary>Whether a four-part name's server is the stand-in itself, as SQL Server resolves its own name: this
+    ''' machine or a local address, with the stand-in's port when one is given (127.0.0.1,14330, as the settings write it).</summary>
+    Private Shared Function IsOwnServer(name As String) As Boolean
+        Dim parts = name.Split(","c)
+        If parts.Length > 2 OrElse (parts.Length = 2 AndAlso parts(1).Trim() <> Port.ToString(CultureInfo.InvariantCulture)) Then Return False
+        Return {"127.0.0.1", "localhost", ".", "(local)", Environment.MachineName}.Contains(parts(0).Trim(), StringComparer.OrdinalIgnoreCase)
     End Function
 
     Private Function IsHints(src As List(Of Tok), open As Integer) As Boolean
@@ -417,6 +480,7 @@ Friend Class TSqlRewriter
             Case "QUOTENAME" : Return Tokenize("CONCAT('[', REPLACE(" & Join(r(0)) & ", ']', ']]'), ']')")
             Case "HOST_NAME" : Return {MkStr(ctx.HostName)}.ToList()
             Case "SERVERPROPERTY"
+                If Join(args(0)).ToUpperInvariant() = "'INSTANCEDEFAULTDATAPATH'" Then Return Tokenize("@@datadir")
                 If Not {"'SERVERNAME'", "'MACHINENAME'"}.Contains(Join(args(0)).ToUpperInvariant()) Then Throw TSqlException.Unsupported("SERVERPROPERTY(" & Join(args(0)) & ")")
                 Return Tokenize("@@hostname")
             Case "CHAR", "NCHAR"
