@@ -23,8 +23,8 @@ End Class
 
 ''' <summary>
 ''' Jobs of eBOOK.exe (003) on a new project, each run from its option code through 003's
-''' MenuOptions with the settings and the user as "eBOOK.exe ANA CLAVE1" sets them, each with
-''' two items.
+''' MenuOptions with the settings and the user as "eBOOK.exe ANA CLAVE1" sets them: agendas,
+''' calendars, signature cycles and visual menus, each with two items.
 ''' </summary>
 Public Class EBookJobsTests
     Inherits KeepsSettingsAndUser
@@ -36,6 +36,21 @@ Public Class EBookJobsTests
         [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")
     End Sub
 
+    ''' <summary>Raises Activated on a screen that loads then, as a desktop does when it shows it (Xvfb activates no window).</summary>
+    Private Shared Sub Activate(ByVal Screen As Form)
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Screen, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>A book of the project with header fields (name and type), made by the suite's CLS_Book; returns its id.</summary>
+    Private Shared Function NewBook(ByVal Name As String, ParamArray Fields() As (Name As String, Type As String)) As Integer
+        Dim Template As New CLS_Template_Field_Collection
+        For Each Field In Fields
+            Template.Add(New CLS_Template_Fields With {.FieldName = Field.Name, .Description = Field.Name, .FieldType = Field.Type, .SectionType = "E"c, .Length = 50, .Width = 112})
+        Next
+        Return New CLS_Book().CreateBook(New CLS_BookStructure("Minetra", New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Name = Name, .HeaderTableName = Name, .Description = Name},
+                                                               Name, New CLS_Template With {.Description = Name, .Fields = Template}))
+    End Function
+
     ''' <summary>
     ''' J39: two signature cycles added on a book of purchase orders through XEBD270010 (its book
     ''' chosen with F4); the menu option CICLOFIRMAS of one opens its menu (xEBD430010), whose
@@ -45,13 +60,7 @@ Public Class EBookJobsTests
     Public Sub SignatureCycles_TwoOnABook_GeneralSignaturesListItsDocuments()
         Using Main As New Form With {.IsMdiContainer = True}
             Main.Show()
-            Dim Fields As New CLS_Template_Field_Collection
-            For Each Name As String In {"Folio", "Proveedor"}
-                Fields.Add(New CLS_Template_Fields With {.FieldName = Name, .Description = Name, .FieldType = "TEXTO", .SectionType = "E"c, .Length = 50, .Width = 112})
-            Next
-            Dim BookId As Integer = New CLS_Book().CreateBook(New CLS_BookStructure("Minetra",
-                New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Name = "OrdenesCompra", .HeaderTableName = "OrdenesCompra", .Description = "Órdenes de compra"},
-                "Órdenes de compra", New CLS_Template With {.Description = "OrdenesCompra", .Fields = Fields}))
+            Dim BookId As Integer = NewBook("OrdenesCompra", ("Folio", "TEXTO"), ("Proveedor", "TEXTO"))
             For Each Folio As String In {"OC-1", "OC-2"}
                 MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook(BookId, New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
                     New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Folio", Folio, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
@@ -74,7 +83,7 @@ Public Class EBookJobsTests
                                End Sub},
                 {"xEBA210010", Sub(Screen)
                                    Dim Books = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Find(Screen, "SelectBookXtraUserControl1"), "BooksGridView")
-                                   Books.FocusedRowHandle = Books.LocateByValue("des_bloq", "OrdenesCompra")
+                                   Books.FocusedRowHandle = Enumerable.Range(0, Books.RowCount).Single(Function(Row) CStr(Books.GetRowCellValue(Row, "des_bloq")).Trim = "OrdenesCompra")
                                    Screen.DialogResult = DialogResult.OK
                                End Sub}}
             Assert.Equal({"xEBD260010", "xEBD270010", "xEBA210010", "xEBD270010", "xEBA210010"},
@@ -98,8 +107,8 @@ Public Class EBookJobsTests
                 End Sub,
                 New Dictionary(Of String, Action(Of Form)) From {
                 {"xEBC560013", Sub(Screen)
-                                   ' The subset reads its rows in the background once activated (Xvfb activates no window).
-                                   GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Screen, {EventArgs.Empty})
+                                   ' The subset reads its rows in the background once activated.
+                                   Activate(Screen)
                                    Dim Grid = CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl)
                                    Dim Deadline As Date = Now.AddSeconds(20)
                                    While Grid.DataSource Is Nothing AndAlso Now < Deadline
@@ -167,6 +176,107 @@ Public Class EBookJobsTests
             Dim Shown As Control = Find(Menu, "MenuPanelControl")
             Assert.Equal(New Drawing.Size(40, 30), Shown.BackgroundImage.Size)
             Assert.Equal({"Pedidos de COMPRAS"}, Shown.Controls.Cast(Of Control).Select(Function(c) c.Text))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' J36: two agendas added on ABI's list (xSCC120010 → Agregar → xSCC110010) are listed there
+    ''' with the system's agenda, and the activity agenda XAGENDA (xSCC130011) opens on all three.
+    ''' </summary>
+    <Fact>
+    Public Sub Agendas_TwoAdded_AreListedAndTheActivityAgendaShowsThem()
+        Using Main As New Form With {.IsMdiContainer = True}
+            Main.Show()
+            Dim BookId As Integer = New CLS_Book().GetId("Agenda_Sistema")
+            Dim Codes As New Queue(Of String)({"VENTAS", "COBRANZA"})
+            Dim Resources As New List(Of String)
+            Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+                {"xSCC110010", Sub(Dialog)
+                                   Dim Info = CType(CType(Find(Dialog, "InfoPropertyGrid"), PropertyGrid).SelectedObject, MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo)
+                                   Info.Code = Codes.Dequeue()
+                                   Info.Name = "Agenda de " & Info.Code
+                                   Info.BookId = BookId
+                                   CType(Find(Dialog, "OkSimpleButton"), Button).PerformClick()
+                               End Sub},
+                {"xSCC130011", Sub(Agenda)
+                                   Dim Listed = CType(Find(Agenda, "ResourcesCheckedListBoxControl"), DevExpress.XtraEditors.CheckedListBoxControl).Items
+                                   Resources.AddRange(Listed.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem).Select(Function(i) CType(i.Value, DevExpress.XtraScheduler.UI.ResourceCheckedListBoxItem).Resource.Caption))
+                                   Agenda.Close()
+                               End Sub}}
+            EBookProgramTests.PerformOption(Main, "ABI")
+            Dim Screen As Form = Main.MdiChildren.Single()
+            Dim Add = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "AddBarButtonItem")
+            Assert.Equal({"xSCC110010", "xSCC110010"}, MainProgramTests.ScreensOpenedBy(Main, Sub()
+                                                                                             Add.PerformClick()
+                                                                                             Add.PerformClick()
+                                                                                         End Sub, Answers))
+            Dim Rows = CType(CType(Find(Screen, "SchedulesGridControl"), DevExpress.XtraGrid.GridControl).DataSource, IEnumerable(Of MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo))
+            Assert.Equal({"Agenda de COBRANZA", "Agenda del Sistema", "Agenda de VENTAS"}, Rows.Select(Function(r) r.Name))
+
+            Assert.Equal({"xSCC130011"}, MainProgramTests.ScreensOpenedBy(Main, Sub() EBookProgramTests.PerformOption(Main, "XAGENDA"), Answers))
+            Assert.Equal({"Agenda del Sistema", "Agenda de VENTAS", "Agenda de COBRANZA"}, Resources)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' J36: two calendars made on FB (xEBD600010 → Agregar → the wizard xEBD620010: code, name and
+    ''' the book of appointments, then Next to Finish) are saved with their layout and listed;
+    ''' Ejecutar runs the first (xEBD610010).
+    ''' </summary>
+    <Fact>
+    Public Sub Calendars_TwoMadeWithTheWizard_AreSavedAndListed()
+        Using Main As New Form With {.IsMdiContainer = True}
+            Main.Show()
+            NewBook("Citas", ("Folio", "NUMERO"), ("Asunto", "TEXTO"), ("Inicio", "FECHA"), ("Fin", "FECHA"))
+            Dim Codes As New Queue(Of String)({"CITAS", "ENTREGAS"})
+            Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+                {"xEBD620010", Sub(Wizard)
+                                   Activate(Wizard)
+                                   Find(Wizard, "CodeTextEdit").Text = Codes.Peek
+                                   Find(Wizard, "NameTextEdit").Text = "Calendario de " & Codes.Dequeue()
+                                   ' The activities: the book of appointments, and its fields for the four that a calendar
+                                   ' needs. The stand-in's lookups over one list share the choice, so the statuses, labels and
+                                   ' resources take the same book: their ids and names are mapped too.
+                                   Dim Books = CType(Find(Wizard, "AptBookNameLookUpEdit"), DevExpress.XtraEditors.LookUpEdit)
+                                   Books.SelectedIndex = Books.Items.Cast(Of Object).Select(Function(i) Books.GetItemText(i).Trim).ToList.IndexOf("Citas")
+                                   For Each Grid As String In {"AptGridControl", "StaGridControl", "LblGridControl", "ResGridControl", "ResStaGridControl"}
+                                       For Each Row As DataRow In CType(CType(Find(Wizard, Grid), DevExpress.XtraGrid.GridControl).DataSource, DataTable).Rows
+                                           Dim Field As String = {"AppointmentId:Folio", "Id:Folio", "Subject:Asunto", "DisplayName:Asunto", "Start:Inicio", "End:Fin"}.FirstOrDefault(Function(f) f.StartsWith(CStr(Row("PropertyName")) & ":"))
+                                           If Field IsNot Nothing Then Row("FieldName") = Field.Split(":"c)(1)
+                                       Next
+                                   Next
+                                   Dim Steps = MainWindowTests.Member(Of DevExpress.XtraWizard.WizardControl)(Wizard, "WizardControl1")
+                                   For Page As Integer = 1 To 20
+                                       If Wizard.DialogResult = DialogResult.OK Then Exit For
+                                       Steps.SetNextPage()
+                                   Next
+                                   If Wizard.DialogResult <> DialogResult.OK Then Wizard.Close()
+                               End Sub}}
+            EBookProgramTests.PerformOption(Main, "FB")
+            Dim Screen As Form = Main.MdiChildren.Single()
+            Dim Add = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "AgregarBarButtonItem")
+            Dim Saved As String = "Configuración guardada correctamente."
+            Assert.Equal({"xEBD620010", Saved, "xEBD620010", Saved}, MainProgramTests.ScreensOpenedBy(Main, Sub()
+                                                                                                          Add.PerformClick()
+                                                                                                          Add.PerformClick()
+                                                                                                      End Sub, Answers))
+            Dim Rows = CType(CType(Find(Screen, "SchedulesGridControl"), DevExpress.XtraGrid.GridControl).DataSource, DataTable)
+            Assert.Equal({"Calendario de CITAS", "Calendario de ENTREGAS"}, Rows.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Name")).Trim))
+
+            ' Ejecutar runs the focused one (the first) on its saved layout.
+            Dim Shown As Integer
+            Assert.Equal({"xEBD610010"}, MainProgramTests.ScreensOpenedBy(Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "EjecutarBarButtonItem").PerformClick(),
+                New Dictionary(Of String, Action(Of Form)) From {
+                {"xEBD610010", Sub(Calendar)
+                                   Activate(Calendar)
+                                   Dim Until As Date = Now.AddSeconds(2)
+                                   While Now < Until
+                                       Application.DoEvents()
+                                   End While
+                                   Shown = CType(Find(Calendar, "CtrL_ScheduleViewer1"), MINETRA.WinForms.eBOOK.Controls.CTRL_ScheduleViewer).ScheduleId
+                                   Calendar.Close()
+                               End Sub}}))
+            Assert.Equal(CInt(Rows.Rows(0)("NUM_DOC")), Shown)
         End Using
     End Sub
 

@@ -10,7 +10,7 @@ Public Class xSCC110010
     Public Property ScheduleConfigInfo As CLS_ScheduleConfigInfo
 
     Private Sub xSCC110010_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        If ScheduleConfigInfo Is Nothing Then ScheduleConfigInfo = New CLS_ScheduleConfigInfo
+        If ScheduleConfigInfo Is Nothing Then ScheduleConfigInfo = New CLS_ScheduleConfigInfo With {.EsAvanzada = "N"}
         InfoPropertyGrid.SelectedObject = ScheduleConfigInfo
     End Sub
 

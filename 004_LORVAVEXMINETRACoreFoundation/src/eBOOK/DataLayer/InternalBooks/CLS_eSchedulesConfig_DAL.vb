@@ -185,7 +185,7 @@ Namespace eBOOK.DataLayer.InternalBooks
         End Function
 
         Public Function GetSimpleHelpTable() As DataTable
-            Return Query(String.Format("select NUM_DOC as Id, Code, Name, Description from [{0}] where NUM_DOC > 0 order by Code", HeaderTableName()))
+            Return Query(String.Format("select NUM_DOC, Code, Name, Description, StartDateType, EndDateType from [{0}] where NUM_DOC > 0 order by Code", HeaderTableName()))
         End Function
 
         ''' <summary>
