@@ -5,6 +5,7 @@ Imports System.Data.SqlClient
 ''' Typed data set of the ribbon shortcut tree edited by Welravia.Forms.xESC300011. It holds the one
 ''' table dbRibbonConfiguration, with the columns of CLS_RibbonConfigurationInfo.FieldName. Id is the
 ''' identity of the table: new rows get negative temporary ids until the adapter writes them.
+''' ParentId is 0 (a page) unless set.
 ''' </summary>
 <System.ComponentModel.DesignerCategory("code")>
 <Serializable()>
@@ -36,7 +37,7 @@ Partial Public Class dbFACTURaNTsminetraDataSet
             id.AutoIncrement = True
             id.AutoIncrementSeed = -1
             id.AutoIncrementStep = -1
-            Me.Columns.Add("ParentId", GetType(Integer))
+            Me.Columns.Add("ParentId", GetType(Integer)).DefaultValue = 0
             Me.Columns.Add("Description", GetType(String))
             Me.Columns.Add("MenuOptionId", GetType(Integer))
             Me.Columns.Add("Order", GetType(Integer))
