@@ -190,7 +190,7 @@ End Class
 
 ''' <summary>
 ''' Pick several rows of a list of up to four columns. Seleccion comes in as the filter and goes
-''' out as the values of Campo1 of the rows checked, separated by commas.
+''' out as the values of Campo1 of the rows checked, separated by semicolons.
 ''' </summary>
 Public Class ayudaMultiplex
     Inherits FRM_Lookup
@@ -228,7 +228,7 @@ Public Class ayudaMultiplex
                 If CBool(If(row.Cells(0).Value, False)) Then values.Add(CType(row.DataBoundItem, DataRowView).Row(Campo1).ToString.Trim)
             Next
         End If
-        Seleccion = String.Join(",", values)
+        Seleccion = String.Join(";", values)
         MyBase.OnFormClosing(e)
     End Sub
 End Class
