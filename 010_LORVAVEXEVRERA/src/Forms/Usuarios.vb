@@ -89,10 +89,12 @@ Public Class ChPass
         AcceptButton = btnAceptar
         AddHandler btnAceptar.Click, Sub() Cambiar()
     End Sub
-    ''' <param name="Owner">The form that opened it.</param>
-    Public Sub New(ByVal Usuario As CLS_USUARIO, ByVal Owner As Object)
+    ''' <param name="formPermisivos">The screen of the user's permissions, opened by the Permisos button.</param>
+    Public Sub New(ByVal Usuario As CLS_USUARIO, ByVal formPermisivos As Object)
         Me.New(Usuario)
-        Me.Owner = TryCast(Owner, Form)
+        Dim btnPermisos As New Button With {.Text = "&Permisos", .Dock = DockStyle.Bottom}
+        Controls.Add(btnPermisos)
+        AddHandler btnPermisos.Click, Sub() CType(formPermisivos, Form).ShowDialog(Me)
     End Sub
 
     Private Sub Cambiar()
