@@ -1069,7 +1069,7 @@ Public Class xESM100010
             CLS_VAL_LOGIN.UserExits(gUsuario, CONFIG.CONN_STRING_PASS)
 
             Dim Proy As New CLS_Project()
-            Dim NewConfg As CLS_Config99 = Proy.GetConnectionStringsObject(SelectedProject)
+            Dim NewConfg As CLS_Config99 = Proy.ReadAndGetConnectionStringsObject(SelectedProject)
             Dim PerimitionBAL As New CLS_ProjectPermit()
 
             If PerimitionBAL.UserHasPermitionToProject(gUsuario.Iniciales, SelectedProject.Id) = False Then
