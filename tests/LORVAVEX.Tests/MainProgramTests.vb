@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports System.Runtime.ExceptionServices
 Imports System.Windows.Forms
 Imports LORVAVEX.EVRERA
 Imports LORVAVEX.EVRERA.BusinessLayer
@@ -163,20 +164,35 @@ Public Class MainProgramTests
 
     ''' <summary>
     ''' Runs Action on the main window; returns the screens that it opened (each closed once seen, a
-    ''' message box by its text). On the login, ANA signs in.
+    ''' message box by its text). On the login, ANA signs in; a screen named in Answers is handed to
+    ''' its answer instead (run outside the watch, so that the dialogs it opens are seen too); an answer
+    ''' that fails closes its screen, and its failure is thrown once Action is done.
     ''' </summary>
-    Friend Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Action As Action) As List(Of String)
+    Friend Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Action As Action, Optional ByVal Answers As Dictionary(Of String, Action(Of Form)) = Nothing) As List(Of String)
         Dim Opened As New List(Of String)
+        Dim Answered As New List(Of Form)
+        Dim Failure As ExceptionDispatchInfo = Nothing
         Dim Children As Form() = Main.MdiChildren
         Using Closer As New Timer With {.Interval = 300}
             AddHandler Closer.Tick, Sub()
-                                        For Each Screen As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot Main AndAlso f.Modal).ToList
+                                        For Each Screen As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot Main AndAlso f.Modal AndAlso Not Answered.Contains(f)).ToList
                                             Dim Text = Screen.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(Screen)
                                             Opened.Add(If(Text Is Nothing, Screen.GetType.Name, CStr(Text)))
                                             If Screen.GetType.Name = "xLogin" Then
                                                 Find(Screen, "txtLogin").Text = "ANA"
                                                 Find(Screen, "txtPass").Text = "CLAVE1"
                                                 CType(Find(Screen, "btnAceptar"), Button).PerformClick()
+                                            ElseIf Answers IsNot Nothing AndAlso Answers.ContainsKey(Screen.GetType.Name) Then
+                                                Answered.Add(Screen)
+                                                Dim Answer As Action(Of Form) = Answers(Screen.GetType.Name)
+                                                Screen.BeginInvoke(New Action(Sub()
+                                                                                  Try
+                                                                                      Answer(Screen)
+                                                                                  Catch ex As Exception
+                                                                                      Failure = If(Failure, ExceptionDispatchInfo.Capture(ex))
+                                                                                      Screen.Close()
+                                                                                  End Try
+                                                                              End Sub))
                                             Else
                                                 Screen.Close()
                                             End If
@@ -186,6 +202,7 @@ Public Class MainProgramTests
             Action()
             Application.DoEvents()
         End Using
+        Failure?.Throw()
         For Each Child As Form In Main.MdiChildren.Except(Children)
             Opened.Add(Child.GetType.Name)
             Child.Dispose()
@@ -194,8 +211,8 @@ Public Class MainProgramTests
     End Function
 
     ''' <summary>Presses Key on the main window (no MDI child open); returns the screens it opened, each once.</summary>
-    Friend Shared Function Press(ByVal Main As Form, ByVal Key As Keys) As List(Of String)
-        Return ScreensOpenedBy(Main, Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, New Object() {New KeyEventArgs(Key)})).Distinct.ToList
+    Friend Shared Function Press(ByVal Main As Form, ByVal Key As Keys, Optional ByVal Answers As Dictionary(Of String, Action(Of Form)) = Nothing) As List(Of String)
+        Return ScreensOpenedBy(Main, Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, New Object() {New KeyEventArgs(Key)}), Answers).Distinct.ToList
     End Function
 
     ''' <summary>Clicks a link as DevExpress does: the sender is the ribbon's manager, whose PressedLink is the link.</summary>
