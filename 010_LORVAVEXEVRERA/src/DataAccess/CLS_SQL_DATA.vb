@@ -67,8 +67,15 @@ Public Class CLS_SQL_DATA
     End Sub
     Public Sub SetDataAdapter_(ByVal Sql As String, ByVal Connection As SqlConnection)
         m_DataAdapter = New SqlDataAdapter(Sql, Connection)
-        ' The builder writes the insert, update and delete commands when Update first needs them.
         m_CommandBuilder = New SqlCommandBuilder(m_DataAdapter)
+        ' The adapter holds the builder's commands, which callers read and rewrite; those that the
+        ' SELECT gives no base for (no single table, no key) stay Nothing.
+        Try
+            m_DataAdapter.InsertCommand = m_CommandBuilder.GetInsertCommand
+            m_DataAdapter.UpdateCommand = m_CommandBuilder.GetUpdateCommand
+            m_DataAdapter.DeleteCommand = m_CommandBuilder.GetDeleteCommand
+        Catch NoCommands As Exception
+        End Try
     End Sub
 
 End Class
