@@ -21,7 +21,7 @@ Partial Public Class xEBC110014
     ''' <summary>
     ''' An SQL condition ANDed into document lookups and handed to the search and import forms.
     ''' </summary>
-    Protected PredefinedFilter As String
+    Protected PredefinedFilter As String = ""
     Protected BitacoraBAL As LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
     ''' <summary>
     ''' When empty, the help lookup uses its default connection.
