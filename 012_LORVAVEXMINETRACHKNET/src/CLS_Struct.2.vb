@@ -353,6 +353,24 @@ Partial Public Class CLS_Struct
                             row = dtESTRUCTURA_.NewRow()
                             row(0) = "ID_CONF" : row(1) = "int" : row(2) = " NULL" : row(3) = "" : row(4) = ""
                             dtESTRUCTURA_.Rows.Add(row)
+                            row = dtESTRUCTURA_.NewRow()
+                            row(0) = "HELPID" : row(1) = "int" : row(2) = " NULL" : row(3) = "" : row(4) = ""
+                            dtESTRUCTURA_.Rows.Add(row)
+                            row = dtESTRUCTURA_.NewRow()
+                            row(0) = "ENVIRONMENTVARIABLE" : row(1) = "int" : row(2) = " NULL" : row(3) = "" : row(4) = ""
+                            dtESTRUCTURA_.Rows.Add(row)
+                            row = dtESTRUCTURA_.NewRow()
+                            row(0) = "Obligatorio" : row(1) = "bit" : row(2) = " NULL" : row(3) = "" : row(4) = ""
+                            dtESTRUCTURA_.Rows.Add(row)
+                            row = dtESTRUCTURA_.NewRow()
+                            row(0) = "SoloLectura" : row(1) = "bit" : row(2) = " NULL" : row(3) = "" : row(4) = ""
+                            dtESTRUCTURA_.Rows.Add(row)
+                            row = dtESTRUCTURA_.NewRow()
+                            row(0) = "FiltroPadre" : row(1) = "nvarchar" : row(2) = " (50) COLLATE SQL_Latin1_General_CP1_CI_AS NULL" : row(3) = "" : row(4) = ""
+                            dtESTRUCTURA_.Rows.Add(row)
+                            row = dtESTRUCTURA_.NewRow()
+                            row(0) = "AyudaMultiple" : row(1) = "bit" : row(2) = " NULL" : row(3) = "" : row(4) = ""
+                            dtESTRUCTURA_.Rows.Add(row)
 
 
                         Case "DBDOC_CVE02"

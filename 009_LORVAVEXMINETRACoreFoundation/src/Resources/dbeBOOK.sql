@@ -102,6 +102,12 @@ CREATE TABLE [dbo].[dbCONF_VARIABLESX] (
     [COMPARATIVO] nvarchar(30) NULL,
     [DEFVALUE] nvarchar(1000) NULL,
     [ID_CONF] int NULL,
+    [HELPID] int NULL,
+    [ENVIRONMENTVARIABLE] int NULL,
+    [Obligatorio] bit NULL,
+    [SoloLectura] bit NULL,
+    [FiltroPadre] nvarchar(50) NULL,
+    [AyudaMultiple] bit NULL,
     CONSTRAINT [PK_dbCONF_VARIABLESX] PRIMARY KEY ([ID])
 );
 
