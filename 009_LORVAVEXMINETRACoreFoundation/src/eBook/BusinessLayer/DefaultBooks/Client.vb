@@ -54,7 +54,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
             End Set
         End Property
 
-        Public Const TemplateVersion As String = "4.7.0.5"
+        Public Const TemplateVersion As String = "4.7.0.6"
 
 #End Region
 
@@ -1346,6 +1346,22 @@ Namespace eBook.BusinessLayer.DefaultBooks
                     .Coord_X = 538
                     .Coord_Y = 421
                     .Width = 112
+                End With
+                FieldCollection.Add(Field)
+
+                'ControlInterno, la clave que Client guarda y lee con la empresa
+                Field = New CLS_Template_Fields()
+                With Field
+                    .Description = "ControlInterno"
+                    .SectionType = "E"
+                    .FieldType = "CLAVE"
+                    .Length = 50
+                    .TabIndex = 135
+                    .FieldName = CLS_ClientInfo.ControlInternoField
+                    .Coord_X = 538
+                    .Coord_Y = 441
+                    .Width = 112
+                    .Hide = True
                 End With
                 FieldCollection.Add(Field)
 
