@@ -13,11 +13,22 @@ Imports Xunit
 ''' </summary>
 Public Class EBookProgramTests
     Inherits KeepsSettingsAndUser
+    Implements IClassFixture(Of EBookProgramTests.OwnProject)
 
     Private Const TestDatabase As String = "EBookProgramTests"
     Private ReadOnly m_Main As New Form With {.IsMdiContainer = True}
+    Private ReadOnly m_Project As OwnProject
 
-    Public Sub New()
+    ''' <summary>
+    ''' A project on databases of its own, made by CHK_NET's import and verification with ANA as its
+    ''' user, once for the tests of the class that need one, when the first of them asks.
+    ''' </summary>
+    Public Class OwnProject
+        Public ReadOnly Config As New Lazy(Of CLS_Config99)(Function() MainProgramTests.NewProjectWithUser("EBookProject"))
+    End Class
+
+    Public Sub New(ByVal Project As OwnProject)
+        m_Project = Project
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
         ResetDatabases(config, True, TestDatabase)
@@ -47,6 +58,13 @@ Public Class EBookProgramTests
         Return m_Main.MdiChildren.Single()
     End Function
 
+    ''' <summary>The settings and the user as eBOOK's start sets them, ANA signed in, on the class's own project.</summary>
+    Private Sub SignInOnTheOwnProject()
+        [GLOBAL].CONFIG = m_Project.Config.Value
+        [GLOBAL].CONFIG.CLAVE_SISTEMA = "eBOOK"
+        [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")
+    End Sub
+
     ''' <summary>J23: configuration, code AAB opens the book configuration; codes are trimmed and upper-cased.</summary>
     <Fact>
     Public Sub ConfigurationCode_OpensBookConfiguration_WhateverItsCaseAndSpaces()
@@ -74,6 +92,128 @@ Public Class EBookProgramTests
     Public Sub CaptureCodes_OpenDocumentAndTableEdition()
         Dim Table = Assert.IsType(Of MINETRA.WinForms.eBook.Forms.xEBC280012)(Perform("BB"))
         Assert.True(Table.UseTabularView)
+    End Sub
+
+    ''' <summary>
+    ''' J41: BA lists the books; Aceptar on a book of three fields opens its capture, where ANA saves
+    ''' three documents (each the next folio of the book), finds one by the number typed in the number
+    ''' box and saves her edit of it, then finds another by its number in the box's help (its double
+    ''' click), which offers the three.
+    ''' </summary>
+    <Fact>
+    Public Sub CaptureCode_SavesDocuments_FindsThemByNumber_AndSavesTheirEdits()
+        SignInOnTheOwnProject()
+        Dim Fields As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Field_Collection
+        For Each Field As String() In {({"Clave", "CLAVE", ""}), ({"Nombre", "TEXTO", ""}), ({"Saldo", "NUMERO", "A"})}
+            Fields.Add(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields With {.FieldName = Field(0), .Description = Field(0), .FieldType = Field(1), .Letter = Field(2),
+                       .SectionType = "E"c, .Length = 50, .Width = 150, .Coord_X = 5, .Coord_Y = 5 + 25 * Fields.Count, .TabIndex = Fields.Count})
+        Next
+        Dim Books As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book
+        Dim BookId As Integer = Books.CreateBook(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_BookStructure("Minetra",
+            New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Name = "Proveedores", .Description = "Proveedores"}, "Proveedores",
+            New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template With {.Description = "Proveedores", .Fields = Fields}))
+
+        Dim List = Assert.IsType(Of MINETRA.WinForms.eBook.Forms.xEBC280012)(Perform("BA"))
+        Dim Grid = CType(CType(Find(List, "BooksGridControl"), DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+        Grid.FocusedRowHandle = Grid.LocateByValue("cve_bloq", BookId)
+        Dim Shown As New List(Of String), Offered As New List(Of String)
+        Dim Messages As List(Of String), Failure As Exception = Nothing
+        Using Worker As New Timer With {.Interval = 300}, Picker As New Timer With {.Interval = 300}
+            ' The number box's help: the documents it offers are read, and the third is picked.
+            AddHandler Picker.Tick, Sub()
+                                        For Each Help In Application.OpenForms.OfType(Of EVRERA.Forms.ayudaF4x__CxC)().ToList()
+                                            Picker.Stop()
+                                            Try
+                                                Dim Rows = Help.Controls.OfType(Of DataGridView).Single
+                                                Offered.AddRange(Rows.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
+                                                Rows.CurrentCell = Rows.Rows(Offered.IndexOf("3")).Cells(0)
+                                            Finally
+                                                Help.DialogResult = DialogResult.OK
+                                            End Try
+                                        Next
+                                    End Sub
+            AddHandler Worker.Tick, Sub()
+                                        Dim Capture = Application.OpenForms.OfType(Of MINETRA.WinForms.eBook.xEBC110014).FirstOrDefault(Function(f) f.Visible)
+                                        If Capture Is Nothing Then Return
+                                        Worker.Stop()
+                                        Try
+                                            ' The capture builds itself when it is first activated.
+                                            GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Capture, {EventArgs.Empty})
+                                            Dim Editor = Function(Name As String) CType(CType(Find(Capture, Name), MINETRA.WinForms.eBook.CTRL_BASE).Editor, Control)
+                                            ' A field is typed in as a user does: the focus comes into it, leaving the control before it.
+                                            Dim Type = Sub(Name As String, Text As String)
+                                                           Editor(Name).Focus()
+                                                           Editor(Name).Text = Text
+                                                       End Sub
+                                            For i As Integer = 1 To 3
+                                                Type("Clave", "P0" & i)
+                                                Type("Nombre", "Proveedor " & i)
+                                                Type("Saldo", CStr(100 * i))
+                                                Capture.SaveBarButtonItem.PerformClick()
+                                            Next
+                                            Capture.txtNumDoc.Text = "2"
+                                            Editor("Nombre").Focus()
+                                            Shown.Add(Editor("Nombre").Text)
+                                            Type("Nombre", "Proveedor dos")
+                                            Capture.SaveBarButtonItem.PerformClick()
+                                            Picker.Start()
+                                            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Capture.txtNumDoc, {EventArgs.Empty})
+                                            Shown.Add(Editor("Nombre").Text)
+                                        Catch ex As Exception
+                                            Failure = ex
+                                        Finally
+                                            Capture.Close()
+                                        End Try
+                                    End Sub
+            Worker.Start()
+            Messages = MessagesOf(AddressOf CType(Find(List, "AceptarSimpleButton"), Button).PerformClick)
+        End Using
+
+        Assert.Null(Failure)
+        Assert.Equal({"Documento (1) grabado correctamente.", "Documento (2) grabado correctamente.", "Documento (3) grabado correctamente.", "Documento (2) grabado correctamente."}, Messages)
+        Assert.Equal({"Proveedor 2", "Proveedor 3"}, Shown)
+        Assert.Equal({"1", "2", "3"}, Offered)
+        Dim Saved = SqlHelper.ExecuteDatatable("select NUM_DOC, Clave, Nombre, Saldo from " & Books.GetBook(BookId).HeaderTableName & " order by NUM_DOC", [GLOBAL].CONFIG.SystemConnectionString)
+        Assert.Equal({"1 P01 Proveedor 1 100", "2 P02 Proveedor dos 200", "3 P03 Proveedor 3 300"},
+                     Saved.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", CInt(r("NUM_DOC")), r("Clave").ToString.Trim, r("Nombre").ToString.Trim, CInt(r("Saldo")))))
+    End Sub
+
+    ''' <summary>
+    ''' J50 and J49: the CRM's code CC, answered Yes, makes the CRM's books and tables; its screens
+    ''' BA, BB, BC, BD, BH and BE then open on their books without a message, and AB opens the client
+    ''' tree over the companies saved by the CRM's own Client (a group, and its branch under it).
+    ''' </summary>
+    <Fact>
+    Public Sub CrmCodes_CCMakesTheCrmBooks_ThenItsScreensAndTheClientTreeOpenOnThem()
+        SignInOnTheOwnProject()
+        Assert.Equal({"Con este proceso verificará la estructura de las tablas que usa CRM. El proceso puede tardar un par de minutos. ¿Confirma que desea ejecutar el proceso de verificación de tablas de CRM?",
+                      "Proceso de verificación terminado correctamente."}, MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("CC").PerformOption, DialogResult.Yes))
+        Dim Clients As New MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.Client
+        Dim Group As Integer = Clients.Save(New MINETRA.CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_ClientInfo With {.Clave = "GNO", .NombreComercial = "Grupo Norte", .RFC = "GNO010101AAA", .IsActive = True})
+        Clients.Save(New MINETRA.CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_ClientInfo With {.Clave = "SCE", .NombreComercial = "Sucursal Centro", .RFC = "SCE010101AAA", .IsActive = True, .EmpresaPadre = Group})
+
+        Dim Screens As New Dictionary(Of String, String) From {
+            {"BA", "CAPTURA DE CONFIGURACIÓN DE HOTELES"}, {"BB", "CAPTURA DE GIROS"}, {"BC", "CAPTURA DE PAISES"}, {"BD", "CAPTURA DE ESTADOS"},
+            {"BH", "CAPTURA DE SEGMENTO DE MERCADO"}, {"BE", "CAPTURA DE CONFIGURACIÓN GENERAL DEL CRM"}, {"AB", "CRM"}}
+        Dim Nodes As New List(Of String)
+        For Each Code As String In Screens.Keys
+            Dim Options As New MINETRA.WinForms.CRM.MenuOptions(Code) With {.ParentForm = m_Main}
+            Assert.Empty(MessagesOf(AddressOf Options.PerformOption))
+            Using Screen As Form = m_Main.MdiChildren.Single
+                Assert.Equal(Screens(Code), Screen.Text)
+                If Code = "AB" Then
+                    Dim Walk As Action(Of DevExpress.XtraTreeList.Nodes.TreeListNodes, String) = Nothing
+                    Walk = Sub(Level, Indent)
+                               For Each Node As DevExpress.XtraTreeList.Nodes.TreeListNode In Level
+                                   Nodes.Add(Indent & Node.GetValue("description").ToString)
+                                   Walk(Node.Nodes, Indent & "  ")
+                               Next
+                           End Sub
+                    Walk(CType(Find(Screen, "ClientTreeList"), DevExpress.XtraTreeList.TreeList).Nodes, "")
+                End If
+            End Using
+        Next
+        Assert.Equal({"INICIO", "  Grupo Norte", "    Sucursal Centro"}, Nodes)
     End Sub
 
     ''' <summary>Reports: CA opens the report administrator.</summary>

@@ -22,11 +22,17 @@ Public Class MainProgramTests
     ''' <summary>
     ''' A project on the databases of the shipped settings, made by CHK_NET's own creation of a
     ''' project (the eBook, Pass and Welravia creation scripts) and verified as CHK_NET verifies it
-    ''' (which creates the internal books); then the settings as the start reads them.
+    ''' (which creates the internal books); then the settings as the start reads them. With Prefix,
+    ''' the project's databases are named after it instead.
     ''' </summary>
-    Private Shared Function NewProject() As CLS_Config99
+    Private Shared Function NewProject(Optional ByVal Prefix As String = Nothing) As CLS_Config99
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
+        If Prefix IsNot Nothing Then
+            config.DbSystem = Prefix & "eBook"
+            config.DbPass = Prefix & "Pass"
+            config.DbWelravia = Prefix & "Welravia"
+        End If
         Dim Project As New MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo With {
             .Id = CInt(config.ProjectCode), .ClientId = 1, .ConfigurationName = config.ProjectName, .ProjectKey = config.ProjectName, .Exe_Version = "5.2.0.7", .IdSerial = 1, .LicenseObjectId = "1", .LicenseSerial = "SIN LICENCIA",
             .EbookServer = config.Server, .EbookUser = config.Username, .EbookPassword = config.Password, .EbookDatabase = config.DbSystem,
@@ -147,8 +153,8 @@ Public Class MainProgramTests
     ''' configuration, and the user ANA (saved by the suite's own class, in group CAJA, allowed in
     ''' on any day and hour), not signed in yet.
     ''' </summary>
-    Friend Shared Function NewProjectWithUser() As CLS_Config99
-        Dim config As CLS_Config99 = NewProject()
+    Friend Shared Function NewProjectWithUser(Optional ByVal Prefix As String = Nothing) As CLS_Config99
+        Dim config As CLS_Config99 = NewProject(Prefix)
         [GLOBAL].CONFIG = config
         Dim User As New Classes.CLS_USUARIO With {.Iniciales = "ANB", .Nombre = "Ana Beltrán", .Login = "ANA", .Password = "CLAVE1", .Nivel = 2,
                                                   .DiaInicio = 1, .DiaFin = 31, .HoraFinal = 23, .MinutoFinal = 59,

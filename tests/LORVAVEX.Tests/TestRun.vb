@@ -58,16 +58,17 @@ End Class
 Public Module Screens
 
     ''' <summary>
-    ''' Runs Action while every message box it opens is read and closed; returns their texts.
+    ''' Runs Action while every message box it opens is read and closed (with Answer, answered so, as
+    ''' its button answers); returns their texts.
     ''' </summary>
-    Public Function MessagesOf(ByVal Action As Action) As List(Of String)
+    Public Function MessagesOf(ByVal Action As Action, Optional ByVal Answer As DialogResult = DialogResult.None) As List(Of String)
         Dim Messages As New List(Of String)
         Using Closer As New Timer With {.Interval = 200}
             AddHandler Closer.Tick, Sub()
                                         For Each Box As Form In Application.OpenForms.Cast(Of Form).ToList
                                             If Box.GetType.Name = "MessageBoxForm" Then
                                                 Messages.Add(CStr(Box.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box)))
-                                                Box.Close()
+                                                If Answer = DialogResult.None Then Box.Close() Else Box.DialogResult = Answer
                                             End If
                                         Next
                                     End Sub
