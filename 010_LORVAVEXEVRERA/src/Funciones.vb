@@ -41,8 +41,8 @@ Public NotInheritable Class Funciones
     Public Shared Function mod_path_(ByVal path As String) As String
         path = Trim(path)
         Dim lastR As String = Microsoft.VisualBasic.Right(path, 1)
-        If lastR <> "\" Then
-            Return Trim(path) & "\"
+        If lastR <> "\" AndAlso lastR <> IO.Path.DirectorySeparatorChar Then
+            Return Trim(path) & IO.Path.DirectorySeparatorChar
         Else
             Return Trim(path)
         End If

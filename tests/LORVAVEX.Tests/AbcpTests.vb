@@ -229,6 +229,15 @@ Public Class AbcpTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' J16: ABCP's start cannot read a licence: it says so, and once that is acknowledged it opens
+    ''' CHK_NET.exe of its own folder and ends.
+    ''' </summary>
+    <Fact>
+    Public Sub Start_WithoutLicence_SaysSoThenOpensChkNetAndEnds()
+        Assert.EndsWith(" " & IO.Path.Combine(Application.StartupPath, "CHK_NET.exe"), MainProgramTests.ChkNetOpenedAfterTheLicenceWarning("ABCP.exe"))
+    End Sub
+
     ''' <summary>J16: a code that ABCP doesn't know opens nothing and says so.</summary>
     <Fact>
     Public Sub UnknownOption_OpensNothingAndSaysSo()

@@ -74,30 +74,38 @@ Public Class MainProgramTests
     <Fact>
     Public Sub Start_WithoutLicence_SaysSoThenOpensChkNetAndEnds()
         NewProject()
-        Dim Folder As String = Path.GetDirectoryName(GetType(MainProgramTests).Assembly.Location)
-        Using Program As Process = Process.Start(New ProcessStartInfo("mono", "LORVAVEX.exe") With {.WorkingDirectory = Folder, .UseShellExecute = False})
+        Assert.EndsWith(Path.Combine(Application.StartupPath, "CHK_NET.exe") & " LORVAVEX", ChkNetOpenedAfterTheLicenceWarning("LORVAVEX.exe"))
+    End Sub
+
+    ''' <summary>
+    ''' Starts Program of the tests' folder as its own process, which says that it cannot read a
+    ''' licence; acknowledges that and returns the command line of the CHK_NET that it opens then
+    ''' (none before); the program ends.
+    ''' </summary>
+    Friend Shared Function ChkNetOpenedAfterTheLicenceWarning(ByVal Program As String) As String
+        Using Started As Process = Process.Start(New ProcessStartInfo("mono", Program) With {.WorkingDirectory = Application.StartupPath, .UseShellExecute = False})
             Try
                 Dim Deadline As Date = Now.AddSeconds(90)
-                While Not WindowTitles().Contains("Aviso") AndAlso Not Program.HasExited AndAlso Now < Deadline
+                While Not WindowTitles().Contains("Aviso") AndAlso Not Started.HasExited AndAlso Now < Deadline
                     Threading.Thread.Sleep(200)
                 End While
                 Assert.Contains("Aviso", WindowTitles())
-                Assert.Null(ChildCommandLine(Program, "CHK_NET.exe"))
+                Assert.Null(ChildCommandLine(Started, "CHK_NET.exe"))
 
                 PressEnter()
                 Dim ChkNet As String = Nothing
                 Deadline = Now.AddSeconds(30)
-                While ChkNet Is Nothing AndAlso Not Program.HasExited AndAlso Now < Deadline
-                    ChkNet = ChildCommandLine(Program, "CHK_NET.exe")
+                While ChkNet Is Nothing AndAlso Not Started.HasExited AndAlso Now < Deadline
+                    ChkNet = ChildCommandLine(Started, "CHK_NET.exe")
                 End While
-                Assert.EndsWith(Path.Combine(Folder, "CHK_NET.exe") & " LORVAVEX", ChkNet)
-                Assert.True(Program.WaitForExit(30000))
+                Assert.True(Started.WaitForExit(30000))
                 Assert.DoesNotContain("Aviso", WindowTitles())
+                Return ChkNet
             Finally
-                If Not Program.HasExited Then Program.Kill()
+                If Not Started.HasExited Then Started.Kill()
             End Try
         End Using
-    End Sub
+    End Function
 
     ''' <summary>
     ''' J01, its other way out: when one of the project's databases cannot be opened, the start
