@@ -188,11 +188,11 @@ Module MOD_FUNCIONES
     End Sub
 
     ''' <summary>
-    ''' Returns Nothing if the icon cannot be extracted.
+    ''' Returns a blank image if the icon cannot be extracted.
     ''' </summary>
     Function ExtraerImagenIcono(ByVal txtFic As String) As Image
 
-        Dim hIcono As IntPtr, imgFic As Image = Nothing
+        Dim hIcono As IntPtr, imgFic As Image = New Bitmap(32, 32)
         Dim Icono As Icon
         Dim nIcono As Int32 = 1
 
@@ -201,6 +201,8 @@ Module MOD_FUNCIONES
             Icono = SystemIcons.WinLogo
             Icono = Icon.FromHandle(hIcono)
             imgFic = New Bitmap(Icono.ToBitmap)
+        Catch ex As DllNotFoundException
+            ' Sin shell32 no hay icono: queda la imagen en blanco.
         Catch ex As Exception
             MessageBox.Show(String.Format("ExtraerIcono : {0}", ex.Message))
         End Try
