@@ -92,10 +92,15 @@ Public Class MainProgramTests
                 Assert.Contains("Aviso", WindowTitles())
                 Assert.Null(ChildCommandLine(Started, "CHK_NET.exe"))
 
-                PressEnter()
                 Dim ChkNet As String = Nothing
+                Dim Pressed As Date = Date.MinValue
                 Deadline = Now.AddSeconds(30)
                 While ChkNet Is Nothing AndAlso Not Started.HasExited AndAlso Now < Deadline
+                    ' Enter again while the box stays: a key pressed before the box is under the pointer is lost.
+                    If Now > Pressed.AddSeconds(2) AndAlso WindowTitles().Contains("Aviso") Then
+                        PressEnter()
+                        Pressed = Now
+                    End If
                     ChkNet = ChildCommandLine(Started, "CHK_NET.exe")
                 End While
                 Assert.True(Started.WaitForExit(30000))
@@ -171,9 +176,10 @@ Public Class MainProgramTests
 
     ''' <summary>
     ''' Runs Action on the main window; returns the screens that it opened (each closed once seen, a
-    ''' message box by its text). On the login, ANA signs in.
+    ''' message box by its text). On the login, ANA signs in; the first other screen, given Answer, is
+    ''' answered by it instead, with the texts of the message boxes shown meanwhile.
     ''' </summary>
-    Friend Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Action As Action) As List(Of String)
+    Friend Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Action As Action, Optional ByVal Answer As Action(Of Form) = Nothing) As List(Of String)
         Dim Opened As New List(Of String)
         Dim Children As Form() = Main.MdiChildren
         Using Closer As New Timer With {.Interval = 300}
@@ -185,6 +191,10 @@ Public Class MainProgramTests
                                                 Find(Screen, "txtLogin").Text = "ANA"
                                                 Find(Screen, "txtPass").Text = "CLAVE1"
                                                 CType(Find(Screen, "btnAceptar"), Button).PerformClick()
+                                            ElseIf Answer IsNot Nothing Then
+                                                Dim Answering As Action(Of Form) = Answer
+                                                Answer = Nothing
+                                                Opened.AddRange(MessagesOf(Sub() Answering(Screen)))
                                             Else
                                                 Screen.Close()
                                             End If

@@ -75,10 +75,11 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' J08: a shortcut of ANA to a menu option, saved by the program's own CLS_AccesoDirecto,
-    ''' appears in the window's shortcut panel and, clicked, runs its menu option, naming the
-    ''' shortcut in the status bar meanwhile; "Agregar Acceso Directo" opens the shortcut
-    ''' configuration.
+    ''' J08 and J05: a shortcut of ANA to a menu option, saved by the program's own CLS_AccesoDirecto,
+    ''' appears in the window's shortcut panel; "Agregar Acceso Directo" opens the shortcut
+    ''' configuration, whose tree holds the menu options (an option without an icon of its own gets
+    ''' the blank one), and a shortcut to the option picked there is saved and joins the panel;
+    ''' clicked, it runs its menu option, naming the shortcut in the status bar meanwhile.
     ''' </summary>
     <Fact>
     Public Sub MainWindow_ShortcutPanel_ShowsTheUsersShortcutsAndRunsTheirOption()
@@ -94,14 +95,24 @@ Public Class MainWindowTests
         Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
         MainProgramTests.OpenMainWindow(Main)
         Using Main
-            Dim Links As List(Of NavBarItemLink) = Member(Of NavBarGroup)(Main, "UserShortcutNavBarGroup").ItemLinks.Cast(Of NavBarItemLink).ToList
-            Assert.Equal({"Mi cubo"}, Links.Select(Function(l) l.Caption))
+            Dim Group As NavBarGroup = Member(Of NavBarGroup)(Main, "UserShortcutNavBarGroup")
+            Assert.Equal({"Mi cubo"}, Group.ItemLinks.Cast(Of NavBarItemLink).Select(Function(l) l.Caption))
+            Dim Add As NavBarItem = Member(Of NavBarItem)(Main, "AddShortcutNavBarItem")
+            Assert.Equal({"frmConfigAccesoDirecto", "Acceso directo grabado correctamente"},
+                         MainProgramTests.ScreensOpenedBy(Main, Sub() Add.Links(0).PerformClick(),
+                                                          Sub(Screen)
+                                                              ' The screen builds its tree when it is first activated.
+                                                              GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Screen, {EventArgs.Empty})
+                                                              Dim Tree As TreeView = CType(Find(Screen, "tvOpciones"), TreeView)
+                                                              Tree.SelectedNode = Tree.Nodes.Cast(Of TreeNode).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).FirstOrDefault(Function(n) n.Text = "Cubo")
+                                                              CType(Find(Screen, "btnGuardar"), Button).PerformClick()
+                                                          End Sub).Distinct)
+            Dim Links As List(Of NavBarItemLink) = Group.ItemLinks.Cast(Of NavBarItemLink).ToList
+            Assert.Equal({"Mi cubo", "Cubo"}, Links.Select(Function(l) l.Caption))
             Dim Statuses As New List(Of String)
             AddHandler Main.MdiChildActivate, Sub() Statuses.Add(Main.ProgramMessageBarStaticItem.Caption)
-            Assert.Equal({"No encontré el Cubo de datos con id: [1].", "xEBC720012"}, MainProgramTests.ScreensOpenedBy(Main, Sub() Links.Single.PerformClick()).Distinct)
-            Assert.Contains("Ejecutando Mi cubo...", Statuses)
-            Dim Add As NavBarItem = Member(Of NavBarItem)(Main, "AddShortcutNavBarItem")
-            Assert.Equal({"frmConfigAccesoDirecto"}, MainProgramTests.ScreensOpenedBy(Main, Sub() Add.Links(0).PerformClick()).Distinct)
+            Assert.Equal({"No encontré el Cubo de datos con id: [1].", "xEBC720012"}, MainProgramTests.ScreensOpenedBy(Main, Sub() Links.Last.PerformClick()).Distinct)
+            Assert.Contains("Ejecutando Cubo...", Statuses)
         End Using
     End Sub
 
