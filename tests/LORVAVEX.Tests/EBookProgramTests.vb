@@ -327,7 +327,7 @@ Public Class EBookProgramTests
         ClientConfiguration.Save(Client)
         Assert.True(New Classes.CLS_USUARIO With {.Iniciales = "ANB", .Nombre = "Ana Beltrán", .Login = "ANA", .Password = "CLAVE1", .Nivel = 1}.Insert() > 0)
 
-        MainProgramTests.StartSaysSoThenOpensChkNetAndEnds("eBOOK.exe ANA CLAVE1")
+        Assert.EndsWith(IO.Path.Combine(Application.StartupPath, "CHK_NET.exe") & " LORVAVEX", MainProgramTests.ChkNetOpenedAfterTheLicenceWarning("eBOOK.exe ANA CLAVE1"))
 
         Assert.True(Classes.CLS_USUARIO.ExistUsuario_("ANA", "CLAVE1"))
         [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")

@@ -80,39 +80,43 @@ Public Class MainProgramTests
     <Fact>
     Public Sub Start_WithoutLicence_SaysSoThenOpensChkNetAndEnds()
         NewProject()
-        StartSaysSoThenOpensChkNetAndEnds("LORVAVEX.exe")
+        Assert.EndsWith(Path.Combine(Application.StartupPath, "CHK_NET.exe") & " LORVAVEX", ChkNetOpenedAfterTheLicenceWarning("LORVAVEX.exe"))
     End Sub
 
     ''' <summary>
-    ''' Starts a program of the suite (its name and arguments) as its own process, whose start cannot
-    ''' read a licence: it says so, and once that is acknowledged it opens CHK_NET for the user
-    ''' "LORVAVEX" (none is signed in yet) and ends.
+    ''' Starts Program of the tests' folder as its own process, which says that it cannot read a
+    ''' licence; acknowledges that and returns the command line of the CHK_NET that it opens then
+    ''' (none before); the program ends.
     ''' </summary>
-    Friend Shared Sub StartSaysSoThenOpensChkNetAndEnds(ByVal CommandLine As String)
-        Dim Folder As String = Path.GetDirectoryName(GetType(MainProgramTests).Assembly.Location)
-        Using Program As Process = Process.Start(New ProcessStartInfo("mono", CommandLine) With {.WorkingDirectory = Folder, .UseShellExecute = False})
+    Friend Shared Function ChkNetOpenedAfterTheLicenceWarning(ByVal Program As String) As String
+        Using Started As Process = Process.Start(New ProcessStartInfo("mono", Program) With {.WorkingDirectory = Application.StartupPath, .UseShellExecute = False})
             Try
                 Dim Deadline As Date = Now.AddSeconds(90)
-                While Not WindowTitles().Contains("Aviso") AndAlso Not Program.HasExited AndAlso Now < Deadline
+                While Not WindowTitles().Contains("Aviso") AndAlso Not Started.HasExited AndAlso Now < Deadline
                     Threading.Thread.Sleep(200)
                 End While
                 Assert.Contains("Aviso", WindowTitles())
-                Assert.Null(ChildCommandLine(Program, "CHK_NET.exe"))
+                Assert.Null(ChildCommandLine(Started, "CHK_NET.exe"))
 
-                PressEnter()
                 Dim ChkNet As String = Nothing
+                Dim Pressed As Date = Date.MinValue
                 Deadline = Now.AddSeconds(30)
-                While ChkNet Is Nothing AndAlso Not Program.HasExited AndAlso Now < Deadline
-                    ChkNet = ChildCommandLine(Program, "CHK_NET.exe")
+                While ChkNet Is Nothing AndAlso Not Started.HasExited AndAlso Now < Deadline
+                    ' Enter again while the box stays: a key pressed before the box is under the pointer is lost.
+                    If Now > Pressed.AddSeconds(2) AndAlso WindowTitles().Contains("Aviso") Then
+                        PressEnter()
+                        Pressed = Now
+                    End If
+                    ChkNet = ChildCommandLine(Started, "CHK_NET.exe")
                 End While
-                Assert.EndsWith(Path.Combine(Folder, "CHK_NET.exe") & " LORVAVEX", ChkNet)
-                Assert.True(Program.WaitForExit(30000))
+                Assert.True(Started.WaitForExit(30000))
                 Assert.DoesNotContain("Aviso", WindowTitles())
+                Return ChkNet
             Finally
-                If Not Program.HasExited Then Program.Kill()
+                If Not Started.HasExited Then Started.Kill()
             End Try
         End Using
-    End Sub
+    End Function
 
     ''' <summary>
     ''' J01, its other way out: when one of the project's databases cannot be opened, the start
@@ -178,9 +182,10 @@ Public Class MainProgramTests
 
     ''' <summary>
     ''' Runs Action on the main window; returns the screens that it opened (each closed once seen, a
-    ''' message box by its text). On the login, ANA signs in.
+    ''' message box by its text). On the login, ANA signs in; the first other screen, given Answer, is
+    ''' answered by it instead, with the texts of the message boxes shown meanwhile.
     ''' </summary>
-    Friend Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Action As Action) As List(Of String)
+    Friend Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Action As Action, Optional ByVal Answer As Action(Of Form) = Nothing) As List(Of String)
         Dim Opened As New List(Of String)
         Dim Children As Form() = Main.MdiChildren
         Using Closer As New Timer With {.Interval = 300}
@@ -192,6 +197,10 @@ Public Class MainProgramTests
                                                 Find(Screen, "txtLogin").Text = "ANA"
                                                 Find(Screen, "txtPass").Text = "CLAVE1"
                                                 CType(Find(Screen, "btnAceptar"), Button).PerformClick()
+                                            ElseIf Answer IsNot Nothing Then
+                                                Dim Answering As Action(Of Form) = Answer
+                                                Answer = Nothing
+                                                Opened.AddRange(MessagesOf(Sub() Answering(Screen)))
                                             Else
                                                 Screen.Close()
                                             End If
