@@ -97,7 +97,6 @@ Public Class MainWindowJobsTests
         Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
             {"xPWC230011", Sub(Screen)
                                MainWindowTests.Member(Of BarItem)(Screen, "NewMessageBarButtonItem").PerformClick()
-                               Screen.Close()
                            End Sub},
             {"xPWC250010", Sub(Screen)
                                GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Find(Screen, "InicialesTextEdit"), New Object() {New KeyEventArgs(Keys.F4)})
@@ -122,7 +121,6 @@ Public Class MainWindowJobsTests
                 MainProgramTests.ScreensOpenedBy(Main, Sub() Correo.PerformClick(), New Dictionary(Of String, Action(Of Form)) From {
                     {"xPWC230011", Sub(Screen)
                                        Inbox = GridRows(Screen, "MessagesGridControl", "mnomori77", "mAsunto", "mlinea177")
-                                       Screen.Close()
                                    End Sub}})
                 Assert.Equal({"Ana Beltrán|Cierre de mes|Imprimir el cierre"}, Inbox)
             Next
@@ -143,12 +141,10 @@ Public Class MainWindowJobsTests
         Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
             {"ChPass", Sub(Screen)
                            Screen.Controls.OfType(Of Button).Single(Function(b) b.Text = "&Permisos").PerformClick()
-                           Screen.Close()
                        End Sub},
             {"xPWC180011", Sub(Screen)
                                Shown.Add(Find(Screen, "lblNombre").Text)
                                Shown.AddRange(GridRows(Screen, "PermisivosGridControl", "Permiso", "Resultante"))
-                               Screen.Close()
                            End Sub}}
         Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
         MainProgramTests.OpenMainWindow(Main)
