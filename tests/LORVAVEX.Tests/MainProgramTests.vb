@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports System.Runtime.ExceptionServices
 Imports System.Windows.Forms
 Imports LORVAVEX.EVRERA
 Imports LORVAVEX.EVRERA.BusinessLayer
@@ -22,11 +23,17 @@ Public Class MainProgramTests
     ''' <summary>
     ''' A project on the databases of the shipped settings, made by CHK_NET's own creation of a
     ''' project (the eBook, Pass and Welravia creation scripts) and verified as CHK_NET verifies it
-    ''' (which creates the internal books); then the settings as the start reads them.
+    ''' (which creates the internal books); then the settings as the start reads them. With Prefix,
+    ''' the project's databases are named after it instead.
     ''' </summary>
-    Private Shared Function NewProject() As CLS_Config99
+    Private Shared Function NewProject(Optional ByVal Prefix As String = Nothing) As CLS_Config99
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
+        If Prefix IsNot Nothing Then
+            config.DbSystem = Prefix & "eBook"
+            config.DbPass = Prefix & "Pass"
+            config.DbWelravia = Prefix & "Welravia"
+        End If
         Dim Project As New MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo With {
             .Id = CInt(config.ProjectCode), .ClientId = 1, .ConfigurationName = config.ProjectName, .ProjectKey = config.ProjectName, .Exe_Version = "5.2.0.7", .IdSerial = 1, .LicenseObjectId = "1", .LicenseSerial = "SIN LICENCIA",
             .EbookServer = config.Server, .EbookUser = config.Username, .EbookPassword = config.Password, .EbookDatabase = config.DbSystem,
@@ -74,39 +81,43 @@ Public Class MainProgramTests
     <Fact>
     Public Sub Start_WithoutLicence_SaysSoThenOpensChkNetAndEnds()
         NewProject()
-        StartSaysSoThenOpensChkNetAndEnds("LORVAVEX.exe")
+        Assert.EndsWith(Path.Combine(Application.StartupPath, "CHK_NET.exe") & " LORVAVEX", ChkNetOpenedAfterTheLicenceWarning("LORVAVEX.exe"))
     End Sub
 
     ''' <summary>
-    ''' Starts a program of the suite (its name and arguments) as its own process, whose start cannot
-    ''' read a licence: it says so, and once that is acknowledged it opens CHK_NET for the user
-    ''' "LORVAVEX" (none is signed in yet) and ends.
+    ''' Starts Program of the tests' folder as its own process, which says that it cannot read a
+    ''' licence; acknowledges that and returns the command line of the CHK_NET that it opens then
+    ''' (none before); the program ends.
     ''' </summary>
-    Friend Shared Sub StartSaysSoThenOpensChkNetAndEnds(ByVal CommandLine As String)
-        Dim Folder As String = Path.GetDirectoryName(GetType(MainProgramTests).Assembly.Location)
-        Using Program As Process = Process.Start(New ProcessStartInfo("mono", CommandLine) With {.WorkingDirectory = Folder, .UseShellExecute = False})
+    Friend Shared Function ChkNetOpenedAfterTheLicenceWarning(ByVal Program As String) As String
+        Using Started As Process = Process.Start(New ProcessStartInfo("mono", Program) With {.WorkingDirectory = Application.StartupPath, .UseShellExecute = False})
             Try
                 Dim Deadline As Date = Now.AddSeconds(90)
-                While Not WindowTitles().Contains("Aviso") AndAlso Not Program.HasExited AndAlso Now < Deadline
+                While Not WindowTitles().Contains("Aviso") AndAlso Not Started.HasExited AndAlso Now < Deadline
                     Threading.Thread.Sleep(200)
                 End While
                 Assert.Contains("Aviso", WindowTitles())
-                Assert.Null(ChildCommandLine(Program, "CHK_NET.exe"))
+                Assert.Null(ChildCommandLine(Started, "CHK_NET.exe"))
 
-                PressEnter()
                 Dim ChkNet As String = Nothing
+                Dim Pressed As Date = Date.MinValue
                 Deadline = Now.AddSeconds(30)
-                While ChkNet Is Nothing AndAlso Not Program.HasExited AndAlso Now < Deadline
-                    ChkNet = ChildCommandLine(Program, "CHK_NET.exe")
+                While ChkNet Is Nothing AndAlso Not Started.HasExited AndAlso Now < Deadline
+                    ' Enter again while the box stays: a key pressed before the box is under the pointer is lost.
+                    If Now > Pressed.AddSeconds(2) AndAlso WindowTitles().Contains("Aviso") Then
+                        PressEnter()
+                        Pressed = Now
+                    End If
+                    ChkNet = ChildCommandLine(Started, "CHK_NET.exe")
                 End While
-                Assert.EndsWith(Path.Combine(Folder, "CHK_NET.exe") & " LORVAVEX", ChkNet)
-                Assert.True(Program.WaitForExit(30000))
+                Assert.True(Started.WaitForExit(30000))
                 Assert.DoesNotContain("Aviso", WindowTitles())
+                Return ChkNet
             Finally
-                If Not Program.HasExited Then Program.Kill()
+                If Not Started.HasExited Then Started.Kill()
             End Try
         End Using
-    End Sub
+    End Function
 
     ''' <summary>
     ''' J01, its other way out: when one of the project's databases cannot be opened, the start
@@ -156,8 +167,8 @@ Public Class MainProgramTests
     ''' configuration, and the user ANA (saved by the suite's own class, in group CAJA, allowed in
     ''' on any day and hour), not signed in yet.
     ''' </summary>
-    Friend Shared Function NewProjectWithUser() As CLS_Config99
-        Dim config As CLS_Config99 = NewProject()
+    Friend Shared Function NewProjectWithUser(Optional ByVal Prefix As String = Nothing) As CLS_Config99
+        Dim config As CLS_Config99 = NewProject(Prefix)
         [GLOBAL].CONFIG = config
         Dim User As New Classes.CLS_USUARIO With {.Iniciales = "ANB", .Nombre = "Ana Beltrán", .Login = "ANA", .Password = "CLAVE1", .Nivel = 2,
                                                   .DiaInicio = 1, .DiaFin = 31, .HoraFinal = 23, .MinutoFinal = 59,
@@ -172,14 +183,15 @@ Public Class MainProgramTests
 
     ''' <summary>
     ''' Runs Action on the main window; returns the screens that it opened (each closed once seen, a
-    ''' message box by its text). On the login, ANA signs in; a screen whose type Answers names is
-    ''' handed once to its answer instead (run after the tick, as the answer may open dialogs), which
-    ''' closes it (a failure of the answer is listed and the screen closed).
+    ''' message box by its text). On the login, ANA signs in; a screen named in Answers is handed to
+    ''' its answer instead (run outside the watch, so that the dialogs it opens are seen too), then closed
+    ''' if the answer left it open; the failure of an answer is thrown once Action is done.
     ''' </summary>
     Friend Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Action As Action, Optional ByVal Answers As Dictionary(Of String, Action(Of Form)) = Nothing) As List(Of String)
         Dim Opened As New List(Of String)
+        Dim Answered As New List(Of Form)
+        Dim Failure As ExceptionDispatchInfo = Nothing
         Dim Children As Form() = Main.MdiChildren
-        Dim Answered As New HashSet(Of Form)
         Using Closer As New Timer With {.Interval = 300}
             AddHandler Closer.Tick, Sub()
                                         For Each Screen As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot Main AndAlso f.Modal AndAlso Not Answered.Contains(f)).ToList
@@ -192,14 +204,15 @@ Public Class MainProgramTests
                                             ElseIf Answers IsNot Nothing AndAlso Answers.ContainsKey(Screen.GetType.Name) Then
                                                 Answered.Add(Screen)
                                                 Dim Answer As Action(Of Form) = Answers(Screen.GetType.Name)
-                                                Screen.BeginInvoke(Sub()
-                                                                       Try
-                                                                           Answer(Screen)
-                                                                       Catch ex As Exception
-                                                                           Opened.Add(ex.ToString)
-                                                                           Screen.Close()
-                                                                       End Try
-                                                                   End Sub)
+                                                Screen.BeginInvoke(New Action(Sub()
+                                                                                  Try
+                                                                                      Answer(Screen)
+                                                                                  Catch ex As Exception
+                                                                                      Failure = If(Failure, ExceptionDispatchInfo.Capture(ex))
+                                                                                  Finally
+                                                                                      If Not Screen.IsDisposed AndAlso Screen.Visible AndAlso Screen.DialogResult = DialogResult.None Then Screen.Close()
+                                                                                  End Try
+                                                                              End Sub))
                                             Else
                                                 Screen.Close()
                                             End If
@@ -209,6 +222,7 @@ Public Class MainProgramTests
             Action()
             Application.DoEvents()
         End Using
+        Failure?.Throw()
         For Each Child As Form In Main.MdiChildren.Except(Children)
             Opened.Add(Child.GetType.Name)
             Child.Dispose()
@@ -217,8 +231,8 @@ Public Class MainProgramTests
     End Function
 
     ''' <summary>Presses Key on the main window (no MDI child open); returns the screens it opened, each once.</summary>
-    Friend Shared Function Press(ByVal Main As Form, ByVal Key As Keys) As List(Of String)
-        Return ScreensOpenedBy(Main, Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, New Object() {New KeyEventArgs(Key)})).Distinct.ToList
+    Friend Shared Function Press(ByVal Main As Form, ByVal Key As Keys, Optional ByVal Answers As Dictionary(Of String, Action(Of Form)) = Nothing) As List(Of String)
+        Return ScreensOpenedBy(Main, Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, New Object() {New KeyEventArgs(Key)}), Answers).Distinct.ToList
     End Function
 
     ''' <summary>Clicks a link as DevExpress does: the sender is the ribbon's manager, whose PressedLink is the link.</summary>
