@@ -54,7 +54,7 @@ Public Class CLS_CicloDeFirmasBAL
 
     Public Function SaveAndCreateSubset(ByVal CicloInfo As EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo) As Integer
         ' The Id has to be assigned before the subset is built. The subset stores it in
-        ' IdCicloDeFirmas, and the base report uses it both for the header table and for @IdCiclo.
+        ' IdCicloDeFirmas, and the base report uses it for @IdCiclo.
         CicloInfo.Id = Save(CicloInfo)
         createCicloSubSet(CicloInfo)
         Return CicloInfo.Id
@@ -125,7 +125,7 @@ Public Class CLS_CicloDeFirmasBAL
         Dim TablaBase As String = "TablaBase"
 
         Dim _MaestraDAL As New DataLayer.CLS_MAESTRA
-        Dim tHeaderCicloFirmas As String = _MaestraDAL.GetHeaderTableName(CicloInfo.Id)
+        Dim tHeaderCicloFirmas As String = _MaestraDAL.GetHeaderTableName(CicloInfo.BookId)
         Dim tFirmaDeDocumento As String = _MaestraDAL.GetHeaderTableName("iFirmaDelDocumento")
         Dim tGrupoFirmantes As String = _MaestraDAL.GetHeaderTableName("iGruposFirmantes")
 
@@ -315,8 +315,7 @@ Public Class CLS_CicloDeFirmasBAL
         End If
 
         Dim _MaestraDAL As New DataLayer.CLS_MAESTRA
-        ' The report reads the header table of the cycle's book (BookId). ReporteBaseFirmas uses
-        ' the cycle Id instead.
+        ' The report reads the header table of the cycle's book (BookId).
         Dim tHeaderCicloFirmas As String = _MaestraDAL.GetHeaderTableName(CicloInfo.BookId)
         Dim tHeaderDescartado As String = _MaestraDAL.GetHeaderTableName("iCicloDocDescartado")
         ' The discarded-documents table is resolved in three steps: header name, then the book id
