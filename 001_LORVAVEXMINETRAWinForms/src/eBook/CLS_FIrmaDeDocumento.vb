@@ -259,10 +259,10 @@ Public Class CLS_FIrmaDeDocumento
                             ' If every row is cancelled, lastind stays 0 and the first row is
                             ' compared.
                             If Table2(lastind).Item(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.Orden)) + 1 = row.Item(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.OrdenJerarquico)) Then
-                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC"))
+                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC")))
                             Else
                                 If cancelar = 1 Then
-                                    GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC"))
+                                    GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC")))
                                 Else
                                     ' When signing, a group that is not next in line is accepted
                                     ' only if a cancelled signature of the chosen group exists,
@@ -270,7 +270,7 @@ Public Class CLS_FIrmaDeDocumento
                                     For j As Integer = 0 To Table2.Rows.Count - 1
                                         If Table2(j).Item(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.Cancelada)) Then
                                             If Table2(j).Item("GrupoFirmante") = Orden Then
-                                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC"))
+                                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC")))
                                                 Exit For
                                             End If
                                         End If
@@ -282,7 +282,7 @@ Public Class CLS_FIrmaDeDocumento
                             ' start. This throw is not caught in FirmarDocumento, so the remaining
                             ' documents in docId are not processed and get no message.
                             If row.Item(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.OrdenJerarquico)) = 1 Then
-                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC"))
+                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC")))
                             Else
                                 Throw New Exception($"Imposible firmar el documento [{i}] por el usuario [{loginFirmas.Usuario.Nombre}]")
                             End If
@@ -306,20 +306,20 @@ Public Class CLS_FIrmaDeDocumento
                             ' every signature is cancelled, the group is accepted at once.
                             If BanderSeted Then
                                 If Table2(FirmListInd)(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.Orden)) + 1 = row.Item(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.OrdenJerarquico)) Then
-                                    GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC"))
+                                    GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC")))
                                 Else
                                     ' The same level as that signature is also accepted, so that
                                     ' group can sign again or cancel its own signature.
                                     If Table2(FirmListInd)(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.Orden)) = row.Item(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.OrdenJerarquico)) Then
-                                        GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC"))
+                                        GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC")))
                                     End If
                                 End If
                             Else
-                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC"))
+                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC")))
                             End If
                         Else
                             If row.Item(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.OrdenJerarquico)) = 1 Then
-                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC"))
+                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC")))
                             Else
                                 Throw New Exception($"Imposible firmar el documento [{i}] por el usuario [{loginFirmas.Usuario.Nombre}]")
                             End If
@@ -345,7 +345,7 @@ Public Class CLS_FIrmaDeDocumento
                     ' this document.
                     If UsTable(0)(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_UsuariosFirmantesInfo.Iniciales)) = iniciales And Table Is Nothing Then
                         Dim temp As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_UsuariosFirmantesInfo = GetUsuarioFirmante(row.Item("NUM_DOC"), iniciales)
-                        If temp IsNot Nothing Then GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC")) : Exit For
+                        If temp IsNot Nothing Then GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC"))) : Exit For
                     Else
                         Continue For
                     End If
@@ -413,15 +413,15 @@ Public Class CLS_FIrmaDeDocumento
                                 End If
                             Next
                             If Table2(lastind).Item(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.Orden)) + 1 = row.Item(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.OrdenJerarquico)) Then
-                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC"))
+                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC")))
                             Else
                                 If cancelar = 1 Then
-                                    GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC"))
+                                    GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC")))
                                 Else
                                     For j As Integer = 0 To Table2.Rows.Count - 1
                                         If Table2(j).Item(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.Cancelada)) Then
                                             If Table2(j).Item("GrupoFirmante") = Orden Then
-                                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC"))
+                                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC")))
                                                 Exit For
                                             End If
                                         End If
@@ -430,7 +430,7 @@ Public Class CLS_FIrmaDeDocumento
                             End If
                         Else
                             If row.Item(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.OrdenJerarquico)) = 1 Then
-                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC"))
+                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC")))
                             Else
                                 Throw New Exception($"Imposible firmar el documento [{i}] por el usuario [{Login.Nombre}]")
                             End If
@@ -452,18 +452,18 @@ Public Class CLS_FIrmaDeDocumento
 
                             If BanderSeted Then
                                 If Table2(FirmListInd)(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.Orden)) + 1 = row.Item(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.OrdenJerarquico)) Then
-                                    GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC"))
+                                    GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC")))
                                 Else
                                     If Table2(FirmListInd)(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.Orden)) = row.Item(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.OrdenJerarquico)) Then
-                                        GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC"))
+                                        GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC")))
                                     End If
                                 End If
                             Else
-                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC"))
+                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC")))
                             End If
                         Else
                             If row.Item(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.OrdenJerarquico)) = 1 Then
-                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC"))
+                                GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC")))
                             Else
                                 Throw New Exception($"Imposible firmar el documento [{i}] por el usuario [{Login.Nombre}]")
                             End If
@@ -483,7 +483,7 @@ Public Class CLS_FIrmaDeDocumento
                     Dim UsTable As DataTable = GetUsuariosFirmantes(row.Item("NUM_DOC"))
                     If UsTable(0)(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_UsuariosFirmantesInfo.Iniciales)) = iniciales And Table Is Nothing Then
                         Dim temp As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_UsuariosFirmantesInfo = GetUsuarioFirmante(row.Item("NUM_DOC"), iniciales)
-                        If temp IsNot Nothing Then GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(row.Item("NUM_DOC")) : Exit For
+                        If temp IsNot Nothing Then GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC"))) : Exit For
                     Else
                         Continue For
                     End If
