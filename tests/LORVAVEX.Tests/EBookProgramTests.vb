@@ -372,10 +372,13 @@ Public Class EBookProgramTests
     ''' <summary>
     ''' J39: two signature cycles added on a book of purchase orders through XEBD270010 (its book
     ''' chosen with F4); the menu option CICLOFIRMAS of one opens its menu (xEBD430010), whose
-    ''' "Firmas generales" shows the book's documents.
+    ''' reports list the book's documents: the general signatures both; those to sign both, until
+    ''' ANA, signer of the cycle's group, checks OC-1 there and signs it (her login asked); the signed
+    ''' ones OC-1; the history both, with the group's signature on OC-1. Each report but the
+    ''' general asks the user's initials (xEBR230013).
     ''' </summary>
     <Fact>
-    Public Sub SignatureCycles_TwoOnABook_GeneralSignaturesListItsDocuments()
+    Public Sub SignatureCycles_TwoOnABook_ReportsListTheDocumentsToSignAndSigned()
         SignInOnTheOwnProject()
         Dim BookId As Integer = NewBook("OrdenesCompra", ("Folio", "TEXTO"), ("Proveedor", "TEXTO"))
         For Each Folio As String In {"OC-1", "OC-2"}
@@ -410,32 +413,62 @@ Public Class EBookProgramTests
 
         Dim CycleId As Integer = New CLS_CicloDeFirmasBAL().GetEntityObject("GASTOS").Id
         Dim MenuId As Integer = MainProgramTests.NewMenuOption("Ciclo GASTOS", "CICLOFIRMAS", CycleId)
-        ' The user's setting first, as ABCP saves it: the permission "Ver Firmas Documentos (General)"
-        ' (0) of the system CICLOFIRMA, which the project's verification grants only to the users it found.
+        ' The user's setting first, as ABCP saves it: the permissions 0 to 3 (general, to sign, signed,
+        ' history) of the system CICLOFIRMA, which the project's verification grants only to the users it found.
         Dim Grant As New Classes.CLS_PERMISOS With {.Sistema = CStr(New MINETRA.CoreFoundation.ABCP.BusinessLayer.CLS_System().GetEntityObject("CICLOFIRMA").Id)}
-        Grant(0) = True
+        For Permission As Integer = 0 To 3
+            Grant(Permission) = True
+        Next
         Grant.Save([GLOBAL].gUsuario.ID)
-        Dim Documents As New List(Of String)
+        ' ANA (ANB) is the only signer of the cycle's group, as xEBD280010 and xEBD300010 save them.
+        Dim GroupId As Integer = New CLS_GruposFirmantesBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo With {.Clave = "REV", .Nombre = "Revisión", .CicloId = CycleId, .OrdenJerarquico = 1, .ActivarFirma = True})
+        MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook("iUsuariosFirmantes", New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
+            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("IdGrupo", GroupId.ToString, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Numero),
+            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Iniciales", "ANB", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
+
+        ' Each report (a subset): its title and the folios it lists once loaded (in the history, those that the group signed).
+        Dim NonPublic As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim Listed As New List(Of String)
+        Dim Shown As Action(Of Form, Object) =
+            Sub(Screen, Previous)
+                Dim Grid = CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl)
+                Dim Deadline As Date = Now.AddSeconds(20)
+                While (Grid.DataSource Is Previous OrElse Not CBool(GetType(MINETRA.WinForms.eBookGeneralRibbonForm).GetField("bEnableEvents", NonPublic).GetValue(Screen))) AndAlso Now < Deadline
+                    Application.DoEvents()
+                End While
+                Listed.Add(Screen.Text & ": " & String.Join(", ", CType(Grid.DataSource, DataTable).Rows.Cast(Of DataRow).Select(
+                    Function(r) CStr(r("Folio")) & If(r.Table.Columns.Contains("REV_FechaFirma") AndAlso Not IsDBNull(r("REV_FechaFirma")), " firmado", ""))))
+            End Sub
         Dim Opened = MainProgramTests.ScreensOpenedBy(m_Main,
             Sub()
                 Call New MINETRA.WinForms.Welravia.CLS_EXEC_MENU_OPTIONS With {.ParentForm = m_Main}.ExecuteOptionMenu(New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MENU_FILE().GetMenuOption(MenuId), 1, 0)
                 Dim Menu As Form = m_Main.MdiChildren.Single()
-                CType(Find(Menu, "FirmasGeneralesWF"), Button).PerformClick()
+                For Each Report As String In {"FirmasGeneralesWF", "FirmasPorRealizarWF", "FirmasRealizadasWF", "HistorialFirmasWF"}
+                    CType(Find(Menu, Report), Button).PerformClick()
+                Next
             End Sub,
             New Dictionary(Of String, Action(Of Form)) From {
             {"xEBC560013", Sub(Screen)
                                ' The subset reads its rows in the background once activated.
                                Activate(Screen)
-                               Dim Grid = CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl)
-                               Dim Deadline As Date = Now.AddSeconds(20)
-                               While Grid.DataSource Is Nothing AndAlso Now < Deadline
-                                   Application.DoEvents()
-                               End While
-                               Documents.AddRange(CType(Grid.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Folio"))))
-                               Screen.Close()
+                               Shown(Screen, Nothing)
+                               If Screen.Text.StartsWith("FIRMAS POR REALIZAR") Then
+                                   ' ANA checks OC-1 and signs it; the list is refreshed.
+                                   Dim Before As Object = CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl).DataSource
+                                   CType(GetType(MINETRA.WinForms.eBook.Forms.xEBC560013).GetField("TempGridCheckMarksSelection", NonPublic).GetValue(Screen), MINETRA.WinForms.Common.GridCheckMarksSelection).SelectRow(0, True)
+                                   MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SignDocumentBarButtonItem").PerformClick()
+                                   Shown(Screen, Before)
+                               End If
+                           End Sub},
+            {"xEBR230013", AddressOf Activate},
+            {"xPWC310010", Sub(Screen)
+                               Find(Screen, "LoginTextEdit").Text = "ANA"
+                               Find(Screen, "PasswordTextEdit").Text = "CLAVE1"
+                               CType(Find(Screen, "OkSimpleButton"), Button).PerformClick()
                            End Sub}})
-        Assert.Equal({"xEBC560013", "xEBD430010"}, Opened)
-        Assert.Equal({"OC-1", "OC-2"}, Documents)
+        Assert.Equal({"xEBC560013", "xEBC560013", "xEBR230013", "xPWC310010", "Proceso finalizado.", "xEBC560013", "xEBR230013", "xEBC560013", "xEBR230013", "xEBD430010"}, Opened)
+        Assert.Equal({"FIRMAS GENERALES DE CICLOGASTOS: OC-1, OC-2", "FIRMAS POR REALIZAR DE CICLOGASTOS: OC-1, OC-2", "FIRMAS POR REALIZAR DE CICLOGASTOS: OC-2",
+                      "FIRMAS REALIZADAS DE CICLOGASTOS: OC-1", "FIRMAS HISTORIAL DE CICLOGASTOS: OC-1 firmado, OC-2"}, Listed)
     End Sub
 
     ''' <summary>
