@@ -4,6 +4,8 @@ Imports LORVAVEX.EVRERA
 Imports LORVAVEX.EVRERA.BusinessLayer
 Imports LORVAVEX.EVRERA.DataAccess
 Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
 Imports Xunit
 
 ''' <summary>
@@ -12,11 +14,23 @@ Imports Xunit
 ''' reached by reflection, since 013 declares a LORVAVEX.MenuOptions too.
 ''' </summary>
 Public Class EBookProgramTests
-    Inherits EBookMainWindow
+    Inherits KeepsSettingsAndUser
+    Implements IClassFixture(Of EBookProgramTests.OwnProject)
 
     Private Const TestDatabase As String = "EBookProgramTests"
+    Private ReadOnly m_Main As New Form With {.IsMdiContainer = True}
+    Private ReadOnly m_Project As OwnProject
 
-    Public Sub New()
+    ''' <summary>
+    ''' A project on databases of its own, made by CHK_NET's import and verification with ANA as its
+    ''' user, once for the tests of the class that need one, when the first of them asks.
+    ''' </summary>
+    Public Class OwnProject
+        Public ReadOnly Config As New Lazy(Of CLS_Config99)(Function() MainProgramTests.NewProjectWithUser("EBookProject"))
+    End Class
+
+    Public Sub New(ByVal Project As OwnProject)
+        m_Project = Project
         Dim config As New CLS_Config99("Lorvavex")
         config.Read()
         ResetDatabases(config, True, TestDatabase)
@@ -28,25 +42,38 @@ Public Class EBookProgramTests
         [GLOBAL].CONFIG = config
         SQLDisconectedSchema.ExecuteNonQuery(MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, config.SystemConnectionString, 999)
         [GLOBAL].gUsuario = New Classes.CLS_USUARIO With {.ID = 1, .Iniciales = "ADM", .Nombre = "Administrador", .Login = "admin", .Nivel = 1}
+        m_Main.Show()
+    End Sub
+
+    Public Overrides Sub Dispose()
+        m_Main.Dispose()
+        MyBase.Dispose()
     End Sub
 
     ''' <summary>Runs a code as the main window does (ParentForm set) and returns the screen it opened.</summary>
     Private Function Perform(ByVal Code As String) As Form
-        PerformOption(m_Main, Code)
+        PerformOption(Code)
+        Application.DoEvents()
         Return m_Main.MdiChildren.Single()
     End Function
 
     ''' <summary>
-    ''' Runs a code of eBOOK's MenuOptions with its parameters, as its main window Main does (or, Main
-    ''' Nothing, as its start does with the command line's code and parameters).
+    ''' Runs a code of eBOOK's MenuOptions as its main window does (ParentForm set), with the parameters
+    ''' that its start hands on after the code.
     ''' </summary>
-    Friend Shared Sub PerformOption(ByVal Main As Form, ByVal Code As String, ByVal ParamArray Parameters As String())
+    Private Sub PerformOption(ByVal Code As String, ByVal ParamArray Parameters As String())
         Dim MenuOptions As Type = Type.GetType("LORVAVEX.MenuOptions, eBOOK", True)
         Dim Options As Object = Activator.CreateInstance(MenuOptions, Code)
-        MenuOptions.GetProperty("ParentForm").SetValue(Options, Main)
+        MenuOptions.GetProperty("ParentForm").SetValue(Options, m_Main)
         CType(MenuOptions.GetProperty("ParameterList").GetValue(Options), List(Of String)).AddRange(Parameters)
         MenuOptions.GetMethod("PerformOption").Invoke(Options, Nothing)
-        Application.DoEvents()
+    End Sub
+
+    ''' <summary>The settings and the user as eBOOK's start sets them, ANA signed in, on the class's own project.</summary>
+    Private Sub SignInOnTheOwnProject()
+        [GLOBAL].CONFIG = m_Project.Config.Value
+        [GLOBAL].CONFIG.CLAVE_SISTEMA = "eBOOK"
+        [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")
     End Sub
 
     ''' <summary>J23: configuration, code AAB opens the book configuration; codes are trimmed and upper-cased.</summary>
@@ -78,6 +105,128 @@ Public Class EBookProgramTests
         Assert.True(Table.UseTabularView)
     End Sub
 
+    ''' <summary>
+    ''' J41: BA lists the books; Aceptar on a book of three fields opens its capture, where ANA saves
+    ''' three documents (each the next folio of the book), finds one by the number typed in the number
+    ''' box and saves her edit of it, then finds another by its number in the box's help (its double
+    ''' click), which offers the three.
+    ''' </summary>
+    <Fact>
+    Public Sub CaptureCode_SavesDocuments_FindsThemByNumber_AndSavesTheirEdits()
+        SignInOnTheOwnProject()
+        Dim Fields As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Field_Collection
+        For Each Field As String() In {({"Clave", "CLAVE", ""}), ({"Nombre", "TEXTO", ""}), ({"Saldo", "NUMERO", "A"})}
+            Fields.Add(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields With {.FieldName = Field(0), .Description = Field(0), .FieldType = Field(1), .Letter = Field(2),
+                       .SectionType = "E"c, .Length = 50, .Width = 150, .Coord_X = 5, .Coord_Y = 5 + 25 * Fields.Count, .TabIndex = Fields.Count})
+        Next
+        Dim Books As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book
+        Dim BookId As Integer = Books.CreateBook(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_BookStructure("Minetra",
+            New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Name = "Proveedores", .Description = "Proveedores"}, "Proveedores",
+            New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template With {.Description = "Proveedores", .Fields = Fields}))
+
+        Dim List = Assert.IsType(Of MINETRA.WinForms.eBook.Forms.xEBC280012)(Perform("BA"))
+        Dim Grid = CType(CType(Find(List, "BooksGridControl"), DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+        Grid.FocusedRowHandle = Grid.LocateByValue("cve_bloq", BookId)
+        Dim Shown As New List(Of String), Offered As New List(Of String)
+        Dim Messages As List(Of String), Failure As Exception = Nothing
+        Using Worker As New Timer With {.Interval = 300}, Picker As New Timer With {.Interval = 300}
+            ' The number box's help: the documents it offers are read, and the third is picked.
+            AddHandler Picker.Tick, Sub()
+                                        For Each Help In Application.OpenForms.OfType(Of EVRERA.Forms.ayudaF4x__CxC)().ToList()
+                                            Picker.Stop()
+                                            Try
+                                                Dim Rows = Help.Controls.OfType(Of DataGridView).Single
+                                                Offered.AddRange(Rows.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
+                                                Rows.CurrentCell = Rows.Rows(Offered.IndexOf("3")).Cells(0)
+                                            Finally
+                                                Help.DialogResult = DialogResult.OK
+                                            End Try
+                                        Next
+                                    End Sub
+            AddHandler Worker.Tick, Sub()
+                                        Dim Capture = Application.OpenForms.OfType(Of MINETRA.WinForms.eBook.xEBC110014).FirstOrDefault(Function(f) f.Visible)
+                                        If Capture Is Nothing Then Return
+                                        Worker.Stop()
+                                        Try
+                                            ' The capture builds itself when it is first activated.
+                                            GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Capture, {EventArgs.Empty})
+                                            Dim Editor = Function(Name As String) CType(CType(Find(Capture, Name), MINETRA.WinForms.eBook.CTRL_BASE).Editor, Control)
+                                            ' A field is typed in as a user does: the focus comes into it, leaving the control before it.
+                                            Dim Type = Sub(Name As String, Text As String)
+                                                           Editor(Name).Focus()
+                                                           Editor(Name).Text = Text
+                                                       End Sub
+                                            For i As Integer = 1 To 3
+                                                Type("Clave", "P0" & i)
+                                                Type("Nombre", "Proveedor " & i)
+                                                Type("Saldo", CStr(100 * i))
+                                                Capture.SaveBarButtonItem.PerformClick()
+                                            Next
+                                            Capture.txtNumDoc.Text = "2"
+                                            Editor("Nombre").Focus()
+                                            Shown.Add(Editor("Nombre").Text)
+                                            Type("Nombre", "Proveedor dos")
+                                            Capture.SaveBarButtonItem.PerformClick()
+                                            Picker.Start()
+                                            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Capture.txtNumDoc, {EventArgs.Empty})
+                                            Shown.Add(Editor("Nombre").Text)
+                                        Catch ex As Exception
+                                            Failure = ex
+                                        Finally
+                                            Capture.Close()
+                                        End Try
+                                    End Sub
+            Worker.Start()
+            Messages = MessagesOf(AddressOf CType(Find(List, "AceptarSimpleButton"), Button).PerformClick)
+        End Using
+
+        Assert.Null(Failure)
+        Assert.Equal({"Documento (1) grabado correctamente.", "Documento (2) grabado correctamente.", "Documento (3) grabado correctamente.", "Documento (2) grabado correctamente."}, Messages)
+        Assert.Equal({"Proveedor 2", "Proveedor 3"}, Shown)
+        Assert.Equal({"1", "2", "3"}, Offered)
+        Dim Saved = SqlHelper.ExecuteDatatable("select NUM_DOC, Clave, Nombre, Saldo from " & Books.GetBook(BookId).HeaderTableName & " order by NUM_DOC", [GLOBAL].CONFIG.SystemConnectionString)
+        Assert.Equal({"1 P01 Proveedor 1 100", "2 P02 Proveedor dos 200", "3 P03 Proveedor 3 300"},
+                     Saved.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", CInt(r("NUM_DOC")), r("Clave").ToString.Trim, r("Nombre").ToString.Trim, CInt(r("Saldo")))))
+    End Sub
+
+    ''' <summary>
+    ''' J50 and J49: the CRM's code CC, answered Yes, makes the CRM's books and tables; its screens
+    ''' BA, BB, BC, BD, BH and BE then open on their books without a message, and AB opens the client
+    ''' tree over the companies saved by the CRM's own Client (a group, and its branch under it).
+    ''' </summary>
+    <Fact>
+    Public Sub CrmCodes_CCMakesTheCrmBooks_ThenItsScreensAndTheClientTreeOpenOnThem()
+        SignInOnTheOwnProject()
+        Assert.Equal({"Con este proceso verificará la estructura de las tablas que usa CRM. El proceso puede tardar un par de minutos. ¿Confirma que desea ejecutar el proceso de verificación de tablas de CRM?",
+                      "Proceso de verificación terminado correctamente."}, MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("CC").PerformOption, DialogResult.Yes))
+        Dim Clients As New MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.Client
+        Dim Group As Integer = Clients.Save(New MINETRA.CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_ClientInfo With {.Clave = "GNO", .NombreComercial = "Grupo Norte", .RFC = "GNO010101AAA", .IsActive = True})
+        Clients.Save(New MINETRA.CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_ClientInfo With {.Clave = "SCE", .NombreComercial = "Sucursal Centro", .RFC = "SCE010101AAA", .IsActive = True, .EmpresaPadre = Group})
+
+        Dim Screens As New Dictionary(Of String, String) From {
+            {"BA", "CAPTURA DE CONFIGURACIÓN DE HOTELES"}, {"BB", "CAPTURA DE GIROS"}, {"BC", "CAPTURA DE PAISES"}, {"BD", "CAPTURA DE ESTADOS"},
+            {"BH", "CAPTURA DE SEGMENTO DE MERCADO"}, {"BE", "CAPTURA DE CONFIGURACIÓN GENERAL DEL CRM"}, {"AB", "CRM"}}
+        Dim Nodes As New List(Of String)
+        For Each Code As String In Screens.Keys
+            Dim Options As New MINETRA.WinForms.CRM.MenuOptions(Code) With {.ParentForm = m_Main}
+            Assert.Empty(MessagesOf(AddressOf Options.PerformOption))
+            Using Screen As Form = m_Main.MdiChildren.Single
+                Assert.Equal(Screens(Code), Screen.Text)
+                If Code = "AB" Then
+                    Dim Walk As Action(Of DevExpress.XtraTreeList.Nodes.TreeListNodes, String) = Nothing
+                    Walk = Sub(Level, Indent)
+                               For Each Node As DevExpress.XtraTreeList.Nodes.TreeListNode In Level
+                                   Nodes.Add(Indent & Node.GetValue("description").ToString)
+                                   Walk(Node.Nodes, Indent & "  ")
+                               Next
+                           End Sub
+                    Walk(CType(Find(Screen, "ClientTreeList"), DevExpress.XtraTreeList.TreeList).Nodes, "")
+                End If
+            End Using
+        Next
+        Assert.Equal({"INICIO", "  Grupo Norte", "    Sucursal Centro"}, Nodes)
+    End Sub
+
     ''' <summary>Reports: CA opens the report administrator.</summary>
     <Fact>
     Public Sub ReportCode_OpensTheReportAdministrator()
@@ -104,36 +253,19 @@ Public Class EBookProgramTests
         Assert.IsType(Of MINETRA.WinForms.ABCP.Forms.xPWC280010)(Perform("XPWC120011"))
     End Sub
 
-    ''' <summary>
-    ''' The text of the message box that a screen's own thread shows (waited for up to a minute), once
-    ''' closed as the user closes it.
-    ''' </summary>
-    Private Shared Function MessageOfThread() As String
-        Dim Deadline As Date = Now.AddMinutes(1)
-        While Now < Deadline
-            Application.DoEvents()
-            Try
-                Dim Box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "MessageBoxForm")
-                If Box IsNot Nothing Then
-                    Box.BeginInvoke(New MethodInvoker(AddressOf Box.Close))
-                    While Box.Visible AndAlso Now < Deadline
-                        Application.DoEvents()
-                    End While
-                    Return CStr(Box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box))
-                End If
-            Catch ex As InvalidOperationException
-                ' The thread opened its box while the open forms were read: they are read again.
-            End Try
-        End While
-        Return Nothing
-    End Function
+    ''' <summary>Picks on an F4 help list the first row that shows Text (the first row, Text Nothing), as a user does.</summary>
+    Private Shared Sub Pick(ByVal Help As Form, Optional ByVal Text As String = Nothing)
+        Dim List = CType(GetType(EVRERA.Forms.FRM_Lookup).GetField("grdDatos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Help), DataGridView)
+        List.CurrentCell = List.Rows.Cast(Of DataGridViewRow).First(Function(r) Text Is Nothing OrElse r.Cells.Cast(Of DataGridViewCell).Any(Function(c) CStr(c.Value).Trim = Text)).Cells(0)
+        Help.DialogResult = DialogResult.OK
+    End Sub
 
     ''' <summary>
     ''' Virtual books, one screen over each source: ABAA (SQL Server) lists the server's tables and saves the
     ''' book of the chosen one; ABAB (Excel) lists the sheets of the chosen .xls file and saves the book of
     ''' one; ABAC asks for an MS Access file; FA (Oracle) tests its connection, which no Oracle server
     ''' answers here. ABAD then updates the SQL Server and the Excel book, each chosen with F4, from its
-    ''' source (EP300010).
+    ''' source (EP300010, on a thread of its own that closes the window and then says so).
     ''' </summary>
     <Fact>
     Public Sub VirtualBookCodes_SaveTheBookOfTheirSource_WhichABADUpdates()
@@ -189,37 +321,33 @@ Public Class EBookProgramTests
                                     End Sub
             Worker.Start()
             For Each Code As String In {"ABAA", "ABAB", "ABAC", "FA"}
-                Assert.Equal(If(Code = "ABAC", {}, If(Code = "FA", {"EC290030.btnConectar_Click: ORA-12541: TNS:No listener"}, {"Book virtual creado correctamente."})), MessagesOf(Sub() PerformOption(Nothing, Code)))
+                Assert.Equal(If(Code = "ABAC", {}, If(Code = "FA", {"EC290030.btnConectar_Click: ORA-12541: TNS:No listener"}, {"Book virtual creado correctamente."})), MessagesOf(Sub() PerformOption(Code)))
             Next
         End Using
         Assert.Equal({"Book virtual de SQL Server|Tabla:|servidor", "Book virtual de archivo|Hoja:|archivo", "Book virtual de MS Access|Tabla:|archivo", "Book virtual de Oracle|Tabla:|servidor"}, Seen)
 
-        PerformOption(m_Main, "ABAD")
+        PerformOption("ABAD")
         Dim Update As MINETRA.WinForms.eBook.EC300013 = m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.EC300013).Single
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"ayudaF4x", Sub(Help) Pick(Help)},
+            {"EP300010", Sub(Progress)
+                             Activate(Progress)
+                             Dim Worker = CType(GetType(MINETRA.WinForms.eBook.EP300010).GetField("trdProcess", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Progress), Threading.Thread)
+                             Dim Until As Date = Now.AddMinutes(1)
+                             While Worker.IsAlive AndAlso Now < Until
+                                 Application.DoEvents()
+                             End While
+                         End Sub}}
         Dim Rows As New List(Of String)
         For Each Name As String In {"Clientes", "Ventas"}
-            ' The book's name typed, then F4: the help lists the virtual books of that name and the first is taken.
+            ' The book's name typed, then F4: the help lists the virtual books of that name.
             Dim Field As Control = Find(Update, "txtBook")
             Field.Text = Name
-            Assert.Equal({"ayudaF4x"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Field, {New KeyEventArgs(Keys.F4)}),
-                                                                       Function(Help)
-                                                                           Dim List = CType(GetType(LORVAVEX.EVRERA.Forms.FRM_Lookup).GetField("grdDatos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Help), DataGridView)
-                                                                           List.CurrentCell = List.Rows(0).Cells(0)
-                                                                           Help.DialogResult = DialogResult.OK
-                                                                           Return True
-                                                                       End Function))
-            Assert.Equal(Name, Field.Text)
-            ' EP300010 updates the book on a thread of its own, which closes the window and then says so.
-            Dim Said As String = Nothing
-            Assert.Equal({"EP300010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() CType(Find(Update, "btnActualizar"), Button).PerformClick(),
-                                                                        Function(Progress)
-                                                                            If Progress.GetType.Name <> "EP300010" Then Return False
-                                                                            Activate(Progress)
-                                                                            Said = MessageOfThread()
-                                                                            Return True
-                                                                        End Function))
-            Assert.Equal("Book Actualizado correctamente.", Said)
-            Dim Table As String = New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetBook(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetId(Name)).HeaderTableName
+            Assert.Equal({"ayudaF4x", "EP300010", "Book Actualizado correctamente."}, MainProgramTests.ScreensOpenedBy(m_Main, Sub()
+                                                                                                                           GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Field, {New KeyEventArgs(Keys.F4)})
+                                                                                                                           CType(Find(Update, "btnActualizar"), Button).PerformClick()
+                                                                                                                       End Sub, Answers))
+            Dim Table As String = New CLS_Book().GetBook(New CLS_Book().GetId(Name)).HeaderTableName
             Rows.AddRange(SqlHelper.ExecuteDatatable("select * from " & Table, config.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r(If(Name = "Clientes", "Clave", "Folio")).ToString.Trim))
         Next
         Assert.Superset(New HashSet(Of String) From {"C01", "C02", "V01", "V02"}, New HashSet(Of String)(Rows))
@@ -252,7 +380,7 @@ Public Class EBookProgramTests
         ClientConfiguration.Save(Client)
         Assert.True(New Classes.CLS_USUARIO With {.Iniciales = "ANB", .Nombre = "Ana Beltrán", .Login = "ANA", .Password = "CLAVE1", .Nivel = 1}.Insert() > 0)
 
-        MainProgramTests.StartSaysSoThenOpensChkNetAndEnds("eBOOK.exe ANA CLAVE1")
+        Assert.EndsWith(IO.Path.Combine(Application.StartupPath, "CHK_NET.exe") & " LORVAVEX", MainProgramTests.ChkNetOpenedAfterTheLicenceWarning("eBOOK.exe ANA CLAVE1"))
 
         Assert.True(Classes.CLS_USUARIO.ExistUsuario_("ANA", "CLAVE1"))
         [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")
@@ -270,6 +398,420 @@ Public Class EBookProgramTests
             Application.DoEvents()
             Assert.IsType(Of MINETRA.WinForms.eBook.Forms.xEBC120013)(Main.MdiChildren.Single())
         End Using
+    End Sub
+
+    ''' <summary>Raises Activated on a screen that loads then, as a desktop does when it shows it (Xvfb activates no window).</summary>
+    Private Shared Sub Activate(ByVal Screen As Form)
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Screen, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>A book of the project with header fields (name and type), made by the suite's CLS_Book; returns its id.</summary>
+    Private Shared Function NewBook(ByVal Name As String, ParamArray Fields() As (Name As String, Type As String)) As Integer
+        Dim Template As New CLS_Template_Field_Collection
+        For Each Field In Fields
+            Template.Add(New CLS_Template_Fields With {.FieldName = Field.Name, .Description = Field.Name, .FieldType = Field.Type, .SectionType = "E"c, .Length = 50, .Width = 112})
+        Next
+        Return New CLS_Book().CreateBook(New CLS_BookStructure("Minetra", New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Name = Name, .HeaderTableName = Name, .Description = Name},
+                                                               Name, New CLS_Template With {.Description = Name, .Fields = Template}))
+    End Function
+
+    ''' <summary>
+    ''' J39: two signature cycles added on a book of purchase orders through XEBD270010 (its book
+    ''' chosen with F4); the menu option CICLOFIRMAS of one opens its menu (xEBD430010), whose
+    ''' reports list the book's documents: the general signatures both; those to sign both, until
+    ''' ANA, signer of the cycle's group, checks OC-1 there and signs it (her login asked); the signed
+    ''' ones OC-1; the history both, with the group's signature on OC-1. Each report but the
+    ''' general asks the user's initials (xEBR230013).
+    ''' </summary>
+    <Fact>
+    Public Sub SignatureCycles_TwoOnABook_ReportsListTheDocumentsToSignAndSigned()
+        SignInOnTheOwnProject()
+        Dim BookId As Integer = NewBook("OrdenesCompra", ("Folio", "TEXTO"), ("Proveedor", "TEXTO"))
+        For Each Folio As String In {"OC-1", "OC-2"}
+            MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook(BookId, New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
+                New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Folio", Folio, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
+        Next
+
+        Dim Cycles As New Queue(Of String)({"COMPRAS", "GASTOS"})
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBD260010", Sub(Screen)
+                               For i As Integer = 1 To 2
+                                   MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "AddBarButtonItem").PerformClick()
+                               Next
+                               Screen.Close()
+                           End Sub},
+            {"xEBD270010", Sub(Screen)
+                               Dim Code As String = Cycles.Dequeue()
+                               Find(Screen, "ClaveTextEdit").Text = Code
+                               Find(Screen, "NombreTextEdit").Text = "Ciclo " & Code
+                               GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Find(Screen, "BookIdButtonEdit"), {New KeyEventArgs(Keys.F4)})
+                               CType(Find(Screen, "OkSimpleButton"), Button).PerformClick()
+                           End Sub},
+            {"xEBA210010", Sub(Screen)
+                               Dim Books = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Find(Screen, "SelectBookXtraUserControl1"), "BooksGridView")
+                               Books.FocusedRowHandle = Enumerable.Range(0, Books.RowCount).Single(Function(Row) CStr(Books.GetRowCellValue(Row, "des_bloq")).Trim = "OrdenesCompra")
+                               Screen.DialogResult = DialogResult.OK
+                           End Sub}}
+        Assert.Equal({"xEBD260010", "xEBD270010", "xEBA210010", "xEBD270010", "xEBA210010"},
+                     MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("XEBD270010"), Answers))
+        Dim Saved As DataTable = New CLS_CicloDeFirmasBAL().GetCiclosByBookId(BookId)
+        Assert.Equal({"COMPRAS", "GASTOS"}, Saved.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Clave")).Trim))
+
+        Dim CycleId As Integer = New CLS_CicloDeFirmasBAL().GetEntityObject("GASTOS").Id
+        Dim MenuId As Integer = MainProgramTests.NewMenuOption("Ciclo GASTOS", "CICLOFIRMAS", CycleId)
+        ' The user's setting first, as ABCP saves it: the permissions 0 to 3 (general, to sign, signed,
+        ' history) of the system CICLOFIRMA, which the project's verification grants only to the users it found.
+        Dim Grant As New Classes.CLS_PERMISOS With {.Sistema = CStr(New MINETRA.CoreFoundation.ABCP.BusinessLayer.CLS_System().GetEntityObject("CICLOFIRMA").Id)}
+        For Permission As Integer = 0 To 3
+            Grant(Permission) = True
+        Next
+        Grant.Save([GLOBAL].gUsuario.ID)
+        ' ANA (ANB) is the only signer of the cycle's group, as xEBD280010 and xEBD300010 save them.
+        Dim GroupId As Integer = New CLS_GruposFirmantesBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo With {.Clave = "REV", .Nombre = "Revisión", .CicloId = CycleId, .OrdenJerarquico = 1, .ActivarFirma = True})
+        MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook("iUsuariosFirmantes", New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
+            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("IdGrupo", GroupId.ToString, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Numero),
+            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Iniciales", "ANB", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
+
+        ' Each report (a subset): its title and the folios it lists once loaded (in the history, those that the group signed).
+        Dim NonPublic As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim Listed As New List(Of String)
+        Dim Shown As Action(Of Form, Object) =
+            Sub(Screen, Previous)
+                Dim Grid = CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl)
+                Dim Deadline As Date = Now.AddSeconds(20)
+                While (Grid.DataSource Is Previous OrElse Not CBool(GetType(MINETRA.WinForms.eBookGeneralRibbonForm).GetField("bEnableEvents", NonPublic).GetValue(Screen))) AndAlso Now < Deadline
+                    Application.DoEvents()
+                End While
+                Listed.Add(Screen.Text & ": " & String.Join(", ", CType(Grid.DataSource, DataTable).Rows.Cast(Of DataRow).Select(
+                    Function(r) CStr(r("Folio")) & If(r.Table.Columns.Contains("REV_FechaFirma") AndAlso Not IsDBNull(r("REV_FechaFirma")), " firmado", ""))))
+            End Sub
+        Dim Opened = MainProgramTests.ScreensOpenedBy(m_Main,
+            Sub()
+                Call New MINETRA.WinForms.Welravia.CLS_EXEC_MENU_OPTIONS With {.ParentForm = m_Main}.ExecuteOptionMenu(New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MENU_FILE().GetMenuOption(MenuId), 1, 0)
+                Dim Menu As Form = m_Main.MdiChildren.Single()
+                For Each Report As String In {"FirmasGeneralesWF", "FirmasPorRealizarWF", "FirmasRealizadasWF", "HistorialFirmasWF"}
+                    CType(Find(Menu, Report), Button).PerformClick()
+                Next
+            End Sub,
+            New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBC560013", Sub(Screen)
+                               ' The subset reads its rows in the background once activated.
+                               Activate(Screen)
+                               Shown(Screen, Nothing)
+                               If Screen.Text.StartsWith("FIRMAS POR REALIZAR") Then
+                                   ' ANA checks OC-1 and signs it; the list is refreshed.
+                                   Dim Before As Object = CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl).DataSource
+                                   CType(GetType(MINETRA.WinForms.eBook.Forms.xEBC560013).GetField("TempGridCheckMarksSelection", NonPublic).GetValue(Screen), MINETRA.WinForms.Common.GridCheckMarksSelection).SelectRow(0, True)
+                                   MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SignDocumentBarButtonItem").PerformClick()
+                                   Shown(Screen, Before)
+                               End If
+                           End Sub},
+            {"xEBR230013", AddressOf Activate},
+            {"xPWC310010", Sub(Screen)
+                               Find(Screen, "LoginTextEdit").Text = "ANA"
+                               Find(Screen, "PasswordTextEdit").Text = "CLAVE1"
+                               CType(Find(Screen, "OkSimpleButton"), Button).PerformClick()
+                           End Sub}})
+        Assert.Equal({"xEBC560013", "xEBC560013", "xEBR230013", "xPWC310010", "Proceso finalizado.", "xEBC560013", "xEBR230013", "xEBC560013", "xEBR230013", "xEBD430010"}, Opened)
+        Assert.Equal({"FIRMAS GENERALES DE CICLOGASTOS: OC-1, OC-2", "FIRMAS POR REALIZAR DE CICLOGASTOS: OC-1, OC-2", "FIRMAS POR REALIZAR DE CICLOGASTOS: OC-2",
+                      "FIRMAS REALIZADAS DE CICLOGASTOS: OC-1", "FIRMAS HISTORIAL DE CICLOGASTOS: OC-1 firmado, OC-2"}, Listed)
+    End Sub
+
+    ''' <summary>
+    ''' J40: two visual menus made on XEBD350010: Agregar, the header (key, name, picture) at the
+    ''' right, Guardar, then a button placed on the designer (xEBD380010), named in its properties
+    ''' (xEBD390010) and saved; the list shows both, and the menu option MENUVISUAL of one opens it
+    ''' (xEBD370010) on its picture with its button.
+    ''' </summary>
+    <Fact>
+    Public Sub VisualMenus_TwoMade_MenuOptionShowsOneWithItsPictureAndButton()
+        SignInOnTheOwnProject()
+        Dim Picture As String = IO.Path.Combine(IO.Path.GetTempPath(), "EBookJobsTests_fondo.png")
+        Using Image As New Drawing.Bitmap(40, 30)
+            Image.Save(Picture, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Dim Menus As New Queue(Of String)({"VENTAS", "COMPRAS"})
+        Dim Listed As New List(Of String)
+        Dim NonPublic As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBD350010", Sub(Screen)
+                               For Each Code As String In Menus.ToList
+                                   MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "AddBarButtonItem").PerformClick()
+                                   Dim Header = CType(CType(Find(Screen, "MenuPropertyGrid"), PropertyGrid).SelectedObject, MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_MenuVisualInfo)
+                                   Header.Clave = Code
+                                   Header.Nombre = "Menú de " & Code
+                                   Header.NombreImagen = Picture
+                                   MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()
+                               Next
+                               Listed.AddRange(CType(CType(Find(Screen, "MenusGridControl"), DevExpress.XtraGrid.GridControl).DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Nombre")).Trim))
+                               Screen.Close()
+                           End Sub},
+            {"xEBD380010", Sub(Screen)
+                               ' A button dragged from the ribbon onto the menu, then double-clicked for its properties.
+                               GetType(MINETRA.WinForms.eBook.Forms.xEBD380010).GetField("bBoton", NonPublic).SetValue(Screen, True)
+                               Dim Panel As Control = Find(Screen, "ClientPanel")
+                               GetType(Control).GetMethod("OnDragDrop", NonPublic).Invoke(Panel, {New DragEventArgs(Nothing, 0, 10, 10, DragDropEffects.Copy, DragDropEffects.Copy)})
+                               GetType(Control).GetMethod("OnDoubleClick", NonPublic).Invoke(Panel.Controls.Cast(Of Control).Last, {EventArgs.Empty})
+                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()
+                           End Sub},
+            {"xEBD390010", Sub(Screen)
+                               CType(CType(Find(Screen, "InfoPropertyGrid"), PropertyGrid).SelectedObject, MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_MenuVisualBotonInfo).Nombre = "Pedidos de " & Menus.Dequeue()
+                               CType(Find(Screen, "OkSimpleButton"), Button).PerformClick()
+                           End Sub}}
+        Dim Saved As String = "Botones del menu visual guardados correctamente."
+        Assert.Equal({"xEBD350010", "xEBD380010", "xEBD390010", Saved, "xEBD380010", "xEBD390010", Saved},
+                     MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("XEBD350010"), Answers))
+        Assert.Equal({"Menú de COMPRAS", "Menú de VENTAS"}, Listed)
+
+        Dim MenuId As Integer = MainProgramTests.NewMenuOption("Menú de compras", "MENUVISUAL", CInt(New CLS_MenuVisualBAL().GetSimpleHelpTable().Select("Clave = 'COMPRAS'").Single()("Id")))
+        Call New MINETRA.WinForms.Welravia.CLS_EXEC_MENU_OPTIONS With {.ParentForm = m_Main}.ExecuteOptionMenu(New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MENU_FILE().GetMenuOption(MenuId), 1, 0)
+        Dim Menu As Form = m_Main.MdiChildren.Single()
+        Assert.Equal("Menú de COMPRAS", Menu.Text)
+        Dim Shown As Control = Find(Menu, "MenuPanelControl")
+        Assert.Equal(New Drawing.Size(40, 30), Shown.BackgroundImage.Size)
+        Assert.Equal({"Pedidos de COMPRAS"}, Shown.Controls.Cast(Of Control).Select(Function(c) c.Text))
+    End Sub
+
+    ''' <summary>
+    ''' J36: two agendas added on ABI's list (xSCC120010 → Agregar → xSCC110010) are listed there
+    ''' with the system's agenda, and the activity agenda XAGENDA (xSCC130011) opens on all three.
+    ''' </summary>
+    <Fact>
+    Public Sub Agendas_TwoAdded_AreListedAndTheActivityAgendaShowsThem()
+        SignInOnTheOwnProject()
+        Dim BookId As Integer = New CLS_Book().GetId("Agenda_Sistema")
+        Dim Codes As New Queue(Of String)({"VENTAS", "COBRANZA"})
+        Dim Resources As New List(Of String)
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xSCC110010", Sub(Dialog)
+                               Dim Info = CType(CType(Find(Dialog, "InfoPropertyGrid"), PropertyGrid).SelectedObject, MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo)
+                               Info.Code = Codes.Dequeue()
+                               Info.Name = "Agenda de " & Info.Code
+                               Info.BookId = BookId
+                               CType(Find(Dialog, "OkSimpleButton"), Button).PerformClick()
+                           End Sub},
+            {"xSCC130011", Sub(Agenda)
+                               Dim Listed = CType(Find(Agenda, "ResourcesCheckedListBoxControl"), DevExpress.XtraEditors.CheckedListBoxControl).Items
+                               Resources.AddRange(Listed.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem).Select(Function(i) CType(i.Value, DevExpress.XtraScheduler.UI.ResourceCheckedListBoxItem).Resource.Caption))
+                               Agenda.Close()
+                           End Sub}}
+        PerformOption("ABI")
+        Dim Screen As Form = m_Main.MdiChildren.Single()
+        Dim Add = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "AddBarButtonItem")
+        Assert.Equal({"xSCC110010", "xSCC110010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub()
+                                                                                                Add.PerformClick()
+                                                                                                Add.PerformClick()
+                                                                                            End Sub, Answers))
+        Dim Rows = CType(CType(Find(Screen, "SchedulesGridControl"), DevExpress.XtraGrid.GridControl).DataSource, IEnumerable(Of MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo))
+        Assert.Equal({"Agenda de COBRANZA", "Agenda del Sistema", "Agenda de VENTAS"}, Rows.Select(Function(r) r.Name))
+
+        Assert.Equal({"xSCC130011"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("XAGENDA"), Answers))
+        Assert.Equal({"Agenda del Sistema", "Agenda de VENTAS", "Agenda de COBRANZA"}, Resources)
+    End Sub
+
+    ''' <summary>
+    ''' J36: two calendars made on FB (xEBD600010 → Agregar → the wizard xEBD620010: code, name and
+    ''' the book of appointments, then Next to Finish) are saved with their layout and listed;
+    ''' Ejecutar runs the first (xEBD610010).
+    ''' </summary>
+    <Fact>
+    Public Sub Calendars_TwoMadeWithTheWizard_AreSavedAndListed()
+        SignInOnTheOwnProject()
+        NewBook("Citas", ("Folio", "NUMERO"), ("Asunto", "TEXTO"), ("Inicio", "FECHA"), ("Fin", "FECHA"))
+        Dim Codes As New Queue(Of String)({"CITAS", "ENTREGAS"})
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBD620010", Sub(Wizard)
+                               Activate(Wizard)
+                               Find(Wizard, "CodeTextEdit").Text = Codes.Peek
+                               Find(Wizard, "NameTextEdit").Text = "Calendario de " & Codes.Dequeue()
+                               ' The activities: the book of appointments, and its fields for the four that a calendar
+                               ' needs. The stand-in's lookups over one list share the choice, so the statuses, labels and
+                               ' resources take the same book: their ids and names are mapped too.
+                               Dim Books = CType(Find(Wizard, "AptBookNameLookUpEdit"), DevExpress.XtraEditors.LookUpEdit)
+                               Books.SelectedIndex = Books.Items.Cast(Of Object).Select(Function(i) Books.GetItemText(i).Trim).ToList.IndexOf("Citas")
+                               For Each Grid As String In {"AptGridControl", "StaGridControl", "LblGridControl", "ResGridControl", "ResStaGridControl"}
+                                   For Each Row As DataRow In CType(CType(Find(Wizard, Grid), DevExpress.XtraGrid.GridControl).DataSource, DataTable).Rows
+                                       Dim Field As String = {"AppointmentId:Folio", "Id:Folio", "Subject:Asunto", "DisplayName:Asunto", "Start:Inicio", "End:Fin"}.FirstOrDefault(Function(f) f.StartsWith(CStr(Row("PropertyName")) & ":"))
+                                       If Field IsNot Nothing Then Row("FieldName") = Field.Split(":"c)(1)
+                                   Next
+                               Next
+                               Dim Steps = MainWindowTests.Member(Of DevExpress.XtraWizard.WizardControl)(Wizard, "WizardControl1")
+                               For Page As Integer = 1 To 20
+                                   If Wizard.DialogResult = DialogResult.OK Then Exit For
+                                   Steps.SetNextPage()
+                               Next
+                           End Sub}}
+        PerformOption("FB")
+        Dim Screen As Form = m_Main.MdiChildren.Single()
+        Dim Add = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "AgregarBarButtonItem")
+        Dim Saved As String = "Configuración guardada correctamente."
+        Assert.Equal({"xEBD620010", Saved, "xEBD620010", Saved}, MainProgramTests.ScreensOpenedBy(m_Main, Sub()
+                                                                                                              Add.PerformClick()
+                                                                                                              Add.PerformClick()
+                                                                                                          End Sub, Answers))
+        Dim Rows = CType(CType(Find(Screen, "SchedulesGridControl"), DevExpress.XtraGrid.GridControl).DataSource, DataTable)
+        Assert.Equal({"Calendario de CITAS", "Calendario de ENTREGAS"}, Rows.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Name")).Trim))
+
+        ' Ejecutar runs the focused one (the first) on its saved layout.
+        Dim Shown As Integer
+        Assert.Equal({"xEBD610010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "EjecutarBarButtonItem").PerformClick(),
+            New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBD610010", Sub(Calendar)
+                               Activate(Calendar)
+                               Dim Until As Date = Now.AddSeconds(2)
+                               While Now < Until
+                                   Application.DoEvents()
+                               End While
+                               Shown = CType(Find(Calendar, "CtrL_ScheduleViewer1"), MINETRA.WinForms.eBOOK.Controls.CTRL_ScheduleViewer).ScheduleId
+                               Calendar.Close()
+                           End Sub}}))
+        Assert.Equal(CInt(Rows.Rows(0)("NUM_DOC")), Shown)
+    End Sub
+
+    ''' <summary>Saves in a book a document of the values given to its fields, as the book's capture does.</summary>
+    Private Shared Sub NewDocument(ByVal BookId As Integer, ByVal ParamArray Values() As (Field As String, Value As String))
+        MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook(BookId, Values.Select(Function(v) New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues(v.Field, v.Value, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)).ToList)
+    End Sub
+
+    ''' <summary>
+    ''' J27: code AAE opens the subsets (xEBC590011); Agregar saves on xEBC580013 a subset over a book,
+    ''' chosen as "Documental" with the book help and given a filter of the book, and one over a view
+    ''' of the book, chosen with the view help; Ver runs each (xEBC560013) on the rows of its source,
+    ''' the book's filtered by its filter.
+    ''' </summary>
+    <Fact>
+    Public Sub SubsetCode_SavesSubsetsOverABookAndAView_ThatShowTheirRows()
+        SignInOnTheOwnProject()
+        Dim BookId As Integer = NewBook("VentasZona", ("Folio", "TEXTO"), ("Zona", "TEXTO"))
+        For Each Sale In {("F1", "NORTE"), ("F2", "SUR"), ("F3", "NORTE")}
+            NewDocument(BookId, ("Folio", Sale.Item1), ("Zona", Sale.Item2))
+        Next
+        Dim TemplateId As Integer = New CLS_Book().GetBook(BookId).TemplateId
+        Call New CLS_TemplateFilters With {.FilterDescription = "Zona norte", .TemplateId = TemplateId, .FilterSelection = "[Zona] = 'NORTE'"}.Save()
+        Call New CLS_View With {.Description = "Ventas por zona", .ParentTemplate = TemplateId, .BookId = BookId}.Save()
+        PerformOption("AAE")
+        Dim List As Form = m_Main.MdiChildren.Single
+        Activate(List)
+        Dim Subsets As New Queue(Of (Code As String, Type As String))({("NORTE", "Documental"), ("ZONAS", "ViewDocument")})
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBC580013", Sub(Screen)
+                               Dim Subset = Subsets.Dequeue()
+                               Activate(Screen)
+                               Find(Screen, "CodeTextEdit").Text = Subset.Code
+                               Find(Screen, "TitleTextEdit").Text = "Ventas " & Subset.Code
+                               Dim SourceType = CType(Find(Screen, "SourceTypeComboBoxEdit"), DevExpress.XtraEditors.ComboBoxEdit)
+                               SourceType.SelectedIndex = SourceType.Properties.Items.IndexOf(Subset.Type)
+                               For Each Help As String In If(Subset.Code = "NORTE", {"SourceIdButtonEdit", "FilterButtonEdit"}, {"SourceIdButtonEdit"})
+                                   Dim Field = CType(Find(Screen, Help), DevExpress.XtraEditors.ButtonEdit)
+                                   Field.PerformClick(Field.Properties.Buttons(0))
+                               Next
+                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()
+                           End Sub},
+            {"xEBA210010", Sub(Screen)
+                               Dim Books = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Find(Screen, "SelectBookXtraUserControl1"), "BooksGridView")
+                               Books.FocusedRowHandle = Enumerable.Range(0, Books.DataRowCount).Single(Function(i) Books.GetRowCellValue(i, "des_bloq").ToString.Trim = "VentasZona")
+                               Screen.DialogResult = DialogResult.OK
+                           End Sub},
+            {"xEBC440013", Sub(Screen)
+                               Activate(Screen)
+                               CType(Find(Screen, "SelectSimpleButton"), Button).PerformClick()
+                           End Sub},
+            {"ayudaF4x", Sub(Help) Pick(Help, "Ventas por zona")}}
+        Dim Add = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(List, "AddBarButtonItem")
+        Dim Saved As String = "Subconjunto grabado correctamente."
+        Assert.Equal({"xEBC580013", "xEBA210010", "xEBC440013", Saved, "xEBC580013", "ayudaF4x", Saved}, MainProgramTests.ScreensOpenedBy(m_Main, Sub()
+                                                                                                                                                 Add.PerformClick()
+                                                                                                                                                 Add.PerformClick()
+                                                                                                                                             End Sub, Answers))
+
+        Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(List, "SubsetGridView")
+        Dim Shown As New List(Of String)
+        For Each Code As String In {"NORTE", "ZONAS"}
+            Grid.FocusedRowHandle = Grid.LocateByValue("Code", Code)
+            Assert.Empty(MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(List, "ViewBarButtonItem").PerformClick()))
+            Using Run As MINETRA.WinForms.eBook.Forms.xEBC560013 = Application.OpenForms.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC560013).Single
+                ' The subset loads its rows on a thread of its own once activated.
+                Dim Rows = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Run, "SubSetGridView")
+                Dim Until As Date = Now.AddSeconds(20)
+                Assert.Empty(MessagesOf(Sub()
+                                            Activate(Run)
+                                            While Rows.DataRowCount = 0 AndAlso Now < Until
+                                                Application.DoEvents()
+                                            End While
+                                        End Sub))
+                Shown.Add(Code & ":" & String.Join(",", Enumerable.Range(0, Rows.DataRowCount).Select(Function(i) Rows.GetRowCellValue(i, "NUM_DOC").ToString)))
+                Run.Close()
+            End Using
+        Next
+        Assert.Equal({"NORTE:1,3", "ZONAS:1,2,3"}, Shown)
+    End Sub
+
+    ''' <summary>
+    ''' J34: code ABH opens the integrators v1 (xEBC820010): Agregar saves two integrators on their
+    ''' dialog xEBC870011, Editar renames one there (its Clave kept), and Ejecutar opens each
+    ''' (xEBC860010) on the rows of its book.
+    ''' </summary>
+    <Fact>
+    Public Sub IntegratorCode_AddsEditsAndRunsIntegrators()
+        SignInOnTheOwnProject()
+        Dim Books As New Dictionary(Of String, Integer) From {{"INT0", NewBook("ClientesIntegrador", ("Nombre", "TEXTO"))}, {"INT1", NewBook("ProveedoresIntegrador", ("Nombre", "TEXTO"))}}
+        For Each Name In {("INT0", "Acme"), ("INT0", "Beta"), ("INT1", "Gamma")}
+            NewDocument(Books(Name.Item1), ("Nombre", Name.Item2))
+        Next
+        PerformOption("ABH")
+        Dim Screen As Form = m_Main.MdiChildren.Single
+        Activate(Screen)
+        Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "AdditionalGridView")
+        Dim Changes As New Queue(Of Action(Of MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_IntegradorConfigInfo))
+        For Each Clave As String In Books.Keys
+            Changes.Enqueue(Sub(Config)
+                                Config.Clave = Clave
+                                Config.Nombre = "Integrador " & Clave
+                                Config.BookId = Books(Clave)
+                            End Sub)
+        Next
+        Changes.Enqueue(Sub(Config) Config.Nombre = "Seguimiento de clientes")
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBC870011", Sub(Edit)
+                               Changes.Dequeue()(CType(Edit, MINETRA.WinForms.eBook.Forms.xEBC870011).AdditionalConfigBook)
+                               CType(Find(Edit, "OkSimpleButton"), Button).PerformClick()
+                           End Sub}}
+        Dim Add = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "AddIntegratorBarButtonItem")
+        Assert.Equal({"xEBC870011", "xEBC870011"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub()
+                                                                                                Add.PerformClick()
+                                                                                                Add.PerformClick()
+                                                                                            End Sub, Answers))
+        Grid.FocusedRowHandle = Grid.LocateByValue("Clave", "INT0")
+        Assert.Equal({"xEBC870011"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "EditIntegratorBarButtonItem").PerformClick(), Answers))
+        Assert.Equal({"INT0|Seguimiento de clientes", "INT1|Integrador INT1"},
+                     New CLS_IntegradorConfigBAL().GetSimpleReport().Rows.Cast(Of DataRow).Select(Function(r) r("Clave").ToString.Trim & "|" & r("Nombre").ToString.Trim).OrderBy(Function(s) s))
+
+        Dim Shown As New List(Of String)
+        For Each Clave As String In Books.Keys
+            Grid.FocusedRowHandle = Grid.LocateByValue("Clave", Clave)
+            Assert.Empty(MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "ExecuteBarButtonItem").PerformClick()))
+            Using Run As MINETRA.WinForms.eBook.Forms.xEBC860010 = m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC860010).Single
+                Dim Rows = Run.CtrL_SeguimientoEmpresas1.ClientGridView
+                Shown.Add(Clave & ":" & String.Join(",", Enumerable.Range(0, Rows.DataRowCount).Select(Function(i) Rows.GetRowCellValue(i, "Nombre").ToString.Trim)))
+            End Using
+        Next
+        Assert.Equal({"INT0:Acme,Beta", "INT1:Gamma"}, Shown)
+    End Sub
+
+    ''' <summary>
+    ''' J37: "eBOOK.exe ANA CLAVE1 PROCEDIMIENTOS id" runs the procedure of that id, saved and created as
+    ''' the procedure screen xEBD140010 does (CLS_ProceduresDbBAL: its usp_ procedure), and says so.
+    ''' </summary>
+    <Fact>
+    Public Sub ProceduresCode_RunsTheProcedureOfTheGivenId()
+        SignInOnTheOwnProject()
+        SqlHelper.ExecuteNonQuery("CREATE TABLE Corridas (Fecha datetime)", [GLOBAL].CONFIG.SystemConnectionString)
+        Dim Procedures As New CLS_ProceduresDbBAL
+        Dim Procedure As New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProceduresDbInfo With {.Code = "CORRIDA", .Name = "RegistraCorrida", .StoredProcedure = "INSERT INTO Corridas (Fecha) VALUES (GETDATE())"}
+        Procedure.Id = Procedures.Save(Procedure)
+        Procedures.UpdateBaseStoredProcedure(Procedure)
+        Assert.Equal({"Proceso terminado correctamente."}, MessagesOf(Sub() PerformOption("PROCEDIMIENTOS", CStr(Procedure.Id))))
+        Assert.Equal(1, CInt(SqlHelper.ExecuteScalar("SELECT COUNT(*) FROM Corridas", [GLOBAL].CONFIG.SystemConnectionString)))
     End Sub
 
 End Class
