@@ -779,9 +779,10 @@ Namespace DevExpress.XtraEditors
                     ValueMember = ""
                     If p.DataSource IsNot Nothing Then
                         Try
-                            ' A plain collection (an ICollection of the code's) is listed as it enumerates.
-                            DataSource = If(TypeOf p.DataSource Is IList OrElse TypeOf p.DataSource Is IListSource OrElse Not TypeOf p.DataSource Is IEnumerable,
-                                            p.DataSource, CType(p.DataSource, IEnumerable).Cast(Of Object)().ToList())
+                            ' A plain collection (an ICollection of the code's) is listed as it enumerates; a list is
+                            ' listed through a BindingSource of its own, so lookups over one list choose apart.
+                            DataSource = If(TypeOf p.DataSource Is IList OrElse TypeOf p.DataSource Is IListSource, New BindingSource(p.DataSource, ""),
+                                            If(Not TypeOf p.DataSource Is IEnumerable, p.DataSource, CType(p.DataSource, IEnumerable).Cast(Of Object)().ToList()))
                             DisplayMember = p.DisplayMember
                         Catch ex As ArgumentException
                         End Try

@@ -137,7 +137,7 @@ Public Class DevExpressTests
         Assert.Equal(Rows(2), Focused)
     End Sub
 
-    ''' <summary>Lookups: the book lookups list the project's books; choosing one gives its name as value and its document as Tag.</summary>
+    ''' <summary>Lookups: the book lookups list the project's books; choosing one gives its name as value and its document as Tag, and leaves the others.</summary>
     <Fact>
     Public Sub LookUp_ScheduleWizard_ListsTheBooks_AndChoosingOneFindsItsDocument()
         Dim Listed As New List(Of String)
@@ -147,8 +147,12 @@ Public Class DevExpressTests
         Dim Messages = NewScheduleWizard(Sub(Wizard)
                                              Dim Books = CType(Find(Wizard, "AptBookNameLookUpEdit"), LookUpEdit)
                                              Listed.AddRange(Books.Items.Cast(Of Object).Select(Function(i) Books.GetItemText(i).Trim))
+                                             Dim Statuses = CType(Find(Wizard, "StaBookNameLookUpEdit"), LookUpEdit)
+                                             Dim StatusBook As Object = Statuses.EditValue
                                              Said = MessagesOf(Sub() Books.SelectedIndex = Listed.IndexOf("COMPRAS"))
                                              Chosen = Books.EditValue
+                                             ' The other lookups over the same books keep their own choice.
+                                             Assert.Equal(StatusBook, Statuses.EditValue)
                                              Document = Books.Tag
                                          End Sub)
         Assert.Empty(Messages)

@@ -624,11 +624,12 @@ Public Class EBookProgramTests
                                Activate(Wizard)
                                Find(Wizard, "CodeTextEdit").Text = Codes.Peek
                                Find(Wizard, "NameTextEdit").Text = "Calendario de " & Codes.Dequeue()
-                               ' The activities: the book of appointments, and its fields for the four that a calendar
-                               ' needs. The stand-in's lookups over one list share the choice, so the statuses, labels and
-                               ' resources take the same book: their ids and names are mapped too.
-                               Dim Books = CType(Find(Wizard, "AptBookNameLookUpEdit"), DevExpress.XtraEditors.LookUpEdit)
-                               Books.SelectedIndex = Books.Items.Cast(Of Object).Select(Function(i) Books.GetItemText(i).Trim).ToList.IndexOf("Citas")
+                               ' The activities, statuses, labels and resources: the book of appointments in each, and
+                               ' its fields for the four that a calendar needs, their ids and names.
+                               For Each Lookup As String In {"AptBookNameLookUpEdit", "StaBookNameLookUpEdit", "LblBookNameLookUpEdit", "ResBookNameLookUpEdit", "ResStaBookNameLookUpEdit"}
+                                   Dim Books = CType(Find(Wizard, Lookup), DevExpress.XtraEditors.LookUpEdit)
+                                   Books.SelectedIndex = Books.Items.Cast(Of Object).Select(Function(i) Books.GetItemText(i).Trim).ToList.IndexOf("Citas")
+                               Next
                                For Each Grid As String In {"AptGridControl", "StaGridControl", "LblGridControl", "ResGridControl", "ResStaGridControl"}
                                    For Each Row As DataRow In CType(CType(Find(Wizard, Grid), DevExpress.XtraGrid.GridControl).DataSource, DataTable).Rows
                                        Dim Field As String = {"AppointmentId:Folio", "Id:Folio", "Subject:Asunto", "DisplayName:Asunto", "Start:Inicio", "End:Fin"}.FirstOrDefault(Function(f) f.StartsWith(CStr(Row("PropertyName")) & ":"))
