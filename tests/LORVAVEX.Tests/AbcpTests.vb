@@ -32,6 +32,7 @@ Public Class AbcpTests
         config.DbPass = "AbcpPass"
         config.DbSystem = "AbcpBook"
         config.DbWelravia = "AbcpWelravia"
+        config.CONN_STRING_SIST = config.WelraviaConnectionString
         config.CONN_STRING_PASS = config.PassConnectionString
         config.CONN_STRING_BOOK = config.SystemConnectionString
         config.CLAVE_SISTEMA = "ABCP"
@@ -227,6 +228,40 @@ Public Class AbcpTests
             Next
             Assert.True(Missed.Count = 0, String.Join(Environment.NewLine, Missed))
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' J08 from ABCP's main window: its "B. Permisos de Menu" items "A. Por Usuario", "B. Por Puesto" and
+    ''' "C. Por Grupo" open their screens inside it, where a user's, a position's and a group's permission to
+    ''' a menu option is ticked and saved.
+    ''' </summary>
+    <Fact>
+    Public Sub MainWindow_MenuPermissionItems_SaveTheirPermissionsInsideIt()
+        NewDatabases(True)
+        Dim ItemId As Integer = CInt(SqlHelper.ExecuteScalar("INSERT INTO dbNIVMEN00 (IDPADRE00, CLAVES00, OPCION00, ACTIVA00, SISTEM00) VALUES (0, '01', 'Tarifas', 1, 1); SELECT SCOPE_IDENTITY()", [GLOBAL].CONFIG.WelraviaConnectionString))
+        Assert.True(New CLS_USUARIO With {.Iniciales = "ANB", .Nombre = "Ana", .Login = "ANA", .Password = "X", .Puesto = NewPosition("VEN", "Ventas"), .GroupId = NewGroup("CAJA", "Cajeros")}.Insert() > 0)
+        Dim Entries = {("MenuByUserBarButtonItem", "InicialesTextEdit", "ANB"), ("MenuByPositionBarButtonItem", "txtIniciales", "VEN"), ("MenuByGroupBarButtonItem", "txtIniciales", "CAJA")}
+        Using Main As New ABCP.Forms.xPWM100012
+            Main.Show()
+            Application.DoEvents()
+            For Each Entry In Entries
+                CType(Main.GetType.GetProperty(Entry.Item1, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main), DevExpress.XtraBars.BarButtonItem).PerformClick()
+                Dim Screen As Form = Main.MdiChildren.Single
+                ' The code typed, then the box left: the screen loads its permissions.
+                Dim Code As Control = Find(Screen, Entry.Item2)
+                Code.Text = Entry.Item3
+                For Each Raised In {"OnLeave", "OnLostFocus"}
+                    GetType(Control).GetMethod(Raised, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Code, {EventArgs.Empty})
+                Next
+                CType(Find(Screen, "treeMenu"), TreeView).Nodes(0).Nodes(0).Checked = True
+                Dim Save = CType(Screen.GetType.GetProperty("SaveBarButtonItem", BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).GetValue(Screen), DevExpress.XtraBars.BarButtonItem)
+                Assert.Equal({"Permisivos actualizados"}, MessagesOf(Sub() Save.PerformClick()))
+                Screen.Close()
+            Next
+        End Using
+        For Each Saved In {"dbPERMITMENU WHERE INICPW = 'ANB'", "dbPPOSITIONMENU WHERE CVEPUESS = 'VEN'", "dbGROUPMENU WHERE GROUP_NAME = 'CAJA'"}
+            Assert.True(CBool(SqlHelper.ExecuteScalar("SELECT permiso FROM " & Saved & " AND ID_ITEM = " & ItemId, [GLOBAL].CONFIG.WelraviaConnectionString)), Saved)
+        Next
     End Sub
 
     ''' <summary>
