@@ -127,6 +127,13 @@ Namespace DevExpress.XtraEditors
             AddHandler Appearance.Changed, Sub(s, e) Appearance.ApplyTo(Me)
         End Sub
 
+        ' Disposing a form shown modally ends its dialog first, as on Windows: Mono enables the forms
+        ' that its dialog disabled only when the dialog closes.
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing AndAlso Modal AndAlso DialogResult = DialogResult.None Then DialogResult = DialogResult.Cancel
+            MyBase.Dispose(disposing)
+        End Sub
+
         ' The names under which the designer sets the form's background image and its layout.
         Public Property BackgroundImageStore As Image
             Get

@@ -76,12 +76,25 @@ Public Class EBookProgramTests
         [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")
     End Sub
 
-    ''' <summary>J23: configuration, code AAB opens the book configuration; codes are trimmed and upper-cased.</summary>
+    ''' <summary>
+    ''' J23: configuration, code AAB opens the book configuration; codes are trimmed and upper-cased.
+    ''' Issue 22: its Agregar (EC200020) saves a book and disposes itself while shown modally, and the
+    ''' eBook window is enabled again.
+    ''' </summary>
     <Fact>
     Public Sub ConfigurationCode_OpensBookConfiguration_WhateverItsCaseAndSpaces()
+        NewBook("Compras", ("Folio", "TEXTO"))
         Dim Screen As Form = Perform(" aab ")
         Assert.IsType(Of MINETRA.WinForms.eBook.Forms.xEBC120013)(Screen)
         Assert.Same(m_Main, Screen.MdiParent)
+        Dim Add As DevExpress.XtraBars.BarItem = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "NewBookBarButtonItem")
+        Assert.Equal({"EC200020", "Book actualizado correctamente."},
+                     MainProgramTests.ScreensOpenedBy(m_Main, Sub() Add.PerformClick(), New Dictionary(Of String, Action(Of Form)) From {
+                                                      {"EC200020", Sub(Book)
+                                                                       Find(Book, "txtNomBloq").Text = "Ventas"
+                                                                       MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Book, "saveBarButtonItem").PerformClick()
+                                                                   End Sub}}))
+        Assert.True(m_Main.Enabled)
     End Sub
 
     ''' <summary>J32: code ABG opens the task-list configuration (not the parameter builder of a button).</summary>
