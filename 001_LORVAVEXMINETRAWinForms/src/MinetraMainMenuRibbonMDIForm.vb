@@ -28,6 +28,15 @@ Public Class MinetraMainMenuRibbonMDIForm
     ''' </summary>
     Public Property AlertControl As eBook.Controls.CTRL_Alertas
 
+    ''' <summary>
+    ''' An error that no code catches (Mono hands an inner window's failed Load here, not to the code
+    ''' that shows it) is shown and the window goes on, as on Windows; with no handler Mono prints it
+    ''' and calls Application.Exit, which disposes this window.
+    ''' </summary>
+    Shared Sub New()
+        AddHandler Application.ThreadException, Sub(sender, e) MessageBox.Show(e.Exception.Message)
+    End Sub
+
     Private Sub MinetraMainMenuRibbonMDIForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' With no user signed in by the start (arguments, Active Directory), the user signs in on xLogin.
         If [GLOBAL].gUsuario Is Nothing OrElse String.IsNullOrEmpty([GLOBAL].gUsuario.Login) Then

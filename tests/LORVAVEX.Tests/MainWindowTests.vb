@@ -53,7 +53,8 @@ Public Class MainWindowTests
 
     ''' <summary>
     ''' J08: the Minetra tool bar's keys help, mail and password buttons, and the application menu's
-    ''' "W. Miscelaneos" items (change of password, about this program), each open their screen.
+    ''' "W. Miscelaneos" items (change of password, about this program), each open their screen; the
+    ''' licence service's refusal in the about screen is shown and the window goes on (issue 22: F9).
     ''' </summary>
     <Fact>
     Public Sub MainWindow_ToolBarAndMiscelaneosMenu_OpenTheirScreens()
@@ -68,11 +69,13 @@ Public Class MainWindowTests
             Next
             Dim Miscelaneos As BarItemLinkCollection = CType(MainProgramTests.MenuLink(Main, "Miscelaneos").Item, BarSubItem).ItemLinks
             ' The about screen last: its Load asks the licence service, which refuses here.
-            Dim Items As New Dictionary(Of String, String) From {{"&A. Cambiar Contraseña", "ChPass"}, {"&B. Acerca de este programa", "frm_AcercaDe"}}
+            Dim Refused As String = "No fue posible comunicarse con el servicio de licencias (WebService): Licencia rechazada: el servicio de licencias no autoriza esta solicitud."
+            Dim Items As New Dictionary(Of String, String()) From {{"&A. Cambiar Contraseña", {"ChPass"}}, {"&B. Acerca de este programa", {Refused, "frm_AcercaDe"}}}
             For Each Caption As String In Items.Keys
                 Dim Link As BarItemLink = Miscelaneos.Cast(Of BarItemLink).Single(Function(l) l.Caption = Caption)
-                Assert.Equal({Items(Caption)}, MainProgramTests.ScreensOpenedBy(Main, Link).Distinct)
+                Assert.Equal(Items(Caption), MainProgramTests.ScreensOpenedBy(Main, Link).Distinct)
             Next
+            Assert.Equal({"xESP110011"}, MainProgramTests.Press(Main, Keys.F9))
         End Using
     End Sub
 
