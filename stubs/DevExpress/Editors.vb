@@ -127,11 +127,19 @@ Namespace DevExpress.XtraEditors
             AddHandler Appearance.Changed, Sub(s, e) Appearance.ApplyTo(Me)
         End Sub
 
-        ' Disposing a form shown modally ends its dialog first, as on Windows: Mono enables the forms
-        ' that its dialog disabled only when the dialog closes.
-        Protected Overrides Sub Dispose(disposing As Boolean)
-            If disposing AndAlso Modal AndAlso DialogResult = DialogResult.None Then DialogResult = DialogResult.Cancel
-            MyBase.Dispose(disposing)
+        ' Mono enables the forms that a dialog disabled only when the dialog closes, not when it is
+        ' disposed while shown (which on Windows ends it). So a form disabled for a dialog is enabled
+        ' again if that dialog is disposed while still shown modally.
+        Protected Overrides Sub OnEnabledChanged(e As EventArgs)
+            MyBase.OnEnabledChanged(e)
+            If Not Enabled AndAlso IsHandleCreated Then BeginInvoke(New Action(AddressOf EnableAfterDialog))
+        End Sub
+
+        ' Runs once the dialog shows: it is the first form shown modally after this one.
+        Private Sub EnableAfterDialog()
+            Dim Forms = Application.OpenForms.Cast(Of Form)().ToList()
+            Dim Dialog = Forms.Skip(Forms.IndexOf(Me) + 1).FirstOrDefault(Function(f) f.Modal)
+            If Dialog IsNot Nothing Then AddHandler Dialog.Disposed, Sub() If Dialog.Modal Then Enabled = True
         End Sub
 
         ' The names under which the designer sets the form's background image and its layout.

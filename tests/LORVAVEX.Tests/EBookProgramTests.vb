@@ -18,7 +18,8 @@ Public Class EBookProgramTests
     Implements IClassFixture(Of EBookProgramTests.OwnProject)
 
     Private Const TestDatabase As String = "EBookProgramTests"
-    Private ReadOnly m_Main As New Form With {.IsMdiContainer = True}
+    ' Stands for eBOOK's main window, a RibbonForm (an XtraForm).
+    Private ReadOnly m_Main As New DevExpress.XtraEditors.XtraForm With {.IsMdiContainer = True}
     Private ReadOnly m_Project As OwnProject
 
     ''' <summary>
@@ -95,6 +96,24 @@ Public Class EBookProgramTests
                                                                        MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Book, "saveBarButtonItem").PerformClick()
                                                                    End Sub}}))
         Assert.True(m_Main.Enabled)
+    End Sub
+
+    ''' <summary>
+    ''' Issue 22: in the template editor xEBC100013 (as the template list edits a book's template), a
+    ''' field's properties (FrmPropiedades, opened by a double click on its label) dispose themselves
+    ''' on Aceptar while shown modally; the editor is enabled again and saves the template.
+    ''' </summary>
+    <Fact>
+    Public Sub TemplateEditor_FieldPropertiesAccepted_TheEditorSavesTheTemplate()
+        SignInOnTheOwnProject()
+        Using Editor As New MINETRA.WinForms.eBook.Forms.xEBC100013(New CLS_Book().GetBook(NewBook("Almacen", ("Folio", "TEXTO"))).TemplateId)
+            Editor.Show()
+            Dim Field = Find(Editor, "tbpPrincipal").Controls.OfType(Of MINETRA.WinForms.CLS_Controles).Single
+            Assert.Equal({"FrmPropiedades"}, MainProgramTests.ScreensOpenedBy(Editor, Sub() GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Field.Label, {EventArgs.Empty}),
+                                                                              New Dictionary(Of String, Action(Of Form)) From {{"FrmPropiedades", Sub(Properties) MainWindowTests.Member(Of Button)(Properties, "btnaceptar").PerformClick()}}))
+            Assert.True(Editor.Enabled)
+            Assert.Equal({"El documento fue grabado exitosamente"}, MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Editor, "SaveBarButtonItem").PerformClick()))
+        End Using
     End Sub
 
     ''' <summary>J32: code ABG opens the task-list configuration (not the parameter builder of a button).</summary>

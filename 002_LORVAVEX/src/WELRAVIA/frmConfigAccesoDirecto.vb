@@ -228,7 +228,7 @@ Public Class frmConfigAccesoDirecto
 
                         ' Closes the dialog only after a successful save, so on failure the user
                         ' can retry with the entered data.
-                        Me.Close()
+                        MyBase.Dispose()
                     Else
                         MessageBox.Show("No fue posible guardar el acceso directo", "Información", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
