@@ -18,7 +18,8 @@ Public Class EBookProgramTests
     Implements IClassFixture(Of EBookProgramTests.OwnProject)
 
     Private Const TestDatabase As String = "EBookProgramTests"
-    Private ReadOnly m_Main As New Form With {.IsMdiContainer = True}
+    ' Stands for eBOOK's main window, a RibbonForm (an XtraForm).
+    Private ReadOnly m_Main As New DevExpress.XtraEditors.XtraForm With {.IsMdiContainer = True}
     Private ReadOnly m_Project As OwnProject
 
     ''' <summary>
@@ -76,12 +77,43 @@ Public Class EBookProgramTests
         [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")
     End Sub
 
-    ''' <summary>J23: configuration, code AAB opens the book configuration; codes are trimmed and upper-cased.</summary>
+    ''' <summary>
+    ''' J23: configuration, code AAB opens the book configuration; codes are trimmed and upper-cased.
+    ''' Issue 22: its Agregar (EC200020) saves a book and disposes itself while shown modally, and the
+    ''' eBook window is enabled again.
+    ''' </summary>
     <Fact>
     Public Sub ConfigurationCode_OpensBookConfiguration_WhateverItsCaseAndSpaces()
+        NewBook("Compras", ("Folio", "TEXTO"))
         Dim Screen As Form = Perform(" aab ")
         Assert.IsType(Of MINETRA.WinForms.eBook.Forms.xEBC120013)(Screen)
         Assert.Same(m_Main, Screen.MdiParent)
+        Dim Add As DevExpress.XtraBars.BarItem = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "NewBookBarButtonItem")
+        Assert.Equal({"EC200020", "Book actualizado correctamente."},
+                     MainProgramTests.ScreensOpenedBy(m_Main, Sub() Add.PerformClick(), New Dictionary(Of String, Action(Of Form)) From {
+                                                      {"EC200020", Sub(Book)
+                                                                       Find(Book, "txtNomBloq").Text = "Ventas"
+                                                                       MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Book, "saveBarButtonItem").PerformClick()
+                                                                   End Sub}}))
+        Assert.True(m_Main.Enabled)
+    End Sub
+
+    ''' <summary>
+    ''' Issue 22: in the template editor xEBC100013 (as the template list edits a book's template), a
+    ''' field's properties (FrmPropiedades, opened by a double click on its label) dispose themselves
+    ''' on Aceptar while shown modally; the editor is enabled again and saves the template.
+    ''' </summary>
+    <Fact>
+    Public Sub TemplateEditor_FieldPropertiesAccepted_TheEditorSavesTheTemplate()
+        SignInOnTheOwnProject()
+        Using Editor As New MINETRA.WinForms.eBook.Forms.xEBC100013(New CLS_Book().GetBook(NewBook("Almacen", ("Folio", "TEXTO"))).TemplateId)
+            Editor.Show()
+            Dim Field = Find(Editor, "tbpPrincipal").Controls.OfType(Of MINETRA.WinForms.CLS_Controles).Single
+            Assert.Equal({"FrmPropiedades"}, MainProgramTests.ScreensOpenedBy(Editor, Sub() GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Field.Label, {EventArgs.Empty}),
+                                                                              New Dictionary(Of String, Action(Of Form)) From {{"FrmPropiedades", Sub(Properties) MainWindowTests.Member(Of Button)(Properties, "btnaceptar").PerformClick()}}))
+            Assert.True(Editor.Enabled)
+            Assert.Equal({"El documento fue grabado exitosamente"}, MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Editor, "SaveBarButtonItem").PerformClick()))
+        End Using
     End Sub
 
     ''' <summary>J32: code ABG opens the task-list configuration (not the parameter builder of a button).</summary>
