@@ -536,7 +536,7 @@ Partial Public Class xAsisCheckBiblio
                     SplashScreenManager1.SetWaitFormDescription("Obteniendo SUBCONJUNTO origen..." & subSetInfo.Code)
                     Dim relatedObjectName As String = ""
                     ' The source travels as a name: the book name, report name or view description
-                    ' read from the library. Tabla and any other SourceType keep an empty name.
+                    ' read from the library. Table and any other SourceType keep an empty name.
                     ' The type and name are resolved to an active SourceId before the save.
                     Select Case subSetInfo.SourceType
                         Case Is = MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.Table

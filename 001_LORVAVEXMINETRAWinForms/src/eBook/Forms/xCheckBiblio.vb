@@ -661,7 +661,7 @@ Public Class xCheckBiblio
 
                         Dim sSourceName As String = ""
 
-                        ' The source is carried across as a name. jbNone, and any type not listed
+                        ' The source is carried across as a name. Nothing, and any type not listed
                         ' here, leaves sSourceName empty.
                         Select Case view.SourceType
                             Case CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo.eSubSetSourceType.[Nothing]

@@ -1212,7 +1212,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                         .DisplayEmailButton = True
                         .DisplayExcelButton = True
                         .DisplayPreviewButton = True
-                        ' SourceId is the eTrabajador book id and SourceType is Catalog, so the
+                        ' SourceId is the eTrabajador book id and SourceType is Documental (a book), so the
                         ' subset is built on this book's records.
                         .SourceId = lBookId
                         .SourceType = CLS_SubsetInfo.eSubSetSourceType.Documental
