@@ -371,7 +371,10 @@ Public Class EBookProgramTests
                              End While
                          End Sub}}
         Dim Rows As New List(Of String)
-        For Each Name As String In {"Clientes", "Ventas"}
+        ' Between the Clientes book's updates its source changes: a row added and one changed, then one removed.
+        Dim Changes As New Queue(Of String)({"insert into dbo.Clientes values ('C03', 30); update dbo.Clientes set Saldo = 15 where Clave = 'C01'", "delete from dbo.Clientes where Clave = 'C02'"})
+        Dim Clientes As New List(Of String)
+        For Each Name As String In {"Clientes", "Ventas", "Clientes", "Clientes"}
             ' The book's name typed, then F4: the help lists the virtual books of that name.
             Dim Field As Control = Find(Update, "txtBook")
             Field.Text = Name
@@ -380,9 +383,15 @@ Public Class EBookProgramTests
                                                                                                                            CType(Find(Update, "btnActualizar"), Button).PerformClick()
                                                                                                                        End Sub, Answers))
             Dim Table As String = New CLS_Book().GetBook(New CLS_Book().GetId(Name)).HeaderTableName
-            Rows.AddRange(SqlHelper.ExecuteDatatable("select * from " & Table, config.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r(If(Name = "Clientes", "Clave", "Folio")).ToString.Trim))
+            Dim Book = SqlHelper.ExecuteDatatable("select * from " & Table, config.SystemConnectionString).Rows.Cast(Of DataRow)
+            Rows.AddRange(Book.Select(Function(r) r(If(Name = "Clientes", "Clave", "Folio")).ToString.Trim))
+            If Name = "Clientes" Then
+                Clientes.Add(String.Join(",", Book.Select(Function(r) r("Clave").ToString.Trim & "=" & CDbl(r("Saldo"))).OrderBy(Function(s) s)))
+                If Changes.Count > 0 Then SQLDisconectedSchema.ExecuteNonQuery(Changes.Dequeue(), config.SystemConnectionString, 999)
+            End If
         Next
         Assert.Superset(New HashSet(Of String) From {"C01", "C02", "V01", "V02"}, New HashSet(Of String)(Rows))
+        Assert.Equal({"C01=10,C02=20", "C01=15,C02=20,C03=30", "C01=15,C03=30"}, Clientes)
     End Sub
 
     ''' <summary>
@@ -832,18 +841,36 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' J37: "eBOOK.exe ANA CLAVE1 PROCEDIMIENTOS id" runs the procedure of that id, saved and created as
-    ''' the procedure screen xEBD140010 does (CLS_ProceduresDbBAL: its usp_ procedure), and says so.
+    ''' J37: on the procedure screen (code XEBD140010), Agregar saves two procedures on xEBD130010, one of
+    ''' them with a parameter, and each is made in the database as its usp_ procedure; "eBOOK.exe ANA CLAVE1
+    ''' PROCEDIMIENTOS id" then runs the one of the id that the screen lists, and says so.
     ''' </summary>
     <Fact>
-    Public Sub ProceduresCode_RunsTheProcedureOfTheGivenId()
+    Public Sub ProceduresScreen_AddsTwoProcedures_TheProceduresCodeRunsOne()
         SignInOnTheOwnProject()
         SqlHelper.ExecuteNonQuery("CREATE TABLE Corridas (Fecha datetime)", [GLOBAL].CONFIG.SystemConnectionString)
-        Dim Procedures As New CLS_ProceduresDbBAL
-        Dim Procedure As New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProceduresDbInfo With {.Code = "CORRIDA", .Name = "RegistraCorrida", .StoredProcedure = "INSERT INTO Corridas (Fecha) VALUES (GETDATE())"}
-        Procedure.Id = Procedures.Save(Procedure)
-        Procedures.UpdateBaseStoredProcedure(Procedure)
-        Assert.Equal({"Proceso terminado correctamente."}, MessagesOf(Sub() PerformOption("PROCEDIMIENTOS", CStr(Procedure.Id))))
+        Dim Procedures As New Queue(Of (Name As String, Body As String, Parameter As String))({("RegistraCorrida", "INSERT INTO Corridas (Fecha) VALUES (GETDATE())", Nothing), ("BorraCorridas", "DELETE FROM Corridas WHERE Fecha < @Hasta", "@Hasta")})
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBD130010", Sub(Edit)
+                               Dim Procedure = Procedures.Dequeue()
+                               With CType(CType(Find(Edit, "ProcedurePropertyGrid"), PropertyGrid).SelectedObject, MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProceduresDbInfo)
+                                   .Code = Procedure.Name.ToUpper
+                                   .Name = Procedure.Name
+                                   .StoredProcedure = Procedure.Body
+                               End With
+                               If Procedure.Parameter IsNot Nothing Then CType(CType(Find(Edit, "ParametersDataGridView"), DataGridView).DataSource, System.ComponentModel.BindingList(Of MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProgramParametersInfo)).Add(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProgramParametersInfo With {.Name = Procedure.Parameter, .Description = "Hasta", .FieldType = "FECHA", .Type = "ENTRADA"})
+                               CType(Find(Edit, "OkSimpleButton"), Button).PerformClick()
+                           End Sub}}
+        Dim Screen As Form = Perform("XEBD140010")
+        Dim Add = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "AddBarButtonItem")
+        Assert.Equal({"xEBD130010", "xEBD130010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub()
+                                                                                                Add.PerformClick()
+                                                                                                Add.PerformClick()
+                                                                                            End Sub, Answers))
+        Assert.True(SqlHelper.StoreProcedureExists("usp_REGISTRACORRIDA") AndAlso SqlHelper.StoreProcedureExists("usp_BORRACORRIDAS"))
+        Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "ProcessGridView")
+        Dim Id = Grid.GetRowCellValue(Grid.LocateByValue("Nombre", "RegistraCorrida"), "Id")
+        Assert.Equal({"Proceso terminado correctamente."}, MessagesOf(Sub() PerformOption("PROCEDIMIENTOS", CStr(Id))))
         Assert.Equal(1, CInt(SqlHelper.ExecuteScalar("SELECT COUNT(*) FROM Corridas", [GLOBAL].CONFIG.SystemConnectionString)))
     End Sub
 

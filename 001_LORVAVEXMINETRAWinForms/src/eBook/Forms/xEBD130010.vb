@@ -22,16 +22,19 @@ Public Class xEBD130010
 
     Private Sub OkSimpleButton_Click(sender As Object, e As EventArgs) Handles OkSimpleButton.Click
         Try
-            Dim id As Integer = (New CLS_ProceduresDbBAL).Save(ProceduresDbInfo)
+            Dim procedures As New CLS_ProceduresDbBAL
+            Dim id As Integer = procedures.Save(ProceduresDbInfo)
             If id <= 0 Then
                 DialogResult = DialogResult.None
                 Return
             End If
+            ProceduresDbInfo.Id = id
             Dim parametersBal As New CLS_ProgramParametersBAL
             For Each parameter As CLS_ProgramParametersInfo In m_Parameters
                 parameter.ProcedureId = id
                 parametersBal.Save(parameter)
             Next
+            procedures.UpdateBaseStoredProcedure(ProceduresDbInfo)
             ProgramParametersInfo = m_Parameters.ToList()
         Catch ex As Exception
             MessageBox.Show(String.Format("xEBD130010.Save: {0}", ex.Message))

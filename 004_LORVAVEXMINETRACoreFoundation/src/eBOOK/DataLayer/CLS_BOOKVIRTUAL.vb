@@ -482,9 +482,9 @@ Namespace eBOOK.DataLayer
                                                 udScript = udScript + "        DEALLOCATE #VIRTUALORIGENCURSOR" & vbNewLine
                                                 udScript = udScript + "" & vbNewLine
                                                 If BaseOrigenTipo = "SQLSERVER" Then
-                                                    udScript = udScript + "        DELETE " & m_Book.HeaderTableName & "  FROM " & m_Book.HeaderTableName & " DESTINO LEFT JOIN [" & .UServidor & "].[" & .UDatabase & "].[" & .UTableSchema & "].[" & .UTable & "] ORIGEN On (" & udOrigenWhere & ")" & " WHERE ORIGEN." & columnaEncabezadoActualizacion & " Is NULL" & vbNewLine
+                                                    udScript = udScript + "        DELETE " & m_Book.HeaderTableName & "  FROM " & m_Book.HeaderTableName & " DESTINO LEFT JOIN [" & .UServidor & "].[" & .UDatabase & "].[" & .UTableSchema & "].[" & .UTable & "] ORIGEN On (" & udOrigenWhere & ")" & " WHERE ORIGEN." & .UKeyCol.Trim & " Is NULL" & vbNewLine
                                                 Else
-                                                    udScript = udScript + "        DELETE " & m_Book.HeaderTableName & "  FROM " & m_Book.HeaderTableName & " DESTINO LEFT JOIN #VBTemp ORIGEN On (" & udOrigenWhere & ")" & " WHERE ORIGEN." & columnaEncabezadoActualizacion & " Is NULL" & vbNewLine
+                                                    udScript = udScript + "        DELETE " & m_Book.HeaderTableName & "  FROM " & m_Book.HeaderTableName & " DESTINO LEFT JOIN #VBTemp ORIGEN On (" & udOrigenWhere & ")" & " WHERE ORIGEN." & .UKeyCol.Trim & " Is NULL" & vbNewLine
                                                 End If
                                                 udScript = udScript + "        Set @borrados = @@ROWCOUNT" & vbNewLine
                                                 udScript = udScript + "" & vbNewLine
