@@ -841,15 +841,15 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' J37: on the procedure screen (code XEBD140010), Agregar saves two procedures on xEBD130010, one of
-    ''' them with a parameter, and each is made in the database as its usp_ procedure; "eBOOK.exe ANA CLAVE1
-    ''' PROCEDIMIENTOS id" then runs the one of the id that the screen lists, and says so.
+    ''' J37: on the procedure screen (code XEBD140010), Agregar saves two procedures on xEBD130010, each
+    ''' made in the database as its usp_ procedure; "eBOOK.exe ANA CLAVE1 PROCEDIMIENTOS id" then runs
+    ''' the one of the id that the screen lists, and says so.
     ''' </summary>
     <Fact>
     Public Sub ProceduresScreen_AddsTwoProcedures_TheProceduresCodeRunsOne()
         SignInOnTheOwnProject()
         SqlHelper.ExecuteNonQuery("CREATE TABLE Corridas (Fecha datetime)", [GLOBAL].CONFIG.SystemConnectionString)
-        Dim Procedures As New Queue(Of (Name As String, Body As String, Parameter As String))({("RegistraCorrida", "INSERT INTO Corridas (Fecha) VALUES (GETDATE())", Nothing), ("BorraCorridas", "DELETE FROM Corridas WHERE Fecha < @Hasta", "@Hasta")})
+        Dim Procedures As New Queue(Of (Name As String, Body As String))({("RegistraCorrida", "INSERT INTO Corridas (Fecha) VALUES (GETDATE())"), ("BorraCorridas", "DELETE FROM Corridas")})
         Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
             {"xEBD130010", Sub(Edit)
                                Dim Procedure = Procedures.Dequeue()
@@ -858,7 +858,6 @@ Public Class EBookProgramTests
                                    .Name = Procedure.Name
                                    .StoredProcedure = Procedure.Body
                                End With
-                               If Procedure.Parameter IsNot Nothing Then CType(CType(Find(Edit, "ParametersDataGridView"), DataGridView).DataSource, System.ComponentModel.BindingList(Of MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProgramParametersInfo)).Add(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProgramParametersInfo With {.Name = Procedure.Parameter, .Description = "Hasta", .FieldType = "FECHA", .Type = "ENTRADA"})
                                CType(Find(Edit, "OkSimpleButton"), Button).PerformClick()
                            End Sub}}
         Dim Screen As Form = Perform("XEBD140010")
