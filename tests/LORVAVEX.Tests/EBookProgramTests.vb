@@ -386,6 +386,15 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' eBOOK's start on a settings file that can't be read: it says so ("Main : ...") and ends, without
+    ''' its licence check and without its main window.
+    ''' </summary>
+    <Fact>
+    Public Sub Start_OnAMalformedSettingsFile_SaysSoAndEnds()
+        MainProgramTests.EndsAfterItsMessageOnAMalformedSettingsFile("eBOOK.exe ANA CLAVE1")
+    End Sub
+
+    ''' <summary>
     ''' Issues 13 and 21: "eBOOK.exe login password" on the project of the shipped settings (its databases
     ''' made by CHK_NET's import, the client named as CHK_NET's wizard names it, the user saved by ABCP's
     ''' class) stops at the licence check, which refuses here, and hands over to CHK_NET without signing

@@ -88,25 +88,29 @@ Public Class EvreraTests
         Assert.NotEqual("", message)
     End Sub
 
+    ''' <summary>
+    ''' The licence record as CHK_NET keeps it (CLS_LocalLicense, in the eBook creation script's
+    ''' dbCAT_OBJ) is read back by its licence code; expired, it must be verified, and the service refuses it.
+    ''' </summary>
     <Fact>
-    Public Sub LicLocal_ReadsAnExpiredLicenceRowAndTheServiceRefusesIt()
-        Dim cs As String = FreshDatabase()
-        SqlHelper.CreateTable(Schema("dbCAT_OBJ", "FIELD01", "nvarchar(100)", "FIELD06", "nvarchar(100)", "FIELD07", "nvarchar(100)", "FIELD08", "nvarchar(100)",
-                                     "FIELD09", "nvarchar(100)", "FIELD10", "nvarchar(100)", "FIELD13", "nvarchar(100)"), cs)
-        Dim pars As New Hashtable From {{"@f01", CLS_Encryption.Encrypt("7")}, {"@f06", CLS_Encryption.Encrypt(Date.Today.AddDays(-1).ToString("yyyyMMddHHmmss"))},
-                                        {"@f07", CLS_Encryption.Encrypt("3")}, {"@f08", CLS_Encryption.Encrypt("10")}, {"@f09", CLS_Encryption.Encrypt("0")},
-                                        {"@f10", CLS_Encryption.Encrypt(Date.Today.ToString("yyyyMMddHHmmss"))}, {"@f13", CLS_Encryption.Encrypt("0")}}
-        Dim id = SqlHelper.ExecuteDatatable("INSERT INTO dbCAT_OBJ (FIELD01, FIELD06, FIELD07, FIELD08, FIELD09, FIELD10, FIELD13) " &
-                                            "VALUES (@f01, @f06, @f07, @f08, @f09, @f10, @f13); SELECT SCOPE_IDENTITY() AS ID;", pars, cs, 30).Rows(0)("ID")
+    Public Sub LicLocal_ReadsTheRecordChkNetKeeps_AnExpiredOneTheServiceRefuses()
+        Dim config As New CLS_Config99("Lorvavex")
+        config.Read()
+        ResetDatabases(config, True, TestDatabase)
+        config.DbSystem = TestDatabase
+        [GLOBAL].CONFIG = config
+        MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteNonQuery(MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, config.SystemConnectionString, 999)
+        Call New MINETRA.CoreFoundation.Chk_Net.BusinessLayer.CLS_LocalLicense().Save(New MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_LocalLicenseInfo With {
+            .LicenseId = 7, .LicenseCode = "EvreraTests", .ExpirationDate = Date.Today.AddDays(-1), .LastVerification = Date.Today, .MaxProjects = 3, .MaxUsers = 10, .IsLibrary = True, .ProjectId = 1})
 
-        Dim licence As New CLS_LIC_LOCAL With {.ConnectionString = cs}
-        Assert.True(licence.ReadLicInfo(CStr(id)))
-        Assert.Equal(7, licence.IdLicencia)
+        Dim licence As New CLS_LIC_LOCAL With {.ConnectionString = config.SystemConnectionString}
+        Assert.True(licence.ReadLicInfo("EvreraTests"))
+        Assert.Equal({"7", "3", "10", "0", "1", Date.Today.AddDays(-1).ToString}, {CStr(licence.IdLicencia), CStr(licence.MaxProyectos), CStr(licence.MaxUsuarios), CStr(licence.EstatusLicencia), licence.isLibrary, licence.FechaCaducidad.ToString})
         ' Verified today but expired yesterday: it must be verified, and the service is asked.
         Assert.Equal(3, licence.ValidateLicInfo())
-        Dim config As New CLS_Config99("Lorvavex") With {.LicenseSerial = "AAAA-BBBB-CCCC-DDDD", .LicenseServiceUrl = "http://127.0.0.1:9/Service.asmx"}
+        Dim service As New CLS_Config99("Lorvavex") With {.LicenseSerial = "AAAA-BBBB-CCCC-DDDD", .LicenseServiceUrl = "http://127.0.0.1:9/Service.asmx"}
         Dim message As String = "", host As String = "", act As Integer
-        Assert.NotEqual(0, CLS_LIC_LOCAL.LicenciaValida(config, "EBOOK", 7, message, host, act))
+        Assert.NotEqual(0, CLS_LIC_LOCAL.LicenciaValida(service, "EBOOK", 7, message, host, act))
     End Sub
 
     <Fact>

@@ -120,6 +120,50 @@ Public Class MainProgramTests
     End Function
 
     ''' <summary>
+    ''' J01, a settings file that can't be read: the start says so ("Main : ...") and ends, without
+    ''' its licence check and without the main window.
+    ''' </summary>
+    <Fact>
+    Public Sub Start_OnAMalformedSettingsFile_SaysSoAndEnds()
+        EndsAfterItsMessageOnAMalformedSettingsFile("LORVAVEX.exe")
+    End Sub
+
+    ''' <summary>
+    ''' Starts Program as its own process from a copy of the tests' folder whose Lorvavex.sys can't be
+    ''' read (the shared one is left as it is); its message box, which has no caption, is seen by its
+    ''' OK button and acknowledged, and the program ends.
+    ''' </summary>
+    Friend Shared Sub EndsAfterItsMessageOnAMalformedSettingsFile(ByVal Program As String)
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "MainProgramTests.Malformed")
+        Directory.CreateDirectory(Folder)
+        For Each Name As String In Directory.GetFiles(Application.StartupPath)
+            File.Copy(Name, Path.Combine(Folder, Path.GetFileName(Name)), True)
+        Next
+        File.WriteAllText(Path.Combine(Folder, "Lorvavex.sys"), "<LORVAVEX><CONFIG>")
+        Dim Buttons As Integer = WindowTitles(True).FindAll(Function(t) t = "OK").Count
+        Using Started As Process = Process.Start(New ProcessStartInfo("mono", Program) With {.WorkingDirectory = Folder, .UseShellExecute = False})
+            Try
+                Dim Shown As Boolean = False
+                Dim Pressed As Date = Date.MinValue
+                Dim Deadline As Date = Now.AddSeconds(90)
+                While Not Started.HasExited AndAlso Now < Deadline
+                    ' Enter again while the box stays: a key pressed before the box is under the pointer is lost.
+                    If Now > Pressed.AddSeconds(2) AndAlso WindowTitles(True).FindAll(Function(t) t = "OK").Count > Buttons Then
+                        Shown = True
+                        PressEnter()
+                        Pressed = Now
+                    End If
+                    Threading.Thread.Sleep(200)
+                End While
+                Assert.True(Shown)
+                Assert.True(Started.HasExited)
+            Finally
+                If Not Started.HasExited Then Started.Kill()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' J01, its other way out: when one of the project's databases cannot be opened, the start
     ''' opens CHK_NET at once, before the licence is read and without a message, and ends.
     ''' </summary>

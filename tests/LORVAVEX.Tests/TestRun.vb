@@ -125,27 +125,36 @@ Public Module XDisplay
     <DllImport("libXtst.so.6")> Private Function XTestFakeKeyEvent(ByVal Display As IntPtr, ByVal Keycode As UInteger, ByVal IsPress As Boolean, ByVal Delay As IntPtr) As Integer
     End Function
 
-    ''' <summary>The titles of the top windows on the display (another process's windows among them).</summary>
-    Public Function WindowTitles() As List(Of String)
+    ''' <summary>
+    ''' The titles of the top windows on the display (another process's windows among them); with Inside, the names of the
+    ''' windows inside them too (a message box shown without a caption is seen by its button).
+    ''' </summary>
+    Public Function WindowTitles(Optional ByVal Inside As Boolean = False) As List(Of String)
         Dim Titles As New List(Of String)
         Dim Display As IntPtr = XOpenDisplay(IntPtr.Zero)
         Try
-            Dim Root, Parent, Children As IntPtr
-            Dim Count As Integer
-            XQueryTree(Display, XDefaultRootWindow(Display), Root, Parent, Children, Count)
-            For i As Integer = 0 To Count - 1
-                Dim Name As IntPtr
-                If XFetchName(Display, Marshal.ReadIntPtr(Children, i * IntPtr.Size), Name) <> 0 AndAlso Name <> IntPtr.Zero Then
-                    Titles.Add(Marshal.PtrToStringAnsi(Name))
-                    XFree(Name)
-                End If
-            Next
-            If Children <> IntPtr.Zero Then XFree(Children)
+            AddTitles(Display, XDefaultRootWindow(Display), Inside, Titles)
         Finally
             XCloseDisplay(Display)
         End Try
         Return Titles
     End Function
+
+    Private Sub AddTitles(ByVal Display As IntPtr, ByVal Window As IntPtr, ByVal Inside As Boolean, ByVal Titles As List(Of String))
+        Dim Root, Parent, Children As IntPtr
+        Dim Count As Integer
+        XQueryTree(Display, Window, Root, Parent, Children, Count)
+        For i As Integer = 0 To Count - 1
+            Dim Child As IntPtr = Marshal.ReadIntPtr(Children, i * IntPtr.Size)
+            Dim Name As IntPtr
+            If XFetchName(Display, Child, Name) <> 0 AndAlso Name <> IntPtr.Zero Then
+                Titles.Add(Marshal.PtrToStringAnsi(Name))
+                XFree(Name)
+            End If
+            If Inside Then AddTitles(Display, Child, True, Titles)
+        Next
+        If Children <> IntPtr.Zero Then XFree(Children)
+    End Sub
 
     ''' <summary>Presses Enter on the display, as a user answers the window that has the focus.</summary>
     Public Sub PressEnter()

@@ -147,6 +147,7 @@ Namespace My
 
             Catch ex As Exception
                 MessageBox.Show($"Main : {ex.Message}")
+                End
             End Try
 
         End Sub

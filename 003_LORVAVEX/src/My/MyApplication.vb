@@ -72,6 +72,7 @@ Namespace My
 
             Catch ex As Exception
                 MessageBox.Show(String.Format("Main : {0}", ex.Message))
+                End
             End Try
         End Sub
 

@@ -348,7 +348,7 @@ Public Class CLS_Config99
     Public Property LicenseSerial As String = ""
     Public Property LicenseCode As String = ""
     ''' <summary>
-    ''' Id of the licence row (dbCAT_OBJ) of this project.
+    ''' Licence code of the licence record (dbCAT_OBJ, FIELD12) of this project.
     ''' </summary>
     Public Property LicenseObjectId As String = ""
     ''' <summary>

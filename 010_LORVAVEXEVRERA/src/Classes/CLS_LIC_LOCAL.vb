@@ -80,15 +80,14 @@ Public Class CLS_LIC_LOCAL
 
 #Region "Licencia del proyecto"
     ''' <summary>
-    ''' Reads the licence row whose id is LicenseObjectId and decrypts it. False when the id is not a
-    ''' number, there is no such row, or a column does not decrypt.
+    ''' Reads the licence record that CHK_NET's CLS_LocalLicense keeps as the one row of dbCAT_OBJ, when
+    ''' its licence code (FIELD12) is LicenseObjectId, and decrypts it. False when there is no such
+    ''' record, or a column does not decrypt.
     ''' </summary>
     Public Function ReadLicInfo(ByVal LicenseObjectId As String) As Boolean
-        Dim id As Integer
-        If Not Integer.TryParse(If(LicenseObjectId, "").Trim, id) Then Return False
         Try
-            Dim dt As DataTable = SqlHelper.ExecuteDatatable("SELECT * FROM dbCAT_OBJ WHERE ID = @Id", New Hashtable From {{"@Id", id}}, ConnectionString, 30)
-            If dt.Rows.Count = 0 Then Return False
+            Dim dt As DataTable = SqlHelper.ExecuteDatatable("SELECT top 1 * FROM dbCAT_OBJ", ConnectionString)
+            If dt.Rows.Count = 0 OrElse Field(dt.Rows(0), "FIELD12") <> LicenseObjectId Then Return False
             Dim row As DataRow = dt.Rows(0)
             IdLicencia = CInt(Field(row, "FIELD01"))
             FechaCaducidad = ToDate(Field(row, "FIELD06"))
