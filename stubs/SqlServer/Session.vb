@@ -57,7 +57,7 @@ Friend Class Session
         Friend Position As Integer
     End Class
 
-    ''' <summary>The master database and the table of T-SQL procedures and triggers.</summary>
+    ''' <summary>The master database, the table of T-SQL procedures and triggers, and lvx_bit (a cast to bit).</summary>
     Shared Sub Prepare()
         For attempt = 1 To 60
             Try
@@ -67,7 +67,8 @@ Friend Class Session
                         "CREATE TABLE IF NOT EXISTS master.tsql_procs (db VARCHAR(64) NOT NULL, name VARCHAR(128) NOT NULL, " &
                         "kind VARCHAR(2) NOT NULL, tbl VARCHAR(128) NOT NULL DEFAULT '', events VARCHAR(64) NOT NULL DEFAULT '', " &
                         "params LONGTEXT, body LONGTEXT, PRIMARY KEY (db, name)) " & Charset,
-                        "ALTER TABLE master.tsql_procs ADD COLUMN IF NOT EXISTS source LONGTEXT"}
+                        "ALTER TABLE master.tsql_procs ADD COLUMN IF NOT EXISTS source LONGTEXT",
+                        "CREATE FUNCTION IF NOT EXISTS master.lvx_bit(v TINYINT) RETURNS TINYINT(1) DETERMINISTIC RETURN v"}
                         Call New MySqlCommand(statement, c).ExecuteNonQuery()
                     Next
                 End Using

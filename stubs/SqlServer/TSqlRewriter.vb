@@ -620,9 +620,10 @@ Friend Class TSqlRewriter
         Return Cast(value, args(0))
     End Function
 
-    ''' <summary>CAST(value AS type); to an integer the fraction is cut off and to bit any non-zero is 1, as in SQL Server.</summary>
+    ''' <summary>CAST(value AS type); to an integer the fraction is cut off and to bit any non-zero is 1, as in SQL Server,
+    ''' typed TINYINT(1) by master.lvx_bit (MariaDB's CAST has no such type) so that it goes back as a bit column.</summary>
     Private Function Cast(value As List(Of Tok), type As List(Of Tok)) As List(Of Tok)
-        If type(0).IsWord("bit") Then Return Tokenize("IF((" & Join(value) & ") IS NULL, NULL, (" & Join(value) & ") <> 0)")
+        If type(0).IsWord("bit") Then Return Tokenize("master.lvx_bit(IF((" & Join(value) & ") IS NULL, NULL, (" & Join(value) & ") <> 0))")
         If CastType(type)(0).IsWord("SIGNED") Then value = Fn("TRUNCATE", value, Tokenize("0"))
         Dim res = New List(Of Tok)(value)
         res.Add(MkWord("AS"))

@@ -233,14 +233,15 @@ Public Class AbcpTests
     ''' <summary>
     ''' J08 from ABCP's main window: its "B. Permisos de Menu" items "A. Por Usuario", "B. Por Puesto" and
     ''' "C. Por Grupo" open their screens inside it, where a user's, a position's and a group's permission to
-    ''' a menu option is ticked and saved.
+    ''' a menu option is ticked and saved; the user's screen, reopened once the position and the group hold
+    ''' permissions, loads them with no error and saves again.
     ''' </summary>
     <Fact>
     Public Sub MainWindow_MenuPermissionItems_SaveTheirPermissionsInsideIt()
         NewDatabases(True)
         Dim ItemId As Integer = CInt(SqlHelper.ExecuteScalar("INSERT INTO dbNIVMEN00 (IDPADRE00, CLAVES00, OPCION00, ACTIVA00, SISTEM00) VALUES (0, '01', 'Tarifas', 1, 1); SELECT SCOPE_IDENTITY()", [GLOBAL].CONFIG.WelraviaConnectionString))
         Assert.True(New CLS_USUARIO With {.Iniciales = "ANB", .Nombre = "Ana", .Login = "ANA", .Password = "X", .Puesto = NewPosition("VEN", "Ventas"), .GroupId = NewGroup("CAJA", "Cajeros")}.Insert() > 0)
-        Dim Entries = {("MenuByUserBarButtonItem", "InicialesTextEdit", "ANB"), ("MenuByPositionBarButtonItem", "txtIniciales", "VEN"), ("MenuByGroupBarButtonItem", "txtIniciales", "CAJA")}
+        Dim Entries = {("MenuByUserBarButtonItem", "InicialesTextEdit", "ANB"), ("MenuByPositionBarButtonItem", "txtIniciales", "VEN"), ("MenuByGroupBarButtonItem", "txtIniciales", "CAJA"), ("MenuByUserBarButtonItem", "InicialesTextEdit", "ANB")}
         Using Main As New ABCP.Forms.xPWM100012
             Main.Show()
             Application.DoEvents()
@@ -250,9 +251,11 @@ Public Class AbcpTests
                 ' The code typed, then the box left: the screen loads its permissions.
                 Dim Code As Control = Find(Screen, Entry.Item2)
                 Code.Text = Entry.Item3
-                For Each Raised In {"OnLeave", "OnLostFocus"}
-                    GetType(Control).GetMethod(Raised, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Code, {EventArgs.Empty})
-                Next
+                Assert.Empty(MessagesOf(Sub()
+                                            For Each Raised In {"OnLeave", "OnLostFocus"}
+                                                GetType(Control).GetMethod(Raised, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Code, {EventArgs.Empty})
+                                            Next
+                                        End Sub))
                 CType(Find(Screen, "treeMenu"), TreeView).Nodes(0).Nodes(0).Checked = True
                 Dim Save = CType(Screen.GetType.GetProperty("SaveBarButtonItem", BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).GetValue(Screen), DevExpress.XtraBars.BarButtonItem)
                 Assert.Equal({"Permisivos actualizados"}, MessagesOf(Sub() Save.PerformClick()))
