@@ -42,15 +42,14 @@ Public Class MainWindowJobsTests
     ''' <summary>
     ''' J07: Ctrl+R's ribbon configuration, for a user of level 1, adds two pages (each with its first
     ''' group) and an option of the menu to each group, and saves; the main window's ribbon then shows
-    ''' both pages with their group and the option's button.
+    ''' both pages with their group and the option's button. Once ANA lacks the second option, her next
+    ''' login shows its page without it, and says no error.
     ''' </summary>
     <Fact>
     Public Sub MainWindow_RibbonConfiguration_NewPagesShowOnTheRibbon()
         SharedProjectWithUser()
         Dim Pages As New Dictionary(Of String, String) From {{"Operacion", "Facturas"}, {"Consultas", "Saldos"}}
-        For Each Caption As String In Pages.Values
-            MainProgramTests.NewMenuOption(Caption, "SEMAFORO")
-        Next
+        Dim Ids = Pages.Values.Select(Function(Caption) MainProgramTests.NewMenuOption(Caption, "SEMAFORO")).ToList
         Dim Names As New Queue(Of String)(Pages.Keys)
         Dim Options As New Queue(Of String)(Pages.Values)
         Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
@@ -78,6 +77,13 @@ Public Class MainWindowJobsTests
             Assert.Equal({"xESC300011", "xSaveAs", "ayudaF4x", "Configuración guardada correctamente."}, MainProgramTests.Press(Main, Keys.Control Or Keys.R, Answers))
             Assert.Equal(Pages.Select(Function(p) p.Key & "/" & p.Key & "/" & MainProgramTests.MenuLink(Main, p.Value).Caption),
                          Main.RibbonControl.Pages.Cast(Of RibbonPage).SelectMany(Function(p) p.Groups.Cast(Of RibbonPageGroup).SelectMany(Function(g) g.ItemLinks.Cast(Of BarItemLink).Select(Function(l) p.Text & "/" & g.Text & "/" & l.Caption))))
+        End Using
+        Call New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MenuPermitions().SaveMenuPermition("ANB", Ids(1), False)
+        [GLOBAL].gUsuario = Nothing
+        Assert.DoesNotContain(MainProgramTests.OpenMainWindow(Main), Function(Said) Said.StartsWith("HasPermision"))
+        Using Main
+            Assert.Equal({"Operacion", "Consultas"}, Main.RibbonControl.Pages.Cast(Of RibbonPage).Select(Function(p) p.Text))
+            Assert.Empty(Main.RibbonControl.Pages(1).Groups(0).ItemLinks)
         End Using
     End Sub
 
