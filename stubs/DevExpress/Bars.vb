@@ -376,7 +376,7 @@ Namespace DevExpress.XtraBars
             v.ToolTipText = If(SuperTip IsNot Nothing, SuperTip.ToString(), If(m_Hint <> "", m_Hint, ""))
             v.Enabled = m_Enabled
             v.Visible = IsVisible AndAlso (link Is Nothing OrElse link.Visible)
-            If ItemAppearance.Normal.Font IsNot Nothing Then v.Font = ItemAppearance.Normal.Font
+            If ItemAppearance.Normal.Options.UseFont Then v.Font = ItemAppearance.Normal.Font
             If Not ItemAppearance.Normal.ForeColor.IsEmpty Then v.ForeColor = ItemAppearance.Normal.ForeColor
             Dim img As Image = Nothing
             If info IsNot Nothing AndAlso info.Large Then
@@ -1319,7 +1319,7 @@ Namespace DevExpress.XtraBars
                     strip.Dock = If(vertical, If(side = BarDockStyle.Left, DockStyle.Left, DockStyle.Right), If(side = BarDockStyle.Bottom, DockStyle.Bottom, DockStyle.Top))
                     If vertical Then strip.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow
                     If b.OptionsBar.MultiLine Then strip.LayoutStyle = If(vertical, ToolStripLayoutStyle.VerticalStackWithOverflow, ToolStripLayoutStyle.Flow)
-                    If b.BarAppearance.Normal.Font IsNot Nothing Then strip.Font = b.BarAppearance.Normal.Font
+                    If b.BarAppearance.Normal.Options.UseFont Then strip.Font = b.BarAppearance.Normal.Font
                     strip.ImageScalingSize = New Size(16, 16)
                     BarViews.Fill(strip.Items, b.ItemLinks, False, Images, LargeImages, True)
                     strip.Visible = b.Visible

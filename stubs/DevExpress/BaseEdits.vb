@@ -335,6 +335,12 @@ Namespace DevExpress.XtraEditors
             AddHandler Properties.ButtonClick, Sub(s, e) If e.Button.Kind = ButtonPredefines.Combo Then ShowPopup()
         End Sub
 
+        Friend Sub New(ByVal properties As RepositoryItemPopupContainerEdit)
+            MyBase.New(properties)
+            ' The item is a bar edit item's, shared by the editors of its links: only the clicked one opens.
+            AddHandler properties.ButtonClick, Sub(s, e) If s Is Me AndAlso e.Button.Kind = ButtonPredefines.Combo Then ShowPopup()
+        End Sub
+
         Public ReadOnly Property IsPopupOpen As Boolean
             Get
                 Return m_Drop IsNot Nothing AndAlso m_Drop.Visible
@@ -1489,7 +1495,7 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Sub OnItemCheck(ice As System.Windows.Forms.ItemCheckEventArgs)
             MyBase.OnItemCheck(ice)
-            If m_Checking Then Return
+            If m_Checking OrElse m_SettingAll Then Return
             Dim e As New DevExpress.XtraEditors.Controls.ItemCheckEventArgs(ice.Index, ice.NewValue)
             If IsHandleCreated Then
                 BeginInvoke(New Action(Sub() RaiseEvent ItemCheck(Me, e)))
@@ -1521,16 +1527,26 @@ Namespace DevExpress.XtraEditors
             End Get
         End Property
 
+        ' Checks or unchecks every item at once, raising neither ItemChecking nor ItemCheck, as the product does.
         Public Sub CheckAll()
-            For i = 0 To Items.Count - 1
-                SetItemChecked(i, True)
-            Next
+            SetAll(CheckState.Checked)
         End Sub
 
         Public Sub UnCheckAll()
-            For i = 0 To Items.Count - 1
-                SetItemChecked(i, False)
-            Next
+            SetAll(CheckState.Unchecked)
+        End Sub
+
+        Protected m_SettingAll As Boolean
+
+        Private Sub SetAll(ByVal value As CheckState)
+            m_SettingAll = True
+            Try
+                For i = 0 To Items.Count - 1
+                    MyBase.SetItemCheckState(i, value)
+                Next
+            Finally
+                m_SettingAll = False
+            End Try
         End Sub
 
         Public Sub CheckSelectedItems()
@@ -1690,6 +1706,7 @@ Namespace DevExpress.XtraEditors
             If TypeOf item Is RepositoryItemSpinEdit Then Return New SpinEdit(DirectCast(item, RepositoryItemSpinEdit))
             If TypeOf item Is RepositoryItemCheckEdit Then Return New CheckEdit(DirectCast(item, RepositoryItemCheckEdit))
             If TypeOf item Is RepositoryItemMemoEdit Then Return New MemoEdit(DirectCast(item, RepositoryItemMemoEdit))
+            If TypeOf item Is RepositoryItemPopupContainerEdit Then Return New PopupContainerEdit(DirectCast(item, RepositoryItemPopupContainerEdit))
             If TypeOf item Is RepositoryItemButtonEdit Then Return New ButtonEdit(DirectCast(item, RepositoryItemButtonEdit))
             If TypeOf item Is RepositoryItemTextEdit Then Return New TextEdit(DirectCast(item, RepositoryItemTextEdit))
             If TypeOf item Is RepositoryItemProgressBar Then

@@ -229,7 +229,7 @@ Namespace DevExpress.XtraEditors
 
         Public Sub New()
             AddHandler Appearance.Changed, Sub(s, e) Appearance.ApplyTo(Me)
-            AddHandler AppearanceCaption.Changed, Sub(s, e) If AppearanceCaption.Font IsNot Nothing Then Font = AppearanceCaption.Font
+            AddHandler AppearanceCaption.Changed, Sub(s, e) If AppearanceCaption.Options.UseFont Then Font = AppearanceCaption.Font
         End Sub
 
         Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit

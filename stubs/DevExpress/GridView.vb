@@ -458,7 +458,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Protected Overrides Sub ApplyGridOptions()
             MyBase.ApplyGridOptions()
             Grid.AllowUserToAddRows = OptionsView.NewItemRowPosition <> NewItemRowPosition.None AndAlso OptionsBehavior.AllowAddRows <> DefaultBoolean.False AndAlso OptionsBehavior.Editable
-            If Appearance.HeaderPanel.Font IsNot Nothing Then Grid.ColumnHeadersDefaultCellStyle.Font = Appearance.HeaderPanel.Font
+            If Appearance.HeaderPanel.Options.UseFont Then Grid.ColumnHeadersDefaultCellStyle.Font = Appearance.HeaderPanel.Font
             If Not Appearance.SelectedRow.BackColor.IsEmpty Then Grid.DefaultCellStyle.SelectionBackColor = Appearance.SelectedRow.BackColor
             If Not Appearance.SelectedRow.ForeColor.IsEmpty Then Grid.DefaultCellStyle.SelectionForeColor = Appearance.SelectedRow.ForeColor
         End Sub
@@ -471,7 +471,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim style = Grid.Rows(e.RowIndex).DefaultCellStyle
             If Not a.BackColor.IsEmpty Then style.BackColor = a.BackColor
             If Not a.ForeColor.IsEmpty Then style.ForeColor = a.ForeColor
-            If a.Font IsNot Nothing Then style.Font = a.Font
+            If a.Options.UseFont Then style.Font = a.Font
         End Sub
 
         Private Sub OnGridMouseUpMenu(sender As Object, e As MouseEventArgs)

@@ -939,7 +939,7 @@ Namespace DevExpress.XtraLayout
                 Dim vis = shown AndAlso (item.Visibility = LayoutVisibility.Always OrElse item.Visibility = LayoutVisibility.OnlyInRuntime)
                 If TypeOf item Is LayoutGroup Then
                     Dim sub1 = DirectCast(item, LayoutGroup)
-                    If vis AndAlso sub1.GroupBordersVisible Then m_Frames.Add(Tuple.Create(item.Bounds, If(sub1.TextVisible, sub1.Text, ""), sub1.AppearanceGroup.Font))
+                    If vis AndAlso sub1.GroupBordersVisible Then m_Frames.Add(Tuple.Create(item.Bounds, If(sub1.TextVisible, sub1.Text, ""), If(sub1.AppearanceGroup.Options.UseFont, sub1.AppearanceGroup.Font, Nothing)))
                     ArrangeGroup(sub1, ClientOrigin(sub1, abs), vis, seen)
                 ElseIf TypeOf item Is TabbedGroup Then
                     Dim t = DirectCast(item, TabbedGroup)
@@ -975,7 +975,7 @@ Namespace DevExpress.XtraLayout
                 Controls.Add(l)
             End If
             item.AppearanceItemCaption.ApplyTo(l)
-            If item.AppearanceItemCaption.Font Is Nothing AndAlso item.AppearanceItemCaption.FontStyleDelta <> FontStyle.Regular Then l.Font = New Font(Font, item.AppearanceItemCaption.FontStyleDelta)
+            If Not item.AppearanceItemCaption.Options.UseFont AndAlso item.AppearanceItemCaption.FontStyleDelta <> FontStyle.Regular Then l.Font = New Font(Font, item.AppearanceItemCaption.FontStyleDelta)
             Return l
         End Function
 

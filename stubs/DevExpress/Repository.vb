@@ -779,6 +779,24 @@ Namespace DevExpress.XtraEditors.Repository
             AddHandler c.KeyUp, AddressOf RaiseKeyUp
             AddHandler c.KeyPress, AddressOf RaiseKeyPress
             AddHandler c.Validating, AddressOf RaiseValidating
+            AddHandler c.DataBindings.CollectionChanged, AddressOf WatchBinding
+        End Sub
+
+        ' Mono's EndCurrentEdit doesn't write a bound control's value into its row, as .NET does: an editor's
+        ' binding writes it as soon as the bound value changes to one that the row doesn't hold.
+        Private Shared Sub WatchBinding(ByVal sender As Object, ByVal e As CollectionChangeEventArgs)
+            Dim b = TryCast(e.Element, Binding)
+            If e.Action <> CollectionChangeAction.Add OrElse b Is Nothing Then Return
+            Dim c = DirectCast(sender, ControlBindingsCollection).Control
+            TypeDescriptor.GetEvents(c)(b.PropertyName & "Changed")?.AddEventHandler(c, New EventHandler(Sub(s, a) WriteBinding(b)))
+        End Sub
+
+        Private Shared Sub WriteBinding(ByVal b As Binding)
+            Dim m = b.BindingManagerBase
+            If Not b.IsBinding OrElse m.Position < 0 Then Return
+            Dim held = m.GetItemProperties().Find(b.BindingMemberInfo.BindingField, True)?.GetValue(m.Current)
+            Dim value = TypeDescriptor.GetProperties(b.Control)(b.PropertyName).GetValue(b.Control)
+            If Not EditorHelper.SameValue(held, value) AndAlso Convert.ToString(held) <> Convert.ToString(value) Then b.WriteValue()
         End Sub
 
         Friend Sub UnhookControl(ByVal c As Control)
@@ -790,6 +808,7 @@ Namespace DevExpress.XtraEditors.Repository
             RemoveHandler c.KeyUp, AddressOf RaiseKeyUp
             RemoveHandler c.KeyPress, AddressOf RaiseKeyPress
             RemoveHandler c.Validating, AddressOf RaiseValidating
+            RemoveHandler c.DataBindings.CollectionChanged, AddressOf WatchBinding
         End Sub
     End Class
 

@@ -1261,6 +1261,10 @@ Namespace DevExpress.XtraScheduler.UI
         End Sub
 
         Protected Overrides Sub OnItemCheck(ice As System.Windows.Forms.ItemCheckEventArgs)
+            If m_SettingAll Then
+                MyBase.OnItemCheck(ice)
+                Return
+            End If
             Dim e As New DevExpress.XtraEditors.Controls.ItemCheckingEventArgs(ice.Index, ice.NewValue, ice.CurrentValue)
             RaiseEvent ItemChecking(Me, e)
             If e.Cancel Then ice.NewValue = ice.CurrentValue

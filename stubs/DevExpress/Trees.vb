@@ -1401,7 +1401,7 @@ Namespace DevExpress.XtraNavBar
             For Each g In Groups.Where(Function(x) x.Visible)
                 Dim group = g
                 Dim header As New Button With {.Text = g.Caption, .Dock = DockStyle.Top, .Height = 26, .TextAlign = ContentAlignment.MiddleLeft, .FlatStyle = FlatStyle.Flat}
-                If g.Appearance.Font IsNot Nothing Then header.Font = g.Appearance.Font
+                If g.Appearance.Options.UseFont Then header.Font = g.Appearance.Font
                 AddHandler header.Click, Sub(s, e)
                                              If PaintStyleKind = NavBarViewKind.NavigationPane Then
                                                  ActiveGroup = group

@@ -144,9 +144,10 @@ Namespace DevExpress.Utils
             End Set
         End Property
 
+        ' The default font until one is set, as the product gives; Options.UseFont tells whether one was.
         Public Property Font As Font
             Get
-                Return m_Font
+                Return If(m_Font, Control.DefaultFont)
             End Get
             Set(value As Font)
                 m_Font = value

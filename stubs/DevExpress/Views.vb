@@ -1200,7 +1200,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 End Select
                 If Not col.AppearanceCell.BackColor.IsEmpty Then dc.DefaultCellStyle.BackColor = col.AppearanceCell.BackColor
                 If Not col.AppearanceCell.ForeColor.IsEmpty Then dc.DefaultCellStyle.ForeColor = col.AppearanceCell.ForeColor
-                If col.AppearanceCell.Font IsNot Nothing Then dc.DefaultCellStyle.Font = col.AppearanceCell.Font
+                If col.AppearanceCell.Options.UseFont Then dc.DefaultCellStyle.Font = col.AppearanceCell.Font
                 dc.ReadOnly = Not CanEditColumn(col)
                 dc.SortMode = If(OptionsCustomization.AllowSort AndAlso col.OptionsColumn.AllowSort <> DefaultBoolean.False, DataGridViewColumnSortMode.Automatic, DataGridViewColumnSortMode.NotSortable)
                 dc.Resizable = If(col.OptionsColumn.AllowSize AndAlso Not col.OptionsColumn.FixedWidth, DataGridViewTriState.True, DataGridViewTriState.False)
