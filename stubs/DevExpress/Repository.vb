@@ -796,7 +796,12 @@ Namespace DevExpress.XtraEditors.Repository
             If Not b.IsBinding OrElse m.Position < 0 Then Return
             Dim held = m.GetItemProperties().Find(b.BindingMemberInfo.BindingField, True)?.GetValue(m.Current)
             Dim value = TypeDescriptor.GetProperties(b.Control)(b.PropertyName).GetValue(b.Control)
-            If Not EditorHelper.SameValue(held, value) AndAlso Convert.ToString(held) <> Convert.ToString(value) Then b.WriteValue()
+            If EditorHelper.SameValue(held, value) OrElse Convert.ToString(held) = Convert.ToString(value) Then Return
+            Try
+                b.WriteValue()
+            Catch ex As ArgumentException
+                ' A value that the column can't take (a number still being typed) leaves the row as it was, as .NET's validation does.
+            End Try
         End Sub
 
         Friend Sub UnhookControl(ByVal c As Control)

@@ -1258,6 +1258,8 @@ Namespace DevExpress.XtraScheduler.UI
             For Each r In resources
                 Items.Add(New DevExpress.XtraEditors.Controls.CheckedListBoxItem(New ResourceCheckedListBoxItem With {.Resource = r}), True)
             Next
+            ' The first item is the selected one, as in the product's list boxes.
+            If Items.Count > 0 Then SelectedIndex = 0
         End Sub
 
         Protected Overrides Sub OnItemCheck(ice As System.Windows.Forms.ItemCheckEventArgs)
