@@ -1258,15 +1258,9 @@ Namespace DevExpress.XtraScheduler.UI
             For Each r In resources
                 Items.Add(New DevExpress.XtraEditors.Controls.CheckedListBoxItem(New ResourceCheckedListBoxItem With {.Resource = r}), True)
             Next
-            ' The first item is the selected one, as in the product's list boxes.
-            If Items.Count > 0 Then SelectedIndex = 0
         End Sub
 
         Protected Overrides Sub OnItemCheck(ice As System.Windows.Forms.ItemCheckEventArgs)
-            If m_SettingAll Then
-                MyBase.OnItemCheck(ice)
-                Return
-            End If
             Dim e As New DevExpress.XtraEditors.Controls.ItemCheckingEventArgs(ice.Index, ice.NewValue, ice.CurrentValue)
             RaiseEvent ItemChecking(Me, e)
             If e.Cancel Then ice.NewValue = ice.CurrentValue
