@@ -335,6 +335,12 @@ Namespace DevExpress.XtraEditors
             AddHandler Properties.ButtonClick, Sub(s, e) If e.Button.Kind = ButtonPredefines.Combo Then ShowPopup()
         End Sub
 
+        Friend Sub New(ByVal properties As RepositoryItemPopupContainerEdit)
+            MyBase.New(properties)
+            ' The item is a bar edit item's, shared by the editors of its links: only the clicked one opens.
+            AddHandler properties.ButtonClick, Sub(s, e) If s Is Me AndAlso e.Button.Kind = ButtonPredefines.Combo Then ShowPopup()
+        End Sub
+
         Public ReadOnly Property IsPopupOpen As Boolean
             Get
                 Return m_Drop IsNot Nothing AndAlso m_Drop.Visible
@@ -1690,6 +1696,7 @@ Namespace DevExpress.XtraEditors
             If TypeOf item Is RepositoryItemSpinEdit Then Return New SpinEdit(DirectCast(item, RepositoryItemSpinEdit))
             If TypeOf item Is RepositoryItemCheckEdit Then Return New CheckEdit(DirectCast(item, RepositoryItemCheckEdit))
             If TypeOf item Is RepositoryItemMemoEdit Then Return New MemoEdit(DirectCast(item, RepositoryItemMemoEdit))
+            If TypeOf item Is RepositoryItemPopupContainerEdit Then Return New PopupContainerEdit(DirectCast(item, RepositoryItemPopupContainerEdit))
             If TypeOf item Is RepositoryItemButtonEdit Then Return New ButtonEdit(DirectCast(item, RepositoryItemButtonEdit))
             If TypeOf item Is RepositoryItemTextEdit Then Return New TextEdit(DirectCast(item, RepositoryItemTextEdit))
             If TypeOf item Is RepositoryItemProgressBar Then
