@@ -624,7 +624,8 @@ Public Class EBookProgramTests
 
     ''' <summary>
     ''' J36: two agendas added on ABI's list (xSCC120010 → Agregar → xSCC110010) are listed there
-    ''' with the system's agenda, and the activity agenda XAGENDA (xSCC130011) opens on all three.
+    ''' with the system's agenda, and the activity agenda XAGENDA (xSCC130011) opens on all three, its ribbon's agenda
+    ''' picker opening their list.
     ''' </summary>
     <Fact>
     Public Sub Agendas_TwoAdded_AreListedAndTheActivityAgendaShowsThem()
@@ -643,6 +644,12 @@ Public Class EBookProgramTests
             {"xSCC130011", Sub(Agenda)
                                Dim Listed = CType(Find(Agenda, "ResourcesCheckedListBoxControl"), DevExpress.XtraEditors.CheckedListBoxControl).Items
                                Resources.AddRange(Listed.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem).Select(Function(i) CType(i.Value, DevExpress.XtraScheduler.UI.ResourceCheckedListBoxItem).Resource.Caption))
+                               ' The ribbon's agenda picker opens the list of agendas as its popup.
+                               Dim Item = MainWindowTests.Member(Of DevExpress.XtraBars.BarEditItem)(Agenda, "AgendaBarEditItem")
+                               Dim Picker = CType(GetType(DevExpress.XtraBars.BarEditItem).GetField("m_Editors", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Item), List(Of Control)).OfType(Of DevExpress.XtraEditors.PopupContainerEdit).First
+                               Picker.ShowPopup()
+                               Assert.Same(Picker, MainWindowTests.Member(Of DevExpress.XtraEditors.PopupContainerControl)(Agenda, "PopupContainerControl2").OwnerEdit)
+                               Picker.ClosePopup()
                                Agenda.Close()
                            End Sub}}
         PerformOption("ABI")
