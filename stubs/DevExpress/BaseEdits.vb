@@ -1495,7 +1495,7 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Sub OnItemCheck(ice As System.Windows.Forms.ItemCheckEventArgs)
             MyBase.OnItemCheck(ice)
-            If m_Checking Then Return
+            If m_Checking OrElse m_SettingAll Then Return
             Dim e As New DevExpress.XtraEditors.Controls.ItemCheckEventArgs(ice.Index, ice.NewValue)
             If IsHandleCreated Then
                 BeginInvoke(New Action(Sub() RaiseEvent ItemCheck(Me, e)))
@@ -1527,16 +1527,26 @@ Namespace DevExpress.XtraEditors
             End Get
         End Property
 
+        ' Checks or unchecks every item at once, raising neither ItemChecking nor ItemCheck, as the product does.
         Public Sub CheckAll()
-            For i = 0 To Items.Count - 1
-                SetItemChecked(i, True)
-            Next
+            SetAll(CheckState.Checked)
         End Sub
 
         Public Sub UnCheckAll()
-            For i = 0 To Items.Count - 1
-                SetItemChecked(i, False)
-            Next
+            SetAll(CheckState.Unchecked)
+        End Sub
+
+        Protected m_SettingAll As Boolean
+
+        Private Sub SetAll(ByVal value As CheckState)
+            m_SettingAll = True
+            Try
+                For i = 0 To Items.Count - 1
+                    MyBase.SetItemCheckState(i, value)
+                Next
+            Finally
+                m_SettingAll = False
+            End Try
         End Sub
 
         Public Sub CheckSelectedItems()

@@ -1254,13 +1254,22 @@ Namespace DevExpress.XtraScheduler.UI
         Private Sub FillResources(sender As Object, e As EventArgs)
             Dim resources = If(m_Scheduler?.DataStorage?.Resources.Items, New List(Of DevExpress.XtraScheduler.Resource))
             If resources.Select(Function(r) r.Id).SequenceEqual(Items.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem).Select(Function(i) DirectCast(i.Value, ResourceCheckedListBoxItem).Resource.Id)) Then Return
+            ' Listing them raises no ItemChecking nor ItemCheck: they are not checks made on the list.
+            m_SettingAll = True
             Items.Clear()
             For Each r In resources
                 Items.Add(New DevExpress.XtraEditors.Controls.CheckedListBoxItem(New ResourceCheckedListBoxItem With {.Resource = r}), True)
             Next
+            m_SettingAll = False
+            ' The first item is the selected one, as in the product's list boxes.
+            If Items.Count > 0 Then SelectedIndex = 0
         End Sub
 
         Protected Overrides Sub OnItemCheck(ice As System.Windows.Forms.ItemCheckEventArgs)
+            If m_SettingAll Then
+                MyBase.OnItemCheck(ice)
+                Return
+            End If
             Dim e As New DevExpress.XtraEditors.Controls.ItemCheckingEventArgs(ice.Index, ice.NewValue, ice.CurrentValue)
             RaiseEvent ItemChecking(Me, e)
             If e.Cancel Then ice.NewValue = ice.CurrentValue

@@ -624,8 +624,8 @@ Public Class EBookProgramTests
 
     ''' <summary>
     ''' J36: two agendas added on ABI's list (xSCC120010 → Agregar → xSCC110010) are listed there
-    ''' with the system's agenda, and the activity agenda XAGENDA (xSCC130011) opens on all three, its ribbon's agenda
-    ''' picker opening their list.
+    ''' with the system's agenda, and the activity agenda XAGENDA (xSCC130011) opens on all three, the system's ticked;
+    ''' its ribbon's agenda picker opens their list, where ticking another switches to it alone.
     ''' </summary>
     <Fact>
     Public Sub Agendas_TwoAdded_AreListedAndTheActivityAgendaShowsThem()
@@ -642,13 +642,21 @@ Public Class EBookProgramTests
                                CType(Find(Dialog, "OkSimpleButton"), Button).PerformClick()
                            End Sub},
             {"xSCC130011", Sub(Agenda)
-                               Dim Listed = CType(Find(Agenda, "ResourcesCheckedListBoxControl"), DevExpress.XtraEditors.CheckedListBoxControl).Items
-                               Resources.AddRange(Listed.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem).Select(Function(i) CType(i.Value, DevExpress.XtraScheduler.UI.ResourceCheckedListBoxItem).Resource.Caption))
-                               ' The ribbon's agenda picker opens the list of agendas as its popup.
+                               Dim Agendas = CType(Find(Agenda, "ResourcesCheckedListBoxControl"), DevExpress.XtraEditors.CheckedListBoxControl)
+                               Resources.AddRange(Agendas.Items.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem).Select(Function(i) CType(i.Value, DevExpress.XtraScheduler.UI.ResourceCheckedListBoxItem).Resource.Caption))
+                               Dim Ticked = Function() Agendas.CheckedItems.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem).Select(Function(i) i.Value.ToString).ToList
+                               Assert.Equal({"Agenda del Sistema"}, Ticked())
+                               ' The ribbon's agenda picker opens the list of agendas as its popup; ticking another switches to it.
                                Dim Item = MainWindowTests.Member(Of DevExpress.XtraBars.BarEditItem)(Agenda, "AgendaBarEditItem")
                                Dim Picker = CType(GetType(DevExpress.XtraBars.BarEditItem).GetField("m_Editors", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Item), List(Of Control)).OfType(Of DevExpress.XtraEditors.PopupContainerEdit).First
                                Picker.ShowPopup()
                                Assert.Same(Picker, MainWindowTests.Member(Of DevExpress.XtraEditors.PopupContainerControl)(Agenda, "PopupContainerControl2").OwnerEdit)
+                               Assert.Empty(MessagesOf(Sub()
+                                                           Agendas.SelectedIndex = 1
+                                                           CType(Agendas, CheckedListBox).SetItemChecked(1, True)
+                                                       End Sub))
+                               Assert.Equal({"Agenda de VENTAS"}, Ticked())
+                               Assert.Equal("Agenda de VENTAS", Item.EditValue)
                                Picker.ClosePopup()
                                Agenda.Close()
                            End Sub}}
