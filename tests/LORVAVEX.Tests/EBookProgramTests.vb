@@ -224,16 +224,46 @@ Public Class EBookProgramTests
     ''' <summary>
     ''' J50 and J49: the CRM's code CC, answered Yes, makes the CRM's books and tables; its screens
     ''' BA, BB, BC, BD, BH and BE then open on their books without a message, and AB opens the client
-    ''' tree over the companies saved by the CRM's own Client (a group, and its branch under it).
+    ''' tree over the companies typed on AA's company screen (xCRC150011, from the list's Agregar, by a
+    ''' user of level 1) and saved with Grabar, each with its code (a group, and its branch under it).
     ''' </summary>
     <Fact>
     Public Sub CrmCodes_CCMakesTheCrmBooks_ThenItsScreensAndTheClientTreeOpenOnThem()
         SignInOnTheOwnProject()
         Assert.Equal({"Con este proceso verificará la estructura de las tablas que usa CRM. El proceso puede tardar un par de minutos. ¿Confirma que desea ejecutar el proceso de verificación de tablas de CRM?",
                       "Proceso de verificación terminado correctamente."}, MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("CC").PerformOption, DialogResult.Yes))
-        Dim Clients As New MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.Client
-        Dim Group As Integer = Clients.Save(New MINETRA.CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_ClientInfo With {.Clave = "GNO", .NombreComercial = "Grupo Norte", .RFC = "GNO010101AAA", .IsActive = True})
-        Clients.Save(New MINETRA.CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_ClientInfo With {.Clave = "SCE", .NombreComercial = "Sucursal Centro", .RFC = "SCE010101AAA", .IsActive = True, .EmpresaPadre = Group})
+        [GLOBAL].gUsuario.Nivel = 1
+        MINETRA.CoreFoundation.CRM.BusinessLayer.CLS_CoreBusiness_BAL.Save(New MINETRA.CoreFoundation.CRM.EntityObjects.CLS_CoreBusiness_Info With {.CoreBusiness = "Hotelería"})
+        Dim Companies As New Queue(Of String())({New String() {"Grupo Norte", "GNO010101AAA", Nothing}, New String() {"Sucursal Centro", "SCE010101AAA", "Grupo Norte"}})
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xCRC150011", Sub(Screen)
+                               Dim Company As String() = Companies.Dequeue
+                               ' Activated (which binds the screen), as a window manager raises it.
+                               GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Screen, {EventArgs.Empty})
+                               Find(Screen, "NombreComercialTextEdit").Text = Company(0)
+                               CType(Find(Screen, "TipoComboBoxEdit"), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 0
+                               Find(Screen, "RFCTextEdit").Text = Company(1)
+                               Find(Screen, "EmailTextEdit").Text = "ventas@norte.mx"
+                               For Each Name As String In {"GiroLookUpEdit", "ExecutiveLookUpEdit", "ParentCompanyLookUpEdit"}
+                                   Dim Lookup = CType(Find(Screen, Name), DevExpress.XtraEditors.LookUpEdit)
+                                   Dim Shown As String = If(Name = "ParentCompanyLookUpEdit", Company(2), Nothing)
+                                   If Name <> "ParentCompanyLookUpEdit" OrElse Shown IsNot Nothing Then Lookup.EditValue = CType(Lookup.Properties.DataSource, DataTable).Select().First(Function(r) Shown Is Nothing OrElse CStr(r(Lookup.Properties.DisplayMember)).Trim = Shown)(Lookup.Properties.ValueMember)
+                               Next
+                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()
+                           End Sub}}
+        Assert.Empty(MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("AA") With {.ParentForm = m_Main}.PerformOption))
+        Using List As Form = m_Main.MdiChildren.Single
+            Application.DoEvents()
+            Dim Add As DevExpress.XtraBars.BarItem = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(List, "AddBarButtonItem")
+            Dim Opened = MainProgramTests.ScreensOpenedBy(m_Main, Sub()
+                                                                     Add.PerformClick()
+                                                                     Add.PerformClick()
+                                                                 End Sub, Answers)
+            Assert.Equal({"xCRC150011", "Datos actualizados correctamente.", "xCRC150011", "Datos actualizados correctamente."}, Opened.Where(Function(o) o.StartsWith("xCRC") OrElse o.StartsWith("Datos")))
+        End Using
+        Dim Saved = SqlHelper.ExecuteDatatable("select NombreComercial, Clave from eClient order by num_doc", [GLOBAL].CONFIG.SystemConnectionString)
+        Assert.Equal({"Grupo Norte", "Sucursal Centro"}, Saved.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("NombreComercial")).Trim))
+        Assert.DoesNotContain(Saved.Rows.Cast(Of DataRow), Function(r) r("Clave").ToString.Trim = "")
 
         Dim Screens As New Dictionary(Of String, String) From {
             {"BA", "CAPTURA DE CONFIGURACIÓN DE HOTELES"}, {"BB", "CAPTURA DE GIROS"}, {"BC", "CAPTURA DE PAISES"}, {"BD", "CAPTURA DE ESTADOS"},
