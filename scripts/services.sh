@@ -32,8 +32,9 @@ lvx_start_services() {
         mkdir -p "$RUN/mariadb"
         mariadb-install-db --no-defaults --datadir="$RUN/mariadb" --user="$(id -un)" --auth-root-authentication-method=normal >/dev/null
     fi
+    # Its own temp folder: a MariaDB that starts deletes the temporary tables that it finds in its temp folder.
     mariadbd --no-defaults --datadir="$RUN/mariadb" --user="$(id -un)" --bind-address=127.0.0.1 --port="$MARIADB_PORT" \
-        --socket="$RUN/mariadb.sock" --pid-file="$RUN/mariadb.pid" --lower-case-table-names=1 --skip-log-bin --innodb-strict-mode=0 \
+        --socket="$RUN/mariadb.sock" --pid-file="$RUN/mariadb.pid" --tmpdir="$RUN" --lower-case-table-names=1 --skip-log-bin --innodb-strict-mode=0 \
         >"$RUN/mariadb.log" 2>&1 9>&- &
     for _ in $(seq 1 60); do
         mariadb-admin --no-defaults --socket="$RUN/mariadb.sock" -uroot ping >/dev/null 2>&1 && break
