@@ -8,17 +8,20 @@ Imports ExcelDataReader
 
 Namespace SpreadsheetGear.Data
 
+    ''' <summary>
+    ''' The documented members; the documentation gives no values. The suite passes 7 (CLS_BOOKVIRTUAL,
+    ''' xEP110021) and reads what comes back as its header row's columns with typed values (a date as a
+    ''' date), so no documented member lies in those low bits.
+    ''' </summary>
     <Flags>
     Public Enum GetDataFlags
         None = 0
-        ''' <summary>Every value as text (its plain, unformatted text).</summary>
-        AllText = 1
         ''' <summary>Every value as the text the cell shows, through its number format.</summary>
-        FormattedText = 2
+        FormattedText = 8
         ''' <summary>The first row is data; the columns are named Column1, Column2 ...</summary>
-        NoColumnHeaders = 4
+        NoColumnHeaders = 16
         ''' <summary>Every column of type Object.</summary>
-        NoColumnTypes = 8
+        NoColumnTypes = 32
     End Enum
 
 End Namespace
@@ -146,7 +149,7 @@ Namespace SpreadsheetGear
         End Function
 
         Private Shared Function GetDataTable(ByVal sh As Sheet, ByVal flags As SpreadsheetGear.Data.GetDataFlags) As DataTable
-            Dim asText = (flags And (Data.GetDataFlags.AllText Or Data.GetDataFlags.FormattedText)) <> 0
+            Dim asText = (flags And Data.GetDataFlags.FormattedText) <> 0
             Dim headers = (flags And Data.GetDataFlags.NoColumnHeaders) = 0
             ' The used range: the last row and column that hold a value.
             Dim lastRow = -1, lastCol = -1

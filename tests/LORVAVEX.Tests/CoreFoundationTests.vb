@@ -97,13 +97,14 @@ Public Class CoreFoundationTests
     End Sub
 
     ''' <summary>
-    ''' A workbook of client rows (key, name, balance; no header row, as the import reads it) saved
-    ''' under the .xls name the import accepts.
+    ''' A workbook of client rows (key, name, balance) under its header row, saved under the .xls name
+    ''' the import accepts.
     ''' </summary>
     Private Shared Function WriteClientsWorkbook(ByVal FileName As String, ByVal ParamArray Rows As Object()()) As String
         Dim Path As String = IO.Path.Combine(IO.Path.GetTempPath(), FileName)
         Using Workbook As New XLWorkbook
             Dim Sheet = Workbook.Worksheets.Add("Clientes")
+            Rows = {New Object() {"Clave", "Nombre", "Saldo"}}.Concat(Rows).ToArray
             For r As Integer = 0 To Rows.Length - 1
                 For c As Integer = 0 To Rows(r).Length - 1
                     Sheet.Cell(r + 1, c + 1).Value = XLCellValue.FromObject(Rows(r)(c))

@@ -325,7 +325,7 @@ Public Class EBookProgramTests
     ''' <summary>
     ''' Virtual books, one screen over each source: ABAA (SQL Server) lists the server's tables and saves the
     ''' book of the chosen one; ABAB (Excel) lists the sheets of the chosen .xls file and saves the book of
-    ''' one; ABAC asks for an MS Access file; FA (Oracle) tests its connection, which no Oracle server
+    ''' one (its header row names the columns; its rows keep their dates); ABAC asks for an MS Access file; FA (Oracle) tests its connection, which no Oracle server
     ''' answers here. ABAD then updates the SQL Server and the Excel book, each chosen with F4, from its
     ''' source (EP300010, on a thread of its own that closes the window and then says so).
     ''' </summary>
@@ -339,6 +339,9 @@ Public Class EBookProgramTests
             Sheet.Cell(1, 1).Value = "Folio"
             Sheet.Cell(2, 1).Value = "V01"
             Sheet.Cell(3, 1).Value = "V02"
+            Sheet.Cell(1, 2).Value = "Fecha"
+            Sheet.Cell(2, 2).Value = New Date(2026, 3, 15)
+            Sheet.Cell(3, 2).Value = New Date(2026, 4, 1)
             Book.SaveAs(File)
         End Using
         Dim Seen As New List(Of String)
@@ -415,6 +418,10 @@ Public Class EBookProgramTests
             Dim Table As String = New CLS_Book().GetBook(New CLS_Book().GetId(Name)).HeaderTableName
             Dim Book = SqlHelper.ExecuteDatatable("select * from " & Table, config.SystemConnectionString).Rows.Cast(Of DataRow)
             Rows.AddRange(Book.Select(Function(r) r(If(Name = "Clientes", "Clave", "Folio")).ToString.Trim))
+            If Name = "Ventas" Then
+                ' The sheet's header row names the columns; its rows come with their dates.
+                Assert.Equal({"V01=2026-03-15", "V02=2026-04-01"}, Book.Select(Function(r) r("Folio").ToString.Trim & "=" & CDate(r("Fecha")).ToString("yyyy-MM-dd")).OrderBy(Function(x) x).ToArray)
+            End If
             If Name = "Clientes" Then
                 Clientes.Add(String.Join(",", Book.Select(Function(r) r("Clave").ToString.Trim & "=" & CDbl(r("Saldo"))).OrderBy(Function(s) s)))
                 If Changes.Count > 0 Then SQLDisconectedSchema.ExecuteNonQuery(Changes.Dequeue(), config.SystemConnectionString, 999)
