@@ -690,37 +690,12 @@ End Namespace
 
 Namespace DevExpress.XtraRichEdit
 
+    ' The suite only builds one, off the UI thread (xEBD620010's Load), and calls none of its members.
+    ' Mono's text boxes measure their text in their constructor with the graphics that the whole
+    ' process shares, so one built off the UI thread races that thread's drawing and can crash the
+    ' runtime; a plain control doesn't.
     Public Class RichEditControl
-        Inherits RichTextBox
-
-        Public Property MenuManager As DevExpress.Utils.Menu.IDXMenuManager
-        Public Property ActiveViewType As Integer
-
-        Public Sub LoadDocument(ByVal fileName As String)
-            If fileName.EndsWith(".rtf", StringComparison.OrdinalIgnoreCase) Then LoadFile(fileName) Else LoadFile(fileName, RichTextBoxStreamType.PlainText)
-        End Sub
-
-        Public Sub SaveDocument(ByVal fileName As String)
-            SaveFile(fileName)
-        End Sub
-
-        Public Property HtmlText As String
-            Get
-                Return Text
-            End Get
-            Set(value As String)
-                Text = System.Text.RegularExpressions.Regex.Replace(If(value, ""), "<[^>]+>", "")
-            End Set
-        End Property
-
-        Public Property RtfText As String
-            Get
-                Return Rtf
-            End Get
-            Set(value As String)
-                Rtf = value
-            End Set
-        End Property
+        Inherits Control
     End Class
 
 End Namespace
@@ -747,8 +722,9 @@ Namespace DevExpress.XtraRichEdit.Forms.Design
         Inherits RepositoryItemComboBox
     End Class
 
+    ' Built off the UI thread like RichEditControl, and only built: a plain control.
     Public Class TableRowHeightControl
-        Inherits UserControl
+        Inherits Control
     End Class
 
 End Namespace
