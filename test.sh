@@ -14,33 +14,26 @@ trap lvx_stop_services EXIT
 # The runner runs from the programs' folder, as the programs do: what the code starts from its own folder (F6, F8) is there.
 cp -n ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/* "$BIN"
 RUNNER="${BIN}xunit.console.exe"
-# Each test class runs in a runner process of its own. Mono itself can die of a native fault (a SIGSEGV in its
-# native libraries, seen once in CI with no test's failure before it): a class whose process ends without its
-# summary is run once more, and counts as failed if that ends the same way. A class that still hangs is stopped.
-CLASSES=$(sed -n 's/^Public Class \([A-Za-z0-9]*Tests\)\s*$/\1/p' "$ROOT"/tests/LORVAVEX.Tests/*.vb)
-OUT=""
-for CLASS in $CLASSES; do
-    for TRY in 1 2; do
-        ONE="$(timeout 1500 xvfb-run -a mono "$RUNNER" "${BIN}LORVAVEX.Tests.dll" -noshadow -noappdomain -parallel none -class "LORVAVEX.Tests.$CLASS" 2>&1)"
-        RC=$?
-        echo "$ONE" | grep -q 'Total:' && break
-        [ $RC = 124 ] && break
-        echo "$CLASS: the runner ended without its summary (exit $RC)$([ $TRY = 1 ] && echo ', run again')" >&2
-        echo "$ONE" | grep -vE '^\s*$' | tail -15 >&2
-    done
-    echo "$ONE" | grep -q 'Total:' || ONE="$ONE
-   $CLASS  Total: 1, Errors: 1, Failed: 0, Skipped: 0"
-    OUT="$OUT
-$ONE"
+# The runner names each test as it starts and ends (-verbose), so the last one named tells where a run stopped.
+# Mono itself can die of a native fault (a SIGSEGV in its native libraries, seen now and then with no test failing
+# before it): a run whose runner ends without its summary is run once more, and counts as failed if that one
+# ends the same way. A run that still hangs is stopped.
+for TRY in 1 2; do
+    OUT="$(timeout 2700 xvfb-run -a mono "$RUNNER" "${BIN}LORVAVEX.Tests.dll" -noshadow -noappdomain -parallel none -verbose 2>&1)"
+    RC=$?
+    echo "$OUT" | grep -q 'Total:' && break
+    [ $RC = 124 ] && break
+    echo "The runner ended without its summary (exit $RC)$([ $TRY = 1 ] && echo ', run again'):" >&2
+    echo "$OUT" | grep -vE '^\s*$' | tail -15 >&2
 done
-echo "$OUT" | grep -vE '^\s*$' | grep -vE 'Total:|Discover|Starting:|Finished:|xUnit.net Console|=== TEST EXECUTION' | tail -40
+echo "$OUT" | grep -vE '^\s*$' | grep -vE '\[(STARTING|FINISHED)\]' | tail -40
 # The names of the failed tests, whatever the length of the output.
 echo "$OUT" | grep -E '\[FAIL\]' || true
-# Each class's summary line: "Total: N, Errors: N, Failed: N, Skipped: N".
-SUM() { echo "$OUT" | sed -n "s/.*Total: .*$1: \([0-9]*\).*/\1/p" | awk '{s+=$1} END {print s+0}'; }
-TOTAL=$(echo "$OUT" | sed -n 's/.*Total: \([0-9]*\).*/\1/p' | awk '{s+=$1} END {print s+0}')
-FAILED=$(SUM Failed); ERRORS=$(SUM Errors); SKIPPED=$(SUM Skipped)
-[ -n "$CLASSES" ] || ERRORS=1
+TOTAL=$(echo "$OUT" | sed -n 's/.*Total: \([0-9]*\).*/\1/p' | tail -1)
+FAILED=$(echo "$OUT" | sed -n 's/.*Failed: \([0-9]*\).*/\1/p' | tail -1)
+ERRORS=$(echo "$OUT" | sed -n 's/.*Errors: \([0-9]*\).*/\1/p' | tail -1)
+SKIPPED=$(echo "$OUT" | sed -n 's/.*Skipped: \([0-9]*\).*/\1/p' | tail -1)
+TOTAL=${TOTAL:-0}; FAILED=${FAILED:-0}; ERRORS=${ERRORS:-1}; SKIPPED=${SKIPPED:-0}
 FAILED=$((FAILED + ERRORS))
 PASSED=$((TOTAL - FAILED - SKIPPED))
 echo "$PASSED passed, $FAILED failed"
