@@ -1539,11 +1539,18 @@ Namespace DevExpress.XtraEditors
         Protected m_SettingAll As Boolean
 
         Private Sub SetAll(ByVal value As CheckState)
+            WithoutItemEvents(Sub()
+                                  For i = 0 To Items.Count - 1
+                                      MyBase.SetItemCheckState(i, value)
+                                  Next
+                              End Sub)
+        End Sub
+
+        ' Runs work that sets the list's checks itself, with m_SettingAll up so that no item event is raised.
+        Protected Sub WithoutItemEvents(ByVal work As Action)
             m_SettingAll = True
             Try
-                For i = 0 To Items.Count - 1
-                    MyBase.SetItemCheckState(i, value)
-                Next
+                work()
             Finally
                 m_SettingAll = False
             End Try

@@ -1255,15 +1255,12 @@ Namespace DevExpress.XtraScheduler.UI
             Dim resources = If(m_Scheduler?.DataStorage?.Resources.Items, New List(Of DevExpress.XtraScheduler.Resource))
             If resources.Select(Function(r) r.Id).SequenceEqual(Items.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem).Select(Function(i) DirectCast(i.Value, ResourceCheckedListBoxItem).Resource.Id)) Then Return
             ' Listing them raises no ItemChecking nor ItemCheck: they are not checks made on the list.
-            m_SettingAll = True
-            Try
-                Items.Clear()
-                For Each r In resources
-                    Items.Add(New DevExpress.XtraEditors.Controls.CheckedListBoxItem(New ResourceCheckedListBoxItem With {.Resource = r}), True)
-                Next
-            Finally
-                m_SettingAll = False
-            End Try
+            WithoutItemEvents(Sub()
+                                  Items.Clear()
+                                  For Each r In resources
+                                      Items.Add(New DevExpress.XtraEditors.Controls.CheckedListBoxItem(New ResourceCheckedListBoxItem With {.Resource = r}), True)
+                                  Next
+                              End Sub)
             ' The first item is the selected one, as in the product's list boxes.
             If Items.Count > 0 Then SelectedIndex = 0
         End Sub
