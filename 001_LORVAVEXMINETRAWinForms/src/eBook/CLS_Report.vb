@@ -660,6 +660,16 @@ Namespace eBook
             Dim returnValue As Hashtable = Nothing
 
             If Not ReportQuestions Is Nothing AndAlso ReportQuestions.Count > 0 Then
+                ' A caller on a worker thread (CLS_Subset's background load) has the dialog shown on
+                ' the thread of the program's windows: Mono's X11 driver keeps one caret for all
+                ' threads, and a dialog with its own thread frees it while the windows paint it.
+                Dim WindowsForm As System.Windows.Forms.Form = If(ParentForm, OpenForms.Cast(Of System.Windows.Forms.Form).FirstOrDefault())
+                If WindowsForm IsNot Nothing AndAlso WindowsForm.InvokeRequired Then
+                    Dim Answered As Boolean = bAnswered
+                    returnValue = CType(WindowsForm.Invoke(Function() LoadReportAnswers(ParentForm, ReportQuestions, DefaultAnswers, Answered)), Hashtable)
+                    bAnswered = Answered
+                    Return returnValue
+                End If
                 Dim questionForm As New xEBR230013()
                 questionForm.ReportQuestions = ReportQuestions
                 questionForm.DefaultAnswers = DefaultAnswers
