@@ -15,9 +15,9 @@ trap lvx_stop_services EXIT
 cp -n ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/* "$BIN"
 RUNNER="${BIN}xunit.console.exe"
 # The runner names each test as it starts and ends (-verbose), so the last one named tells where a run stopped.
-# Mono itself can die of a native fault (a SIGSEGV in its native libraries, seen now and then with no test failing
-# before it): a run whose runner ends without its summary is run once more, and counts as failed if that one
-# ends the same way. A run that still hangs is stopped.
+# Mono itself can die of a native fault (a SIGSEGV in its X11 driver, seen when code opened a window on a worker
+# thread, see README): a run whose runner ends without its summary is run once more, and counts as failed if that
+# one ends the same way. A run that still hangs is stopped.
 for TRY in 1 2; do
     OUT="$(timeout 2700 xvfb-run -a mono "$RUNNER" "${BIN}LORVAVEX.Tests.dll" -noshadow -noappdomain -parallel none -verbose 2>&1)"
     RC=$?

@@ -690,10 +690,8 @@ End Namespace
 
 Namespace DevExpress.XtraRichEdit
 
-    ' The suite only builds one, off the UI thread (xEBD620010's Load), and calls none of its members.
-    ' Mono's text boxes measure their text in their constructor with the graphics that the whole
-    ' process shares, so one built off the UI thread races that thread's drawing and can crash the
-    ' runtime; a plain control doesn't.
+    ' The suite only builds one, off the UI thread (xEBD620010's Load), and calls none of its members:
+    ' a plain control, with no window or text of its own.
     Public Class RichEditControl
         Inherits Control
     End Class
