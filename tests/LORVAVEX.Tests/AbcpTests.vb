@@ -276,6 +276,33 @@ Public Class AbcpTests
         Assert.EndsWith(" " & IO.Path.Combine(Application.StartupPath, "CHK_NET.exe"), MainProgramTests.ChkNetOpenedAfterTheLicenceWarning("ABCP.exe"))
     End Sub
 
+    ''' <summary>
+    ''' Issue 35: ABCP started from a copy of the programs' folder, whose settings name the project's
+    ''' licence and whose licence record (written through CHK_NET's CLS_LocalLicense) was last verified
+    ''' seven months ago: the licence service refuses it, so the start says that over six months have
+    ''' passed, opens CHK_NET and ends without its main window, as LORVAVEX.exe's and eBOOK.exe's starts do.
+    ''' </summary>
+    <Fact>
+    Public Sub Start_LicenceLastVerifiedOverSixMonthsAgo_TheServiceRefuses_OpensChkNetAndEnds()
+        NewDatabases(False)
+        Dim Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "AbcpTests.Start")
+        IO.Directory.CreateDirectory(Folder)
+        For Each Name As String In IO.Directory.GetFiles(Application.StartupPath)
+            IO.File.Copy(Name, IO.Path.Combine(Folder, IO.Path.GetFileName(Name)), True)
+        Next
+        With [GLOBAL].CONFIG
+            .LicenseSerial = "AAAA-BBBB-CCCC-DDDD" : .LicenseCode = "7" : .LicenseObjectId = "AbcpTests"
+            .ConfigFileName = IO.Path.Combine(Folder, "Lorvavex.sys")
+            .Save()
+        End With
+        Call New MINETRA.CoreFoundation.Chk_Net.BusinessLayer.CLS_LocalLicense().Save(New MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_LocalLicenseInfo With {
+            .LicenseId = 7, .LicenseCode = "AbcpTests", .ExpirationDate = Date.Today.AddYears(1), .LastVerification = Date.Today.AddMonths(-7), .MaxProjects = 3, .MaxUsers = 10, .ProjectId = 1})
+        ' The record is read, so the warning is not the one of a licence that can't be read.
+        Assert.True(New Classes.CLS_LIC_LOCAL With {.ConnectionString = [GLOBAL].CONFIG.SystemConnectionString}.ReadLicInfo("AbcpTests"))
+
+        Assert.EndsWith(" " & IO.Path.Combine(Folder, "CHK_NET.exe"), MainProgramTests.ChkNetOpenedAfterTheLicenceWarning(IO.Path.Combine(Folder, "ABCP.exe")))
+    End Sub
+
     ''' <summary>J16: a code that ABCP doesn't know opens nothing and says so.</summary>
     <Fact>
     Public Sub UnknownOption_OpensNothingAndSaysSo()

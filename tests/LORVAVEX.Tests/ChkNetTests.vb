@@ -155,18 +155,38 @@ Public Class ChkNetTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub NewProject_ItsDatabasesAreBuiltOnTheStandIn_TheLicenceServiceRefusesIt_AndVerifyTablesPasses()
+    ''' <summary>
+    ''' Runs Test on the settings of the tests' folder as read from Lorvavex.sys; the file is written
+    ''' back as it was afterwards.
+    ''' </summary>
+    Private Shared Sub KeepingTheSettingsFile(ByVal Test As Action(Of CLS_Config99))
         Dim Settings As String = Path.Combine(Path.GetDirectoryName(GetType(CLS_Config99).Assembly.Location), "Lorvavex.sys")
         Dim Shipped As String = File.ReadAllText(Settings)
         Try
             Dim Server As New CLS_Config99("Lorvavex")
             Server.Read()
-            ResetDatabases(Server, False, "ChkNetPass", "ChkNetWelravia", "ChkNeteBook")
-            Dim Project As New CLS_ProjectInfo With {.ConfigurationName = "ChkNetTests", .ProjectKey = "CHKT", .CreationDate = Now, .Exe_Version = "5.2.0.7",
-                .EbookServer = Server.Server, .EbookUser = Server.Username, .EbookPassword = Server.Password, .EbookDatabase = "ChkNeteBook",
-                .WelraviaServer = Server.Server, .WelraviaUser = Server.Username, .WelraviaPassword = Server.Password, .WelraviaDatabase = "ChkNetWelravia",
-                .PasswordServer = Server.Server, .PasswordUser = Server.Username, .PasswordPassword = Server.Password, .PasswordDatabase = "ChkNetPass"}
+            Test(Server)
+        Finally
+            File.WriteAllText(Settings, Shipped)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A project on the server of the settings Server, whose three databases are named after Prefix
+    ''' (those of an earlier run dropped).
+    ''' </summary>
+    Private Shared Function NewProjectInfo(ByVal Server As CLS_Config99, ByVal Prefix As String) As CLS_ProjectInfo
+        ResetDatabases(Server, False, Prefix & "Pass", Prefix & "Welravia", Prefix & "eBook")
+        Return New CLS_ProjectInfo With {.ConfigurationName = Prefix & "Tests", .ProjectKey = "CHKT", .CreationDate = Now, .Exe_Version = "5.2.0.7",
+            .EbookServer = Server.Server, .EbookUser = Server.Username, .EbookPassword = Server.Password, .EbookDatabase = Prefix & "eBook",
+            .WelraviaServer = Server.Server, .WelraviaUser = Server.Username, .WelraviaPassword = Server.Password, .WelraviaDatabase = Prefix & "Welravia",
+            .PasswordServer = Server.Server, .PasswordUser = Server.Username, .PasswordPassword = Server.Password, .PasswordDatabase = Prefix & "Pass"}
+    End Function
+
+    <Fact>
+    Public Sub NewProject_ItsDatabasesAreBuiltOnTheStandIn_TheLicenceServiceRefusesIt_AndVerifyTablesPasses()
+        KeepingTheSettingsFile(Sub(Server As CLS_Config99)
+            Dim Project As CLS_ProjectInfo = NewProjectInfo(Server, "ChkNet")
             ' What the licence would give the project (CreateProjectXtraUserControl takes it from the validated licence).
             Dim Licence As New CLS_LicenseInfo With {.Id = 7, .ClientId = 3, .LicenseKey = "ChkNetTests", .SerialKey = "AAAA-BBBB-CCCC-DDDD"}
             Project.ClientId = Licence.ClientId : Project.IdSerial = Licence.Id : Project.LicenseObjectId = Licence.LicenseKey : Project.LicenseSerial = Licence.SerialKey
@@ -183,9 +203,38 @@ Public Class ChkNetTests
             Dim Shown = WindowsOf(Sub() App.GetMethod("VerifyTables", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Instance, Nothing))
             Assert.Equal({"Proceso de verificación terminado correctamente."}, Shown.Messages)
             Assert.Contains("xFrmProgress", Shown.Screens)
-        Finally
-            File.WriteAllText(Settings, Shipped)
-        End Try
+        End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Issue 35: a project chosen on the projects screen xCNC180010 (listed as the licence service
+    ''' lists a validated licence's projects) and selected with "Seleccionar proyecto" is saved to
+    ''' Lorvavex.sys with the install's own settings that it held: the licence service address, the
+    ''' mail server and the help folder.
+    ''' </summary>
+    <Fact>
+    Public Sub ProjectSelected_TheSettingsFileKeepsTheLicenceServiceMailServerAndHelpFolder()
+        KeepingTheSettingsFile(Sub(Install As CLS_Config99)
+            ' The install's settings file with a help folder, in force as CHK_NET's main window reads it.
+            Install.PATH_STRING = "/opt/lorvavex/ayuda"
+            Install.Save()
+            [GLOBAL].CONFIG = Install
+            [GLOBAL].gUsuario = Nothing
+            Dim Project As CLS_ProjectInfo = NewProjectInfo(Install, "ChkNetSel")
+            Project.Id = 1 : Project.ClientId = 3 : Project.IdSerial = 7 : Project.LicenseObjectId = "ChkNetTests" : Project.LicenseSerial = "AAAA-BBBB-CCCC-DDDD"
+            Assert.True(New MINETRA.Chk_Net.BusinessLayer.CLS_Project().ImportLibrary(Project, False))
+            Dim Licence As New CLS_LicenseInfo With {.Id = 7, .ClientId = 3, .LicenseKey = "ChkNetTests", .SerialKey = "AAAA-BBBB-CCCC-DDDD", .ExpirationDate = Date.Today.AddYears(1), .VerificationDate = Date.Today}
+            Using Screen As New Forms.xCNC180010 With {.LicenseInfo = Licence, .LicenseServiceProxy = New CLS_LicenseServiceProxy}
+                ' The licence service refuses the list of projects: the project is listed as it would list it.
+                MessagesOf(AddressOf Screen.Show)
+                CType(Find(Screen, "ProjetsGridControl"), DevExpress.XtraGrid.GridControl).DataSource = New List(Of CLS_ProjectInfo) From {Project}
+                Dim SelectItem = CType(Screen.GetType.GetProperty("SelectProjectBarButtonItem", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Screen), DevExpress.XtraBars.BarButtonItem)
+                Assert.Contains("Configuracion del proyecto seleccionado correctamente.", MessagesOf(Sub() SelectItem.PerformClick(), DialogResult.No))
+            End Using
+            Dim Written As New CLS_Config99("Lorvavex")
+            Written.Read()
+            Assert.Equal({"ChkNetSeleBook", Install.LicenseServiceUrl, Install.MailServer, "/opt/lorvavex/ayuda"}, {Written.DbSystem, Written.LicenseServiceUrl, Written.MailServer, Written.PATH_STRING})
+        End Sub)
     End Sub
 
     <Fact>

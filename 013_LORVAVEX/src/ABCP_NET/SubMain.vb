@@ -105,11 +105,12 @@ Module SubMain
 
             Dim RetValue As Integer = XCLS_LIC_LOCAL.ValidateLicInfo()
 
-            ' A ValidateLicInfo result below 1 skips the LicenciaValida check entirely. When that
-            ' check returns 0, results 1 and 2 only warn, and any higher result launches CHK_NET
+            ' A ValidateLicInfo result below 1 skips the LicenciaValida check entirely. When the
+            ' licence service doesn't confirm the licence (it confirms with 0 or 4, as LORVAVEX.exe's
+            ' and eBOOK.exe's starts read it), results 1 and 2 only warn, and any higher result launches CHK_NET
             ' and ends the process.
             If Not RetValue < 1 Then
-                If LORVAVEX.EVRERA.Classes.CLS_LIC_LOCAL.LicenciaValida(CONFIG, gSISTEMA, CInt(CONFIG.LicenseCode), LicenseMessage, HostID, ActWELRAVIA) = 0 Then
+                If Not {0, 4}.Contains(LORVAVEX.EVRERA.Classes.CLS_LIC_LOCAL.LicenciaValida(CONFIG, gSISTEMA, CInt(CONFIG.LicenseCode), LicenseMessage, HostID, ActWELRAVIA)) Then
                     If RetValue = 1 Or RetValue = 2 Then
                         MessageBox.Show("Hay actualizaciones del sistema disponibles. Favor de usar el sistema en una estacion con acceso a Internet.", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Else

@@ -19,8 +19,9 @@ Namespace Chk_Net.BusinessLayer
         Public Const SerializeFile As String = "Projects.sys"
 
         ''' <summary>
-        ''' Builds the settings from the project alone, without reading stored settings first;
-        ''' compare ReadAndGetConnectionStringsObject.
+        ''' Builds the settings from the project, without reading stored settings first (compare
+        ''' ReadAndGetConnectionStringsObject); the install's own settings (licence database and
+        ''' service, mail server, help folder) are kept from the settings in force.
         ''' </summary>
         Public Function GetConnectionStringsObject(ByVal ProjectInfo As CLS_ProjectInfo) As LORVAVEX.EVRERA.BusinessLayer.CLS_Config99
             Try
@@ -55,6 +56,10 @@ Namespace Chk_Net.BusinessLayer
                     .ProjectCode = ProjectInfo.Id
                     .LicenseObjectId = ProjectInfo.LicenseObjectId
                     .LicenseSerial = ProjectInfo.LicenseSerial
+                    .CONN_STRING_LICENSE = LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_LICENSE
+                    .LicenseServiceUrl = LORVAVEX.EVRERA.GLOBAL.CONFIG.LicenseServiceUrl
+                    .MailServer = LORVAVEX.EVRERA.GLOBAL.CONFIG.MailServer
+                    .PATH_STRING = LORVAVEX.EVRERA.GLOBAL.CONFIG.PATH_STRING
 
                     ' These copies are taken after every server, user, password and database field
                     ' above has been set. Moving them above the assignments would copy whatever
