@@ -55,7 +55,7 @@ Public Class MainProgramTests
     Private Shared Function ChildCommandLine(ByVal Parent As Process, ByVal Program As String) As String
         For Each Folder As String In Directory.GetDirectories("/proc")
             Dim Id As Integer
-            If Not Integer.TryParse(Path.GetFileName(Folder), Id) OrElse Id <= Parent.Id Then Continue For
+            If Not Integer.TryParse(Path.GetFileName(Folder), Id) Then Continue For
             Try
                 Dim Line As String = File.ReadAllText(Folder & "/cmdline").Replace(ControlChars.NullChar, " "c).Trim
                 If Line.Contains(Program) AndAlso File.ReadAllText(Folder & "/status").Contains("PPid:" & vbTab & Parent.Id & vbLf) Then
