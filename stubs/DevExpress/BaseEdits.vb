@@ -354,8 +354,9 @@ Namespace DevExpress.XtraEditors
             RaiseEvent QueryPopUp(Me, c)
             If c.Cancel Then Return
             pc.OwnerEdit = Me
+            ' The panel keeps its own size: under Mono a panel's preferred size is 0x0, so an auto-sized host hid it.
             m_Drop = New ToolStripDropDown With {.AutoSize = True}
-            m_Drop.Items.Add(New ToolStripControlHost(pc))
+            m_Drop.Items.Add(New ToolStripControlHost(pc) With {.AutoSize = False, .Size = pc.Size})
             AddHandler m_Drop.Closed, Sub(s, e) RaiseEvent Closed(Me, EventArgs.Empty)
             pc.Visible = True
             m_Drop.Show(Me, New Point(0, Height))

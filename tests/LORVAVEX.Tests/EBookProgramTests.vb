@@ -662,7 +662,7 @@ Public Class EBookProgramTests
     ''' <summary>
     ''' J36: two agendas added on ABI's list (xSCC120010 → Agregar → xSCC110010) are listed there
     ''' with the system's agenda, and the activity agenda XAGENDA (xSCC130011) opens on all three, the system's ticked;
-    ''' its ribbon's agenda picker opens their list, where ticking another switches to it alone.
+    ''' a click on its ribbon's agenda picker shows their list, where a click on another switches to it alone.
     ''' </summary>
     <Fact>
     Public Sub Agendas_TwoAdded_AreListedAndTheActivityAgendaShowsThem()
@@ -683,18 +683,21 @@ Public Class EBookProgramTests
                                Resources.AddRange(Agendas.Items.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem).Select(Function(i) CType(i.Value, DevExpress.XtraScheduler.UI.ResourceCheckedListBoxItem).Resource.Caption))
                                Dim Ticked = Function() Agendas.CheckedItems.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem).Select(Function(i) i.Value.ToString).ToList
                                Assert.Equal({"Agenda del Sistema"}, Ticked())
-                               ' The ribbon's agenda picker opens the list of agendas as its popup; ticking another switches to it.
+                               ' A click on the ribbon agenda picker's drop-down button shows the list of agendas at its own
+                               ' size; a click on another agenda switches to it alone, and the popup closes.
                                Dim Item = MainWindowTests.Member(Of DevExpress.XtraBars.BarEditItem)(Agenda, "AgendaBarEditItem")
                                Dim Picker = CType(GetType(DevExpress.XtraBars.BarEditItem).GetField("m_Editors", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Item), List(Of Control)).OfType(Of DevExpress.XtraEditors.PopupContainerEdit).First
-                               Picker.ShowPopup()
-                               Assert.Same(Picker, MainWindowTests.Member(Of DevExpress.XtraEditors.PopupContainerControl)(Agenda, "PopupContainerControl2").OwnerEdit)
-                               Assert.Empty(MessagesOf(Sub()
-                                                           Agendas.SelectedIndex = 1
-                                                           CType(Agendas, CheckedListBox).SetItemChecked(1, True)
-                                                       End Sub))
+                               Dim Drop = Picker.Controls.OfType(Of Button).Single
+                               Dim Panel = MainWindowTests.Member(Of DevExpress.XtraEditors.PopupContainerControl)(Agenda, "PopupContainerControl2")
+                               Dim Size = Panel.Size
+                               ClickOn(Drop, New Drawing.Point(Drop.Width \ 2, Drop.Height \ 2), Function() Picker.IsPopupOpen AndAlso Agendas.IsHandleCreated)
+                               Assert.True(Panel.Visible)
+                               Assert.Equal(Size, Panel.Size)
+                               Assert.InRange(Agendas.GetItemRectangle(2).Bottom, 1, Agendas.ClientSize.Height)
+                               Dim Ventas = Agendas.GetItemRectangle(1)
+                               Assert.Empty(MessagesOf(Sub() ClickOn(Agendas, New Drawing.Point(Ventas.X + 30, Ventas.Y + Ventas.Height \ 2), Function() Not Picker.IsPopupOpen)))
                                Assert.Equal({"Agenda de VENTAS"}, Ticked())
                                Assert.Equal("Agenda de VENTAS", Item.EditValue)
-                               Picker.ClosePopup()
                                Agenda.Close()
                            End Sub}}
         PerformOption("ABI")

@@ -124,6 +124,10 @@ Public Module XDisplay
     End Function
     <DllImport("libXtst.so.6")> Private Function XTestFakeKeyEvent(ByVal Display As IntPtr, ByVal Keycode As UInteger, ByVal IsPress As Boolean, ByVal Delay As IntPtr) As Integer
     End Function
+    <DllImport("libXtst.so.6")> Private Function XTestFakeMotionEvent(ByVal Display As IntPtr, ByVal Screen As Integer, ByVal X As Integer, ByVal Y As Integer, ByVal Delay As IntPtr) As Integer
+    End Function
+    <DllImport("libXtst.so.6")> Private Function XTestFakeButtonEvent(ByVal Display As IntPtr, ByVal Button As UInteger, ByVal IsPress As Boolean, ByVal Delay As IntPtr) As Integer
+    End Function
 
     ''' <summary>
     ''' The titles of the top windows on the display (another process's windows among them); with Inside, the names of the
@@ -154,6 +158,24 @@ Public Module XDisplay
             If Inside Then AddTitles(Display, Child, True, Titles)
         Next
         If Children <> IntPtr.Zero Then XFree(Children)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the mouse's first button at a point of a control, as a user does, and lets the windows handle it
+    ''' until Done says so (at most 5 seconds).
+    ''' </summary>
+    Public Sub ClickOn(ByVal Target As Control, ByVal Where As Drawing.Point, ByVal Done As Func(Of Boolean))
+        Dim Display As IntPtr = XOpenDisplay(IntPtr.Zero)
+        Dim OnScreen As Drawing.Point = Target.PointToScreen(Where)
+        XTestFakeMotionEvent(Display, -1, OnScreen.X, OnScreen.Y, IntPtr.Zero)
+        XTestFakeButtonEvent(Display, 1, True, IntPtr.Zero)
+        XTestFakeButtonEvent(Display, 1, False, IntPtr.Zero)
+        XFlush(Display)
+        XCloseDisplay(Display)
+        Dim Until As Date = Date.Now.AddSeconds(5)
+        Do Until Done() OrElse Date.Now > Until
+            Application.DoEvents()
+        Loop
     End Sub
 
     ''' <summary>Presses Enter on the display, as a user answers the window that has the focus.</summary>
