@@ -1,6 +1,8 @@
 ' Stand-in for DevExpress (DevExpress.XtraScheduler and its .UI, .Drawing parts), see README.
 ' A plain stand-in: the storage makes its appointments from the rows of Appointments.DataSource (by the
-' mappings), and the scheduler lists them (start, end, subject) so that its forms open and the code runs.
+' mappings), and the scheduler lists them (start, end, subject) so that its forms open and the code runs; an
+' appointment added to a bound storage gets its row there. The bar controller's new-appointment item asks the
+' scheduler's EditAppointmentFormShowing for a new one on the selected time and resource.
 ' The calendar views, drawing and the product's appointment forms are not made.
 Imports System.ComponentModel
 Imports DevExpress.Utils
@@ -187,8 +189,8 @@ Namespace DevExpress.XtraScheduler
         Public Property Start As Date
         Public Property [End] As Date
         Public Property AllDay As Boolean
-        Public Property LabelKey As Object
-        Public Property StatusKey As Object
+        Public Property LabelKey As Object = 0
+        Public Property StatusKey As Object = 0
         Public Property ResourceId As Object = ResourceEmpty.Id
         Public Property HasReminder As Boolean
         Public Property PercentComplete As Integer
@@ -379,8 +381,9 @@ Namespace DevExpress.XtraScheduler
             Return Me.FirstOrDefault(Function(l) match(l))
         End Function
 
+        ' A key that no label has (a new appointment's 0) gives the first label.
         Public Function GetById(ByVal id As Object) As AppointmentLabel
-            Return Me.FirstOrDefault(Function(l) Object.Equals(l.Id, id))
+            Return If(Me.FirstOrDefault(Function(l) Object.Equals(l.Id, id)), Me.FirstOrDefault())
         End Function
     End Class
 
@@ -405,8 +408,9 @@ Namespace DevExpress.XtraScheduler
             Return Me.FirstOrDefault(Function(l) match(l))
         End Function
 
+        ' A key that no status has (a new appointment's 0) gives the first status.
         Public Function GetById(ByVal id As Object) As AppointmentStatus
-            Return Me.FirstOrDefault(Function(l) Object.Equals(l.Id, id))
+            Return If(Me.FirstOrDefault(Function(l) Object.Equals(l.Id, id)), Me.FirstOrDefault())
         End Function
     End Class
 
@@ -516,6 +520,28 @@ Namespace DevExpress.XtraScheduler
 
         Public Sub Remove(ByVal appointment As Appointment)
             Items.Remove(appointment)
+        End Sub
+
+        ' As a bound storage does: the new appointment's row, added to the data source with its mapped members.
+        Friend Sub AddRow(ByVal a As Appointment)
+            Dim list = TryCast(Rows(), IBindingList)
+            If list Is Nothing OrElse Not list.AllowNew Then Return
+            Dim reminder = If(a.HasReminder, New XElement("Reminders", New XElement("Reminder", New XAttribute("AlertTime", a.Start - a.Reminder.TimeBeforeStart))).ToString(), Nothing)
+            Dim values As New List(Of KeyValuePair(Of String, Object)) From {
+                New KeyValuePair(Of String, Object)(Mappings.AppointmentId, a.Id), New KeyValuePair(Of String, Object)(Mappings.Start, a.Start),
+                New KeyValuePair(Of String, Object)(Mappings.End, a.End), New KeyValuePair(Of String, Object)(Mappings.Subject, a.Subject),
+                New KeyValuePair(Of String, Object)(Mappings.Description, a.Description), New KeyValuePair(Of String, Object)(Mappings.Location, a.Location),
+                New KeyValuePair(Of String, Object)(Mappings.AllDay, a.AllDay), New KeyValuePair(Of String, Object)(Mappings.Label, a.LabelKey),
+                New KeyValuePair(Of String, Object)(Mappings.Status, a.StatusKey), New KeyValuePair(Of String, Object)(Mappings.Type, a.Type),
+                New KeyValuePair(Of String, Object)(Mappings.ResourceId, If(TypeOf a.ResourceId Is EmptyResourceId, Nothing, a.ResourceId)),
+                New KeyValuePair(Of String, Object)(Mappings.PercentComplete, a.PercentComplete), New KeyValuePair(Of String, Object)(Mappings.ReminderInfo, reminder)}
+            values.AddRange(CustomFieldMappings.Select(Function(m) New KeyValuePair(Of String, Object)(m.Member, a.CustomFields(m.Name))))
+            Dim row = list.AddNew()
+            For Each v In values.Where(Function(x) Not String.IsNullOrEmpty(x.Key))
+                TypeDescriptor.GetProperties(row).Find(v.Key, True)?.SetValue(row, If(v.Value, If(TypeOf row Is DataRowView, DBNull.Value, Nothing)))
+            Next
+            TryCast(row, IEditableObject)?.EndEdit()
+            a.Row = row
         End Sub
 
         Public Function IsNewAppointment(ByVal appointment As Appointment) As Boolean
@@ -631,6 +657,7 @@ Namespace DevExpress.XtraScheduler
                 Appointments.Items.Remove(a)
                 Return
             End If
+            Appointments.AddRow(a)
             RaiseEvent AppointmentsInserted(Me, New PersistentObjectsEventArgs(New List(Of Appointment) From {a}))
             RaiseEvent DataChanged(Me, EventArgs.Empty)
         End Sub
@@ -1056,6 +1083,38 @@ Namespace DevExpress.XtraScheduler
             RaiseEvent StorageDataChanged(Me, EventArgs.Empty)
         End Sub
 
+        ' The resource lists bound to the scheduler: the resources ticked there are the ones it shows.
+        Friend ReadOnly ResourceLists As New List(Of UI.ResourcesCheckedListBoxControl)
+        Private m_SelectedInterval As TimeInterval
+
+        ' The selected cells: until one is chosen, the first cell of the day view's work time on the start day.
+        Public Property SelectedInterval As TimeInterval
+            Get
+                Return If(m_SelectedInterval, New TimeInterval(Start.Date + DayView.WorkTime.Start, Start.Date + DayView.WorkTime.Start + DayView.TimeScale))
+            End Get
+            Set(value As TimeInterval)
+                m_SelectedInterval = value
+            End Set
+        End Property
+
+        ' The first resource ticked in a bound resource list, else the first of the storage's resources.
+        Public ReadOnly Property SelectedResource As Resource
+            Get
+                Dim ticked = ResourceLists.SelectMany(Function(l) l.CheckedItems.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem)()).Select(Function(i) DirectCast(i.Value, UI.ResourceCheckedListBoxItem).Resource)
+                Return If(ticked.FirstOrDefault(), If(m_Storage?.Resources.Items.FirstOrDefault(), ResourceEmpty.Resource))
+            End Get
+        End Property
+
+        ' The new-appointment command: an appointment on the selected time and resource, shown through EditAppointmentFormShowing.
+        Friend Sub NewAppointment()
+            If m_Storage Is Nothing OrElse OptionsCustomization.AllowAppointmentCreate = UsedAppointmentType.None Then Return
+            Dim a = m_Storage.Appointments.CreateAppointment(AppointmentType.Normal)
+            a.Start = SelectedInterval.Start
+            a.End = SelectedInterval.End
+            a.ResourceId = SelectedResource.Id
+            RaiseEvent EditAppointmentFormShowing(Me, New AppointmentFormEventArgs(a))
+        End Sub
+
         Public ReadOnly Property SelectedAppointments As AppointmentBaseCollection
             Get
                 Dim c As New AppointmentBaseCollection
@@ -1218,7 +1277,11 @@ Namespace DevExpress.XtraScheduler.UI
         Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
+        ' The items act on the controller's scheduler: a new-appointment item makes a new appointment there.
         Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
+            For Each item In BarItems.OfType(Of NewAppointmentItem)()
+                AddHandler item.ItemClick, Sub(s, e) Control?.NewAppointment()
+            Next
         End Sub
     End Class
 
@@ -1243,7 +1306,9 @@ Namespace DevExpress.XtraScheduler.UI
             End Get
             Set(value As DevExpress.XtraScheduler.SchedulerControl)
                 If m_Scheduler IsNot Nothing Then RemoveHandler m_Scheduler.StorageDataChanged, AddressOf FillResources
+                m_Scheduler?.ResourceLists.Remove(Me)
                 m_Scheduler = value
+                value?.ResourceLists.Add(Me)
                 If value IsNot Nothing Then AddHandler value.StorageDataChanged, AddressOf FillResources
                 FillResources(Me, EventArgs.Empty)
             End Set
@@ -1277,14 +1342,43 @@ Namespace DevExpress.XtraScheduler.UI
         End Sub
     End Class
 
-    Public Class AppointmentLabelEdit
+    ' The stand-in's base of the appointment forms' lists: the items that its subclass takes from the storage,
+    ' each listed by its name with the item (a label, a status) as its value.
+    Public MustInherit Class StorageItemsEdit
         Inherits DevExpress.XtraEditors.ComboBoxEdit
+        Private ReadOnly m_ItemsOf As Func(Of DevExpress.XtraScheduler.AppointmentStorage, IEnumerable(Of DevExpress.XtraEditors.Controls.ImageComboBoxItem))
+        Private m_Storage As DevExpress.XtraScheduler.SchedulerStorageBase
+
+        Protected Sub New(ByVal itemsOf As Func(Of DevExpress.XtraScheduler.AppointmentStorage, IEnumerable(Of DevExpress.XtraEditors.Controls.ImageComboBoxItem)))
+            m_ItemsOf = itemsOf
+        End Sub
+
         Public Property Storage As DevExpress.XtraScheduler.SchedulerStorageBase
+            Get
+                Return m_Storage
+            End Get
+            Set(value As DevExpress.XtraScheduler.SchedulerStorageBase)
+                m_Storage = value
+                Properties.Items.Clear()
+                If value IsNot Nothing Then Properties.Items.AddRange(m_ItemsOf(value.Appointments).ToList())
+            End Set
+        End Property
+    End Class
+
+    Public Class AppointmentLabelEdit
+        Inherits StorageItemsEdit
+
+        Public Sub New()
+            MyBase.New(Function(a) a.Labels.Select(Function(l) New DevExpress.XtraEditors.Controls.ImageComboBoxItem(l.DisplayName, l)))
+        End Sub
     End Class
 
     Public Class AppointmentStatusEdit
-        Inherits DevExpress.XtraEditors.ComboBoxEdit
-        Public Property Storage As DevExpress.XtraScheduler.SchedulerStorageBase
+        Inherits StorageItemsEdit
+
+        Public Sub New()
+            MyBase.New(Function(a) a.Statuses.Select(Function(l) New DevExpress.XtraEditors.Controls.ImageComboBoxItem(l.DisplayName, l)))
+        End Sub
 
         Public Sub SelectItemByDescription(ByVal description As String)
             For i = 0 To Items.Count - 1

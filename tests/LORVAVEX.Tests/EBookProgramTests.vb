@@ -686,7 +686,7 @@ Public Class EBookProgramTests
                                ' A click on the ribbon agenda picker's drop-down button shows the list of agendas at its own
                                ' size; a click on another agenda switches to it alone, and the popup closes.
                                Dim Item = MainWindowTests.Member(Of DevExpress.XtraBars.BarEditItem)(Agenda, "AgendaBarEditItem")
-                               Dim Picker = CType(GetType(DevExpress.XtraBars.BarEditItem).GetField("m_Editors", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Item), List(Of Control)).OfType(Of DevExpress.XtraEditors.PopupContainerEdit).First
+                               Dim Picker = AgendaPicker(Agenda)
                                Dim Drop = Picker.Controls.OfType(Of Button).Single
                                Dim Panel = MainWindowTests.Member(Of DevExpress.XtraEditors.PopupContainerControl)(Agenda, "PopupContainerControl2")
                                Dim Size = Panel.Size
@@ -712,6 +712,83 @@ Public Class EBookProgramTests
 
         Assert.Equal({"xSCC130011"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("XAGENDA"), Answers))
         Assert.Equal({"Agenda del Sistema", "Agenda de VENTAS", "Agenda de COBRANZA"}, Resources)
+    End Sub
+
+    ''' <summary>XAGENDA's ribbon agenda picker: the editor that its ribbon shows for AgendaBarEditItem.</summary>
+    Private Shared Function AgendaPicker(ByVal Agenda As Form) As DevExpress.XtraEditors.PopupContainerEdit
+        Dim Item = MainWindowTests.Member(Of DevExpress.XtraBars.BarEditItem)(Agenda, "AgendaBarEditItem")
+        Return CType(GetType(DevExpress.XtraBars.BarEditItem).GetField("m_Editors", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Item), List(Of Control)).OfType(Of DevExpress.XtraEditors.PopupContainerEdit).First
+    End Function
+
+    ''' <summary>
+    ''' The ribbon item "Nueva actividad" of XAGENDA (xSCC130011) opens the screen's activity dialog
+    ''' (xSCC140012) for a new activity on the ticked agenda, at the selected time (today, the start of the work time).
+    ''' </summary>
+    <Fact>
+    Public Sub ActivityAgenda_NewActivityItem_OpensTheActivityDialogOnTheTickedAgenda()
+        SignInOnTheOwnProject()
+        Dim Shown As New List(Of Object)
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xSCC130011", Sub(Agenda) MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Agenda, "NewAppointmentItem1").PerformClick()},
+            {"xSCC140012", Sub(Dialog) Shown.AddRange({CType(Find(Dialog, "AppointmentResourceEdit1"), DevExpress.XtraScheduler.UI.AppointmentResourceEdit).ResourceId,
+                                                       CType(Find(Dialog, "StartDateEdit"), DevExpress.XtraEditors.DateEdit).DateTime, CType(Find(Dialog, "StartTimeEdit"), DevExpress.XtraEditors.TimeEdit).Time.TimeOfDay})}}
+        Assert.Equal({"xSCC130011", "xSCC140012"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("XAGENDA"), Answers))
+        Dim SystemAgenda = SqlHelper.ExecuteScalar("SELECT NUM_DOC FROM " & New CLS_Book().GetBook(New CLS_Book().GetId("iScheduleConfig")).HeaderTableName & " WHERE Code = 'iAgendaSistema'", [GLOBAL].CONFIG.SystemConnectionString)
+        Assert.Equal({CInt(SystemAgenda), CObj(Date.Today), TimeSpan.FromHours(6)}, {CInt(Shown(0)), Shown(1), Shown(2)})
+    End Sub
+
+    ''' <summary>
+    ''' On XAGENDA, an activity is saved through "Nueva actividad" and the dialog's Guardar on each of two
+    ''' agendas: Guardar with the type cleared says that a type is needed; with a type chosen it saves
+    ''' the activity in the system's agenda book (Agenda_Sistema) under its agenda, and each agenda shows only its own.
+    ''' </summary>
+    <Fact>
+    Public Sub ActivityAgenda_ActivitiesSavedOnTwoAgendas_AreStoredAndShownOnTheirOwn()
+        SignInOnTheOwnProject()
+        Dim BookId As Integer = New CLS_Book().GetId("Agenda_Sistema")
+        For Each Code As String In {"SOPORTE", "COMPRAS"}
+            Call New CLS_ScheduleConfigBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo With {.Code = Code, .Name = "Agenda de " & Code, .BookId = BookId, .EsAvanzada = "N"})
+        Next
+        Dim Subjects As New Queue(Of String)({"Llamar a soporte", "Pedir a compras"})
+        Dim Messages As New List(Of String)
+        Dim Shown As New List(Of String)
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xSCC130011", Sub(Agenda)
+                               Dim Agendas = CType(Find(Agenda, "ResourcesCheckedListBoxControl"), CheckedListBox)
+                               Dim Listed = Find(Agenda, "ScheduleSchedulerControl").Controls.OfType(Of ListBox).Single
+                               Dim Drop = AgendaPicker(Agenda).Controls.OfType(Of Button).Single
+                               ' The agenda picked as a user does: a click on the picker's drop-down button, then on the agenda.
+                               Dim Pick = Sub(Name As String)
+                                              ClickOn(Drop, New Drawing.Point(5, 5), Function() Agendas.Visible)
+                                              Dim Item = Agendas.GetItemRectangle(Agendas.Items.Cast(Of Object).Select(Function(i) i.ToString).ToList.IndexOf(Name))
+                                              ClickOn(Agendas, New Drawing.Point(Item.X + 30, Item.Y + Item.Height \ 2), Function() Not Agendas.Visible)
+                                          End Sub
+                               Dim Show = Sub() Shown.Add(String.Join(",", Listed.Items.Cast(Of DevExpress.XtraScheduler.Appointment).Select(Function(a) a.Subject)))
+                               For Each Name As String In {"Agenda de SOPORTE", "Agenda de COMPRAS"}
+                                   Pick(Name)
+                                   MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Agenda, "NewAppointmentItem1").PerformClick()
+                                   Show()
+                               Next
+                               Pick("Agenda de SOPORTE")
+                               Show()
+                           End Sub},
+            {"xSCC140012", Sub(Dialog)
+                               Dim Types = CType(Find(Dialog, "AppointmentLabelEdit1"), ComboBox)
+                               Dim Save = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Dialog, "SaveBarButtonItem")
+                               Find(Dialog, "SubjectTextEdit").Text = Subjects.Dequeue()
+                               CType(Find(Dialog, "NotifyCheckEdit"), CheckBox).Checked = False
+                               If Subjects.Count = 1 Then
+                                   Types.SelectedIndex = -1
+                                   Messages.AddRange(MessagesOf(Sub() Save.PerformClick()))
+                               End If
+                               Types.SelectedIndex = Types.FindStringExact("Visita")
+                               Messages.AddRange(MessagesOf(Sub() Save.PerformClick()))
+                           End Sub}}
+        Assert.Equal({"xSCC130011", "xSCC140012", "xSCC140012"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("XAGENDA"), Answers))
+        Assert.Equal({"Es necesario que seleccione un tipo de actividad."}, Messages)
+        Dim Stored = SqlHelper.ExecuteDatatable("SELECT ScheduleConfigCode, Comentario, TipoActividad FROM " & New CLS_Book().GetBook(BookId).HeaderTableName & " WHERE NUM_DOC > 0 ORDER BY NUM_DOC", [GLOBAL].CONFIG.SystemConnectionString)
+        Assert.Equal({"SOPORTE:Llamar a soporte:Visita", "COMPRAS:Pedir a compras:Visita"}, Stored.Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", r.ItemArray)))
+        Assert.Equal({"Llamar a soporte", "Pedir a compras", "Llamar a soporte"}, Shown)
     End Sub
 
     ''' <summary>
