@@ -1014,4 +1014,52 @@ Public Class EBookProgramTests
         Assert.Equal(1, CInt(SqlHelper.ExecuteScalar("SELECT COUNT(*) FROM Corridas", [GLOBAL].CONFIG.SystemConnectionString)))
     End Sub
 
+    ''' <summary>
+    ''' J37: a procedure whose two parameters are typed cell by cell in xEBD130010's grid (where a click
+    ''' in the new row adds a blank item under Mono) is made with those two; Ejecutar on XEBD140010 asks
+    ''' their values (xEBD190010) and runs it with them.
+    ''' </summary>
+    <Fact>
+    Public Sub ProceduresScreen_ProcedureWithTwoParametersTypedInItsGrid_RunsWithTheirValues()
+        SignInOnTheOwnProject()
+        SqlHelper.ExecuteNonQuery("CREATE TABLE Llamadas (Cliente nvarchar(50), Minutos float)", [GLOBAL].CONFIG.SystemConnectionString)
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBD130010", Sub(Edit)
+                               With CType(CType(Find(Edit, "ProcedurePropertyGrid"), PropertyGrid).SelectedObject, MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProceduresDbInfo)
+                                   .Code = "REGISTRALLAMADA"
+                                   .Name = "RegistraLlamada"
+                                   .StoredProcedure = "INSERT INTO Llamadas (Cliente, Minutos) VALUES (@Cliente, @Minutos)"
+                               End With
+                               Dim Grid = CType(Find(Edit, "ParametersDataGridView"), DataGridView)
+                               ' Each parameter typed cell by cell in the grid's new row, after a click there; its row is then committed as Enter does.
+                               For Each Parameter In {({"@Cliente", "TEXTO"}), ({"@Minutos", "NUMERO"})}
+                                   Grid.CurrentCell = Grid.Rows(Grid.NewRowIndex).Cells("Name")
+                                   For Each Cell In {("Name", Parameter(0)), ("FieldType", Parameter(1)), ("Type", "ENTRADA")}
+                                       Grid.Rows(Grid.NewRowIndex).Cells(Cell.Item1).Value = Cell.Item2
+                                   Next
+                                   Grid.EndEdit()
+                                   CType(Grid.BindingContext(Grid.DataSource, Grid.DataMember), CurrencyManager).EndCurrentEdit()
+                               Next
+                               CType(Find(Edit, "OkSimpleButton"), Button).PerformClick()
+                           End Sub},
+            {"xEBD190010", Sub(Run)
+                               Activate(Run)
+                               For Each Filter As Control In Find(Run, "clientPanel").Controls
+                                   Find(Filter, "FilterValueTextEdit").Text = If(CStr(CallByName(Filter, "FieldName", CallType.Get)) = "@Cliente", "Acme", "12")
+                               Next
+                               CType(Find(Run, "ExecuteSimpleButton"), Button).PerformClick()
+                           End Sub}}
+        Dim Screen As Form = Perform("XEBD140010")
+        Assert.Equal({"xEBD130010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "AddBarButtonItem").PerformClick(), Answers))
+        Dim Procedures = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "ProcessGridView")
+        Procedures.FocusedRowHandle = Procedures.LocateByValue("Nombre", "RegistraLlamada")
+        Assert.Equal({"xEBD190010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "ExecuteProcedureBarButtonItem").PerformClick(), Answers))
+        Dim Until As Date = Date.Now.AddSeconds(20)
+        Dim Written = Function() SqlHelper.ExecuteDatatable("SELECT Cliente, Minutos FROM Llamadas", [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", r.ItemArray)).ToList
+        Do While Written().Count = 0 AndAlso Date.Now < Until
+            Application.DoEvents()
+        Loop
+        Assert.Equal({"Acme:12"}, Written())
+    End Sub
+
 End Class

@@ -30,12 +30,14 @@ Public Class xEBD130010
             End If
             ProceduresDbInfo.Id = id
             Dim parametersBal As New CLS_ProgramParametersBAL
-            For Each parameter As CLS_ProgramParametersInfo In m_Parameters
+            ' Only the parameters the user gave: the grid adds a blank item at a click in its new row.
+            Dim given As List(Of CLS_ProgramParametersInfo) = m_Parameters.Where(Function(p) Not String.IsNullOrWhiteSpace(p.Name)).ToList()
+            For Each parameter As CLS_ProgramParametersInfo In given
                 parameter.ProcedureId = id
                 parametersBal.Save(parameter)
             Next
             procedures.UpdateBaseStoredProcedure(ProceduresDbInfo)
-            ProgramParametersInfo = m_Parameters.ToList()
+            ProgramParametersInfo = given
         Catch ex As Exception
             MessageBox.Show(String.Format("xEBD130010.Save: {0}", ex.Message))
             DialogResult = DialogResult.None
