@@ -746,9 +746,8 @@ Public Class EBookProgramTests
     Public Sub ActivityAgenda_ActivitiesSavedOnTwoAgendas_AreStoredAndShownOnTheirOwn()
         SignInOnTheOwnProject()
         Dim BookId As Integer = New CLS_Book().GetId("Agenda_Sistema")
-        For Each Code As String In {"SOPORTE", "COMPRAS"}
-            Call New CLS_ScheduleConfigBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo With {.Code = Code, .Name = "Agenda de " & Code, .BookId = BookId, .EsAvanzada = "N"})
-        Next
+        ' Two agendas of the class's project, deleted at the end so that the other agenda tests list theirs alone.
+        Dim Made = {"SOPORTE", "COMPRAS"}.Select(Function(Code) New CLS_ScheduleConfigBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo With {.Code = Code, .Name = "Agenda de " & Code, .BookId = BookId, .EsAvanzada = "N"})).ToList
         Dim Subjects As New Queue(Of String)({"Llamar a soporte", "Pedir a compras"})
         Dim Messages As New List(Of String)
         Dim Shown As New List(Of String)
@@ -784,7 +783,11 @@ Public Class EBookProgramTests
                                Types.SelectedIndex = Types.FindStringExact("Visita")
                                Messages.AddRange(MessagesOf(Sub() Save.PerformClick()))
                            End Sub}}
-        Assert.Equal({"xSCC130011", "xSCC140012", "xSCC140012"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("XAGENDA"), Answers))
+        Try
+            Assert.Equal({"xSCC130011", "xSCC140012", "xSCC140012"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("XAGENDA"), Answers))
+        Finally
+            Made.ForEach(Sub(Id) Call New CLS_ScheduleConfigBAL().Delete(Id))
+        End Try
         Assert.Equal({"Es necesario que seleccione un tipo de actividad."}, Messages)
         Dim Stored = SqlHelper.ExecuteDatatable("SELECT ScheduleConfigCode, Comentario, TipoActividad FROM " & New CLS_Book().GetBook(BookId).HeaderTableName & " WHERE NUM_DOC > 0 ORDER BY NUM_DOC", [GLOBAL].CONFIG.SystemConnectionString)
         Assert.Equal({"SOPORTE:Llamar a soporte:Visita", "COMPRAS:Pedir a compras:Visita"}, Stored.Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", r.ItemArray)))
