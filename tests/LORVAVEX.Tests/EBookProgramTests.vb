@@ -662,7 +662,7 @@ Public Class EBookProgramTests
     ''' <summary>
     ''' J36: two agendas added on ABI's list (xSCC120010 → Agregar → xSCC110010) are listed there
     ''' with the system's agenda, and the activity agenda XAGENDA (xSCC130011) opens on all three, the system's ticked;
-    ''' its ribbon's agenda picker opens their list, where ticking another switches to it alone.
+    ''' a click on its ribbon's agenda picker shows their list, where a click on another switches to it alone.
     ''' </summary>
     <Fact>
     Public Sub Agendas_TwoAdded_AreListedAndTheActivityAgendaShowsThem()
@@ -683,18 +683,21 @@ Public Class EBookProgramTests
                                Resources.AddRange(Agendas.Items.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem).Select(Function(i) CType(i.Value, DevExpress.XtraScheduler.UI.ResourceCheckedListBoxItem).Resource.Caption))
                                Dim Ticked = Function() Agendas.CheckedItems.Cast(Of DevExpress.XtraEditors.Controls.CheckedListBoxItem).Select(Function(i) i.Value.ToString).ToList
                                Assert.Equal({"Agenda del Sistema"}, Ticked())
-                               ' The ribbon's agenda picker opens the list of agendas as its popup; ticking another switches to it.
+                               ' A click on the ribbon agenda picker's drop-down button shows the list of agendas at its own
+                               ' size; a click on another agenda switches to it alone, and the popup closes.
                                Dim Item = MainWindowTests.Member(Of DevExpress.XtraBars.BarEditItem)(Agenda, "AgendaBarEditItem")
-                               Dim Picker = CType(GetType(DevExpress.XtraBars.BarEditItem).GetField("m_Editors", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Item), List(Of Control)).OfType(Of DevExpress.XtraEditors.PopupContainerEdit).First
-                               Picker.ShowPopup()
-                               Assert.Same(Picker, MainWindowTests.Member(Of DevExpress.XtraEditors.PopupContainerControl)(Agenda, "PopupContainerControl2").OwnerEdit)
-                               Assert.Empty(MessagesOf(Sub()
-                                                           Agendas.SelectedIndex = 1
-                                                           CType(Agendas, CheckedListBox).SetItemChecked(1, True)
-                                                       End Sub))
+                               Dim Picker = AgendaPicker(Agenda)
+                               Dim Drop = Picker.Controls.OfType(Of Button).Single
+                               Dim Panel = MainWindowTests.Member(Of DevExpress.XtraEditors.PopupContainerControl)(Agenda, "PopupContainerControl2")
+                               Dim Size = Panel.Size
+                               ClickOn(Drop, New Drawing.Point(Drop.Width \ 2, Drop.Height \ 2), Function() Picker.IsPopupOpen AndAlso Agendas.IsHandleCreated)
+                               Assert.True(Panel.Visible)
+                               Assert.Equal(Size, Panel.Size)
+                               Assert.InRange(Agendas.GetItemRectangle(2).Bottom, 1, Agendas.ClientSize.Height)
+                               Dim Ventas = Agendas.GetItemRectangle(1)
+                               Assert.Empty(MessagesOf(Sub() ClickOn(Agendas, New Drawing.Point(Ventas.X + 30, Ventas.Y + Ventas.Height \ 2), Function() Not Picker.IsPopupOpen)))
                                Assert.Equal({"Agenda de VENTAS"}, Ticked())
                                Assert.Equal("Agenda de VENTAS", Item.EditValue)
-                               Picker.ClosePopup()
                                Agenda.Close()
                            End Sub}}
         PerformOption("ABI")
@@ -709,6 +712,86 @@ Public Class EBookProgramTests
 
         Assert.Equal({"xSCC130011"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("XAGENDA"), Answers))
         Assert.Equal({"Agenda del Sistema", "Agenda de VENTAS", "Agenda de COBRANZA"}, Resources)
+    End Sub
+
+    ''' <summary>XAGENDA's ribbon agenda picker: the editor that its ribbon shows for AgendaBarEditItem.</summary>
+    Private Shared Function AgendaPicker(ByVal Agenda As Form) As DevExpress.XtraEditors.PopupContainerEdit
+        Dim Item = MainWindowTests.Member(Of DevExpress.XtraBars.BarEditItem)(Agenda, "AgendaBarEditItem")
+        Return CType(GetType(DevExpress.XtraBars.BarEditItem).GetField("m_Editors", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Item), List(Of Control)).OfType(Of DevExpress.XtraEditors.PopupContainerEdit).First
+    End Function
+
+    ''' <summary>
+    ''' The ribbon item "Nueva actividad" of XAGENDA (xSCC130011) opens the screen's activity dialog
+    ''' (xSCC140012) for a new activity on the ticked agenda, at the selected time (today, the start of the work time).
+    ''' </summary>
+    <Fact>
+    Public Sub ActivityAgenda_NewActivityItem_OpensTheActivityDialogOnTheTickedAgenda()
+        SignInOnTheOwnProject()
+        Dim Shown As New List(Of Object)
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xSCC130011", Sub(Agenda) MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Agenda, "NewAppointmentItem1").PerformClick()},
+            {"xSCC140012", Sub(Dialog) Shown.AddRange({CType(Find(Dialog, "AppointmentResourceEdit1"), DevExpress.XtraScheduler.UI.AppointmentResourceEdit).ResourceId,
+                                                       CType(Find(Dialog, "StartDateEdit"), DevExpress.XtraEditors.DateEdit).DateTime, CType(Find(Dialog, "StartTimeEdit"), DevExpress.XtraEditors.TimeEdit).Time.TimeOfDay})}}
+        Assert.Equal({"xSCC130011", "xSCC140012"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("XAGENDA"), Answers))
+        Dim SystemAgenda = SqlHelper.ExecuteScalar("SELECT NUM_DOC FROM " & New CLS_Book().GetBook(New CLS_Book().GetId("iScheduleConfig")).HeaderTableName & " WHERE Code = 'iAgendaSistema'", [GLOBAL].CONFIG.SystemConnectionString)
+        Assert.Equal({CInt(SystemAgenda), CObj(Date.Today), TimeSpan.FromHours(6)}, {CInt(Shown(0)), Shown(1), Shown(2)})
+    End Sub
+
+    ''' <summary>
+    ''' On XAGENDA, an activity is saved through "Nueva actividad" and the dialog's Guardar on each of two
+    ''' agendas: Guardar with the type cleared says that a type is needed; with a type chosen it saves
+    ''' the activity in the system's agenda book (Agenda_Sistema) under its agenda, and each agenda shows only its own.
+    ''' </summary>
+    <Fact>
+    Public Sub ActivityAgenda_ActivitiesSavedOnTwoAgendas_AreStoredAndShownOnTheirOwn()
+        SignInOnTheOwnProject()
+        Dim BookId As Integer = New CLS_Book().GetId("Agenda_Sistema")
+        ' Two agendas of the class's project, deleted at the end so that the other agenda tests list theirs alone.
+        Dim Made = {"SOPORTE", "COMPRAS"}.Select(Function(Code) New CLS_ScheduleConfigBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo With {.Code = Code, .Name = "Agenda de " & Code, .BookId = BookId, .EsAvanzada = "N"})).ToList
+        Dim Subjects As New Queue(Of String)({"Llamar a soporte", "Pedir a compras"})
+        Dim Messages As New List(Of String)
+        Dim Shown As New List(Of String)
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xSCC130011", Sub(Agenda)
+                               Dim Agendas = CType(Find(Agenda, "ResourcesCheckedListBoxControl"), CheckedListBox)
+                               Dim Listed = Find(Agenda, "ScheduleSchedulerControl").Controls.OfType(Of ListBox).Single
+                               Dim Drop = AgendaPicker(Agenda).Controls.OfType(Of Button).Single
+                               ' The agenda picked as a user does: a click on the picker's drop-down button, then on the agenda.
+                               Dim Pick = Sub(Name As String)
+                                              ClickOn(Drop, New Drawing.Point(5, 5), Function() Agendas.Visible)
+                                              Dim Item = Agendas.GetItemRectangle(Agendas.Items.Cast(Of Object).Select(Function(i) i.ToString).ToList.IndexOf(Name))
+                                              ClickOn(Agendas, New Drawing.Point(Item.X + 30, Item.Y + Item.Height \ 2), Function() Not Agendas.Visible)
+                                          End Sub
+                               Dim Show = Sub() Shown.Add(String.Join(",", Listed.Items.Cast(Of DevExpress.XtraScheduler.Appointment).Select(Function(a) a.Subject)))
+                               For Each Name As String In {"Agenda de SOPORTE", "Agenda de COMPRAS"}
+                                   Pick(Name)
+                                   MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Agenda, "NewAppointmentItem1").PerformClick()
+                                   Show()
+                               Next
+                               Pick("Agenda de SOPORTE")
+                               Show()
+                           End Sub},
+            {"xSCC140012", Sub(Dialog)
+                               Dim Types = CType(Find(Dialog, "AppointmentLabelEdit1"), ComboBox)
+                               Dim Save = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Dialog, "SaveBarButtonItem")
+                               Find(Dialog, "SubjectTextEdit").Text = Subjects.Dequeue()
+                               CType(Find(Dialog, "NotifyCheckEdit"), CheckBox).Checked = False
+                               If Subjects.Count = 1 Then
+                                   Types.SelectedIndex = -1
+                                   Messages.AddRange(MessagesOf(Sub() Save.PerformClick()))
+                               End If
+                               Types.SelectedIndex = Types.FindStringExact("Visita")
+                               Messages.AddRange(MessagesOf(Sub() Save.PerformClick()))
+                           End Sub}}
+        Try
+            Assert.Equal({"xSCC130011", "xSCC140012", "xSCC140012"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("XAGENDA"), Answers))
+        Finally
+            Made.ForEach(Sub(Id) Call New CLS_ScheduleConfigBAL().Delete(Id))
+        End Try
+        Assert.Equal({"Es necesario que seleccione un tipo de actividad."}, Messages)
+        Dim Stored = SqlHelper.ExecuteDatatable("SELECT ScheduleConfigCode, Comentario, TipoActividad FROM " & New CLS_Book().GetBook(BookId).HeaderTableName & " WHERE NUM_DOC > 0 ORDER BY NUM_DOC", [GLOBAL].CONFIG.SystemConnectionString)
+        Assert.Equal({"SOPORTE:Llamar a soporte:Visita", "COMPRAS:Pedir a compras:Visita"}, Stored.Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", r.ItemArray)))
+        Assert.Equal({"Llamar a soporte", "Pedir a compras", "Llamar a soporte"}, Shown)
     End Sub
 
     ''' <summary>
@@ -932,6 +1015,54 @@ Public Class EBookProgramTests
         Dim Id = Grid.GetRowCellValue(Grid.LocateByValue("Nombre", "RegistraCorrida"), "Id")
         Assert.Equal({"Proceso terminado correctamente."}, MessagesOf(Sub() PerformOption("PROCEDIMIENTOS", CStr(Id))))
         Assert.Equal(1, CInt(SqlHelper.ExecuteScalar("SELECT COUNT(*) FROM Corridas", [GLOBAL].CONFIG.SystemConnectionString)))
+    End Sub
+
+    ''' <summary>
+    ''' J37: a procedure whose two parameters are typed cell by cell in xEBD130010's grid (where a click
+    ''' in the new row adds a blank item under Mono) is made with those two; Ejecutar on XEBD140010 asks
+    ''' their values (xEBD190010) and runs it with them.
+    ''' </summary>
+    <Fact>
+    Public Sub ProceduresScreen_ProcedureWithTwoParametersTypedInItsGrid_RunsWithTheirValues()
+        SignInOnTheOwnProject()
+        SqlHelper.ExecuteNonQuery("CREATE TABLE Llamadas (Cliente nvarchar(50), Minutos float)", [GLOBAL].CONFIG.SystemConnectionString)
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBD130010", Sub(Edit)
+                               With CType(CType(Find(Edit, "ProcedurePropertyGrid"), PropertyGrid).SelectedObject, MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProceduresDbInfo)
+                                   .Code = "REGISTRALLAMADA"
+                                   .Name = "RegistraLlamada"
+                                   .StoredProcedure = "INSERT INTO Llamadas (Cliente, Minutos) VALUES (@Cliente, @Minutos)"
+                               End With
+                               Dim Grid = CType(Find(Edit, "ParametersDataGridView"), DataGridView)
+                               ' Each parameter typed cell by cell in the grid's new row, after a click there; its row is then committed as Enter does.
+                               For Each Parameter In {({"@Cliente", "TEXTO"}), ({"@Minutos", "NUMERO"})}
+                                   Grid.CurrentCell = Grid.Rows(Grid.NewRowIndex).Cells("Name")
+                                   For Each Cell In {("Name", Parameter(0)), ("FieldType", Parameter(1)), ("Type", "ENTRADA")}
+                                       Grid.Rows(Grid.NewRowIndex).Cells(Cell.Item1).Value = Cell.Item2
+                                   Next
+                                   Grid.EndEdit()
+                                   CType(Grid.BindingContext(Grid.DataSource, Grid.DataMember), CurrencyManager).EndCurrentEdit()
+                               Next
+                               CType(Find(Edit, "OkSimpleButton"), Button).PerformClick()
+                           End Sub},
+            {"xEBD190010", Sub(Run)
+                               Activate(Run)
+                               For Each Filter As Control In Find(Run, "clientPanel").Controls
+                                   Find(Filter, "FilterValueTextEdit").Text = If(CStr(CallByName(Filter, "FieldName", CallType.Get)) = "@Cliente", "Acme", "12")
+                               Next
+                               CType(Find(Run, "ExecuteSimpleButton"), Button).PerformClick()
+                           End Sub}}
+        Dim Screen As Form = Perform("XEBD140010")
+        Assert.Equal({"xEBD130010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "AddBarButtonItem").PerformClick(), Answers))
+        Dim Procedures = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "ProcessGridView")
+        Procedures.FocusedRowHandle = Procedures.LocateByValue("Nombre", "RegistraLlamada")
+        Assert.Equal({"xEBD190010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "ExecuteProcedureBarButtonItem").PerformClick(), Answers))
+        Dim Until As Date = Date.Now.AddSeconds(20)
+        Dim Written = Function() SqlHelper.ExecuteDatatable("SELECT Cliente, Minutos FROM Llamadas", [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", r.ItemArray)).ToList
+        Do While Written().Count = 0 AndAlso Date.Now < Until
+            Application.DoEvents()
+        Loop
+        Assert.Equal({"Acme:12"}, Written())
     End Sub
 
 End Class
