@@ -47,7 +47,6 @@ Partial Public Class xCRC150410 : Inherits MinetraGeneralXtraForm
                         Else
                             Me.ClaveTextEdit.Text = "0001" 'Valor Default
                         End If
-                    End If
 
 ' This loop ends only when FindBy returns no client with the current code. Each taken code is
 ' replaced by GetNextCode36 of itself and checked again, so the saved code can end up several
@@ -61,6 +60,7 @@ IterateCode:
                     If ClientList IsNot Nothing AndAlso ClientList.Count > 0 Then
                         Me.ClaveTextEdit.Text = CLS_AlphaNumericCodes.GetNextCode36(Me.ClaveTextEdit.Text)
                         GoTo IterateCode
+                    End If
                     End If
 
                     Me.SetProgramMessage("Guardando los cambios, espere un momento por favor...")

@@ -289,6 +289,62 @@ Public Class EBookProgramTests
         Assert.Equal({"INICIO", "  Grupo Norte", "    Sucursal Centro"}, Nodes)
     End Sub
 
+    ''' <summary>
+    ''' Issue 37: on a licence of code 328 the CRM's company screen is xCRC150410. A company added
+    ''' there from AA's list, then edited twice from AB's client tree (its phone changed each time),
+    ''' keeps the code it was given.
+    ''' </summary>
+    <Fact>
+    Public Sub CompanyScreenOfLicence328_EditedTwice_KeepsItsCode()
+        SignInOnTheOwnProject()
+        MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("CC").PerformOption, DialogResult.Yes)
+        [GLOBAL].gUsuario.Nivel = 1
+        MINETRA.CoreFoundation.CRM.BusinessLayer.CLS_CoreBusiness_BAL.Save(New MINETRA.CoreFoundation.CRM.EntityObjects.CLS_CoreBusiness_Info With {.CoreBusiness = "Comercio"})
+        Dim Phones As New Queue(Of String)({"5550000", "5550001", "5550002"})
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xCRC150410", Sub(Screen)
+                               Activate(Screen)
+                               If Phones.Count = 3 Then
+                                   Find(Screen, "NombreComercialTextEdit").Text = "Grupo Sur"
+                                   CType(Find(Screen, "TipoComboBoxEdit"), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 0
+                                   Find(Screen, "RFCTextEdit").Text = "GSU010101AAA"
+                                   For Each Name As String In {"GiroLookUpEdit", "ExecutiveLookUpEdit"}
+                                       Dim Lookup = CType(Find(Screen, Name), DevExpress.XtraEditors.LookUpEdit)
+                                       Lookup.EditValue = CType(Lookup.Properties.DataSource, DataTable).Rows(0)(Lookup.Properties.ValueMember)
+                                   Next
+                               End If
+                               Find(Screen, "TelefonoTextEdit").Text = Phones.Dequeue()
+                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarLargeButtonItem").PerformClick()
+                           End Sub}}
+        Dim Company As Func(Of String) = Function() String.Join(" ", SqlHelper.ExecuteDatatable("select Clave, Telefono from eClient where NombreComercial = 'Grupo Sur'", [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r("Clave").ToString.Trim & "/" & r("Telefono").ToString.Trim))
+        Dim Licence As String = [GLOBAL].CONFIG.LicenseCode
+        [GLOBAL].CONFIG.LicenseCode = "328"
+        Try
+            Assert.Empty(MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("AA") With {.ParentForm = m_Main}.PerformOption))
+            Using List As Form = m_Main.MdiChildren.Single
+                MainProgramTests.ScreensOpenedBy(m_Main, AddressOf MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(List, "AddBarButtonItem").PerformClick, Answers)
+            End Using
+            Dim Code As String = Company().Split("/"c)(0)
+            Assert.Equal(Code & "/5550000", Company())
+
+            Call New MINETRA.WinForms.CRM.MenuOptions("AB") With {.ParentForm = m_Main}.PerformOption()
+            Using Tree As Form = m_Main.MdiChildren.Single
+                Activate(Tree)
+                Dim Nodes = CType(Find(Tree, "ClientTreeList"), DevExpress.XtraTreeList.TreeList)
+                Nodes.FocusedNode = Nodes.Nodes(0).Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode).Single(Function(n) n.GetValue("description").ToString.Trim = "Grupo Sur")
+                Dim Edit = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Tree, "EditCompanyBarLargeButtonItem")
+                Assert.Equal({"xCRC150410", "Datos actualizados correctamente.", "xCRC150410", "Datos actualizados correctamente."},
+                             MainProgramTests.ScreensOpenedBy(m_Main, Sub()
+                                                                         Edit.PerformClick()
+                                                                         Edit.PerformClick()
+                                                                     End Sub, Answers).Where(Function(o) o.StartsWith("xCRC") OrElse o.StartsWith("Datos")))
+            End Using
+            Assert.Equal(Code & "/5550002", Company())
+        Finally
+            [GLOBAL].CONFIG.LicenseCode = Licence
+        End Try
+    End Sub
+
     ''' <summary>Reports: CA opens the report administrator.</summary>
     <Fact>
     Public Sub ReportCode_OpensTheReportAdministrator()
