@@ -958,6 +958,51 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' Issue 37: an integrator over a book of this project with a statistics field (a key of the
+    ''' header with a help) opens its record screen (Ejecutar, then Agregar on xEBC860010) with no
+    ''' message; the field is shown in the statistics panel and what is typed in it is saved.
+    ''' </summary>
+    <Fact>
+    Public Sub IntegratorRecord_WithAStatisticsField_ShowsAndSavesIt()
+        SignInOnTheOwnProject()
+        Dim Zonas As Integer = NewBook("ZonasIntegrador", ("Nombre", "TEXTO"))
+        NewDocument(Zonas, ("Nombre", "NORTE"))
+        Dim HelpId As Integer = New CLS_HELP().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_TabEstInfo With {
+            .Code = "ZONAS", .Description = "Zonas", .TableName = New CLS_Book().GetBook(Zonas).HeaderTableName, .Field1 = "Nombre", .Header1 = "Zona"})
+        Dim Fields As New CLS_Template_Field_Collection
+        For Each Field In {("Nombre", "TEXTO", 0), ("Zona", "CLAVE", HelpId)}
+            Fields.Add(New CLS_Template_Fields With {.FieldName = Field.Item1, .Description = Field.Item1, .FieldType = Field.Item2, .HelpId = Field.Item3,
+                       .SectionType = "E"c, .Length = 50, .Width = 112, .Coord_Y = 5 + 25 * Fields.Count, .TabIndex = Fields.Count})
+        Next
+        Dim BookId As Integer = New CLS_Book().CreateBook(New CLS_BookStructure("Minetra", New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Name = "ClientesZona", .HeaderTableName = "ClientesZona", .Description = "ClientesZona"},
+                                                                               "ClientesZona", New CLS_Template With {.Description = "ClientesZona", .Fields = Fields}))
+        Call New CLS_IntegradorConfigBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_IntegradorConfigInfo With {.Clave = "ZON", .Nombre = "Clientes por zona", .BookId = BookId})
+        PerformOption("ABH")
+        Dim Screen As Form = m_Main.MdiChildren.Single
+        Activate(Screen)
+        Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "AdditionalGridView")
+        Grid.FocusedRowHandle = Grid.LocateByValue("Clave", "ZON")
+        MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "ExecuteBarButtonItem").PerformClick()
+        Dim Run As Form = m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC860010).Single
+        Assert.Empty(MessagesOf(Sub()
+                                    MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Run, "AddBarButtonItem").PerformClick()
+                                    Activate(m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC850010).Single)
+                                End Sub))
+        Using Record As MINETRA.WinForms.eBook.Forms.xEBC850010 = m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC850010).Single
+            Assert.True(Find(Record, "lookupeditZona").Visible)
+            ' Typed in as a user does: the focus comes into each field of the record, leaving the one before it.
+            For Each Field In {("Nombre", "Cliente del norte"), ("Zona", "NORTE")}
+                Dim Editor = CType(CType(Find(Record, Field.Item1), MINETRA.WinForms.eBook.CTRL_BASE).Editor, Control)
+                Editor.Focus()
+                Editor.Text = Field.Item2
+            Next
+            Assert.Equal({"Datos actualizados correctamente."}, MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Record, "SaveBarButtonItem").PerformClick()))
+        End Using
+        Run.Dispose()
+        Assert.Equal({"Cliente del norte|NORTE"}, SqlHelper.ExecuteDatatable("select Nombre, Zona from " & New CLS_Book().GetBook(BookId).HeaderTableName, [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r("Nombre").ToString.Trim & "|" & r("Zona").ToString.Trim))
+    End Sub
+
+    ''' <summary>
     ''' J37: on the procedure screen (code XEBD140010), Agregar saves two procedures on xEBD130010, each
     ''' made in the database as its usp_ procedure; "eBOOK.exe ANA CLAVE1 PROCEDIMIENTOS id" then runs
     ''' the one of the id that the screen lists, and says so.

@@ -19,7 +19,7 @@ Partial Public Class xEBC850010
 
 	Private m_GeneralConfig As CLS_WelraviaConfigurationInfo
 
-	Private m_BookConnectionString As String
+	Private m_BookConnectionString As String = PROCNASA.GLOBAL.CONFIG.SystemConnectionString
 
 	Private BookSpecialEvents As List(Of BookSpecialEventInfo)
 
