@@ -345,6 +345,59 @@ Public Class EBookProgramTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Issue 37: on a new project, whose report 1 (the CRM's ActividadesPendientes, made by CC) asks
+    ''' @FECHAINICIAL and @FECHAFINAL, a dashboard added on XEBD450010 (xEBD470010, its design picked)
+    ''' with the question @EXISTMIN, then opened with Editar and saved again, lists only its own
+    ''' question; report 1's editor (CA, Editar, xEBR210012) still lists only its two.
+    ''' </summary>
+    <Fact>
+    Public Sub Dashboard_SavedWithAQuestion_KeepsItApartFromTheReportOfItsId()
+        [GLOBAL].CONFIG = MainProgramTests.NewProjectWithUser("EBookDashboards")
+        [GLOBAL].CONFIG.CLAVE_SISTEMA = "eBOOK"
+        [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")
+        MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("CC").PerformOption, DialogResult.Yes)
+        Assert.Equal(1, New CLS_ReportBAL().GetId("ActividadesPendientes"))
+        Dim Listed As New List(Of String)
+        Dim Questions = Function(Screen As Form) String.Join(",", CType(CType(Find(Screen, "ParameterGridControl"), DevExpress.XtraGrid.GridControl).DataSource, IEnumerable).Cast(Of Object).Select(Function(q) CStr(CallByName(q, "FilterName", CallType.Get)).Trim))
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBD470010", Sub(Screen)
+                               If Listed.Count = 0 Then
+                                   Find(Screen, "NameTextEdit").Text = "Existencias"
+                                   ' The design as the file pick leaves it: the file's name shown, its content kept.
+                                   Dim Design As Control = Find(Screen, "XMLFileButtonEdit")
+                                   Design.Text = "Existencias.xml"
+                                   Design.Tag = "<Dashboard><DataSources /></Dashboard>"
+                                   MainWindowTests.Member(Of ToolStripButton)(Screen, "tsbAddParameter").PerformClick()
+                                   Find(Screen, "ParameterNameTextEdit").Text = "@EXISTMIN"
+                                   Find(Screen, "DescriptionParamTextEdit").Text = "Existencia mínima"
+                                   For Each Choice In {("FieldTypeComboBoxEdit", "NUMERO"), ("CompareOperatorComboBoxEdit", "Mayor Igual a"), ("ObligatorioComboBoxEdit", "No"), ("ReadOnlyComboBoxEdit", "No")}
+                                       Dim Combo = CType(Find(Screen, Choice.Item1), DevExpress.XtraEditors.ComboBoxEdit)
+                                       Combo.SelectedIndex = Combo.Properties.Items.IndexOf(Choice.Item2)
+                                   Next
+                                   MainWindowTests.Member(Of ToolStripButton)(Screen, "tsbAcceptParameter").PerformClick()
+                               End If
+                               Listed.Add("Dashboard: " & Questions(Screen))
+                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()
+                           End Sub},
+            {"xEBR210012", Sub(Screen) Listed.Add("Reporte: " & Questions(Screen))}}
+        PerformOption("XEBD450010")
+        Using Dashboards As Form = m_Main.MdiChildren.Single
+            Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Dashboards, "DashboardsGridView")
+            For Each Button As String In {"AddBarButtonItem", "EditBarButtonItem"}
+                Grid.FocusedRowHandle = Grid.LocateByValue("Name", "Existencias")
+                MainProgramTests.ScreensOpenedBy(m_Main, AddressOf MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Dashboards, Button).PerformClick, Answers)
+            Next
+        End Using
+        PerformOption("CA")
+        Using Reports As Form = m_Main.MdiChildren.Single
+            Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Reports, "ReportGridView")
+            Grid.FocusedRowHandle = Grid.LocateByValue("Id", 1)
+            MainProgramTests.ScreensOpenedBy(m_Main, AddressOf MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Reports, "EditBarButtonItem").PerformClick, Answers)
+        End Using
+        Assert.Equal({"Dashboard: @EXISTMIN", "Dashboard: @EXISTMIN", "Reporte: @FECHAINICIAL,@FECHAFINAL"}, Listed)
+    End Sub
+
     ''' <summary>Reports: CA opens the report administrator.</summary>
     <Fact>
     Public Sub ReportCode_OpensTheReportAdministrator()

@@ -5,7 +5,8 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 Namespace eBOOK.DataLayer.InternalBooks
     ''' <summary>
     ''' The variables (questions) of a dashboard. They are kept in dbCONF_VARIABLESX, the table of
-    ''' report variables, under the dashboard's Id (ID_CONF).
+    ''' report variables, under the dashboard's Id negated (ID_CONF): a report's variables are under
+    ''' its Id, which is positive, so neither sees nor clears the other's.
     ''' </summary>
     Public Class CLS_DashboardQuestionDAL
 
@@ -32,7 +33,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                 Return CInt(Execute("insert into dbCONF_VARIABLESX (VARIABLE, DESCRIPCION, TIPO_DATO, TABLADATO, CAMPO, COMPARATIVO, DEFVALUE, ID_CONF, HELPID, ENVIRONMENTVARIABLE, Obligatorio, SoloLectura, FiltroPadre, AyudaMultiple) " &
                                     "values (@VARIABLE, @DESCRIPCION, @TIPO_DATO, @TABLADATO, @CAMPO, @COMPARATIVO, @DEFVALUE, @ID_CONF, @HELPID, @ENVIRONMENTVARIABLE, @Obligatorio, @SoloLectura, @FiltroPadre, @AyudaMultiple); select SCOPE_IDENTITY()",
                                     "@VARIABLE", .FilterName, "@DESCRIPCION", .FilterPrompt, "@TIPO_DATO", .FieldType, "@TABLADATO", .FieldTable, "@CAMPO", .FieldName,
-                                    "@COMPARATIVO", .CompareOperator, "@DEFVALUE", .DefaultValue, "@ID_CONF", .ReportId, "@HELPID", .HelpId,
+                                    "@COMPARATIVO", .CompareOperator, "@DEFVALUE", .DefaultValue, "@ID_CONF", -.ReportId, "@HELPID", .HelpId,
                                     "@ENVIRONMENTVARIABLE", .EnvironmentVariable, "@Obligatorio", .Obligatorio, "@SoloLectura", .SoloLectura,
                                     "@FiltroPadre", .FiltroPadre, "@AyudaMultiple", .AyudaMultiple).Rows(0)(0))
             End With
@@ -46,7 +47,7 @@ Namespace eBOOK.DataLayer.InternalBooks
         ''' Deletes every variable of the dashboard.
         ''' </summary>
         Public Function ClearQuestions(ByVal Dashboard As CLS_DashboardInfo) As Integer
-            Return CInt(Execute("delete from dbCONF_VARIABLESX where ID_CONF = @ID; select @@ROWCOUNT", "@ID", Dashboard.Id).Rows(0)(0))
+            Return CInt(Execute("delete from dbCONF_VARIABLESX where ID_CONF = @ID; select @@ROWCOUNT", "@ID", -Dashboard.Id).Rows(0)(0))
         End Function
 
         ''' <summary>
@@ -54,9 +55,9 @@ Namespace eBOOK.DataLayer.InternalBooks
         ''' </summary>
         Public Function FindBy(ByVal Filter As CLS_DashboardQuestionInfo) As List(Of CLS_DashboardQuestionInfo)
             Dim Result As New List(Of CLS_DashboardQuestionInfo)
-            For Each Row As DataRow In Execute("select * from dbCONF_VARIABLESX where ID_CONF = @ID order by ID", "@ID", Filter.ReportId).Rows
+            For Each Row As DataRow In Execute("select * from dbCONF_VARIABLESX where ID_CONF = @ID order by ID", "@ID", -Filter.ReportId).Rows
                 Result.Add(New CLS_DashboardQuestionInfo With {
-                    .Id = CInt(Row("ID")), .ReportId = CInt(Row("ID_CONF")),
+                    .Id = CInt(Row("ID")), .ReportId = -CInt(Row("ID_CONF")),
                     .FilterName = Row("VARIABLE").ToString.Trim, .FilterPrompt = Row("DESCRIPCION").ToString.Trim,
                     .FieldType = Row("TIPO_DATO").ToString.Trim, .FieldTable = Row("TABLADATO").ToString.Trim,
                     .FieldName = Row("CAMPO").ToString.Trim, .CompareOperator = Row("COMPARATIVO").ToString.Trim,
