@@ -77,6 +77,13 @@ Public Class EBookProgramTests
         [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")
     End Sub
 
+    ''' <summary>The same on a new project of the test's own, for a test that needs the ids or the rows of a new project.</summary>
+    Private Shared Sub SignInOnANewProject(ByVal Prefix As String)
+        [GLOBAL].CONFIG = MainProgramTests.NewProjectWithUser(Prefix)
+        [GLOBAL].CONFIG.CLAVE_SISTEMA = "eBOOK"
+        [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")
+    End Sub
+
     ''' <summary>
     ''' J23: configuration, code AAB opens the book configuration; codes are trimmed and upper-cased.
     ''' Issue 22: its Agregar (EC200020) saves a book and disposes itself while shown modally, and the
@@ -296,7 +303,8 @@ Public Class EBookProgramTests
     ''' </summary>
     <Fact>
     Public Sub CompanyScreenOfLicence328_EditedTwice_KeepsItsCode()
-        SignInOnTheOwnProject()
+        SignInOnANewProject("EBookCompanies")
+        [GLOBAL].CONFIG.LicenseCode = "328"
         MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("CC").PerformOption, DialogResult.Yes)
         [GLOBAL].gUsuario.Nivel = 1
         MINETRA.CoreFoundation.CRM.BusinessLayer.CLS_CoreBusiness_BAL.Save(New MINETRA.CoreFoundation.CRM.EntityObjects.CLS_CoreBusiness_Info With {.CoreBusiness = "Comercio"})
@@ -317,32 +325,26 @@ Public Class EBookProgramTests
                                MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarLargeButtonItem").PerformClick()
                            End Sub}}
         Dim Company As Func(Of String) = Function() String.Join(" ", SqlHelper.ExecuteDatatable("select Clave, Telefono from eClient where NombreComercial = 'Grupo Sur'", [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r("Clave").ToString.Trim & "/" & r("Telefono").ToString.Trim))
-        Dim Licence As String = [GLOBAL].CONFIG.LicenseCode
-        [GLOBAL].CONFIG.LicenseCode = "328"
-        Try
-            Assert.Empty(MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("AA") With {.ParentForm = m_Main}.PerformOption))
-            Using List As Form = m_Main.MdiChildren.Single
-                MainProgramTests.ScreensOpenedBy(m_Main, AddressOf MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(List, "AddBarButtonItem").PerformClick, Answers)
-            End Using
-            Dim Code As String = Company().Split("/"c)(0)
-            Assert.Equal(Code & "/5550000", Company())
+        Assert.Empty(MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("AA") With {.ParentForm = m_Main}.PerformOption))
+        Using List As Form = m_Main.MdiChildren.Single
+            MainProgramTests.ScreensOpenedBy(m_Main, AddressOf MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(List, "AddBarButtonItem").PerformClick, Answers)
+        End Using
+        Dim Code As String = Company().Split("/"c)(0)
+        Assert.Equal(Code & "/5550000", Company())
 
-            Call New MINETRA.WinForms.CRM.MenuOptions("AB") With {.ParentForm = m_Main}.PerformOption()
-            Using Tree As Form = m_Main.MdiChildren.Single
-                Activate(Tree)
-                Dim Nodes = CType(Find(Tree, "ClientTreeList"), DevExpress.XtraTreeList.TreeList)
-                Nodes.FocusedNode = Nodes.Nodes(0).Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode).Single(Function(n) n.GetValue("description").ToString.Trim = "Grupo Sur")
-                Dim Edit = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Tree, "EditCompanyBarLargeButtonItem")
-                Assert.Equal({"xCRC150410", "Datos actualizados correctamente.", "xCRC150410", "Datos actualizados correctamente."},
-                             MainProgramTests.ScreensOpenedBy(m_Main, Sub()
-                                                                         Edit.PerformClick()
-                                                                         Edit.PerformClick()
-                                                                     End Sub, Answers).Where(Function(o) o.StartsWith("xCRC") OrElse o.StartsWith("Datos")))
-            End Using
-            Assert.Equal(Code & "/5550002", Company())
-        Finally
-            [GLOBAL].CONFIG.LicenseCode = Licence
-        End Try
+        Call New MINETRA.WinForms.CRM.MenuOptions("AB") With {.ParentForm = m_Main}.PerformOption()
+        Using Tree As Form = m_Main.MdiChildren.Single
+            Activate(Tree)
+            Dim Nodes = CType(Find(Tree, "ClientTreeList"), DevExpress.XtraTreeList.TreeList)
+            Nodes.FocusedNode = Nodes.Nodes(0).Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode).Single(Function(n) n.GetValue("description").ToString.Trim = "Grupo Sur")
+            Dim Edit = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Tree, "EditCompanyBarLargeButtonItem")
+            Assert.Equal({"xCRC150410", "Datos actualizados correctamente.", "xCRC150410", "Datos actualizados correctamente."},
+                         MainProgramTests.ScreensOpenedBy(m_Main, Sub()
+                                                                     Edit.PerformClick()
+                                                                     Edit.PerformClick()
+                                                                 End Sub, Answers).Where(Function(o) o.StartsWith("xCRC") OrElse o.StartsWith("Datos")))
+        End Using
+        Assert.Equal(Code & "/5550002", Company())
     End Sub
 
     ''' <summary>
@@ -353,9 +355,7 @@ Public Class EBookProgramTests
     ''' </summary>
     <Fact>
     Public Sub Dashboard_SavedWithAQuestion_KeepsItApartFromTheReportOfItsId()
-        [GLOBAL].CONFIG = MainProgramTests.NewProjectWithUser("EBookDashboards")
-        [GLOBAL].CONFIG.CLAVE_SISTEMA = "eBOOK"
-        [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")
+        SignInOnANewProject("EBookDashboards")
         MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("CC").PerformOption, DialogResult.Yes)
         Assert.Equal(1, New CLS_ReportBAL().GetId("ActividadesPendientes"))
         Dim Listed As New List(Of String)
@@ -1017,7 +1017,7 @@ Public Class EBookProgramTests
     ''' </summary>
     <Fact>
     Public Sub IntegratorRecord_WithAStatisticsField_ShowsAndSavesIt()
-        SignInOnTheOwnProject()
+        SignInOnANewProject("EBookIntegrator")
         Dim Zonas As Integer = NewBook("ZonasIntegrador", ("Nombre", "TEXTO"))
         NewDocument(Zonas, ("Nombre", "NORTE"))
         Dim HelpId As Integer = New CLS_HELP().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_TabEstInfo With {
