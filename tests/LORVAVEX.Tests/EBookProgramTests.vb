@@ -77,6 +77,13 @@ Public Class EBookProgramTests
         [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")
     End Sub
 
+    ''' <summary>The same on a new project of the test's own, for a test that needs the ids or the rows of a new project.</summary>
+    Private Shared Sub SignInOnANewProject(ByVal Prefix As String)
+        [GLOBAL].CONFIG = MainProgramTests.NewProjectWithUser(Prefix)
+        [GLOBAL].CONFIG.CLAVE_SISTEMA = "eBOOK"
+        [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")
+    End Sub
+
     ''' <summary>
     ''' J23: configuration, code AAB opens the book configuration; codes are trimmed and upper-cased.
     ''' Issue 22: its Agregar (EC200020) saves a book and disposes itself while shown modally, and the
@@ -287,6 +294,108 @@ Public Class EBookProgramTests
             End Using
         Next
         Assert.Equal({"INICIO", "  Grupo Norte", "    Sucursal Centro"}, Nodes)
+    End Sub
+
+    ''' <summary>
+    ''' Issue 37: on a licence of code 328 the CRM's company screen is xCRC150410. A company added
+    ''' there from AA's list, then edited twice from AB's client tree (its phone changed each time),
+    ''' keeps the code it was given.
+    ''' </summary>
+    <Fact>
+    Public Sub CompanyScreenOfLicence328_EditedTwice_KeepsItsCode()
+        SignInOnANewProject("EBookCompanies")
+        [GLOBAL].CONFIG.LicenseCode = "328"
+        MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("CC").PerformOption, DialogResult.Yes)
+        [GLOBAL].gUsuario.Nivel = 1
+        MINETRA.CoreFoundation.CRM.BusinessLayer.CLS_CoreBusiness_BAL.Save(New MINETRA.CoreFoundation.CRM.EntityObjects.CLS_CoreBusiness_Info With {.CoreBusiness = "Comercio"})
+        Dim Phones As New Queue(Of String)({"5550000", "5550001", "5550002"})
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xCRC150410", Sub(Screen)
+                               Activate(Screen)
+                               If Phones.Count = 3 Then
+                                   Find(Screen, "NombreComercialTextEdit").Text = "Grupo Sur"
+                                   CType(Find(Screen, "TipoComboBoxEdit"), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 0
+                                   Find(Screen, "RFCTextEdit").Text = "GSU010101AAA"
+                                   For Each Name As String In {"GiroLookUpEdit", "ExecutiveLookUpEdit"}
+                                       Dim Lookup = CType(Find(Screen, Name), DevExpress.XtraEditors.LookUpEdit)
+                                       Lookup.EditValue = CType(Lookup.Properties.DataSource, DataTable).Rows(0)(Lookup.Properties.ValueMember)
+                                   Next
+                               End If
+                               Find(Screen, "TelefonoTextEdit").Text = Phones.Dequeue()
+                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarLargeButtonItem").PerformClick()
+                           End Sub}}
+        Dim Company As Func(Of String) = Function() String.Join(" ", SqlHelper.ExecuteDatatable("select Clave, Telefono from eClient where NombreComercial = 'Grupo Sur'", [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r("Clave").ToString.Trim & "/" & r("Telefono").ToString.Trim))
+        Assert.Empty(MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("AA") With {.ParentForm = m_Main}.PerformOption))
+        Using List As Form = m_Main.MdiChildren.Single
+            MainProgramTests.ScreensOpenedBy(m_Main, AddressOf MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(List, "AddBarButtonItem").PerformClick, Answers)
+        End Using
+        Dim Code As String = Company().Split("/"c)(0)
+        Assert.Equal(Code & "/5550000", Company())
+
+        Call New MINETRA.WinForms.CRM.MenuOptions("AB") With {.ParentForm = m_Main}.PerformOption()
+        Using Tree As Form = m_Main.MdiChildren.Single
+            Activate(Tree)
+            Dim Nodes = CType(Find(Tree, "ClientTreeList"), DevExpress.XtraTreeList.TreeList)
+            Nodes.FocusedNode = Nodes.Nodes(0).Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode).Single(Function(n) n.GetValue("description").ToString.Trim = "Grupo Sur")
+            Dim Edit = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Tree, "EditCompanyBarLargeButtonItem")
+            Assert.Equal({"xCRC150410", "Datos actualizados correctamente.", "xCRC150410", "Datos actualizados correctamente."},
+                         MainProgramTests.ScreensOpenedBy(m_Main, Sub()
+                                                                     Edit.PerformClick()
+                                                                     Edit.PerformClick()
+                                                                 End Sub, Answers).Where(Function(o) o.StartsWith("xCRC") OrElse o.StartsWith("Datos")))
+        End Using
+        Assert.Equal(Code & "/5550002", Company())
+    End Sub
+
+    ''' <summary>
+    ''' Issue 37: on a new project, whose report 1 (the CRM's ActividadesPendientes, made by CC) asks
+    ''' @FECHAINICIAL and @FECHAFINAL, a dashboard added on XEBD450010 (xEBD470010, its design picked)
+    ''' with the question @EXISTMIN, then opened with Editar and saved again, lists only its own
+    ''' question; report 1's editor (CA, Editar, xEBR210012) still lists only its two.
+    ''' </summary>
+    <Fact>
+    Public Sub Dashboard_SavedWithAQuestion_KeepsItApartFromTheReportOfItsId()
+        SignInOnANewProject("EBookDashboards")
+        MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("CC").PerformOption, DialogResult.Yes)
+        Assert.Equal(1, New CLS_ReportBAL().GetId("ActividadesPendientes"))
+        Dim Listed As New List(Of String)
+        Dim Questions = Function(Screen As Form) String.Join(",", CType(CType(Find(Screen, "ParameterGridControl"), DevExpress.XtraGrid.GridControl).DataSource, IEnumerable).Cast(Of Object).Select(Function(q) CStr(CallByName(q, "FilterName", CallType.Get)).Trim))
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBD470010", Sub(Screen)
+                               If Listed.Count = 0 Then
+                                   Find(Screen, "NameTextEdit").Text = "Existencias"
+                                   ' The design as the file pick leaves it: the file's name shown, its content kept.
+                                   Dim Design As Control = Find(Screen, "XMLFileButtonEdit")
+                                   Design.Text = "Existencias.xml"
+                                   Design.Tag = "<Dashboard><DataSources /></Dashboard>"
+                                   MainWindowTests.Member(Of ToolStripButton)(Screen, "tsbAddParameter").PerformClick()
+                                   Find(Screen, "ParameterNameTextEdit").Text = "@EXISTMIN"
+                                   Find(Screen, "DescriptionParamTextEdit").Text = "Existencia mínima"
+                                   For Each Choice In {("FieldTypeComboBoxEdit", "NUMERO"), ("CompareOperatorComboBoxEdit", "Mayor Igual a"), ("ObligatorioComboBoxEdit", "No"), ("ReadOnlyComboBoxEdit", "No")}
+                                       Dim Combo = CType(Find(Screen, Choice.Item1), DevExpress.XtraEditors.ComboBoxEdit)
+                                       Combo.SelectedIndex = Combo.Properties.Items.IndexOf(Choice.Item2)
+                                   Next
+                                   MainWindowTests.Member(Of ToolStripButton)(Screen, "tsbAcceptParameter").PerformClick()
+                               End If
+                               Listed.Add("Dashboard: " & Questions(Screen))
+                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()
+                           End Sub},
+            {"xEBR210012", Sub(Screen) Listed.Add("Reporte: " & Questions(Screen))}}
+        PerformOption("XEBD450010")
+        Using Dashboards As Form = m_Main.MdiChildren.Single
+            Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Dashboards, "DashboardsGridView")
+            For Each Button As String In {"AddBarButtonItem", "EditBarButtonItem"}
+                Grid.FocusedRowHandle = Grid.LocateByValue("Name", "Existencias")
+                MainProgramTests.ScreensOpenedBy(m_Main, AddressOf MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Dashboards, Button).PerformClick, Answers)
+            Next
+        End Using
+        PerformOption("CA")
+        Using Reports As Form = m_Main.MdiChildren.Single
+            Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Reports, "ReportGridView")
+            Grid.FocusedRowHandle = Grid.LocateByValue("Id", 1)
+            MainProgramTests.ScreensOpenedBy(m_Main, AddressOf MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Reports, "EditBarButtonItem").PerformClick, Answers)
+        End Using
+        Assert.Equal({"Dashboard: @EXISTMIN", "Dashboard: @EXISTMIN", "Reporte: @FECHAINICIAL,@FECHAFINAL"}, Listed)
     End Sub
 
     ''' <summary>Reports: CA opens the report administrator.</summary>
@@ -982,6 +1091,51 @@ Public Class EBookProgramTests
             End Using
         Next
         Assert.Equal({"INT0:Acme,Beta", "INT1:Gamma"}, Shown)
+    End Sub
+
+    ''' <summary>
+    ''' Issue 37: an integrator over a book of this project with a statistics field (a key of the
+    ''' header with a help) opens its record screen (Ejecutar, then Agregar on xEBC860010) with no
+    ''' message; the field is shown in the statistics panel and what is typed in it is saved.
+    ''' </summary>
+    <Fact>
+    Public Sub IntegratorRecord_WithAStatisticsField_ShowsAndSavesIt()
+        SignInOnANewProject("EBookIntegrator")
+        Dim Zonas As Integer = NewBook("ZonasIntegrador", ("Nombre", "TEXTO"))
+        NewDocument(Zonas, ("Nombre", "NORTE"))
+        Dim HelpId As Integer = New CLS_HELP().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_TabEstInfo With {
+            .Code = "ZONAS", .Description = "Zonas", .TableName = New CLS_Book().GetBook(Zonas).HeaderTableName, .Field1 = "Nombre", .Header1 = "Zona"})
+        Dim Fields As New CLS_Template_Field_Collection
+        For Each Field In {("Nombre", "TEXTO", 0), ("Zona", "CLAVE", HelpId)}
+            Fields.Add(New CLS_Template_Fields With {.FieldName = Field.Item1, .Description = Field.Item1, .FieldType = Field.Item2, .HelpId = Field.Item3,
+                       .SectionType = "E"c, .Length = 50, .Width = 112, .Coord_Y = 5 + 25 * Fields.Count, .TabIndex = Fields.Count})
+        Next
+        Dim BookId As Integer = New CLS_Book().CreateBook(New CLS_BookStructure("Minetra", New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Name = "ClientesZona", .HeaderTableName = "ClientesZona", .Description = "ClientesZona"},
+                                                                               "ClientesZona", New CLS_Template With {.Description = "ClientesZona", .Fields = Fields}))
+        Call New CLS_IntegradorConfigBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_IntegradorConfigInfo With {.Clave = "ZON", .Nombre = "Clientes por zona", .BookId = BookId})
+        PerformOption("ABH")
+        Dim Screen As Form = m_Main.MdiChildren.Single
+        Activate(Screen)
+        Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "AdditionalGridView")
+        Grid.FocusedRowHandle = Grid.LocateByValue("Clave", "ZON")
+        MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "ExecuteBarButtonItem").PerformClick()
+        Dim Run As Form = m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC860010).Single
+        Assert.Empty(MessagesOf(Sub()
+                                    MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Run, "AddBarButtonItem").PerformClick()
+                                    Activate(m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC850010).Single)
+                                End Sub))
+        Using Record As MINETRA.WinForms.eBook.Forms.xEBC850010 = m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC850010).Single
+            Assert.True(Find(Record, "lookupeditZona").Visible)
+            ' Typed in as a user does: the focus comes into each field of the record, leaving the one before it.
+            For Each Field In {("Nombre", "Cliente del norte"), ("Zona", "NORTE")}
+                Dim Editor = CType(CType(Find(Record, Field.Item1), MINETRA.WinForms.eBook.CTRL_BASE).Editor, Control)
+                Editor.Focus()
+                Editor.Text = Field.Item2
+            Next
+            Assert.Equal({"Datos actualizados correctamente."}, MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Record, "SaveBarButtonItem").PerformClick()))
+        End Using
+        Run.Dispose()
+        Assert.Equal({"Cliente del norte|NORTE"}, SqlHelper.ExecuteDatatable("select Nombre, Zona from " & New CLS_Book().GetBook(BookId).HeaderTableName, [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r("Nombre").ToString.Trim & "|" & r("Zona").ToString.Trim))
     End Sub
 
     ''' <summary>
