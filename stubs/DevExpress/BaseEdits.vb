@@ -820,6 +820,26 @@ Namespace DevExpress.XtraEditors
             End Try
         End Sub
 
+        ' Mono's list control moves its position by itself to its list's (on a binding context, a filter,
+        ' a first row): the lookup's value is what the user picks or the code sets, so its list only follows it.
+        Protected Overrides ReadOnly Property AllowSelection As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
+        ' A list refilled (filtered) shows the value again, or none if the list no longer holds it.
+        Protected Overrides Sub SetItemsCore(items As IList)
+            Dim Setting = m_Setting
+            m_Setting = True
+            Try
+                MyBase.SetItemsCore(items)
+            Finally
+                m_Setting = Setting
+            End Try
+            If Not Setting Then ShowValue()
+        End Sub
+
         Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
             MyBase.OnSelectedIndexChanged(e)
             If m_Setting OrElse SelectedIndex < 0 Then Return

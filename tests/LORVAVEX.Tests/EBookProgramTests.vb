@@ -70,9 +70,9 @@ Public Class EBookProgramTests
         MenuOptions.GetMethod("PerformOption").Invoke(Options, Nothing)
     End Sub
 
-    ''' <summary>The settings and the user as eBOOK's start sets them, ANA signed in, on the class's own project.</summary>
-    Private Sub SignInOnTheOwnProject()
-        [GLOBAL].CONFIG = m_Project.Config.Value
+    ''' <summary>The settings and the user as eBOOK's start sets them, ANA signed in, on the class's own project (or the one given).</summary>
+    Private Sub SignInOnTheOwnProject(Optional ByVal Project As CLS_Config99 = Nothing)
+        [GLOBAL].CONFIG = If(Project, m_Project.Config.Value)
         [GLOBAL].CONFIG.CLAVE_SISTEMA = "eBOOK"
         [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")
     End Sub
@@ -288,6 +288,68 @@ Public Class EBookProgramTests
         Next
         Assert.Equal({"INICIO", "  Grupo Norte", "    Sucursal Centro"}, Nodes)
     End Sub
+
+    ''' <summary>
+    ''' Issue 36 (1): on AA's company screen (xCRC150011, from Agregar) a company saved with the country
+    ''' and the state chosen stores those, and one saved with none chosen stores none.
+    ''' </summary>
+    <Fact>
+    Public Sub CrmCompany_StoresOnlyTheCountryAndStateChosen()
+        Dim Chosen As New List(Of Object)
+        AddCrmCompanies(Sub(Screen)
+                            TypeCrmCompany(Screen, "Grupo Norte", "GNO010101AAA")
+                            Chosen.Add(Choose(Screen, "CountryLookUpEdit", "México"))
+                            Chosen.Add(Choose(Screen, "StateLookUpEdit", "Jalisco"))
+                            MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()
+                        End Sub,
+                        Sub(Screen)
+                            TypeCrmCompany(Screen, "Sucursal Centro", "SCE010101AAA")
+                            MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()
+                        End Sub)
+        Dim Saved = SqlHelper.ExecuteDatatable("select IdPais, IdEstado from eClient order by num_doc", [GLOBAL].CONFIG.SystemConnectionString)
+        Assert.Equal({Chosen(0).ToString, Chosen(1).ToString, "", ""}, Saved.Rows.Cast(Of DataRow).SelectMany(Function(r) {r("IdPais").ToString, r("IdEstado").ToString}))
+    End Sub
+
+    ''' <summary>
+    ''' On a project of its own with the CRM's books (code CC) and a giro, ANA (of level 1) opens AA's
+    ''' company list and adds with Agregar one company per answer, each given the screen (xCRC150011);
+    ''' returns the screens opened.
+    ''' </summary>
+    Private Function AddCrmCompanies(ParamArray Answers() As Action(Of Form)) As List(Of String)
+        SignInOnTheOwnProject(MainProgramTests.NewProjectWithUser("EBookCrm"))
+        Assert.Equal(2, MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("CC").PerformOption, DialogResult.Yes).Count)
+        [GLOBAL].gUsuario.Nivel = 1
+        MINETRA.CoreFoundation.CRM.BusinessLayer.CLS_CoreBusiness_BAL.Save(New MINETRA.CoreFoundation.CRM.EntityObjects.CLS_CoreBusiness_Info With {.CoreBusiness = "Hotelería"})
+        Dim Pending As New Queue(Of Action(Of Form))(Answers)
+        Assert.Empty(MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("AA") With {.ParentForm = m_Main}.PerformOption))
+        Using List As Form = m_Main.MdiChildren.Single
+            Application.DoEvents()
+            Dim Add As DevExpress.XtraBars.BarItem = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(List, "AddBarButtonItem")
+            Return MainProgramTests.ScreensOpenedBy(m_Main, Sub()
+                                                                For Each Answer In Answers
+                                                                    Add.PerformClick()
+                                                                Next
+                                                            End Sub, New Dictionary(Of String, Action(Of Form)) From {{"xCRC150011", Sub(Screen) Pending.Dequeue()(Screen)}})
+        End Using
+    End Function
+
+    ''' <summary>Types on a company screen, once activated, the company's name, type, RFC and e-mail, and chooses its giro and executive.</summary>
+    Private Shared Sub TypeCrmCompany(ByVal Screen As Form, ByVal Name As String, ByVal RFC As String)
+        Activate(Screen)
+        Find(Screen, "NombreComercialTextEdit").Text = Name
+        CType(Find(Screen, "TipoComboBoxEdit"), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 0
+        Find(Screen, "RFCTextEdit").Text = RFC
+        Find(Screen, "EmailTextEdit").Text = "ventas@norte.mx"
+        CType(Find(Screen, "GiroLookUpEdit"), DevExpress.XtraEditors.LookUpEdit).SelectedIndex = 0
+        CType(Find(Screen, "ExecutiveLookUpEdit"), DevExpress.XtraEditors.LookUpEdit).SelectedIndex = 0
+    End Sub
+
+    ''' <summary>Chooses in a lookup the item that shows Text, as the user picks it from its list; returns the item's value.</summary>
+    Private Shared Function Choose(ByVal Screen As Form, ByVal Name As String, ByVal Text As String) As Object
+        Dim Lookup = CType(Find(Screen, Name), DevExpress.XtraEditors.LookUpEdit)
+        Lookup.SelectedIndex = Lookup.Items.Cast(Of Object).ToList.FindIndex(Function(i) Lookup.GetItemText(i).Trim = Text)
+        Return Lookup.EditValue
+    End Function
 
     ''' <summary>Reports: CA opens the report administrator.</summary>
     <Fact>
