@@ -142,6 +142,25 @@ Namespace DevExpress.XtraEditors
             If Dialog IsNot Nothing Then AddHandler Dialog.Disposed, Sub() If Dialog.Modal Then Enabled = True
         End Sub
 
+        ' Mono's form validates all its children when it is closed; .NET validates none for a dialog
+        ' that closes. So a dialog's close (WM_CLOSE) validates nothing; leaving a box still does.
+        Private m_ClosingDialog As Boolean
+
+        Protected Overrides Sub WndProc(ByRef m As Message)
+            Const WM_CLOSE As Integer = &H10
+            Dim Closing = m_ClosingDialog
+            If m.Msg = WM_CLOSE AndAlso Modal Then m_ClosingDialog = True
+            Try
+                MyBase.WndProc(m)
+            Finally
+                m_ClosingDialog = Closing
+            End Try
+        End Sub
+
+        Public Overrides Function ValidateChildren() As Boolean
+            Return m_ClosingDialog OrElse MyBase.ValidateChildren()
+        End Function
+
         ' The names under which the designer sets the form's background image and its layout.
         Public Property BackgroundImageStore As Image
             Get

@@ -311,6 +311,22 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' Issue 36 (3): a company saved with Grabar closes its screen without validating its hidden boxes
+    ''' (the contact's empty e-mail); a second screen closed unsaved, an RFC of the first typed, validates
+    ''' nothing either (no RFC check, no duplicate companies).
+    ''' </summary>
+    <Fact>
+    Public Sub CrmCompany_ScreenClosedSavedOrNot_ValidatesNothing()
+        Dim Opened = AddCrmCompanies(Sub(Screen)
+                                         TypeCrmCompany(Screen, "Grupo Norte", "GNO010101AAA")
+                                         MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()
+                                         Assert.False(Screen.Visible)
+                                     End Sub,
+                                     Sub(Screen) TypeCrmCompany(Screen, "Grupo Norte Dos", "GNO010101AAA"))
+        Assert.Equal({"xCRC150011", "Datos actualizados correctamente.", "xCRC150011"}, Opened)
+    End Sub
+
+    ''' <summary>
     ''' On a project of its own with the CRM's books (code CC) and a giro, ANA (of level 1) opens AA's
     ''' company list and adds with Agregar one company per answer, each given the screen (xCRC150011);
     ''' returns the screens opened.
