@@ -373,6 +373,83 @@ Public Class EBookProgramTests
         Assert.IsType(Of MINETRA.WinForms.eBook.Forms.xEBR140011)(Perform("CA"))
     End Sub
 
+    ''' <summary>
+    ''' Issue 36 (2): on the advanced report editor (CA, Nuevo, Avanzada: xEBR210012) a question whose
+    ''' Comparación is chosen last and one whose help is picked last (F4) are saved as chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub AdvancedReport_QuestionsChosenLast_AreSavedAsChosen()
+        SignInOnTheOwnProject()
+        Dim Help As DataRow = New CLS_HELP().GetSimpleHelpTable().Rows(0)
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBR200011", Sub(Wizard)
+                               CType(Find(Wizard, "rdbAdvanced"), RadioButton).Checked = True
+                               Wizard.DialogResult = DialogResult.OK
+                           End Sub},
+            {"xEBR210012", Sub(Editor)
+                               Find(Editor, "ReportNameTextEdit").Text = "VentasPorZona"
+                               Find(Editor, "SqlStatementMemoEdit").Text = "select 1"
+                               AddQuestion(Editor, "DescriptionTextEdit", "RepZona", Sub() ChooseItem(Editor, "CompareOperatorComboBoxEdit", "Diferente a"))
+                               AddQuestion(Editor, "DescriptionTextEdit", "RepCliente", Sub()
+                                                                                            Dim Field = CType(Find(Editor, "ParameterHelpTextEdit"), DevExpress.XtraEditors.ButtonEdit)
+                                                                                            Field.PerformClick(Field.Properties.Buttons(0))
+                                                                                        End Sub)
+                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Editor, "SaveBarButtonItem").PerformClick()
+                           End Sub},
+            {"ayuda", Sub(List) Pick(List, Help(1).ToString.Trim)}}
+        Dim Reports As Form = Perform("CA")
+        Dim Opened = MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Reports, "NuevoBarButtonItem").PerformClick(), Answers)
+        Assert.Equal({"xEBR200011", "xEBR210012", "ayuda", "Reporte actualizado correctamente."}, Opened)
+        Assert.Equal({"RepZona|TEXTO|Diferente a|0", "RepCliente|TEXTO|Igual a|" & Help(0).ToString}, SavedQuestions("RepZona", "RepCliente"))
+    End Sub
+
+    ''' <summary>
+    ''' Issue 36 (2): on the dashboard editor (XEBD450010, Agregar: xEBD470010) a question whose field
+    ''' type is chosen last is saved with that type.
+    ''' </summary>
+    <Fact>
+    Public Sub Dashboard_QuestionTypeChosenLast_IsSavedAsChosen()
+        SignInOnTheOwnProject()
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBD470010", Sub(Editor)
+                               Find(Editor, "NameTextEdit").Text = "TableroVentas"
+                               Dim Design = Find(Editor, "XMLFileButtonEdit")
+                               Design.Text = "tablero.xml"
+                               Design.Tag = "<Dashboard />"
+                               AddQuestion(Editor, "DescriptionParamTextEdit", "TabZona", Sub() ChooseItem(Editor, "FieldTypeComboBoxEdit", "FECHA"))
+                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Editor, "SaveBarButtonItem").PerformClick()
+                           End Sub}}
+        Dim Opened = MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Perform("XEBD450010"), "AddBarButtonItem").PerformClick(), Answers)
+        Assert.Contains("xEBD470010", Opened)
+        Assert.Equal({"TabZona|FECHA|Igual a|0"}, SavedQuestions("TabZona"))
+    End Sub
+
+    ''' <summary>
+    ''' On a question panel: Agregar, the question's name and prompt (in PromptEditor), its type TEXTO
+    ''' and Comparación "Igual a" chosen, then Last, the last thing the user does, and Aceptar.
+    ''' </summary>
+    Private Shared Sub AddQuestion(ByVal Editor As Form, ByVal PromptEditor As String, ByVal Name As String, ByVal Last As Action)
+        MainWindowTests.Member(Of ToolStripButton)(Editor, "tsbAddParameter").PerformClick()
+        Find(Editor, "ParameterNameTextEdit").Text = Name
+        Find(Editor, PromptEditor).Text = "¿" & Name & "?"
+        ChooseItem(Editor, "FieldTypeComboBoxEdit", "TEXTO")
+        ChooseItem(Editor, "CompareOperatorComboBoxEdit", "Igual a")
+        Last()
+        MainWindowTests.Member(Of ToolStripButton)(Editor, "tsbAcceptParameter").PerformClick()
+    End Sub
+
+    ''' <summary>Chooses in a combo of fixed items the item Text, as the user picks it from its list.</summary>
+    Private Shared Sub ChooseItem(ByVal Screen As Form, ByVal Name As String, ByVal Text As String)
+        Dim Combo = CType(Find(Screen, Name), DevExpress.XtraEditors.ComboBoxEdit)
+        Combo.SelectedIndex = Combo.Properties.Items.IndexOf(Text)
+    End Sub
+
+    ''' <summary>The saved questions (dbCONF_VARIABLESX) of the names given: name, field type, comparison and help id.</summary>
+    Private Shared Function SavedQuestions(ByVal ParamArray Names As String()) As IEnumerable(Of String)
+        Return SqlHelper.ExecuteDatatable("select VARIABLE, TIPO_DATO, COMPARATIVO, HELPID from dbCONF_VARIABLESX order by ID", [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).
+            Where(Function(r) Names.Contains(r("VARIABLE").ToString.Trim)).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString.Trim)))
+    End Function
+
     ''' <summary>Dashboards: CCB opens eBOOK's dashboard screen in advanced mode.</summary>
     <Fact>
     Public Sub AdvancedDashboardCode_OpensTheDashboardsInAdvancedMode()

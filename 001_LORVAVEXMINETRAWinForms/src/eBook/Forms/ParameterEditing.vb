@@ -84,10 +84,14 @@ Namespace eBook.Forms
             End Try
         End Sub
 
-        ''' <summary>Commits the pending edit of the row the control is bound to (unbound controls are skipped).</summary>
+        ''' <summary>
+        ''' Commits the pending edit of the row the control is bound to (unbound controls are skipped):
+        ''' the control's value is written to the row first, as .NET's EndCurrentEdit does and Mono's does not.
+        ''' </summary>
         Friend Sub EndCurrentEdit(ByVal Sender As Control, ByVal PropertyName As String)
             Try
                 If Sender.DataBindings.Count > 0 AndAlso Sender.DataBindings(PropertyName) IsNot Nothing Then
+                    Sender.DataBindings(PropertyName).WriteValue()
                     Sender.DataBindings(PropertyName).BindingManagerBase?.EndCurrentEdit()
                 End If
             Catch ex As Exception

@@ -503,13 +503,14 @@ Partial Public Class xEBR210012
     End Function
 
     ''' <summary>
-    ''' Unbound controls are skipped. For a bound property, EndCurrentEdit pushes the pending value
-    ''' into the current list item.
+    ''' Unbound controls are skipped. For a bound property, the control's value is written to the
+    ''' current list item (as .NET's EndCurrentEdit does and Mono's does not), then its edit is ended.
     ''' </summary>
     Private Sub EndControlCurrentEdit(ByVal Sender As Control, ByVal PropertyName As String)
         Try
             If Sender.DataBindings.Count > 0 Then
                 If Sender.DataBindings.Item(PropertyName).BindingManagerBase IsNot Nothing Then
+                    Sender.DataBindings.Item(PropertyName).WriteValue()
                     Sender.DataBindings.Item(PropertyName).BindingManagerBase.EndCurrentEdit()
                 End If
             End If
