@@ -780,6 +780,18 @@ Namespace DevExpress.XtraEditors.Repository
             AddHandler c.KeyPress, AddressOf RaiseKeyPress
             AddHandler c.Validating, AddressOf RaiseValidating
             AddHandler c.DataBindings.CollectionChanged, AddressOf WatchBinding
+            AddHandler c.HandleCreated, AddressOf TakeBindings
+        End Sub
+
+        ' .NET binds a control when it gets its binding context, in its form. Mono checks a control's bindings
+        ' only when its context changes while it is created, so an editor bound before it was placed and created
+        ' later kept bindings with no manager: once created, its context is changed again, which checks them.
+        Private Shared Sub TakeBindings(ByVal sender As Object, ByVal e As EventArgs)
+            Dim c = DirectCast(sender, Control)
+            Dim context = c.BindingContext
+            If context Is Nothing OrElse c.DataBindings.Cast(Of Binding)().All(Function(b) b.BindingManagerBase IsNot Nothing) Then Return
+            c.BindingContext = Nothing
+            c.BindingContext = context
         End Sub
 
         ' Mono's EndCurrentEdit doesn't write a bound control's value into its row, as .NET does: an editor's
@@ -814,6 +826,7 @@ Namespace DevExpress.XtraEditors.Repository
             RemoveHandler c.KeyPress, AddressOf RaiseKeyPress
             RemoveHandler c.Validating, AddressOf RaiseValidating
             RemoveHandler c.DataBindings.CollectionChanged, AddressOf WatchBinding
+            RemoveHandler c.HandleCreated, AddressOf TakeBindings
         End Sub
     End Class
 

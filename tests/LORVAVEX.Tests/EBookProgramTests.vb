@@ -1057,6 +1057,36 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' Issue 36 (4): an integrator over a view with a statistics field (a CLAVE field with a help), run
+    ''' from ABH (Ejecutar, xEBC860010): on its capture (Agregar, xEBC850010) a value typed in the
+    ''' statistics editor is saved in the book with Grabar.
+    ''' </summary>
+    <Fact>
+    Public Sub IntegratorCapture_ValueTypedInAStatisticsEditor_IsSaved()
+        SignInOnTheOwnProject()
+        Dim BookId As Integer = NewBook("EstadisticaClientes", ("Nombre", "TEXTO"), ("Zona", "TEXTO"))
+        Dim Stats As New CLS_Template_Field_Collection
+        Stats.Add(New CLS_Template_Fields With {.FieldName = "Zona", .Description = "Zona", .FieldType = "CLAVE", .SectionType = "E"c, .Length = 50, .Width = 112, .HelpId = CInt(New CLS_HELP().GetSimpleHelpTable().Rows(0)(0))})
+        Dim ViewId As Integer = New CLS_View With {.Description = "Estadística de clientes", .ParentTemplate = New CLS_Book().GetBook(BookId).TemplateId, .BookId = BookId, .Fields = Stats}.Save()
+        Call New CLS_IntegradorConfigBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_IntegradorConfigInfo With {.Clave = "EST", .Nombre = "Estadística", .BookId = BookId, .ViewId = ViewId})
+        PerformOption("ABH")
+        Dim List As Form = m_Main.MdiChildren.Single
+        Activate(List)
+        Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(List, "AdditionalGridView")
+        Grid.FocusedRowHandle = Grid.LocateByValue("Clave", "EST")
+        MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(List, "ExecuteBarButtonItem").PerformClick()
+        MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC860010).Single, "AddBarButtonItem").PerformClick()
+        Using Capture As Form = m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC850010).Single
+            Assert.Equal({"Datos actualizados correctamente."}, MessagesOf(Sub()
+                                                                              Activate(Capture)
+                                                                              Find(Capture, "lookupeditZona").Text = "NORTE"
+                                                                              MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Capture, "SaveBarButtonItem").PerformClick()
+                                                                          End Sub))
+        End Using
+        Assert.Equal({"NORTE"}, SqlHelper.ExecuteDatatable("select Zona from EstadisticaClientes where num_doc > 0", [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r("Zona").ToString.Trim))
+    End Sub
+
+    ''' <summary>
     ''' J37: on the procedure screen (code XEBD140010), Agregar saves two procedures on xEBD130010, each
     ''' made in the database as its usp_ procedure; "eBOOK.exe ANA CLAVE1 PROCEDIMIENTOS id" then runs
     ''' the one of the id that the screen lists, and says so.
