@@ -1057,13 +1057,13 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 36 (4): an integrator over a view with a statistics field (a CLAVE field with a help), run
-    ''' from ABH (Ejecutar, xEBC860010): on its capture (Agregar, xEBC850010) a value typed in the
-    ''' statistics editor is saved in the book with Grabar.
+    ''' Issue 36 (4): on a project of its own, an integrator over a view with a statistics field (a CLAVE
+    ''' field with a help), run from ABH (Ejecutar, xEBC860010): on its capture (Agregar, xEBC850010) a
+    ''' value typed in the statistics editor is saved in the book with Grabar.
     ''' </summary>
     <Fact>
     Public Sub IntegratorCapture_ValueTypedInAStatisticsEditor_IsSaved()
-        SignInOnTheOwnProject()
+        SignInOnTheOwnProject(MainProgramTests.NewProjectWithUser("EBookIntegrator"))
         Dim BookId As Integer = NewBook("EstadisticaClientes", ("Nombre", "TEXTO"), ("Zona", "TEXTO"))
         Dim Stats As New CLS_Template_Field_Collection
         Stats.Add(New CLS_Template_Fields With {.FieldName = "Zona", .Description = "Zona", .FieldType = "CLAVE", .SectionType = "E"c, .Length = 50, .Width = 112, .HelpId = CInt(New CLS_HELP().GetSimpleHelpTable().Rows(0)(0))})
