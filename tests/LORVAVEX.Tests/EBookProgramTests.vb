@@ -70,18 +70,16 @@ Public Class EBookProgramTests
         MenuOptions.GetMethod("PerformOption").Invoke(Options, Nothing)
     End Sub
 
-    ''' <summary>The settings and the user as eBOOK's start sets them, ANA signed in, on the class's own project.</summary>
-    Private Sub SignInOnTheOwnProject()
-        [GLOBAL].CONFIG = m_Project.Config.Value
+    ''' <summary>The settings and the user as eBOOK's start sets them, ANA signed in, on the class's own project (or the one given).</summary>
+    Private Sub SignInOnTheOwnProject(Optional ByVal Project As CLS_Config99 = Nothing)
+        [GLOBAL].CONFIG = If(Project, m_Project.Config.Value)
         [GLOBAL].CONFIG.CLAVE_SISTEMA = "eBOOK"
         [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")
     End Sub
 
     ''' <summary>The same on a new project of the test's own, for a test that needs the ids or the rows of a new project.</summary>
-    Private Shared Sub SignInOnANewProject(ByVal Prefix As String)
-        [GLOBAL].CONFIG = MainProgramTests.NewProjectWithUser(Prefix)
-        [GLOBAL].CONFIG.CLAVE_SISTEMA = "eBOOK"
-        [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_("ANA")
+    Private Sub SignInOnANewProject(ByVal Prefix As String)
+        SignInOnTheOwnProject(MainProgramTests.NewProjectWithUser(Prefix))
     End Sub
 
     ''' <summary>
@@ -398,11 +396,166 @@ Public Class EBookProgramTests
         Assert.Equal({"Dashboard: @EXISTMIN", "Dashboard: @EXISTMIN", "Reporte: @FECHAINICIAL,@FECHAFINAL"}, Listed)
     End Sub
 
+    ''' <summary>
+    ''' Issue 36 (1): on AA's company screen (xCRC150011, from Agregar) a company saved with the country
+    ''' and the state chosen stores those, and one saved with none chosen stores none.
+    ''' </summary>
+    <Fact>
+    Public Sub CrmCompany_StoresOnlyTheCountryAndStateChosen()
+        Dim Chosen As New List(Of Object)
+        AddCrmCompanies(Sub(Screen)
+                            TypeCrmCompany(Screen, "Grupo Norte", "GNO010101AAA")
+                            Chosen.Add(Choose(Screen, "CountryLookUpEdit", "México"))
+                            Chosen.Add(Choose(Screen, "StateLookUpEdit", "Jalisco"))
+                            MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()
+                        End Sub,
+                        Sub(Screen)
+                            TypeCrmCompany(Screen, "Sucursal Centro", "SCE010101AAA")
+                            MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()
+                        End Sub)
+        Dim Saved = SqlHelper.ExecuteDatatable("select IdPais, IdEstado from eClient order by num_doc", [GLOBAL].CONFIG.SystemConnectionString)
+        Assert.Equal({Chosen(0).ToString, Chosen(1).ToString, "", ""}, Saved.Rows.Cast(Of DataRow).SelectMany(Function(r) {r("IdPais").ToString, r("IdEstado").ToString}))
+    End Sub
+
+    ''' <summary>
+    ''' Issue 36 (3): a company saved with Grabar closes its screen without validating its hidden boxes
+    ''' (the contact's empty e-mail); a second screen closed unsaved, an RFC of the first typed, validates
+    ''' nothing either (no RFC check, no duplicate companies).
+    ''' </summary>
+    <Fact>
+    Public Sub CrmCompany_ScreenClosedSavedOrNot_ValidatesNothing()
+        Dim Opened = AddCrmCompanies(Sub(Screen)
+                                         TypeCrmCompany(Screen, "Grupo Norte", "GNO010101AAA")
+                                         MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()
+                                         Assert.False(Screen.Visible)
+                                     End Sub,
+                                     Sub(Screen) TypeCrmCompany(Screen, "Grupo Norte Dos", "GNO010101AAA"))
+        Assert.Equal({"xCRC150011", "Datos actualizados correctamente.", "xCRC150011"}, Opened)
+    End Sub
+
+    ''' <summary>
+    ''' On a project of its own with the CRM's books (code CC) and a giro, ANA (of level 1) opens AA's
+    ''' company list and adds with Agregar one company per answer, each given the screen (xCRC150011);
+    ''' returns the screens opened.
+    ''' </summary>
+    Private Function AddCrmCompanies(ParamArray Answers() As Action(Of Form)) As List(Of String)
+        SignInOnANewProject("EBookCrm")
+        Assert.Equal(2, MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("CC").PerformOption, DialogResult.Yes).Count)
+        [GLOBAL].gUsuario.Nivel = 1
+        MINETRA.CoreFoundation.CRM.BusinessLayer.CLS_CoreBusiness_BAL.Save(New MINETRA.CoreFoundation.CRM.EntityObjects.CLS_CoreBusiness_Info With {.CoreBusiness = "Hotelería"})
+        Dim Pending As New Queue(Of Action(Of Form))(Answers)
+        Assert.Empty(MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("AA") With {.ParentForm = m_Main}.PerformOption))
+        Using List As Form = m_Main.MdiChildren.Single
+            Application.DoEvents()
+            Dim Add As DevExpress.XtraBars.BarItem = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(List, "AddBarButtonItem")
+            Return MainProgramTests.ScreensOpenedBy(m_Main, Sub()
+                                                                For Each Answer In Answers
+                                                                    Add.PerformClick()
+                                                                Next
+                                                            End Sub, New Dictionary(Of String, Action(Of Form)) From {{"xCRC150011", Sub(Screen) Pending.Dequeue()(Screen)}})
+        End Using
+    End Function
+
+    ''' <summary>Types on a company screen, once activated, the company's name, type, RFC and e-mail, and chooses its giro and executive.</summary>
+    Private Shared Sub TypeCrmCompany(ByVal Screen As Form, ByVal Name As String, ByVal RFC As String)
+        Activate(Screen)
+        Find(Screen, "NombreComercialTextEdit").Text = Name
+        CType(Find(Screen, "TipoComboBoxEdit"), DevExpress.XtraEditors.ComboBoxEdit).SelectedIndex = 0
+        Find(Screen, "RFCTextEdit").Text = RFC
+        Find(Screen, "EmailTextEdit").Text = "ventas@norte.mx"
+        CType(Find(Screen, "GiroLookUpEdit"), DevExpress.XtraEditors.LookUpEdit).SelectedIndex = 0
+        CType(Find(Screen, "ExecutiveLookUpEdit"), DevExpress.XtraEditors.LookUpEdit).SelectedIndex = 0
+    End Sub
+
+    ''' <summary>Chooses in a lookup the item that shows Text, as the user picks it from its list; returns the item's value.</summary>
+    Private Shared Function Choose(ByVal Screen As Form, ByVal Name As String, ByVal Text As String) As Object
+        Dim Lookup = CType(Find(Screen, Name), DevExpress.XtraEditors.LookUpEdit)
+        Lookup.SelectedIndex = Lookup.Items.Cast(Of Object).ToList.FindIndex(Function(i) Lookup.GetItemText(i).Trim = Text)
+        Return Lookup.EditValue
+    End Function
+
     ''' <summary>Reports: CA opens the report administrator.</summary>
     <Fact>
     Public Sub ReportCode_OpensTheReportAdministrator()
         Assert.IsType(Of MINETRA.WinForms.eBook.Forms.xEBR140011)(Perform("CA"))
     End Sub
+
+    ''' <summary>
+    ''' Issue 36 (2): on the advanced report editor (CA, Nuevo, Avanzada: xEBR210012) a question whose
+    ''' Comparación is chosen last and one whose help is picked last (F4) are saved as chosen.
+    ''' </summary>
+    <Fact>
+    Public Sub AdvancedReport_QuestionsChosenLast_AreSavedAsChosen()
+        SignInOnTheOwnProject()
+        Dim Help As DataRow = New CLS_HELP().GetSimpleHelpTable().Rows(0)
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBR200011", Sub(Wizard)
+                               CType(Find(Wizard, "rdbAdvanced"), RadioButton).Checked = True
+                               Wizard.DialogResult = DialogResult.OK
+                           End Sub},
+            {"xEBR210012", Sub(Editor)
+                               Find(Editor, "ReportNameTextEdit").Text = "VentasPorZona"
+                               Find(Editor, "SqlStatementMemoEdit").Text = "select 1"
+                               AddQuestion(Editor, "DescriptionTextEdit", "RepZona", Sub() ChooseItem(Editor, "CompareOperatorComboBoxEdit", "Diferente a"))
+                               AddQuestion(Editor, "DescriptionTextEdit", "RepCliente", Sub()
+                                                                                            Dim Field = CType(Find(Editor, "ParameterHelpTextEdit"), DevExpress.XtraEditors.ButtonEdit)
+                                                                                            Field.PerformClick(Field.Properties.Buttons(0))
+                                                                                        End Sub)
+                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Editor, "SaveBarButtonItem").PerformClick()
+                           End Sub},
+            {"ayuda", Sub(List) Pick(List, Help(1).ToString.Trim)}}
+        Dim Reports As Form = Perform("CA")
+        Dim Opened = MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Reports, "NuevoBarButtonItem").PerformClick(), Answers)
+        Assert.Equal({"xEBR200011", "xEBR210012", "ayuda", "Reporte actualizado correctamente."}, Opened)
+        Assert.Equal({"RepZona|TEXTO|Diferente a|0", "RepCliente|TEXTO|Igual a|" & Help(0).ToString}, SavedQuestions("RepZona", "RepCliente"))
+    End Sub
+
+    ''' <summary>
+    ''' Issue 36 (2): on the dashboard editor (XEBD450010, Agregar: xEBD470010) a question whose field
+    ''' type is chosen last is saved with that type.
+    ''' </summary>
+    <Fact>
+    Public Sub Dashboard_QuestionTypeChosenLast_IsSavedAsChosen()
+        SignInOnTheOwnProject()
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBD470010", Sub(Editor)
+                               Find(Editor, "NameTextEdit").Text = "TableroVentas"
+                               Dim Design = Find(Editor, "XMLFileButtonEdit")
+                               Design.Text = "tablero.xml"
+                               Design.Tag = "<Dashboard />"
+                               AddQuestion(Editor, "DescriptionParamTextEdit", "TabZona", Sub() ChooseItem(Editor, "FieldTypeComboBoxEdit", "FECHA"))
+                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Editor, "SaveBarButtonItem").PerformClick()
+                           End Sub}}
+        Dim Opened = MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Perform("XEBD450010"), "AddBarButtonItem").PerformClick(), Answers)
+        Assert.Contains("xEBD470010", Opened)
+        Assert.Equal({"TabZona|FECHA|Igual a|0"}, SavedQuestions("TabZona"))
+    End Sub
+
+    ''' <summary>
+    ''' On a question panel: Agregar, the question's name and prompt (in PromptEditor), its type TEXTO
+    ''' and Comparación "Igual a" chosen, then Last, the last thing the user does, and Aceptar.
+    ''' </summary>
+    Private Shared Sub AddQuestion(ByVal Editor As Form, ByVal PromptEditor As String, ByVal Name As String, ByVal Last As Action)
+        MainWindowTests.Member(Of ToolStripButton)(Editor, "tsbAddParameter").PerformClick()
+        Find(Editor, "ParameterNameTextEdit").Text = Name
+        Find(Editor, PromptEditor).Text = "¿" & Name & "?"
+        ChooseItem(Editor, "FieldTypeComboBoxEdit", "TEXTO")
+        ChooseItem(Editor, "CompareOperatorComboBoxEdit", "Igual a")
+        Last()
+        MainWindowTests.Member(Of ToolStripButton)(Editor, "tsbAcceptParameter").PerformClick()
+    End Sub
+
+    ''' <summary>Chooses in a combo of fixed items the item Text, as the user picks it from its list.</summary>
+    Private Shared Sub ChooseItem(ByVal Screen As Form, ByVal Name As String, ByVal Text As String)
+        Dim Combo = CType(Find(Screen, Name), DevExpress.XtraEditors.ComboBoxEdit)
+        Combo.SelectedIndex = Combo.Properties.Items.IndexOf(Text)
+    End Sub
+
+    ''' <summary>The saved questions (dbCONF_VARIABLESX) of the names given: name, field type, comparison and help id.</summary>
+    Private Shared Function SavedQuestions(ByVal ParamArray Names As String()) As IEnumerable(Of String)
+        Return SqlHelper.ExecuteDatatable("select VARIABLE, TIPO_DATO, COMPARATIVO, HELPID from dbCONF_VARIABLESX order by ID", [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).
+            Where(Function(r) Names.Contains(r("VARIABLE").ToString.Trim)).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString.Trim)))
+    End Function
 
     ''' <summary>Dashboards: CCB opens eBOOK's dashboard screen in advanced mode.</summary>
     <Fact>
@@ -1136,6 +1289,36 @@ Public Class EBookProgramTests
         End Using
         Run.Dispose()
         Assert.Equal({"Cliente del norte|NORTE"}, SqlHelper.ExecuteDatatable("select Nombre, Zona from " & New CLS_Book().GetBook(BookId).HeaderTableName, [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r("Nombre").ToString.Trim & "|" & r("Zona").ToString.Trim))
+    End Sub
+
+    ''' <summary>
+    ''' Issue 36 (4): on a project of its own, an integrator over a view with a statistics field (a CLAVE
+    ''' field with a help), run from ABH (Ejecutar, xEBC860010): on its capture (Agregar, xEBC850010) a
+    ''' value typed in the statistics editor is saved in the book with Grabar.
+    ''' </summary>
+    <Fact>
+    Public Sub IntegratorCapture_ValueTypedInAStatisticsEditor_IsSaved()
+        SignInOnANewProject("EBookIntegratorCapture")
+        Dim BookId As Integer = NewBook("EstadisticaClientes", ("Nombre", "TEXTO"), ("Zona", "TEXTO"))
+        Dim Stats As New CLS_Template_Field_Collection
+        Stats.Add(New CLS_Template_Fields With {.FieldName = "Zona", .Description = "Zona", .FieldType = "CLAVE", .SectionType = "E"c, .Length = 50, .Width = 112, .HelpId = CInt(New CLS_HELP().GetSimpleHelpTable().Rows(0)(0))})
+        Dim ViewId As Integer = New CLS_View With {.Description = "Estadística de clientes", .ParentTemplate = New CLS_Book().GetBook(BookId).TemplateId, .BookId = BookId, .Fields = Stats}.Save()
+        Call New CLS_IntegradorConfigBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_IntegradorConfigInfo With {.Clave = "EST", .Nombre = "Estadística", .BookId = BookId, .ViewId = ViewId})
+        PerformOption("ABH")
+        Dim List As Form = m_Main.MdiChildren.Single
+        Activate(List)
+        Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(List, "AdditionalGridView")
+        Grid.FocusedRowHandle = Grid.LocateByValue("Clave", "EST")
+        MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(List, "ExecuteBarButtonItem").PerformClick()
+        MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC860010).Single, "AddBarButtonItem").PerformClick()
+        Using Capture As Form = m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC850010).Single
+            Assert.Equal({"Datos actualizados correctamente."}, MessagesOf(Sub()
+                                                                              Activate(Capture)
+                                                                              Find(Capture, "lookupeditZona").Text = "NORTE"
+                                                                              MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Capture, "SaveBarButtonItem").PerformClick()
+                                                                          End Sub))
+        End Using
+        Assert.Equal({"NORTE"}, SqlHelper.ExecuteDatatable("select Zona from EstadisticaClientes where num_doc > 0", [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r("Zona").ToString.Trim))
     End Sub
 
     ''' <summary>
