@@ -1266,13 +1266,7 @@ Public Class EBookProgramTests
         Dim BookId As Integer = New CLS_Book().CreateBook(New CLS_BookStructure("Minetra", New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Name = "ClientesZona", .HeaderTableName = "ClientesZona", .Description = "ClientesZona"},
                                                                                "ClientesZona", New CLS_Template With {.Description = "ClientesZona", .Fields = Fields}))
         Call New CLS_IntegradorConfigBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_IntegradorConfigInfo With {.Clave = "ZON", .Nombre = "Clientes por zona", .BookId = BookId})
-        PerformOption("ABH")
-        Dim Screen As Form = m_Main.MdiChildren.Single
-        Activate(Screen)
-        Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "AdditionalGridView")
-        Grid.FocusedRowHandle = Grid.LocateByValue("Clave", "ZON")
-        MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "ExecuteBarButtonItem").PerformClick()
-        Dim Run As Form = m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC860010).Single
+        Dim Run As Form = RunIntegrator("ZON")
         Assert.Empty(MessagesOf(Sub()
                                     MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Run, "AddBarButtonItem").PerformClick()
                                     Activate(m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC850010).Single)
@@ -1291,6 +1285,17 @@ Public Class EBookProgramTests
         Assert.Equal({"Cliente del norte|NORTE"}, SqlHelper.ExecuteDatatable("select Nombre, Zona from " & New CLS_Book().GetBook(BookId).HeaderTableName, [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r("Nombre").ToString.Trim & "|" & r("Zona").ToString.Trim))
     End Sub
 
+    ''' <summary>ABH, then Ejecutar on the integrator of Clave: its run screen (xEBC860010).</summary>
+    Private Function RunIntegrator(ByVal Clave As String) As Form
+        PerformOption("ABH")
+        Dim List As Form = m_Main.MdiChildren.Single
+        Activate(List)
+        Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(List, "AdditionalGridView")
+        Grid.FocusedRowHandle = Grid.LocateByValue("Clave", Clave)
+        MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(List, "ExecuteBarButtonItem").PerformClick()
+        Return m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC860010).Single
+    End Function
+
     ''' <summary>
     ''' Issue 36 (4): on a project of its own, an integrator over a view with a statistics field (a CLAVE
     ''' field with a help), run from ABH (Ejecutar, xEBC860010): on its capture (Agregar, xEBC850010) a
@@ -1304,13 +1309,7 @@ Public Class EBookProgramTests
         Stats.Add(New CLS_Template_Fields With {.FieldName = "Zona", .Description = "Zona", .FieldType = "CLAVE", .SectionType = "E"c, .Length = 50, .Width = 112, .HelpId = CInt(New CLS_HELP().GetSimpleHelpTable().Rows(0)(0))})
         Dim ViewId As Integer = New CLS_View With {.Description = "Estadística de clientes", .ParentTemplate = New CLS_Book().GetBook(BookId).TemplateId, .BookId = BookId, .Fields = Stats}.Save()
         Call New CLS_IntegradorConfigBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_IntegradorConfigInfo With {.Clave = "EST", .Nombre = "Estadística", .BookId = BookId, .ViewId = ViewId})
-        PerformOption("ABH")
-        Dim List As Form = m_Main.MdiChildren.Single
-        Activate(List)
-        Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(List, "AdditionalGridView")
-        Grid.FocusedRowHandle = Grid.LocateByValue("Clave", "EST")
-        MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(List, "ExecuteBarButtonItem").PerformClick()
-        MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC860010).Single, "AddBarButtonItem").PerformClick()
+        MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(RunIntegrator("EST"), "AddBarButtonItem").PerformClick()
         Using Capture As Form = m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC850010).Single
             Assert.Equal({"Datos actualizados correctamente."}, MessagesOf(Sub()
                                                                               Activate(Capture)
