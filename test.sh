@@ -17,12 +17,14 @@ RUNNER="${BIN}xunit.console.exe"
 # The runner names each test as it starts and ends (-verbose), so the last one named tells where a run stopped.
 # Mono itself can die of a native fault (a SIGSEGV in its X11 driver, seen when code opened a window on a worker
 # thread, see README): a run whose runner ends without its summary is run once more, and counts as failed if that
-# one ends the same way. A run that still hangs is stopped.
+# one ends the same way. A run that still hangs is stopped: the tries share 80 minutes, and the test it stopped in is named.
+DEADLINE=$((SECONDS + 4800))
 for TRY in 1 2; do
-    OUT="$(timeout 2700 xvfb-run -a mono "$RUNNER" "${BIN}LORVAVEX.Tests.dll" -noshadow -noappdomain -parallel none -verbose 2>&1)"
+    [ $((DEADLINE - SECONDS)) -gt 60 ] || break
+    OUT="$(timeout $((DEADLINE - SECONDS)) xvfb-run -a mono "$RUNNER" "${BIN}LORVAVEX.Tests.dll" -noshadow -noappdomain -parallel none -verbose 2>&1)"
     RC=$?
     echo "$OUT" | grep -q 'Total:' && break
-    [ $RC = 124 ] && break
+    [ $RC = 124 ] && { echo "The run was stopped at its time limit in:" >&2; echo "$OUT" | grep '\[STARTING\]' | tail -1 >&2; break; }
     echo "The runner ended without its summary (exit $RC)$([ $TRY = 1 ] && echo ', run again'):" >&2
     echo "$OUT" | grep -vE '^\s*$' | tail -15 >&2
 done

@@ -17,6 +17,8 @@ Friend Class TdsConnection
 
     Sub New(client As TcpClient)
         Me.client = client
+        ' A packet's header and body are two writes: sent at once, not held until the client acknowledges the header.
+        client.NoDelay = True
         net = client.GetStream()
     End Sub
 
