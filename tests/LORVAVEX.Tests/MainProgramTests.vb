@@ -51,14 +51,19 @@ Public Class MainProgramTests
 
 #Region "X display and processes"
 
-    ''' <summary>The command line of the first process started by Parent whose line names Program, or Nothing.</summary>
+    ''' <summary>
+    ''' The command line of the first process started by Parent whose line names Program, or Nothing. A process that
+    ''' Parent started and outlived has another parent by then: it is known by the mark of StartMarked in its environment.
+    ''' </summary>
     Private Shared Function ChildCommandLine(ByVal Parent As Process, ByVal Program As String) As String
+        Dim Mark As String = Parent.StartInfo.EnvironmentVariables(StartMark)
         For Each Folder As String In Directory.GetDirectories("/proc")
             Dim Id As Integer
             If Not Integer.TryParse(Path.GetFileName(Folder), Id) Then Continue For
             Try
                 Dim Line As String = File.ReadAllText(Folder & "/cmdline").Replace(ControlChars.NullChar, " "c).Trim
-                If Line.Contains(Program) AndAlso File.ReadAllText(Folder & "/status").Contains("PPid:" & vbTab & Parent.Id & vbLf) Then
+                If Line.Contains(Program) AndAlso (File.ReadAllText(Folder & "/status").Contains("PPid:" & vbTab & Parent.Id & vbLf) OrElse
+                    (Mark IsNot Nothing AndAlso File.ReadAllText(Folder & "/environ").Contains(StartMark & "=" & Mark & ControlChars.NullChar))) Then
                     Try
                         Process.GetProcessById(Id).Kill()
                     Catch ex As Exception
@@ -69,6 +74,15 @@ Public Class MainProgramTests
             End Try
         Next
         Return Nothing
+    End Function
+
+    Private Const StartMark As String = "LVX_STARTED_BY_TEST"
+
+    ''' <summary>Starts Program of Folder under mono, with a mark of its own in its environment, which what it starts inherits.</summary>
+    Private Shared Function StartMarked(ByVal Program As String, ByVal Folder As String) As Process
+        Dim Info As New ProcessStartInfo("mono", Program) With {.WorkingDirectory = Folder, .UseShellExecute = False}
+        Info.EnvironmentVariables(StartMark) = Guid.NewGuid.ToString
+        Return Process.Start(Info)
     End Function
 
 #End Region
@@ -90,7 +104,7 @@ Public Class MainProgramTests
     ''' (none before); the program ends.
     ''' </summary>
     Friend Shared Function ChkNetOpenedAfterTheLicenceWarning(ByVal Program As String) As String
-        Using Started As Process = Process.Start(New ProcessStartInfo("mono", Program) With {.WorkingDirectory = Application.StartupPath, .UseShellExecute = False})
+        Using Started As Process = StartMarked(Program, Application.StartupPath)
             Try
                 Dim Deadline As Date = Now.AddSeconds(90)
                 While Not WindowTitles().Contains("Aviso") AndAlso Not Started.HasExited AndAlso Now < Deadline
@@ -110,6 +124,8 @@ Public Class MainProgramTests
                     End If
                     ChkNet = ChildCommandLine(Started, "CHK_NET.exe")
                 End While
+                ' The program may end as soon as it has started CHK_NET.
+                If ChkNet Is Nothing Then ChkNet = ChildCommandLine(Started, "CHK_NET.exe")
                 Assert.True(Started.WaitForExit(30000))
                 Assert.DoesNotContain("Aviso", WindowTitles())
                 Return ChkNet
@@ -172,13 +188,14 @@ Public Class MainProgramTests
         Dim config As CLS_Config99 = NewProject()
         SqlHelper.DropDatabase(config.Server, config.Username, config.Password, config.DbWelravia)
         Dim Folder As String = Path.GetDirectoryName(GetType(MainProgramTests).Assembly.Location)
-        Using Program As Process = Process.Start(New ProcessStartInfo("mono", "LORVAVEX.exe") With {.WorkingDirectory = Folder, .UseShellExecute = False})
+        Using Program As Process = StartMarked("LORVAVEX.exe", Folder)
             Try
                 Dim ChkNet As String = Nothing
                 Dim Deadline As Date = Now.AddSeconds(90)
                 While ChkNet Is Nothing AndAlso Not Program.HasExited AndAlso Now < Deadline
                     ChkNet = ChildCommandLine(Program, "CHK_NET.exe")
                 End While
+                If ChkNet Is Nothing Then ChkNet = ChildCommandLine(Program, "CHK_NET.exe")
                 Assert.EndsWith(Path.Combine(Folder, "CHK_NET.exe") & " LORVAVEX", ChkNet)
                 Assert.DoesNotContain("Aviso", WindowTitles())
                 Assert.True(Program.WaitForExit(30000))

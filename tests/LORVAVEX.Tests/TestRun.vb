@@ -162,20 +162,24 @@ Public Module XDisplay
 
     ''' <summary>
     ''' Clicks the mouse's first button at a point of a control, as a user does, and lets the windows handle it
-    ''' until Done says so (at most 5 seconds).
+    ''' until Done says so (at most 5 seconds). The pointer goes back where it was: with no window manager the keys
+    ''' go to the window under it, and a later test's message box, in the middle of the screen, is answered by Enter.
     ''' </summary>
     Public Sub ClickOn(ByVal Target As Control, ByVal Where As Drawing.Point, ByVal Done As Func(Of Boolean))
         Dim Display As IntPtr = XOpenDisplay(IntPtr.Zero)
+        Dim Before As Drawing.Point = Cursor.Position
         Dim OnScreen As Drawing.Point = Target.PointToScreen(Where)
         XTestFakeMotionEvent(Display, -1, OnScreen.X, OnScreen.Y, IntPtr.Zero)
         XTestFakeButtonEvent(Display, 1, True, IntPtr.Zero)
         XTestFakeButtonEvent(Display, 1, False, IntPtr.Zero)
         XFlush(Display)
-        XCloseDisplay(Display)
         Dim Until As Date = Date.Now.AddSeconds(5)
         Do Until Done() OrElse Date.Now > Until
             Application.DoEvents()
         Loop
+        XTestFakeMotionEvent(Display, -1, Before.X, Before.Y, IntPtr.Zero)
+        XFlush(Display)
+        XCloseDisplay(Display)
     End Sub
 
     ''' <summary>Presses Enter on the display, as a user answers the window that has the focus.</summary>
