@@ -106,29 +106,36 @@ Public Class EP300010
                         If Not IsNothing(trdProgress) AndAlso trdProgress.IsAlive Then
                             trdProgress.Abort()
                         End If
-                        MessageBox.Show("Book Actualizado correctamente.", "Información",
+                        ShowMessage("Book Actualizado correctamente.", "Información",
                             MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Application.DoEvents()
                     Else
-                        MessageBox.Show("Ocurrió un problema por lo cual el book virtual no pudo actualizarse.", "Información",
+                        ShowMessage("Ocurrió un problema por lo cual el book virtual no pudo actualizarse.", "Información",
                             MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End If
                 Else
-                    MessageBox.Show("El Book especificado no es un book virtual o ha sido borrado.", "Información",
+                    ShowMessage("El Book especificado no es un book virtual o ha sido borrado.", "Información",
                         MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             Else
-                MessageBox.Show("No especificó el book virtual a actualizar.", "Importante",
+                ShowMessage("No especificó el book virtual a actualizar.", "Importante",
                     MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.Close()
             End If
         Catch ex As Exception
             setLblMensajeOrg(ex.Message)
-            MessageBox.Show("Error en la función EP300010.UpdateBookVirtual(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ShowMessage("Error en la función EP300010.UpdateBookVirtual(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Cursor = Cursors.Default
             Me.Close()
         End Try
+    End Sub
+    ''' <summary>
+    ''' A message of UpdateBookVirtual, shown on the window's thread: under Mono a window that a worker thread opens
+    ''' can crash the runtime while the program's windows paint (see README).
+    ''' </summary>
+    Private Sub ShowMessage(text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon)
+        Me.Invoke(New Action(Sub() MessageBox.Show(text, caption, buttons, icon)))
     End Sub
     ''' <summary>
     ''' Fake progress. With the default Maximum of 100 the step is 100 / 50 = 2, so the bar fills in
