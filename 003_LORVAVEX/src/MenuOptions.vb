@@ -584,7 +584,7 @@ Public Class MenuOptions
     End Sub
     Private Sub PerformProcessConfigurationForm()
 
-        PerformForm(New WinForms.eBook.Forms.xEBC750010())
+        PerformForm(New WinForms.eBook.Forms.xEBC750010() With {.ShowGeneralInfoGroup = True})
     End Sub
     Private Sub PerformConfigCapturaForm()
 

@@ -121,6 +121,55 @@ Public Class EBookProgramTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Issue 42 (3): ABE's process buttons (xEBC750010), Agregar: the add dialog (xEBC750011) shows the program,
+    ''' section and group lists; a save with none chosen says that the program is needed; two buttons made with
+    ''' the three picked from their lists are saved, listed and stored.
+    ''' </summary>
+    <Fact>
+    Public Sub ProcessButtonsCode_TwoButtonsMadeWithTheirProgramSectionAndGroup_AreListedAndStored()
+        SignInOnTheOwnProject()
+        Call New CLS_ButtonsGroup_BAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonsGroup_Info With {.Clave = "CIERRE", .Nombre = "Cierre"})
+        Dim Buttons As New Queue(Of String)({"CIERRAMES", "ABREMES"})
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBC750011", Sub(Dialog)
+                               Activate(Dialog)
+                               Dim Save = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Dialog, "SaveBarButtonItem")
+                               ' The first dialog is saved once with nothing chosen.
+                               If Buttons.Count = 2 Then Save.PerformClick()
+                               For Each Choice In {("ProgramComboBoxEdit", "eBook"), ("SeccionComboBoxEdit", "Procesos"), ("GroupsLookUpEdit", "Cierre"), ("ProcessComboBoxEdit", "Command")}
+                                   PickFromList(Dialog, Choice.Item1, Choice.Item2)
+                               Next
+                               Dim Code As String = Buttons.Dequeue()
+                               For Each Field In {("ClaveTextEdit", Code), ("BotonNameTextEdit", Code.ToLower)}
+                                   Dim Box As Control = Find(Dialog, Field.Item1)
+                                   ClickOn(Box, New Drawing.Point(10, Box.Height \ 2), Function() Box.Text = Field.Item2, Field.Item2)
+                               Next
+                               Save.PerformClick()
+                           End Sub}}
+        Dim Screen As Form = Perform("ABE")
+        Dim Add = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "AddBarButtonItem")
+        Dim Saved As String = "Proceso almacenado correctamente"
+        Assert.Equal({"xEBC750011", "Debe especificar el Programa/Satélite donde aparecerá este Botón.", Saved, "xEBC750011", Saved},
+                     MainProgramTests.ScreensOpenedBy(m_Main, Sub()
+                                                                 Add.PerformClick()
+                                                                 Add.PerformClick()
+                                                             End Sub, Answers))
+        Dim Listed = CType(CType(Find(Screen, "ProcessGridControl"), DevExpress.XtraGrid.GridControl).DataSource, IEnumerable(Of MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonInfo))
+        Assert.Equal({"ABREMES", "CIERRAMES"}, Listed.Select(Function(b) b.Code.Trim).OrderBy(Function(c) c))
+        Assert.Equal({"ABREMES:abremes:eBook:Procesos:CIERRE", "CIERRAMES:cierrames:eBook:Procesos:CIERRE"},
+                     New CLS_Button().FindBy(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonInfo).Select(Function(b) String.Join(":", b.Code.Trim, b.Prompt.Trim, b.ProgramName.Trim, b.ProgramSectionName.Trim, b.GroupKey.Trim)).OrderBy(Function(b) b))
+    End Sub
+
+    ''' <summary>Picks the item Text of a list of a screen as a user does: a click on the list, which takes it, then the item.</summary>
+    Private Shared Sub PickFromList(ByVal Screen As Form, ByVal Name As String, ByVal Text As String)
+        Dim List = CType(Find(Screen, Name), ComboBox)
+        ClickOn(List, New Drawing.Point(10, List.Height \ 2), Function() List.ContainsFocus)
+        Assert.True(List.ContainsFocus, Name)
+        List.SelectedIndex = List.FindStringExact(Text)
+        List.DroppedDown = False
+    End Sub
+
     ''' <summary>J32: code ABG opens the task-list configuration (not the parameter builder of a button).</summary>
     <Fact>
     Public Sub TaskListCode_OpensTheTaskListConfiguration()
@@ -481,6 +530,35 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' Issue 42 (1): CA, a report with three questions, Visualizar: its question window (xEBR230013) shows each
+    ''' prompt, where a click and the value typed go; the report (xEBR100016) lists the three values.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportWithThreeQuestions_EachPromptClickedAndTyped_TheReportListsTheirValues()
+        SignInOnTheOwnProject()
+        Dim Values As New Dictionary(Of String, String) From {{"@ZONA", "Norte"}, {"@CLIENTE", "Acme"}, {"@MINUTOS", "12"}}
+        Call New CLS_ReportBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportInfo With {.Name = "LlamadasPorZona", .SQLStatement = "select @ZONA as Zona, @CLIENTE as Cliente, @MINUTOS as Minutos", .ReporteX = True, .IsActive = True},
+                                      Values.Keys.Select(Function(q) New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo With {.FilterName = q, .FilterPrompt = q, .FieldType = "TEXTO", .CompareOperator = "Igual a"}).ToList)
+        Dim Listed As New List(Of String)
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBR230013", Sub(Questions)
+                               Activate(Questions)
+                               For Each Filter As Control In Find(Questions, "ClientPanel").Controls.Cast(Of Control).OrderBy(Function(c) c.Top)
+                                   Dim Value As Control = Find(Filter, "FilterValueTextEdit")
+                                   Dim Typed As String = Values(CStr(CallByName(Filter, "FilterName", CallType.Get)))
+                                   ClickOn(Value, New Drawing.Point(10, Value.Height \ 2), Function() Value.Text = Typed, Typed)
+                               Next
+                               CType(Find(Questions, "AceptSimpleButton"), Button).PerformClick()
+                           End Sub},
+            {"xEBR100016", Sub(Report) Listed.AddRange(CType(CType(Find(Report, "ReportGridControl"), DevExpress.XtraGrid.GridControl).DataSource, DataTable).Rows(0).ItemArray.Select(Function(v) CStr(v)))}}
+        Dim Reports As Form = Perform("CA")
+        Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Reports, "ReportGridView")
+        Grid.FocusedRowHandle = Grid.LocateByValue("Id", New CLS_ReportBAL().GetId("LlamadasPorZona"))
+        Assert.Equal({"xEBR230013", "xEBR100016"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Reports, "VisualizarBarButtonItem").PerformClick(), Answers))
+        Assert.Equal(Values.Values, Listed)
+    End Sub
+
+    ''' <summary>
     ''' Issue 36 (2): on the advanced report editor (CA, Nuevo, Avanzada: xEBR210012) a question whose
     ''' Comparación is chosen last and one whose help is picked last (F4) are saved as chosen.
     ''' </summary>
@@ -691,6 +769,55 @@ Public Class EBookProgramTests
         Next
         Assert.Superset(New HashSet(Of String) From {"C01", "C02", "V01", "V02"}, New HashSet(Of String)(Rows))
         Assert.Equal({"C01=10,C02=20", "C01=15,C02=20,C03=30", "C01=15,C03=30"}, Clientes)
+    End Sub
+
+    ''' <summary>
+    ''' Issue 42 (2): ABAD on a SQL Server virtual book whose source table was renamed says that the book could not
+    ''' be updated, and its progress window's clock stops: eBOOK's main window stays open and opens another option,
+    ''' and ABAD once the table has its name again updates the book.
+    ''' </summary>
+    <Fact>
+    Public Sub VirtualBookUpdate_FailedOnARenamedSource_LeavesEBookRunning()
+        Dim config As CLS_Config99 = [GLOBAL].CONFIG
+        SQLDisconectedSchema.ExecuteNonQuery("create table dbo.Cuentas (Clave varchar(10), Saldo money); insert into dbo.Cuentas values ('K01', 5)", config.SystemConnectionString, 999)
+        Dim Book As New CLS_BookVirtual With {.BookName = "Cuentas", .Server = config.Server, .Database = config.DbSystem, .UserName = config.Username, .Password = config.Password, .TableSchema = "dbo", .TableName = "Cuentas"}
+        For Each Column In {("Clave", True, CLS_Template_Fields.eFieldTypes.Texto), ("Saldo", False, CLS_Template_Fields.eFieldTypes.Numero)}
+            Book.FieldConfigurations.Add(New CLS_VirtualBookField With {.ColumnName = Column.Item1, .OriginalColumn = Column.Item1, .IncludeColumn = True, .IsKeyColumn = CStr(Column.Item2), .ColumnType = Column.Item3})
+        Next
+        Assert.True(Book.Save() > 0)
+        PerformOption("ABAD")
+        Dim Update As MINETRA.WinForms.eBook.EC300013 = m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.EC300013).Single
+        Dim Clock As Threading.Thread = Nothing
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"ayudaF4x", Sub(Help) Pick(Help)},
+            {"EP300010", Sub(Progress)
+                             Activate(Progress)
+                             Dim Thread = Function(Name As String) CType(GetType(MINETRA.WinForms.eBook.EP300010).GetField(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Progress), Threading.Thread)
+                             Clock = Thread("trdProgress")
+                             Dim Until As Date = Now.AddMinutes(1)
+                             While (Thread("trdProcess").IsAlive OrElse Clock.IsAlive) AndAlso Now < Until
+                                 Application.DoEvents()
+                             End While
+                         End Sub}}
+        Dim Run = Function() MainProgramTests.ScreensOpenedBy(m_Main, Sub()
+                                                                        Dim Field As Control = Find(Update, "txtBook")
+                                                                        Field.Text = "Cuentas"
+                                                                        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Field, {New KeyEventArgs(Keys.F4)})
+                                                                        CType(Find(Update, "btnActualizar"), Button).PerformClick()
+                                                                    End Sub, Answers)
+        SQLDisconectedSchema.ExecuteNonQuery("exec sp_rename 'dbo.Cuentas', 'CuentasAnteriores'", config.SystemConnectionString, 999)
+        ' The data layer's own messages (the procedure's rebuild and run that failed) come before the window's.
+        Dim Failed As List(Of String) = Run()
+        Assert.Equal({"ayudaF4x", "EP300010"}, Failed.Take(2))
+        Assert.Equal("Ocurrió un problema por lo cual el book virtual no pudo actualizarse.", Failed.Last)
+        Assert.False(Clock.IsAlive)
+        Assert.True(m_Main.Visible)
+        PerformOption("AAB")
+        Application.DoEvents()
+        Assert.Single(m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC120013))
+        SQLDisconectedSchema.ExecuteNonQuery("exec sp_rename 'dbo.CuentasAnteriores', 'Cuentas'", config.SystemConnectionString, 999)
+        Assert.Equal({"ayudaF4x", "EP300010", "Book Actualizado correctamente."}, Run())
+        Assert.Equal({"K01"}, SqlHelper.ExecuteDatatable("select Clave from " & New CLS_Book().GetBook(New CLS_Book().GetId("Cuentas")).HeaderTableName, config.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r("Clave").ToString.Trim))
     End Sub
 
     ''' <summary>
@@ -1356,7 +1483,7 @@ Public Class EBookProgramTests
     ''' <summary>
     ''' J37: a procedure whose two parameters are typed cell by cell in xEBD130010's grid (where a click
     ''' in the new row adds a blank item under Mono) is made with those two; Ejecutar on XEBD140010 asks
-    ''' their values (xEBD190010) and runs it with them.
+    ''' their values (xEBD190010, issue 42: each prompt shown, clicked and typed into) and runs it with them.
     ''' </summary>
     <Fact>
     Public Sub ProceduresScreen_ProcedureWithTwoParametersTypedInItsGrid_RunsWithTheirValues()
@@ -1383,8 +1510,11 @@ Public Class EBookProgramTests
                            End Sub},
             {"xEBD190010", Sub(Run)
                                Activate(Run)
+                               ' Each prompt clicked and its value typed, as a user does.
                                For Each Filter As Control In Find(Run, "clientPanel").Controls
-                                   Find(Filter, "FilterValueTextEdit").Text = If(CStr(CallByName(Filter, "FieldName", CallType.Get)) = "@Cliente", "Acme", "12")
+                                   Dim Value As Control = Find(Filter, "FilterValueTextEdit")
+                                   Dim Typed As String = If(CStr(CallByName(Filter, "FieldName", CallType.Get)) = "@Cliente", "Acme", "12")
+                                   ClickOn(Value, New Drawing.Point(10, Value.Height \ 2), Function() Value.Text = Typed, Typed)
                                Next
                                CType(Find(Run, "ExecuteSimpleButton"), Button).PerformClick()
                            End Sub}}

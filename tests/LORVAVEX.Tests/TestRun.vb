@@ -160,18 +160,34 @@ Public Module XDisplay
         If Children <> IntPtr.Zero Then XFree(Children)
     End Sub
 
+    Private LastClick As Date
+
     ''' <summary>
-    ''' Clicks the mouse's first button at a point of a control, as a user does, and lets the windows handle it
-    ''' until Done says so (at most 5 seconds). The pointer goes back where it was: with no window manager the keys
-    ''' go to the window under it, and a later test's message box, in the middle of the screen, is answered by Enter.
+    ''' Clicks the mouse's first button at a point of a control, then types Typed (letters and digits), as a user does,
+    ''' and lets the windows handle them until Done says so (at most 5 seconds). The pointer goes back where it was: with
+    ''' no window manager the keys go to the window under it, and a later test's message box, in the middle of the screen, is answered by Enter.
+    ''' A click comes at least the double-click time after the one before, as a user's next click does (sooner, at the same
+    ''' point of another control, it is taken for a double click).
     ''' </summary>
-    Public Sub ClickOn(ByVal Target As Control, ByVal Where As Drawing.Point, ByVal Done As Func(Of Boolean))
+    Public Sub ClickOn(ByVal Target As Control, ByVal Where As Drawing.Point, ByVal Done As Func(Of Boolean), Optional ByVal Typed As String = "")
+        Do While Date.Now < LastClick.AddMilliseconds(SystemInformation.DoubleClickTime)
+            Application.DoEvents()
+        Loop
         Dim Display As IntPtr = XOpenDisplay(IntPtr.Zero)
         Dim Before As Drawing.Point = Cursor.Position
         Dim OnScreen As Drawing.Point = Target.PointToScreen(Where)
         XTestFakeMotionEvent(Display, -1, OnScreen.X, OnScreen.Y, IntPtr.Zero)
         XTestFakeButtonEvent(Display, 1, True, IntPtr.Zero)
         XTestFakeButtonEvent(Display, 1, False, IntPtr.Zero)
+        LastClick = Date.Now
+        Dim Shift As Byte = XKeysymToKeycode(Display, New IntPtr(&HFFE1))
+        For Each Key As Char In Typed
+            Dim Code As Byte = XKeysymToKeycode(Display, New IntPtr(AscW(Char.ToLower(Key))))
+            If Char.IsUpper(Key) Then XTestFakeKeyEvent(Display, Shift, True, IntPtr.Zero)
+            XTestFakeKeyEvent(Display, Code, True, IntPtr.Zero)
+            XTestFakeKeyEvent(Display, Code, False, IntPtr.Zero)
+            If Char.IsUpper(Key) Then XTestFakeKeyEvent(Display, Shift, False, IntPtr.Zero)
+        Next
         XFlush(Display)
         Dim Until As Date = Date.Now.AddSeconds(5)
         Do Until Done() OrElse Date.Now > Until

@@ -126,6 +126,9 @@ Public Class EP300010
             setLblMensajeOrg(ex.Message)
             ShowMessage("Error en la función EP300010.UpdateBookVirtual(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            If Not IsNothing(trdProgress) AndAlso trdProgress.IsAlive Then
+                trdProgress.Abort()
+            End If
             Cursor = Cursors.Default
             Me.Close()
         End Try

@@ -327,12 +327,12 @@ Public Class xEBD190010
                             aSession_Inc += 1
                         End With
                         ' The height is taken from the last control. With 4 controls of 26 px
-                        ' each, the form becomes 4*26+120 = 224 px tall.
+                        ' each, the panel becomes 4*26 = 104 px tall.
                         aControlHeigth = AddControl.Height
                     Next
 
                     'redimensiono el tamaño del formulario a la cantidad de filtros existentes
-                    Me.Size = New Drawing.Size(Me.Size.Width, (FilterCount() * aControlHeigth + 120))
+                    Me.Height += FilterCount() * aControlHeigth - clientPanel.Height
 
                     'Una vez cargado como todos los filtros, se procede a la ejecucion automatica del proceso
                     'siempre y cuando tengan ya todos los filtros valores por defecto

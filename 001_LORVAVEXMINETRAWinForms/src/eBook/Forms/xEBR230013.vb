@@ -215,8 +215,8 @@ Public Class xEBR230013
                             aheight = FilterControl.Height
                         Next
 
-                        ' For example, 5 rows of 30 px give 5 * 30 + 120 = 270 px.
-                        Me.Size = New Size(Me.Size.Width, FilterCount() * aheight + 120)
+                        ' The window grows by what the rows need beyond the panel: 5 rows of 35 px leave it 175 px.
+                        Me.Height += FilterCount() * aheight - ClientPanel.Height
                         ' If every row already has a value, the dialog closes with OK without
                         ' waiting for the user.
                         If AllFiltersChoosen() Then
