@@ -599,6 +599,7 @@ Namespace DevExpress.XtraEditors
 
     ' A value chosen from the rows of Properties.DataSource: EditValue is the row's ValueMember,
     ' the box shows its DisplayMember. Until the user or the code chooses, EditValue stays Nothing.
+    ' The drop-down shows a row per record with Properties.Columns, made from the source's fields when none is defined.
     Public Class LookUpEdit
         Inherits ComboBox
         Implements IStandInEdit
@@ -628,6 +629,7 @@ Namespace DevExpress.XtraEditors
 
         Private Sub Init(ByVal properties As RepositoryItemLookUpEdit)
             DropDownStyle = ComboBoxStyle.DropDownList
+            DrawMode = DrawMode.OwnerDrawFixed
             m_Properties = properties
             AddHandler m_Properties.PropertiesChanged, Sub(s, e) ApplyProperties()
             m_Properties.HookControl(Me)
@@ -858,6 +860,26 @@ Namespace DevExpress.XtraEditors
         Protected Overrides Sub OnDropDown(e As EventArgs)
             MyBase.OnDropDown(e)
             If m_Properties.ReadOnly Then BeginInvoke(New Action(Sub() DroppedDown = False))
+        End Sub
+
+        ' The box draws the row's DisplayMember; the drop-down its columns, each in a share of the row as wide as the column.
+        Protected Overrides Sub OnDrawItem(e As DrawItemEventArgs)
+            e.DrawBackground()
+            If e.Index >= 0 AndAlso e.Index < Items.Count Then
+                If (e.State And DrawItemState.ComboBoxEdit) = 0 AndAlso m_Properties.Columns.Count = 0 Then m_Properties.PopulateColumns()
+                Dim columns = m_Properties.Columns.Where(Function(c) c.Visible).ToList()
+                If (e.State And DrawItemState.ComboBoxEdit) <> 0 OrElse columns.Count = 0 Then
+                    TextRenderer.DrawText(e.Graphics, GetItemText(Items(e.Index)), e.Font, e.Bounds, e.ForeColor, TextFormatFlags.VerticalCenter)
+                Else
+                    Dim x = e.Bounds.X, total = Math.Max(1, columns.Sum(Function(c) c.Width))
+                    For Each c In columns
+                        Dim w = e.Bounds.Width * c.Width \ total
+                        TextRenderer.DrawText(e.Graphics, Convert.ToString(RepositoryItemLookUpEditBase.GetMember(Items(e.Index), c.FieldName)), e.Font, New Rectangle(x, e.Bounds.Y, w, e.Bounds.Height), e.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
+                        x += w
+                    Next
+                End If
+            End If
+            MyBase.OnDrawItem(e)
         End Sub
 
         ' Keys: read-only takes none; Delete asks the editor's Delete button, if it has one.

@@ -1,7 +1,8 @@
 ' Stand-in for DevExpress (DevExpress.XtraScheduler and its .UI, .Drawing parts), see README.
 ' A plain stand-in: the storage makes its appointments from the rows of Appointments.DataSource (by the
 ' mappings), and the scheduler lists them (start, end, subject) so that its forms open and the code runs; an
-' appointment added to a bound storage gets its row there. The bar controller's new-appointment item asks the
+' appointment added to a bound storage gets its row there, and one changed (its EndUpdate) goes through the
+' storage's change into its row. The bar controller's new-appointment item asks the
 ' scheduler's EditAppointmentFormShowing for a new one on the selected time and resource.
 ' The calendar views, drawing and the product's appointment forms are not made.
 Imports System.ComponentModel
@@ -198,6 +199,7 @@ Namespace DevExpress.XtraScheduler
         Public ReadOnly Property Reminder As New Reminder
         Public Property CustomFields As New CustomFieldCollection
         Friend Property Row As Object
+        Friend Property Storage As AppointmentStorage
 
         Public Property Duration As TimeSpan
             Get
@@ -231,7 +233,9 @@ Namespace DevExpress.XtraScheduler
         Public Sub BeginUpdate()
         End Sub
 
+        ' An appointment of a storage goes through the storage's change (its AppointmentChanging, AppointmentsChanged).
         Public Sub EndUpdate()
+            If Storage IsNot Nothing AndAlso Storage.Items.Contains(Me) Then Storage.Owner?.ChangeAppointment(Me)
         End Sub
 
         Public Sub CancelUpdate()
@@ -488,7 +492,7 @@ Namespace DevExpress.XtraScheduler
         Friend Sub Reload()
             m_Items = New List(Of Appointment)
             For Each r In Rows()
-                Dim a As New Appointment With {.Row = r}
+                Dim a As New Appointment With {.Row = r, .Storage = Me}
                 a.Id = Read(r, Mappings.AppointmentId)
                 a.Subject = Convert.ToString(Read(r, Mappings.Subject))
                 a.Description = Convert.ToString(Read(r, Mappings.Description))
@@ -514,6 +518,7 @@ Namespace DevExpress.XtraScheduler
         End Function
 
         Public Sub Add(ByVal appointment As Appointment)
+            appointment.Storage = Me
             Items.Add(appointment)
             Owner?.OnAppointmentsInserted(appointment)
         End Sub
@@ -526,6 +531,13 @@ Namespace DevExpress.XtraScheduler
         Friend Sub AddRow(ByVal a As Appointment)
             Dim list = TryCast(Rows(), IBindingList)
             If list Is Nothing OrElse Not list.AllowNew Then Return
+            Dim row = list.AddNew()
+            WriteRow(a, row)
+            a.Row = row
+        End Sub
+
+        ' The appointment's mapped members into its data row.
+        Friend Sub WriteRow(ByVal a As Appointment, ByVal row As Object)
             Dim reminder = If(a.HasReminder, New XElement("Reminders", New XElement("Reminder", New XAttribute("AlertTime", a.Start - a.Reminder.TimeBeforeStart))).ToString(), Nothing)
             Dim values As New List(Of KeyValuePair(Of String, Object)) From {
                 New KeyValuePair(Of String, Object)(Mappings.AppointmentId, a.Id), New KeyValuePair(Of String, Object)(Mappings.Start, a.Start),
@@ -536,12 +548,10 @@ Namespace DevExpress.XtraScheduler
                 New KeyValuePair(Of String, Object)(Mappings.ResourceId, If(TypeOf a.ResourceId Is EmptyResourceId, Nothing, a.ResourceId)),
                 New KeyValuePair(Of String, Object)(Mappings.PercentComplete, a.PercentComplete), New KeyValuePair(Of String, Object)(Mappings.ReminderInfo, reminder)}
             values.AddRange(CustomFieldMappings.Select(Function(m) New KeyValuePair(Of String, Object)(m.Member, a.CustomFields(m.Name))))
-            Dim row = list.AddNew()
             For Each v In values.Where(Function(x) Not String.IsNullOrEmpty(x.Key))
                 TypeDescriptor.GetProperties(row).Find(v.Key, True)?.SetValue(row, If(v.Value, If(TypeOf row Is DataRowView, DBNull.Value, Nothing)))
             Next
             TryCast(row, IEditableObject)?.EndEdit()
-            a.Row = row
         End Sub
 
         Public Function IsNewAppointment(ByVal appointment As Appointment) As Boolean
@@ -662,12 +672,18 @@ Namespace DevExpress.XtraScheduler
             RaiseEvent DataChanged(Me, EventArgs.Empty)
         End Sub
 
-        ' False when a handler of AppointmentChanging refuses the change.
+        ' False when a handler of AppointmentChanging refuses the change: the appointments are made again from their rows.
+        ' Else the change goes into the appointment's row.
         Public Function ChangeAppointment(ByVal a As Appointment) As Boolean
             Dim c As New PersistentObjectCancelEventArgs(a)
             RaiseEvent AppointmentChanging(Me, c)
-            If c.Cancel Then Return False
+            If c.Cancel Then
+                OnDataChanged()
+                Return False
+            End If
+            If a.Row IsNot Nothing Then Appointments.WriteRow(a, a.Row)
             RaiseEvent AppointmentsChanged(Me, New PersistentObjectsEventArgs(New List(Of Appointment) From {a}))
+            RaiseEvent DataChanged(Me, EventArgs.Empty)
             Return True
         End Function
 
@@ -1387,10 +1403,22 @@ Namespace DevExpress.XtraScheduler.UI
         End Sub
     End Class
 
+    ' The storage's resources, each by its caption; ResourceId is the id of the one shown.
     Public Class AppointmentResourceEdit
-        Inherits DevExpress.XtraEditors.ComboBoxEdit
-        Public Property Storage As DevExpress.XtraScheduler.SchedulerStorageBase
+        Inherits StorageItemsEdit
+
+        Public Sub New()
+            MyBase.New(Function(a) a.Owner.Resources.Items.Select(Function(r) New DevExpress.XtraEditors.Controls.ImageComboBoxItem(r.Caption, r.Id)))
+        End Sub
+
         Public Property ResourceId As Object
+            Get
+                Return EditValue
+            End Get
+            Set(value As Object)
+                EditValue = value
+            End Set
+        End Property
     End Class
 
     Public Class RepositoryItemDuration

@@ -121,10 +121,24 @@ Public Class EBookProgramTests
         End Using
     End Sub
 
-    ''' <summary>J32: code ABG opens the task-list configuration (not the parameter builder of a button).</summary>
+    ''' <summary>
+    ''' J32: code ABG opens the task-list configuration (not the parameter builder of a button). Issue 41: a new
+    ''' item's type is picked with the mouse in its list, whose rows show the types' fields; EXE shows the parameters field.
+    ''' </summary>
     <Fact>
-    Public Sub TaskListCode_OpensTheTaskListConfiguration()
-        Assert.IsType(Of MINETRA.WinForms.eBook.xEBC770010)(Perform("ABG"))
+    Public Sub TaskListCode_OpensTheTaskListConfiguration_WhereAnItemsTypeIsPickedFromItsList()
+        SignInOnTheOwnProject()
+        ' As large as eBOOK's window, so that the screen is seen whole there.
+        m_Main.Size = New Drawing.Size(1000, 760)
+        Dim Screen = Assert.IsType(Of MINETRA.WinForms.eBook.xEBC770010)(Perform("ABG"))
+        CType(Find(Screen, "AddTaskSimpleButton"), Button).PerformClick()
+        Dim Types = CType(Find(Screen, "ItemTypeLookUpEdit"), DevExpress.XtraEditors.LookUpEdit)
+        Dim Table = CType(Types.Properties.DataSource, DataTable)
+        Dim Exe = Table.Select("TIPO02 = 'EXE'").Single
+        PickRow(Types, Table.Rows.IndexOf(Exe))
+        Assert.Equal({"ID", "TIPO02", "RUTA02", "ICON02"}, Types.Properties.Columns.Select(Function(c) c.FieldName))
+        Assert.Equal(Exe("ID"), Types.EditValue)
+        Assert.Equal(DevExpress.XtraLayout.Utils.LayoutVisibility.Always, MainWindowTests.Member(Of DevExpress.XtraLayout.LayoutControlItem)(Screen, "ExeParametersLayoutControlItem").Visibility)
     End Sub
 
     ''' <summary>D. Configuración SQL Triggers: code CDD opens the trigger configuration, whose Load shows no error.</summary>
@@ -982,9 +996,18 @@ Public Class EBookProgramTests
         Return CType(GetType(DevExpress.XtraBars.BarEditItem).GetField("m_Editors", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Item), List(Of Control)).OfType(Of DevExpress.XtraEditors.PopupContainerEdit).First
     End Function
 
+    ''' <summary>An agenda picked on XAGENDA as a user does: a click on the ribbon picker's drop-down button, then on the agenda.</summary>
+    Private Shared Sub PickAgenda(ByVal Agenda As Form, ByVal Name As String)
+        Dim Agendas = MainWindowTests.Member(Of CheckedListBox)(Agenda, "ResourcesCheckedListBoxControl")
+        ClickOn(AgendaPicker(Agenda).Controls.OfType(Of Button).Single, New Drawing.Point(5, 5), Function() Agendas.Visible)
+        Dim Item = Agendas.GetItemRectangle(Agendas.Items.Cast(Of Object).Select(Function(i) i.ToString).ToList.IndexOf(Name))
+        ClickOn(Agendas, New Drawing.Point(Item.X + 30, Item.Y + Item.Height \ 2), Function() Not Agendas.Visible)
+    End Sub
+
     ''' <summary>
     ''' The ribbon item "Nueva actividad" of XAGENDA (xSCC130011) opens the screen's activity dialog
-    ''' (xSCC140012) for a new activity on the ticked agenda, at the selected time (today, the start of the work time).
+    ''' (xSCC140012) for a new activity on the ticked agenda, at the selected time (today, the start of the work time),
+    ''' whose Agenda box shows that agenda.
     ''' </summary>
     <Fact>
     Public Sub ActivityAgenda_NewActivityItem_OpensTheActivityDialogOnTheTickedAgenda()
@@ -993,10 +1016,11 @@ Public Class EBookProgramTests
         Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
             {"xSCC130011", Sub(Agenda) MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Agenda, "NewAppointmentItem1").PerformClick()},
             {"xSCC140012", Sub(Dialog) Shown.AddRange({CType(Find(Dialog, "AppointmentResourceEdit1"), DevExpress.XtraScheduler.UI.AppointmentResourceEdit).ResourceId,
-                                                       CType(Find(Dialog, "StartDateEdit"), DevExpress.XtraEditors.DateEdit).DateTime, CType(Find(Dialog, "StartTimeEdit"), DevExpress.XtraEditors.TimeEdit).Time.TimeOfDay})}}
+                                                       CType(Find(Dialog, "StartDateEdit"), DevExpress.XtraEditors.DateEdit).DateTime, CType(Find(Dialog, "StartTimeEdit"), DevExpress.XtraEditors.TimeEdit).Time.TimeOfDay,
+                                                       Find(Dialog, "AppointmentResourceEdit1").Text})}}
         Assert.Equal({"xSCC130011", "xSCC140012"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("XAGENDA"), Answers))
         Dim SystemAgenda = SqlHelper.ExecuteScalar("SELECT NUM_DOC FROM " & New CLS_Book().GetBook(New CLS_Book().GetId("iScheduleConfig")).HeaderTableName & " WHERE Code = 'iAgendaSistema'", [GLOBAL].CONFIG.SystemConnectionString)
-        Assert.Equal({CInt(SystemAgenda), CObj(Date.Today), TimeSpan.FromHours(6)}, {CInt(Shown(0)), Shown(1), Shown(2)})
+        Assert.Equal({CInt(SystemAgenda), CObj(Date.Today), TimeSpan.FromHours(6), "Agenda del Sistema"}, {CInt(Shown(0)), Shown(1), Shown(2), Shown(3)})
     End Sub
 
     ''' <summary>
@@ -1015,22 +1039,14 @@ Public Class EBookProgramTests
         Dim Shown As New List(Of String)
         Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
             {"xSCC130011", Sub(Agenda)
-                               Dim Agendas = CType(Find(Agenda, "ResourcesCheckedListBoxControl"), CheckedListBox)
                                Dim Listed = Find(Agenda, "ScheduleSchedulerControl").Controls.OfType(Of ListBox).Single
-                               Dim Drop = AgendaPicker(Agenda).Controls.OfType(Of Button).Single
-                               ' The agenda picked as a user does: a click on the picker's drop-down button, then on the agenda.
-                               Dim Pick = Sub(Name As String)
-                                              ClickOn(Drop, New Drawing.Point(5, 5), Function() Agendas.Visible)
-                                              Dim Item = Agendas.GetItemRectangle(Agendas.Items.Cast(Of Object).Select(Function(i) i.ToString).ToList.IndexOf(Name))
-                                              ClickOn(Agendas, New Drawing.Point(Item.X + 30, Item.Y + Item.Height \ 2), Function() Not Agendas.Visible)
-                                          End Sub
                                Dim Show = Sub() Shown.Add(String.Join(",", Listed.Items.Cast(Of DevExpress.XtraScheduler.Appointment).Select(Function(a) a.Subject)))
                                For Each Name As String In {"Agenda de SOPORTE", "Agenda de COMPRAS"}
-                                   Pick(Name)
+                                   PickAgenda(Agenda, Name)
                                    MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Agenda, "NewAppointmentItem1").PerformClick()
                                    Show()
                                Next
-                               Pick("Agenda de SOPORTE")
+                               PickAgenda(Agenda, "Agenda de SOPORTE")
                                Show()
                            End Sub},
             {"xSCC140012", Sub(Dialog)
@@ -1054,6 +1070,55 @@ Public Class EBookProgramTests
         Dim Stored = SqlHelper.ExecuteDatatable("SELECT ScheduleConfigCode, Comentario, TipoActividad FROM " & New CLS_Book().GetBook(BookId).HeaderTableName & " WHERE NUM_DOC > 0 ORDER BY NUM_DOC", [GLOBAL].CONFIG.SystemConnectionString)
         Assert.Equal({"SOPORTE:Llamar a soporte:Visita", "COMPRAS:Pedir a compras:Visita"}, Stored.Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", r.ItemArray)))
         Assert.Equal({"Llamar a soporte", "Pedir a compras", "Llamar a soporte"}, Shown)
+    End Sub
+
+    ''' <summary>
+    ''' Issue 41: on XAGENDA, the activity of each of two agendas is double-clicked; its dialog's Agenda box shows
+    ''' that agenda, and Guardar saves a new subject and time, which Agenda_Sistema holds and XAGENDA opened again shows.
+    ''' </summary>
+    <Fact>
+    Public Sub ActivityAgenda_ActivitiesEditedOnTwoAgendas_AreStoredAndShownWhenReopened()
+        SignInOnANewProject("AgendaEdit")
+        Dim BookId As Integer = New CLS_Book().GetId("Agenda_Sistema")
+        Dim Start As Date = Date.Today.AddDays(1).AddHours(9)
+        Dim Names = {"Agenda de OBRAS", "Agenda de CAJA"}
+        For Each Code As String In {"OBRAS", "CAJA"}
+            Dim Config As New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo With {.Code = Code, .Name = "Agenda de " & Code, .BookId = BookId, .EsAvanzada = "N"}
+            Call New CLS_ScheduleConfigBAL().Save(Config)
+            Call New CLS_ScheduleAppointment With {.ScheduleConfigInfo = Config}.SaveAppointment(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleAppointmentInfo With {
+                .Comment = "Visitar " & Code, .ActivityTypeName = "Visita", .AssignedUser = "ANA", .HighPriority = "False", .StartDate = Start, .EstimatedDate = Start.AddHours(1)})
+        Next
+        Dim Boxes As New List(Of String)
+        Dim Shown As New List(Of String)
+        Dim Listed = Function(Agenda As Form) Find(Agenda, "ScheduleSchedulerControl").Controls.OfType(Of ListBox).Single
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xSCC130011", Sub(Agenda)
+                               For Each Name As String In Names
+                                   PickAgenda(Agenda, Name)
+                                   Dim Row = Listed(Agenda).GetItemRectangle(0)
+                                   ClickOn(Listed(Agenda), New Drawing.Point(Row.X + 20, Row.Y + Row.Height \ 2), Function() Boxes.Count = Array.IndexOf(Names, Name) + 1, Twice:=True)
+                               Next
+                           End Sub},
+            {"xSCC140012", Sub(Dialog)
+                               Boxes.Add(Find(Dialog, "AppointmentResourceEdit1").Text)
+                               Find(Dialog, "SubjectTextEdit").Text = "Revisar " & Boxes.Count
+                               CType(Find(Dialog, "StartTimeEdit"), DevExpress.XtraEditors.TimeEdit).Time = Start.AddHours(Boxes.Count)
+                               CType(Find(Dialog, "EndTimeEdit"), DevExpress.XtraEditors.TimeEdit).Time = Start.AddHours(Boxes.Count + 1)
+                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Dialog, "SaveBarButtonItem").PerformClick()
+                           End Sub}}
+        Assert.Equal({"xSCC130011", "xSCC140012", "xSCC140012"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("XAGENDA"), Answers))
+        Assert.Equal(Names, Boxes)
+        Dim Stored = SqlHelper.ExecuteDatatable("SELECT ScheduleConfigCode, Comentario, FechaInicio, FechaEstimada FROM " & New CLS_Book().GetBook(BookId).HeaderTableName & " WHERE NUM_DOC > 0 ORDER BY NUM_DOC", [GLOBAL].CONFIG.SystemConnectionString)
+        Assert.Equal({$"OBRAS|Revisar 1|{Start.AddHours(1)}|{Start.AddHours(2)}", $"CAJA|Revisar 2|{Start.AddHours(2)}|{Start.AddHours(3)}"}, Stored.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
+        Answers = New Dictionary(Of String, Action(Of Form)) From {
+            {"xSCC130011", Sub(Agenda)
+                               For Each Name As String In Names
+                                   PickAgenda(Agenda, Name)
+                                   Shown.AddRange(Listed(Agenda).Items.Cast(Of DevExpress.XtraScheduler.Appointment).Select(Function(a) $"{a.Subject} {a.Start:HH:mm}-{a.End:HH:mm}"))
+                               Next
+                           End Sub}}
+        Assert.Equal({"xSCC130011"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("XAGENDA"), Answers))
+        Assert.Equal({"Revisar 1 10:00-11:00", "Revisar 2 11:00-12:00"}, Shown)
     End Sub
 
     ''' <summary>

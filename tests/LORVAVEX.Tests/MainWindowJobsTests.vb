@@ -88,6 +88,59 @@ Public Class MainWindowJobsTests
     End Sub
 
     ''' <summary>
+    ''' Issue 41: F12's menu configuration (xESC100013 → Agregar → xESC200011) makes a folder, then an EXE and a WEB
+    ''' option inside it, each type picked with the mouse in the "Acción a Realizar" list, whose rows show the option
+    ''' types' fields; Guardar without a key says so. The tree shows them, stored with their types.
+    ''' </summary>
+    <Fact>
+    Public Sub MainWindow_MenuConfiguration_OptionTypesPickedFromTheirList_AreSaved()
+        SharedProjectWithUser()
+        Dim Options As New Queue(Of String())({New String() {"Herramientas", "HERR", ""}, New String() {"Calculadora", "CALC", "EXE"}, New String() {"Portal", "", "WEB"}})
+        Dim Columns As New List(Of String)
+        Dim Shown As New List(Of String)
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xESC100013", Sub(Screen)
+                               Dim Tree = CType(Find(Screen, "treeMenu"), TreeView)
+                               Dim Folder = Function() Tree.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Herramientas")
+                               Tree.SelectedNode = Tree.Nodes(0)
+                               For Each Made As String In {"folder", "EXE", "WEB"}
+                                   MainWindowTests.Member(Of BarItem)(Screen, "AddElementBarButtonItem").PerformClick()
+                                   Tree.SelectedNode = Folder()
+                               Next
+                               Shown.AddRange(Folder().Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                           End Sub},
+            {"xESC200011", Sub(Dialog)
+                               Dim Made = Options.Dequeue()
+                               Find(Dialog, "PromptTextEdit").Text = Made(0)
+                               Find(Dialog, "ClaveTextEdit").Text = Made(1)
+                               CType(Find(Dialog, "IsFolderCheckEdit"), CheckBox).Checked = Made(2) = ""
+                               If Made(2) <> "" Then
+                                   Dim Types = CType(Find(Dialog, "OptionTypeLookUpEdit"), DevExpress.XtraEditors.LookUpEdit)
+                                   Dim Table = CType(Types.Properties.DataSource, DataTable)
+                                   PickRow(Types, Table.Rows.IndexOf(Table.Select("TIPO02 = '" & Made(2) & "'").Single))
+                                   Columns.Add(String.Join(",", Types.Properties.Columns.Select(Function(c) c.FieldName)))
+                                   Find(Dialog, "NameButtonEdit").Text = If(Made(2) = "EXE", GetType(MainWindowJobsTests).Assembly.Location, "http://127.0.0.1/portal")
+                               End If
+                               Dim Save = MainWindowTests.Member(Of BarItem)(Dialog, "SaveBarButtonItem")
+                               Save.PerformClick()
+                               If Made(1) = "" Then
+                                   Find(Dialog, "ClaveTextEdit").Text = "PORTAL"
+                                   Save.PerformClick()
+                               End If
+                           End Sub}}
+        Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
+        MainProgramTests.OpenMainWindow(Main)
+        Using Main
+            [GLOBAL].gUsuario.Nivel = 1
+            Assert.Equal({"xESC100013", "xESC200011", "Elemento de menu grabado correctamente", "No ha especificado la clave de esta opción."}, MainProgramTests.Press(Main, Keys.F12, Answers))
+        End Using
+        Assert.Equal({"ID,TIPO02,RUTA02,ICON02", "ID,TIPO02,RUTA02,ICON02"}, Columns)
+        Assert.Equal({"Calculadora", "Portal"}, Shown)
+        Dim OptionTypes As New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_OptionType
+        Assert.Equal({OptionTypes.GetId("EXE"), OptionTypes.GetId("WEB")}, {"CALC", "PORTAL"}.Select(Function(Key) New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MENU_FILE().FindBy(New MINETRA.CoreFoundation.Welravia.EntityObjects.CLS_MenuOptionInfo With {.Clave = Key}, False).Single.ItemType))
+    End Sub
+
+    ''' <summary>
     ''' J13: the tool bar's mail, Nuevo: two recipients picked in the F4 help, a subject and a body typed
     ''' in, saved; the message then shows in the inbox of each recipient.
     ''' </summary>

@@ -87,6 +87,15 @@ Public Module Screens
     End Function
 
     ''' <summary>
+    ''' Picks a row of a lookup with the mouse, as a user does: a click opens its list, a click on the row (the list opens
+    ''' below the box, a row per record) picks it.
+    ''' </summary>
+    Public Sub PickRow(ByVal Lookup As ComboBox, ByVal Index As Integer)
+        ClickOn(Lookup, New Drawing.Point(Lookup.Width \ 2, Lookup.Height \ 2), Function() Lookup.DroppedDown)
+        ClickOn(Lookup, New Drawing.Point(Lookup.Width \ 2, Lookup.PreferredHeight + 1 + Lookup.ItemHeight * Index + Lookup.ItemHeight \ 2), Function() Not Lookup.DroppedDown)
+    End Sub
+
+    ''' <summary>
     ''' Drops the named databases of the settings' server (those left by an earlier run); with Create, makes them again, empty.
     ''' </summary>
     Public Sub ResetDatabases(ByVal Config As LORVAVEX.EVRERA.BusinessLayer.CLS_Config99, ByVal Create As Boolean, ByVal ParamArray Names As String())
@@ -161,17 +170,19 @@ Public Module XDisplay
     End Sub
 
     ''' <summary>
-    ''' Clicks the mouse's first button at a point of a control, as a user does, and lets the windows handle it
+    ''' Clicks the mouse's first button (Twice: double-clicks it) at a point of a control, as a user does, and lets the windows handle it
     ''' until Done says so (at most 5 seconds). The pointer goes back where it was: with no window manager the keys
     ''' go to the window under it, and a later test's message box, in the middle of the screen, is answered by Enter.
     ''' </summary>
-    Public Sub ClickOn(ByVal Target As Control, ByVal Where As Drawing.Point, ByVal Done As Func(Of Boolean))
+    Public Sub ClickOn(ByVal Target As Control, ByVal Where As Drawing.Point, ByVal Done As Func(Of Boolean), Optional ByVal Twice As Boolean = False)
         Dim Display As IntPtr = XOpenDisplay(IntPtr.Zero)
         Dim Before As Drawing.Point = Cursor.Position
         Dim OnScreen As Drawing.Point = Target.PointToScreen(Where)
         XTestFakeMotionEvent(Display, -1, OnScreen.X, OnScreen.Y, IntPtr.Zero)
-        XTestFakeButtonEvent(Display, 1, True, IntPtr.Zero)
-        XTestFakeButtonEvent(Display, 1, False, IntPtr.Zero)
+        For Click As Integer = 0 To If(Twice, 1, 0)
+            XTestFakeButtonEvent(Display, 1, True, IntPtr.Zero)
+            XTestFakeButtonEvent(Display, 1, False, IntPtr.Zero)
+        Next
         XFlush(Display)
         Dim Until As Date = Date.Now.AddSeconds(5)
         Do Until Done() OrElse Date.Now > Until
