@@ -87,6 +87,15 @@ Public Module Screens
     End Function
 
     ''' <summary>
+    ''' Picks a row of a lookup or list with the mouse, as a user does: a click on its arrow opens its list, a click on the
+    ''' row (the list opens below the box, a row per record) picks it.
+    ''' </summary>
+    Public Sub PickRow(ByVal Lookup As ComboBox, ByVal Index As Integer)
+        ClickOn(Lookup, New Drawing.Point(Lookup.Width - 8, Lookup.Height \ 2), Function() Lookup.DroppedDown)
+        ClickOn(Lookup, New Drawing.Point(Lookup.Width \ 2, Lookup.PreferredHeight + 1 + Lookup.ItemHeight * Index + Lookup.ItemHeight \ 2), Function() Not Lookup.DroppedDown)
+    End Sub
+
+    ''' <summary>
     ''' Drops the named databases of the settings' server (those left by an earlier run); with Create, makes them again, empty.
     ''' </summary>
     Public Sub ResetDatabases(ByVal Config As LORVAVEX.EVRERA.BusinessLayer.CLS_Config99, ByVal Create As Boolean, ByVal ParamArray Names As String())
@@ -163,13 +172,13 @@ Public Module XDisplay
     Private LastClick As Date
 
     ''' <summary>
-    ''' Clicks the mouse's first button at a point of a control, then types Typed (letters and digits), as a user does,
-    ''' and lets the windows handle them until Done says so (at most 5 seconds). The pointer goes back where it was: with
+    ''' Clicks the mouse's first button (Twice: double-clicks it) at a point of a control, then types Typed (letters and digits),
+    ''' as a user does, and lets the windows handle them until Done says so (at most 5 seconds). The pointer goes back where it was: with
     ''' no window manager the keys go to the window under it, and a later test's message box, in the middle of the screen, is answered by Enter.
     ''' A click comes at least the double-click time after the one before, as a user's next click does (sooner, at the same
     ''' point of another control, it is taken for a double click).
     ''' </summary>
-    Public Sub ClickOn(ByVal Target As Control, ByVal Where As Drawing.Point, ByVal Done As Func(Of Boolean), Optional ByVal Typed As String = "")
+    Public Sub ClickOn(ByVal Target As Control, ByVal Where As Drawing.Point, ByVal Done As Func(Of Boolean), Optional ByVal Typed As String = "", Optional ByVal Twice As Boolean = False)
         Do While Date.Now < LastClick.AddMilliseconds(SystemInformation.DoubleClickTime)
             Application.DoEvents()
         Loop
@@ -177,8 +186,10 @@ Public Module XDisplay
         Dim Before As Drawing.Point = Cursor.Position
         Dim OnScreen As Drawing.Point = Target.PointToScreen(Where)
         XTestFakeMotionEvent(Display, -1, OnScreen.X, OnScreen.Y, IntPtr.Zero)
-        XTestFakeButtonEvent(Display, 1, True, IntPtr.Zero)
-        XTestFakeButtonEvent(Display, 1, False, IntPtr.Zero)
+        For Click As Integer = 0 To If(Twice, 1, 0)
+            XTestFakeButtonEvent(Display, 1, True, IntPtr.Zero)
+            XTestFakeButtonEvent(Display, 1, False, IntPtr.Zero)
+        Next
         LastClick = Date.Now
         Dim Shift As Byte = XKeysymToKeycode(Display, New IntPtr(&HFFE1))
         For Each Key As Char In Typed
