@@ -857,7 +857,9 @@ Namespace DevExpress.XtraEditors
             m_Properties.RaiseEditValueChanged(Me, EventArgs.Empty)
         End Sub
 
+        ' A list opened with no columns defined takes the source's fields, as DevExpress does.
         Protected Overrides Sub OnDropDown(e As EventArgs)
+            If m_Properties.Columns.Count = 0 Then m_Properties.PopulateColumns()
             MyBase.OnDropDown(e)
             If m_Properties.ReadOnly Then BeginInvoke(New Action(Sub() DroppedDown = False))
         End Sub
@@ -866,7 +868,6 @@ Namespace DevExpress.XtraEditors
         Protected Overrides Sub OnDrawItem(e As DrawItemEventArgs)
             e.DrawBackground()
             If e.Index >= 0 AndAlso e.Index < Items.Count Then
-                If (e.State And DrawItemState.ComboBoxEdit) = 0 AndAlso m_Properties.Columns.Count = 0 Then m_Properties.PopulateColumns()
                 Dim columns = m_Properties.Columns.Where(Function(c) c.Visible).ToList()
                 If (e.State And DrawItemState.ComboBoxEdit) <> 0 OrElse columns.Count = 0 Then
                     TextRenderer.DrawText(e.Graphics, GetItemText(Items(e.Index)), e.Font, e.Bounds, e.ForeColor, TextFormatFlags.VerticalCenter)

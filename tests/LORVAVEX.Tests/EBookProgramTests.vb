@@ -745,28 +745,12 @@ Public Class EBookProgramTests
 
         PerformOption("ABAD")
         Dim Update As MINETRA.WinForms.eBook.EC300013 = m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.EC300013).Single
-        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
-            {"ayudaF4x", Sub(Help) Pick(Help)},
-            {"EP300010", Sub(Progress)
-                             Activate(Progress)
-                             Dim Worker = CType(GetType(MINETRA.WinForms.eBook.EP300010).GetField("trdProcess", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Progress), Threading.Thread)
-                             Dim Until As Date = Now.AddMinutes(1)
-                             While Worker.IsAlive AndAlso Now < Until
-                                 Application.DoEvents()
-                             End While
-                         End Sub}}
         Dim Rows As New List(Of String)
         ' Between the Clientes book's updates its source changes: a row added and one changed, then one removed.
         Dim Changes As New Queue(Of String)({"insert into dbo.Clientes values ('C03', 30); update dbo.Clientes set Saldo = 15 where Clave = 'C01'", "delete from dbo.Clientes where Clave = 'C02'"})
         Dim Clientes As New List(Of String)
         For Each Name As String In {"Clientes", "Ventas", "Clientes", "Clientes"}
-            ' The book's name typed, then F4: the help lists the virtual books of that name.
-            Dim Field As Control = Find(Update, "txtBook")
-            Field.Text = Name
-            Assert.Equal({"ayudaF4x", "EP300010", "Book Actualizado correctamente."}, MainProgramTests.ScreensOpenedBy(m_Main, Sub()
-                                                                                                                           GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Field, {New KeyEventArgs(Keys.F4)})
-                                                                                                                           CType(Find(Update, "btnActualizar"), Button).PerformClick()
-                                                                                                                       End Sub, Answers))
+            Assert.Equal({"ayudaF4x", "EP300010", "Book Actualizado correctamente."}, UpdateVirtualBook(Update, Name))
             Dim Table As String = New CLS_Book().GetBook(New CLS_Book().GetId(Name)).HeaderTableName
             Dim Book = SqlHelper.ExecuteDatatable("select * from " & Table, config.SystemConnectionString).Rows.Cast(Of DataRow)
             Rows.AddRange(Book.Select(Function(r) r(If(Name = "Clientes", "Clave", "Folio")).ToString.Trim))
@@ -782,6 +766,33 @@ Public Class EBookProgramTests
         Assert.Superset(New HashSet(Of String) From {"C01", "C02", "V01", "V02"}, New HashSet(Of String)(Rows))
         Assert.Equal({"C01=10,C02=20", "C01=15,C02=20,C03=30", "C01=15,C03=30"}, Clientes)
     End Sub
+
+    ''' <summary>
+    ''' On ABAD's screen (EC300013) the book's name typed, then F4 (the help lists the virtual books of that name, the
+    ''' first is picked) and Actualizar; its progress window (EP300010) is waited for until its update and its clock end.
+    ''' Gives the screens and messages opened, and Clock, the progress window's clock thread.
+    ''' </summary>
+    Private Function UpdateVirtualBook(ByVal Update As Form, ByVal Name As String, Optional ByRef Clock As Threading.Thread = Nothing) As List(Of String)
+        Dim Progress As Threading.Thread = Nothing
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"ayudaF4x", Sub(Help) Pick(Help)},
+            {"EP300010", Sub(Window)
+                             Activate(Window)
+                             Dim Thread = Function(Member As String) CType(GetType(MINETRA.WinForms.eBook.EP300010).GetField(Member, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Window), Threading.Thread)
+                             Progress = Thread("trdProgress")
+                             Dim Until As Date = Now.AddMinutes(1)
+                             While (Thread("trdProcess").IsAlive OrElse Progress.IsAlive) AndAlso Now < Until
+                                 Application.DoEvents()
+                             End While
+                         End Sub}}
+        Dim Field As Control = Find(Update, "txtBook")
+        Field.Text = Name
+        UpdateVirtualBook = MainProgramTests.ScreensOpenedBy(m_Main, Sub()
+                                                                         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Field, {New KeyEventArgs(Keys.F4)})
+                                                                         CType(Find(Update, "btnActualizar"), Button).PerformClick()
+                                                                     End Sub, Answers)
+        Clock = Progress
+    End Function
 
     ''' <summary>
     ''' Issue 42 (2): ABAD on a SQL Server virtual book whose source table was renamed says that the book could not
@@ -800,26 +811,9 @@ Public Class EBookProgramTests
         PerformOption("ABAD")
         Dim Update As MINETRA.WinForms.eBook.EC300013 = m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.EC300013).Single
         Dim Clock As Threading.Thread = Nothing
-        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
-            {"ayudaF4x", Sub(Help) Pick(Help)},
-            {"EP300010", Sub(Progress)
-                             Activate(Progress)
-                             Dim Thread = Function(Name As String) CType(GetType(MINETRA.WinForms.eBook.EP300010).GetField(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Progress), Threading.Thread)
-                             Clock = Thread("trdProgress")
-                             Dim Until As Date = Now.AddMinutes(1)
-                             While (Thread("trdProcess").IsAlive OrElse Clock.IsAlive) AndAlso Now < Until
-                                 Application.DoEvents()
-                             End While
-                         End Sub}}
-        Dim Run = Function() MainProgramTests.ScreensOpenedBy(m_Main, Sub()
-                                                                        Dim Field As Control = Find(Update, "txtBook")
-                                                                        Field.Text = "Cuentas"
-                                                                        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Field, {New KeyEventArgs(Keys.F4)})
-                                                                        CType(Find(Update, "btnActualizar"), Button).PerformClick()
-                                                                    End Sub, Answers)
         SQLDisconectedSchema.ExecuteNonQuery("exec sp_rename 'dbo.Cuentas', 'CuentasAnteriores'", config.SystemConnectionString, 999)
         ' The data layer's own messages (the procedure's rebuild and run that failed) come before the window's.
-        Dim Failed As List(Of String) = Run()
+        Dim Failed As List(Of String) = UpdateVirtualBook(Update, "Cuentas", Clock)
         Assert.Equal({"ayudaF4x", "EP300010"}, Failed.Take(2))
         Assert.Equal("Ocurrió un problema por lo cual el book virtual no pudo actualizarse.", Failed.Last)
         Assert.False(Clock.IsAlive)
@@ -828,7 +822,7 @@ Public Class EBookProgramTests
         Application.DoEvents()
         Assert.Single(m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC120013))
         SQLDisconectedSchema.ExecuteNonQuery("exec sp_rename 'dbo.CuentasAnteriores', 'Cuentas'", config.SystemConnectionString, 999)
-        Assert.Equal({"ayudaF4x", "EP300010", "Book Actualizado correctamente."}, Run())
+        Assert.Equal({"ayudaF4x", "EP300010", "Book Actualizado correctamente."}, UpdateVirtualBook(Update, "Cuentas"))
         Assert.Equal({"K01"}, SqlHelper.ExecuteDatatable("select Clave from " & New CLS_Book().GetBook(New CLS_Book().GetId("Cuentas")).HeaderTableName, config.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r("Clave").ToString.Trim))
     End Sub
 
