@@ -124,20 +124,27 @@ Public Class EBookProgramTests
     ''' <summary>
     ''' Issue 42 (3): ABE's process buttons (xEBC750010), Agregar: the add dialog (xEBC750011) shows the program,
     ''' section and group lists; a save with none chosen says that the program is needed; two buttons made with
-    ''' the three picked from their lists are saved, listed and stored.
+    ''' the three picked from their lists are saved, listed and stored. Issue 45 (1): their group is made on the
+    ''' dialog's group configuration (xEBD570010): Agregar's dialog (xEBD560010) takes what is typed in its boxes
+    ''' (with no key it says so), a second group is made, the first is edited and the second deleted (each row
+    ''' clicked; Yes clicked), and the group list offers the edited group.
     ''' </summary>
     <Fact>
     Public Sub ProcessButtonsCode_TwoButtonsMadeWithTheirProgramSectionAndGroup_AreListedAndStored()
         SignInOnTheOwnProject()
-        Call New CLS_ButtonsGroup_BAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonsGroup_Info With {.Clave = "CIERRE", .Nombre = "Cierre"})
         Dim Buttons As New Queue(Of String)({"CIERRAMES", "ABREMES"})
+        ' What is typed in the group dialog's boxes (Clave, Nombre, Descripción) before each Aceptar.
+        Dim Typed As New Queue(Of String())({({"", "Cierre", "Fin de mes"}), ({"CIERRE", "", ""}), ({"APERTURA", "Apertura", ""}), ({"", " de mes", ""})})
         Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
             {"xEBC750011", Sub(Dialog)
                                Activate(Dialog)
                                Dim Save = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Dialog, "SaveBarButtonItem")
-                               ' The first dialog is saved once with nothing chosen.
-                               If Buttons.Count = 2 Then Save.PerformClick()
-                               For Each Choice In {("ProgramComboBoxEdit", "eBook"), ("SeccionComboBoxEdit", "Procesos"), ("GroupsLookUpEdit", "Cierre"), ("ProcessComboBoxEdit", "Command")}
+                               ' The first dialog is saved once with nothing chosen, then makes the group.
+                               If Buttons.Count = 2 Then
+                                   Save.PerformClick()
+                                   CType(Find(Dialog, "ConfigGroupSimpleButton"), Button).PerformClick()
+                               End If
+                               For Each Choice In {("ProgramComboBoxEdit", "eBook"), ("SeccionComboBoxEdit", "Procesos"), ("GroupsLookUpEdit", "Cierre de mes"), ("ProcessComboBoxEdit", "Command")}
                                    PickFromList(Dialog, Choice.Item1, Choice.Item2)
                                Next
                                Dim Code As String = Buttons.Dequeue()
@@ -146,15 +153,44 @@ Public Class EBookProgramTests
                                    ClickOn(Box, New Drawing.Point(10, Box.Height \ 2), Function() Box.Text = Field.Item2, Field.Item2)
                                Next
                                Save.PerformClick()
-                           End Sub}}
+                           End Sub},
+            {"xEBD570010", Sub(Groups)
+                               Activate(Groups)
+                               Dim AddGroup = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Groups, "AgregarBarButtonItem")
+                               AddGroup.PerformClick()
+                               AddGroup.PerformClick()
+                               Dim Rows = Find(Groups, "GroupsGridControl").Controls.OfType(Of DataGridView).Single
+                               For Each Item In {("Editar", "CIERRE"), ("Borrar", "APERTURA")}
+                                   Dim Row = Rows.Rows.Cast(Of DataGridViewRow).Single(Function(r) CType(r.DataBoundItem, MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonsGroup_Info).Clave.Trim = Item.Item2)
+                                   Dim Where = Rows.GetRowDisplayRectangle(Row.Index, False)
+                                   ClickOn(Rows, New Drawing.Point(Where.X + Where.Width \ 2, Where.Y + Where.Height \ 2), Function() Rows.CurrentRow Is Row)
+                                   MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Groups, Item.Item1 & "BarButtonItem").PerformClick()
+                               Next
+                           End Sub},
+            {"xEBD560010", Sub(Group)
+                               Do
+                                   Dim Texts As String() = Typed.Dequeue()
+                                   For i As Integer = 0 To 2
+                                       Dim Box As Control = Find(Group, {"ClaveTextBox", "NombreTextBox", "DescripcionTextBox"}(i)), Text As String = Texts(i)
+                                       If Text <> "" Then ClickOn(Box, New Drawing.Point(Box.Width - 5, Box.Height \ 2), Function() Box.Text.EndsWith(Text), Text)
+                                   Next
+                                   CType(Find(Group, "OkSimpleButton"), Button).PerformClick()
+                               Loop While Group.DialogResult = DialogResult.None
+                           End Sub},
+            {"MessageBoxForm", Sub(Box)
+                                   Dim First As Button = Box.Controls.OfType(Of Button).First
+                                   ClickOn(First, New Drawing.Point(First.Width \ 2, First.Height \ 2), Function() Not Box.Visible)
+                               End Sub}}
         Dim Screen As Form = Perform("ABE")
         Dim Add = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "AddBarButtonItem")
         Dim Saved As String = "Proceso almacenado correctamente"
-        Assert.Equal({"xEBC750011", "Debe especificar el Programa/Satélite donde aparecerá este Botón.", Saved, "xEBC750011", Saved},
+        Assert.Equal({"xEBC750011", "Debe especificar el Programa/Satélite donde aparecerá este Botón.", "xEBD570010", "xEBD560010", "xEBD560010.Save: CLS_ButtonsGroup_BAL.Save: No recibí la clave del grupo.",
+                      "xEBD560010", "xEBD560010", "¿Borrar el grupo [Apertura] con la clave [APERTURA]?", Saved, "xEBC750011", Saved},
                      MainProgramTests.ScreensOpenedBy(m_Main, Sub()
                                                                  Add.PerformClick()
                                                                  Add.PerformClick()
                                                              End Sub, Answers))
+        Assert.Equal({"CIERRE|Cierre de mes|Fin de mes"}, New CLS_ButtonsGroup_BAL().GetAllGroups.Select(Function(g) String.Join("|", g.Clave.Trim, g.Nombre.Trim, g.Descripcion.Trim)))
         Dim Listed = CType(CType(Find(Screen, "ProcessGridControl"), DevExpress.XtraGrid.GridControl).DataSource, IEnumerable(Of MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonInfo))
         Assert.Equal({"ABREMES", "CIERRAMES"}, Listed.Select(Function(b) b.Code.Trim).OrderBy(Function(c) c))
         Assert.Equal({"ABREMES:abremes:eBook:Procesos:CIERRE", "CIERRAMES:cierrames:eBook:Procesos:CIERRE"},

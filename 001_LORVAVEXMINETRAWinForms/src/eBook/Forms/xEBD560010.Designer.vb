@@ -20,19 +20,60 @@ Partial Class xEBD560010
     'No lo modifique con el editor de código.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.InfoPropertyGrid = New System.Windows.Forms.PropertyGrid()
+        Me.ClaveLabel = New System.Windows.Forms.Label()
+        Me.ClaveTextBox = New System.Windows.Forms.TextBox()
+        Me.NombreLabel = New System.Windows.Forms.Label()
+        Me.NombreTextBox = New System.Windows.Forms.TextBox()
+        Me.DescripcionLabel = New System.Windows.Forms.Label()
+        Me.DescripcionTextBox = New System.Windows.Forms.TextBox()
         Me.OkSimpleButton = New DevExpress.XtraEditors.SimpleButton()
         Me.CancelSimpleButton = New DevExpress.XtraEditors.SimpleButton()
         Me.SuspendLayout()
         '
-        'InfoPropertyGrid
+        'ClaveLabel
         '
-        Me.InfoPropertyGrid.Name = "InfoPropertyGrid"
-        Me.InfoPropertyGrid.Location = New System.Drawing.Point(12, 12)
-        Me.InfoPropertyGrid.Size = New System.Drawing.Size(396, 220)
-        Me.InfoPropertyGrid.TabIndex = 0
-        Me.InfoPropertyGrid.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.InfoPropertyGrid.ToolbarVisible = False
+        Me.ClaveLabel.Name = "ClaveLabel"
+        Me.ClaveLabel.Location = New System.Drawing.Point(12, 18)
+        Me.ClaveLabel.Size = New System.Drawing.Size(80, 13)
+        Me.ClaveLabel.Text = "Clave"
+        '
+        'ClaveTextBox
+        '
+        Me.ClaveTextBox.Name = "ClaveTextBox"
+        Me.ClaveTextBox.Location = New System.Drawing.Point(100, 15)
+        Me.ClaveTextBox.Size = New System.Drawing.Size(308, 20)
+        Me.ClaveTextBox.TabIndex = 0
+        Me.ClaveTextBox.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        '
+        'NombreLabel
+        '
+        Me.NombreLabel.Name = "NombreLabel"
+        Me.NombreLabel.Location = New System.Drawing.Point(12, 48)
+        Me.NombreLabel.Size = New System.Drawing.Size(80, 13)
+        Me.NombreLabel.Text = "Nombre"
+        '
+        'NombreTextBox
+        '
+        Me.NombreTextBox.Name = "NombreTextBox"
+        Me.NombreTextBox.Location = New System.Drawing.Point(100, 45)
+        Me.NombreTextBox.Size = New System.Drawing.Size(308, 20)
+        Me.NombreTextBox.TabIndex = 1
+        Me.NombreTextBox.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        '
+        'DescripcionLabel
+        '
+        Me.DescripcionLabel.Name = "DescripcionLabel"
+        Me.DescripcionLabel.Location = New System.Drawing.Point(12, 78)
+        Me.DescripcionLabel.Size = New System.Drawing.Size(80, 13)
+        Me.DescripcionLabel.Text = "Descripción"
+        '
+        'DescripcionTextBox
+        '
+        Me.DescripcionTextBox.Name = "DescripcionTextBox"
+        Me.DescripcionTextBox.Location = New System.Drawing.Point(100, 75)
+        Me.DescripcionTextBox.Size = New System.Drawing.Size(308, 20)
+        Me.DescripcionTextBox.TabIndex = 2
+        Me.DescripcionTextBox.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         '
         'OkSimpleButton
         '
@@ -61,7 +102,12 @@ Partial Class xEBD560010
         Me.ClientSize = New System.Drawing.Size(420, 283)
         Me.Controls.Add(Me.CancelSimpleButton)
         Me.Controls.Add(Me.OkSimpleButton)
-        Me.Controls.Add(Me.InfoPropertyGrid)
+        Me.Controls.Add(Me.DescripcionTextBox)
+        Me.Controls.Add(Me.DescripcionLabel)
+        Me.Controls.Add(Me.NombreTextBox)
+        Me.Controls.Add(Me.NombreLabel)
+        Me.Controls.Add(Me.ClaveTextBox)
+        Me.Controls.Add(Me.ClaveLabel)
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.MaximizeBox = False
         Me.MinimizeBox = False
@@ -72,7 +118,12 @@ Partial Class xEBD560010
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub
-    Friend WithEvents InfoPropertyGrid As System.Windows.Forms.PropertyGrid
+    Friend WithEvents ClaveLabel As System.Windows.Forms.Label
+    Friend WithEvents ClaveTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents NombreLabel As System.Windows.Forms.Label
+    Friend WithEvents NombreTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents DescripcionLabel As System.Windows.Forms.Label
+    Friend WithEvents DescripcionTextBox As System.Windows.Forms.TextBox
     Friend WithEvents OkSimpleButton As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents CancelSimpleButton As DevExpress.XtraEditors.SimpleButton
 End Class
