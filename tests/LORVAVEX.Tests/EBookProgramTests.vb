@@ -188,6 +188,62 @@ Public Class EBookProgramTests
         Assert.Equal(DevExpress.XtraLayout.Utils.LayoutVisibility.Always, MainWindowTests.Member(Of DevExpress.XtraLayout.LayoutControlItem)(Screen, "ExeParametersLayoutControlItem").Visibility)
     End Sub
 
+    ''' <summary>
+    ''' Issue 45 (2): on ABG, each task added with the mouse (Agregar, type BOOK picked from its list, its book
+    ''' clicked in the book help and OK, Aceptar) is shown in the task grid at once; the second, clicked and moved up
+    ''' (Subir), is saved first, and the list opened again on its id shows both in that order.
+    ''' </summary>
+    <Fact>
+    Public Sub TaskList_TwoTasksAdded_AreShownInItsGrid_OneMovedUp_AndSavedInThatOrder()
+        SignInOnTheOwnProject()
+        m_Main.Size = New Drawing.Size(1000, 760)
+        Dim Books = {"TareaCompras", "TareaVentas"}
+        For Each Book In Books
+            NewBook(Book, ("Folio", "TEXTO"))
+        Next
+        Dim Screen As Form = Perform("ABG")
+        Dim Shown = Function(List As Form) Find(List, "TasksGridControl").Controls.OfType(Of DataGridView).Single.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("ItemDescriptionGridColumn").Value)).ToList
+        Dim Press = Sub(Name As String, Done As Func(Of Boolean))
+                        Dim Button As Control = Find(Screen, Name)
+                        ClickOn(Button, New Drawing.Point(Button.Width \ 2, Button.Height \ 2), Done)
+                    End Sub
+        For Each Field In {("CodeTextEdit", "COMPRAS"), ("NameTextEdit", "Compras del mes")}
+            Dim Box As Control = Find(Screen, Field.Item1)
+            ClickOn(Box, New Drawing.Point(10, Box.Height \ 2), Function() Box.Text = Field.Item2, Field.Item2)
+        Next
+        For Each Book In Books
+            Dim Panel As Control = Find(Screen, "NewRowPanelControl")
+            Press("AddTaskSimpleButton", Function() Panel.Visible)
+            Dim Types = CType(Find(Screen, "ItemTypeLookUpEdit"), DevExpress.XtraEditors.LookUpEdit)
+            Dim Table = CType(Types.Properties.DataSource, DataTable)
+            PickRow(Types, Table.Rows.IndexOf(Table.Select("TIPO02 = 'BOOK'").Single))
+            Dim Param As Control = Find(Screen, "ItemParamButtonEdit")
+            Assert.Equal({"xEBA210010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Param, New Drawing.Point(Param.Width - 8, Param.Height \ 2), Function() Param.Text = Book), New Dictionary(Of String, Action(Of Form)) From {
+                {"xEBA210010", Sub(Help)
+                                   Dim List = Find(Help, "BooksGridControl").Controls.OfType(Of DataGridView).Single
+                                   Dim Row = List.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("NameGridColumn").Value).Trim = Book).Index
+                                   List.FirstDisplayedScrollingRowIndex = Row
+                                   Dim Cell = List.GetCellDisplayRectangle(List.Columns("NameGridColumn").Index, Row, True)
+                                   ClickOn(List, New Drawing.Point(Cell.X + 10, Cell.Y + Cell.Height \ 2), Function() List.CurrentCell?.RowIndex = Row)
+                                   Dim Ok As Control = Find(Help, "OkSimpleButton")
+                                   ClickOn(Ok, New Drawing.Point(Ok.Width \ 2, Ok.Height \ 2), Function() Help.DialogResult = DialogResult.OK)
+                               End Sub}}))
+            Press("AcceptSimpleButton", Function() Not Panel.Visible)
+            Assert.Equal(Books.Take(Array.IndexOf(Books, Book) + 1), Shown(Screen))
+        Next
+        Dim Grid = Find(Screen, "TasksGridControl").Controls.OfType(Of DataGridView).Single
+        Dim Second = Grid.GetCellDisplayRectangle(Grid.Columns("ItemDescriptionGridColumn").Index, 1, True)
+        ClickOn(Grid, New Drawing.Point(Second.X + 10, Second.Y + Second.Height \ 2), Function() MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "TasksGridView").FocusedRowHandle = 1)
+        Press("MoveUpSimpleButton", Function() Shown(Screen).First = Books(1))
+        Assert.Equal(Books.Reverse, Shown(Screen))
+        Assert.Equal({"Lista guardada correctamente."}, MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()))
+        Using Saved As New MINETRA.WinForms.eBook.xEBC770010 With {.TaskListId = New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_TaskList().GetTaskListId("Compras del mes"), .MdiParent = m_Main}
+            Saved.Show()
+            Application.DoEvents()
+            Assert.Equal(Books.Reverse, Shown(Saved))
+        End Using
+    End Sub
+
     ''' <summary>D. Configuración SQL Triggers: code CDD opens the trigger configuration, whose Load shows no error.</summary>
     <Fact>
     Public Sub TriggersCode_OpensTheSqlTriggerConfiguration()

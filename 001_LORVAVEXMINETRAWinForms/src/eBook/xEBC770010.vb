@@ -143,6 +143,7 @@ Public Class xEBC770010
                     If Not TaskList.ListDetail.Contains(EditingTask) Then
                         TaskList.ListDetail.Add(EditingTask)
                     End If
+                    LoadTasksGridDatasource()
 
                     EnableEditingControl(False)
                 End If
