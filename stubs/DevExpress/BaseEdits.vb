@@ -789,8 +789,10 @@ Namespace DevExpress.XtraEditors
                     If p.DataSource IsNot Nothing Then
                         Try
                             ' A plain collection (an ICollection of the code's) is listed as it enumerates; a list is
-                            ' listed through a BindingSource of its own, so lookups over one list choose apart.
-                            DataSource = If(TypeOf p.DataSource Is IList OrElse TypeOf p.DataSource Is IListSource, New BindingSource(p.DataSource, ""),
+                            ' listed through a BindingSource of its own, so lookups over one list choose apart, with
+                            ' its view's filter (a DataTable's DefaultView RowFilter), which Mono's BindingSource empties.
+                            Dim Filter = TryCast(ListBindingHelper.GetList(p.DataSource), IBindingListView)?.Filter
+                            DataSource = If(TypeOf p.DataSource Is IList OrElse TypeOf p.DataSource Is IListSource, New BindingSource(p.DataSource, "") With {.Filter = Filter},
                                             If(Not TypeOf p.DataSource Is IEnumerable, p.DataSource, CType(p.DataSource, IEnumerable).Cast(Of Object)().ToList()))
                             DisplayMember = p.DisplayMember
                         Catch ex As ArgumentException

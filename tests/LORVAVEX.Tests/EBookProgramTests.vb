@@ -479,6 +479,52 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' Issue 45 (3): a Mexican company (Jalisco) and a US one (Texas; the US and two of its states added to
+    ''' the CRM's books), added on AA's company screen and each opened again from AA's list with Editar,
+    ''' show in their state list, opened with the mouse, only their country's states.
+    ''' </summary>
+    <Fact>
+    Public Sub CrmCompany_OpenedWithEditar_ListsOnlyItsCountrysStates()
+        Dim Companies = {(Name:="Grupo Norte", RFC:="GNO010101AAA", Country:="México", State:="Jalisco"), (Name:="Norte Texas", RFC:="NTE010101AAA", Country:="Estados Unidos", State:="Texas")}
+        Dim Countries As New List(Of Object)
+        Dim Typed = Function(Company As (Name As String, RFC As String, Country As String, State As String)) New Action(Of Form)(
+            Sub(Screen)
+                TypeCrmCompany(Screen, Company.Name, Company.RFC)
+                Countries.Add(Choose(Screen, "CountryLookUpEdit", Company.Country))
+                Choose(Screen, "StateLookUpEdit", Company.State)
+                MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()
+            End Sub)
+        AddCrmCompanies(Sub(Screen)
+                            ' The US and two of its states, added once CC has made the CRM's books.
+                            Call New DefaultBooks.Country With {.Name = "Estados Unidos", .Abbreviation = "US"}.Save()
+                            Dim US As Integer = DefaultBooks.Country.FindBy(New DefaultBooks.Country With {.Name = "Estados Unidos"}).Single.Id
+                            For Each State As String In {"Texas", "California"}
+                                Call New DefaultBooks.State With {.Name = State, .Abbreviation = State.Substring(0, 2).ToUpper, .CountryId = US}.Save()
+                            Next
+                            Typed(Companies(0))(Screen)
+                        End Sub, Typed(Companies(1)))
+        Dim Listed As New List(Of String)
+        Assert.Empty(MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("AA") With {.ParentForm = m_Main}.PerformOption))
+        Using List As Form = m_Main.MdiChildren.Single
+            Activate(List)
+            Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(List, "ClientGridView")
+            For Each Company In Companies
+                Grid.FocusedRowHandle = Grid.LocateByValue("NombreComercial", Company.Name)
+                MainProgramTests.ScreensOpenedBy(m_Main, AddressOf MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(List, "EditBarButtonItem").PerformClick, New Dictionary(Of String, Action(Of Form)) From {
+                    {"xCRC150011", Sub(Screen)
+                                       Activate(Screen)
+                                       Dim States = CType(Find(Screen, "StateLookUpEdit"), DevExpress.XtraEditors.LookUpEdit)
+                                       ClickOn(States, New Drawing.Point(States.Width - 8, States.Height \ 2), Function() States.DroppedDown)
+                                       Listed.Add(String.Join(",", States.Items.Cast(Of Object).Select(Function(i) States.GetItemText(i).Trim).OrderBy(Function(s) s)))
+                                       ClickOn(States, New Drawing.Point(States.Width - 8, States.Height \ 2), Function() Not States.DroppedDown)
+                                   End Sub}})
+            Next
+        End Using
+        Assert.Equal(Countries.Select(Function(c) String.Join(",", DefaultBooks.State.GetSimpleHelpTable(CInt(c)).Rows.Cast(Of DataRow).Select(Function(r) r("Name").ToString.Trim).OrderBy(Function(s) s))), Listed)
+        Assert.Equal("California,Texas", Listed(1))
+    End Sub
+
+    ''' <summary>
     ''' Issue 36 (3): a company saved with Grabar closes its screen without validating its hidden boxes
     ''' (the contact's empty e-mail); a second screen closed unsaved, an RFC of the first typed, validates
     ''' nothing either (no RFC check, no duplicate companies).
