@@ -769,20 +769,24 @@ Public Class EBookProgramTests
 
     ''' <summary>
     ''' On ABAD's screen (EC300013) the book's name typed, then F4 (the help lists the virtual books of that name, the
-    ''' first is picked) and Actualizar; its progress window (EP300010) is waited for until its update and its clock end.
+    ''' first is picked) and Actualizar; its progress window (EP300010) is waited for while it is open, as its user does, then
+    ''' until its update and its clock end.
     ''' Gives the screens and messages opened, and Clock, the progress window's clock thread.
     ''' </summary>
     Private Function UpdateVirtualBook(ByVal Update As Form, ByVal Name As String, Optional ByRef Clock As Threading.Thread = Nothing) As List(Of String)
         Dim Progress As Threading.Thread = Nothing
+        Dim Process As Threading.Thread = Nothing
+        Dim Thread = Function(Window As Form, Member As String) CType(GetType(MINETRA.WinForms.eBook.EP300010).GetField(Member, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Window), Threading.Thread)
         Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
             {"ayudaF4x", Sub(Help) Pick(Help)},
             {"EP300010", Sub(Window)
                              Activate(Window)
-                             Dim Thread = Function(Member As String) CType(GetType(MINETRA.WinForms.eBook.EP300010).GetField(Member, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Window), Threading.Thread)
-                             Progress = Thread("trdProgress")
-                             Dim Until As Date = Now.AddMinutes(1)
-                             While (Thread("trdProcess").IsAlive OrElse Progress.IsAlive) AndAlso Now < Until
+                             Process = Thread(Window, "trdProcess")
+                             Progress = Thread(Window, "trdProgress")
+                             ' The user waits while the window is open, as eBOOK's window loop runs on.
+                             While Window.Visible AndAlso Window.DialogResult = DialogResult.None
                                  Application.DoEvents()
+                                 Threading.Thread.Sleep(10)
                              End While
                          End Sub}}
         Dim Field As Control = Find(Update, "txtBook")
@@ -790,6 +794,10 @@ Public Class EBookProgramTests
         UpdateVirtualBook = MainProgramTests.ScreensOpenedBy(m_Main, Sub()
                                                                          GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Field, {New KeyEventArgs(Keys.F4)})
                                                                          CType(Find(Update, "btnActualizar"), Button).PerformClick()
+                                                                         Dim Until As Date = Now.AddMinutes(1)
+                                                                         While (Process.IsAlive OrElse Progress.IsAlive) AndAlso Now < Until
+                                                                             Application.DoEvents()
+                                                                         End While
                                                                      End Sub, Answers)
         Clock = Progress
     End Function

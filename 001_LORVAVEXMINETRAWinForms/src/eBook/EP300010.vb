@@ -80,6 +80,7 @@ Public Class EP300010
     ''' the window on every path.
     ''' </summary>
     Private Sub UpdateBookVirtual()
+        Dim Result As DialogResult = DialogResult.None
         Try
             setLblMensajeOrg("Validando el book solicitado...")
             Application.DoEvents()
@@ -100,7 +101,7 @@ Public Class EP300010
                     ' A result of zero or more counts as success; a negative one counts as
                     ' failure.
                     If CoreFoundation.eBook.BusinessLayer.CLS_BookVirtual.UpdateVirtualBook(m_bookId) >= 0 Then
-                        Me.DialogResult = DialogResult.OK ' Para que funciones start_fast
+                        Result = DialogResult.OK ' Para que funciones start_fast
                         Application.DoEvents()
                         ' Stops the looping progress thread, which has no exit of its own.
                         If Not IsNothing(trdProgress) AndAlso trdProgress.IsAlive Then
@@ -130,6 +131,9 @@ Public Class EP300010
                 trdProgress.Abort()
             End If
             Cursor = Cursors.Default
+            ' The result ends the window's ShowDialog: only now, once the update no longer needs the window, which its
+            ' caller then disposes.
+            Me.DialogResult = Result
             Me.Close()
         End Try
     End Sub
