@@ -22,4 +22,8 @@ Public Class EC550010
         End Try
     End Sub
 
+    Private Sub btnCerrar_Click(sender As Object, e As EventArgs) Handles btnCerrar.Click
+        Me.Close()
+    End Sub
+
 End Class

@@ -22,5 +22,9 @@ Public Class EC300013
         End Using
     End Sub
 
+    Private Sub btnCerrar_Click(sender As Object, e As EventArgs) Handles btnCerrar.Click
+        Me.Close()
+    End Sub
+
 End Class
 End Namespace
