@@ -126,8 +126,9 @@ Public Class EBookProgramTests
     ''' section and group lists; a save with none chosen says that the program is needed; two buttons made with
     ''' the three picked from their lists are saved, listed and stored. Issue 45 (1): their group is made on the
     ''' dialog's group configuration (xEBD570010): Agregar's dialog (xEBD560010) takes what is typed in its boxes
-    ''' (with no key it says so), a second group is made, the first is edited and the second deleted (each row
-    ''' clicked; Yes clicked), and the group list offers the edited group.
+    ''' (with no key it says so and, issue 48 (1), stays open with what was typed until the key is typed too), a
+    ''' second group is made, the first is edited and the second deleted (each row clicked; Yes clicked), and the
+    ''' group list offers the edited group.
     ''' </summary>
     <Fact>
     Public Sub ProcessButtonsCode_TwoButtonsMadeWithTheirProgramSectionAndGroup_AreListedAndStored()
@@ -168,6 +169,8 @@ Public Class EBookProgramTests
                                Next
                            End Sub},
             {"xEBD560010", Sub(Group)
+                               Dim Closed As Boolean
+                               AddHandler Group.FormClosed, Sub() Closed = True
                                Do
                                    Dim Texts As String() = Typed.Dequeue()
                                    For i As Integer = 0 To 2
@@ -175,6 +178,8 @@ Public Class EBookProgramTests
                                        If Text <> "" Then ClickOn(Box, New Drawing.Point(Box.Width - 5, Box.Height \ 2), Function() Box.Text.EndsWith(Text), Text)
                                    Next
                                    CType(Find(Group, "OkSimpleButton"), Button).PerformClick()
+                                   ' Its message answered, the dialog has not closed and keeps what was typed.
+                                   If Group.DialogResult = DialogResult.None Then Assert.Equal({"False", "Cierre", "Fin de mes"}, {CStr(Closed), Find(Group, "NombreTextBox").Text, Find(Group, "DescripcionTextBox").Text})
                                Loop While Group.DialogResult = DialogResult.None
                            End Sub},
             {"MessageBoxForm", Sub(Box)

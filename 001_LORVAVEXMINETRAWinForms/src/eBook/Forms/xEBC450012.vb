@@ -8,6 +8,8 @@ Public Class xEBC450012
         If FilterNameTextEdit.Text.Trim = "" Then
             MessageBox.Show("Indique el nombre del filtro.", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             DialogResult = DialogResult.None
+        Else
+            DialogResult = DialogResult.OK
         End If
     End Sub
 

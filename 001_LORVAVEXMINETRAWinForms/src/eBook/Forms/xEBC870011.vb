@@ -17,7 +17,7 @@ Public Class xEBC870011
 
     Private Sub OkSimpleButton_Click(sender As Object, e As EventArgs) Handles OkSimpleButton.Click
         Try
-            If (New CLS_IntegradorConfigBAL).Save(AdditionalConfigBook) <= 0 Then DialogResult = DialogResult.None
+            If (New CLS_IntegradorConfigBAL).Save(AdditionalConfigBook) > 0 Then DialogResult = DialogResult.OK
         Catch ex As Exception
             MessageBox.Show(String.Format("xEBC870011.Save: {0}", ex.Message))
             DialogResult = DialogResult.None

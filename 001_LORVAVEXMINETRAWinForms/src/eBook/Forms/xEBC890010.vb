@@ -16,7 +16,7 @@ Public Class xEBC890010
 
     Private Sub OkSimpleButton_Click(sender As Object, e As EventArgs) Handles OkSimpleButton.Click
         Try
-            If (New CLS_SubConjuntosIntegradorBAL).Save(SubConjuntosIntegradorInfo) <= 0 Then DialogResult = DialogResult.None
+            If (New CLS_SubConjuntosIntegradorBAL).Save(SubConjuntosIntegradorInfo) > 0 Then DialogResult = DialogResult.OK
         Catch ex As Exception
             MessageBox.Show(String.Format("xEBC890010.Save: {0}", ex.Message))
             DialogResult = DialogResult.None

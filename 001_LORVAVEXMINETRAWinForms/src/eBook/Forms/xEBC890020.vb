@@ -19,7 +19,7 @@ Public Class xEBC890020
     Private Sub OkSimpleButton_Click(sender As Object, e As EventArgs) Handles OkSimpleButton.Click
         Try
             If IntegratorConfigInfo IsNot Nothing Then IntegratorSubsetInfo.ConfigurationKey = IntegratorConfigInfo.Key
-            If (New CLS_IntegratorSubset_BAL).Save(IntegratorSubsetInfo) <= 0 Then DialogResult = DialogResult.None
+            If (New CLS_IntegratorSubset_BAL).Save(IntegratorSubsetInfo) > 0 Then DialogResult = DialogResult.OK
         Catch ex As Exception
             MessageBox.Show(String.Format("xEBC890020.Save: {0}", ex.Message))
             DialogResult = DialogResult.None

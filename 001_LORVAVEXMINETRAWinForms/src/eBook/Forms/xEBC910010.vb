@@ -17,7 +17,7 @@ Public Class xEBC910010
 
     Private Sub OkSimpleButton_Click(sender As Object, e As EventArgs) Handles OkSimpleButton.Click
         Try
-            If (New CLS_SemaphoreConfigBAL).Save(SemaphoreConfigInfo) <= 0 Then DialogResult = DialogResult.None
+            If (New CLS_SemaphoreConfigBAL).Save(SemaphoreConfigInfo) > 0 Then DialogResult = DialogResult.OK
         Catch ex As Exception
             MessageBox.Show(String.Format("xEBC910010.Save: {0}", ex.Message))
             DialogResult = DialogResult.None

@@ -51,7 +51,6 @@ Partial Class xEBD130010
         Me.OkSimpleButton.Size = New System.Drawing.Size(80, 24)
         Me.OkSimpleButton.Text = "Guardar"
         Me.OkSimpleButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.OkSimpleButton.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.OkSimpleButton.TabIndex = 2
         '
         'CancelSimpleButton

@@ -38,6 +38,7 @@ Public Class xEBD130010
             Next
             procedures.UpdateBaseStoredProcedure(ProceduresDbInfo)
             ProgramParametersInfo = given
+            DialogResult = DialogResult.OK
         Catch ex As Exception
             MessageBox.Show(String.Format("xEBD130010.Save: {0}", ex.Message))
             DialogResult = DialogResult.None

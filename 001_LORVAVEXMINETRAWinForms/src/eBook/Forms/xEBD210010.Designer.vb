@@ -101,7 +101,6 @@ Partial Class xEBD210010
         Me.OkSimpleButton.Text = "Aceptar"
         Me.OkSimpleButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.OkSimpleButton.TabIndex = 10
-        Me.OkSimpleButton.DialogResult = System.Windows.Forms.DialogResult.OK
         '
         'CancelSimpleButton
         '

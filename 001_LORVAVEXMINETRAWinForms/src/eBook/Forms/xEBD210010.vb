@@ -25,7 +25,7 @@ Public Class xEBD210010
             AccountingSystemInfo.Clave = ClaveTextEdit.Text.Trim
             AccountingSystemInfo.Nombre = NombreTextEdit.Text.Trim
             AccountingSystemInfo.Descripcion = DescripcionTextEdit.Text.Trim
-            If (New CLS_AccountingSystemBAL).Save(AccountingSystemInfo) <= 0 Then DialogResult = DialogResult.None
+            If (New CLS_AccountingSystemBAL).Save(AccountingSystemInfo) > 0 Then DialogResult = DialogResult.OK
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
             DialogResult = DialogResult.None

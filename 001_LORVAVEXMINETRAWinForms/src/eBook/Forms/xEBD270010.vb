@@ -43,7 +43,7 @@ Public Class xEBD270010
                 If BookIdButtonEdit.Tag IsNot Nothing AndAlso IsNumeric(BookIdButtonEdit.Tag) Then .BookId = CInt(BookIdButtonEdit.Tag)
                 If TipodeCicloComboBoxEdit.Text <> "" Then .TipodeCiclo = CType([Enum].Parse(GetType(CLS_CicloDeFirmasInfo.eTipoDeCiclo), TipodeCicloComboBoxEdit.Text), CLS_CicloDeFirmasInfo.eTipoDeCiclo)
             End With
-            If (New CLS_CicloDeFirmasBAL).Save(CicloDeFirmasInfo) <= 0 Then DialogResult = DialogResult.None
+            If (New CLS_CicloDeFirmasBAL).Save(CicloDeFirmasInfo) > 0 Then DialogResult = DialogResult.OK
         Catch ex As Exception
             MessageBox.Show(String.Format("xEBD270010.Save: {0}", ex.Message))
             DialogResult = DialogResult.None

@@ -63,7 +63,7 @@ Public Class xEBD290010
                 .ActivarAnticipar = ActivarAnticiparCheckEdit.Checked
                 .ActivarSustitucion = ActivarSustitucionCheckEdit.Checked
             End With
-            If (New CLS_GruposFirmantesBAL).Save(GruposFirmantesInfo) <= 0 Then DialogResult = DialogResult.None
+            If (New CLS_GruposFirmantesBAL).Save(GruposFirmantesInfo) > 0 Then DialogResult = DialogResult.OK
         Catch ex As Exception
             MessageBox.Show(String.Format("xEBD290010.Save: {0}", ex.Message))
             DialogResult = DialogResult.None

@@ -51,7 +51,6 @@ Partial Class xEBD320010
         Me.OkSimpleButton.Text = "Aceptar"
         Me.OkSimpleButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.OkSimpleButton.TabIndex = 4
-        Me.OkSimpleButton.DialogResult = System.Windows.Forms.DialogResult.OK
         '
         'CancelSimpleButton
         '

@@ -24,6 +24,7 @@ Public Class xEBD340010
             Return
         End If
         SelectedAccount = AccountTextEdit.Text.Trim
+        DialogResult = DialogResult.OK
     End Sub
 
 End Class

@@ -162,7 +162,6 @@ Partial Class xEBD410010
         Me.OkSimpleButton.Location = New System.Drawing.Point(278, 8)
         Me.OkSimpleButton.Size = New System.Drawing.Size(80, 23)
         Me.OkSimpleButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.OkSimpleButton.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.ButtonsPanelControl.Controls.Add(Me.OkSimpleButton)
         '
         'xEBD410010

@@ -39,7 +39,7 @@ Public Class xEBD410010
                 .PermiteImportarDocto = PermiteImportarDoctoCheckEdit.Checked
                 .DigitalizaParaFirmar = DigitalizaParaFirmarCheckEdit.Checked
             End With
-            If (New CLS_PasosFlujoDeTrabajoBAL).Save(PasosFlujoTrabajoInfo) <= 0 Then DialogResult = DialogResult.None
+            If (New CLS_PasosFlujoDeTrabajoBAL).Save(PasosFlujoTrabajoInfo) > 0 Then DialogResult = DialogResult.OK
         Catch ex As Exception
             MessageBox.Show(String.Format("xEBD410010.Save: {0}", ex.Message))
             DialogResult = DialogResult.None

@@ -23,7 +23,7 @@ Public Class xEBD560010
             GroupInfo.Clave = ClaveTextBox.Text
             GroupInfo.Nombre = NombreTextBox.Text
             GroupInfo.Descripcion = DescripcionTextBox.Text
-            If (New CLS_ButtonsGroup_BAL).Save(GroupInfo) <= 0 Then DialogResult = DialogResult.None
+            If (New CLS_ButtonsGroup_BAL).Save(GroupInfo) > 0 Then DialogResult = DialogResult.OK
         Catch ex As Exception
             MessageBox.Show(String.Format("xEBD560010.Save: {0}", ex.Message))
             DialogResult = DialogResult.None

@@ -77,7 +77,6 @@ Partial Class xEBP190010
         Me.OkSimpleButton.Text = "Aceptar"
         Me.OkSimpleButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.OkSimpleButton.TabIndex = 7
-        Me.OkSimpleButton.DialogResult = System.Windows.Forms.DialogResult.OK
         '
         'CancelSimpleButton
         '
