@@ -67,7 +67,6 @@ Partial Class xPWC310010
         Me.OkSimpleButton.Text = "Aceptar"
         Me.OkSimpleButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.OkSimpleButton.TabIndex = 6
-        Me.OkSimpleButton.DialogResult = System.Windows.Forms.DialogResult.OK
         '
         'CancelSimpleButton
         '

@@ -12,10 +12,10 @@ Public Class xPWC310010
     Private Sub OkSimpleButton_Click(sender As Object, e As EventArgs) Handles OkSimpleButton.Click
         If CLS_USUARIO.ExistUsuario_(LoginTextEdit.Text.Trim, PasswordTextEdit.Text) Then
             Usuario = CLS_USUARIO.GetUsuaurioByLogin_(LoginTextEdit.Text.Trim)
+            DialogResult = DialogResult.OK
         Else
             MessageBox.Show("Usuario o contraseña incorrectos.", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             PasswordTextEdit.Text = ""
-            DialogResult = DialogResult.None
         End If
     End Sub
 

@@ -42,7 +42,6 @@ Partial Class xSCC110010
         Me.OkSimpleButton.Text = "Aceptar"
         Me.OkSimpleButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.OkSimpleButton.TabIndex = 3
-        Me.OkSimpleButton.DialogResult = System.Windows.Forms.DialogResult.OK
         '
         'CancelSimpleButton
         '

@@ -16,10 +16,9 @@ Public Class xSCC110010
 
     Private Sub OkSimpleButton_Click(sender As Object, e As EventArgs) Handles OkSimpleButton.Click
         Try
-            If (New CLS_ScheduleConfigBAL).Save(ScheduleConfigInfo) <= 0 Then DialogResult = DialogResult.None
+            If (New CLS_ScheduleConfigBAL).Save(ScheduleConfigInfo) > 0 Then DialogResult = DialogResult.OK
         Catch ex As Exception
             MessageBox.Show(String.Format("xSCC110010.Save: {0}", ex.Message))
-            DialogResult = DialogResult.None
         End Try
     End Sub
 
