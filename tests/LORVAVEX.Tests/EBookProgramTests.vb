@@ -1052,7 +1052,8 @@ Public Class EBookProgramTests
     ''' J39: two signature cycles added on a book of purchase orders through XEBD270010 (its book
     ''' chosen with F4); the menu option CICLOFIRMAS of one opens its menu (xEBD430010), whose
     ''' reports list the book's documents: the general signatures both; those to sign both, until
-    ''' ANA, signer of the cycle's group, checks OC-1 there and signs it (her login asked); the signed
+    ''' ANA, signer of the cycle's group, checks OC-1 there and signs it (her login asked: a wrong password typed
+    ''' first is refused and, issue 48 (1), the login stays open for the right one); the signed
     ''' ones OC-1; the history both, with the group's signature on OC-1. Each report but the
     ''' general asks the user's initials (xEBR230013).
     ''' </summary>
@@ -1118,6 +1119,7 @@ Public Class EBookProgramTests
                 Listed.Add(Screen.Text & ": " & String.Join(", ", CType(Grid.DataSource, DataTable).Rows.Cast(Of DataRow).Select(
                     Function(r) CStr(r("Folio")) & If(r.Table.Columns.Contains("REV_FechaFirma") AndAlso Not IsDBNull(r("REV_FechaFirma")), " firmado", ""))))
             End Sub
+        Dim StillOpen As Boolean
         Dim Opened = MainProgramTests.ScreensOpenedBy(m_Main,
             Sub()
                 Call New MINETRA.WinForms.Welravia.CLS_EXEC_MENU_OPTIONS With {.ParentForm = m_Main}.ExecuteOptionMenu(New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MENU_FILE().GetMenuOption(MenuId), 1, 0)
@@ -1140,58 +1142,6 @@ Public Class EBookProgramTests
                                End If
                            End Sub},
             {"xEBR230013", AddressOf Activate},
-            {"xPWC310010", Sub(Screen)
-                               Find(Screen, "LoginTextEdit").Text = "ANA"
-                               Find(Screen, "PasswordTextEdit").Text = "CLAVE1"
-                               CType(Find(Screen, "OkSimpleButton"), Button).PerformClick()
-                           End Sub}})
-        Assert.Equal({"xEBC560013", "xEBC560013", "xEBR230013", "xPWC310010", "Proceso finalizado.", "xEBC560013", "xEBR230013", "xEBC560013", "xEBR230013", "xEBD430010"}, Opened)
-        Assert.Equal({"FIRMAS GENERALES DE CICLOGASTOS: OC-1, OC-2", "FIRMAS POR REALIZAR DE CICLOGASTOS: OC-1, OC-2", "FIRMAS POR REALIZAR DE CICLOGASTOS: OC-2",
-                      "FIRMAS REALIZADAS DE CICLOGASTOS: OC-1", "FIRMAS HISTORIAL DE CICLOGASTOS: OC-1 firmado, OC-2"}, Listed)
-    End Sub
-
-    ''' <summary>
-    ''' Issue 48: on a cycle's report of the documents to sign, Firmar asks the signer's login (xPWC310010); with a
-    ''' wrong password typed and Aceptar clicked it says so and stays open, and ANA's right password then signs the
-    ''' document as hers.
-    ''' </summary>
-    <Fact>
-    Public Sub SignatureCycle_SigningLoginWithAWrongPassword_StaysOpen_TheRightOneSigns()
-        SignInOnANewProject("EBookSigning")
-        Dim BookId As Integer = NewBook("OrdenesPago", ("Folio", "TEXTO"))
-        MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook(BookId, New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
-            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Folio", "OP-1", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
-        Dim CycleId As Integer = New CLS_CicloDeFirmasBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo With {.Clave = "PAGOS", .Nombre = "Ciclo PAGOS", .Descripcion = "", .BookId = BookId})
-        Dim MenuId As Integer = MainProgramTests.NewMenuOption("Ciclo PAGOS", "CICLOFIRMAS", CycleId)
-        ' As in SignatureCycles_TwoOnABook_ReportsListTheDocumentsToSignAndSigned: the permissions of CICLOFIRMA, ANA (ANB) the group's signer.
-        Dim Grant As New Classes.CLS_PERMISOS With {.Sistema = CStr(New MINETRA.CoreFoundation.ABCP.BusinessLayer.CLS_System().GetEntityObject("CICLOFIRMA").Id)}
-        For Permission As Integer = 0 To 3
-            Grant(Permission) = True
-        Next
-        Grant.Save([GLOBAL].gUsuario.ID)
-        Dim GroupId As Integer = New CLS_GruposFirmantesBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo With {.Clave = "REV", .Nombre = "Revisión", .CicloId = CycleId, .OrdenJerarquico = 1, .ActivarFirma = True})
-        MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook("iUsuariosFirmantes", New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
-            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("IdGrupo", GroupId.ToString, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Numero),
-            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Iniciales", "ANB", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
-
-        Dim NonPublic As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        Dim StillOpen As Boolean
-        Dim Opened = MainProgramTests.ScreensOpenedBy(m_Main,
-            Sub()
-                Call New MINETRA.WinForms.Welravia.CLS_EXEC_MENU_OPTIONS With {.ParentForm = m_Main}.ExecuteOptionMenu(New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MENU_FILE().GetMenuOption(MenuId), 1, 0)
-                CType(Find(m_Main.MdiChildren.Single(), "FirmasPorRealizarWF"), Button).PerformClick()
-            End Sub,
-            New Dictionary(Of String, Action(Of Form)) From {
-            {"xEBC560013", Sub(Screen)
-                               Activate(Screen)
-                               Dim Deadline As Date = Now.AddSeconds(20)
-                               While (CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl).DataSource Is Nothing OrElse Not CBool(GetType(MINETRA.WinForms.eBookGeneralRibbonForm).GetField("bEnableEvents", NonPublic).GetValue(Screen))) AndAlso Now < Deadline
-                                   Application.DoEvents()
-                               End While
-                               CType(GetType(MINETRA.WinForms.eBook.Forms.xEBC560013).GetField("TempGridCheckMarksSelection", NonPublic).GetValue(Screen), MINETRA.WinForms.Common.GridCheckMarksSelection).SelectRow(0, True)
-                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SignDocumentBarButtonItem").PerformClick()
-                           End Sub},
-            {"xEBR230013", AddressOf Activate},
             {"xPWC310010", Sub(Login)
                                Dim Password As Control = Find(Login, "PasswordTextEdit")
                                Dim Ok As Control = Find(Login, "OkSimpleButton")
@@ -1205,9 +1155,10 @@ Public Class EBookProgramTests
                                ClickOn(Password, New Drawing.Point(10, 10), Function() Password.Text = "CLAVE1", "CLAVE1")
                                ClickOn(Ok, New Drawing.Point(Ok.Width \ 2, Ok.Height \ 2), Function() Login.DialogResult = DialogResult.OK)
                            End Sub}})
-        Assert.Equal({"xEBC560013", "xEBR230013", "xPWC310010", "Usuario o contraseña incorrectos.", "Proceso finalizado.", "xEBD430010"}, Opened)
         Assert.True(StillOpen)
-        Assert.Equal({"ANB"}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloGrupo(CycleId, GroupId).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Iniciales")).Trim))
+        Assert.Equal({"xEBC560013", "xEBC560013", "xEBR230013", "xPWC310010", "Usuario o contraseña incorrectos.", "Proceso finalizado.", "xEBC560013", "xEBR230013", "xEBC560013", "xEBR230013", "xEBD430010"}, Opened)
+        Assert.Equal({"FIRMAS GENERALES DE CICLOGASTOS: OC-1, OC-2", "FIRMAS POR REALIZAR DE CICLOGASTOS: OC-1, OC-2", "FIRMAS POR REALIZAR DE CICLOGASTOS: OC-2",
+                      "FIRMAS REALIZADAS DE CICLOGASTOS: OC-1", "FIRMAS HISTORIAL DE CICLOGASTOS: OC-1 firmado, OC-2"}, Listed)
     End Sub
 
     ''' <summary>

@@ -16,6 +16,7 @@ Public Class xPWC310010
         Else
             MessageBox.Show("Usuario o contraseña incorrectos.", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             PasswordTextEdit.Text = ""
+            DialogResult = DialogResult.None
         End If
     End Sub
 

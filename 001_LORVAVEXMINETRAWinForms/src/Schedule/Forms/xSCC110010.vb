@@ -19,6 +19,7 @@ Public Class xSCC110010
             If (New CLS_ScheduleConfigBAL).Save(ScheduleConfigInfo) > 0 Then DialogResult = DialogResult.OK
         Catch ex As Exception
             MessageBox.Show(String.Format("xSCC110010.Save: {0}", ex.Message))
+            DialogResult = DialogResult.None
         End Try
     End Sub
 
