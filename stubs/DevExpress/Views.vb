@@ -1268,10 +1268,14 @@ Namespace DevExpress.XtraGrid.Views.Base
             If Grid IsNot Nothing Then
                 m_Binding = True
                 Try
+                    ' Mono's CurrencyManager of a list, kept by the form's BindingContext, keeps its position when the list shrinks
+                    ' without a change notice, and the grid bound to it, or bound to it again, fails: its Refresh brings it back in.
+                    If Grid.DataSource IsNot Nothing Then TryCast(Grid.BindingContext?(Grid.DataSource, Grid.DataMember), CurrencyManager)?.Refresh()
                     BuildColumns()
                     ApplyGridOptions()
                     Grid.DataSource = Nothing
                     Grid.DataMember = GridControl.DataMember
+                    If GridControl.DataSource IsNot Nothing Then TryCast(Grid.BindingContext?(GridControl.DataSource, GridControl.DataMember), CurrencyManager)?.Refresh()
                     Grid.DataSource = GridControl.DataSource
                 Catch ex As ArgumentException
                 Finally

@@ -225,15 +225,16 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 45 (2): on ABG, each task added with the mouse (Agregar, type BOOK picked from its list, its book
-    ''' clicked in the book help and OK, Aceptar) is shown in the task grid at once; the second, clicked and moved up
-    ''' (Subir), is saved first, and the list opened again on its id shows both in that order.
+    ''' Issue 45 (2), 48 (2): on ABG, each task added with the mouse (Agregar, type BOOK picked from its list, its book
+    ''' clicked in the book help and OK, Aceptar) is shown in the task grid at once; of three, the last, clicked and
+    ''' deleted (Eliminar, Yes), leaves two shown, and a fourth added shows three; the second, clicked and moved up
+    ''' (Subir), is saved first, and the list opened again on its id shows them in that order.
     ''' </summary>
     <Fact>
-    Public Sub TaskList_TwoTasksAdded_AreShownInItsGrid_OneMovedUp_AndSavedInThatOrder()
+    Public Sub TaskList_TasksAddedAndTheLastDeleted_AreShownInItsGrid_OneMovedUp_AndSavedInThatOrder()
         SignInOnTheOwnProject()
         m_Main.Size = New Drawing.Size(1000, 760)
-        Dim Books = {"TareaCompras", "TareaVentas"}
+        Dim Books = {"TareaCompras", "TareaVentas", "TareaGastos", "TareaCobros"}
         For Each Book In Books
             NewBook(Book, ("Folio", "TEXTO"))
         Next
@@ -243,10 +244,16 @@ Public Class EBookProgramTests
                         Dim Button As Control = Find(Screen, Name)
                         ClickOn(Button, New Drawing.Point(Button.Width \ 2, Button.Height \ 2), Done)
                     End Sub
+        Dim Grid = Find(Screen, "TasksGridControl").Controls.OfType(Of DataGridView).Single
+        Dim ClickRow = Sub(Row As Integer)
+                           Dim Cell = Grid.GetCellDisplayRectangle(Grid.Columns("ItemDescriptionGridColumn").Index, Row, True)
+                           ClickOn(Grid, New Drawing.Point(Cell.X + 10, Cell.Y + Cell.Height \ 2), Function() MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "TasksGridView").FocusedRowHandle = Row)
+                       End Sub
         For Each Field In {("CodeTextEdit", "COMPRAS"), ("NameTextEdit", "Compras del mes")}
             Dim Box As Control = Find(Screen, Field.Item1)
             ClickOn(Box, New Drawing.Point(10, Box.Height \ 2), Function() Box.Text = Field.Item2, Field.Item2)
         Next
+        Dim Kept As New List(Of String)
         For Each Book In Books
             Dim Panel As Control = Find(Screen, "NewRowPanelControl")
             Press("AddTaskSimpleButton", Function() Panel.Visible)
@@ -265,18 +272,24 @@ Public Class EBookProgramTests
                                    ClickOn(Ok, New Drawing.Point(Ok.Width \ 2, Ok.Height \ 2), Function() Help.DialogResult = DialogResult.OK)
                                End Sub}}))
             Press("AcceptSimpleButton", Function() Not Panel.Visible)
-            Assert.Equal(Books.Take(Array.IndexOf(Books, Book) + 1), Shown(Screen))
+            Kept.Add(Book)
+            Assert.Equal(Kept, Shown(Screen))
+            If Book = Books(2) Then
+                ClickRow(2)
+                Assert.Equal({"¿Confirma que desea eliminar la tarea de la lista?", "Lista eliminada correctamente."}, MessagesOf(Sub() Press("DeleteTaskSimpleButton", Function() Shown(Screen).Count = 2), DialogResult.Yes))
+                Kept.Remove(Book)
+                Assert.Equal(Kept, Shown(Screen))
+            End If
         Next
-        Dim Grid = Find(Screen, "TasksGridControl").Controls.OfType(Of DataGridView).Single
-        Dim Second = Grid.GetCellDisplayRectangle(Grid.Columns("ItemDescriptionGridColumn").Index, 1, True)
-        ClickOn(Grid, New Drawing.Point(Second.X + 10, Second.Y + Second.Height \ 2), Function() MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "TasksGridView").FocusedRowHandle = 1)
+        ClickRow(1)
         Press("MoveUpSimpleButton", Function() Shown(Screen).First = Books(1))
-        Assert.Equal(Books.Reverse, Shown(Screen))
+        Dim Order = {Books(1), Books(0), Books(3)}
+        Assert.Equal(Order, Shown(Screen))
         Assert.Equal({"Lista guardada correctamente."}, MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()))
         Using Saved As New MINETRA.WinForms.eBook.xEBC770010 With {.TaskListId = New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_TaskList().GetTaskListId("Compras del mes"), .MdiParent = m_Main}
             Saved.Show()
             Application.DoEvents()
-            Assert.Equal(Books.Reverse, Shown(Saved))
+            Assert.Equal(Order, Shown(Saved))
         End Using
     End Sub
 
