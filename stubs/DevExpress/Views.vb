@@ -1269,13 +1269,14 @@ Namespace DevExpress.XtraGrid.Views.Base
                 m_Binding = True
                 Try
                     ' Mono's CurrencyManager of a list, kept by the form's BindingContext, keeps its position when the list shrinks
-                    ' without a change notice, and the grid bound to it, or bound to it again, fails: its Refresh brings it back in.
+                    ' without a change notice, and the grid bound to it, or bound to it again, fails: its Refresh (RefreshData's for
+                    ' the new source) brings it back in.
                     If Grid.DataSource IsNot Nothing Then TryCast(Grid.BindingContext?(Grid.DataSource, Grid.DataMember), CurrencyManager)?.Refresh()
                     BuildColumns()
                     ApplyGridOptions()
                     Grid.DataSource = Nothing
                     Grid.DataMember = GridControl.DataMember
-                    If GridControl.DataSource IsNot Nothing Then TryCast(Grid.BindingContext?(GridControl.DataSource, GridControl.DataMember), CurrencyManager)?.Refresh()
+                    RefreshData()
                     Grid.DataSource = GridControl.DataSource
                 Catch ex As ArgumentException
                 Finally
