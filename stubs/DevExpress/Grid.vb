@@ -109,6 +109,7 @@ Namespace DevExpress.XtraGrid
             Controls.Add(m_FindPanel)
             AddHandler m_FindBox.TextChanged, Sub(s, e) m_MainView?.ApplyFindFilterText(m_FindBox.Text)
             AddHandler m_Grid.DataError, Sub(s, e) e.ThrowException = False
+            AddHandler m_Grid.DoubleClick, Sub(s, e) OnDoubleClick(e)
         End Sub
 
         Friend ReadOnly Property Grid As DataGridView

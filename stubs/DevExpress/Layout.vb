@@ -986,10 +986,8 @@ Namespace DevExpress.XtraLayout
             Dim textH = If(item.TextSize.Height > 0, item.TextSize.Height, 14)
             Dim dist = item.TextToControlDistance
             If c IsNot Nothing Then
-                If c.Parent IsNot Me Then
-                    Controls.Add(c)
-                    If Not item.AutoPlaced AndAlso c.Location.IsEmpty AndAlso Not item.Size.IsEmpty Then item.AutoPlaced = True
-                End If
+                If c.Parent IsNot Me Then Controls.Add(c)
+                If Not item.AutoPlaced AndAlso c.Location.IsEmpty AndAlso Not item.Size.IsEmpty Then item.AutoPlaced = True
                 If item.AutoPlaced Then
                     Dim b = item.Bounds
                     b.Inflate(-2, -2)
