@@ -1556,7 +1556,8 @@ Public Class EBookProgramTests
     ''' <summary>
     ''' J34: code ABH opens the integrators v1 (xEBC820010): Agregar saves two integrators on their
     ''' dialog xEBC870011, Editar renames one there (its Clave kept), and Ejecutar opens each
-    ''' (xEBC860010) on the rows of its book.
+    ''' (xEBC860010) on the rows of its book. Issue 51 (3): SubConjuntos (xEBC880010) lists every subset
+    ''' added with Agregar on xEBC890010 after each Aceptar.
     ''' </summary>
     <Fact>
     Public Sub IntegratorCode_AddsEditsAndRunsIntegrators()
@@ -1603,6 +1604,38 @@ Public Class EBookProgramTests
             End Using
         Next
         Assert.Equal({"INT0:Acme,Beta", "INT1:Gamma"}, Shown)
+
+        ' Two subsets added to INT0, each typed on xEBC890010 and accepted; the list read after each.
+        Grid.FocusedRowHandle = Grid.LocateByValue("Clave", "INT0")
+        MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SubsetsBarButtonItem").PerformClick()
+        Using Subsets As Form = m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC880010).Single
+            Activate(Subsets)
+            Dim Listed = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Subsets, "ProcessGridView")
+            Dim Added As New List(Of String)
+            For Each Subset In {("1", "Ventas NORTE"), ("2", "Ventas SUR")}
+                Assert.Equal({"xEBC890010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Subsets, "AddBarButtonItem").PerformClick(), New Dictionary(Of String, Action(Of Form)) From {
+                    {"xEBC890010", Sub(Edit)
+                                       ' Its rows: the category, Id, IntegradorId, SubconjuntoId, SubconjuntoName.
+                                       TypeInto(CType(Find(Edit, "InfoPropertyGrid"), PropertyGrid), 3, Subset.Item1)
+                                       TypeInto(CType(Find(Edit, "InfoPropertyGrid"), PropertyGrid), 4, Subset.Item2)
+                                       Dim Ok As Control = Find(Edit, "OkSimpleButton")
+                                       ClickOn(Ok, New Drawing.Point(Ok.Width \ 2, Ok.Height \ 2), Function() Edit.DialogResult = DialogResult.OK)
+                                   End Sub}}))
+                Added.Add(Subset.Item1 & "|" & Subset.Item2)
+                Assert.Equal(Added, Enumerable.Range(0, Listed.DataRowCount).Select(Function(i) Listed.GetRowCellValue(i, "SubconjuntoId").ToString & "|" & CStr(Listed.GetRowCellValue(i, "SubconjuntoName"))))
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Types Text at the end of the value of a property grid's row (counted from its top, each row_height high), as a
+    ''' user does: a click on the value opens its box; Text is kept when the box is left.
+    ''' </summary>
+    Private Shared Sub TypeInto(ByVal Grid As PropertyGrid, ByVal Row As Integer, ByVal Text As String)
+        Dim View As Control = Grid.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).Single(Function(c) c.GetType.Name = "PropertyGridView")
+        Dim Height As Integer = CInt(View.GetType.GetField("row_height", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(View))
+        Dim Box As TextBox = View.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.OfType(Of TextBox)).Single
+        ClickOn(View, New Drawing.Point(Grid.Width - 20, Height * Row + Height \ 2), Function() Box.Text.EndsWith(Text), Text)
     End Sub
 
     ''' <summary>

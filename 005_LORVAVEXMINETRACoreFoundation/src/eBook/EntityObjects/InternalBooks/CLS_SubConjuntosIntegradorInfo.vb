@@ -8,7 +8,7 @@ Namespace eBook.EntityObjects.InternalBooks
         Public Property Id As Integer
         Public Property IntegradorId As Integer
         Public Property SubconjuntoId As Integer
-        Public Property SubconjuntoName As String = ""
+        Public Property SubconjuntoName As String
 
     End Class
 End Namespace
