@@ -1068,7 +1068,8 @@ Public Class EBookProgramTests
     ''' ANA, signer of the cycle's group, checks OC-1 there and signs it (her login asked: a wrong password typed
     ''' first is refused and, issue 48 (1), the login stays open for the right one); the signed
     ''' ones OC-1; the history both, with the group's signature on OC-1. Each report but the
-    ''' general asks the user's initials (xEBR230013).
+    ''' general asks the user's initials (xEBR230013). Issue 51 (2): the group, made on xEBD290010
+    ''' with a step picked in its list, is found as the user's step by GetWorkFlowStep.
     ''' </summary>
     <Fact>
     Public Sub SignatureCycles_TwoOnABook_ReportsListTheDocumentsToSignAndSigned()
@@ -1113,11 +1114,29 @@ Public Class EBookProgramTests
             Grant(Permission) = True
         Next
         Grant.Save([GLOBAL].gUsuario.ID)
-        ' ANA (ANB) is the only signer of the cycle's group, as xEBD280010 and xEBD300010 save them.
-        Dim GroupId As Integer = New CLS_GruposFirmantesBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo With {.Clave = "REV", .Nombre = "Revisión", .CicloId = CycleId, .OrdenJerarquico = 1, .ActivarFirma = True})
+        ' Issue 51 (2): the cycle's group REV is made on xEBD290010, PASO1 picked in its step list (PASO2 saved
+        ' first, so that PASO1's record number is not its order); ANA (ANB) is its only signer, as xEBD300010 saves them.
+        For Each S In {("PASO2", 2), ("PASO1", 1)}
+            Call New CLS_PasosFlujoDeTrabajoBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_PasosFlujoDeTrabajoInfo With {.IdCiclo = CycleId.ToString, .ClavePaso = S.Item1, .Nombre = S.Item1, .OrdenDelPaso = S.Item2})
+        Next
+        Assert.Equal({"xEBD290010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() Call New MINETRA.WinForms.eBook.Forms.xEBD290010(CycleId).ShowDialog(), New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBD290010", Sub(Group)
+                               For Each Field In {("ClaveTextEdit", "REV"), ("NombreTextEdit", "Revision")}
+                                   Dim Box As Control = Find(Group, Field.Item1)
+                                   ClickOn(Box, New Drawing.Point(10, Box.Height \ 2), Function() Box.Text = Field.Item2, Field.Item2)
+                               Next
+                               PickFromList(Group, "PasoFlujoTrabajoLookUpEdit", "PASO1")
+                               Dim Order = CType(Find(Group, "OrdenJerarquicoSpinEdit"), NumericUpDown), Sign = CType(Find(Group, "ActivarFirmaCheckEdit"), CheckBox), Ok As Control = Find(Group, "OkSimpleButton")
+                               ClickOn(Order, New Drawing.Point(Order.Width - 6, Order.Height \ 4), Function() Order.Value = 1)
+                               ClickOn(Sign, New Drawing.Point(8, Sign.Height \ 2), Function() Sign.Checked)
+                               ClickOn(Ok, New Drawing.Point(Ok.Width \ 2, Ok.Height \ 2), Function() Group.DialogResult = DialogResult.OK)
+                           End Sub}}))
+        Dim GroupId As Integer = New CLS_GruposFirmantesBAL().GetEntityObject("REV").Id
         MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook("iUsuariosFirmantes", New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
             New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("IdGrupo", GroupId.ToString, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Numero),
             New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Iniciales", "ANB", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
+        ' GetWorkFlowStep (the steps of a workflow cycle's signer) finds PASO1 as the user's step.
+        Assert.Equal({GroupId & ":PASO1"}, New CLS_PasosFlujoDeTrabajoBAL().GetWorkFlowStep("ANB", CycleId).Rows.Cast(Of DataRow).Select(Function(r) r("GrupoId") & ":" & CStr(r("ClavePaso")).Trim))
 
         ' Each report (a subset): its title and the folios it lists once loaded (in the history, those that the group signed).
         Dim NonPublic As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance

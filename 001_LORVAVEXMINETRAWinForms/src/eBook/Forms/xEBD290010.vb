@@ -23,7 +23,7 @@ Public Class xEBD290010
             Dim steps As DataTable = (New CLS_PasosFlujoDeTrabajoBAL).GetSimpleHelpTable(m_CicloId)
             PasoFlujoTrabajoLookUpEdit.Properties.DataSource = steps
             If steps IsNot Nothing AndAlso steps.Columns.Count > 1 Then
-                PasoFlujoTrabajoLookUpEdit.Properties.ValueMember = steps.Columns(0).ColumnName
+                PasoFlujoTrabajoLookUpEdit.Properties.ValueMember = "OrdenDelPaso"
                 PasoFlujoTrabajoLookUpEdit.Properties.DisplayMember = steps.Columns(1).ColumnName
             End If
         Catch ex As Exception
