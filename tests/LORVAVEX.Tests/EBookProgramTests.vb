@@ -871,16 +871,17 @@ Public Class EBookProgramTests
                                             End If
                                             CType(Find(Screen, "cboTabla"), ComboBox).SelectedItem = "dbo.Clientes"
                                         ElseIf Seen.Count = 2 Then
-                                            ' The file dialog is answered as a user does: the file's name typed, then Open.
+                                            ' The file dialog is answered as a user does: the file's name typed, then Open (again at each tick
+                                            ' until the dialog has closed: Open does nothing while the dialog is not yet shown).
                                             Dim Dialog = GetType(MINETRA.WinForms.eBook.EC290030).GetProperty("dlgArchivo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Screen)
                                             AddHandler Answer.Tick, Sub()
-                                                                        Answer.Stop()
                                                                         Dim Field = Function(Name As String) GetType(FileDialog).GetField(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Dialog)
                                                                         CType(Field("fileNameComboBox"), ComboBox).Text = Workbook
                                                                         CType(Field("openSaveButton"), Button).PerformClick()
                                                                     End Sub
                                             Answer.Start()
                                             CType(Find(Screen, "btnArchivo"), Button).PerformClick()
+                                            Answer.Stop()
                                             CType(Find(Screen, "cboTabla"), ComboBox).SelectedItem = "Ventas"
                                         Else
                                             Screen.Close()
