@@ -45,6 +45,7 @@ for TRY in 1 2; do
         echo "The runner ended without its summary (exit $RC):" >&2
         echo "$OUT" | grep -vE '^\s*$' | tail -15 >&2
     fi
+    [ $RC = 124 ] && break
     [ $TRY = 1 ] && echo "Run again." >&2
 done
 rm -f "$LOG"
