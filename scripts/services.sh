@@ -4,6 +4,9 @@ ROOT="$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)"
 BIN="$ROOT/bin/${LVX_SLOT:+$LVX_SLOT/}"
 RUN="$ROOT/.run/${LVX_SLOT:+$LVX_SLOT/}"
 export MONO_IOMAP=all
+# Mono's file dialogs fall back to the user's Desktop folder when the folder they showed last is gone; a Windows profile
+# always has one, and without it each Open or Save only says that the folder does not exist, and the dialog stays up.
+mkdir -p "$HOME/Desktop"
 MARIADB_PORT="${LVX_MARIADB_PORT:-3307}"
 
 lvx_install() {
