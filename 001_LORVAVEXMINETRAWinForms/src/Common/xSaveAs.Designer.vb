@@ -82,6 +82,8 @@ Partial Class xSaveAs
         '
         Me.InstructionsLayoutControlItem.Name = "InstructionsLayoutControlItem"
         Me.InstructionsLayoutControlItem.Control = Me.InstructionsLabelControl
+        Me.InstructionsLayoutControlItem.Location = New System.Drawing.Point(0, 0)
+        Me.InstructionsLayoutControlItem.Size = New System.Drawing.Size(356, 17)
         Me.InstructionsLayoutControlItem.Text = ""
         Me.InstructionsLayoutControlItem.TextVisible = False
         '
@@ -89,12 +91,16 @@ Partial Class xSaveAs
         '
         Me.PromptLayoutControlItem.Name = "PromptLayoutControlItem"
         Me.PromptLayoutControlItem.Control = Me.TextEdit
+        Me.PromptLayoutControlItem.Location = New System.Drawing.Point(0, 17)
+        Me.PromptLayoutControlItem.Size = New System.Drawing.Size(356, 24)
         Me.PromptLayoutControlItem.Text = "Nombre:"
         '
         'OkLayoutControlItem
         '
         Me.OkLayoutControlItem.Name = "OkLayoutControlItem"
         Me.OkLayoutControlItem.Control = Me.OkSimpleButton
+        Me.OkLayoutControlItem.Location = New System.Drawing.Point(116, 80)
+        Me.OkLayoutControlItem.Size = New System.Drawing.Size(120, 26)
         Me.OkLayoutControlItem.Text = ""
         Me.OkLayoutControlItem.TextVisible = False
         '
@@ -102,6 +108,8 @@ Partial Class xSaveAs
         '
         Me.CancelLayoutControlItem.Name = "CancelLayoutControlItem"
         Me.CancelLayoutControlItem.Control = Me.CancelSimpleButton
+        Me.CancelLayoutControlItem.Location = New System.Drawing.Point(236, 80)
+        Me.CancelLayoutControlItem.Size = New System.Drawing.Size(120, 26)
         Me.CancelLayoutControlItem.Text = ""
         Me.CancelLayoutControlItem.TextVisible = False
         '
