@@ -143,22 +143,48 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         ' Mono's form validates all its children when it is closed; .NET validates none for a dialog
-        ' that closes. So a dialog's close (WM_CLOSE) validates nothing; leaving a box still does.
+        ' that closes, and only its active control for another form. So a dialog's close (WM_CLOSE)
+        ' validates nothing, another form's its active control; leaving a box still validates it.
         Private m_ClosingDialog As Boolean
+        Private m_ClosingForm As Boolean
 
         Protected Overrides Sub WndProc(ByRef m As Message)
             Const WM_CLOSE As Integer = &H10
-            Dim Closing = m_ClosingDialog
-            If m.Msg = WM_CLOSE AndAlso Modal Then m_ClosingDialog = True
+            Dim Closing = m_ClosingDialog, ClosingForm = m_ClosingForm
+            If m.Msg = WM_CLOSE Then
+                If Modal Then m_ClosingDialog = True Else m_ClosingForm = True
+            End If
             Try
                 MyBase.WndProc(m)
             Finally
                 m_ClosingDialog = Closing
+                m_ClosingForm = ClosingForm
             End Try
         End Sub
 
         Public Overrides Function ValidateChildren() As Boolean
+            If m_ClosingForm AndAlso Not m_ClosingDialog Then Return ValidateActiveControl()
             Return m_ClosingDialog OrElse MyBase.ValidateChildren()
+        End Function
+
+        ' As .NET's Validate: the control that has the focus, then each control that holds it, raise Validating,
+        ' and Validated unless it is cancelled.
+        Private Function ValidateActiveControl() As Boolean
+            Dim c As Control = ActiveControl
+            While TypeOf c Is ContainerControl AndAlso DirectCast(c, ContainerControl).ActiveControl IsNot Nothing
+                c = DirectCast(c, ContainerControl).ActiveControl
+            End While
+            Const Flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+            While c IsNot Nothing AndAlso c IsNot Me
+                If c.CausesValidation Then
+                    Dim e As New CancelEventArgs
+                    GetType(Control).GetMethod("OnValidating", Flags).Invoke(c, {e})
+                    If e.Cancel Then Return False
+                    GetType(Control).GetMethod("OnValidated", Flags).Invoke(c, {EventArgs.Empty})
+                End If
+                c = c.Parent
+            End While
+            Return True
         End Function
 
         ' The names under which the designer sets the form's background image and its layout.
