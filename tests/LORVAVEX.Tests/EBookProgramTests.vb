@@ -1577,7 +1577,8 @@ Public Class EBookProgramTests
     ''' J34: code ABH opens the integrators v1 (xEBC820010): Agregar saves two integrators on their
     ''' dialog xEBC870011, Editar renames one there (its Clave kept), and Ejecutar opens each
     ''' (xEBC860010) on the rows of its book. Issue 51 (3): SubConjuntos (xEBC880010) lists every subset
-    ''' added with Agregar on xEBC890010 after each Aceptar.
+    ''' added with Agregar on xEBC890010 after each Aceptar. Issue 54 (1): one deleted with Borrar (Yes) leaves
+    ''' the list, the other stays.
     ''' </summary>
     <Fact>
     Public Sub IntegratorCode_AddsEditsAndRunsIntegrators()
@@ -1632,6 +1633,7 @@ Public Class EBookProgramTests
             Activate(Subsets)
             Dim Listed = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Subsets, "ProcessGridView")
             Dim Added As New List(Of String)
+            Dim Rows = Function() Enumerable.Range(0, Listed.DataRowCount).Select(Function(i) Listed.GetRowCellValue(i, "SubconjuntoId").ToString & "|" & CStr(Listed.GetRowCellValue(i, "SubconjuntoName")))
             For Each Subset In {("1", "Ventas NORTE"), ("2", "Ventas SUR")}
                 Assert.Equal({"xEBC890010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Subsets, "AddBarButtonItem").PerformClick(), New Dictionary(Of String, Action(Of Form)) From {
                     {"xEBC890010", Sub(Edit)
@@ -1642,8 +1644,11 @@ Public Class EBookProgramTests
                                        ClickOn(Ok, New Drawing.Point(Ok.Width \ 2, Ok.Height \ 2), Function() Edit.DialogResult = DialogResult.OK)
                                    End Sub}}))
                 Added.Add(Subset.Item1 & "|" & Subset.Item2)
-                Assert.Equal(Added, Enumerable.Range(0, Listed.DataRowCount).Select(Function(i) Listed.GetRowCellValue(i, "SubconjuntoId").ToString & "|" & CStr(Listed.GetRowCellValue(i, "SubconjuntoName"))))
+                Assert.Equal(Added, Rows())
             Next
+            Listed.FocusedRowHandle = 0
+            Assert.Equal({"¿Confirma que desea borrar el subconjunto seleccionado?", "Proceso borrado correctamente."}, MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Subsets, "DeleteBarButtonItem").PerformClick(), DialogResult.Yes))
+            Assert.Equal({"2|Ventas SUR"}, Rows())
         End Using
     End Sub
 

@@ -94,29 +94,35 @@ Namespace eBOOK.DataLayer
         End Function
 
         ''' <summary>
-        ''' Writes the given header values over the row with this NUM_DOC and, when DetailValues is
-        ''' given, replaces its detail rows. Returns the NUM_DOC, or 0 when no such row exists.
+        ''' Writes the given header values over the row whose NUM_DOC is the absolute value of Id and,
+        ''' when DetailValues is given, replaces its detail rows. A num_doc field in the values is
+        ''' written to the row and its detail rows (a negative one deletes it). Returns the NUM_DOC
+        ''' found, or 0 when no such row exists.
         ''' </summary>
         Public Function UpdateinBook(ByVal Book As Object, ByVal HeaderValues As List(Of CLS_FieldValues), Optional ByVal DetailValues As List(Of List(Of CLS_FieldValues)) = Nothing, Optional ByVal Id As Long = 0, Optional ByVal ConnectionString As String = Nothing) As Integer
             Using cn As New SqlConnection(DefaultConnection(ConnectionString))
                 cn.Open()
                 Using tr As SqlTransaction = cn.BeginTransaction()
                     Dim Tables As Object() = GetBookTables(Book, cn, tr)
-                    Dim Sets As New List(Of String) From {"FHA_CAMBIO = getdate()", "ULTIMOUSR = @USUARIO"}
+                    Dim NumDocField As CLS_FieldValues = If(HeaderValues, New List(Of CLS_FieldValues)).FirstOrDefault(Function(f) If(f.FieldName, "").Trim.ToUpper = "NUM_DOC")
+                    Dim NumDoc As Long = If(NumDocField Is Nothing, Math.Abs(Id), CLng(NumDocField.FieldValue))
+                    Dim Sets As New List(Of String) From {"FHA_CAMBIO = getdate()", "ULTIMOUSR = @USUARIO", "NUM_DOC = @NEW_NUM_DOC"}
                     Dim Cmd As SqlCommand = NewCommand("", cn, tr)
                     AddValues(Cmd, HeaderValues, Nothing, Sets)
-                    Cmd.CommandText = String.Format("update [{0}] set {1} where NUM_DOC = @NUM_DOC; select @@ROWCOUNT", Tables(1), String.Join(", ", Sets))
-                    Cmd.Parameters.AddWithValue("@NUM_DOC", Id)
+                    Cmd.CommandText = String.Format("{2}update [{0}] set {1} where NUM_DOC = @NUM_DOC; select @@ROWCOUNT", Tables(1), String.Join(", ", Sets),
+                                                    If(String.IsNullOrEmpty(Tables(2)), "", String.Format("update [{0}] set NUM_DOC = @NEW_NUM_DOC where NUM_DOC = @NUM_DOC; ", Tables(2))))
+                    Cmd.Parameters.AddWithValue("@NUM_DOC", Math.Abs(Id))
+                    Cmd.Parameters.AddWithValue("@NEW_NUM_DOC", NumDoc)
                     Cmd.Parameters.AddWithValue("@USUARIO", UserInitials())
                     If CInt(Cmd.ExecuteScalar()) = 0 Then Return 0
 
                     If DetailValues IsNot Nothing AndAlso Not String.IsNullOrEmpty(Tables(2)) Then
                         Cmd = NewCommand(String.Format("delete from [{0}] where NUM_DOC = @NUM_DOC; select CVE_ENC from [{1}] where NUM_DOC = @NUM_DOC", Tables(2), Tables(1)), cn, tr)
-                        Cmd.Parameters.AddWithValue("@NUM_DOC", Id)
-                        InsertDetail(Tables(2), DetailValues, Tables(0), Id, Cmd.ExecuteScalar(), cn, tr)
+                        Cmd.Parameters.AddWithValue("@NUM_DOC", NumDoc)
+                        InsertDetail(Tables(2), DetailValues, Tables(0), NumDoc, Cmd.ExecuteScalar(), cn, tr)
                     End If
                     tr.Commit()
-                    Return CInt(Id)
+                    Return CInt(Math.Abs(Id))
                 End Using
             End Using
         End Function
