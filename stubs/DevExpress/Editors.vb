@@ -145,26 +145,22 @@ Namespace DevExpress.XtraEditors
         ' Mono's form validates all its children when it is closed; .NET validates none for a dialog
         ' that closes, and only its active control for another form. So a dialog's close (WM_CLOSE)
         ' validates nothing, another form's its active control; leaving a box still validates it.
-        Private m_ClosingDialog As Boolean
-        Private m_ClosingForm As Boolean
+        Private m_Closing As Boolean
 
         Protected Overrides Sub WndProc(ByRef m As Message)
             Const WM_CLOSE As Integer = &H10
-            Dim Closing = m_ClosingDialog, ClosingForm = m_ClosingForm
-            If m.Msg = WM_CLOSE Then
-                If Modal Then m_ClosingDialog = True Else m_ClosingForm = True
-            End If
+            Dim Closing = m_Closing
+            If m.Msg = WM_CLOSE Then m_Closing = True
             Try
                 MyBase.WndProc(m)
             Finally
-                m_ClosingDialog = Closing
-                m_ClosingForm = ClosingForm
+                m_Closing = Closing
             End Try
         End Sub
 
         Public Overrides Function ValidateChildren() As Boolean
-            If m_ClosingForm AndAlso Not m_ClosingDialog Then Return ValidateActiveControl()
-            Return m_ClosingDialog OrElse MyBase.ValidateChildren()
+            If m_Closing Then Return Modal OrElse ValidateActiveControl()
+            Return MyBase.ValidateChildren()
         End Function
 
         ' As .NET's Validate: the control that has the focus, then each control that holds it, raise Validating,
