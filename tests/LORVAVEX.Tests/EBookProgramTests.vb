@@ -1821,4 +1821,43 @@ Public Class EBookProgramTests
         Assert.Equal({"Acme:12"}, Written())
     End Sub
 
+    ''' <summary>
+    ''' Issue 57 (1): ABB's mail templates (xEBC570011), Agregar: a template with a report attached (Reporte, picked
+    ''' on the report help), Guardar and named, is saved with its message; Editar opens it with that report.
+    ''' </summary>
+    <Fact>
+    Public Sub MailTemplate_SavedWithAReport_OpensWithIt()
+        SignInOnTheOwnProject()
+        Dim Settings As New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_ClientConfiguration
+        Dim Smtp = Settings.GetConfig()
+        Smtp.SmtpServer = "127.0.0.1"
+        Settings.Save(Smtp)
+        Dim ReportId As Integer = New CLS_ReportBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportInfo With {.Name = "VentasDelMes", .SQLStatement = "SELECT 1 AS Uno", .ReporteX = True, .IsActive = True}, Nothing)
+        Dim Shown As New List(Of String)
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xFrmMailTemplate", Sub(Mail)
+                                     If Shown.Count = 0 Then
+                                         For Each Box In {("EmailTextEdit", "ana@norte.mx"), ("DisplayNameTextEdit", "Ana"), ("SubjectTextEdit", "Ventas"), ("SourceTextBox", "Ventas del mes")}
+                                             Find(Mail, Box.Item1).Text = Box.Item2
+                                         Next
+                                         MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Mail, "ReportBarButtonItem").PerformClick()
+                                     End If
+                                     Shown.Add(Find(Mail, "AttachmentsTextBox").Text)
+                                     If Shown.Count = 1 Then MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Mail, "SaveBarButtonItem").PerformClick()
+                                 End Sub},
+            {"ayudaF4x", Sub(Help) Pick(Help, "VentasDelMes")},
+            {"xSaveAs", Sub(Name)
+                            Find(Name, "TextEdit").Text = "Ventas"
+                            CType(Find(Name, "OkSimpleButton"), Button).PerformClick()
+                        End Sub}}
+        Dim Templates As Form = Perform("ABB")
+        Activate(Templates)
+        Assert.Equal({"xFrmMailTemplate", "ayudaF4x", "xSaveAs", "Plantilla de correo grabada correctamente."},
+                     MainProgramTests.ScreensOpenedBy(m_Main, AddressOf MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Templates, "AddBarButtonItem").PerformClick, Answers))
+        Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Templates, "TemplateGridView")
+        Grid.FocusedRowHandle = Grid.LocateByValue("Name", "Ventas")
+        Assert.Equal({"xFrmMailTemplate"}, MainProgramTests.ScreensOpenedBy(m_Main, AddressOf MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Templates, "EditBarButtonItem").PerformClick, Answers))
+        Assert.Equal({"Reporte " & ReportId, "Reporte " & ReportId}, Shown)
+    End Sub
+
 End Class
