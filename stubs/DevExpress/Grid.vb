@@ -174,11 +174,30 @@ Namespace DevExpress.XtraGrid
                 Return m_DataSource
             End Get
             Set(value As Object)
+                HookSource(False)
                 m_DataSource = value
+                HookSource(True)
                 If m_Init = 0 Then MainView.OnDataSourceChanged()
                 RaiseEvent DataSourceChanged(Me, EventArgs.Empty)
             End Set
         End Property
+
+        ' A BindingSource data source given another data source: the view binds again, as DevExpress does on its reset (Mono's
+        ' BindingSource gives no PropertyDescriptorChanged then, only Reset before DataSourceChanged).
+        Private Sub HookSource(ByVal Hook As Boolean)
+            Dim Source = TryCast(m_DataSource, BindingSource)
+            If Source Is Nothing Then Return
+            If Hook Then AddHandler Source.DataSourceChanged, AddressOf OnSourceReset Else RemoveHandler Source.DataSourceChanged, AddressOf OnSourceReset
+        End Sub
+
+        Private Sub OnSourceReset(sender As Object, e As EventArgs)
+            If m_Init = 0 Then MainView.OnDataSourceChanged()
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then HookSource(False)
+            MyBase.Dispose(disposing)
+        End Sub
 
         Public Property DataMember As String
             Get
