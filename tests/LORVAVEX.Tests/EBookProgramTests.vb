@@ -1070,7 +1070,8 @@ Public Class EBookProgramTests
     ''' first is refused and, issue 48 (1), the login stays open for the right one); the signed
     ''' ones OC-1; the history both, with the group's signature on OC-1. Each report but the
     ''' general asks the user's initials (xEBR230013). Issue 51 (2): the group, made on xEBD290010
-    ''' with a step picked in its list, is found as the user's step by GetWorkFlowStep.
+    ''' with a step picked in its list, is found as the user's step by GetWorkFlowStep. Issue 57 (2):
+    ''' OC-2 signed with the Firmar of BA's capture, GASTOS chosen, is stored under the group REV.
     ''' </summary>
     <Fact>
     Public Sub SignatureCycles_TwoOnABook_ReportsListTheDocumentsToSignAndSigned()
@@ -1192,6 +1193,35 @@ Public Class EBookProgramTests
         Assert.Equal({"xEBC560013", "xEBC560013", "xEBR230013", "xPWC310010", "Usuario o contraseña incorrectos.", "Proceso finalizado.", "xEBC560013", "xEBR230013", "xEBC560013", "xEBR230013", "xEBD430010"}, Opened)
         Assert.Equal({"FIRMAS GENERALES DE CICLOGASTOS: OC-1, OC-2", "FIRMAS POR REALIZAR DE CICLOGASTOS: OC-1, OC-2", "FIRMAS POR REALIZAR DE CICLOGASTOS: OC-2",
                       "FIRMAS REALIZADAS DE CICLOGASTOS: OC-1", "FIRMAS HISTORIAL DE CICLOGASTOS: OC-1 firmado, OC-2"}, Listed)
+
+        ' Issue 57 (2): OC-2 signed on BA's capture (its number typed, Firmar in the ribbon, GASTOS chosen) is stored under REV.
+        m_Main.Bounds = New Drawing.Rectangle(0, 0, 1280, 1000)
+        Dim List As Form = Perform("BA")
+        Dim BookRows = Find(List, "BooksGridControl").Controls.OfType(Of DataGridView).Single
+        Dim Book = BookRows.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("IdGridColumn").Value) = BookId)
+        BookRows.FirstDisplayedScrollingRowIndex = Book.Index
+        Dim Middle = Function(Box As Drawing.Rectangle) New Drawing.Point(Box.X + Box.Width \ 2, Box.Y + Box.Height \ 2)
+        ClickOn(BookRows, Middle(BookRows.GetRowDisplayRectangle(Book.Index, True)), Function() BookRows.CurrentRow Is Book)
+        Dim Aceptar As Control = Find(List, "AceptarSimpleButton"), Signed As Boolean
+        Assert.Equal({"xEBC110014", "xEBD320010", "Proceso terminado exitosamente"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Aceptar, Middle(Aceptar.ClientRectangle), Function() Signed), New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBC110014", Sub(Capture)
+                               Activate(Capture)
+                               Dim Number As Control = Find(Capture, "txtNumDoc")
+                               ClickOn(Number, New Drawing.Point(10, Number.Height \ 2), Function() Number.Text = "2", "2")
+                               ' Firmar is in the overflow of the ribbon's strip, which is narrower than its items.
+                               Dim Sign = MainWindowTests.Member(Of IList(Of ToolStripItem))(MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Capture, "SignDocBarButtonItem"), "Views").Single
+                               If Sign.IsOnOverflow Then ClickOn(Sign.Owner, Middle(Sign.Owner.OverflowButton.Bounds), Function() Sign.Visible)
+                               ClickOn(Sign.GetCurrentParent, Middle(Sign.Bounds), Function() Signed)
+                           End Sub},
+            {"xEBD320010", Sub(Chooser)
+                               Dim CycleRows = Find(Chooser, "SelectGridControl").Controls.OfType(Of DataGridView).Single
+                               Dim Gastos = CycleRows.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(CType(r.DataBoundItem, DataRowView)("Clave")).Trim = "GASTOS")
+                               ClickOn(CycleRows, Middle(CycleRows.GetRowDisplayRectangle(Gastos.Index, True)), Function() CycleRows.CurrentRow Is Gastos)
+                               Dim Accept As Control = Find(Chooser, "OkSimpleButton")
+                               ClickOn(Accept, Middle(Accept.ClientRectangle), Function() Chooser.DialogResult = DialogResult.OK)
+                               Signed = True
+                           End Sub}}))
+        Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 2).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
     End Sub
 
     ''' <summary>

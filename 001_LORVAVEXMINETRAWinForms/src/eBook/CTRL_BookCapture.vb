@@ -1226,18 +1226,18 @@ Public Class CTRL_BookCapture
                 If CicloFirmas.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.Jerarquica Then
                     ' In a hierarchical cycle the groups are walked in ascending OrdenJerarquico.
                     ' The current level is the first group that has no signers or no signatures,
-                    ' or fewer signatures than signers. That row's CicloId becomes index.
+                    ' or fewer signatures than signers. That row's NUM_DOC becomes index.
                     JerarquiasDocumentoDt.DefaultView.Sort = $"{CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.eSchema.OrdenJerarquico} ASC"
                     For Each oRowView As DataRowView In JerarquiasDocumentoDt.DefaultView
                         Dim TempSingersDt As DataTable = BusinessFirmantes.GetEntityObjects(oRowView("NUM_DOC"))
                         Dim DocumentSignersDT As DataTable = BusinessDocumentosFirmados.GetEntityObjectByGroup(oRowView("NUM_DOC"))
                         If TempSingersDt IsNot Nothing AndAlso TempSingersDt.Rows.Count > 0 AndAlso DocumentSignersDT IsNot Nothing AndAlso DocumentSignersDT.Rows.Count > 0 Then
                             If TempSingersDt.Rows.Count > DocumentSignersDT.Rows.Count Then
-                                index = oRowView("CicloId")
+                                index = oRowView("NUM_DOC")
                                 Exit For
                             End If
                         Else
-                            index = oRowView("CicloId")
+                            index = oRowView("NUM_DOC")
                             Exit For
                         End If
                     Next
@@ -1277,7 +1277,7 @@ Public Class CTRL_BookCapture
                         If TempSignersDT IsNot Nothing AndAlso TempSignersDT.Rows.Count > 0 Then
                             Dim Rows = TempSignersDT.Select($"{CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_UsuariosFirmantesInfo.eSchema.Iniciales} = '{PROCNASA.GLOBAL.gUsuario.Iniciales}'")
                             If Rows.Length > 0 Then
-                                index = oRow("CicloId")
+                                index = oRow("NUM_DOC")
                                 Exit For
                             End If
                         End If

@@ -75,13 +75,13 @@ Partial Public Class xEBC110014
                             ' example, 3 signers and 2 signatures stops here, while 3 and 3 moves
                             ' on to the next group.
                             If dtSigners.Rows.Count > dtFirmantes.Rows.Count Then
-                                GroupKey = CInt(row("CicloId"))
+                                GroupKey = CInt(row("NUM_DOC"))
                                 Exit For
                             End If
                         Else
                             ' A group with no listed signers or with no signatures yet also stops
                             ' the walk here.
-                            GroupKey = CInt(row("CicloId"))
+                            GroupKey = CInt(row("NUM_DOC"))
                             Exit For
                         End If
                     Next
@@ -123,7 +123,7 @@ Partial Public Class xEBC110014
                         If dtUsuariosFirmantes IsNot Nothing AndAlso dtUsuariosFirmantes.Rows.Count > 0 Then
                             Dim rows As DataRow() = dtUsuariosFirmantes.Select(String.Format("{0} = '{1}'", "Iniciales", gUsuario.Iniciales))
                             If rows.Length > 0 Then
-                                lngCicloId = CInt(rowGroup("CicloId"))
+                                lngCicloId = CInt(rowGroup("NUM_DOC"))
                                 Exit For
                             End If
                         End If
