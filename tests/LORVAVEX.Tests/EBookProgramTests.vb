@@ -233,7 +233,8 @@ Public Class EBookProgramTests
     ''' Issue 45 (2), 48 (2): on ABG, each task added with the mouse (Agregar, type BOOK picked from its list, its book
     ''' clicked in the book help and OK, Aceptar) is shown in the task grid at once; of three, the last, clicked and
     ''' deleted (Eliminar, Yes), leaves two shown, and a fourth added shows three; the second, clicked and moved up
-    ''' (Subir), is saved first, and the list opened again on its id shows them in that order.
+    ''' (Subir), is saved first, and the list opened again on its id shows them in that order. Issue 60: Editar on the
+    ''' first shows its type and book; another book picked and Aceptar changes that row in place.
     ''' </summary>
     <Fact>
     Public Sub TaskList_TasksAddedAndTheLastDeleted_AreShownInItsGrid_OneMovedUp_AndSavedInThatOrder()
@@ -258,24 +259,28 @@ Public Class EBookProgramTests
             Dim Box As Control = Find(Screen, Field.Item1)
             ClickOn(Box, New Drawing.Point(10, Box.Height \ 2), Function() Box.Text = Field.Item2, Field.Item2)
         Next
+        Dim Panel As Control = Find(Screen, "NewRowPanelControl")
+        Dim Types = CType(Find(Screen, "ItemTypeLookUpEdit"), DevExpress.XtraEditors.LookUpEdit)
+        Dim Table = CType(Types.Properties.DataSource, DataTable)
+        Dim BookType = Table.Select("TIPO02 = 'BOOK'").Single
+        Dim Param As Control = Find(Screen, "ItemParamButtonEdit")
+        Dim PickBook = Sub(Book As String)
+                           Assert.Equal({"xEBA210010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Param, New Drawing.Point(Param.Width - 8, Param.Height \ 2), Function() Param.Text = Book), New Dictionary(Of String, Action(Of Form)) From {
+                               {"xEBA210010", Sub(Help)
+                                                  Dim List = Find(Help, "BooksGridControl").Controls.OfType(Of DataGridView).Single
+                                                  Dim Row = List.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("NameGridColumn").Value).Trim = Book).Index
+                                                  List.FirstDisplayedScrollingRowIndex = Row
+                                                  Dim Cell = List.GetCellDisplayRectangle(List.Columns("NameGridColumn").Index, Row, True)
+                                                  ClickOn(List, New Drawing.Point(Cell.X + 10, Cell.Y + Cell.Height \ 2), Function() List.CurrentCell?.RowIndex = Row)
+                                                  Dim Ok As Control = Find(Help, "OkSimpleButton")
+                                                  ClickOn(Ok, New Drawing.Point(Ok.Width \ 2, Ok.Height \ 2), Function() Help.DialogResult = DialogResult.OK)
+                                              End Sub}}))
+                       End Sub
         Dim Kept As New List(Of String)
         For Each Book In Books
-            Dim Panel As Control = Find(Screen, "NewRowPanelControl")
             Press("AddTaskSimpleButton", Function() Panel.Visible)
-            Dim Types = CType(Find(Screen, "ItemTypeLookUpEdit"), DevExpress.XtraEditors.LookUpEdit)
-            Dim Table = CType(Types.Properties.DataSource, DataTable)
-            PickRow(Types, Table.Rows.IndexOf(Table.Select("TIPO02 = 'BOOK'").Single))
-            Dim Param As Control = Find(Screen, "ItemParamButtonEdit")
-            Assert.Equal({"xEBA210010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Param, New Drawing.Point(Param.Width - 8, Param.Height \ 2), Function() Param.Text = Book), New Dictionary(Of String, Action(Of Form)) From {
-                {"xEBA210010", Sub(Help)
-                                   Dim List = Find(Help, "BooksGridControl").Controls.OfType(Of DataGridView).Single
-                                   Dim Row = List.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("NameGridColumn").Value).Trim = Book).Index
-                                   List.FirstDisplayedScrollingRowIndex = Row
-                                   Dim Cell = List.GetCellDisplayRectangle(List.Columns("NameGridColumn").Index, Row, True)
-                                   ClickOn(List, New Drawing.Point(Cell.X + 10, Cell.Y + Cell.Height \ 2), Function() List.CurrentCell?.RowIndex = Row)
-                                   Dim Ok As Control = Find(Help, "OkSimpleButton")
-                                   ClickOn(Ok, New Drawing.Point(Ok.Width \ 2, Ok.Height \ 2), Function() Help.DialogResult = DialogResult.OK)
-                               End Sub}}))
+            PickRow(Types, Table.Rows.IndexOf(BookType))
+            PickBook(Book)
             Press("AcceptSimpleButton", Function() Not Panel.Visible)
             Kept.Add(Book)
             Assert.Equal(Kept, Shown(Screen))
@@ -288,7 +293,13 @@ Public Class EBookProgramTests
         Next
         ClickRow(1)
         Press("MoveUpSimpleButton", Function() Shown(Screen).First = Books(1))
-        Dim Order = {Books(1), Books(0), Books(3)}
+        Assert.Equal({Books(1), Books(0), Books(3)}, Shown(Screen))
+        ClickRow(0)
+        Press("EditTaskSimpleButton", Function() Panel.Visible)
+        Assert.Equal({CInt(BookType("ID")), Books(1)}, {CInt(Types.EditValue), Param.Text})
+        PickBook(Books(2))
+        Press("AcceptSimpleButton", Function() Not Panel.Visible)
+        Dim Order = {Books(2), Books(0), Books(3)}
         Assert.Equal(Order, Shown(Screen))
         Assert.Equal({"Lista guardada correctamente."}, MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()))
         Using Saved As New MINETRA.WinForms.eBook.xEBC770010 With {.TaskListId = New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_TaskList().GetTaskListId("Compras del mes"), .MdiParent = m_Main}

@@ -239,6 +239,7 @@ Public Class xEBC770010
                 ' Exit Sub inside Try still runs Finally, so the cursor and bEnableEvents are
                 ' restored.
                 If EditingTask Is Nothing Then Exit Sub
+                EnableEditingControl(True)
                 ' bEnableEvents is False at this point, so ItemTypeLookUpEdit_EditValueChanged
                 ' skips its body and the parameters row keeps its current visibility.
                 ItemTypeLookUpEdit.EditValue = EditingTask.ItemTypeId
@@ -246,7 +247,6 @@ Public Class xEBC770010
                 'gets the item param
                 ItemParamButtonEdit.Tag = EditingTask.ItemParam
                 ItemParamButtonEdit.EditValue = EditingTask.ItemDescription
-                EnableEditingControl(True)
             Catch ex As Exception
                 MessageBox.Show($"EditTaskSimpleButton_Click: {ex.Message}")
             Finally
