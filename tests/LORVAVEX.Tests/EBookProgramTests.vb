@@ -234,7 +234,8 @@ Public Class EBookProgramTests
     ''' clicked in the book help and OK, Aceptar) is shown in the task grid at once; of three, the last, clicked and
     ''' deleted (Eliminar, Yes), leaves two shown, and a fourth added shows three; the second, clicked and moved up
     ''' (Subir), is saved first, and the list opened again on its id shows them in that order. Issue 60: Editar on the
-    ''' first shows its type and book; another book picked and Aceptar changes that row in place.
+    ''' first shows its type and book; another book picked and Aceptar changes that row in place. Issue 63: Cancelar after
+    ''' Editar shows no message; an EXE task's parameters, shown by Editar on the list reopened, are kept by Aceptar and Guardar.
     ''' </summary>
     <Fact>
     Public Sub TaskList_TasksAddedAndTheLastDeleted_AreShownInItsGrid_OneMovedUp_AndSavedInThatOrder()
@@ -299,14 +300,45 @@ Public Class EBookProgramTests
         Assert.Equal({CInt(BookType("ID")), Books(1)}, {CInt(Types.EditValue), Param.Text})
         PickBook(Books(2))
         Press("AcceptSimpleButton", Function() Not Panel.Visible)
-        Dim Order = {Books(2), Books(0), Books(3)}
+        ClickRow(0)
+        Assert.Empty(MessagesOf(Sub()
+                                    Press("EditTaskSimpleButton", Function() Panel.Visible)
+                                    Press("CancelSimpleButton", Function() Not Panel.Visible)
+                                End Sub))
+        ' An EXE task: its program picked in the file dialog (its name typed, then Open), its parameters typed.
+        Dim Exe = IO.Path.Combine(IO.Path.GetTempPath, "cierre.exe")
+        IO.File.WriteAllText(Exe, "")
+        Press("AddTaskSimpleButton", Function() Panel.Visible)
+        PickRow(Types, Table.Rows.IndexOf(Table.Select("TIPO02 = 'EXE'").Single))
+        Assert.Equal({"DialogForm"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Param, New Drawing.Point(Param.Width - 8, Param.Height \ 2), Function() Param.Text = Exe), New Dictionary(Of String, Action(Of Form)) From {
+            {"DialogForm", Sub(Dialog)
+                               Dim Field = Function(Name As String) GetType(FileDialog).GetField(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Dialog.GetType.GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Dialog))
+                               CType(Field("fileNameComboBox"), ComboBox).Text = Exe
+                               CType(Field("openSaveButton"), Button).PerformClick()
+                           End Sub}}))
+        Dim Parameters As Control = Find(Screen, "ExeParametersTextEdit")
+        ClickOn(Parameters, New Drawing.Point(10, Parameters.Height \ 2), Function() Parameters.Text = "USR mensual", "USR mensual")
+        Press("AcceptSimpleButton", Function() Not Panel.Visible)
+        Dim Order = {Books(2), Books(0), Books(3), Exe}
         Assert.Equal(Order, Shown(Screen))
         Assert.Equal({"Lista guardada correctamente."}, MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()))
-        Using Saved As New MINETRA.WinForms.eBook.xEBC770010 With {.TaskListId = New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_TaskList().GetTaskListId("Compras del mes"), .MdiParent = m_Main}
+        Dim Id = New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_TaskList().GetTaskListId("Compras del mes")
+        Using Saved As New MINETRA.WinForms.eBook.xEBC770010 With {.TaskListId = Id, .MdiParent = m_Main}
             Saved.Show()
             Application.DoEvents()
             Assert.Equal(Order, Shown(Saved))
+            ' Issue 63: on the list reopened, Editar on the EXE task shows its parameters, and Aceptar and Guardar keep them.
+            Screen = Saved
+            Grid = Find(Saved, "TasksGridControl").Controls.OfType(Of DataGridView).Single
+            Panel = Find(Saved, "NewRowPanelControl")
+            Parameters = Find(Saved, "ExeParametersTextEdit")
+            ClickRow(3)
+            Press("EditTaskSimpleButton", Function() Panel.Visible)
+            Assert.Equal((True, "USR mensual"), (Parameters.Visible, Parameters.Text))
+            Press("AcceptSimpleButton", Function() Not Panel.Visible)
+            Assert.Equal({"Lista guardada correctamente."}, MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Saved, "SaveBarButtonItem").PerformClick()))
         End Using
+        Assert.Equal("USR mensual", New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_TaskList(Id).ListDetail.Last.ItemParam)
     End Sub
 
     ''' <summary>D. Configuración SQL Triggers: code CDD opens the trigger configuration, whose Load shows no error.</summary>

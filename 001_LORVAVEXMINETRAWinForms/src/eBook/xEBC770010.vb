@@ -98,7 +98,9 @@ Public Class xEBC770010
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     Private Sub CancelSimpleButton_Click(sender As Object, e As EventArgs) Handles CancelSimpleButton.Click
+        bEnableEvents = False
         EnableEditingControl(False)
+        bEnableEvents = True
     End Sub
 
     ''' <summary>
@@ -241,8 +243,11 @@ Public Class xEBC770010
                 If EditingTask Is Nothing Then Exit Sub
                 EnableEditingControl(True)
                 ' bEnableEvents is False at this point, so ItemTypeLookUpEdit_EditValueChanged
-                ' skips its body and the parameters row keeps its current visibility.
+                ' skips its body: the parameters row is shown here, with the parameters, for an EXE task only.
                 ItemTypeLookUpEdit.EditValue = EditingTask.ItemTypeId
+                Dim isExe As Boolean = GetOptionName(EditingTask.ItemTypeId) = "EXE"
+                ExeParametersLayoutControlItem.Visibility = If(isExe, LayoutVisibility.Always, LayoutVisibility.Never)
+                If isExe Then ExeParametersTextEdit.Text = EditingTask.ItemParam
 
                 'gets the item param
                 ItemParamButtonEdit.Tag = EditingTask.ItemParam
