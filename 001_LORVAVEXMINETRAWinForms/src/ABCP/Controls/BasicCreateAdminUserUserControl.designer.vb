@@ -154,7 +154,7 @@ Partial Class BasicCreateAdminUserUserControl
         Me.PasswordTextEdit.SuperTip = SuperToolTip2
         Me.PasswordTextEdit.TabIndex = 8
         CompareAgainstControlValidationRule1.CaseSensitive = True
-        CompareAgainstControlValidationRule1.CompareControlOperator = DevExpress.XtraEditors.DXErrorProvider.CompareControlOperator.NotEquals
+        CompareAgainstControlValidationRule1.CompareControlOperator = DevExpress.XtraEditors.DXErrorProvider.CompareControlOperator.Equals
         CompareAgainstControlValidationRule1.Control = Me.ConfirmPasswordTextEdit
         CompareAgainstControlValidationRule1.ErrorText = "La confirmacion de la contraseña no concurda"
         Me.ConfirmPasswordDxValidationProvider.SetValidationRule(Me.PasswordTextEdit, CompareAgainstControlValidationRule1)
