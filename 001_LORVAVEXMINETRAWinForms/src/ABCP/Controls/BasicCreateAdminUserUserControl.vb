@@ -100,9 +100,9 @@ Public Class BasicCreateAdminUserUserControl
             Throw New Exception("Debe confirmar la contraseña con el cual ingresará al sistema.")
         End If
 
-        ' Both values are trimmed before comparing, so leading or trailing spaces do not count as
-        ' a mismatch here.
-        If PasswordTextEdit.Text.Trim() <> ConfirmPasswordTextEdit.Text.Trim Then
+        ' Both values are compared as typed, so leading or trailing spaces count as a mismatch
+        ' here.
+        If PasswordTextEdit.Text <> ConfirmPasswordTextEdit.Text Then
             ConfirmPasswordTextEdit.Focus()
             Throw New Exception("La confirmarcion de la contrasena no concuerda.")
         End If
