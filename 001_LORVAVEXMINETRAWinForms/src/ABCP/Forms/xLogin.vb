@@ -321,6 +321,7 @@ Partial Public Class xLogin
 
             _ChangeProject = True
             ExecuteProjectSwitchForm()
+            _ChangeProject = newConn IsNot Nothing
 
             If String.IsNullOrEmpty(ProjectName) Then
                 ProjectNameLabelControl.Text = newConn.ProjectName
@@ -366,6 +367,8 @@ Partial Public Class xLogin
                                 End If
                             End If
 
+                        Else
+                            newConn = Nothing
                         End If
 
                     End If
@@ -379,12 +382,13 @@ Partial Public Class xLogin
     Private Function ValidChangeProject(ConnP As CLS_Config99) As Boolean
         ' The current global login in the file name is swapped for the typed one only on the F9
         ' path.
-        If ConnP.ConfigFileName.Contains(gUsuario.Login) AndAlso _ChangeProjectF9 AndAlso _ConnF9 IsNot Nothing Then
+        If Not String.IsNullOrEmpty(gUsuario.Login) AndAlso ConnP.ConfigFileName.Contains(gUsuario.Login) AndAlso _ChangeProjectF9 AndAlso _ConnF9 IsNot Nothing Then
             ConnP.ConfigFileName = ConnP.ConfigFileName.Replace(gUsuario.Login, txtLogin.Text)
         End If
 
         ' CONFIG is pointed at the candidate's strings before the lookups, since
         ' GetUsuaurioByLogin_ takes no connection string.
+        Dim prevSystemConnectionString As String = CONFIG.SystemConnectionString
         CONFIG.SystemConnectionString = ConnP.SystemConnectionString
         CONFIG.CONN_STRING_PASS = ConnP.PassConnectionString
         CONFIG.CONN_STRING_SIST = ConnP.WelraviaConnectionString
@@ -410,6 +414,7 @@ Partial Public Class xLogin
             gUsuario = usu
             Return True
         Else
+            CONFIG.SystemConnectionString = prevSystemConnectionString
             CONFIG.CONN_STRING_BOOK = CONFIG.SystemConnectionString
             CONFIG.CONN_STRING_PASS = CONFIG.PassConnectionString
             CONFIG.CONN_STRING_SIST = CONFIG.WelraviaConnectionString
