@@ -77,7 +77,8 @@ Public Class xPWC100011
                                 VerifyChanges()
                             End If
                         Catch ex As Exception
-
+                            MessageBox.Show( _
+                               "xPWC100011_Load: " & ex.Message)
                         End Try
                     End If
                 Catch ex As Exception
@@ -297,7 +298,7 @@ Public Class xPWC100011
             Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
             Try
                 If Me.InicialesTextEdit.Text.Trim <> String.Empty Then
-                    If Me.InicialesTextEdit.Text.Trim <> "LORVAVEX" Then
+                    If Me.InicialesTextEdit.Text.Trim <> "LORVAVEX" AndAlso (mUSUARIO Is Nothing OrElse ("" & mUSUARIO.Iniciales).Trim <> "LORVAVEX") Then
                         If mUSUARIO IsNot Nothing Then
                             If MessageBox.Show(String.Format("Esta seguro de borrar el usuario '{0}'?", mUSUARIO.Nombre), "Confirmacion", MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.Cancel Then
                                 Return
