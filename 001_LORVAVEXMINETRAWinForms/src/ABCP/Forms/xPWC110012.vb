@@ -215,7 +215,7 @@ Public Class xPWC110012
                 Dim xTabs_ As New List(Of DevExpress.XtraTab.XtraTabPage)
 
                 For Each xPageName In xPageNames
-                    Dim nFields_ As List(Of CLS_ITEM_PERMITS.CLS_ITEM_INFO) = m_PERMISOS_ITEMS.Items.FindAll(Function(x) x.PageName.Equals(xPageName, StringComparison.OrdinalIgnoreCase))
+                    Dim nFields_ As List(Of CLS_ITEM_PERMITS.CLS_ITEM_INFO) = m_PERMISOS_ITEMS.Items.FindAll(Function(x) x.PageName.Trim.Equals(xPageName, StringComparison.OrdinalIgnoreCase))
                     ' The left column gets half the items, but never fewer than 10 rows. CInt
                     ' rounds half to even, so 25 items give 12 on the left and 13 on the right. 7
                     ' items give 10, so all of them stay in one column.
