@@ -19,8 +19,8 @@ Public Class xPWC230011
     ''' </summary>
     Private Sub xPWC230011_Load(sender As Object, e As EventArgs) Handles Me.Load
         If Not bStart Then Exit Sub
-        bStart = False
         If Not bEnableEvents Then Exit Sub
+        bStart = False
         bEnableEvents = False
 
         SetProgramMessage("Obteniendo informacion de los mensajes...")
@@ -57,6 +57,7 @@ Public Class xPWC230011
             inboxRibbonPageGroup.Enabled = True
             Me.Cursor = Cursors.WaitCursor
             SplitContainerControl1.Panel2.Controls.Clear()
+            CTRL_Inbox?.Dispose()
             CTRL_Inbox = New CONTROL.CTRL_Inbox()
             CTRL_Inbox.GetInbox(0)
             CTRL_Inbox.Dock = DockStyle.Fill
@@ -154,7 +155,9 @@ Public Class xPWC230011
 
     Private Sub outboxItem_LinkClicked(sender As Object, e As NavBarLinkEventArgs) Handles outboxItem.LinkClicked
         Try
+            inboxRibbonPageGroup.Enabled = True
             SplitContainerControl1.Panel2.Controls.Clear()
+            CTRL_OutBox?.Dispose()
             CTRL_OutBox = New CONTROL.CTRL_Outbox()
             CTRL_OutBox.GetOutBox()
             CTRL_OutBox.Dock = DockStyle.Fill
@@ -190,8 +193,10 @@ Public Class xPWC230011
         Try
 
             SplitContainerControl1.Panel2.Controls.Clear()
+            CTRL_Aviso?.Dispose()
             CTRL_Aviso = New CONTROL.CTRL_Aviso()
             CTRL_Aviso.GetFlags()
+            Path = "CTRL_Aviso"
             CTRL_Aviso.Dock = DockStyle.Fill
 
             SplitContainerControl1.Panel2.Controls.Add(CTRL_Aviso)
@@ -211,6 +216,7 @@ Public Class xPWC230011
     Private Sub EditNavBarItem_LinkClicked(sender As Object, e As NavBarLinkEventArgs)
         Try
             SplitContainerControl1.Panel2.Controls.Clear()
+            CTRL_Aviso?.Dispose()
             CTRL_Aviso = New CONTROL.CTRL_Aviso()
             CTRL_Aviso.GetFlags()
             Path = "CTRL_Aviso"
@@ -228,6 +234,7 @@ Public Class xPWC230011
             ' Disables the whole inbox ribbon group while notices are shown.
             inboxRibbonPageGroup.Enabled = False
             SplitContainerControl1.Panel2.Controls.Clear()
+            CTRL_Aviso?.Dispose()
             CTRL_Aviso = New CONTROL.CTRL_Aviso()
             CTRL_Aviso.GetFlags()
             Path = "CTRL_Aviso"
@@ -272,7 +279,7 @@ Public Class xPWC230011
             Dim sExeFile As String = $"{Application.StartupPath}\AvisosMailsPoolExe.exe"
 
             If IO.File.Exists(sExeFile) Then
-                Dim oProcess As New Process
+                Using oProcess As New Process
                 Dim oStartInfo As New ProcessStartInfo
 
                 With oStartInfo
@@ -286,14 +293,16 @@ Public Class xPWC230011
                 ' Starts the program and returns at once. The form neither waits for the program
                 ' nor tracks it after this.
                 oProcess.Start()
+                End Using
             Else
                 MessageBox.Show("No encontre el ejecutable [AvisosMailsPoolExe.exe]", "Informacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
-            Cursor = Cursors.Default
-            Application.DoEvents()
 
         Catch ex As Exception
             MessageBox.Show($"MailFuturoPoolingBarButtonItem2_ItemClick: {ex.Message}")
+        Finally
+            Cursor = Cursors.Default
+            Application.DoEvents()
         End Try
 
     End Sub
