@@ -77,7 +77,7 @@ Public Class xPWC280010
                 ' The grid ID is passed as text because PositionCodeParm takes a string.
                 Dim id = CInt(PuestosGridView.GetFocusedRowCellValue(IdGridColumn))
                 .PositionCodeParm = CStr(id)
-                .Show()
+                .ShowDialog()
                 LoadData()
             End If
         End With
@@ -130,7 +130,7 @@ Public Class xPWC280010
 
                 Dim id = CInt(PuestosGridView.GetFocusedRowCellValue(IdGridColumn))
                 .PositionCodeParm = CStr(id)
-                .Show()
+                .ShowDialog()
                 LoadData()
             End If
         End With
@@ -164,6 +164,7 @@ Public Class xPWC280010
             Dim frm As New xESC150011
             frm.suggestedUser = optVal
             frm.ShowDialog()
+            frm.Dispose()
         End If
     End Sub
 
