@@ -155,6 +155,8 @@ Public Class xPWC300010
 
                 If Not permisivosProyecto Is Nothing Then
                     If permisivosProyecto.Keys.Count > 0 Then
+                        ProjectsGridView.ApplyFindFilter("")
+                        ProjectsGridView.ClearColumnsFilter()
                         For index = 0 To projectList.Count - 1
                             Dim idProyecto As Integer = projectList(index).Id
                             Dim esPermitido As Object = permisivosProyecto.Item(idProyecto)
