@@ -278,7 +278,7 @@ Public Class BookSpecialEventsForm2
             Using frm As New xEBD120010
 
                 With frm
-                    .BookId = m_BookId
+                    .BookId = Book.Id
 
                     ' The dialog is prefilled only when parameters already exist.
                     If Not String.IsNullOrEmpty(InParametersButtonEdit.Text) Then
@@ -305,7 +305,7 @@ Public Class BookSpecialEventsForm2
         Try
             Using frm As New xEBD120010
                 With frm
-                    .BookId = m_BookId
+                    .BookId = Book.Id
                     ' We set the output parameters flag  (thus, we are editing output parameters) 
                     .m_OutParameters = True
 
