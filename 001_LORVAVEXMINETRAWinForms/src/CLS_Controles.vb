@@ -217,7 +217,7 @@ Public Class CLS_Controles
                 .Tag = "Label2" & MyBase.ID.ToString
             End With
             With txtTabOrder
-                Coordenadas.X = Coordenadas.X + lblCampoBase.Height + 1
+                Coordenadas.X = Coordenadas.X + lblCampoBase.Width + 1
                 .Name = "txtTabOrder" & MyBase.ID
                 .AutoSize = True
                 .Width = 20
@@ -341,7 +341,7 @@ Public Class CLS_Controles
 
         '***PROPIEDADES DEL TABORDER**************************
         With txtTabOrder
-            .Location = New Point(startPointLabel + widthLabel + 1 + widthTextBox + 1, .Location.Y)
+            .Location = New Point(lblCampoBase.Location.X + lblCampoBase.Width + 1, .Location.Y)
             .Text = MyBase.TabIndex
         End With
 
@@ -427,7 +427,7 @@ Public Class CLS_Controles
             If GetType(xEBC100013).Equals(MyBase.FindForm.GetType) Then
                 Dim Forma As xEBC100013 = CType(MyBase.FindForm, xEBC100013)
                 If Forma.tbcEncabezado.TabPages.Count > 0 Then
-                    Dim SForm As New Common.frm_SmaillSimpleSelection
+                    Using SForm As New Common.frm_SmaillSimpleSelection
                     For Each Pagina As TabPage In Forma.tbcEncabezado.TabPages
                         SForm.lstOptions.Items.Add(Pagina.Text)
                     Next
@@ -449,11 +449,13 @@ Public Class CLS_Controles
                             Forma.tbcEncabezado.TabPages.Item(SForm.lstOptions.SelectedIndex).Controls.Add(CheckBox)
                             Forma.tbcEncabezado.TabPages.Item(SForm.lstOptions.SelectedIndex).Controls.Add(lblCampoBase)
                             Forma.tbcEncabezado.TabPages.Item(SForm.lstOptions.SelectedIndex).Controls.Add(txtTabOrder)
+                            HostPanel_ = Forma.tbcEncabezado.TabPages.Item(SForm.lstOptions.SelectedIndex)
                             ' Lets pending window messages run so the moved parts paint on the new
                             ' page at once.
                             System.Windows.Forms.Application.DoEvents()
                         End If
                     End If
+                    End Using
                 End If
             End If
         Catch ex As Exception
@@ -574,10 +576,6 @@ Public Class CLS_Controles
             ' label shifts by (4,-2).
             Dim difx As Integer = CInt(i.X - cor.X)
             Dim dify As Integer = CInt(i.Y - cor.Y)
-            'The form will follow the mouse
-            With sender
-                MyBase.Location = CType(.Location, Point)
-            End With
             With Label
                 i = .Location
                 i.X += difx
@@ -587,6 +585,10 @@ Public Class CLS_Controles
                 i.Y += dify
                 If i.Y < 0 Then i.Y = 0
                 .Location = i
+            End With
+            'The form will follow the mouse
+            With sender
+                MyBase.Location = CType(.Location, Point)
             End With
             With TextBox
                 ' Each part is placed one pixel past the one before it, so the row follows the
