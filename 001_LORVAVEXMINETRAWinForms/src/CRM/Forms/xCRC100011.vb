@@ -42,12 +42,13 @@ Public Class xCRC100011
 
                     SetProgramMessage("Obteniendo la configuración del book de clientes...")
                     ClientBook = (New CLS_Book).GetBook(ClientBookName)
-                    If ClientBook.Id <= 0 Then
+                    If ClientBook Is Nothing OrElse ClientBook.Id <= 0 Then
                         MessageBox.Show(String.Format("No fue posible encontrar la información del book de {0}", ClientBookName))
                         Close()
+                        Return
                     End If
                     CRMGeneralConfig = CoreFoundation.CRM.BusinessLayer.CLS_GeneralConfigBAL.GetEntityObject()
-                    DeleteBarButtonItem.Enabled = Not CRMGeneralConfig.AllowFrontReplication
+                    DeleteBarButtonItem.Enabled = DeleteBarButtonItem.Enabled AndAlso Not CRMGeneralConfig.AllowFrontReplication
                     ' Setting the first view raises EditValueChanged, which loads the grid and
                     ' builds its columns. TotalRecords only acts when columns exist, so it must
                     ' run after this call.
@@ -376,6 +377,7 @@ Public Class xCRC100011
             ' Each view returns a different table, so the columns are rebuilt from the new
             ' DataTable.
             ClientGridView.PopulateColumns(TryCast(ClientGridControl.DataSource, DataTable))
+            TotalRecords()
         Catch ex As Exception
             MessageBox.Show(String.Format("ViewBarEditItem_EditValueChanged: {0}", ex.Message))
         Finally
@@ -469,6 +471,7 @@ Public Class xCRC100011
                 Dim Cont As Integer = 0
                 For Each additionalProcess As CLS_ButtonInfo In additionalProcesses
                     If Not additionalProcess Is Nothing AndAlso additionalProcess.Id > 0 Then
+                        Dim iImageCount As Integer = LargeImageCollection.Images.Count
                         ' cargamos la imagen
                         If IO.File.Exists(additionalProcess.IconPath) Then
                             ' Image.FromFile keeps the icon file locked while the image exists.
@@ -477,8 +480,7 @@ Public Class xCRC100011
                             ' cargamos a mano el icono...
                             Dim iconData As Byte() = BLO_Button.DownloadIconImageFile(additionalProcess.Id)
                             ' When a record has neither an icon file nor icon data, no image is
-                            ' added. LargeImageIndex below then points at whatever image was added
-                            ' last, which may be a built-in icon.
+                            ' added and the button gets no image.
                             If Not iconData Is Nothing AndAlso iconData.Length > 0 Then
                                 ' The stream stays open because GDI+ needs the source stream for
                                 ' the whole lifetime of the Image.
@@ -493,7 +495,7 @@ Public Class xCRC100011
                             ' Cont counts skipped records too, so names can have gaps, e.g.
                             ' Button0 then Button2.
                             .Name = "Button" & CStr(Cont)
-                            .LargeImageIndex = LargeImageCollection.Images.Count - 1
+                            .LargeImageIndex = If(LargeImageCollection.Images.Count > iImageCount, LargeImageCollection.Images.Count - 1, -1)
                             .Tag = additionalProcess
                         End With
                         Me.ProcessesRibbonPageGroup.ItemLinks.Add(barimage)
