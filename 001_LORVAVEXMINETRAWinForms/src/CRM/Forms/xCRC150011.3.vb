@@ -116,10 +116,10 @@ Partial Public Class xCRC150011
 
 
     ''' <summary>
-    ''' Only digit keystrokes reach the postal code editor; every other character is discarded.
+    ''' Only digit keystrokes and Backspace reach the postal code editor; every other character is discarded.
     ''' </summary>
     Private Sub CodigoPostalTextEdit_KeyPress(sender As Object, e As KeyPressEventArgs) Handles CodigoPostalFiscalTextEdit.KeyPress
-        If Not Char.IsDigit(e.KeyChar) Then
+        If Not Char.IsDigit(e.KeyChar) AndAlso e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
