@@ -163,6 +163,7 @@ Partial Public Class xCRC150011
                          Next
                     End If
                End If
+               Return True
           Catch ex As Exception
                MessageBox.Show(String.Format("SaveAdditionalBooks: {0}", ex.Message))
           End Try
@@ -186,6 +187,7 @@ Partial Public Class xCRC150011
                          If objApp IsNot Nothing AndAlso objApp.Id > 0 Then
                               ' A missing local icon is fetched from the store by button Id; if
                               ' nothing comes back, no image is added.
+                              Dim ImageCount As Integer = LargeImageCollection.Images.Count
                               If (Not IO.File.Exists(objApp.IconPath)) Then
                                    Dim binButton() As Byte = busApp.DownloadIconImageFile(objApp.Id)
                                    If binButton IsNot Nothing AndAlso binButton.Length > 0 Then
@@ -202,9 +204,9 @@ Partial Public Class xCRC150011
                                    ' i counts every entry, including skipped ones, so names are
                                    ' unique but may have gaps, e.g. Button0, Button2.
                                    .Name = "Button" & i
-                                   ' The index assumes this button's icon was the last image added
-                                   ' to the collection.
-                                   .LargeImageIndex = LargeImageCollection.Images.Count - 1
+                                   ' The index is the last image added for this button, or -1 when
+                                   ' no image was added for it.
+                                   .LargeImageIndex = If(LargeImageCollection.Images.Count > ImageCount, LargeImageCollection.Images.Count - 1, -1)
                                    ' Tag keeps the CLS_ButtonInfo this button was built from.
                                    .Tag = objApp
                               End With
@@ -217,6 +219,7 @@ Partial Public Class xCRC150011
                     ' With no configured buttons the whole group is hidden, not shown empty.
                     ProcessesRibbonPageGroup.Visible = False
                End If
+               Return True
           Catch ex As Exception
                MessageBox.Show(ex.Message)
           End Try
