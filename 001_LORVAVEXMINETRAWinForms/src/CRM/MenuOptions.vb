@@ -344,13 +344,14 @@ Public Class MenuOptions
                 Dim CLS_CRM = New CoreFoundation.CRM.BusinessLayer.CLS_CRM()
                 ' The progress form is built on the CRM object's ProgressTable and shown before
                 ' the check starts, so it exists while ExecuteAssemblyBookStructure runs.
-                Dim ProgressBar As New xFrmProgress(CLS_CRM.ProgressTable)
+                Using ProgressBar As New xFrmProgress(CLS_CRM.ProgressTable)
                 ProgressBar.Show()
                 CLS_CRM.ExecuteAssemblyBookStructure()
                 ' The completion message comes before Hide, so the progress form stays visible
                 ' until the user dismisses the message.
                 MessageBox.Show("Proceso de verificación terminado correctamente.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ProgressBar.Hide()
+                End Using
             End If
         Catch ex As Exception
             MessageBox.Show(String.Format("PerformCrmCheckaForm: {0}", ex.Message))
