@@ -49,10 +49,12 @@ Public Class CTRL_COMMONTOOLS
 
     Private Sub tsbKeys_Click(sender As Object, e As EventArgs) Handles tsbKeys.Click
         Try
-            With New xfrm_Teclas
-                .WelraviaMainForm = Me.FindForm()
-                .ShowDialog()
-            End With
+            Using teclas_ As New xfrm_Teclas
+                With teclas_
+                    .WelraviaMainForm = Me.FindForm()
+                    .ShowDialog()
+                End With
+            End Using
         Catch ex As Exception
             MessageBox.Show(String.Format("tsbKeys_Click: {0}", ex.Message))
         End Try
