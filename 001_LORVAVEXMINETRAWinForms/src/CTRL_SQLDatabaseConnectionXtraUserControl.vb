@@ -91,7 +91,7 @@ Public Class CTRL_SQLDatabaseConnectionXtraUserControl
                 UserNameTextEdit.DataBindings.Clear()
                 PasswordTextEdit.DataBindings.Clear()
 
-                ProgramNameTextEdit.DataBindings.Clear()
+                ProgramNameTextEdit.DataBindings.Add("Text", ConnectionInfo, "ProgramName")
 
                 ProgramSectionNameTextEdit.DataBindings.Add("Text", ConnectionInfo, "ProgramSectionName")
 
