@@ -19,7 +19,7 @@ Public Class CLS_ChkNet
             Dim startInfo As New ProcessStartInfo
 
             ' Creating process
-            Dim loadedApp As New Process
+            Using loadedApp As New Process
 
             ' Set application
             Dim currentDirectory = Application.StartupPath
@@ -38,6 +38,7 @@ Public Class CLS_ChkNet
             ' Blocks the calling thread until the tool exits, so a form calling this stays
             ' unresponsive meanwhile.
             loadedApp.WaitForExit()
+            End Using
 
         Catch ex As Exception
             ' A missing executable or failed start is shown to the user, not rethrown.
@@ -51,7 +52,7 @@ Public Class CLS_ChkNet
             Dim startInfo As New ProcessStartInfo
 
             ' Creating process
-            Dim loadedApp As New Process
+            Using loadedApp As New Process
 
             ' Set application
             Dim currentDirectory = Application.StartupPath
@@ -61,6 +62,7 @@ Public Class CLS_ChkNet
             loadedApp.StartInfo = startInfo
             loadedApp.Start()
             loadedApp.WaitForExit()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show($"ExecuteChkNet: {ex.Message}")
@@ -74,7 +76,7 @@ Public Class CLS_ChkNet
             Dim startInfo As New ProcessStartInfo
 
             ' Creating process
-            Dim loadedApp As New Process
+            Using loadedApp As New Process
 
             ' Set application
             Dim currentDirectory = Application.StartupPath
@@ -84,6 +86,7 @@ Public Class CLS_ChkNet
             loadedApp.StartInfo = startInfo
             loadedApp.Start()
             loadedApp.WaitForExit()
+            End Using
 
         Catch ex As Exception
             MessageBox.Show($"ChkNetVerifyTables: {ex.Message}")
