@@ -66,6 +66,7 @@ Public Class CLS_Backup
                     Dim bs As New CLS_ClientConfiguration
                     Dim clientConfig As CLS_WelraviaConfigurationInfo = bs.GetConfig()
                     MessageBox.Show(String.Format("Proyecto respaldado correctamente. Verifique en la carpeta {0} en el servidor de Base de Datos.", clientConfig.BackupDirectory), "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Return True
                 End If
 
             End If
@@ -119,6 +120,7 @@ Public Class CLS_Backup
                         Dim bs As New CLS_ClientConfiguration
                         Dim clientConfig As CLS_WelraviaConfigurationInfo = bs.GetConfig()
                         MessageBox.Show(String.Format("Proyecto respaldado correctamente. Verifique en la carpeta {0} en el servidor de Base de Datos.", clientConfig.BackupDirectory), "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        Return True
                     End If
                 Else
                     oClsProj.BackupProject(MINETRA_SERVER, _
@@ -128,6 +130,7 @@ Public Class CLS_Backup
                                                DB_PASSWORD, _
                                                DB_WELRAVIA)
                     CLS_EventLog.WriteToEventLog("Respaldo Minetra : " & DB_MINETRA & ", " & DB_PASSWORD & ", " & DB_WELRAVIA, "Welravia", EventLogEntryType.Information, "Application")
+                    Return True
 
                 End If
 
