@@ -256,6 +256,8 @@ Public Class CLS_ControlsLayouts
                                         ' La propiedad es una subpropiedad
                                         Dim objSubProp As Object = PropertyInfo.GetValue(Editor)
                                         SetObjectCustomProperties(objSubProp, XElem)
+                                        ' Si la propiedad es una estructura, se asigna de nuevo la copia modificada
+                                        If PropertyInfo.PropertyType.IsValueType AndAlso PropertyInfo.CanWrite Then PropertyInfo.SetValue(Editor, objSubProp)
                                     Else
                                         ' La propiedad es simple
                                         If Not String.IsNullOrWhiteSpace(XElem.Value) Then
