@@ -451,7 +451,7 @@ Namespace Common.Classes
                 If Not _EmailFields Is Nothing AndAlso _EmailFields.Count > 0 Then
                     Dim _Return As New List(Of String)
                     If _EmailFields.Count > 1 Then
-                        Dim _frmSimpleMultipleHelp As New frmSimpleMultipleHelp
+                        Using _frmSimpleMultipleHelp As New frmSimpleMultipleHelp
                         With _frmSimpleMultipleHelp
                             .lblTitle.Text = "CAMPOS DE EMAIL A USAR"
                             .lsvOptions.Columns.Add("Descripción", 112, HorizontalAlignment.Left)
@@ -479,6 +479,7 @@ Namespace Common.Classes
                                 End If
                             End If
                         End With
+                        End Using
                     Else
                         _Return.Add(_EmailFields(0).FieldName)
                     End If
