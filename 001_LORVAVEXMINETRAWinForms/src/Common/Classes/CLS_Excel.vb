@@ -57,25 +57,36 @@ Namespace Common.Classes
             ' options.
             XLSoptions.FitToPrintedPageWidth = True
             dv.OptionsPrint.UsePrintStyles = True
+            Dim bColumnAutoWidth As Boolean = dv.OptionsView.ColumnAutoWidth
+            Dim anchos(dv.Columns.Count - 1) As Integer
+            For i = 0 To dv.Columns.Count - 1
+                anchos(i) = dv.Columns(i).Width
+            Next
             ' Auto width is turned off first, otherwise the view would refit the columns to the
             ' control and discard the widths set below.
             dv.OptionsView.ColumnAutoWidth = False
-            Dim contador As Integer = dv.Columns.Count
-            For i = 0 To contador - 1
-                ' Adds 70 pixels to each best-fit width so cells are not cut off in the exported
-                ' sheet.
-                dv.Columns(i).Width = dv.Columns(i).GetBestWidth() + 70
-            Next
-            ' The 65000 row and 255 column limits stay under the .xls sheet limits of 65536 rows
-            ' and 256 columns. colCount is only set for a DataTable source, so other sources are
-            ' judged by rows alone. A name containing ".xlsx" always takes the .xlsx path.
-            If rowCount <= 65000 AndAlso colCount <= 255 AndAlso Not (FileName.Contains(".xlsx")) Then
-                dv.ExportToXls(FileName, XLSoptions)
-            Else
-                GridControl.ExportToXlsx(FileName)
-            End If
-            ' Auto width is set back to true no matter what it was before the export.
-            dv.OptionsView.ColumnAutoWidth = True
+            Try
+                Dim contador As Integer = dv.Columns.Count
+                For i = 0 To contador - 1
+                    ' Adds 70 pixels to each best-fit width so cells are not cut off in the exported
+                    ' sheet.
+                    dv.Columns(i).Width = dv.Columns(i).GetBestWidth() + 70
+                Next
+                ' The 65000 row and 255 column limits stay under the .xls sheet limits of 65536 rows
+                ' and 256 columns. colCount is only set for a DataTable source, so other sources are
+                ' judged by rows alone. A name containing ".xlsx" always takes the .xlsx path.
+                If rowCount <= 65000 AndAlso colCount <= 255 AndAlso Not (FileName.Contains(".xlsx")) Then
+                    dv.ExportToXls(FileName, XLSoptions)
+                Else
+                    GridControl.ExportToXlsx(FileName)
+                End If
+            Finally
+                For i = 0 To Math.Min(anchos.Length, dv.Columns.Count) - 1
+                    dv.Columns(i).Width = anchos(i)
+                Next
+                ' The column widths and auto width setting the grid had before the export are restored.
+                dv.OptionsView.ColumnAutoWidth = bColumnAutoWidth
+            End Try
         End Sub
 
         Public Shared Function AskForExcelFileNameToSave() As String
@@ -229,7 +240,11 @@ Namespace Common.Classes
             If (String.IsNullOrEmpty(FileName)) Then
                 Throw New System.Exception("No recibí el nombre del archivo al cual quiere exportar.")
             End If
-            TreeList.ExportToXls(FileName)
+            If FileName.EndsWith(".xlsx", StringComparison.OrdinalIgnoreCase) Then
+                TreeList.ExportToXlsx(FileName)
+            Else
+                TreeList.ExportToXls(FileName)
+            End If
 
         End Sub
 
@@ -294,12 +309,16 @@ Namespace Common.Classes
 
                                 For Each objDataColumn As DataColumn In dtTemp.Columns
                                     Try
-                                        ' The cell is looked up by column Name. If that differs
-                                        ' from DataPropertyName, or the value can't be stored, the
-                                        ' cell is left empty.
-                                        objRowNew(objDataColumn.ColumnName) = objRow.Cells(objDataColumn.ColumnName).Value
+                                        ' The cell is looked up through the visible grid column
+                                        ' whose DataPropertyName names this column.
+                                        For Each objColumn In dgvData.Columns
+                                            If objColumn.Visible AndAlso objColumn.DataPropertyName = objDataColumn.ColumnName Then
+                                                objRowNew(objDataColumn.ColumnName) = objRow.Cells(objColumn.Index).Value
+                                                Exit For
+                                            End If
+                                        Next
                                     Catch ex As Exception
-
+                                        Throw
                                     End Try
                                 Next
 
