@@ -101,8 +101,7 @@ Public Class CLS_FileAccess
                     .Title = Title
                     ' Must be set before ShowDialog so the name appears in the dialog.
                     .FileName = FileName
-                    .ShowDialog()
-                    result = .FileName
+                    result = If(.ShowDialog() = DialogResult.OK, .FileName, "")
                 End With
             End Using
 
