@@ -19,8 +19,9 @@ Public Class ProxyConfigurationXtraUserControl
     Public Property ProxyPort As Integer
         Get
             ' A blank or non-numeric port falls back to 80, so callers always get a port.
-            If ProxyPortTextEdit.EditValue IsNot Nothing AndAlso IsNumeric(ProxyPortTextEdit.EditValue) Then
-                Return ProxyPortTextEdit.EditValue
+            Dim port As Integer
+            If ProxyPortTextEdit.EditValue IsNot Nothing AndAlso Integer.TryParse(Convert.ToString(ProxyPortTextEdit.EditValue), port) Then
+                Return port
             Else
                 Return 80
             End If
