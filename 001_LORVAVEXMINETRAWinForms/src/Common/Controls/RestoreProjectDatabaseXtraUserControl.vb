@@ -103,7 +103,7 @@ Public Class RestoreProjectDatabaseXtraUserControl
         Dim Valid As Boolean = False
 
         Try
-            Valid = SqlHelper.VerifyDatabaseConnection(ServerTextEdit.Text.Trim, UserNameTextEdit.Text.Trim, PasswordTextEdit.Text.Trim, PassDatabaseNameTextEdit.Text.Trim)
+            Valid = SqlHelper.VerifyDatabaseConnection(ServerTextEdit.Text.Trim, UserNameTextEdit.Text.Trim, PasswordTextEdit.Text, PassDatabaseNameTextEdit.Text.Trim)
         Catch ex As Exception
             Valid = False
         End Try
@@ -115,7 +115,7 @@ Public Class RestoreProjectDatabaseXtraUserControl
         End If
 
         Try
-            Valid = SqlHelper.VerifyDatabaseConnection(ServerTextEdit.Text.Trim, UserNameTextEdit.Text.Trim, PasswordTextEdit.Text.Trim, WelraviaDatabaseNameTextEdit.Text.Trim)
+            Valid = SqlHelper.VerifyDatabaseConnection(ServerTextEdit.Text.Trim, UserNameTextEdit.Text.Trim, PasswordTextEdit.Text, WelraviaDatabaseNameTextEdit.Text.Trim)
         Catch ex As Exception
             Valid = False
         End Try
@@ -127,7 +127,7 @@ Public Class RestoreProjectDatabaseXtraUserControl
         End If
 
         Try
-            Valid = SqlHelper.VerifyDatabaseConnection(ServerTextEdit.Text.Trim, UserNameTextEdit.Text.Trim, PasswordTextEdit.Text.Trim, eBookDatabaseNameTextEdit.Text.Trim)
+            Valid = SqlHelper.VerifyDatabaseConnection(ServerTextEdit.Text.Trim, UserNameTextEdit.Text.Trim, PasswordTextEdit.Text, eBookDatabaseNameTextEdit.Text.Trim)
         Catch ex As Exception
             Valid = False
         End Try
