@@ -167,14 +167,16 @@ Public Module ModFunctions
 
         For Each Item As DataGridViewRow In GridView.Rows
 
-          ' Here the Excel column is the grid column index plus one. For example, index 2 goes to
-          ' column 3 even when an earlier column is hidden.
+          ' The Excel column advances only on visible grid columns, so data lines up under the
+          ' packed headers.
+          Dim lngExcelCol As Integer = 0
           For lngcolum = 0 To GridView.ColumnCount - 1
 
             If GridView.Columns(lngcolum).Visible Then
 
+              lngExcelCol += 1
               Try
-                objbuk.Cells(lngRenglon, lngcolum + 1).Value = Item.Cells(lngcolum).Value
+                objbuk.Cells(lngRenglon, lngExcelCol).Value = Item.Cells(lngcolum).Value
               Catch ex As Exception
                 Continue For
               End Try
