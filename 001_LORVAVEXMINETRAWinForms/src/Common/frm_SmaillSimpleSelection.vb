@@ -10,9 +10,10 @@ Partial Public Class frm_SmaillSimpleSelection
     End Sub
 
   ''' <summary>
-  ''' A double-click closes the dialog. ShowDialog then returns Cancel, not OK.
+  ''' A double-click closes the dialog. ShowDialog then returns OK.
   ''' </summary>
   Private Sub lstOptions_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstOptions.DoubleClick
+    Me.DialogResult = System.Windows.Forms.DialogResult.OK
     Me.Close()
   End Sub
 End Class
