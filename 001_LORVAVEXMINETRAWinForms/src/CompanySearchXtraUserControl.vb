@@ -94,12 +94,14 @@ Public Class CompanySearchXtraUserControl
             Try
                 bEnableEvents = False
                 ' Clearing the country below runs while the guard is False, so the state list
-                ' keeps whatever country filter it last had.
+                ' filter is cleared here directly.
                 Me.Cursor = Cursors.WaitCursor
                 NombreComercialTextEdit.Text = ""
                 RFCTextEdit.Text = ""
                 CodeTextEdit.Text = ""
                 CountryLookUpEdit.EditValue = Nothing
+                Dim _States As DataTable = TryCast(StateLookUpEdit.Properties.DataSource, DataTable)
+                If _States IsNot Nothing Then _States.DefaultView.RowFilter = ""
                 StateLookUpEdit.EditValue = Nothing
                 GiroLookUpEdit.EditValue = Nothing
                 ExecutiveLookUpEdit.EditValue = Nothing
@@ -187,15 +189,14 @@ Public Class CompanySearchXtraUserControl
 
             Me.SetProgramMessage("Obteniendo la tabla de ejecutivos...")
             If dtExecutives Is Nothing OrElse dtExecutives.Rows.Count <= 0 Then
-                ' Here the lookup is bound only when the table is loaded in this call.
                 Dim _ExecutivesBAL As New CLS_PasswordsTable
                 dtExecutives = _ExecutivesBAL.GetSimpleHelpTable
-                With ExecutiveLookUpEdit.Properties
-                    .DataSource = dtExecutives
-                    .DisplayMember = dtExecutives.Columns(2).ColumnName
-                    .ValueMember = dtExecutives.Columns(0).ColumnName
-                End With
             End If
+            With ExecutiveLookUpEdit.Properties
+                .DataSource = dtExecutives
+                .DisplayMember = dtExecutives.Columns(2).ColumnName
+                .ValueMember = dtExecutives.Columns(0).ColumnName
+            End With
 
             Me.SetProgramMessage("Obteniendo la tabla de segmentos de mercado...")
             If dtMarketSegment Is Nothing OrElse dtMarketSegment.Rows.Count <= 0 Then
