@@ -554,15 +554,13 @@ Public Class EB140016
                                         Case 5 'Mayor Igual que
                                             tSentence.Append(String.Format(" >= '{0}'", Format(dtpField1.Value, "MM/dd/yyyy")))
                                     End Select
-                                Case "CLAVE", "TEXTO", "NUMERO"
+                                Case "CLAVE", "TEXTO"
                                     Select Case cboCompare1.SelectedIndex
                                         Case 0 'Igual
                                             ' For text fields, "Igual" becomes a contains match.
                                             ' For example, "abc" turns into LIKE '%abc%', and an
                                             ' empty box turns into LIKE '%%'. The other operators
-                                            ' compare the quoted value directly. In row 1, NUMERO
-                                            ' also falls into this branch, so its value is quoted
-                                            ' here.
+                                            ' compare the quoted value directly.
                                             tSentence.Append(String.Format(" LIKE '%{0}%'", EscapeSqlText(txtField1.Text.Trim)))
                                         Case 1 'Diferente
                                             tSentence.Append(String.Format(" <> '{0}'", EscapeSqlText(txtField1.Text.Trim)))
@@ -574,6 +572,21 @@ Public Class EB140016
                                             tSentence.Append(String.Format(" <= '{0}'", EscapeSqlText(txtField1.Text.Trim)))
                                         Case 5 'Mayor Igual que
                                             tSentence.Append(String.Format(" >= '{0}'", EscapeSqlText(txtField1.Text.Trim)))
+                                    End Select
+                                Case "NUMERO"
+                                    Select Case cboCompare1.SelectedIndex
+                                        Case 0 'Igual
+                                            tSentence.Append(String.Format(" = {0}", SqlNumber(txtField1.Text.Trim)))
+                                        Case 1 'Diferente
+                                            tSentence.Append(String.Format(" <> {0}", SqlNumber(txtField1.Text.Trim)))
+                                        Case 2 'Menor que
+                                            tSentence.Append(String.Format(" < {0}", SqlNumber(txtField1.Text.Trim)))
+                                        Case 3 'Mayor que
+                                            tSentence.Append(String.Format(" > {0}", SqlNumber(txtField1.Text.Trim)))
+                                        Case 4 'Menor Igual que
+                                            tSentence.Append(String.Format(" <= {0}", SqlNumber(txtField1.Text.Trim)))
+                                        Case 5 'Mayor Igual que
+                                            tSentence.Append(String.Format(" >= {0}", SqlNumber(txtField1.Text.Trim)))
                                     End Select
                             End Select
                             tFilter1 = tSentence.ToString
@@ -636,8 +649,8 @@ Public Class EB140016
                                             Case 5 'Mayor Igual que
                                                 tSentence.Append(String.Format(" >= '{0}'", EscapeSqlText(txtField2.Text.Trim)))
                                         End Select
-                                    ' In rows 2 and 3, NUMERO values go through SqlNumber and are
-                                    ' compared without quotes, unlike row 1.
+                                    ' In every row, NUMERO values go through SqlNumber and are
+                                    ' compared without quotes.
                                     Case "NUMERO"
                                         Select Case cboCompare2.SelectedIndex
                                             Case 0 'Igual
@@ -843,7 +856,7 @@ Public Class EB140016
     ''' </summary>
     Private Function SqlNumber(ByVal value As String) As String
         If IsNumeric(value) Then
-            Return value
+            Return CDbl(value).ToString("R", System.Globalization.CultureInfo.InvariantCulture)
         End If
         Return "'" & EscapeSqlText(value) & "'"
     End Function
