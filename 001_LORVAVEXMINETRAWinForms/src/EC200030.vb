@@ -66,6 +66,11 @@ Public Class EC200030
                         Else
 
                             Book = New CLS_BookInfo
+
+                            If Not String.IsNullOrEmpty(BookName) Then
+                                ' Asigna el nombre del book
+                                Book.Name = BookName
+                            End If
                         End If
                     End If
 
