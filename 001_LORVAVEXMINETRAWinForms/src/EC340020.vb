@@ -142,7 +142,7 @@ Public Class EC340020 : Inherits frm_eBook_Grl2
             SetProgramMessage("Regresando...")
             ctrlDashBoard.NavigateBack()
         Catch ex As Exception
-            SetProgramMessage("tsbBack_Click: " & ex.Message)
+            MessageBox.Show("tsbBack_Click: " & ex.Message)
         Finally
             'Bloque de reporte
             tslProgramMessage.Text = ""
@@ -305,6 +305,9 @@ Public Class EC340020 : Inherits frm_eBook_Grl2
     End Sub
 
     Private Sub tsbCrystalReport_Click(sender As Object, e As EventArgs) Handles tsbCrystalReport.Click
+        If Not bContinua Then
+            Exit Sub
+        End If
         Try
             bContinua = False
             Cursor = Cursors.WaitCursor
