@@ -69,7 +69,7 @@ Public Class EP310010
                 ' Oracle is used only when protocol, service name and a positive port are all set.
                 ' A port of 0 falls through to SQL Server.
                 If Not String.IsNullOrEmpty(confTransfVirtual.Protocolo) AndAlso Not String.IsNullOrEmpty(confTransfVirtual.Service_Name) AndAlso confTransfVirtual.Puerto > 0 Then
-                    oraConn.ConnectionString = String.Format("Data Source=(DESCRIPTION=(ADDRESS=(PROTOCOL={0})(HOST={1})(PORT={2}))(CONNECT_DATA=(SERVICE_NAME={3})));User Id = {4}; Password = {5}; Connection Timeout=60; ", confTransfVirtual.Protocolo, confTransfVirtual.UServidor, confTransfVirtual.Puerto, confTransfVirtual.Service_Name, confTransfVirtual.UDatabase, confTransfVirtual.UPassword)
+                    oraConn.ConnectionString = String.Format("Data Source=(DESCRIPTION=(ADDRESS=(PROTOCOL={0})(HOST={1})(PORT={2}))(CONNECT_DATA=(SERVICE_NAME={3})));User Id = {4}; Password = {5}; Connection Timeout=60; ", confTransfVirtual.Protocolo, confTransfVirtual.UServidor, confTransfVirtual.Puerto, confTransfVirtual.Service_Name, confTransfVirtual.UUsuario, confTransfVirtual.UPassword)
                     ' Opening and closing at once only checks that the server can be reached. If
                     ' the check fails, btnRefresh stays disabled and the error is shown on
                     ' lblServerName.
