@@ -132,7 +132,7 @@ Public Class RR120010
                     If Not objBo Is Nothing Then
                         Dim bd As New CoreFoundation.eBook.BusinessLayer.CLS_Book_Document(objBo)
                         bd.SetNumDocto(DocNumber)
-                        If bd.dtEnc.Columns.Contains(EmailField) Then
+                        If bd.dtEnc.Columns.Contains(EmailField) AndAlso bd.dtEnc.Rows.Count > 0 Then
                             emailAddr = bd.dtEnc(0).Item(EmailField).ToString.Trim
                             If emailAddr <> "" Then
                                 Me.SendEmailTextEdit.Text = emailAddr
