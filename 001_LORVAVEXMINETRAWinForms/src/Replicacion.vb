@@ -206,7 +206,10 @@ Public Class Replicacion
             ContactDataset.HeaderTable.Columns("ClientId").DefaultValue = ClientId
             ContactDataset.HeaderTable.Columns("IsWhoDecides").DefaultValue = False
 
-            Call ReplicateCompany()
+            Dim FailedHotels As String = ReplicateCompany()
+            If Not String.IsNullOrEmpty(FailedHotels) Then
+                MessageBox.Show($"No se pudo replicar la compañía en los siguientes hoteles:{Environment.NewLine}{FailedHotels}")
+            End If
 
 
         End If
@@ -465,16 +468,27 @@ Public Class Replicacion
                     squery = $"update {cEbook.HeaderTableName} set clave = '{sClave}' where num_doc = {Id.ToString}"
                     EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(squery, EVRERA.GLOBAL.CONFIG.SystemConnectionString)
 
-                    ' The counter is set one step past the assigned code, so the next new client
-                    ' does not start from a code that is already taken.
-                    CRMGeneralConfig.ClientNextCode = EVRERA.BusinessLayer.CLS_AlphaNumericCodes.GetNextCode36(result)
-                    CoreFoundation.CRM.BusinessLayer.CLS_GeneralConfigBAL.Save(CRMGeneralConfig)
+                    ' The counter is moved one step past the assigned code only when that is ahead
+                    ' of its current value, so it never goes back to codes already handed out.
+                    Dim sNextCode As String = EVRERA.BusinessLayer.CLS_AlphaNumericCodes.GetNextCode36(result)
+                    If CompareCode36(sNextCode, CRMGeneralConfig.ClientNextCode) > 0 Then
+                        CRMGeneralConfig.ClientNextCode = sNextCode
+                        CoreFoundation.CRM.BusinessLayer.CLS_GeneralConfigBAL.Save(CRMGeneralConfig)
+                    End If
                 End If
                 Exit Do
             End If
         Loop
 
         Return result
+    End Function
+
+    Private Function CompareCode36(a As String, b As String) As Integer
+        ' Leading zeros carry no value, so "0014" and "14" compare as the same code.
+        a = If(a, "").Trim.ToUpperInvariant.TrimStart("0"c)
+        b = If(b, "").Trim.ToUpperInvariant.TrimStart("0"c)
+        If a.Length <> b.Length Then Return a.Length.CompareTo(b.Length)
+        Return String.CompareOrdinal(a, b)
     End Function
 
 End Class
