@@ -37,6 +37,8 @@ Public Class CTRL_ACTIVIDAD
 
     Private Sub CTRL_ACTIVIDAD_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles pnlActividad.DoubleClick, lblActividad.DoubleClick, lblDuracion.DoubleClick, Me.DoubleClick
         ToolTip1.Dispose()
+        ' The MouseUp that follows a native double-click is treated as a slow press.
+        Me.Momento = DateTime.MinValue
         RaiseEvent ActividadDoubleClick(Me, New EventArgs)
     End Sub
 
@@ -44,6 +46,7 @@ Public Class CTRL_ACTIVIDAD
     ''' True after one quick click while a second is awaited.
     ''' </summary>
     Private ClicRapido As Boolean
+    Private UltimoClic As DateTime
 
     Private Sub CTRL_ACTIVIDAD_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -98,14 +101,14 @@ Public Class CTRL_ACTIVIDAD
             'Recuerden que el mouse down es el principio de un eveto y el mouse up el final
             'El algoritmo a continuación marca el tiempo con el que se inició el evento y el tiempo con el que finalizó
             Dim Rapido As Long
-            ' Measures only how long the button was held, not the gap between clicks. Momento
-            ' comes from the last MouseDown that got past the right-click check.
+            ' Measures only how long the button was held. Momento comes from the last MouseDown
+            ' that got past the right-click check, or is cleared by a native double-click.
             Rapido = Now().Ticks - Me.Momento.Ticks
             If Rapido < DurationMaxClick Then
-                ' The first quick click only arms ClicRapido and raises nothing. The second quick
-                ' click raises ActividadDoubleClick and then MouseUpActividad. A slow press clears
-                ' the armed state.
-                If Me.ClicRapido Then
+                ' The first quick click only arms ClicRapido and raises nothing. A second quick
+                ' click within the system double-click time raises ActividadDoubleClick and then
+                ' MouseUpActividad. A slow press clears the armed state.
+                If Me.ClicRapido AndAlso (Me.Momento - Me.UltimoClic).TotalMilliseconds <= System.Windows.Forms.SystemInformation.DoubleClickTime Then
                     Me.ClicRapido = False
                     RaiseEvent ActividadDoubleClick(Me, New System.EventArgs)
                     ' While EjecutandoBook is True, one MouseUpActividad is swallowed and the flag
@@ -117,6 +120,7 @@ Public Class CTRL_ACTIVIDAD
                     End If
                 Else
                     Me.ClicRapido = True
+                    Me.UltimoClic = Me.Momento
                 End If
             Else
                 Me.ClicRapido = False
