@@ -280,16 +280,19 @@ Public Class CTRL_CONTENEDOR_DIA
             ActUltima = Nothing
             i = 0
 
+            ' Previous activities and indicator text are removed before each load, whatever the table holds.
+            For n = pnlActividades.Controls.Count - 1 To 0 Step -1
+                pnlActividades.Controls(n).Dispose()
+            Next
+            pnlActividades.Controls.Clear()
+            Me.lblIndicador.Text = ""
+
             If Not dtActividades Is Nothing Then
                 If dtActividades.Rows.Count > 0 Then
                     ReDim ActividadesConvertidas(dtActividades.Rows.Count - 1)
                     ReDim Actividades(dtActividades.Rows.Count - 1)
 
                     ActividadesFueradeHorario = 0
-
-                    ' Controls are cleared only when the table has rows. With no table or an empty
-                    ' table, the previous activities and indicator text stay on screen.
-                    pnlActividades.Controls.Clear()
 
                     For Each Tarea In dtActividades.Rows
 
@@ -353,9 +356,9 @@ Public Class CTRL_CONTENEDOR_DIA
 
                         While (j < Actividades.Length)
 
-                            ' The "0" markers make the overlap test below false for the first
-                            ' unplaced activity of each pass, so every pass places at least one
-                            ' activity and the While loop ends after at most one pass per row.
+                            ' Column k starts empty on each pass, so the overlap test below is false
+                            ' for the first unplaced activity of each pass, so every pass places at
+                            ' least one activity and the While loop ends after at most one pass per row.
                             ActLeida.HraInicio = "0"
                             ActLeida.HraFin = "0"
                             ActLeida.HraInicioRedondeado = "0"
@@ -367,13 +370,10 @@ Public Class CTRL_CONTENEDOR_DIA
 
                                 If ActUltima.Columna = 0 Then
 
-                                    ' Overlap is tested only against the previous unplaced
-                                    ' activity met in this pass, not against everything already in
-                                    ' column k, so the order of rows in the table decides the
-                                    ' packing. Times are compared as "HH:mm" strings, which orders
+                                    ' Overlap is tested against every activity already placed in
+                                    ' column k. Times are compared as "HH:mm" strings, which orders
                                     ' correctly only because they are zero-padded.
-                                    If Not ((ActUltima.HraInicioRedondeado >= ActLeida.HraInicioRedondeado And ActUltima.HraInicioRedondeado < ActLeida.HraFinRedondeado) _
-                       Or (ActUltima.HraFinRedondeado > ActLeida.HraInicioRedondeado And ActUltima.HraFinRedondeado <= ActLeida.HraFinRedondeado)) Then
+                                    If Not SolapaEnColumna_(ActUltima, Actividades, k) Then
 
 
                                         ActUltima.Columna = k
@@ -742,7 +742,7 @@ Public Class CTRL_CONTENEDOR_DIA
             StrHoraDia = Format(HoraDia, "HH:mm")
 
             Dim IdUsuarioGenera As Integer = LORVAVEX.EVRERA.GLOBAL.gUsuario.ID
-            Dim MyForm As Forms.xSCC130011 = CType(Me.FindForm(), Forms.xSCC130011)
+            Dim MyForm As Forms.xSCC130011 = TryCast(Me.FindForm(), Forms.xSCC130011)
             ' The creating user defaults to the global user and is replaced by the form's user
             ' selector when the control sits on that form.
             If MyForm IsNot Nothing _
@@ -774,6 +774,15 @@ Public Class CTRL_CONTENEDOR_DIA
 #End Region
 
 #Region "Metodos Privados"
+    Private Function SolapaEnColumna_(ByVal Act As Actividad, ByVal Lista As Actividad(), ByVal Columna As Integer) As Boolean
+        For Each Otra As Actividad In Lista
+            If Otra.Columna = Columna AndAlso Act.HraInicioRedondeado < Otra.HraFinRedondeado AndAlso Act.HraFinRedondeado > Otra.HraInicioRedondeado Then
+                Return True
+            End If
+        Next
+        Return False
+    End Function
+
     Private Function DiferenciaMinutos_(ByVal HoraInicial As Date, ByVal HoraFinal As Date) As Integer
 
         Dim TimeSpanDuracion As Long
@@ -885,7 +894,7 @@ Public Class CTRL_CONTENEDOR_DIA
 
         HoraTrabajo = HoraIni
         'Calcula el número de Horas de la Jornada de trabajo
-        NumHoras = (((HoraFin.Hour - HoraIni.Hour) * 60) / vDivisionHorario)
+        NumHoras = CInt(Math.Ceiling((HoraFin - HoraIni).TotalMinutes / vDivisionHorario))
         'Calcula el Alto del Panel para Actividades
         Me.Height = AnchoRenglon * NumHoras + lblFecha.Height + lblIndicador.Height
         ReDim Horas(NumHoras - 1)
