@@ -137,9 +137,8 @@ Public Class CTRL_CONTENEDOR_MES
             Next
 
             For Each dr As DataRow In dtActividades.Rows
-                If Not IsDBNull(dr("FechaInicio")) Then
-                    FechaEvento = dr("FechaInicio")
-                End If
+                If IsDBNull(dr("FechaInicio")) Then Continue For
+                FechaEvento = dr("FechaInicio")
                 ' Only the day number of the start date picks the panel, so rows are expected to
                 ' fall in vFecha's month.
                 DiasDelMes = FechaEvento.Day - 1
