@@ -98,7 +98,8 @@ Public Class CTRL_CONTENEDOR_SEMANA
 
             For Each drActividad In dtActividades.Rows
 
-                If Not IsDBNull(drActividad("FechaInicio")) Then vFechaAct = drActividad("FechaInicio")
+                If IsDBNull(drActividad("FechaInicio")) Then Continue For
+                vFechaAct = drActividad("FechaInicio")
 
                 vDiaSemana = vFechaAct.DayOfWeek
                 Select Case vDiaSemana
