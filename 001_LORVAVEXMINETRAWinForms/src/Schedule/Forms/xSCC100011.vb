@@ -186,6 +186,7 @@ Public Class xSCC100011
                             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                                 Me.SetProgramMessage("Obteniendo el historial de seguimientos de esta empresa...")
                                 Me.HistoryFollowUpGridControl.DataSource = Me.m_ScheduleAppointmentBAL.GetSimpleReport(Me.DesiredFilter)
+                                Call VerifyFilter()
                             End If
                         End With
                     End Using
