@@ -125,20 +125,23 @@ Public Class xSCC120010
     ''' de la agenda
     ''' </summary>
     Private Sub AddBarButtonItem_ItemClick(sender As Object, e As ItemClickEventArgs) Handles AddBarButtonItem.ItemClick
-        If bEnableEvents Then bEnableEvents = False
-        Try
+        If bEnableEvents Then
+            bEnableEvents = False
+            Try
 
-            Dim xSCC110010 As New xSCC110010
-            xSCC110010.ShowDialog()
+                Using xSCC110010 As New xSCC110010
+                    xSCC110010.ShowDialog()
+                End Using
 
-            PageReload()
-        Catch ex As Exception
-            MessageBox.Show("Error en AddBarButtonItem_ItemClick: " & ex.Message, "Atención", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        Finally
-            SetProgramMessage("")
-            Me.Cursor = Cursors.Default
-            bEnableEvents = True
-        End Try
+                PageReload()
+            Catch ex As Exception
+                MessageBox.Show("Error en AddBarButtonItem_ItemClick: " & ex.Message, "Atención", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Finally
+                SetProgramMessage("")
+                Me.Cursor = Cursors.Default
+                bEnableEvents = True
+            End Try
+        End If
     End Sub
 
     ''' <summary>
@@ -163,6 +166,7 @@ Public Class xSCC120010
                     End If
                 End If
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             Finally
                 Me.Cursor = Cursors.Default
                 bEnableEvents = True
