@@ -103,7 +103,7 @@ Partial Public Class xSCC130011
                     'Eliminar la actividad del otro CDO
                     ScheduleAppointmentBAL.ScheduleConfigInfo = Nothing
                     If Appointment.ResourceId.Equals(ResourceEmpty.Id) Then
-                        ScheduleAppointmentBAL.ScheduleConfigInfo = DefaultScheduleInfo
+                        ScheduleAppointmentBAL.ScheduleConfigInfo = CurrentScheduleConfigInfo
                     Else
                         ScheduleAppointmentBAL.ScheduleConfigInfo = CurrentScheduleConfigInfo
 
@@ -349,7 +349,7 @@ Partial Public Class xSCC130011
                 Dim DR As DialogResult = .DialogResult
 
                 ' Settings are applied only when the dialog returns OK. Errors from SetupSchedule
-                ' are swallowed, and the wait form is closed either way.
+                ' are passed on to the outer handler, and the wait form is closed either way.
                 If DR = DialogResult.OK Then
                     Dim SplashScreen As New DevExpress.XtraSplashScreen.SplashScreenManager(Me, GetType(WaitForm1), False, True)
                     Try
@@ -360,6 +360,7 @@ Partial Public Class xSCC130011
                         SetupSchedule()
                         ScheduleSchedulerControl.Refresh()
                     Catch
+                        Throw
                     Finally
                         If SplashScreen.IsSplashFormVisible Then
                             SplashScreen.CloseWaitForm()
