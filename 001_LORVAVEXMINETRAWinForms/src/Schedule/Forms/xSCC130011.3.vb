@@ -101,7 +101,7 @@ Partial Public Class xSCC130011
                     ' Each row starts as Nuevo and keeps that value when its TipoActividad has no
                     ' match in dtActivities.
                     drAppointment(sKey) = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleAppointmentInfo.eStatus.Nuevo
-                    Dim drActivities = dtActivities.Select(String.Format("{0} = '{1}'", "DescrTipo", drAppointment("TipoActividad")))
+                    Dim drActivities = dtActivities.Select(String.Format("{0} = '{1}'", "DescrTipo", drAppointment("TipoActividad").ToString().Replace("'", "''")))
 
                     ' If several activity rows share the same DescrTipo, the first one's Index
                     ' wins.
