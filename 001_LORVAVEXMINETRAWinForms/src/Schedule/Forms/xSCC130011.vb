@@ -229,11 +229,15 @@ Partial Public Class xSCC130011
                     End If
                 End If
 
-                ' If either read throws, that variable keeps DateTime's default value.
-                Dim strtDateStart, strtDateEstimated As DateTime
+                ' A read that throws keeps the appointment's current date, so no reprogramming is detected from it.
+                Dim strtDateStart As DateTime = appointment.Start
+                Dim strtDateEstimated As DateTime = appointment.End()
 
                 Try
                     strtDateStart = SchedulerStorage1.Appointments.GetObjectValue(appointment, "FechaInicio")
+                Catch ex As Exception
+                End Try
+                Try
                     strtDateEstimated = SchedulerStorage1.Appointments.GetObjectValue(appointment, "FechaEstimada")
                 Catch ex As Exception
 
