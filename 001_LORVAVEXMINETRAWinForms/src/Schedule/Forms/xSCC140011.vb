@@ -237,7 +237,7 @@ Public Class xSCC140011
                             .HelpId2 = Help2LookUpEdit.EditValue
                         End If
                         .Help3 = Help3LookUpEdit.Text
-                        If Help3LookUpEdit IsNot Nothing Then
+                        If Help3LookUpEdit.EditValue IsNot Nothing Then
                             .HelpId3 = Help3LookUpEdit.EditValue
                         End If
                         .HighPriority = IIf(HighPriorityCheckEdit.Checked, "1", "0")
