@@ -58,6 +58,7 @@ Public Class xSCC140012
             If ScheduleBookConfiguration.Id <= 0 Then
                 MessageBox.Show("No pude obtener la configuración del book de la agenda.")
                 Me.Close()
+                Return
             End If
             'Carga la pantalla
             Me.SubjectTextEdit.Text = Me.CurrentAppointment.Subject
@@ -213,9 +214,9 @@ Public Class xSCC140012
     Private Sub Help1ButtonEdit_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles Help1ButtonEdit.ButtonClick
         Try
             Dim CurrentScheduleConfigInfo As CLS_ScheduleConfigInfo = GetScheduleConfig(Me.AppointmentResourceEdit1.ResourceId)
-            ' The guard reads the configuration loaded in Load, while the help id comes from the
-            ' configuration of the resource now shown.
-            If ScheduleConfigInfo IsNot Nothing AndAlso ScheduleConfigInfo.Help1Id > 0 Then Call Me.PerformHelp(sender, CurrentScheduleConfigInfo.Help1Id)
+            ' The guard and the help id both come from the configuration of the resource now
+            ' shown.
+            If CurrentScheduleConfigInfo IsNot Nothing AndAlso CurrentScheduleConfigInfo.Help1Id > 0 Then Call Me.PerformHelp(sender, CurrentScheduleConfigInfo.Help1Id)
         Catch ex As Exception
             MessageBox.Show($"Help1ButtonEdit_ButtonClick: {ex.Message}", "Información", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
@@ -223,7 +224,7 @@ Public Class xSCC140012
     Private Sub Help1ButtonEdit_DoubleClick(sender As Object, e As EventArgs) Handles Help1ButtonEdit.DoubleClick
         Try
             Dim CurrentScheduleConfigInfo As CLS_ScheduleConfigInfo = GetScheduleConfig(Me.AppointmentResourceEdit1.ResourceId)
-            If ScheduleConfigInfo IsNot Nothing AndAlso ScheduleConfigInfo.Help1Id > 0 Then Call Me.PerformHelp(sender, CurrentScheduleConfigInfo.Help1Id)
+            If CurrentScheduleConfigInfo IsNot Nothing AndAlso CurrentScheduleConfigInfo.Help1Id > 0 Then Call Me.PerformHelp(sender, CurrentScheduleConfigInfo.Help1Id)
         Catch ex As Exception
             MessageBox.Show($"Help1ButtonEdit_DoubleClick: {ex.Message}", "Información", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
@@ -234,7 +235,7 @@ Public Class xSCC140012
     Private Sub Help1ButtonEdit_KeyDown(sender As Object, e As KeyEventArgs) Handles Help1ButtonEdit.KeyDown
         Try
             Dim CurrentScheduleConfigInfo As CLS_ScheduleConfigInfo = GetScheduleConfig(Me.AppointmentResourceEdit1.ResourceId)
-            If ScheduleConfigInfo IsNot Nothing AndAlso ScheduleConfigInfo.Help1Id > 0 Then
+            If CurrentScheduleConfigInfo IsNot Nothing AndAlso CurrentScheduleConfigInfo.Help1Id > 0 Then
                 If e.KeyCode = Keys.F4 Then Call Me.PerformHelp(sender, CurrentScheduleConfigInfo.Help1Id)
             End If
         Catch ex As Exception
@@ -433,17 +434,17 @@ Public Class xSCC140012
             End If
             'Valida la fecha de inicio de la actividad
             If IsNew Then
-                ' The cutoff is midnight today, so any time today passes. The Start checked here
-                ' is the appointment's value from before this save, because the editors are copied
-                ' into it only after validation.
-                If CurrentAppointment.Start < New DateTime(Now.Year, Now.Month, Now.Day, 0, 0, 0) Then
+                ' The cutoff is midnight today, so any time today passes. The start checked here
+                ' is the date in the start editor, because the editors are copied into the
+                ' appointment only after validation.
+                If Me.StartDateEdit.DateTime.Date < New DateTime(Now.Year, Now.Month, Now.Day, 0, 0, 0) Then
                     MessageBox.Show($"La fecha de inicio de la actividad debe ser a futuro.")
                     StartDateEdit.Focus()
                     Return False
                 End If
             End If
             'Valida el campo ayuda
-            If Me.Help1ButtonEdit.Visible AndAlso Me.Help1ButtonEdit.Tag Is Nothing Then
+            If Me.Help1ButtonEdit.Visible AndAlso (Me.Help1ButtonEdit.Tag Is Nothing OrElse Me.Help1ButtonEdit.Tag.Equals(0)) Then
                 MessageBox.Show($"Es necesario que esta actividad esté relacionada.")
                 Me.Help1ButtonEdit.Focus()
                 Return False
