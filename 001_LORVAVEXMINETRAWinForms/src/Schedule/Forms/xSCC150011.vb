@@ -140,6 +140,12 @@ Partial Class xSCC150011
                         ' If Help1Answer was never set, this saves the designer text of the label.
                         .Help1 = Me.Help1LabelControl.Text
                         .HelpId1 = Me.HelpId1
+                        ' The second help is copied only when the caller set it, so the label's
+                        ' designer text is never saved as an answer.
+                        If Me.HelpId2 > 0 Then
+                            .Help2 = Me.Help2LabelControl.Text
+                            .HelpId2 = Me.HelpId2
+                        End If
                         ' The time comes from the click, not from DateDateEdit. For example, a
                         ' form opened at 10:58 and saved at 11:03 stores hour 11, minute 3.
                         .StartHour = Now.Hour
