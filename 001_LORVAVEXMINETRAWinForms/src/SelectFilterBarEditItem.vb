@@ -138,6 +138,9 @@ Public Class SelectFilterBarEditItem
 							Me.m_RepositoryEditor.Name = String.Format("{0}TextEdit", Me.FieldName)
 						End If
 				End Select
+			Else
+				Me.m_RepositoryEditor = New RepositoryItemTextEdit
+				Me.m_RepositoryEditor.Name = String.Format("{0}TextEdit", Me.FieldName)
 			End If
 			If (Me.FilterBarManager IsNot Nothing) Then
 				Me.FilterBarManager.RepositoryItems.Add(Me.m_RepositoryEditor)
