@@ -173,7 +173,7 @@ Public Class TabularBookXtraUserControl
                     If MessageBox.Show("¿Confirma que desea eliminar el registro actual?", "Pregunta", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                         ' The row is removed only from the bound table; nothing is saved until
                         ' Update is called.
-                        BookGridView.DeleteRow(BookGridView.GetFocusedDataSourceRowIndex())
+                        BookGridView.DeleteRow(BookGridView.FocusedRowHandle)
                     End If
                 End If
             End If
@@ -192,8 +192,8 @@ Public Class TabularBookXtraUserControl
         Try
             ' Zero or negative ids leave the control untouched, with the header view still in its
             ' designer state.
-            If BookId > 0 Then
-                Book = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book().GetBook(BookId)
+            If m_BookId > 0 Then
+                Book = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book().GetBook(m_BookId)
                 ' A TemplateId set before BookId takes precedence over the book's own template.
                 If Not TemplateId > 0 Then
                     TemplateId = Book.TemplateId
@@ -213,6 +213,7 @@ Public Class TabularBookXtraUserControl
                     BookGridView.OptionsBehavior.AutoPopulateColumns = False
                     BookGridControl.DataSource = BookDataset.HeaderTable
                     HeaderFields = BusinessLayer.CLS_Template_Field_Collection.SortFieldsByTabIndex(BusinessLayer.CLS_Template_Field_Collection.getTemplateFields(TemplateId))
+                    BookGridView.Columns.Clear()
                     ' Null fields are skipped without using an index, so visible positions stay
                     ' consecutive from 1.
                     Dim Index = 1
