@@ -429,10 +429,12 @@ Public Class CLS_EXEC_MENU_OPTIONS
                     .Show()
                 Else
                     .ShowDialog()
+                    .Dispose()
                 End If
             End With
         Catch ex As Exception
             MessageBox.Show(String.Format("performBook: {0}", ex.Message))
+            Return -1
         End Try
     End Function
 
@@ -477,7 +479,7 @@ Public Class CLS_EXEC_MENU_OPTIONS
         Try
             PathArchivo = saveFile(mnu.Id)
 
-            If PathArchivo.Length = 0 Then
+            If PathArchivo.Length = 0 AndAlso Not File.Exists(mnu.FileFullPath) Then
                 MessageBox.Show("Ocurrio un error al tratar de visualizar el archivo")
                 Return -1
             End If
@@ -891,7 +893,7 @@ Public Class CLS_EXEC_MENU_OPTIONS
                             R = Perform_MenuVisual(mnu, InteractiveMode = 1)
 
                         Case "PROCESO"
-                            R = PerformProceso(mnu)
+                            R = If(PerformProceso(mnu), 0, -1)
 
                         Case "CICLOFIRMAS"
                             R = Perform_CicloFirma(mnu)
@@ -916,6 +918,7 @@ Public Class CLS_EXEC_MENU_OPTIONS
 
         Catch ex As Exception
             MessageBox.Show(String.Format("CLS_EXCE_MENU_OPTIONS.executeOptionMenu({0}): {1}", ex.TargetSite.Name, ex.Message), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return -1
 
         End Try
     End Function
@@ -1056,7 +1059,7 @@ Public Class CLS_EXEC_MENU_OPTIONS
     End Function
 
     Private Function ExistsChild(FormName As String) As Form
-        If ParentForm.MdiChildren.Length > 0 Then
+        If ParentForm IsNot Nothing AndAlso ParentForm.MdiChildren.Length > 0 Then
             Return ParentForm.MdiChildren.FirstOrDefault(Function(x) x.Name = FormName)
         Else
             Return Nothing
@@ -1064,7 +1067,7 @@ Public Class CLS_EXEC_MENU_OPTIONS
     End Function
 
     Private Function ExistsChild(FormName As String, Tag As Object) As Form
-        If ParentForm.MdiChildren.Length > 0 Then
+        If ParentForm IsNot Nothing AndAlso ParentForm.MdiChildren.Length > 0 Then
             Return ParentForm.MdiChildren.FirstOrDefault(Function(x) x.Name = FormName AndAlso x.Tag = Tag)
         Else
             Return Nothing
@@ -1239,8 +1242,11 @@ Public Class CLS_EXEC_MENU_OPTIONS
 
                         Application.DoEvents()
 
-                        SqlHelper.ExecuteStoredProcedure("usp_" & ProcedureInfo.Name, arrPrmsXSprocs, [GLOBAL].CONFIG.SystemConnectionString, 0)
-                        wForm.Close()
+                        Try
+                            SqlHelper.ExecuteStoredProcedure("usp_" & ProcedureInfo.Name, arrPrmsXSprocs, [GLOBAL].CONFIG.SystemConnectionString, 0)
+                        Finally
+                            wForm.Close()
+                        End Try
 
                         If InteractiveMode Then
                             MessageBox.Show("Proceso terminado correctamente.", "Informacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
