@@ -39,8 +39,9 @@ Public Class CLS_FormFunctionTrigger
     Public Function PerformBackupProject() As Boolean
         Try
 
-            Dim Form As New xESP130011
-            Form.ShowDialog()
+            Using Form As New xESP130011
+                Form.ShowDialog()
+            End Using
             Return True
         Catch ex As Exception
             MessageBox.Show(String.Format("PerformBackupProject: {0}", ex.Message))
@@ -182,7 +183,7 @@ Public Class CLS_FormFunctionTrigger
 
                 Proc.StartInfo = startInfo
                 Proc.Start()
-
+                Return True
             End If
         Catch ex As Exception
             MessageBox.Show(String.Format("PerformABCPForm: {0}", ex.Message))
@@ -211,6 +212,7 @@ Public Class CLS_FormFunctionTrigger
                 Proc.StartInfo = startInfo
                 Proc.Start()
                 Proc.WaitForExit()
+                Return True
             End If
         Catch ex As Exception
             MessageBox.Show(String.Format("PerformeBookForm: {0}", ex.Message))
@@ -238,11 +240,12 @@ Public Class CLS_FormFunctionTrigger
                 If CType(WelraviaMainForm, Form).IsMdiContainer Then
                     pAcercade.MdiParent = CType(WelraviaMainForm, Form)
                     pAcercade.Show()
-                    Exit Function
+                    Return True
                 End If
             End If
             pAcercade.ShowDialog()
             pAcercade.Dispose()
+            Return True
         Catch ex As Exception
             MessageBox.Show(String.Format("PerformAcercaDe: {0}", ex.Message))
         End Try
