@@ -16,7 +16,7 @@ Public Class CLS_MenuPermitions
     Public Function SetMenuPermitions(ByVal User As LORVAVEX.EVRERA.Classes.CLS_USUARIO, ByVal Tree As System.Windows.Forms.TreeView) As Boolean
         Try
             'recorrer e ingresar nodos hijo
-            InsertMenuAccess(User.Iniciales, Tree.Nodes(0))
+            If Not InsertMenuAccess(User.Iniciales, Tree.Nodes(0)) Then Return False
 
             Return True
         Catch ex As Exception
@@ -27,7 +27,7 @@ Public Class CLS_MenuPermitions
     Public Function SetPositionMenuPermitions(ByVal Position As LORVAVEX.EVRERA.Classes.CLS_PUESTO, ByVal Tree As System.Windows.Forms.TreeView) As Boolean
         Try
             'recorrer e ingresar nodos hijo
-            InsertPosMenuAccess(Position.Clave, Tree.Nodes(0))
+            If Not InsertPosMenuAccess(Position.Clave, Tree.Nodes(0)) Then Return False
             Return True
         Catch ex As Exception
             MessageBox.Show("Error en CLS_WELRAVIA.SetPositionMenuPermitions: " & ex.Message)
@@ -38,7 +38,7 @@ Public Class CLS_MenuPermitions
     Public Function SetGroupMenuPermitions(ByVal Group As LORVAVEX.EVRERA.Classes.CLS_GROUP, ByVal Tree As System.Windows.Forms.TreeView) As Boolean
         Try
             'recorrer e ingresar nodos hijo
-            InsertGroupMenuAccess(Group.Clave, Tree.Nodes(0))
+            If Not InsertGroupMenuAccess(Group.Clave, Tree.Nodes(0)) Then Return False
             Return True
         Catch ex As Exception
             MessageBox.Show("Error en CLS_WELRAVIA.SetGroupMenuPermitions: " & ex.Message)
@@ -54,7 +54,7 @@ Public Class CLS_MenuPermitions
             For Each ChildNode In Parent.Nodes
                 m_PermitionBAL.SaveMenuPermition(Usuario, CInt(ChildNode.Tag), ChildNode.Checked)
 
-                InsertMenuAccess(Usuario, ChildNode)
+                If Not InsertMenuAccess(Usuario, ChildNode) Then Return False
             Next
 
             Return True
@@ -69,7 +69,7 @@ Public Class CLS_MenuPermitions
             Dim ChildNode As System.Windows.Forms.TreeNode
             For Each ChildNode In Parent.Nodes
                 m_PermitionBAL.SavePositionMenuPermition(PositionCode, CInt(ChildNode.Tag), ChildNode.Checked)
-                InsertPosMenuAccess(PositionCode, ChildNode)
+                If Not InsertPosMenuAccess(PositionCode, ChildNode) Then Return False
             Next
 
             Return True
@@ -83,7 +83,7 @@ Public Class CLS_MenuPermitions
             Dim ChildNode As System.Windows.Forms.TreeNode
             For Each ChildNode In Parent.Nodes
                 m_PermitionBAL.SaveGroupMenuPermition(GroupCode, CInt(ChildNode.Tag), ChildNode.Checked)
-                InsertGroupMenuAccess(GroupCode, ChildNode)
+                If Not InsertGroupMenuAccess(GroupCode, ChildNode) Then Return False
             Next
 
             Return True
