@@ -169,6 +169,7 @@ Public Class xESC100013
         ' The database is updated before the tree is changed. The drop target is the node DragOver
         ' last selected, not the drop point.
         treeMenu_Moved(dragged_node, parent_node, True)
+        If dragged_node.TreeView IsNot Nothing Then Return
 
         If parent_node Is Nothing Then
             ' Attach to the root.
@@ -197,6 +198,7 @@ Public Class xESC100013
     ''' a node.
     ''' </summary>
     Private Sub treeMenu_Moved(ByVal Update_Item As TreeNode, ByVal TargetNode As TreeNode, ByVal canDelete As Boolean)
+        If TargetNode Is Nothing Then Return
         Dim IdMenu As String = CType(Update_Item.Tag, String)
         Dim IdPadre As String = CType(TargetNode.Tag, String)
 
@@ -633,7 +635,7 @@ Public Class xESC100013
     ''' order as codes. A node with no children is refused.
     ''' </summary>
     Private Sub changeOrder()
-        Dim f As New xESC220032
+        Using f As New xESC220032
 
 
         If treeMenu.SelectedNode Is Nothing Then Return
@@ -646,6 +648,7 @@ Public Class xESC100013
         If f.DialogResult = Windows.Forms.DialogResult.OK Then
             RearrangeChildren(treeMenu.SelectedNode)
         End If
+        End Using
     End Sub
 
     Private Sub editItem()
