@@ -134,6 +134,9 @@ Public Class xESC120011
                 NombreTextEdit.Text = ""
                 CorreoTextEdit.Text = ""
                 UsuarioTextEdit.Text = ""
+                PositionTextEdit.Text = ""
+                GroupTextEdit.Text = ""
+                mUSUARIO = Nothing
                 InicialesTextEdit.Focus()
                 treeMenu.CollapseAll()
                 treeMenu.Nodes(0).Checked = False
@@ -315,6 +318,11 @@ Public Class xESC120011
     Private Function validaDatos() As Boolean
         If InicialesTextEdit.Text.Trim = String.Empty Then
             MessageBox.Show("Indique iniciales de Usuario", "Presione el botón para continuar", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            InicialesTextEdit.Focus()
+            Return False
+        End If
+        If mUSUARIO Is Nothing Then
+            MessageBox.Show("Usuario no registrado.", "Presione el botón para continuar", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             InicialesTextEdit.Focus()
             Return False
         End If
