@@ -190,7 +190,7 @@ Public Class xESC140011
     End Sub
 #End Region
     Private Function validaDatos() As Boolean
-        If txtIniciales.Text.Trim = String.Empty Then
+        If txtIniciales.Text.Trim = String.Empty OrElse Not treeMenu.Enabled Then
             MessageBox.Show("Indique Clave de Grupo", "Presione el botón para continuar", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             txtIniciales.Focus()
             Return False
