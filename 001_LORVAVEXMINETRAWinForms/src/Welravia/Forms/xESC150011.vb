@@ -215,7 +215,8 @@ Public Class xESC150011
 
 #Region "Validations"
     Private Function validaDatos() As Boolean
-        If Me.txtIniciales.Text.Trim = String.Empty Then
+        If Me.txtIniciales.Text.Trim = String.Empty OrElse mPosition Is Nothing OrElse _
+                Me.txtIniciales.Text.Trim <> mPosition.Clave.Trim Then
             MessageBox.Show("Indique Clave de Puesto", _
                             "Presione el botón para continuar", _
                             MessageBoxButtons.OK, _
@@ -247,6 +248,7 @@ Public Class xESC150011
                                    MessageBoxIcon.Asterisk)
                 Me.txtIniciales.Text = ""
                 Me.lblNombre.Text = ""
+                mPosition = Nothing
                 Me.txtIniciales.Focus()
                 Me.treeMenu.CollapseAll()
 
