@@ -482,12 +482,17 @@ Public Class xESC200011
 
             'Validate Name according action type
             Dim option_type As String = CStr(OptionTypeLookUpEdit.EditValue)
+            If String.IsNullOrWhiteSpace(option_type) Then
+                MessageBox.Show("Seleccione un tipo de accción a realizar")
+                OptionTypeLookUpEdit.Focus()
+                Return False
+            End If
             Select Case option_type.Trim.ToUpper
                 Case "WEB"
 
-                ' The file must exist now because Save reads ARCHIVO and WORD files from this
-                ' path.
-                Case "EXE", "ARCHIVO", "WORD"
+                ' The file must exist now because Save reads ARCHIVO, WORD and OTROS files from
+                ' this path.
+                Case "EXE", "ARCHIVO", "WORD", "OTROS"
                     'Validate if file exists
                     Dim fi_name As New IO.FileInfo(NameButtonEdit.Text)
                     If Not fi_name.Exists Then
@@ -496,7 +501,7 @@ Public Class xESC200011
                         Return False
                     End If
                 Case Else
-                    If NameButtonEdit.Tag Is Nothing Then
+                    If NameButtonEdit.Tag Is Nothing OrElse String.IsNullOrWhiteSpace(NameButtonEdit.Tag.ToString) Then
                         MessageBox.Show("El elemento seleccionado no es válido.")
                         NameButtonEdit.Focus()
                         Return False
