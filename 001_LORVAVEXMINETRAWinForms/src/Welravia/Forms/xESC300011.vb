@@ -259,6 +259,15 @@ Public Class xESC300011
                 If Not Me.RibbonTreeList.FocusedNode Is Nothing AndAlso Me.RibbonTreeList.FocusedNode.Level = 1 Then
                     'Obtener el menu
                     Dim TablaOpciones As DataTable = Me.RibbonConfigBAL.GetOptionMenu()
+                    ' The options already under the focused group are left out of the lookup, so none
+                    ' is added to it twice. A removed option has no current row and can be added again.
+                    If Not TablaOpciones Is Nothing Then
+                        AssignedItems = String.Join(" and ", Me.DbFACTURaNTsminetraDataSet.dbRibbonConfiguration.Select(String.Format("ParentId = {0} and MenuOptionId is not null", Me.RibbonTreeList.FocusedNode("Id"))).
+                            Select(Function(r) String.Format("{0} <> {1}", TablaOpciones.Columns(0).ColumnName, r("MenuOptionId"))))
+                        If Not String.IsNullOrEmpty(AssignedItems) Then
+                            TablaOpciones = New DataView(TablaOpciones, AssignedItems, "", DataViewRowState.CurrentRows).ToTable()
+                        End If
+                    End If
                     ' By its use below, column 0 of the option table is the option id and column 1
                     ' is its description.
                     If Not TablaOpciones Is Nothing AndAlso TablaOpciones.Rows.Count > 0 Then
@@ -275,11 +284,6 @@ Public Class xESC300011
                             row("Order") = 0
                             row("ItemType") = 2
                             Me.DbFACTURaNTsminetraDataSet.dbRibbonConfiguration.Rows.Add(row)
-
-                            'Unir los elementos ya asignados para poder filtrar en la busqueda.
-                            AssignedItems = String.Format("{0}{1}{2} <> {3}",
-                                AssignedItems, IIf(Not String.IsNullOrEmpty(AssignedItems), " and ", ""),
-                                TablaOpciones.Columns(0).ColumnName, RFila(TablaOpciones.Columns(0).ColumnName))
 
                             'Guardamos los cambios
                             Me.DbRibbonConfigurationTableAdapter.Update(Me.DbFACTURaNTsminetraDataSet.dbRibbonConfiguration)
