@@ -78,7 +78,7 @@ Public Class xESC320010
                         If Not String.IsNullOrEmpty(FondoImageEdit.Tag.Trim) Then
                             Dim filename As New System.IO.FileInfo(FondoImageEdit.Tag.Trim)
                             If filename.Exists Then
-                                Dim ifile As New System.IO.FileStream(filename.FullName, IO.FileMode.Open, IO.FileAccess.Read)
+                                Using ifile As New System.IO.FileStream(filename.FullName, IO.FileMode.Open, IO.FileAccess.Read)
                                 ' The upper bound is Length - 1, so the array holds exactly Length
                                 ' bytes. For example, a 2,048-byte file gives bounds 0..2047.
                                 ImageByte = New Byte((ifile.Length + 1) - 1) {}
@@ -97,6 +97,7 @@ Public Class xESC320010
                                         ifile.Close()
                                     End With
                                 End If
+                                End Using
                             Else
                                 System.Windows.Forms.MessageBox.Show(String.Format("No fue posible encontrar el archivo {0}", FondoImageEdit.Text.Trim))
                                 FondoImageEdit.Focus()
@@ -116,7 +117,7 @@ Public Class xESC320010
                         If Not String.IsNullOrEmpty(LogoImageEdit.Tag.Trim) Then
                             Dim filename As New System.IO.FileInfo(LogoImageEdit.Tag.Trim)
                             If filename.Exists Then
-                                Dim ifile As New System.IO.FileStream(filename.FullName, IO.FileMode.Open, IO.FileAccess.Read)
+                                Using ifile As New System.IO.FileStream(filename.FullName, IO.FileMode.Open, IO.FileAccess.Read)
                                 imageByte1 = New Byte((ifile.Length + 1) - 1) {}
                                 ifile.Read(imageByte1, 0, ifile.Length)
                                 If ifile.Length > 10485760 Then
@@ -130,6 +131,7 @@ Public Class xESC320010
                                         ifile.Close()
                                     End With
                                 End If
+                                End Using
                             Else
                                 System.Windows.Forms.MessageBox.Show(String.Format("No fue posible encontrar el archivo {0}", LogoImageEdit.Text.Trim))
                                 LogoImageEdit.Focus()
@@ -137,7 +139,7 @@ Public Class xESC320010
                             End If
                         Else
                             With m_objConfig
-                                .LogoFileData = ImageByte
+                                .LogoFileData = imageByte1
                                 .LogoFileName = ""
                             End With
                         End If
@@ -315,10 +317,14 @@ Public Class xESC320010
     ''' The checks run in order, so when both fail the port text replaces the server text.
     ''' </summary>
     Private Sub SmtpWizardPage_PageValidating(sender As Object, e As WizardPageValidatingEventArgs) Handles SmtpWizardPage.PageValidating
+        ' Only forward navigation is checked, so going back is never blocked by an empty server.
+        If e.Direction <> Direction.Forward Then Return
         If String.IsNullOrEmpty(Me.ServerTextEdit.Text) Then
+            e.Valid = False
             e.ErrorText = "Debe espesificar el servidor de correo de salida."
         End If
         If String.IsNullOrEmpty(Me.SmtpPortSpinEdit.EditValue) Then
+            e.Valid = False
             e.ErrorText = "Debe espesificar el puerto del serdidor de corre."
         End If
     End Sub
@@ -415,11 +421,11 @@ Public Class xESC320010
             Dim destinataio As String
             destinataio = InputBox("Correo destino", "Información")
 
-            ' The input is split on ";" into recipients, but the check below is applied to the
-            ' whole entered text, not to each part.
+            ' The input is split on ";" into recipients, and the check below is applied to
+            ' each part.
             Dim toAdress As List(Of String) = destinataio.Split(";").ToList
 
-            If PROCNASA.BusinessLayer.CLS_Email.IsValidEmailAddress(destinataio) Then
+            If toAdress.TrueForAll(Function(a) PROCNASA.BusinessLayer.CLS_Email.IsValidEmailAddress(a.Trim)) Then
                 ' The SMTP login is passed both as the credential and as the sender address. A
                 ' result of 0 is treated as success.
                 Dim result As Integer = PROCNASA.BusinessLayer.CLS_Email.SendEmailMessage(
@@ -598,13 +604,17 @@ Public Class xESC320010
                 ' An empty name (dialog cancelled) leaves the editor and its Tag unchanged.
                 If Not String.IsNullOrEmpty(ifilename) Then
                     FondoImageEdit.Tag = ifilename
+                    Dim oldImage As System.Drawing.Image = FondoImageEdit.Image
                     FondoImageEdit.Image = New System.Drawing.Bitmap(ifilename)
+                    If oldImage IsNot Nothing Then oldImage.Dispose()
                     FondoImageEdit.Properties.SizeMode = DevExpress.XtraEditors.Controls.PictureSizeMode.Squeeze
                 End If
             Else
                 If Not String.IsNullOrEmpty(ifilename) Then
                     LogoImageEdit.Tag = ifilename
+                    Dim oldImage As System.Drawing.Image = LogoImageEdit.Image
                     LogoImageEdit.Image = New System.Drawing.Bitmap(ifilename)
+                    If oldImage IsNot Nothing Then oldImage.Dispose()
                     LogoImageEdit.Properties.SizeMode = DevExpress.XtraEditors.Controls.PictureSizeMode.Squeeze
                 End If
             End If
