@@ -82,6 +82,7 @@ Public Class SC240020
 		Dim datResponse As Date
 		Dim errorStep As Integer
 		Dim currStep As Integer = 0
+		Dim bSessionOpen As Boolean = False
 
 		If bContinua Then
 			bContinua = False
@@ -123,6 +124,7 @@ Public Class SC240020
 			qBit.PushBitacora([GLOBAL].gUsuario.ID, CLS_BitacoraInfo.eType.Inicia_ejecucion_de_tarea, String.Format("Ejecución de la lista de tareas [{0}].", Me.TaskListObject.Name))
 
 			Me.TaskListObject.InitTaskListExecution(m_GlobalVars)
+			bSessionOpen = True
 
 			For i = itr To Me.TaskListObject.NbrItems - 1
 				If Me.TaskListObject.IsSilenceMode Then
@@ -181,6 +183,7 @@ Public Class SC240020
 					Dim bContinueExec As Boolean = True
 					If selection = DialogResult.No Then
 						Me.TaskListObject.insertLogEntry(6, "Se cancela la ejecucion de la lista: " & Me.TaskListObject.Name, 0, "", 0, 0)
+						bSessionOpen = False
 						Me.TaskListObject.CloseSession()
 						MessageBox.Show("Ejecucion de la lista de tareas cancelada", "Aviso")
 						' Leaving here still runs Finally, which restores the cursor and the busy
@@ -191,6 +194,7 @@ Public Class SC240020
 			Next
 
 			Me.TaskListObject.insertLogEntry(2, "Fin Ejecucion Lista: " & Me.TaskListObject.Name, 0, "", 0, 0)
+			bSessionOpen = False
 			Me.TaskListObject.CloseSession()
 			If Me.TaskListObject.IsSilenceMode Then
 				Me.ProgressBar1.Value = Me.ProgressBar1.Maximum
@@ -203,6 +207,10 @@ Public Class SC240020
 
 		Catch ex As Exception
 			MessageBox.Show(String.Format("btnExecuteSeq_Click({0}): {1}", ex.TargetSite.Name, ex.Message), "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+			If bSessionOpen Then
+				bSessionOpen = False
+				Me.TaskListObject.CloseSession()
+			End If
 		Finally
 			Me.Cursor = Cursors.Default
 			bContinua = True
@@ -232,7 +240,7 @@ Public Class SC240020
 	End Sub
 
 	Private Sub SC240010_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-		If e.KeyCode = Keys.Escape Then
+		If e.KeyCode = Keys.Escape AndAlso bContinua Then
 			' KeyPreview is on, so Escape reaches the form even while a child control has focus.
 			Me.Dispose()
 		End If
