@@ -64,6 +64,7 @@ Public Class XCRC230010
                 If ClientBook.Id <= 0 Then
                     MessageBox.Show(String.Format("No fue posible encontrar la información del book de {0}", ClientBookName))
                     Me.Close()
+                    Exit Sub
                 End If
 
                 CRMGeneralConfig = CoreFoundation.CRM.BusinessLayer.CLS_GeneralConfigBAL.GetEntityObject()
@@ -422,6 +423,7 @@ Public Class XCRC230010
             ' PopulateColumns rebuilds the columns from the new table. Any per-column settings,
             ' such as those from TotalRecords, must be applied after this call.
             ClientGridView.PopulateColumns(TryCast(ClientGridControl.DataSource, DataTable))
+            TotalRecords()
         Catch ex As Exception
             MessageBox.Show(String.Format("ViewBarEditItem_EditValueChanged: {0}", ex.Message))
         Finally
@@ -550,6 +552,7 @@ Public Class XCRC230010
                     If buttonInfoObj IsNot Nothing AndAlso buttonInfoObj.Id > 0 Then
                         ' Uses the icon from the local path if it exists, otherwise downloads it.
                         ' If the download is empty, no image is added.
+                        Dim iImageCount As Integer = LargeImageCollection.Images.Count
                         If Not System.IO.File.Exists(buttonInfoObj.IconPath) Then
                             img = buttonBAL.DownloadIconImageFile(buttonInfoObj.Id)
                             If img IsNot Nothing AndAlso img.Length > 0 Then
@@ -568,8 +571,8 @@ Public Class XCRC230010
                             ' Button2.
                             .Name = "Button" & i
                             ' Points at the last image in the collection. When no icon was added
-                            ' for this button, it shows whichever image was added last.
-                            .LargeImageIndex = (LargeImageCollection.Images.Count - 1)
+                            ' for this button, it shows no image.
+                            .LargeImageIndex = If(LargeImageCollection.Images.Count > iImageCount, LargeImageCollection.Images.Count - 1, -1)
                             .Tag = buttonInfoObj
                         End With
 
@@ -601,7 +604,7 @@ Public Class XCRC230010
     ''' processed. There is no bEnableEvents guard on this handler.
     ''' </summary>
     Private Sub btnReplicarTodos_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnReplicarTodos.ItemClick
-        Dim pos As Integer = ClientGridView.FocusedRowHandle
+        Dim pos As Integer = Math.Max(0, ClientGridView.FocusedRowHandle)
         For i = pos To ClientGridView.DataRowCount - 1
 
             Dim cr As New Replicacion
