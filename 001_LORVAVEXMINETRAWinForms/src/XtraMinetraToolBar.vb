@@ -95,6 +95,7 @@ Public Class XtraMinetraToolBar
         Dim frmCalendario As New Forms.Calendario
         frmCalendario.WindowState = FormWindowState.Normal
         frmCalendario.ShowDialog()
+        frmCalendario.Dispose()
 
 
     End Sub
@@ -104,6 +105,7 @@ Public Class XtraMinetraToolBar
         ' The mail manager opens maximized and modal.
         xPWC230011.WindowState = FormWindowState.Maximized
         xPWC230011.ShowDialog()
+        xPWC230011.Dispose()
     End Sub
 
     Private Sub bbtnContactos_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbtnContactos.ItemClick
