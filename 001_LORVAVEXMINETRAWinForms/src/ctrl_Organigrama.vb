@@ -909,6 +909,8 @@ Public Class CTRL_Organigrama
                                         ' Dates are written month first, for example 03/07/2024
                                         ' for 7 March.
                                         FilterString.Append(String.Format("= '{0}'", Format(EstaticFilter.EditValue, "MM/dd/yyyy")))
+                                    Else
+                                        Throw New Exception("Debe capturar una fecha válida.")
                                     End If
                                 Case Else
                                     ' Single quotes are doubled so that the value stays inside the
@@ -1064,15 +1066,18 @@ Public Class CTRL_Organigrama
                     If Not ButtonItem Is Nothing AndAlso ButtonItem.Id > 0 Then
 
                         'Carga la imagen a la colección.
+                        Dim ImageIndex As Integer = -1
                         If Not IO.File.Exists(ButtonItem.IconPath) Then
 
                             Dim bytes() As Byte = cfgButtonMgr.DownloadIconImageFile(ButtonItem.Id)
                             If Not bytes Is Nothing AndAlso bytes.Length > 0 Then
                                 'Agrega la imágen en el formato correcto para despliegue
                                 LargeImageCollection.AddImage(Image.FromStream(New IO.MemoryStream(bytes)))
+                                ImageIndex = Me.LargeImageCollection.Images.Count - 1
                             End If
                         Else
                             LargeImageCollection.AddImage(Image.FromFile(ButtonItem.IconPath))
+                            ImageIndex = Me.LargeImageCollection.Images.Count - 1
                         End If
 
                         Dim ProcessButtonItem As New BarButtonItem()
@@ -1083,8 +1088,8 @@ Public Class CTRL_Organigrama
                             ' such as Button0 and Button2.
                             .Name = String.Format("Button{0}", Counter)
                             ' The index is read right after AddImage because the new image is
-                            ' appended at the end of the collection.
-                            .LargeImageIndex = Me.LargeImageCollection.Images.Count - 1
+                            ' appended at the end of the collection; it stays -1 when no image was added.
+                            .LargeImageIndex = ImageIndex
                             .Tag = ButtonItem
                         End With
 
@@ -1147,7 +1152,7 @@ Public Class CTRL_Organigrama
         End If
 
         If IsNothing(Me.m_AddNewBarButtonItem) Then
-            Me.m_AddNewBarButtonItem = New Object()
+            Me.m_AddNewBarButtonItem = New BarButtonItem()
         End If
 
         If IsNothing(Me.m_EditBarButtonItem) Then
