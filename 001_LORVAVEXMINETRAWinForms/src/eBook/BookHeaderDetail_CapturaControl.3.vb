@@ -8,6 +8,9 @@ Namespace eBook
 Partial Public Class BookHeaderDetail_CapturaControl
     Inherits System.Windows.Forms.UserControl
 
+    ' Row loaded by Edit_Click; Add_Click writes the edited values back into it.
+    Private rowEditando As DataRow
+
     Private Sub btnImprimir_Click(sender As System.Object, e As System.EventArgs) Handles btnImprimir.Click
         Try
             ' Printing requires a voucher folio greater than zero.
@@ -231,7 +234,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
             Else
                 Dim i As Object
                 Dim intRowIndex As Integer = GridView1.FocusedRowHandle
-                Dim rowData As DataRow = GridView1.GetDataRow(intRowIndex)
+                Dim rowData As DataRow = If(rowEditando IsNot Nothing, rowEditando, GridView1.GetDataRow(intRowIndex))
 
 
                 For Each i In Me.DetailXtraScrollableControl.Controls
@@ -307,6 +310,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
                 Dim i As Object
                 Dim intRowIndex As Integer = GridView1.FocusedRowHandle
                 Dim rowData As DataRow = GridView1.GetDataRow(intRowIndex)
+                rowEditando = rowData
 
                 For Each i In Me.DetailXtraScrollableControl.Controls
                     If i.ToString = "LORVAVEX.MINETRA.WinForms.eBook.CTRL_NUMERO" Or i.ToString = "LORVAVEX.MINETRA.WinForms.eBook.CTRL_FECHA" Or i.ToString = "LORVAVEX.MINETRA.WinForms.eBook.CTRL_TEXTO" Or i.ToString = "LORVAVEX.MINETRA.WinForms.eBook.CTRL_CLAVE" Then
