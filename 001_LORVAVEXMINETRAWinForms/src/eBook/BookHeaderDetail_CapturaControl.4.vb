@@ -103,8 +103,7 @@ Partial Public Class BookHeaderDetail_CapturaControl
             If Not (strMesProceso = MesProceso) Or Not (strAnioProceso = AnioProceso) Then
 
                 ' Only a later period can be confirmed. An earlier one is refused outright. On Yes
-                ' the rows are not restamped, and NumGrupo stays 0, so the folio is later drawn
-                ' from the loaded period, not the voucher date.
+                ' the rows are moved to the voucher date's period and the folio is drawn from it.
                 If (Month(dtFechaPol) > MesProceso AndAlso Year(dtFechaPol) = AnioProceso) OrElse
                     Year(dtFechaPol) > AnioProceso Then
 
@@ -112,6 +111,11 @@ Partial Public Class BookHeaderDetail_CapturaControl
                                        "(MesSistema = " & MesProceso & " y AnioSistema= " & AnioProceso & ")" & vbCrLf &
                                        "¿Desea contabilizarla en el Periodo; " & IIf(Len(Month(dtFechaPol).ToString.Trim) = 1, "0" & Month(dtFechaPol), Month(dtFechaPol)) & "/" & Year(dtFechaPol) & "?",
                                        "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                        For Each row As DataRow In BookDataset.HeaderTable.Select("", "", DataViewRowState.CurrentRows)
+                            row("MesProceso") = Month(dtFechaPol)
+                            row("AnioProceso") = Year(dtFechaPol)
+                        Next
+                        NumGrupo = PolicyConfigBAL.GetNextFolio_Serie_AnioMesProceso(Year(dtFechaPol), Month(dtFechaPol), IdCaptura)
                     Else
                         MessageBox.Show("No se grabó la información.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Return False
@@ -341,8 +345,8 @@ Partial Public Class BookHeaderDetail_CapturaControl
 
             If Not (strMesProceso = MesProceso) Or Not (strAnioProceso = AnioProceso) Then
 
-                ' Only a later period can be confirmed here. On Yes the folio is still drawn later
-                ' from the loaded MesProceso/AnioProceso.
+                ' Only a later period can be confirmed here. On Yes the rows are moved to the
+                ' voucher date's period and the folio is drawn from it.
                 If (Month(dtFechaPol) > MesProceso AndAlso Year(dtFechaPol) = AnioProceso) OrElse
                     Year(dtFechaPol) > AnioProceso Then
 
@@ -350,6 +354,12 @@ Partial Public Class BookHeaderDetail_CapturaControl
                                        "(MesSistema = " & MesProceso & " y AnioSistema= " & AnioProceso & ")" & vbCrLf &
                                        "¿Desea contabilizarla en el Periodo; " & IIf(Len(Month(dtFechaPol).ToString.Trim) = 1, "0" & Month(dtFechaPol), Month(dtFechaPol)) & "/" & Year(dtFechaPol) & "?",
                                        "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                        For Each row As DataRow In BookDataset.HeaderTable.Select("", "", DataViewRowState.CurrentRows)
+                            row("MesProceso") = Month(dtFechaPol)
+                            row("AnioProceso") = Year(dtFechaPol)
+                        Next
+                        NumGrupo = PolicyConfigBAL.GetNextFolio_Serie_AnioMesProceso(Year(dtFechaPol), Month(dtFechaPol),
+                                                                                 AccountingSystemId)
                     Else
                         MessageBox.Show("No se grabó la información.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Return False
