@@ -947,6 +947,7 @@ Public Class CLS_BasicHelps
                     ' dialog closes is returned.
                     frmAyuda.ShowDialog()
                     drvSelected = frmAyuda.SelectedRow
+                    frmAyuda.Dispose()
                 Else
                     MessageBox.Show("No hay datos para ser desplegados", "Presione el botón para continuar", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
