@@ -979,6 +979,7 @@ Public Class CLS_Book_Document
                         If GetType(CTRL_BASE).Equals(cntrl.GetType.BaseType) Then
                             Dim ctrlbase As CTRL_BASE = CType(cntrl, CTRL_BASE)
                             If ctrlbase.Note IsNot Nothing AndAlso ctrlbase.Note.Note IsNot Nothing Then
+                                ctrlbase.Note.NumDoc = num_doc
                                 ctrlbase.Note.Save()
                             End If
                         End If
@@ -1228,16 +1229,14 @@ Public Class CLS_Book_Document
                             Case "TEXTO"
                                 If cntrlBASE.Editor.DataBindings.Count > 0 Then
                                     For i As Integer = 0 To CInt(cntrlBASE.Editor.DataBindings.Count - 1)
-                                        ' There is no Nothing check on BindingManagerBase here. A
-                                        ' binding without one throws, and the remaining controls
-                                        ' of this container are not cancelled.
-                                        cntrlBASE.Editor.DataBindings(i).BindingManagerBase.CancelCurrentEdit()
+                                        ' A binding without a BindingManagerBase is skipped.
+                                        If cntrlBASE.Editor.DataBindings(i).BindingManagerBase IsNot Nothing Then cntrlBASE.Editor.DataBindings(i).BindingManagerBase.CancelCurrentEdit()
                                     Next
                                 End If
                             Case Else
                                 If cntrlBASE.Editor.DataBindings.Count > 0 Then
                                     For i As Integer = 0 To CInt(cntrlBASE.Editor.DataBindings.Count - 1)
-                                        cntrlBASE.Editor.DataBindings(i).BindingManagerBase.CancelCurrentEdit()
+                                        If cntrlBASE.Editor.DataBindings(i).BindingManagerBase IsNot Nothing Then cntrlBASE.Editor.DataBindings(i).BindingManagerBase.CancelCurrentEdit()
                                     Next
                                 End If
                         End Select
@@ -1263,7 +1262,7 @@ Public Class CLS_Book_Document
                     For Each objPage As Object In m_HeaderPanel.TabPages
                         BindingCRMHeader(objPage, objCRM)
                     Next
-                ElseIf GetType(FakePanel).Equals(m_HeaderPanel.GetType) OrElse GetType(System.Windows.Forms.Panel).Equals(m_HeaderPanel.GetType) Then
+                ElseIf GetType(FakePanel).Equals(m_HeaderPanel.GetType) OrElse GetType(System.Windows.Forms.Panel).Equals(m_HeaderPanel.GetType) OrElse GetType(XtraScrollableControl).Equals(m_HeaderPanel.GetType) Then
                     BindingCRMHeader(m_HeaderPanel, objCRM)
                 End If
             End If
@@ -1518,6 +1517,9 @@ Public Class CLS_Book_Document
         Try
             If m_HeaderPanel IsNot Nothing Then
                 If GetType(TabControl).Equals(m_HeaderPanel.GetType) OrElse GetType(XtraTabControl).Equals(m_HeaderPanel.GetType) Then
+                    For Each tpage In m_HeaderPanel.TabPages
+                        ChangePageControlMandatoryProperty(tpage, FieldName, bReadOnly)
+                    Next
                 ElseIf GetType(FakePanel).Equals(m_HeaderPanel.GetType) OrElse GetType(System.Windows.Forms.Panel).Equals(m_HeaderPanel.GetType) OrElse _
                     GetType(XtraScrollableControl).Equals(m_HeaderPanel.GetType) Then
                     ChangePageControlMandatoryProperty(m_HeaderPanel, FieldName, bReadOnly)
@@ -1569,6 +1571,9 @@ Public Class CLS_Book_Document
         Try
             If m_HeaderPanel IsNot Nothing Then
                 If GetType(TabControl).Equals(m_HeaderPanel.GetType) OrElse GetType(XtraTabControl).Equals(m_HeaderPanel.GetType) Then
+                    For Each tpage In m_HeaderPanel.TabPages
+                        ChangePageControlReadOnlyProperty(tpage, FieldName, bReadOnly)
+                    Next
                 ElseIf GetType(FakePanel).Equals(m_HeaderPanel.GetType) OrElse GetType(System.Windows.Forms.Panel).Equals(m_HeaderPanel.GetType) OrElse _
                     GetType(XtraScrollableControl).Equals(m_HeaderPanel.GetType) Then
                     ChangePageControlReadOnlyProperty(m_HeaderPanel, FieldName, bReadOnly)
@@ -1872,7 +1877,7 @@ Public Class CLS_Book_Document
 
         Catch ex As Exception
             MessageBox.Show("Error en la función dataIsValid: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ' An exception fails validation here, unlike in ValidatePanel.
+            ' An exception fails validation here, as in ValidatePanel.
             bValor = False
         End Try
 
@@ -1975,10 +1980,11 @@ Public Class CLS_Book_Document
             Next
         Catch ex As Exception
             MessageBox.Show(String.Format("ValidatePanel: {0}", ex.Message))
+            bValor = False
         End Try
 
         ' Every failure leaves the loop at once, so an exception can only arise while bValor is
-        ' still True. In that case the message is shown and the panel is reported valid.
+        ' still True. In that case the message is shown and the panel is reported invalid.
         Return bValor
     End Function
 #End Region
@@ -2125,8 +2131,7 @@ Public Class CLS_Book_Document
 #Region "GetDetailColumnTotal"
     ''' <summary>
     ''' Sums the column over all grid rows. RowCount includes the new row when the grid offers one,
-    ''' and its cells are added like any other. Nothing cells are skipped, but a DBNull cell makes
-    ''' the late-bound addition throw, the message is shown and the function returns 0. An unknown
+    ''' and its cells are added like any other. Nothing and DBNull cells are skipped. An unknown
     ''' column or an unbound grid returns 0.
     ''' </summary>
     Public Function GetDetailColumnTotal(ByVal FieldName As String) As Double
@@ -2136,7 +2141,7 @@ Public Class CLS_Book_Document
             If m_DetailGrid IsNot Nothing AndAlso m_DetailGrid.DataSource IsNot Nothing AndAlso m_DetailGrid.Columns.Count > 0 Then
                 If m_DetailGrid.Columns.Contains(FieldName) Then
                     For i As Integer = 0 To m_DetailGrid.RowCount - 1
-                        If m_DetailGrid(m_DetailGrid.Columns(FieldName).Index, i).Value IsNot Nothing Then
+                        If m_DetailGrid(m_DetailGrid.Columns(FieldName).Index, i).Value IsNot Nothing AndAlso Not IsDBNull(m_DetailGrid(m_DetailGrid.Columns(FieldName).Index, i).Value) Then
                             ' Cells holding numeric text are converted by the late-bound addition,
                             ' so "12" adds 12.
                             result += m_DetailGrid(m_DetailGrid.Columns(FieldName).Index, i).Value
