@@ -128,7 +128,7 @@ Namespace eBOOK
                                 .Answers = CLS_Report.LoadReportAnswers(MdiParent, tmpListQuestions, DashboardAnswers, tmpResult)
 
                                 ' Leaving here skips both the audit entry and the dialog.
-                                If (tmpResult = False) Then Exit Function
+                                If (tmpResult = False) Then .Dispose() : Exit Function
 
                                 ' The run is logged before the dialog opens, so it is recorded
                                 ' even if the dialog later fails.
