@@ -145,7 +145,7 @@ Namespace eBook
                                                 '''Impedimos que se pueda ordenar 
                                                 .SortMode = DataGridViewColumnSortMode.NotSortable
                                                 .Visible = Not Field.Hide
-                                                .Width = .Width
+                                                .Width = Field.Width
                                                 ' Hour columns take no "HOY" default, only an
                                                 ' environment variable value that IsDate accepts.
                                                 If Field.EnvironmentVariable > 0 Then
@@ -172,7 +172,7 @@ Namespace eBook
                                                 '''Impedimos que se pueda ordenar 
                                                 .SortMode = DataGridViewColumnSortMode.NotSortable
                                                 .Visible = Not Field.Hide
-                                                .Width = .Width
+                                                .Width = Field.Width
                                                 ' "HOY" fixes the default to the date and time at
                                                 ' which the column is built, not the time each row
                                                 ' is added.
@@ -347,6 +347,7 @@ Namespace eBook
 
                     ' Ejecutar proceso
                     pVARS.Start()
+                    pVARS.Dispose()
                     ExportDetailDataToTempExcel = ResultsFileNamePathArchivo
                 Catch ex As Exception
                     MessageBox.Show($"ExportDetailDataToTempExcel: {ex.Message}")
@@ -528,9 +529,9 @@ Namespace eBook
                                     ' is still False.
                                     Application.DoEvents()
                                 End If
-                                ' This runs whether or not the check above failed, and its result
-                                ' is assigned to e.Cancel, replacing any value set above.
-                                If .SpecialValidation.Trim <> "" Then
+                                ' This runs only when the check above passed, and its result
+                                ' is assigned to e.Cancel.
+                                If Not e.Cancel AndAlso .SpecialValidation.Trim <> "" Then
                                     ' The typed text is written to the cell before the special
                                     ' validation runs, and it stays there even if the validation
                                     ' cancels.
@@ -680,7 +681,7 @@ Namespace eBook
 
                             ' The cell being edited shows the editing control's text, not the cell
                             ' value, so the control is updated too.
-                            DirectCast(sender, TextBox).Text = Me.Item(CurrentCell.ColumnIndex, CurrentRow.Index - 1).Value
+                            DirectCast(sender, TextBox).Text = Convert.ToString(Me.Item(CurrentCell.ColumnIndex, CurrentRow.Index - 1).Value)
                             DirectCast(sender, TextBox).SelectAll()
                         End If
                     ElseIf e.KeyCode = Keys.F8 Then 'Seleccionar archivo  
@@ -885,12 +886,12 @@ Namespace eBook
                                             ' box is empty or the cell is still empty, so values
                                             ' already on a numbered document are kept. Numeric
                                             ' fields also ignore empty results.
-                                            If m_objDocumentUI.NumDocTextBox.Text.Trim = String.Empty OrElse String.IsNullOrEmpty(CurrentRow.Cells(irField("fieldname").ToString.Trim).Value.ToString.Trim) Then
+                                            If m_objDocumentUI Is Nothing OrElse m_objDocumentUI.NumDocTextBox.Text.Trim = String.Empty OrElse String.IsNullOrEmpty(CurrentRow.Cells(irField("fieldname").ToString.Trim).Value.ToString.Trim) Then
                                                 CurrentRow.Cells(irField("fieldname").ToString.Trim).Value = irField("fieldvalue").ToString.Trim
                                             End If
                                         End If
                                     Else
-                                        If m_objDocumentUI.NumDocTextBox.Text.Trim = String.Empty OrElse String.IsNullOrEmpty(CurrentRow.Cells(irField("fieldname").ToString.Trim).Value.ToString.Trim) Then
+                                        If m_objDocumentUI Is Nothing OrElse m_objDocumentUI.NumDocTextBox.Text.Trim = String.Empty OrElse String.IsNullOrEmpty(CurrentRow.Cells(irField("fieldname").ToString.Trim).Value.ToString.Trim) Then
                                             CurrentRow.Cells(irField("fieldname").ToString.Trim).Value = irField("fieldvalue").ToString.Trim
                                         End If
 
@@ -1141,6 +1142,7 @@ Namespace eBook
                 End If
             Catch ex As Exception
                 MessageBox.Show("Error en la función CLS_EBOOKCAPTURA_DATAGRIDVIEW.dataIsValid: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                dataIsValid = False
             End Try
 
         End Function
