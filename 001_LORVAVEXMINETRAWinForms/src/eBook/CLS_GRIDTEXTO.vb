@@ -126,6 +126,7 @@ Namespace eBook
 
                         .Multiselect = False
                         .Title = "Seleccione archivo"
+                        .RestoreDirectory = True
                         .ShowDialog()
 
                         ' The ShowDialog result is not checked, so a cancelled dialog is detected
@@ -149,7 +150,6 @@ Namespace eBook
                             End If
                         End If
 
-                        .RestoreDirectory = True
                     End With
 
                 End If
@@ -260,7 +260,7 @@ Namespace eBook
 
             Set(ByVal value As DataGridViewCell)
                 ' Ensure that the cell used for the template is a HourCell.
-                If (value IsNot Nothing) AndAlso Not value.[GetType]().IsAssignableFrom(GetType(HourCell)) Then
+                If (value IsNot Nothing) AndAlso Not GetType(HourCell).IsAssignableFrom(value.[GetType]()) Then
                     Throw New InvalidCastException("Must be a HourCell")
                 End If
                 ' A Nothing template passes the check above and is stored as is.
@@ -287,8 +287,8 @@ Namespace eBook
             ' DirectCast depends on EditType returning HourEditingControl, so the grid has created
             ' that control type.
             Dim ctl As HourEditingControl = DirectCast(Me.DataGridView.EditingControl, HourEditingControl)
-            ' A DBNull cell opens the picker at the current time rather than failing in CDate.
-            If Not IsDBNull(Me.Value) Then
+            ' A DBNull or Nothing cell opens the picker at the current time rather than failing in CDate.
+            If Not IsDBNull(Me.Value) AndAlso Me.Value IsNot Nothing Then
                 ctl.Value = CDate(Me.Value)
             Else
                 ctl.Value = Now()
