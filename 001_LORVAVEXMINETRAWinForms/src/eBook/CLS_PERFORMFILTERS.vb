@@ -168,6 +168,8 @@ Namespace eBook
                                 "CLS_PERFORMFILTERS.PerformFilterInputs(" + _
                                 ex.TargetSite.Name + "): " + ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return Nothing
+            Finally
+                If Not frm_FilterForm Is Nothing Then frm_FilterForm.Dispose()
             End Try
 
         End Function
