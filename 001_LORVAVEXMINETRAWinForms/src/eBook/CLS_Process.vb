@@ -45,6 +45,7 @@ Public Class CLS_Process
             mProcess.Start()
 
             mProcess.WaitForExit()
+            mProcess.Dispose()
 
           Case CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonInfo.eType.iBtnMinetra
             Dim ParentElement As New CLS_eBookElement
@@ -229,12 +230,13 @@ Public Class CLS_Process
             PerformDllProcess(ProcessInfo, ParameterValues)
 
         End Select
+        Result = True
       End With
     Else
       Throw New Exception("No se ha recibido una referencia de un objeto entidad proceso.")
     End If
 
-
+    Return Result
   End Function
 
   Public Sub OpenOptionProcesses(ByVal ProgramName As String, ByVal SectionName As String, ByVal ElementId As Integer, _
@@ -258,6 +260,7 @@ Public Class CLS_Process
             .Show()
           Else
             .ShowDialog(ParentForm)
+            .Dispose()
           End If
         End With
       Else
