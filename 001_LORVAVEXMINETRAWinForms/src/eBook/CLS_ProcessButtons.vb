@@ -373,7 +373,9 @@ Public Class CLS_ProcessButtons
                                 bIcon = My.Resources.Help
                             End If
                             ' Every icon is normalised to 32x32 whatever its source size.
-                            bIcon = New Bitmap(bIcon, New Size(32, 32))
+                            Dim srcIcon As Image = bIcon
+                            bIcon = New Bitmap(srcIcon, New Size(32, 32))
+                            srcIcon.Dispose()
 
                             btnProcess = New ToolboxItem
                             With btnProcess
@@ -605,7 +607,9 @@ Public Class CLS_ProcessButtons
                         If bIcon Is Nothing = True Then
                             bIcon = My.Resources.Help
                         End If
-                        bIcon = New Bitmap(bIcon, New Size(32, 32))
+                        Dim srcIcon As Image = bIcon
+                        bIcon = New Bitmap(srcIcon, New Size(32, 32))
+                        srcIcon.Dispose()
 
                         Dim processBtn As New ProcessBarButtonItem
                         With processBtn
