@@ -156,7 +156,7 @@ Namespace eBook
                     End If
                 End If
 
-                PerformReport(ReportId, lstAnswer, SessionId)
+                returnValue = PerformReport(ReportId, lstAnswer, SessionId)
             Catch ex As Exception
                 MessageBox.Show(String.Format("PerformReport: {0}", ex.Message))
             End Try
@@ -1120,6 +1120,8 @@ Namespace eBook
                             .ExportOptions.ExportFormatType = ExportFormatType.PortableDocFormat
                             .ExportOptions.DestinationOptions = diskOpts
                             .Export()
+                            .Close()
+                            .Dispose()
                         End With
                         diskOpts = Nothing
 
@@ -1179,6 +1181,8 @@ Namespace eBook
 
                             .PrintOptions.PrinterName = devPrinter.PrinterName
                             .PrintToPrinter(1, False, 0, 0)
+                            .Close()
+                            .Dispose()
                         End With
                         returnValue = True
                         Return returnValue
