@@ -35,6 +35,7 @@ Public Class CLS_Schedule
             myProcess.Start()
             ' Blocks the calling thread until the agenda program closes.
             myProcess.WaitForExit()
+            myProcess.Dispose()
         Else
             MessageBox.Show("No puedo ejecutar la agenda", "Aviso")
         End If
