@@ -765,6 +765,7 @@ Public Class CLS_SistemasContables
             If Not FilePath Is Nothing AndAlso FilePath.Trim <> "" Then
 
                 Dim rptDocument As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+                Try
                 ' OpenReportByTempCopy makes Crystal work on a temporary copy, so the template at
                 ' FilePath is only read. The changed report is written to a new path by SaveAs
                 ' below.
@@ -839,6 +840,10 @@ Public Class CLS_SistemasContables
                 Dim LocalPath As String = String.Format("{0}\RPT\{1}.rpt", Application.StartupPath, Name)
                 rptDocument.SaveAs(LocalPath)
                 NewRptPath = LocalPath
+                Finally
+                    rptDocument.Close()
+                    rptDocument.Dispose()
+                End Try
 
             Else
                 MessageBox.Show("LoadRPT: No recibí los parámetros completos.")
