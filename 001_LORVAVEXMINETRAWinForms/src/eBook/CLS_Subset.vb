@@ -396,15 +396,16 @@ Namespace eBOOK
                                     If Me.Subset.SourceDetail AndAlso Not ReportQuestionsDET Is Nothing Then
                                         If Me.m_ReportQuestions.Count = ReportQuestionsDET.Count Then
 
+                                            IsExactlyTheSame = True
                                             For Each item As CLS_ReportQuestionInfo In Me.m_ReportQuestions
+                                                Dim QuestionMatched As Boolean = False
                                                 For Each itemDet As CLS_ReportQuestionInfo In ReportQuestionsDET
                                                     If item.FieldType = itemDet.FieldType And item.FilterName = itemDet.FilterName Then
-                                                        IsExactlyTheSame = True
+                                                        QuestionMatched = True
                                                         Exit For
-                                                    Else
-                                                        IsExactlyTheSame = False
                                                     End If
                                                 Next
+                                                If Not QuestionMatched Then IsExactlyTheSame = False
                                             Next
                                         End If
                                     End If
@@ -434,7 +435,9 @@ Namespace eBOOK
                     'Creacion de tablas para detalle
                     If Subset.SourceDetail Then
                         If ds.Tables.Contains("Compr") Then
-                            ds.Relations.Remove("Detalles")
+                            If ds.Relations.Contains("Detalles") Then
+                                ds.Relations.Remove("Detalles")
+                            End If
                             ds.Tables.Remove("Compr")
                         End If
                         If ds.Tables.Contains("Detalle") Then
@@ -577,7 +580,9 @@ Namespace eBOOK
                         If Subset.SourceDetail Then
 
                             If ds.Tables.Contains("Compr") Then
-                                ds.Relations.Remove("Detalles")
+                                If ds.Relations.Contains("Detalles") Then
+                                    ds.Relations.Remove("Detalles")
+                                End If
                                 ds.Tables.Remove("Compr")
                             End If
                             If ds.Tables.Contains("Detalle") Then
@@ -666,15 +671,16 @@ Namespace eBOOK
                                     If Me.Subset.SourceDetail AndAlso Not ReportQuestionsDET Is Nothing Then
                                         If Me.m_ReportQuestions.Count = ReportQuestionsDET.Count Then
 
+                                            IsExactlyTheSame = True
                                             For Each item As CLS_ReportQuestionInfo In Me.m_ReportQuestions
+                                                Dim QuestionMatched As Boolean = False
                                                 For Each itemDet As CLS_ReportQuestionInfo In ReportQuestionsDET
                                                     If item.FieldType = itemDet.FieldType And item.FilterName = itemDet.FilterName Then
-                                                        IsExactlyTheSame = True
+                                                        QuestionMatched = True
                                                         Exit For
-                                                    Else
-                                                        IsExactlyTheSame = False
                                                     End If
                                                 Next
+                                                If Not QuestionMatched Then IsExactlyTheSame = False
                                             Next
                                         End If
                                     End If
@@ -688,7 +694,7 @@ Namespace eBOOK
                                     End If
 
                                     For i As Integer = 0 To Me.m_ReportQuestions.Count - 1
-                                        If Me.m_ReportQuestions(i).FieldType = "FECHA" Then
+                                        If Me.m_ReportQuestions(i).FieldType = "FECHA" AndAlso ReportAnswers IsNot Nothing Then
                                             ReportAnswers.Item(Me.m_ReportQuestions(i).FilterName) =
                                                 CDate(ReportAnswers.Item(Me.m_ReportQuestions(i).FilterName))
                                         End If
@@ -710,7 +716,9 @@ Namespace eBOOK
                     'Creacion de tablas para detalle
                     If Subset.SourceDetail Then
                         If ds.Tables.Contains("Compr") Then
-                            ds.Relations.Remove("Detalles")
+                            If ds.Relations.Contains("Detalles") Then
+                                ds.Relations.Remove("Detalles")
+                            End If
                             ds.Tables.Remove("Compr")
                         End If
                         If ds.Tables.Contains("Detalle") Then
@@ -760,8 +768,10 @@ Namespace eBOOK
                     Next
 
                     If Subset.SourceDetail Then
-                        SubsetGridView.OptionsView.ColumnAutoWidth = False
-                        SubsetGridViewDet.OptionsView.ColumnAutoWidth = False
+                        SubsetGridView.GridControl.Invoke(New MethodInvoker(Sub()
+                                                                                 SubsetGridView.OptionsView.ColumnAutoWidth = False
+                                                                                 SubsetGridViewDet.OptionsView.ColumnAutoWidth = False
+                                                                             End Sub))
                         CallBack.FireEvent(New PROCNASA.BackgroundTask.CLS_BackgroundResponseInfo With {.StepCustom = "SETCOLUMNAUTOWIDTHDET"})
                         CallBack.FireEvent(New PROCNASA.BackgroundTask.CLS_BackgroundResponseInfo With {.StepCustom = "BESTFITCOLUMNSDET"})
                     End If
@@ -781,13 +791,17 @@ Namespace eBOOK
 
                 If Not ltable Is Nothing AndAlso ltable.Rows.Count > 0 Then
 
-                    For Each dr As DataRow In ltable.Rows
-                        dr("ULTIMOUSR") = PROCNASA.GLOBAL.gUsuario.Login
-                        dr("FHA_CAMBIO") = Now
+                    For Each dr As DataRow In table.Table.Rows
+                        If dr.RowState = DataRowState.Added OrElse dr.RowState = DataRowState.Modified Then
+                            dr("ULTIMOUSR") = PROCNASA.GLOBAL.gUsuario.Login
+                            dr("FHA_CAMBIO") = Now
+                        End If
                     Next
 
                     If Not DataAdapter Is Nothing AndAlso Not DataAdapter.DataAdapter Is Nothing Then
-                        DataAdapter.DataAdapter.Update(ltable)
+                        DataAdapter.DataAdapter.Update(table.Table)
+                    Else
+                        Return False
                     End If
 
                 End If
@@ -1353,6 +1367,7 @@ Namespace eBOOK
                     End If
 
                     If Not dtDet Is Nothing Then
+                        SubsetGridViewDet.Columns.Clear()
                         For Each oColumns As DataColumn In dtDet.Columns
                             Dim gridCol As DevExpress.XtraGrid.Columns.GridColumn
                             gridCol = New DevExpress.XtraGrid.Columns.GridColumn
