@@ -76,7 +76,7 @@ Public Class CLS_eBookElement
                 Next
             End If
         End If
-        ExecuteProcedure(ProcedureId, answers)
+        Return ExecuteProcedure(ProcedureId, answers)
     End Function
 
     Public Function ExecuteBook(ByVal BookId As Integer) As Boolean
@@ -98,6 +98,7 @@ Public Class CLS_eBookElement
             End If
 
             .ShowDialog()
+            .Dispose()
         End With
 
         Return True
@@ -126,6 +127,7 @@ Public Class CLS_eBookElement
                 End If
 
                 .ShowDialog()
+                .Dispose()
             End With
 
             Return True
@@ -166,6 +168,7 @@ Public Class CLS_eBookElement
             .idConfigIntegrador = IdIntegrador
             .ClientId = IdCliente
             .ShowDialog()
+            .Dispose()
         End With
 
         Return True
@@ -176,6 +179,7 @@ Public Class CLS_eBookElement
         With frm_IntegradorXtra
             .CtrL_SeguimientoEmpresas1.idConfigIntegrador = IdIntegrador
             .ShowDialog()
+            .Dispose()
         End With
 
         Return True
@@ -223,8 +227,11 @@ Public Class CLS_eBookElement
             Dim frm_parameters As New Common.Forms.xWaitForm
             frm_parameters.Show()
             Application.DoEvents()
-            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteStoredProcedure(procedure_db.Name, Answers, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString, 0)
-            frm_parameters.Close()
+            Try
+                LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteStoredProcedure(procedure_db.Name, Answers, LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString, 0)
+            Finally
+                frm_parameters.Close()
+            End Try
             MessageBox.Show("Proceso terminado correctamente.", "Informacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         End If
@@ -253,6 +260,9 @@ Public Class CLS_eBookElement
                     ValorVariable = variables.getVar(String.Format("{0}GLOBAL_VAR_{1}", strTemplate, String.Format("{0}", cnt)), existevariable)
                     If (ValorVariable.Length > 0) Then
                         Try
+                            For gap As Integer = answers.Count To cnt - 1
+                                answers.Add(String.Format("GLOBAL_VAR_{0}", gap), Nothing)
+                            Next
                             answers.Add(String.Format("GLOBAL_VAR_{0}", cnt), ValorVariable)
                         Catch ex As Exception
 
@@ -261,7 +271,7 @@ Public Class CLS_eBookElement
                 Next
             End If
         End If
-        ExecuteTaskList(TaskListId, answers)
+        Return ExecuteTaskList(TaskListId, answers)
     End Function
 
     ''' <summary>
@@ -277,7 +287,7 @@ Public Class CLS_eBookElement
             If Answers IsNot Nothing AndAlso Answers.Count > 0 Then
                 Dim variables As New List(Of String)
                 For i As Integer = 0 To Answers.Count - 1
-                    variables.Add(Answers(Answers.Keys.Cast(Of Object).ElementAtOrDefault(i)))
+                    variables.Add(Answers(Answers.Keys.Cast(Of Object).OrderBy(Function(k) k.ToString(), StringComparer.Ordinal).ElementAtOrDefault(i)))
                 Next
                 TaskListView.Global_Variables = variables.ToArray
             End If
