@@ -120,35 +120,33 @@ Public Class CTRL_ComplementaryDataGridView
 						Select Case oField.FieldType.Trim.ToUpper
 							Case "FECHA"
 								If oField.HourType Then
-									Using col As New CLS_HourColumn
+									Dim col As New CLS_HourColumn
 										With col
 											.DataPropertyName = oField.FieldName
 											.HeaderText = oField.Description
 											.Name = oField.FieldName
 											.ReadOnly = oField.Read_Only
 											.Visible = (Not oField.Hide)
-											.Width = .Width
+											.Width = oField.Width
 
 											Columns.Add(col)
 										End With
-									End Using
 								Else
-									Using colcal As New CLS_CalendarColumn
+									Dim colcal As New CLS_CalendarColumn
 										With colcal
 											.DataPropertyName = oField.FieldName
 											.HeaderText = oField.Description
 											.Name = oField.FieldName
 											.ReadOnly = oField.Read_Only
 											.Visible = (Not oField.Hide)
-											.Width = .Width
+											.Width = oField.Width
 
 											Columns.Add(colcal)
 										End With
-									End Using
 								End If
 
 							Case Else
-								Using colOLE As New CLS_FieldTextBoxColumn(oField)
+								Dim colOLE As New CLS_FieldTextBoxColumn(oField)
 									With oField
 										colOLE.HeaderText = .Description
 										colOLE.DataPropertyName = .FieldName
@@ -161,7 +159,6 @@ Public Class CTRL_ComplementaryDataGridView
 
 										Columns.Add(colOLE)
 									End With
-								End Using
 
 						End Select
 					End If
@@ -305,7 +302,7 @@ Public Class CTRL_ComplementaryDataGridView
 
 									If Not eReportVariables Is Nothing AndAlso eReportVariables.Count > 0 Then
 										'rutina para llamar al set de datos del form de forms
-										Dim RepAsig As New EC620010
+										Using RepAsig As New EC620010
 										For Each eRow As CLS_ReportQuestionInfo In eReportVariables
 											Dim rowA As DataRow = RepAsig.DsGeneralTables.Tables(0).NewRow
 											rowA.Item("targetfieldname") = eRow.FieldName
@@ -328,6 +325,7 @@ Public Class CTRL_ComplementaryDataGridView
 												End If
 											Next
 										End If
+										End Using
 									End If
 								End If
 							End If
