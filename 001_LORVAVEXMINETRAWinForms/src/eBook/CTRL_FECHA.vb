@@ -311,7 +311,7 @@ Partial Public Class CTRL_FECHA
                     If ParameterValues IsNot Nothing AndAlso ParameterValues.Count > 0 Then
                         Dim objParamValue As Object = GetParameterValue(ParameterValues)
                         If objParamValue IsNot Nothing Then
-                            dtpField.Value = CDate(objParamValue)
+                            If IsDate(objParamValue) Then dtpField.Value = CDate(objParamValue)
                             If Not (.HourType) Then
                                 If IsDate((objParamValue)) Then
                                     txtField.Text = CDate(objParamValue).ToShortDateString
