@@ -220,6 +220,8 @@ Public Class CTRL_FILE
         Catch ex As Exception
             MessageBox.Show("Error en la función CTRL_FILE.SelectFile(): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
+        Finally
+            opd.Dispose()
         End Try
     End Sub
 
@@ -285,7 +287,7 @@ Public Class CTRL_FILE
             If Not String.IsNullOrEmpty(filename) Then
                 filename = IO.Path.GetFileName(filename)
 
-                mExtension = CType(filename, Char())
+                mExtension = New Char() {}
                 AllName = CType(filename, Char())
                 iExtension = filename.LastIndexOf(".")
 
@@ -322,6 +324,8 @@ Public Class CTRL_FILE
 
         Catch ex As Exception
             MessageBox.Show("Error en la función DownloadFile(): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        Finally
+            dialog.Dispose()
         End Try
 
     End Sub
