@@ -265,6 +265,7 @@ Public Class CTRL_NUMERO
                             ' Only an OK result keeps the form for the next click; any other
                             ' result means the next click builds a new one.
                             If m_frmCaptura.DialogResult <> DialogResult.OK Then
+                                m_frmCaptura.Dispose()
                                 m_frmCaptura = Nothing
                             End If
                         End If
