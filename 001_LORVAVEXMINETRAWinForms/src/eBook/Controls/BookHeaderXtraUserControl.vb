@@ -142,7 +142,7 @@ Public Class BookHeaderXtraUserControl
     ''' <summary>
     ''' The order matters. The book and template must be known before the dataset is built, the tabs
     ''' must exist before any control is placed on them, and complementary controls are created
-    ''' before objDocumentUI is replaced. Each step catches its own errors, so the later steps still
+    ''' after objDocumentUI is replaced. Each step catches its own errors, so the later steps still
     ''' run after an earlier one fails.
     ''' </summary>
     Public Sub LoadControls()
@@ -150,8 +150,8 @@ Public Class BookHeaderXtraUserControl
             LoadBookConfiguration()
             LoadBookDocument()
             LoadHeaderPages()
-            CreateComplementaryControls()
             LoadHeaderControls()
+            CreateComplementaryControls()
         Catch ex As Exception
             MessageBox.Show($"LoadControls: {ex.Message}")
         Finally
@@ -274,11 +274,15 @@ Public Class BookHeaderXtraUserControl
                                             Case CLS_ComplementaryTemplateControlInfo.eTemplateComplementaryControlTypes.Grid
                                                 Dim oGCTRL As New CTRL_ComplementaryDataGridView(oBookViewColumn)
                                                 oGCTRL.Dock = DockStyle.Fill
-                                                ' LoadHeaderControls replaces objDocumentUI later,
-                                                ' so a grid created here keeps the instance that was
-                                                ' set at this point.
+                                                ' LoadHeaderControls has already created objDocumentUI,
+                                                ' so the grid shares the instance used by the header
+                                                ' fields and the save steps.
                                                 oGCTRL.DocumentUI = objDocumentUI
-                                                tbcEncabezado.TabPages(oBookViewColumn.PageIndex).Controls.Add(oGCTRL)
+                                                If tbcEncabezado IsNot Nothing Then
+                                                    tbcEncabezado.TabPages(oBookViewColumn.PageIndex).Controls.Add(oGCTRL)
+                                                Else
+                                                    ClientXtraScrollableControl.Controls.Add(oGCTRL)
+                                                End If
                                             Case CLS_ComplementaryTemplateControlInfo.eTemplateComplementaryControlTypes.Label
                                                 Dim LblCtrl As New CTRL_ComplementaryLabelXtraUserControl
                                                 LblCtrl.ControlConfig = oBookViewColumn
@@ -719,12 +723,13 @@ Public Class BookHeaderXtraUserControl
                     If m_Book IsNot Nothing AndAlso Not m_Book.MandatoryProcess.Trim() = "" Then
                         If System.IO.File.Exists(m_Book.MandatoryProcess.Trim) Then
 
-                            Dim p As New System.Diagnostics.Process
-                            p.StartInfo = New System.Diagnostics.ProcessStartInfo(m_Book.MandatoryProcess.Trim(), parseParametros(m_Book.MandatoryParameters.Trim(), Num_Doc))
-                            p.Start()
-                            ' Waits on the UI thread until the external process exits, so the
-                            ' screen stays unresponsive until then.
-                            p.WaitForExit()
+                            Using p As New System.Diagnostics.Process
+                                p.StartInfo = New System.Diagnostics.ProcessStartInfo(m_Book.MandatoryProcess.Trim(), parseParametros(m_Book.MandatoryParameters.Trim(), Num_Doc))
+                                p.Start()
+                                ' Waits on the UI thread until the external process exits, so the
+                                ' screen stays unresponsive until then.
+                                p.WaitForExit()
+                            End Using
 
                         Else
                             MessageBox.Show($"No fue posible ejecutar el proceso obligatorio ya que no encuentro el archivo {m_Book.MandatoryProcess.Trim()}")
@@ -851,10 +856,12 @@ Public Class BookHeaderXtraUserControl
     ''' "a\"b", and x\"y becomes "x\\\"y".
     ''' </summary>
     Private Shared Function QuoteArgument(ByVal value As String) As String
-        ' Values with no whitespace and no quote are returned untouched, and so are null and empty
-        ' values. An empty header value therefore adds no argument of its own, and the arguments
-        ' after it move one place left.
-        If String.IsNullOrEmpty(value) OrElse value.IndexOfAny(New Char() {" "c, ControlChars.Tab, ControlChars.Lf, ControlChars.Cr, ControlChars.VerticalTab, ControlChars.Quote}) < 0 Then
+        ' Values with no whitespace and no quote are returned untouched. Null and empty values
+        ' become a pair of quotes, so they still keep their own place among the arguments.
+        If String.IsNullOrEmpty(value) Then
+            Return New String(ControlChars.Quote, 2)
+        End If
+        If value.IndexOfAny(New Char() {" "c, ControlChars.Tab, ControlChars.Lf, ControlChars.Cr, ControlChars.VerticalTab, ControlChars.Quote}) < 0 Then
             Return value
         End If
         Dim sb As New System.Text.StringBuilder()
