@@ -311,7 +311,7 @@ Public Class BuildHeaderFieldXtraUserControl
         With FieldPromptLabelControl
             .Text = Me.Description
 
-            If .Text.Trim.Length > 19 Then
+            If .Text.Trim.Length >= 19 Then
                 .AutoSize = True
             Else
                 .AutoSize = False
@@ -341,7 +341,7 @@ Public Class BuildHeaderFieldXtraUserControl
         End With
 
         With Me.TabOrderSpinEdit
-            .Location = New System.Drawing.Point(X + Y + W + 1, .Location.Y)
+            .Location = New System.Drawing.Point(BaseFieldLabelControl.Location.X + BaseFieldLabelControl.Width + 1, .Location.Y)
             .Text = MyBase.TabIndex
         End With
 
@@ -383,7 +383,7 @@ Public Class BuildHeaderFieldXtraUserControl
 
     Private Sub MoveFieldAt()
         Dim sPage As DevExpress.XtraTab.XtraTabControl
-        Dim f As frm_SmaillSimpleSelection
+        Dim f As frm_SmaillSimpleSelection = Nothing
         Try
             ' Parent must be an XtraTabPage. Otherwise the cast throws and the error is shown in
             ' the catch block.
@@ -409,12 +409,14 @@ Public Class BuildHeaderFieldXtraUserControl
             End If
         Catch ex As Exception
             MessageBox.Show(String.Format("Error en la función CLS_Controles.MoveFieldAt({0}): {1}", ex.TargetSite.Name, ex.Message), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If f IsNot Nothing Then f.Dispose()
         End Try
     End Sub
 
     Public Sub ViewTabOrder(ByVal ViewTabOrder As Boolean)
         ' Fields that are hidden keep their current spin edit state.
-        If Me.Visible Then TabOrderSpinEdit.Visible = ViewTabOrder
+        If Not Hide Then TabOrderSpinEdit.Visible = ViewTabOrder
     End Sub
 
     Private Sub TabOrderClick(ByVal sender As Object, ByVal e As EventArgs)
