@@ -117,9 +117,11 @@ Public Class CTRL_Alertas
             ' its position across reloads.
             Alertas = AlertasBAL.VerifyNewAlerts
 
-            If Not Alertas Is Nothing Then
-                ' Throws if the refreshed list is shorter than index, for example an empty list.
-                ' The Catch below then swallows it and the panel keeps its last alert.
+            If Not Alertas Is Nothing AndAlso Alertas.Count > 0 Then
+                ' If the refreshed list is shorter than index, move back to its last alert.
+                If index >= Alertas.Count Then
+                    index = Alertas.Count - 1
+                End If
                 AlertaInfo = Alertas(index)
                 If Not AlertaInfo Is Nothing Then
                     ' Once the user has minimized, controlIsVisible stays False, so a timer tick
@@ -134,7 +136,7 @@ Public Class CTRL_Alertas
                     End If
                 End If
             Else
-                ' A null list hides the panel even if the user never minimized it, and restarts at
+                ' A null or empty list hides the panel even if the user never minimized it, and restarts at
                 ' the first alert.
                 index = 0
                 Me.Visible = False
