@@ -347,6 +347,7 @@ Public Class CTRL_IntegratorCapture
         End Try
     End Function
     Public Sub Save()
+        Dim Committed As Boolean = False
         Try
             ' Moving focus to the ribbon makes the active editor lose focus first. Pending Leave
             ' handlers, including the key propagation in Editor_Leave, therefore run before the
@@ -398,7 +399,10 @@ Public Class CTRL_IntegratorCapture
                         End Select
                     Next
                     PROCNASA.DataAccess.SqlHelper.CHKConnections.CloseWithCommit()
+                    Committed = True
                     MessageBox.Show(String.Format("Documento grabado correctamente."), "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Else
+                    PROCNASA.DataAccess.SqlHelper.CHKConnections.CloseWithRollBack()
                 End If
             Catch ex As Exception
                 PROCNASA.DataAccess.SqlHelper.CHKConnections.CloseWithRollBack()
@@ -409,7 +413,7 @@ Public Class CTRL_IntegratorCapture
             MessageBox.Show(String.Format("Save: {0}", ex.Message), "Información", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
             If Me.ParentForm IsNot Nothing Then
-                If CtrL_BookCapture1.SavedDocument Then
+                If Committed Then
                     Me.ParentForm.DialogResult = DialogResult.OK
                     Me.ParentForm.Close()
                 End If
@@ -490,7 +494,7 @@ Public Class CTRL_IntegratorCapture
     Public Sub LoadData()
         Try
             ' The splash is hidden again by the HIDELOADING step, which LoadGeneralBook fires in
-            ' every case.
+            ' every case, or by the Catch below when loading fails before that.
             splash = New PROCNASA.Controls.CTRL_LoadingSplash(Me, PROCNASA.Controls.CTRL_LoadingSplash.eLoadingType.Circle)
             splash.Show("Espere un momento", "Cargando controles...")
 
@@ -514,6 +518,7 @@ Public Class CTRL_IntegratorCapture
                                                          End Sub)
 
         Catch ex As Exception
+            If splash IsNot Nothing Then splash.Hide()
             Throw New Exception(String.Format("LoadData: {0}", ex.Message))
         End Try
     End Sub
@@ -736,9 +741,9 @@ Public Class CTRL_IntegratorCapture
                         If String.IsNullOrWhiteSpace(rel.ParentFieldName) Then
                             Continue For
                         End If
-                        ' Rows added later in the grid take the header's current key value, as
-                        ' text, as their default.
-                        BookDataset.HeaderTable.Columns(rel.FieldName).DefaultValue = GetHeaderKeyValue(rel.ParentFieldName)
+                        ' Rows added later in the grid take the header's current key value as
+                        ' their default.
+                        BookDataset.HeaderTable.Columns(rel.FieldName).DefaultValue = CtrL_BookCapture1.BookDoc.dtEnc(0)(rel.ParentFieldName)
                     Next
                     .BookDataset = BookDataset
                     .BookId = Book.Id
@@ -837,6 +842,7 @@ Public Class CTRL_IntegratorCapture
     Private Function GetHeaderKeysValues() As List(Of ParentKeyFieldValue)
         Try
             Dim KeysValues As New List(Of ParentKeyFieldValue)
+            If IntegradorConfigInfo.Pages IsNot Nothing Then
             For Each Page As CoreFoundation.eBOOK.EntityObjects.InternalBooks.CLS_IntegratorPage_Info In IntegradorConfigInfo.Pages
                 If Page.FieldsRelations IsNot Nothing Then
                     If Page.FieldsRelations.Count > 0 Then
@@ -850,6 +856,7 @@ Public Class CTRL_IntegratorCapture
                     End If
                 End If
             Next
+            End If
             Return KeysValues
         Catch ex As Exception
             Throw New Exception(String.Format("GetHeaderKeysValues: {0}", ex.Message))
