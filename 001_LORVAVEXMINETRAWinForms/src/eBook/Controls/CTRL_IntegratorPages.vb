@@ -110,6 +110,10 @@ Public Class CTRL_IntegratorPages
         Cursor = Cursors.WaitCursor
 
         Try
+            If PagesGridView.RowCount <= 0 OrElse PagesGridView.GetFocusedRow() Is Nothing Then
+                Return
+            End If
+
             Dim PageName As String = CStr(PagesGridView.GetFocusedRowCellValue(NameGridColumn))
             Dim Result As DialogResult = MessageBox.Show(String.Format("¿Borrar la página <{0}>?", PageName), "Información", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If Result <> DialogResult.Yes Then
