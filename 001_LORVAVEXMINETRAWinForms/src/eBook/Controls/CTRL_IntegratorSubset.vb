@@ -87,7 +87,7 @@ Public Class CTRL_IntegratorSubset
 
             Try
                 Dim nSubsetKey As String = SubsetGridView.GetFocusedRowCellValue(SubsetKeyGridColumn)
-                If MessageBox.Show(String.Format("¿Borrar el subconjunto <{0}>?", nSubsetKey), "Información", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+                If SubsetGridView.GetFocusedRow() IsNot Nothing AndAlso MessageBox.Show(String.Format("¿Borrar el subconjunto <{0}>?", nSubsetKey), "Información", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                     IntegratorSubsetBal.Delete(IntegratorConfigInfo.Key, nSubsetKey)
                     CargarDatos()
                 End If
