@@ -189,7 +189,7 @@ Public Class CTRL_IntegratorTable
 
             Try
                 If Permissions Is Nothing Then Throw New Exception("No fue posible cargar los permisos.")
-                If Not Permissions.HasPermission(PROCNASA.Classes.CLS_PERMISOS.ePermission.Add) OrElse Permissions.HasPermission(PROCNASA.Classes.CLS_PERMISOS.ePermission.Edit) Then Throw New Exception("No cuenta con los permisos necesarios para realizar esta acción.")
+                If Not Permissions.HasPermission(PROCNASA.Classes.CLS_PERMISOS.ePermission.Add) Then Throw New Exception("No cuenta con los permisos necesarios para realizar esta acción.")
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Alerta de seguridad", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
@@ -293,7 +293,7 @@ Public Class CTRL_IntegratorTable
             If Not Me.DataGridControl.DataSource Is Nothing AndAlso Not Me.DataGridView.GetFocusedDataSourceRowIndex < 0 Then
                 Try
                     If Permissions Is Nothing Then Throw New Exception("No fue posible cargar los permisos.")
-                    If Not Permissions.HasPermission(PROCNASA.Classes.CLS_PERMISOS.ePermission.Delete) OrElse Permissions.HasPermission(PROCNASA.Classes.CLS_PERMISOS.ePermission.Edit) Then Throw New Exception("No cuenta con los permisos necesarios para realizar esta acción.")
+                    If Not Permissions.HasPermission(PROCNASA.Classes.CLS_PERMISOS.ePermission.Delete) Then Throw New Exception("No cuenta con los permisos necesarios para realizar esta acción.")
                 Catch ex As Exception
                     MessageBox.Show(ex.Message, "Alerta de seguridad", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
@@ -341,6 +341,7 @@ Public Class CTRL_IntegratorTable
                                 .TempGridCheckMarksSelection = Me.TempGridCheckMarksSelection
                                 .FilterParameters = Me.FilterParameters
                                 .SearchBarButtonItem = Nothing
+                                .SubsetGridViewDet = Me.DataDetGridView
                                 .Book = Me.ClientBook
                             End With
                             Me.SubsetWinForms.CreateGridStyle()
