@@ -193,7 +193,12 @@ Public Class CTRL_Processes
                             .Id *= -1
                         End With
 
-                        Bus_Processes.Save(ProcessToDeleteInfo)
+                        Try
+                            Bus_Processes.Save(ProcessToDeleteInfo)
+                        Catch
+                            ProcessToDeleteInfo.Id *= -1
+                            Throw
+                        End Try
                         LoadDatasource()
                         MessageBox.Show("Proceso borrado correctamente.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                     End If
