@@ -107,12 +107,12 @@ Public Class CTRL_ScheduleViewer
             End If
 
             If dtInterval.Start.Date < StartDate.Date OrElse dtInterval.Start.Date > EndDate.Date Then
-                Dim oTimeCell As DevExpress.XtraScheduler.Drawing.TimeCell = TryCast(e.ObjectInfo, DevExpress.XtraScheduler.Drawing.TimeCell)
+                Dim oTimeCell As DevExpress.XtraScheduler.Drawing.SchedulerViewCellBase = TryCast(e.ObjectInfo, DevExpress.XtraScheduler.Drawing.SchedulerViewCellBase)
                 If oTimeCell.Selected Then
-                    e.Cache.FillRectangle(New SolidBrush(Color.FromArgb(255, 200, 200, 220)), e.Bounds)
+                    e.Cache.FillRectangle(e.Cache.GetSolidBrush(Color.FromArgb(255, 200, 200, 220)), e.Bounds)
 
                 Else
-                    e.Cache.FillRectangle(New SolidBrush(Color.FromArgb(255, 220, 220, 240)), e.Bounds)
+                    e.Cache.FillRectangle(e.Cache.GetSolidBrush(Color.FromArgb(255, 220, 220, 240)), e.Bounds)
                 End If
                 e.Handled = True
             End If
@@ -199,12 +199,16 @@ Public Class CTRL_ScheduleViewer
                     If MessageBox.Show("¿Limpiar filtros?", "Filtros", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                         Dim fFilters As ScheduleFilters = TryCast(e.Item.Tag, ScheduleFilters)
                         If fFilters IsNot Nothing Then
-                            For Each it In fFilters.AppointmentsFilter.FilterEditItems
-                                it.EditValue = Nothing
-                            Next
-                            For Each it In fFilters.ResourcesFilter.FilterEditItems
-                                it.EditValue = Nothing
-                            Next
+                            If fFilters.AppointmentsFilter IsNot Nothing AndAlso fFilters.AppointmentsFilter.FilterEditItems IsNot Nothing Then
+                                For Each it In fFilters.AppointmentsFilter.FilterEditItems
+                                    it.EditValue = Nothing
+                                Next
+                            End If
+                            If fFilters.ResourcesFilter IsNot Nothing AndAlso fFilters.ResourcesFilter.FilterEditItems IsNot Nothing Then
+                                For Each it In fFilters.ResourcesFilter.FilterEditItems
+                                    it.EditValue = Nothing
+                                Next
+                            End If
                             Dim appmt_filter As String = GetFilterString(fFilters.AppointmentsFilter)
                             Dim rsso_filter As String = GetFilterString(fFilters.ResourcesFilter)
 
@@ -263,7 +267,7 @@ Public Class CTRL_ScheduleViewer
                                     End If
                                 End If
 
-                                strHtmlText.Replace($"[{column_name}]", column_value)
+                                strHtmlText.Replace($"[{column_name}]", System.Net.WebUtility.HtmlEncode(column_value))
                             Catch ex2 As Exception
 
                             End Try
@@ -711,7 +715,7 @@ Public Class CTRL_ScheduleViewer
                     With item
                         Dim strValor As String = item.EditValue.ToString.Trim
                         If (QryWhere.Length > 0) Then
-                            QryWhere.Append($" {If(.JoinConditionOperator.Trim.ToUpper = "O", "OR", "AND")} ")
+                            QryWhere.Append($" {If(.JoinConditionOperator.Trim.ToUpper = "O" OrElse .JoinConditionOperator.Trim.ToUpper = "OR", "OR", "AND")} ")
                         End If
 
                         If item.AyudaMultiple Then
@@ -740,7 +744,7 @@ Public Class CTRL_ScheduleViewer
                         Else
                             Select Case item.eBookFieldType.Trim.ToUpper
                                 Case "FECHA" ' Filtro de Fecha -> comparacion entre un datetimepicker
-                                    QryWhere.AppendFormat("DATEADD(DD,DATEDIFF(DD,0,[{0}]),0) {1} '%{2}%'", item.FieldName, item.CompareOperator, PROCNASA.Funciones.sqlEscape(Format(strValor, "MM/dd/yyyy")))
+                                    QryWhere.AppendFormat("DATEADD(DD,DATEDIFF(DD,0,[{0}]),0) {1} '{2}'", item.FieldName, item.CompareOperator, PROCNASA.Funciones.sqlEscape(Format(strValor, "MM/dd/yyyy")))
                                 Case Else
                                     Select Case item.CompareOperator.Trim.ToUpper
                                         Case "LIKE"
