@@ -54,8 +54,11 @@ Public Class CTRL_TabularBookCapture
                 newrow("row_guid") = SelectedRowGuid
                 datatable.Rows.Add(newrow)
                 ' Focuses the new row so that Aceptar writes into it and Cancelar deletes it
-                ' through the focused or selected row.
-                BookGridView.MoveLast()
+                ' through the focused or selected row. The row is found by reference because
+                ' a sorted grid does not show it last.
+                For RowHandle As Integer = 0 To BookGridView.DataRowCount - 1
+                    If BookGridView.GetDataRow(RowHandle) Is newrow Then BookGridView.FocusedRowHandle = RowHandle
+                Next
                 IsNew = True
                 ShowBookCapture()
                 CtrL_BookCaptureDoc.objDocumentUI.InitializeEnvironmentVariables()
