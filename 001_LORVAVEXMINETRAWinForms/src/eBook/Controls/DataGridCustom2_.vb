@@ -13,7 +13,7 @@ Namespace eBook.Controls
         Private Sub BorraRenglon_(ByVal sender As Object, ByVal e As System.EventArgs)
             Dim drX As DataRow
             Try
-                If CurrentRow < Me.DataSource.Table.Rows.Count Then
+                If CurrentRow < Me.DataSource.Count Then
                     Try
                         drX = Me.DataSource.Item(CurrentRow).Row
                         ' Nothing is deleted unless the user answers Yes.
@@ -22,6 +22,7 @@ Namespace eBook.Controls
 
                         End If
                     Catch ex As Exception
+                        MessageBox.Show("Error en la función BorraRenglon_(" & ex.TargetSite.Name.Trim & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                     Finally
 
@@ -52,6 +53,7 @@ Namespace eBook.Controls
                         drNew("RENGLON") = RenX - 1
                         Me.DataSource.Table.Rows.InsertAt(drNew, CurrentRow)
                     Catch ex As Exception
+                        MessageBox.Show("Error en la función InsertaNuevo_(" & ex.TargetSite.Name.Trim & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                     Finally
 
