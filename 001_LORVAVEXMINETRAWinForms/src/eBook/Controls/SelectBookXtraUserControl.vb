@@ -98,6 +98,7 @@ Public Class SelectBookXtraUserControl
                         ' Each value must match the stored booktype text to get its caption and
                         ' icon. The number is an index into SmallImageCollection, so 3 is
                         ' "Group.png".
+                        Me.BookTypesRepositoryItemImageComboBox.Items.Clear()
                         Me.BookTypesRepositoryItemImageComboBox.Items.Add(New ImageComboBoxItem("01_BooksDeUsuario", "01_BooksDeUsuario", 3))
                         Me.BookTypesRepositoryItemImageComboBox.Items.Add(New ImageComboBoxItem("02_BooksImp. Excel", "02_BooksImp. Excel", 1))
                         Me.BookTypesRepositoryItemImageComboBox.Items.Add(New ImageComboBoxItem("03_BooksDeLosModulos", "03_BooksDeLosModulos", 2))
@@ -179,6 +180,7 @@ Public Class SelectBookXtraUserControl
         ' This replaces any earlier filter on the type column. The text must equal a stored type
         ' value exactly, such as "04_BooksMensuales".
         BookTypeGridColumn.FilterInfo = New ColumnFilterInfo(String.Format("[{0}] = '{1}'", BookTypeGridColumn.FieldName, BookType))
+        Return True
     End Function
 
     Public Sub ReLoad()
