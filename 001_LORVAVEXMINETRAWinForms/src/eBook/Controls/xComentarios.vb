@@ -30,11 +30,14 @@ Public Class xComentarios
     End Property
     Private Sub LoadControlsInformation()
         If Row IsNot Nothing Then
-            ' A null date in column 4 only hides the date item; the text and heading keep their
-            ' earlier values and the editors stay editable.
+            ' A null date in column 4 hides the date item and clears the text and heading;
+            ' the editors stay editable.
             If IsDBNull(Row.Item(4)) Then
                 LayoutControlItem3.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
+                CommentsMemoEdit.Text = String.Empty
+                InformationGroupControl.Text = String.Empty
             Else
+                LayoutControlItem3.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 FechaDateEdit.DateTime = CDate(Row.Item(4))
                 ' Columns 9 and 7 must hold values here, since CStr throws on DBNull.
                 CommentsMemoEdit.Text = CStr(Row.Item(9))
