@@ -366,9 +366,9 @@ Public Class EC200020
                                     Dim iLengthFile As Long = bytesFile.Length
                                     ' FileMode.Create overwrites an existing file at the chosen
                                     ' path.
-                                    Dim streamFile As New System.IO.FileStream(sNameFile, IO.FileMode.Create, IO.FileAccess.Write)
-                                    streamFile.Write(bytesFile, 0, iLengthFile)
-                                    streamFile.Close()
+                                    Using streamFile As New System.IO.FileStream(sNameFile, IO.FileMode.Create, IO.FileAccess.Write)
+                                        streamFile.Write(bytesFile, 0, iLengthFile)
+                                    End Using
                                     MsgBox("Archivo descargado correctamente")
                                 End If
                             Catch ex As Exception
@@ -484,11 +484,12 @@ Public Class EC200020
     End Function
 
     Private Sub getParametersHelp(ByVal sender As Object)
-        Dim frmPar As New EC240020(sender.Text.Trim)
-        frmPar.ShowDialog()
-        ' The dialog starts with the current trimmed text, and its Parametros replaces the box
-        ' text whatever button closed it.
-        sender.Text = frmPar.Parametros
+        Using frmPar As New EC240020(sender.Text.Trim)
+            frmPar.ShowDialog()
+            ' The dialog starts with the current trimmed text, and its Parametros replaces the box
+            ' text whatever button closed it.
+            sender.Text = frmPar.Parametros
+        End Using
     End Sub
 
     Private Sub getTaskListHelp(ByVal sender As Object)
@@ -660,10 +661,10 @@ Public Class EC200020
                                     Else
                                         MessageBox.Show("Ocurrió un problema al tratar de actualizar las variables globales del book.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                     End If
+                                Else
+                                    MessageBox.Show("Book actualizado correctamente.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                                    Me.Dispose()
                                 End If
-
-                                MessageBox.Show("Book actualizado correctamente.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                                Me.Dispose()
                             Else
                                 MessageBox.Show("Ocurrió un problema por lo cual el book no pudo ser actualizado.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             End If
