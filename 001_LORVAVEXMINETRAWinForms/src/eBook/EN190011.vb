@@ -3,7 +3,7 @@ Namespace eBook
 ''' Note popup that opens beside the control it was created for, without a taskbar button.
 ''' </summary>
 Public Class EN190011
-    Dim _Inicio As Boolean
+    Dim _Inicio As Boolean = True
     Dim m_Control As System.Windows.Forms.Control
 
     ''' <summary>
