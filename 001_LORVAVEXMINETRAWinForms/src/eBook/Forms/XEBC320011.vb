@@ -41,8 +41,8 @@ Public Class xEBC320011
     Private bookInfo_CatalogoMaestro As CLS_BookInfo = Nothing
     Private dtAyudaWorkSpaceF6 As DataTable = Nothing
     ''' <summary>
-    ''' Once an upload sets this it stays True for the life of the form, so every later save from
-    ''' this form empties the configuration table first.
+    ''' An upload sets this and a successful save clears it, so the first save after an upload
+    ''' empties the configuration table first.
     ''' </summary>
     Private lImportadosDesdeExcel As Boolean = False
 #End Region
@@ -182,6 +182,7 @@ Public Class xEBC320011
             End If
 
             daConfig.DataAdapter.Update(dtSource)
+            lImportadosDesdeExcel = False
             Tablero.update_AllowZeros(chkAllowCeros.Checked)
 
             dtConfig = CoreFoundation.eBook.CLS_TABLEROCONTROL.FindbyConfigFile(Tablero.ARCHIVOCONFIGURACION)
@@ -375,6 +376,7 @@ Public Class xEBC320011
                     If dse_Grid IsNot Nothing AndAlso dse_Grid.Rows.Count > 0 Then
                         ' Eliminamos los registros de la Tabla fuente.
                         dse_Grid.Rows.Clear()
+                        lImportadosDesdeExcel = True
                     End If
 
                     ' Solo se da el formato DateTime a las columnas que lo tengan configurado
