@@ -10,6 +10,7 @@ Imports DevExpress.Utils
 Imports DevExpress.XtraEditors
 
 Imports System.Data.SqlClient
+Imports System.Text.RegularExpressions
 
 #End Region
 
@@ -71,7 +72,7 @@ Partial Public Class xAsisCheckBiblio
                 For j As Integer = 0 To TempGridCheckMarksSelectionBooks.SelectedCount - 1
 
                     BookCounter = BookCounter + 1
-                    SplashScreenManager1.SetWaitFormDescription("Book #" & BookCounter & " de " & TempGridCheckMarksSelectionBooks.SelectedCount)
+                    SetWaitDescription("Book #" & BookCounter & " de " & TempGridCheckMarksSelectionBooks.SelectedCount)
 
                     LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString = ConnectionStringBiblioteca
                     ' Key columns are parsed with CType, so a blank or non-numeric value throws
@@ -107,7 +108,7 @@ Partial Public Class xAsisCheckBiblio
 
 
                     'TEMPLATE
-                    SplashScreenManager1.SetWaitFormDescription("Obteniendo Book origen..." & bookinfoBiblioteca.Description)
+                    SetWaitDescription("Obteniendo Book origen..." & bookinfoBiblioteca.Description)
                     Dim tpBiblioteca As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template(bookinfoBiblioteca.TemplateId)
 
                     Dim fields As MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Template_Field_Collection = tpBiblioteca.Fields
@@ -134,7 +135,7 @@ Partial Public Class xAsisCheckBiblio
                 LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString = ConnectionStringBiblioteca
                 For j As Integer = 0 To TempGridCheckMarksSelectionVistas.SelectedCount - 1
 
-                    SplashScreenManager1.SetWaitFormDescription("Obteniendo Vista origen...")
+                    SetWaitDescription("Obteniendo Vista origen...")
                     Dim viewId As Integer = CType((CType(TempGridCheckMarksSelectionVistas.GetSelectedRow(j), DataRowView)("Id").ToString().Trim()), Integer)
 
                     LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString = ConnectionStringBiblioteca
@@ -142,7 +143,7 @@ Partial Public Class xAsisCheckBiblio
                     vW_biblioteca = Nothing
                     vW_biblioteca = New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_View(viewId)
 
-                    SplashScreenManager1.SetWaitFormDescription("Obteniendo Vista origen..." & vW_biblioteca.Description)
+                    SetWaitDescription("Obteniendo Vista origen..." & vW_biblioteca.Description)
                     Dim fields As Integer = vW_biblioteca.Fields.Count
                     Dim pages As Integer = 0
                     If Not vW_biblioteca.Pages Is Nothing Then
@@ -188,14 +189,14 @@ Partial Public Class xAsisCheckBiblio
                 LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString = ConnectionStringBiblioteca
                 For j As Integer = 0 To TempGridCheckMarksSelectionFiltros.SelectedCount - 1
 
-                    SplashScreenManager1.SetWaitFormDescription("Obteniendo Filtro origen...")
+                    SetWaitDescription("Obteniendo Filtro origen...")
                     filterId = CType((CType(TempGridCheckMarksSelectionFiltros.GetSelectedRow(j), DataRowView)("NUM_DOC").ToString().Trim()), Integer)
                     LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString = ConnectionStringBiblioteca
 
                     TemplateFilter = Nothing
                     TemplateFilter = New MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_TemplateFilters(filterId)
 
-                    SplashScreenManager1.SetWaitFormDescription("Obteniendo Filtro origen..." & TemplateFilter.FilterDescription)
+                    SetWaitDescription("Obteniendo Filtro origen..." & TemplateFilter.FilterDescription)
                     vW_Biblioteca = New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_View(TemplateFilter.TemplateId)
                     Dim relatedTpName As String = CType(vW_Biblioteca, MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template).Description
 
@@ -238,7 +239,7 @@ Partial Public Class xAsisCheckBiblio
 
                 For j As Integer = 0 To TempGridCheckMarksSelectionAyuda.SelectedCount - 1
 
-                    SplashScreenManager1.SetWaitFormDescription("Obteniendo Ayuda origen...")
+                    SetWaitDescription("Obteniendo Ayuda origen...")
                     Dim andId As Integer = CType((CType(TempGridCheckMarksSelectionAyuda.GetSelectedRow(j), DataRowView)("ID").ToString().Trim()), Integer)
 
                     LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString = ConnectionStringBiblioteca
@@ -246,7 +247,7 @@ Partial Public Class xAsisCheckBiblio
                     TableHelpInfo = New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_TabEstInfo
                     TableHelpInfo = TableHelp.GetHelp(andId)
 
-                    SplashScreenManager1.SetWaitFormDescription("Obteniendo Ayuda origen..." & TableHelpInfo.Description)
+                    SetWaitDescription("Obteniendo Ayuda origen..." & TableHelpInfo.Description)
                     Dim cls_book As New MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Book
                     ' The help's table name leads to the library book, whose name then finds the
                     ' active book. The help is saved with that active book's HeaderTableName, not
@@ -313,7 +314,7 @@ Partial Public Class xAsisCheckBiblio
             If TempGridCheckMarksSelectionF4.SelectedCount > 0 Then
                 For j As Integer = 0 To TempGridCheckMarksSelectionF4.SelectedCount - 1
                     Dim id As Integer = (CType(TempGridCheckMarksSelectionF4.GetSelectedRow(j), DataRowView)("ID").ToString().Trim())
-                    SplashScreenManager1.SetWaitFormDescription("Obteniendo Campo para Ayuda..." & id)
+                    SetWaitDescription("Obteniendo Campo para Ayuda..." & id)
                     Dim clavaAyuda As Integer = (CType(TempGridCheckMarksSelectionF4.GetSelectedRow(j), DataRowView)("ID").ToString().Trim())
                     Dim DRbiblioteca() As DataRow = DTbiblioteca.Select("Id=" & clavaAyuda)
                     Dim buscar As String = ""
@@ -333,7 +334,7 @@ Partial Public Class xAsisCheckBiblio
                             idProd2 = (DRbiblioteca2(0)("Id").ToString().Trim())
                         End If
                     End If
-                    SplashScreenManager1.SetWaitFormDescription("Actualizando Campo..." & id)
+                    SetWaitDescription("Actualizando Campo..." & id)
                     Dim nombreTablaF4 As String = (CType(TempGridCheckMarksSelectionF4.GetSelectedRow(j), DataRowView)("NombreTabla").ToString().Trim())
                     Dim nombreCampoAyuda As String = (CType(TempGridCheckMarksSelectionF4.GetSelectedRow(j), DataRowView)("ClaveCampo").ToString().Trim())
                     Dim nombreCampoId As String = (CType(TempGridCheckMarksSelectionF4.GetSelectedRow(j), DataRowView)("NombreIdCampo").ToString().Trim())
@@ -347,6 +348,7 @@ Partial Public Class xAsisCheckBiblio
 
             'REPORTES
             If TempGridCheckMarksSelectionReportes.SelectedCount > 0 Then
+                LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString = ConnectionStringBiblioteca
                 Dim clsBAL As New MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Book
                 Dim tablasBiblioteca As DataTable = clsBAL.GetBookSimpleReport()
 
@@ -362,14 +364,14 @@ Partial Public Class xAsisCheckBiblio
                 For j As Integer = 0 To TempGridCheckMarksSelectionReportes.SelectedCount - 1
 
                     Dim id As Integer = (CType(TempGridCheckMarksSelectionReportes.GetSelectedRow(j), DataRowView)("ID").ToString().Trim())
-                    SplashScreenManager1.SetWaitFormDescription("Obteniendo Reporte..." & id)
+                    SetWaitDescription("Obteniendo Reporte..." & id)
 
                     LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString = ConnectionStringBiblioteca
                     Dim oRBI As New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportInfo
                     oRBI = bo.GetReport(id)
                     Dim nombre As String = oRBI.Name
                     Dim listaVariables As List(Of MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo) = bo.GetReportVariables(id)
-                    SplashScreenManager1.SetWaitFormDescription("Obteniendo Reporte...#" & id & "-" & oRBI.Name)
+                    SetWaitDescription("Obteniendo Reporte...#" & id & "-" & oRBI.Name)
                     Dim oFBO As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_FileAttach
                     Dim oFII As MINETRA.CoreFoundation.eBook.EntityObjects.CLS_FileAttachInfo = oFBO.GetFileAttach("dbCONF_REPORTES", id, True)
 
@@ -422,13 +424,15 @@ Partial Public Class xAsisCheckBiblio
                         Dim i As Integer = 0
                         Dim terminar As Integer = arrayNuevas.Count - 1
                         i = 0
+                        Dim patron As String = ""
                         While i <= terminar
-                            ' ToUpper runs on every pass, so once any table is remapped the saved
-                            ' SQL is entirely upper case, string literals included. When nothing
-                            ' matched, the statement is saved in its original case.
-                            newSql = newSql.ToUpper().Replace(arrayNuevas(i).ToString(), arrayActualizar(i).ToString())
+                            patron = patron & If(i > 0, "|", "") & Regex.Escape(arrayNuevas(i).ToString())
                             i = i + 1
                         End While
+                        ' ToUpper runs before the replacement, so once any table is remapped the saved
+                        ' SQL is entirely upper case, string literals included. When nothing
+                        ' matched, the statement is saved in its original case.
+                        newSql = Regex.Replace(newSql.ToUpper(), "\b(?:" & patron & ")\b", Function(m As Match) arrayActualizar(arrayNuevas.IndexOf(m.Value)).ToString())
                     End If
 
 
@@ -524,7 +528,7 @@ Partial Public Class xAsisCheckBiblio
                 TemplateFilter = New MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_SubSet
                 For j As Integer = 0 To TempGridCheckMarksSelectionSub.SelectedCount - 1
 
-                    SplashScreenManager1.SetWaitFormDescription("Obteniendo SUBCONJUNTO origen...")
+                    SetWaitDescription("Obteniendo SUBCONJUNTO origen...")
                     Dim subsetId As Integer = CType((CType(TempGridCheckMarksSelectionSub.GetSelectedRow(j), DataRowView)("NUM_DOC").ToString().Trim()), Integer)
 
                     LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString = ConnectionStringBiblioteca
@@ -533,7 +537,7 @@ Partial Public Class xAsisCheckBiblio
                     subSetInfo = TemplateFilter.GetSubSetConfiguration(subsetId)
                     Dim newCode As String = subSetInfo.Code
 
-                    SplashScreenManager1.SetWaitFormDescription("Obteniendo SUBCONJUNTO origen..." & subSetInfo.Code)
+                    SetWaitDescription("Obteniendo SUBCONJUNTO origen..." & subSetInfo.Code)
                     Dim relatedObjectName As String = ""
                     ' The source travels as a name: the book name, report name or view description
                     ' read from the library. Table and any other SourceType keep an empty name.
@@ -592,7 +596,7 @@ Partial Public Class xAsisCheckBiblio
                     ' The integrator is read by Clave from the library and matched by the same
                     ' Clave in the active database. intId only keys the child subset and tab rows.
                     Dim intClave As String = CType((CType(TempGridCheckMarksSelectionIntergrador.GetSelectedRow(j), DataRowView)("Clave").ToString().Trim()), String)
-                    SplashScreenManager1.SetWaitFormDescription("Obteniendo INTEGRADOR..." & intId)
+                    SetWaitDescription("Obteniendo INTEGRADOR..." & intId)
                     LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString = ConnectionStringBiblioteca
                     Dim objInt As MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_IntegradorConfigInfo = intez.GetEntityObject(intClave)
                     Dim libroId As Integer = objInt.BookId
@@ -632,7 +636,7 @@ Partial Public Class xAsisCheckBiblio
                     id = objIntLocal.Id
 
 
-                    SplashScreenManager1.SetWaitFormDescription("Obteniendo INTEGRADOR..." & intClave)
+                    SetWaitDescription("Obteniendo INTEGRADOR..." & intClave)
                     If (dt IsNot Nothing AndAlso dt.Rows.Count > 0) Then
                         For Each dtR1 As DataRow In dt.Rows
                             Dim subc As Integer = dtR1("SubconjuntoId")
@@ -713,6 +717,12 @@ Partial Public Class xAsisCheckBiblio
             ' error.
             LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString = ConnectionStringActual
         End Try
+    End Sub
+
+    Private Sub SetWaitDescription(ByVal texto As String)
+        If SplashScreenManager1.IsSplashFormVisible Then
+            SplashScreenManager1.SetWaitFormDescription(texto)
+        End If
     End Sub
 
 
