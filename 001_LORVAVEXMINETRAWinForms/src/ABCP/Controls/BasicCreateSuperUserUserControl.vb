@@ -93,9 +93,9 @@ Public Class BasicCreateSuperUserUserControl
             ConfirmPasswordTextEdit.Focus()
             Throw New Exception("Debe confirmar la contraseña con el cual ingresará al sistema.")
         End If
-        ' The designer upper-cases both password boxes, so the comparison is on upper-case,
-        ' trimmed text.
-        If PasswordTextEdit.Text.Trim <> ConfirmPasswordTextEdit.Text.Trim Then
+        ' The designer upper-cases both password boxes, so the comparison is on upper-case text,
+        ' as typed: the untrimmed password is the one saved.
+        If PasswordTextEdit.Text <> ConfirmPasswordTextEdit.Text Then
             ConfirmPasswordTextEdit.Focus()
             Throw New Exception("La confirmarcion de la contrasena no concuerda.")
         End If
