@@ -356,6 +356,7 @@ Public Class xPWC100011
                 aForm = New xPWC110012(Sender2.Tag, MyPermiso)
             End If
             aForm.ShowDialog(Me)
+            aForm.Dispose()
             nIndex = aPERMISOS.GetIndexByID_(Sender2.Tag)
             If (nIndex >= 0) Then
                 aPERMISOS.Item(nIndex) = MyPermiso
