@@ -68,6 +68,7 @@ Public Class xPWC170011
             VerifyChanges()
           End If
         Catch ex As Exception
+          MessageBox.Show(String.Format("xPWC170011_Load: {0}", ex.Message))
         End Try
       End If
     Catch Ex As Exception
@@ -271,6 +272,7 @@ Public Class xPWC170011
       End If
       ' *  Ubicamos la posición modificada en el repository
       f.ShowDialog(Me)
+      f.Dispose()
       index = aPERMISOS.GetIndexByID_(CInt(btn.Tag))
       If Not index < 0 Then
         aPERMISOS(index) = cPermiso
@@ -306,6 +308,7 @@ Public Class xPWC170011
       Dim xPERMISOS As New LORVAVEX.MINETRA.WinForms.Welravia.Forms.xESC140011
       xPERMISOS.suggestedUser = Me.txtClave.Text.Trim
       xPERMISOS.ShowDialog()
+      xPERMISOS.Dispose()
     Catch Ex As Exception
       MessageBox.Show(String.Format("MenuPermitionsBarButtonItem_ItemClick: {0}", Ex.Message))
     Finally
