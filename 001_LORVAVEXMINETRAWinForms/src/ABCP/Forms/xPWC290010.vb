@@ -77,7 +77,7 @@ Public Class xPWC290010
                 ' The grid ID is passed as text because GroupCodeParm takes a string.
                 Dim id = CInt(GruposGridView.GetFocusedRowCellValue(IdGridColumn))
                 .GroupCodeParm = CStr(id)
-                .Show()
+                .ShowDialog()
                 LoadData()
             End If
         End With
@@ -130,7 +130,7 @@ Public Class xPWC290010
 
                 Dim id = CInt(GruposGridView.GetFocusedRowCellValue(IdGridColumn))
                 .GroupCodeParm = CStr(id)
-                .Show()
+                .ShowDialog()
                 LoadData()
             End If
         End With
@@ -145,6 +145,7 @@ Public Class xPWC290010
             Dim frm As New xESC140011
             frm.suggestedUser = optVal
             frm.ShowDialog()
+            frm.Dispose()
         End If
     End Sub
 
