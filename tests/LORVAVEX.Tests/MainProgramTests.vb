@@ -244,9 +244,10 @@ Public Class MainProgramTests
 
     ''' <summary>
     ''' Runs Action on the main window; returns the screens that it opened (each closed once seen, a
-    ''' message box by its text). On the login, ANA signs in; a screen named in Answers is handed to
-    ''' its answer instead (run outside the watch, so that the dialogs it opens are seen too), then closed
-    ''' if the answer left it open; the failure of an answer is thrown once Action is done.
+    ''' message box by its text). On the login, ANA signs in unless Answers names it; a screen named in
+    ''' Answers is handed to its answer instead (run outside the watch, so that the dialogs it opens are
+    ''' seen too), then closed if the answer left it open; the failure of an answer is thrown once Action
+    ''' is done.
     ''' </summary>
     Friend Shared Function ScreensOpenedBy(ByVal Main As Form, ByVal Action As Action, Optional ByVal Answers As Dictionary(Of String, Action(Of Form)) = Nothing) As List(Of String)
         Dim Opened As New List(Of String)
@@ -258,7 +259,7 @@ Public Class MainProgramTests
                                         For Each Screen As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot Main AndAlso f.Modal AndAlso Not Answered.Contains(f)).ToList
                                             Dim Text = Screen.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(Screen)
                                             Opened.Add(If(Text Is Nothing, Screen.GetType.Name, CStr(Text)))
-                                            If Screen.GetType.Name = "xLogin" Then
+                                            If Screen.GetType.Name = "xLogin" AndAlso (Answers Is Nothing OrElse Not Answers.ContainsKey("xLogin")) Then
                                                 Find(Screen, "txtLogin").Text = "ANA"
                                                 Find(Screen, "txtPass").Text = "CLAVE1"
                                                 CType(Find(Screen, "btnAceptar"), Button).PerformClick()

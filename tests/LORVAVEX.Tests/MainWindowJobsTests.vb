@@ -219,8 +219,9 @@ Public Class MainWindowJobsTests
 
     ''' <summary>
     ''' J03: F9 lists the projects of the project file; choosing one switches to it and saves its
-    ''' settings in Lorvavex.sys, the file every start reads; choosing the other saves that one. The
-    ''' shipped Lorvavex.sys is put back afterwards.
+    ''' settings in Lorvavex.sys, the file every start reads; choosing the other saves that one. Where
+    ''' the user's password differs in the chosen project, she signs in there, even after opening and
+    ''' cancelling the login's own project switch. The shipped Lorvavex.sys is put back afterwards.
     ''' </summary>
     <Fact>
     Public Sub MainWindow_ProjectSwitch_SavesTheProjectWhereTheStartReadsIt()
@@ -236,8 +237,13 @@ Public Class MainWindowJobsTests
                 .WelraviaServer = config.Server, .WelraviaUser = config.Username, .WelraviaPassword = config.Password, .WelraviaDatabase = config.DbWelravia})
         Next
         Dim Chosen As Integer
+        Dim Cancel As Boolean
         Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
             {"xESP110011", Sub(Screen)
+                               If Cancel Then
+                                   CType(Find(Screen, "CancelSimpleButton"), Button).PerformClick()
+                                   Return
+                               End If
                                GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Screen, {EventArgs.Empty})
                                MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "ProjectsGridView").FocusedRowHandle = Chosen
                                CType(Find(Screen, "OKSimpleButton"), Button).PerformClick()
@@ -255,6 +261,20 @@ Public Class MainWindowJobsTests
                     Start.Read()
                     Assert.Equal({Projects(Chosen).ConfigurationName, CStr(Projects(Chosen).Id)}, {Start.ProjectName, Start.ProjectCode})
                 Next
+                ' Issue 66: ANA's password differs in the chosen project, so the switch asks her to sign in
+                ' there; on that login she opens the project switch and cancels it, then signs in.
+                Chosen = 1
+                [GLOBAL].gUsuario.Password = "OTRA"
+                Answers.Add("xLogin", Sub(Screen)
+                                          Cancel = True
+                                          CType(Find(Screen, "btnChangeProject"), Button).PerformClick()
+                                          Cancel = False
+                                          Find(Screen, "txtLogin").Text = "ANA"
+                                          Find(Screen, "txtPass").Text = "CLAVE1"
+                                          CType(Find(Screen, "btnAceptar"), Button).PerformClick()
+                                      End Sub)
+                Assert.Contains("xLogin", MainProgramTests.Press(Main, Keys.F9, Answers))
+                Assert.Equal("ANA", [GLOBAL].gUsuario.Login)
             End Using
         Finally
             File.WriteAllBytes(Settings, Shipped)
