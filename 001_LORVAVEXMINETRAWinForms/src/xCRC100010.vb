@@ -50,11 +50,12 @@ Public Class xCRC100010
                     'Cargar el libro de clientes.
                     Dim CLS_Book1 As New CLS_Book
                     ClientBook = CLS_Book1.GetBook(ClientBookName)
-                    If ClientBook.Id <= 0 Then
+                    If ClientBook Is Nothing OrElse ClientBook.Id <= 0 Then
                         MessageBox.Show(String.Format("No fue posible encontrar la información del book de {0}", ClientBookName))
-                        ' Close does not stop this method. The general config below is still
-                        ' loaded, and the Finally block still runs.
+                        ' Close does not stop this method, so it returns here; the Finally block
+                        ' still runs.
                         Close()
+                        Return
                     End If
                     'Cargar la configuración general del CRM.
                     CRMGeneralConfig = CLS_GeneralConfigBAL.GetEntityObject
