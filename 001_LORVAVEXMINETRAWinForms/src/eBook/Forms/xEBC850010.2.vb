@@ -545,6 +545,7 @@ Namespace eBook.Forms
                         ' advances, so the Name follows list position: the third entry is
                         ' "Button2".
                         If ButtonInfoEntity IsNot Nothing AndAlso ButtonInfoEntity.Id > 0 Then
+                            Dim iImageCount As Integer = LargeImageCollection.Images.Count
                             ' When the icon is not on disk it is downloaded. An empty download
                             ' adds no image.
                             If Not IO.File.Exists(ButtonInfoEntity.IconPath) Then
@@ -564,9 +565,9 @@ Namespace eBook.Forms
                                 .Caption = ButtonInfoEntity.Prompt
                                 .Description = ButtonInfoEntity.Description
                                 .Name = "Button" & imageindex
-                                ' The button uses whatever image is last in the collection at this
-                                ' point.
-                                .LargeImageIndex = LargeImageCollection.Images.Count - 1
+                                ' The button uses the image added for it, or none when none was
+                                ' added.
+                                .LargeImageIndex = If(LargeImageCollection.Images.Count > iImageCount, LargeImageCollection.Images.Count - 1, -1)
                                 .Tag = ButtonInfoEntity
                             End With
 
