@@ -697,6 +697,7 @@ Public Class xEBC920010
                 For Each bookButton As LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonInfo In ListButtons
 
                     If bookButton IsNot Nothing AndAlso bookButton.Id > 0 Then
+                        Dim iImageCount As Integer = LargeImageCollection.Images.Count
 
                         'Tales como la imagen del boton
                         If Not System.IO.File.Exists(bookButton.IconPath) Then
@@ -716,7 +717,7 @@ Public Class xEBC920010
                             .Caption = bookButton.Prompt
                             .Description = bookButton.Description
                             .Name = "Button" & i
-                            .LargeImageIndex = LargeImageCollection.Images.Count - 1
+                            .LargeImageIndex = If(LargeImageCollection.Images.Count > iImageCount, LargeImageCollection.Images.Count - 1, -1)
                             .Tag = bookButton
                             .AllowAllUp = bookButton.UpdateAfterExecution
                         End With
