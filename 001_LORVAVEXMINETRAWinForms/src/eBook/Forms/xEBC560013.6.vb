@@ -239,6 +239,7 @@ Namespace eBOOK.Forms
                     For Each CurrentButtonInfo As CLS_ButtonInfo In CurrentButtonInfoList
 
                         If Not CurrentButtonInfo Is Nothing AndAlso CurrentButtonInfo.Id > 0 Then
+                            Dim iImageCount As Integer = LargeImageCollection.Images.Count
 
                             ' A local icon file takes priority; otherwise the icon bytes are
                             ' downloaded by button id.
@@ -260,9 +261,8 @@ Namespace eBOOK.Forms
                                 ' follow list position: Button0, Button2 when entry 1 has no valid
                                 ' id.
                                 .Name = "Button" & CStr(i)
-                                ' Points at the last image in the collection, which is this
-                                ' button's icon only when one was added above.
-                                .LargeImageIndex = LargeImageCollection.Images.Count - 1
+                                ' Points at this button's icon, or at none when none was added above.
+                                .LargeImageIndex = If(LargeImageCollection.Images.Count > iImageCount, LargeImageCollection.Images.Count - 1, -1)
                                 .Tag = CurrentButtonInfo
                                 ' Disabled buttons are still created and wired, only hidden.
                                 .Visibility = IIf(CurrentButtonInfo.Enabled = True, BarItemVisibility.Always, BarItemVisibility.Never)
