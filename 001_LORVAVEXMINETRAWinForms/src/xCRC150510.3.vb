@@ -208,8 +208,8 @@ Partial Public Class xCRC150510
         NochesEstanciaTextEdit.KeyPress, VecesalAnioTextEdit.KeyPress, VecesalMesTextEdit.KeyPress,
         CodigoPostalTextEdit.KeyPress, CodigoPostalFiscalTextEdit.KeyPress
         ' This handler is shared by every field that must be numeric. Any typed character that is
-        ' not a digit is dropped.
-        If Not Char.IsDigit(e.KeyChar) Then
+        ' not a digit or Backspace is dropped.
+        If Not Char.IsDigit(e.KeyChar) AndAlso e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
