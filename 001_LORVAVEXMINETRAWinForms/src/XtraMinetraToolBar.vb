@@ -75,6 +75,7 @@ Public Class XtraMinetraToolBar
             frmTeclas.WelraviaMainForm = Me.FindForm
             frmTeclas.WindowState = FormWindowState.Normal
             frmTeclas.ShowDialog()
+            frmTeclas.Dispose()
         Catch ex As Exception
             MessageBox.Show(String.Format("bbtnAyuda_ItemClick: {0}", ex.Message))
         End Try
