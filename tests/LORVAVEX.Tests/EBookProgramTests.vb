@@ -483,6 +483,14 @@ Public Class EBookProgramTests
         Dim Saved = SqlHelper.ExecuteDatatable("select NombreComercial, Clave from eClient order by num_doc", [GLOBAL].CONFIG.SystemConnectionString)
         Assert.Equal({"Grupo Norte", "Sucursal Centro"}, Saved.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("NombreComercial")).Trim))
         Assert.DoesNotContain(Saved.Rows.Cast(Of DataRow), Function(r) r("Clave").ToString.Trim = "")
+        ' Issue 66: a user of another level gets AA's list with Agregar and Borrar disabled.
+        [GLOBAL].gUsuario.Nivel = 2
+        Assert.Empty(MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("AA") With {.ParentForm = m_Main}.PerformOption))
+        Using List As Form = m_Main.MdiChildren.Single
+            Application.DoEvents()
+            Assert.Equal({False, False}, {"AddBarButtonItem", "DeleteBarButtonItem"}.Select(Function(n) MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(List, n).Enabled))
+        End Using
+        [GLOBAL].gUsuario.Nivel = 1
 
         Dim Screens As New Dictionary(Of String, String) From {
             {"BA", "CAPTURA DE CONFIGURACIÓN DE HOTELES"}, {"BB", "CAPTURA DE GIROS"}, {"BC", "CAPTURA DE PAISES"}, {"BD", "CAPTURA DE ESTADOS"},
