@@ -355,7 +355,7 @@ Public Class xEBB140017
                                         Case 4 : sbFilter.Append(String.Format(" <= '{0}'", Format(dtpField1.Value, "MM/dd/yyyy")))
                                         Case 5 : sbFilter.Append(String.Format(" >= '{0}'", Format(dtpField1.Value, "MM/dd/yyyy")))
                                     End Select
-                                Case "CLAVE", "TEXTO", "NUMERO"
+                                Case "CLAVE", "TEXTO"
                                     Select Case cboCompare1.SelectedIndex
                                         Case 0 : sbFilter.Append(String.Format(" LIKE '%{0}%'", txtField1.Text.Trim().Replace("'", "''")))
                                         Case 1 : sbFilter.Append(String.Format(" <> '{0}'", txtField1.Text.Trim().Replace("'", "''")))
@@ -363,6 +363,15 @@ Public Class xEBB140017
                                         Case 3 : sbFilter.Append(String.Format(" > '{0}'", txtField1.Text.Trim().Replace("'", "''")))
                                         Case 4 : sbFilter.Append(String.Format(" <= '{0}'", txtField1.Text.Trim().Replace("'", "''")))
                                         Case 5 : sbFilter.Append(String.Format(" >= '{0}'", txtField1.Text.Trim().Replace("'", "''")))
+                                    End Select
+                                Case "NUMERO"
+                                    Select Case cboCompare1.SelectedIndex
+                                        Case 0 : sbFilter.Append(String.Format(" = {0}", SqlNumber(txtField1.Text.Trim())))
+                                        Case 1 : sbFilter.Append(String.Format(" <> {0}", SqlNumber(txtField1.Text.Trim())))
+                                        Case 2 : sbFilter.Append(String.Format(" < {0}", SqlNumber(txtField1.Text.Trim())))
+                                        Case 3 : sbFilter.Append(String.Format(" > {0}", SqlNumber(txtField1.Text.Trim())))
+                                        Case 4 : sbFilter.Append(String.Format(" <= {0}", SqlNumber(txtField1.Text.Trim())))
+                                        Case 5 : sbFilter.Append(String.Format(" >= {0}", SqlNumber(txtField1.Text.Trim())))
                                     End Select
                                 Case "SINO"
                                     Select Case cboCompare1.SelectedIndex
@@ -410,12 +419,12 @@ Public Class xEBB140017
                                         End Select
                                     Case "NUMERO"
                                         Select Case cboCompare2.SelectedIndex
-                                            Case 0 : sbFilter.Append(String.Format(" = {0}", txtField2.Text.Trim()))
-                                            Case 1 : sbFilter.Append(String.Format(" <> {0}", txtField2.Text.Trim()))
-                                            Case 2 : sbFilter.Append(String.Format(" < {0}", txtField2.Text.Trim()))
-                                            Case 3 : sbFilter.Append(String.Format(" > {0}", txtField2.Text.Trim()))
-                                            Case 4 : sbFilter.Append(String.Format(" <= {0}", txtField2.Text.Trim()))
-                                            Case 5 : sbFilter.Append(String.Format(" >= {0}", txtField2.Text.Trim()))
+                                            Case 0 : sbFilter.Append(String.Format(" = {0}", SqlNumber(txtField2.Text.Trim())))
+                                            Case 1 : sbFilter.Append(String.Format(" <> {0}", SqlNumber(txtField2.Text.Trim())))
+                                            Case 2 : sbFilter.Append(String.Format(" < {0}", SqlNumber(txtField2.Text.Trim())))
+                                            Case 3 : sbFilter.Append(String.Format(" > {0}", SqlNumber(txtField2.Text.Trim())))
+                                            Case 4 : sbFilter.Append(String.Format(" <= {0}", SqlNumber(txtField2.Text.Trim())))
+                                            Case 5 : sbFilter.Append(String.Format(" >= {0}", SqlNumber(txtField2.Text.Trim())))
                                         End Select
                                     Case "SINO"
                                         Select Case cboCompare2.SelectedIndex
@@ -464,12 +473,12 @@ Public Class xEBB140017
                                         End Select
                                     Case "NUMERO"
                                         Select Case cboCompare3.SelectedIndex
-                                            Case 0 : sbFilter.Append(String.Format(" = {0}", txtField3.Text.Trim()))
-                                            Case 1 : sbFilter.Append(String.Format(" <> {0}", txtField3.Text.Trim()))
-                                            Case 2 : sbFilter.Append(String.Format(" < {0}", txtField3.Text.Trim()))
-                                            Case 3 : sbFilter.Append(String.Format(" > {0}", txtField3.Text.Trim()))
-                                            Case 4 : sbFilter.Append(String.Format(" <= {0}", txtField3.Text.Trim()))
-                                            Case 5 : sbFilter.Append(String.Format(" >= {0}", txtField3.Text.Trim()))
+                                            Case 0 : sbFilter.Append(String.Format(" = {0}", SqlNumber(txtField3.Text.Trim())))
+                                            Case 1 : sbFilter.Append(String.Format(" <> {0}", SqlNumber(txtField3.Text.Trim())))
+                                            Case 2 : sbFilter.Append(String.Format(" < {0}", SqlNumber(txtField3.Text.Trim())))
+                                            Case 3 : sbFilter.Append(String.Format(" > {0}", SqlNumber(txtField3.Text.Trim())))
+                                            Case 4 : sbFilter.Append(String.Format(" <= {0}", SqlNumber(txtField3.Text.Trim())))
+                                            Case 5 : sbFilter.Append(String.Format(" >= {0}", SqlNumber(txtField3.Text.Trim())))
                                         End Select
                                     Case "SINO"
                                         Select Case cboCompare3.SelectedIndex
@@ -569,6 +578,13 @@ Public Class xEBB140017
 #End Region
 #Region "Eventos secundarios"
 #Region "Funciones y sub rutinas"
+    ''' <summary>
+    ''' Text that IsNumeric accepts is written in invariant form, unquoted; anything else is quoted.
+    ''' </summary>
+    Private Function SqlNumber(ByVal value As String) As String
+        If IsNumeric(value) Then Return CDbl(value).ToString("R", System.Globalization.CultureInfo.InvariantCulture)
+        Return "'" & value.Replace("'", "''") & "'"
+    End Function
     Private Function GetBookFilter() As String
         Dim strFilter As String = ""
         GetBookFilter = ""
