@@ -452,6 +452,13 @@ Public Class EBookProgramTests
         Assert.Equal({"Con este proceso verificará la estructura de las tablas que usa CRM. El proceso puede tardar un par de minutos. ¿Confirma que desea ejecutar el proceso de verificación de tablas de CRM?",
                       "Proceso de verificación terminado correctamente."}, MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("CC").PerformOption, DialogResult.Yes))
         [GLOBAL].gUsuario.Nivel = 1
+        ' CD's mass replication with no client listed: "Replicar Todo al Front" replicates nothing and says nothing.
+        Dim Replica As New MINETRA.WinForms.CRM.MenuOptions("CD") With {.ParentForm = m_Main}
+        Assert.Empty(MessagesOf(AddressOf Replica.PerformOption))
+        Using Screen As Form = m_Main.MdiChildren.Single
+            Assert.Equal("REPLICA MASIVA DE EMPRESAS", Screen.Text)
+            Assert.Empty(MessagesOf(AddressOf MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "btnReplicarTodos").PerformClick))
+        End Using
         MINETRA.CoreFoundation.CRM.BusinessLayer.CLS_CoreBusiness_BAL.Save(New MINETRA.CoreFoundation.CRM.EntityObjects.CLS_CoreBusiness_Info With {.CoreBusiness = "Hotelería"})
         Dim Companies As New Queue(Of String())({New String() {"Grupo Norte", "GNO010101AAA", Nothing}, New String() {"Sucursal Centro", "SCE010101AAA", "Grupo Norte"}})
         Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
