@@ -141,6 +141,7 @@ Partial Public Class xfrm_Teclas
                 xfrm.Show()
             Else
                 xfrm.ShowDialog()
+                xfrm.Dispose()
             End If
 
         Catch ex As Exception
