@@ -90,6 +90,7 @@ Public Class xSCC140011
                     If ScheduleBookConfiguration.Id <= 0 Then
                         MessageBox.Show("No pude obtener la configuración del book de la agenda.")
                         Me.Close()
+                        Return
                     End If
                     ' Only positive ids from the record replace the answers the caller set, so a
                     ' preset answer survives when the record has none.
