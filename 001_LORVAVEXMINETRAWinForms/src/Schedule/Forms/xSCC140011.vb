@@ -608,9 +608,9 @@ Public Class xSCC140011
             End If
             '* Validar si se selecciono alguna opcion en las Ayudas.
             If Help1ButtonEdit.Visible Then
-                ' A visible Help1 needs a Tag, which holds the selected id. Text alone is not
-                ' enough.
-                If Help1ButtonEdit.Tag Is Nothing Then
+                ' A visible Help1 needs a Tag holding a selected id; an edited activity loads
+                ' its stored id there, which is 0 when none was related. Text alone is not enough.
+                If Help1ButtonEdit.Tag Is Nothing OrElse Help1ButtonEdit.Tag.Equals(0) Then
                     MessageBox.Show("Es necesario que esta actividad esté relacionada.")
                     Help1ButtonEdit.Focus()
                     Return False
