@@ -1459,6 +1459,13 @@ Public Class EBookProgramTests
                                If Subjects.Count = 1 Then
                                    Types.SelectedIndex = -1
                                    Messages.AddRange(MessagesOf(Sub() Save.PerformClick()))
+                               Else
+                                   ' Issue 66: a new activity moved to yesterday in the start date editor is refused.
+                                   Types.SelectedIndex = Types.FindStringExact("Visita")
+                                   Dim Start = CType(Find(Dialog, "StartDateEdit"), DevExpress.XtraEditors.DateEdit)
+                                   Start.DateTime = Date.Today.AddDays(-1)
+                                   Messages.AddRange(MessagesOf(Sub() Save.PerformClick()))
+                                   Start.DateTime = Date.Today
                                End If
                                Types.SelectedIndex = Types.FindStringExact("Visita")
                                Messages.AddRange(MessagesOf(Sub() Save.PerformClick()))
@@ -1468,9 +1475,11 @@ Public Class EBookProgramTests
         Finally
             Made.ForEach(Sub(Id) Call New CLS_ScheduleConfigBAL().Delete(Id))
         End Try
-        Assert.Equal({"Es necesario que seleccione un tipo de actividad."}, Messages)
+        Assert.Equal({"Es necesario que seleccione un tipo de actividad.", "La fecha de inicio de la actividad debe ser a futuro."}, Messages)
         Dim Stored = SqlHelper.ExecuteDatatable("SELECT ScheduleConfigCode, Comentario, TipoActividad FROM " & New CLS_Book().GetBook(BookId).HeaderTableName & " WHERE NUM_DOC > 0 ORDER BY NUM_DOC", [GLOBAL].CONFIG.SystemConnectionString)
         Assert.Equal({"SOPORTE:Llamar a soporte:Visita", "COMPRAS:Pedir a compras:Visita"}, Stored.Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", r.ItemArray)))
+        ' Issue 66: the activity first refused with yesterday's start is stored with today's.
+        Assert.Equal({Date.Today, Date.Today}, SqlHelper.ExecuteDatatable("SELECT FechaInicio FROM " & New CLS_Book().GetBook(BookId).HeaderTableName & " WHERE NUM_DOC > 0 ORDER BY NUM_DOC", [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0)).Date))
         Assert.Equal({"Llamar a soporte", "Pedir a compras", "Llamar a soporte"}, Shown)
     End Sub
 
@@ -1521,6 +1530,20 @@ Public Class EBookProgramTests
                            End Sub}}
         Assert.Equal({"xSCC130011"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("XAGENDA"), Answers))
         Assert.Equal({"Revisar 1 10:00-11:00", "Revisar 2 11:00-12:00"}, Shown)
+
+        ' Issue 66: an activity whose type has an apostrophe is listed on its agenda too.
+        Call New CLS_ScheduleAppointment With {.ScheduleConfigInfo = New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo With {.Code = "CAJA", .BookId = BookId}}.SaveAppointment(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleAppointmentInfo With {
+            .Comment = "Visitar CAJA", .ActivityTypeName = "Visita d'obra", .AssignedUser = "ANA", .HighPriority = "False", .StartDate = Start, .EstimatedDate = Start.AddHours(1)})
+        Shown.Clear()
+        Answers = New Dictionary(Of String, Action(Of Form)) From {
+            {"xSCC130011", Sub(Agenda)
+                               For Each Name As String In Names
+                                   PickAgenda(Agenda, Name)
+                               Next
+                               Shown.AddRange(Listed(Agenda).Items.Cast(Of DevExpress.XtraScheduler.Appointment).Select(Function(a) a.Subject))
+                           End Sub}}
+        Assert.Equal({"xSCC130011"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("XAGENDA"), Answers))
+        Assert.Contains("Visitar CAJA", Shown)
     End Sub
 
     ''' <summary>
