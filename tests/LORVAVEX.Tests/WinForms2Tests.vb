@@ -187,11 +187,42 @@ Public Class WinForms2Tests
             Root.Nodes(1).Checked = False
             Assert.True(Root.Nodes(0).Nodes(0).Checked)
             Assert.Equal({"Permisivos actualizados"}, MessagesOf(Sub() Part(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()))
+            ' Issue 66: a group typed after the save but never looked up saves nothing over the saved one.
+            Find(Screen, "txtIniciales").Text = "VENTAS"
+            Assert.Contains("Indique Clave de Grupo", MessagesOf(Sub() Part(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()))
+            Find(Screen, "txtIniciales").Text = ""
         End Using
 
         Dim Rows = SqlHelper.ExecuteDatatable("SELECT GROUP_NAME, ID_ITEM, permiso FROM dbGROUPMENU ORDER BY ID_ITEM", cs).Rows.Cast(Of DataRow).
             Select(Function(r) $"{r("GROUP_NAME")} {CInt(r("ID_ITEM"))} {CBool(r("permiso"))}").ToList()
         Assert.Equal({"CAJA 1 True", "CAJA 2 True", "CAJA 3 False"}, Rows)
+    End Sub
+
+    ''' <summary>
+    ''' J08: the menu permissions screen of users (xESC120011) opened on a user saves the ticked tree
+    ''' for that user; initials typed after the save but never looked up save nothing (issue 66).
+    ''' </summary>
+    <Fact>
+    Public Sub UserMenuPermissions_SaveTheTickedTree_AndNothingForInitialsNotLookedUp()
+        NewDatabases()
+        Dim cs As String = [GLOBAL].CONFIG.WelraviaConnectionString
+        Dim Puesto As Integer = New Classes.CLS_PUESTO With {.Clave = "VEN", .Descripcion = "Ventas", .Nivel = 99}.Insert()
+        Dim Grupo As Integer = New Classes.CLS_GROUP With {.Clave = "CAJA", .Descripcion = "Cajeros", .Nivel = 99}.Insert()
+        Call New Classes.CLS_USUARIO With {.Iniciales = "ANB", .Nombre = "Ana", .Login = "ANA", .Password = "CLAVE1", .Nivel = 99, .Puesto = Puesto, .GroupId = Grupo}.Insert()
+        SqlHelper.ExecuteNonQuery("INSERT INTO dbNIVMEN00 (IDPADRE00, CLAVES00, OPCION00, ACTIVA00) VALUES (0, 'A', 'Ventas', 1), (0, 'B', 'Compras', 1)", cs)
+
+        Using Screen As New LORVAVEX.MINETRA.WinForms.Welravia.Forms.xESC120011() With {.suggestedUser = "ANB"}
+            Screen.Show()
+            Application.DoEvents()
+            CType(Find(Screen, "treeMenu"), TreeView).Nodes(0).Nodes(0).Checked = True
+            Assert.Equal({"Permisivos actualizados"}, MessagesOf(Sub() Part(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()))
+            Find(Screen, "InicialesTextEdit").Text = "XYZ"
+            Assert.Contains("Usuario no registrado.", MessagesOf(Sub() Part(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()))
+        End Using
+
+        Dim Rows = SqlHelper.ExecuteDatatable("SELECT INICPW, ID_ITEM, permiso FROM dbPERMITMENU ORDER BY ID_ITEM", cs).Rows.Cast(Of DataRow).
+            Select(Function(r) $"{r("INICPW").ToString.Trim} {CInt(r("ID_ITEM"))} {CBool(r("permiso"))}").ToList()
+        Assert.Equal({"ANB 1 True", "ANB 2 False"}, Rows)
     End Sub
 
     ''' <summary>J49: CRM option AB opens the client tree (xCRC190010); a code CRM doesn't know opens nothing and says so.</summary>
