@@ -127,6 +127,8 @@ Public Class frmArbolTableros
 
         'Actualiza todos los Hijos del Item
         treeMenu_Moved(Update_Item, TargetNode, True)
+        ' A failed save leaves the node attached in its old place, so nothing is moved.
+        If Update_Item.TreeView IsNot Nothing Then Return
 
         ' treeMenu_Moved has already saved the new parent and removed the node from its old place,
         ' so here it is only re-added under the target, or at the top level when there is no
