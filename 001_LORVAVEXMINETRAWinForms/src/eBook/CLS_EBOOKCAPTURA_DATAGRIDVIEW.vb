@@ -919,6 +919,7 @@ Namespace eBook
                     With oDoc
                         .Multiselect = False
                         .Title = "Seleccione archivo"
+                        .RestoreDirectory = True
 
                         .ShowDialog()
 
@@ -942,7 +943,6 @@ Namespace eBook
                             End If
 
                         End If
-                        .RestoreDirectory = True
                     End With
                 End If
 
