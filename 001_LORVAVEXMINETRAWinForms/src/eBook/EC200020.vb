@@ -448,6 +448,7 @@ Public Class EC200020
             ofdFiles.Multiselect = False
             ofdFiles.Title = "Seleccione archivo"
             ofdFiles.Filter = "Archivos Ejecutables (*.exe)|*.exe|Archivos bat (*.bat)|*.bat"
+            ofdFiles.RestoreDirectory = True
 
             ' Cancel leaves the current text untouched.
             If ofdFiles.ShowDialog() = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
@@ -457,7 +458,6 @@ Public Class EC200020
             Else
                 MessageBox.Show("Se excedió el número máximo de caracteres perimitidos.", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
-            ofdFiles.RestoreDirectory = True
         Catch ex As Exception
             MessageBox.Show("Error en la función EC200020.getProcess(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
