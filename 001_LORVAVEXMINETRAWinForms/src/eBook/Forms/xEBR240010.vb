@@ -306,6 +306,7 @@ Public Class xEBR240010
                 fileOpen.Multiselect = False
                 fileOpen.Title = FileDialogTitle
                 fileOpen.Filter = FileDialogFilter
+                fileOpen.RestoreDirectory = True
                 fileOpen.ShowDialog()
                 ' The dialog result is not checked. On Cancel FileName is empty, which passes this
                 ' test and clears the box. The limit is 99 characters of full path.
@@ -315,7 +316,6 @@ Public Class xEBR240010
                     System.Windows.Forms.MessageBox.Show("Se excedió el número máximo de caracteres permitidos.", _
                     "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
-                fileOpen.RestoreDirectory = True
             End Using
         Catch ex As Exception
             System.Windows.Forms.MessageBox.Show("Error en la función Examinar(" + ex.TargetSite.Name + "): " + ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
