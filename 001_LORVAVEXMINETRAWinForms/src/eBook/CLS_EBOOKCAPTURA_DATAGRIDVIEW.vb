@@ -105,7 +105,7 @@ Namespace eBook
                 If Not m_Fields Is Nothing AndAlso m_Fields.Count > 0 AndAlso Not dtDocument Is Nothing Then
                     'Agregar el campo oculto para el ID del detalle
                     If dtDocument.Columns.Contains("iddet") Then
-                        Using txOculta As New DataGridViewTextBoxColumn()
+                        Dim txOculta As New DataGridViewTextBoxColumn()
                             With txOculta
                                 ''Definimos los datos que contiene este objeto 
                                 .DataPropertyName = "iddet"
@@ -121,7 +121,6 @@ Namespace eBook
                                 .Width = 0
                             End With
                             Columns.Add(txOculta)
-                        End Using
                     End If
                     ' Columns are added in template order. Fields whose name is not a column of
                     ' the table are skipped, so the grid never shows an unbound column.
@@ -131,7 +130,7 @@ Namespace eBook
                             Select Case Field.FieldType.Trim.ToUpper
                                 Case "FECHA"
                                     If Field.HourType Then
-                                        Using dgHourCol As New CLS_HourColumn
+                                        Dim dgHourCol As New CLS_HourColumn
 
                                             With dgHourCol
                                                 'Definimos los datos que contiene este objeto 
@@ -156,9 +155,8 @@ Namespace eBook
                                                 End If
                                             End With
                                             Columns.Add(dgHourCol)
-                                        End Using
                                     Else
-                                        Using dgCalendarCol As New CLS_CalendarColumn
+                                        Dim dgCalendarCol As New CLS_CalendarColumn
 
                                             With dgCalendarCol
                                                 'Definimos los datos que contiene este objeto 
@@ -189,10 +187,9 @@ Namespace eBook
                                                 End If
                                             End With
                                             Columns.Add(dgCalendarCol)
-                                        End Using
                                     End If
                                 Case "SINO"
-                                    Using dgCheckCol As New DataGridViewCheckBoxColumn
+                                    Dim dgCheckCol As New DataGridViewCheckBoxColumn
                                         With Field
                                             dgCheckCol.HeaderText = Field.Description
                                             'Definimos los datos que contiene este objeto 
@@ -225,7 +222,6 @@ Namespace eBook
                                             End If
                                         End With
                                         Columns.Add(dgCheckCol)
-                                    End Using
                                 Case Else
                                     ' This comparison is exact, case sensitive and untrimmed. Only
                                     ' a type written exactly "NUMERO" with a positive LinkToBook
@@ -260,7 +256,7 @@ Namespace eBook
                                         Columns.Add(dgTextBoxCol)
                                     Else
 
-                                        Using dgTextBoxCol As New CLS_FieldTextBoxColumn(Field)
+                                        Dim dgTextBoxCol As New CLS_FieldTextBoxColumn(Field)
                                             With Field
                                                 dgTextBoxCol.HeaderText = Field.Description
 
@@ -292,7 +288,6 @@ Namespace eBook
                                             End With
                                             Columns.Add(dgTextBoxCol)
 
-                                        End Using
                                     End If
 
 
