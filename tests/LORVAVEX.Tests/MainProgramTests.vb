@@ -454,11 +454,34 @@ Public Class MainProgramTests
         Next
         Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
         OpenMainWindow(Main)
+        ' Issue 66: on CAPTURA two lines are added; Editar loads the first, and Agregar, pressed after
+        ' the other line took the focus, writes the edit into the line that was loaded.
+        Dim Lines As New List(Of String)
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBC790010", Sub(Screen)
+                               Dim Capture = CType(Screen, MINETRA.WinForms.eBook.xEBC790010).HeaderDetail_Editor
+                               Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Capture, "GridView1")
+                               Dim Press = Sub(Name As String) MainWindowTests.Member(Of Button)(Capture, Name).PerformClick()
+                               Dim Charge = CType(Find(Capture, "Cargo"), MINETRA.WinForms.eBook.CTRL_BASE).Editor
+                               For Each Amount As String In {"100", "200"}
+                                   Charge.Text = Amount
+                                   Press("btnAdd")
+                               Next
+                               Grid.FocusedRowHandle = 0
+                               Press("btnEdit")
+                               Charge.Text = "150"
+                               Grid.FocusedRowHandle = 1
+                               Press("btnAdd")
+                               Dim Table = CType(MainWindowTests.Member(Of DevExpress.XtraGrid.GridControl)(Capture, "DataGridControl").DataSource, DataTable)
+                               Lines.AddRange(Table.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("Cargo")).ToString))
+                           End Sub}}
         Using Main
             For Each Type As String In Screens.Keys
-                Assert.Equal({Screens(Type).Value}, ScreensOpenedBy(Main, MenuLink(Main, Type)))
+                Dim Link As BarItemLink = MenuLink(Main, Type)
+                Assert.Equal({Screens(Type).Value}, ScreensOpenedBy(Main, Sub() Link.Item.PerformClick(Link), If(Type = "CAPTURA", Answers, Nothing)))
             Next
         End Using
+        Assert.Equal({"150", "200"}, Lines)
     End Sub
 
     ''' <summary>
