@@ -606,8 +606,13 @@ Partial Public Class xEBC110014
                                             dgCtrl.DocumentUI = objDocumentUI
                                             ' PageIndex refers to the tab order built in
                                             ' CreateTabPages. An index outside that range throws,
-                                            ' and the controls that follow are not added.
-                                            tbcEncabezado.TabPages.Item(compCtrlConfig.PageIndex).Controls.Add(dgCtrl)
+                                            ' and the controls that follow are not added. With
+                                            ' one page the grid goes on the header panel.
+                                            If Not (Me.tbcEncabezado Is Nothing) Then
+                                                tbcEncabezado.TabPages.Item(compCtrlConfig.PageIndex).Controls.Add(dgCtrl)
+                                            Else
+                                                Me.pnlEncabezado.Controls.Add(dgCtrl)
+                                            End If
                                         Case CLS_ComplementaryTemplateControlInfo.eTemplateComplementaryControlTypes.Label
                                             labelCtrl = New CTRL_ComplementaryLabelXtraUserControl With {
                                                 .ControlConfig = compCtrlConfig,
