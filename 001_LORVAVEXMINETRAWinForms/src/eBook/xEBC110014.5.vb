@@ -438,10 +438,13 @@ Partial Public Class xEBC110014
     ''' Entrecomilla un valor para que el proceso lo reciba como un solo argumento.
     ''' </summary>
     Private Shared Function QuoteArgument(value As String) As String
-        ' A null or empty value, or one with no space, tab, line break or quote, is returned
-        ' unchanged. Only the other values are wrapped so the started process receives them as one
-        ' argument each.
-        If String.IsNullOrEmpty(value) OrElse value.IndexOfAny(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, ControlChars.Quote}) < 0 Then
+        ' A null or empty value becomes a pair of quotes, so it keeps its own place among the
+        ' arguments. One with no space, tab, line break or quote is returned unchanged. Only the
+        ' other values are wrapped so the started process receives them as one argument each.
+        If String.IsNullOrEmpty(value) Then
+            Return New String(ControlChars.Quote, 2)
+        End If
+        If value.IndexOfAny(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, ControlChars.Quote}) < 0 Then
             Return value
         End If
         Dim sb As New System.Text.StringBuilder()
