@@ -2327,14 +2327,18 @@ Public Class CTRL_BookCapture
 
     ''' <summary>
     ''' Quotes one argument for a Windows command line so it stays a single argument when the line
-    ''' is split. A value that is empty, or has no space, tab, CR, LF or double quote, comes back
-    ''' unchanged. Otherwise the value is wrapped in quotes. An inner quote becomes \", and the
+    ''' is split. A null or empty value becomes "", so it keeps its own place among the
+    ''' arguments. A value with no space, tab, CR, LF or double quote comes back unchanged.
+    ''' Otherwise the value is wrapped in quotes. An inner quote becomes \", and the
     ''' backslashes right before it are doubled. Backslashes at the very end are doubled so they
     ''' don't escape the closing quote. Example: say "hi" becomes "say \"hi\"", and C:\my dir\
     ''' becomes "C:\my dir\\".
     ''' </summary>
     Private Shared Function QuoteArgument(ByVal value As String) As String
-        If String.IsNullOrEmpty(value) OrElse value.IndexOfAny(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, """"c}) < 0 Then
+        If String.IsNullOrEmpty(value) Then
+            Return New String(ControlChars.Quote, 2)
+        End If
+        If value.IndexOfAny(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, """"c}) < 0 Then
             Return value
         End If
         Dim sb As New System.Text.StringBuilder("""")
