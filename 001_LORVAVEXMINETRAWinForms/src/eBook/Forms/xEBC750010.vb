@@ -126,7 +126,12 @@ Namespace eBook.Forms
                                     ' 12 the value saved is -12.
                                     .Id = .Id * -1
                                 End With
-                                ProcessBL.Save(ProcessInfo)
+                                Try
+                                    ProcessBL.Save(ProcessInfo)
+                                Catch
+                                    ProcessInfo.Id *= -1
+                                    Throw
+                                End Try
                                 ' The list is reloaded after saving so the deleted process leaves
                                 ' the grid.
                                 LoadDatasource()
