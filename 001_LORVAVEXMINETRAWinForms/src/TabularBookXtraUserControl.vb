@@ -81,10 +81,14 @@ Public Class TabularBookXtraUserControl
                 ' This cast requires the grid to be bound to a DataTable, as GetBookDataset does
                 ' with HeaderTable.
                 iTable = BookGridControl.DataSource
-                iTable.Rows.Add(iTable.NewRow)
-                ' Focusing the new last row is what later lets Cancel delete it and Accept bind
-                ' the header to it.
-                BookGridView.MoveLast()
+                Dim AddedRow As DataRow = iTable.NewRow
+                iTable.Rows.Add(AddedRow)
+                ' Focusing the new row is what later lets Cancel delete it and Accept bind the
+                ' header to it. The row is found by reference because a sorted grid does not
+                ' show it last.
+                For RowHandle As Integer = 0 To BookGridView.DataRowCount - 1
+                    If BookGridView.GetDataRow(RowHandle) Is AddedRow Then BookGridView.FocusedRowHandle = RowHandle
+                Next
                 bNewRow = True
                 Call Me.EnableHeaderView()
                 BookHeaderXtraUserControl1.objDocumentUI.InitializeEnvironmentVariables()
