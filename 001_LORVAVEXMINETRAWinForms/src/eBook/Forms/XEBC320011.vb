@@ -494,7 +494,7 @@ Public Class xEBC320011
 
     Private Sub BorraRenglon_(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            If (DataSourceRowHandle < ConfigurationGridView.DataSource.Table.Rows.Count) Then
+            If (DataSourceRowHandle < ConfigurationGridView.DataSource.Count) Then
                 Try
                     Dim row As DataRow = ConfigurationGridView.DataSource.Item(DataSourceRowHandle).Row
                     If MessageBox.Show("¿Confirma que desea eliminar este renglón?", "Aviso", MessageBoxButtons.YesNo, _
@@ -503,6 +503,8 @@ Public Class xEBC320011
                     End If
 
                 Catch ex As Exception
+                    MessageBox.Show("Error en la función BorraRenglon_(" & ex.TargetSite.Name.Trim & "): " & ex.Message, _
+                        "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             End If
         Catch ex As Exception
@@ -539,6 +541,8 @@ Public Class xEBC320011
                     ' the DefaultView sorted by RENGLON.
                     ConfigurationGridView.DataSource.Table.Rows.InsertAt(row, DataSourceRowHandle)
                 Catch ex As Exception
+                    MessageBox.Show("Error en la función InsertaNuevo_(" & ex.TargetSite.Name.Trim & "): " & ex.Message, _
+                        "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             End If
         Catch ex As Exception
