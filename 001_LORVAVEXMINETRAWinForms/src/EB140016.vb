@@ -847,14 +847,14 @@ Public Class EB140016
     ''' Doubles every single quote so the value stays inside one SQL string literal. For example,
     ''' "it's" becomes "it''s".
     ''' </summary>
-    Private Function EscapeSqlText(ByVal value As String) As String
+    Friend Shared Function EscapeSqlText(ByVal value As String) As String
         Return Replace(value, "'", "''")
     End Function
     ''' <summary>
     ''' Text that IsNumeric accepts is returned unquoted; anything else is quoted and escaped. For
     ''' example, "12.5" gives 12.5 and "12a" gives '12a'.
     ''' </summary>
-    Private Function SqlNumber(ByVal value As String) As String
+    Friend Shared Function SqlNumber(ByVal value As String) As String
         If IsNumeric(value) Then
             Return CDbl(value).ToString("R", System.Globalization.CultureInfo.InvariantCulture)
         End If

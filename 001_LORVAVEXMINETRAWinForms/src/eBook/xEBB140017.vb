@@ -366,12 +366,12 @@ Public Class xEBB140017
                                     End Select
                                 Case "NUMERO"
                                     Select Case cboCompare1.SelectedIndex
-                                        Case 0 : sbFilter.Append(String.Format(" = {0}", SqlNumber(txtField1.Text.Trim())))
-                                        Case 1 : sbFilter.Append(String.Format(" <> {0}", SqlNumber(txtField1.Text.Trim())))
-                                        Case 2 : sbFilter.Append(String.Format(" < {0}", SqlNumber(txtField1.Text.Trim())))
-                                        Case 3 : sbFilter.Append(String.Format(" > {0}", SqlNumber(txtField1.Text.Trim())))
-                                        Case 4 : sbFilter.Append(String.Format(" <= {0}", SqlNumber(txtField1.Text.Trim())))
-                                        Case 5 : sbFilter.Append(String.Format(" >= {0}", SqlNumber(txtField1.Text.Trim())))
+                                        Case 0 : sbFilter.Append(String.Format(" = {0}", EB140016.SqlNumber(txtField1.Text.Trim())))
+                                        Case 1 : sbFilter.Append(String.Format(" <> {0}", EB140016.SqlNumber(txtField1.Text.Trim())))
+                                        Case 2 : sbFilter.Append(String.Format(" < {0}", EB140016.SqlNumber(txtField1.Text.Trim())))
+                                        Case 3 : sbFilter.Append(String.Format(" > {0}", EB140016.SqlNumber(txtField1.Text.Trim())))
+                                        Case 4 : sbFilter.Append(String.Format(" <= {0}", EB140016.SqlNumber(txtField1.Text.Trim())))
+                                        Case 5 : sbFilter.Append(String.Format(" >= {0}", EB140016.SqlNumber(txtField1.Text.Trim())))
                                     End Select
                                 Case "SINO"
                                     Select Case cboCompare1.SelectedIndex
@@ -419,12 +419,12 @@ Public Class xEBB140017
                                         End Select
                                     Case "NUMERO"
                                         Select Case cboCompare2.SelectedIndex
-                                            Case 0 : sbFilter.Append(String.Format(" = {0}", SqlNumber(txtField2.Text.Trim())))
-                                            Case 1 : sbFilter.Append(String.Format(" <> {0}", SqlNumber(txtField2.Text.Trim())))
-                                            Case 2 : sbFilter.Append(String.Format(" < {0}", SqlNumber(txtField2.Text.Trim())))
-                                            Case 3 : sbFilter.Append(String.Format(" > {0}", SqlNumber(txtField2.Text.Trim())))
-                                            Case 4 : sbFilter.Append(String.Format(" <= {0}", SqlNumber(txtField2.Text.Trim())))
-                                            Case 5 : sbFilter.Append(String.Format(" >= {0}", SqlNumber(txtField2.Text.Trim())))
+                                            Case 0 : sbFilter.Append(String.Format(" = {0}", EB140016.SqlNumber(txtField2.Text.Trim())))
+                                            Case 1 : sbFilter.Append(String.Format(" <> {0}", EB140016.SqlNumber(txtField2.Text.Trim())))
+                                            Case 2 : sbFilter.Append(String.Format(" < {0}", EB140016.SqlNumber(txtField2.Text.Trim())))
+                                            Case 3 : sbFilter.Append(String.Format(" > {0}", EB140016.SqlNumber(txtField2.Text.Trim())))
+                                            Case 4 : sbFilter.Append(String.Format(" <= {0}", EB140016.SqlNumber(txtField2.Text.Trim())))
+                                            Case 5 : sbFilter.Append(String.Format(" >= {0}", EB140016.SqlNumber(txtField2.Text.Trim())))
                                         End Select
                                     Case "SINO"
                                         Select Case cboCompare2.SelectedIndex
@@ -473,12 +473,12 @@ Public Class xEBB140017
                                         End Select
                                     Case "NUMERO"
                                         Select Case cboCompare3.SelectedIndex
-                                            Case 0 : sbFilter.Append(String.Format(" = {0}", SqlNumber(txtField3.Text.Trim())))
-                                            Case 1 : sbFilter.Append(String.Format(" <> {0}", SqlNumber(txtField3.Text.Trim())))
-                                            Case 2 : sbFilter.Append(String.Format(" < {0}", SqlNumber(txtField3.Text.Trim())))
-                                            Case 3 : sbFilter.Append(String.Format(" > {0}", SqlNumber(txtField3.Text.Trim())))
-                                            Case 4 : sbFilter.Append(String.Format(" <= {0}", SqlNumber(txtField3.Text.Trim())))
-                                            Case 5 : sbFilter.Append(String.Format(" >= {0}", SqlNumber(txtField3.Text.Trim())))
+                                            Case 0 : sbFilter.Append(String.Format(" = {0}", EB140016.SqlNumber(txtField3.Text.Trim())))
+                                            Case 1 : sbFilter.Append(String.Format(" <> {0}", EB140016.SqlNumber(txtField3.Text.Trim())))
+                                            Case 2 : sbFilter.Append(String.Format(" < {0}", EB140016.SqlNumber(txtField3.Text.Trim())))
+                                            Case 3 : sbFilter.Append(String.Format(" > {0}", EB140016.SqlNumber(txtField3.Text.Trim())))
+                                            Case 4 : sbFilter.Append(String.Format(" <= {0}", EB140016.SqlNumber(txtField3.Text.Trim())))
+                                            Case 5 : sbFilter.Append(String.Format(" >= {0}", EB140016.SqlNumber(txtField3.Text.Trim())))
                                         End Select
                                     Case "SINO"
                                         Select Case cboCompare3.SelectedIndex
@@ -578,13 +578,6 @@ Public Class xEBB140017
 #End Region
 #Region "Eventos secundarios"
 #Region "Funciones y sub rutinas"
-    ''' <summary>
-    ''' Text that IsNumeric accepts is written in invariant form, unquoted; anything else is quoted.
-    ''' </summary>
-    Private Function SqlNumber(ByVal value As String) As String
-        If IsNumeric(value) Then Return CDbl(value).ToString("R", System.Globalization.CultureInfo.InvariantCulture)
-        Return "'" & value.Replace("'", "''") & "'"
-    End Function
     Private Function GetBookFilter() As String
         Dim strFilter As String = ""
         GetBookFilter = ""
