@@ -743,7 +743,7 @@ Public Class CTRL_IntegratorCapture
                         End If
                         ' Rows added later in the grid take the header's current key value as
                         ' their default.
-                        BookDataset.HeaderTable.Columns(rel.FieldName).DefaultValue = CtrL_BookCapture1.BookDoc.dtEnc(0)(rel.ParentFieldName)
+                        BookDataset.HeaderTable.Columns(rel.FieldName).DefaultValue = GetHeaderKeyValue(rel.ParentFieldName)
                     Next
                     .BookDataset = BookDataset
                     .BookId = Book.Id
@@ -1009,11 +1009,11 @@ Public Class CTRL_IntegratorCapture
         End Try
     End Function
     ''' <summary>
-    ''' The value is returned as text through ToString.
+    ''' The value is returned as stored, so a column default keeps the key's type.
     ''' </summary>
-    Private Function GetHeaderKeyValue(KeyFieldName As String) As String
+    Private Function GetHeaderKeyValue(KeyFieldName As String) As Object
         Try
-            Return CtrL_BookCapture1.BookDoc.dtEnc(0)(KeyFieldName).ToString
+            Return CtrL_BookCapture1.BookDoc.dtEnc(0)(KeyFieldName)
         Catch ex As Exception
             Throw New Exception(String.Format("GetHeaderKeyValue: {0}", ex.Message))
         End Try
