@@ -115,6 +115,7 @@ Partial Public Class xAsisCheckBiblio
                     Exit Sub
                 End If
                 ConnectionStringBiblioteca = ConnectionStringBiblioteca
+                ConexionValidada = False
                 ' Keeps the current project's connection string so the global connection can be
                 ' pointed back at it further down.
                 ConnectionStringActual = LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK
@@ -217,12 +218,12 @@ Partial Public Class xAsisCheckBiblio
                         dtIntegradoresOrigen = bic.GetSimpleIntegradorActualizarProyectobyBiblioteca
                         GridControl_Integradores.DataSource = dtIntegradoresOrigen
 
-                        ' Reached only when every grid has loaded. A later attempt that fails does
-                        ' not set the flag back to False.
+                        ' Reached only when every grid has loaded. Each attempt clears the flag
+                        ' first, so a later attempt that fails leaves it False.
                         ConexionValidada = True
                     Else
-                        ' A connection that cannot be verified leaves the grids and
-                        ' ConexionValidada as they were.
+                        ' A connection that cannot be verified leaves the grids as they were
+                        ' and ConexionValidada False.
                         MessageBox.Show("No fué posible realizar la conexión, favor de verificar que la BDD del Proyecto esté visible desde este equipo.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                     End If
@@ -303,6 +304,12 @@ SalirProgram:
 
     Private Sub VistasWizardPage_PageRollback(sender As Object, e As EventArgs) Handles VistasWizardPage.PageRollback
     End Sub
+    Private Sub xAsisCheckBiblio_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The wizard's pages read the library through the global connection, so it is pointed back
+        ' at the current project only when the wizard closes.
+        If ConnectionStringActual IsNot Nothing Then LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString = ConnectionStringActual
+    End Sub
+
     ''' <summary>
     ''' This commit handler receives plain EventArgs with no Cancel flag, so it can only warn when
     ''' the connection has not been validated.
