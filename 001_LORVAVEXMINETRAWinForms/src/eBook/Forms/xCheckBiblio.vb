@@ -170,6 +170,15 @@ Public Class xCheckBiblio
 
                 ' Answering No shows a message and copies nothing.
                 If (MessageBox.Show("¿Desea bajar la configuración del Proyecto Biblioteca al Proyecto Actual?.", "Información", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes) Then
+                    ' Lists every document field in the current project that holds a help
+                    ' reference greater than 0, across three tables. Each row carries its own
+                    ' table, field and id column names, so one UPDATE template serves all three.
+                    Dim sql As String = "SELECT  ID_CVE02 as ID, C_CLAVE AS IDHELP, 'dbDOC_CVE02' as NombreTabla, 'C_CLAVE' as NombreCampo, 'ID_CVE02' as NombreIdCampo FROM dbDOC_CVE02 WHERE C_CLAVE>0  UNION ALL "
+                    sql &= "SELECT ID_DATO01 as ID, C_DATO AS IDHELP, 'dbDOC_GRL01' as NombreTabla, 'C_DATO' as NombreCampo, 'ID_DATO01' as NombreIdCampo FROM dbDOC_GRL01 WHERE C_DATO>0  UNION ALL "
+                    sql &= "SELECT ID_NUM as ID, C_NUM AS IDHELP, 'dbDOC_NUM03' as NombreTabla, 'C_NUM' as NombreCampo, 'ID_NUM' as NombreIdCampo         FROM dbDOC_NUM03 WHERE C_NUM>0"
+                    ' Help references held before the copy already point at the current project's helps.
+                    Dim tablePrevia As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(sql, ConnectionStringActual)
+
                     Dim oBook = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book
                     oBook.ConnectionString = ConnectionStringBiblioteca
                     Dim tableHelp = oBook.GetSimpleHelpTable()
@@ -435,23 +444,17 @@ Public Class xCheckBiblio
                     Dim sqlHELP3 As String = "SELECT tab_id as id, descrip as description FROM dbTAB_EST WHERE CLAVE like 'AF4%' AND ESTATUS = 'A'"
                     Dim tableHelp4 As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(sqlHELP3, ConnectionStringActual)
 
-                    ' Lists every document field in the current project that holds a help
-                    ' reference greater than 0, across three tables. Each row carries its own
-                    ' table, field and id column names, so one UPDATE template serves all three.
-                    Dim sql As String = "SELECT  ID_CVE02 as ID, C_CLAVE AS IDHELP, 'dbDOC_CVE02' as NombreTabla, 'C_CLAVE' as NombreCampo, 'ID_CVE02' as NombreIdCampo FROM dbDOC_CVE02 WHERE C_CLAVE>0  UNION ALL "
-                    sql &= "SELECT ID_DATO01 as ID, C_DATO AS IDHELP, 'dbDOC_GRL01' as NombreTabla, 'C_DATO' as NombreCampo, 'ID_DATO01' as NombreIdCampo FROM dbDOC_GRL01 WHERE C_DATO>0  UNION ALL "
-                    sql &= "SELECT ID_NUM as ID, C_NUM AS IDHELP, 'dbDOC_NUM03' as NombreTabla, 'C_NUM' as NombreCampo, 'ID_NUM' as NombreIdCampo         FROM dbDOC_NUM03 WHERE C_NUM>0"
-
                     Dim table As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(sql, ConnectionStringActual)
 
                     ' Each value is read as a library help id and translated through its
                     ' description. For example, library help 15 "Clientes" found as help 42 in the
-                    ' current project rewrites the field from 15 to 42. Every row with a value is
-                    ' rewritten, not only rows saved in this run.
+                    ' current project rewrites the field from 15 to 42. Rows whose value is the
+                    ' same as before the copy are left as they are.
                     For Each regHELP3 As DataRow In table.Rows
                         Dim IdPadre As Integer = CInt(regHELP3("ID"))
                         Me.SetProgramMessage("Obteniendo Campo para Ayuda..." & CStr(IdPadre))
                         Dim IdHelp As Integer = CInt(regHELP3("IDHELP"))
+                        If tablePrevia.Select("NombreTabla='" & regHELP3("NombreTabla").ToString() & "' AND ID=" & IdPadre & " AND IDHELP=" & IdHelp).Length > 0 Then Continue For
                         Dim TablaNombreHELP As DataRow() = tableHelp3.Select("Id=" & IdHelp)
                         Dim HELPNombre As String = ""
 
@@ -563,16 +566,18 @@ Public Class xCheckBiblio
                         If ArrayCad1.Count > 0 Then
                             Dim count2 As Integer = 0
                             Dim count3 As Integer = ArrayCad1.Count - 1
+                            Dim patron As String = ""
                             count2 = 0
                             Do While count2 <= count3
-                                ' Each replacement runs on the upper-cased statement, so any
+                                ' The replacement runs on the upper-cased statement, so any
                                 ' rewritten statement is saved entirely in upper case, string
                                 ' literals included. For example, with library table dbENC12
                                 ' mapped to current DBENC30, "select * from dbENC12 a" becomes
                                 ' "SELECT * FROM DBENC30 A".
-                                SQLToBook1 = SQLToBook1.ToUpper.Replace(ArrayCad1(count2).ToString(), ArrayCad2(count2).ToString())
+                                patron &= If(count2 > 0, "|", "") & System.Text.RegularExpressions.Regex.Escape(ArrayCad1(count2).ToString())
                                 count2 = count2 + 1
                             Loop
+                            SQLToBook1 = System.Text.RegularExpressions.Regex.Replace(SQLToBook1.ToUpper, "\b(" & patron & ")\b", Function(m As System.Text.RegularExpressions.Match) ArrayCad2(ArrayCad1.IndexOf(m.Value)).ToString())
                         End If
 
                         PROCNASA.GLOBAL.CONFIG.SystemConnectionString = ConnectionStringActual
