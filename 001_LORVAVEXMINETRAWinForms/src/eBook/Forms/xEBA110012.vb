@@ -293,8 +293,8 @@ Public Class xEBA110012
                     End If
 
                     ' FilterId is assigned only for a positive numeric id. Otherwise the record
-                    ' keeps whatever FilterId it already had.
-                    If FilterTextEdit.Tag IsNot Nothing AndAlso IsNumeric(FilterTextEdit.Tag) AndAlso FilterTextEdit.Tag > 0 Then .FilterId = FilterTextEdit.Tag
+                    ' gets 0, meaning no filter.
+                    If FilterTextEdit.Tag IsNot Nothing AndAlso IsNumeric(FilterTextEdit.Tag) AndAlso FilterTextEdit.Tag > 0 Then .FilterId = FilterTextEdit.Tag Else .FilterId = 0
                 End With
                 Try
                     Dim oHelp As New CLS_HELP
