@@ -123,6 +123,7 @@ Partial Public Class xEBC100013
 
                     If Letra Is Nothing OrElse Letra.Trim = String.Empty Then
                         MessageBox.Show("No podrá guardar este campo debido a que ya superó el numero máximo de campos numéricos.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        tablaGrid.Columns.Remove(idGrid.ToString())
                         Return
                     End If
 
