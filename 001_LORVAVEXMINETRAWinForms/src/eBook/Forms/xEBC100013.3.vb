@@ -256,6 +256,7 @@ Partial Public Class xEBC100013
         oFrmProp.ShowDialog()
         ' Changes are applied once the dialog closes, whichever way it was closed.
         sender.CambiaPropiedades()
+        oFrmProp.Dispose()
 
     End Sub
 
@@ -392,6 +393,7 @@ Partial Public Class xEBC100013
                         End If
                     Next
                 End If
+                oFormulaSumarizer.Dispose()
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
