@@ -330,6 +330,7 @@ Partial Public Class xEBC100013
             Try
                 Dim xFrm As New xEBC120013
                 xFrm.ShowDialog()
+                xFrm.Dispose()
 
             Catch ex As Exception
                 MessageBox.Show(String.Format("BooksBarButtonItem_ItemClick: {0}", ex.Message))
@@ -446,7 +447,7 @@ Partial Public Class xEBC100013
                     For Each tbpage As TabPage In Me.tbcEncabezado.TabPages
                         For Each ctrl As Control In tbpage.Controls
                             If GetType(CTRL_ComplementaryDataGridView).Equals(ctrl.GetType) Then
-                                If Not _ActualTemplate.ComplementaryControls Is Nothing Then
+                                If _ActualTemplate.ComplementaryControls Is Nothing Then
                                     _ActualTemplate.ComplementaryControls = New List(Of CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ComplementaryTemplateControlInfo)
                                 End If
                                 _ActualTemplate.ComplementaryControls.Add(CType(ctrl, CTRL_ComplementaryDataGridView).ControlConfig)
@@ -563,6 +564,7 @@ Partial Public Class xEBC100013
 
             Catch ex As Exception
                 If MessageBox.Show("Error 08: " & ex.Message & " ¿Desea continuar? ", "Error", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.No Then
+                    Throw New OperationCanceledException(ex.Message, ex)
                 End If
             End Try
 
@@ -640,9 +642,12 @@ Partial Public Class xEBC100013
                 End With
             Next
 
+        Catch ex As OperationCanceledException
+            Throw
         Catch ex As Exception
             ' Nothing here rolls back controls saved before the failure.
             If MessageBox.Show(String.Format("Error 07: {0} ¿Desea continuar?", ex.Message), "Error", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.No Then
+                Throw
             End If
         End Try
 
