@@ -158,14 +158,14 @@ Partial Public Class xEBC100013
                     sql = "alter table [" & tableName.Trim.Replace("]", "]]") & "] add [" & Replace(CStr(Ctrl.Nombre), "]", "]]") & "] nvarchar(50);"
                 Case "NUMERO"
                     sql = "alter table [" & tableName.Trim.Replace("]", "]]") & "] add [" & Replace(CStr(Ctrl.Nombre), "]", "]]") & "] float;"
-                    ' The default value is written straight into the UPDATE text, and this
-                    ' IsNumeric check is the only thing it must pass.
+                    ' The default value must pass this IsNumeric check and is written into the
+                    ' UPDATE text as an invariant-culture number.
                     If Ctrl.DefValue.Trim <> String.Empty AndAlso IsNumeric(Ctrl.DefValue.Trim) Then
                         If MessageBox.Show("¿Desea inicializar el campo " & Ctrl.Descripcion.Trim & " con el valor (" & Ctrl.DefValue.Trim & ") para todos los registros existentes?",
                         "Pregunta",
                         MessageBoxButtons.YesNo,
                         MessageBoxIcon.Question) = DialogResult.Yes Then
-                            initValue = "[" & Replace(CStr(Ctrl.Nombre.Trim), "]", "]]") & "] = " & Ctrl.DefValue.Trim
+                            initValue = "[" & Replace(CStr(Ctrl.Nombre.Trim), "]", "]]") & "] = " & CDbl(Ctrl.DefValue.Trim).ToString("R", System.Globalization.CultureInfo.InvariantCulture)
                         End If
                     End If
             End Select
