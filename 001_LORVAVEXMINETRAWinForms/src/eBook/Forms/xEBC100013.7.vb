@@ -43,11 +43,11 @@ Namespace eBook.Forms
                             ' lookups by ID further down read the replaced values.
                             If row(col).Equals(DBNull.Value) Then
                                 'DBNull
-                                Dim t As System.Type = row(col).GetType()
+                                Dim t As System.Type = col.DataType
 
                                 If t.Equals(Type.GetType("System.String")) Then
                                     row(col) = ""
-                                Else
+                                ElseIf Not t.Equals(GetType(Date)) Then
                                     row(col) = 0
                                 End If
                             End If
@@ -161,10 +161,10 @@ Namespace eBook.Forms
                     For Each row In dsConfDoc.Tables("Claves").Rows
                         For Each col In dsConfDoc.Tables("Claves").Columns
                             If row(col).Equals(DBNull.Value) Then
-                                Dim t As System.Type = row(col).GetType()
+                                Dim t As System.Type = col.DataType
                                 If t.Equals(Type.GetType("System.String")) Then
                                     row(col) = ""
-                                Else
+                                ElseIf Not t.Equals(GetType(Date)) Then
                                     row(col) = 0
                                 End If
                             End If
@@ -247,10 +247,10 @@ Namespace eBook.Forms
                     For Each row In dsConfDoc.Tables("Numeros").Rows
                         For Each col In dsConfDoc.Tables("Numeros").Columns
                             If row(col).Equals(DBNull.Value) Then
-                                Dim t As System.Type = row(col).GetType()
+                                Dim t As System.Type = col.DataType
                                 If t.Equals(Type.GetType("System.String")) Then
                                     row(col) = ""
-                                Else
+                                ElseIf Not t.Equals(GetType(Date)) Then
                                     row(col) = 0
                                 End If
                             End If
