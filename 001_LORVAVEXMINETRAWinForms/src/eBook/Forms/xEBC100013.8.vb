@@ -403,7 +403,8 @@ Partial Public Class xEBC100013
 
                 ' The dialog gets the live TabControl, so it can change the tabs directly. The
                 ' page list is only taken back when the result is OK.
-                With New xEBC460011
+                Using dlgPaginas As New xEBC460011
+                With dlgPaginas
                     .TabControl = Me.tbcEncabezado
 
                     .PageCollection = _arrPages
@@ -415,6 +416,7 @@ Partial Public Class xEBC100013
                     End If
 
                 End With
+                End Using
 
                 For Each Pagina As TabPage In Me.tbcEncabezado.TabPages
 
