@@ -450,7 +450,7 @@ Namespace eBook.Forms
                 pic6 = False
 
                 ToolBarCampos.DoDragDrop(data:=CType(Me.tbbFile, ToolBarButton), allowedEffects:=DragDropEffects.Copy)
-                tbbnumero.PartialPush = Not (tbbnumero.PartialPush)
+                tbbFile.PartialPush = Not (tbbFile.PartialPush)
             ElseIf p.X > 238 And p.X <= 293 Then
 
                 pic1 = False
