@@ -93,6 +93,7 @@ Public Class xEBC100014
 
     Private Sub FieldsNavBarControl_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FieldsNavBarControl.MouseDown
         Dim HitInfo As NavBarHitInfo = CType(sender, NavBarControl).CalcHitInfo(New Point(e.X, e.Y))
+        DragLink = Nothing
         If Not HitInfo.Link Is Nothing Then
             DragLink = HitInfo.Link
             StartPoint = New Point(e.X, e.Y)
@@ -147,19 +148,24 @@ Public Class xEBC100014
     End Sub
 
     ''' <summary>
-    ''' This makes one pass over the header fields and bumps the counter each time a field is
-    ''' already named "Descripcion_&lt;counter&gt;".
+    ''' This passes over the header fields, bumping the counter each time a field is already
+    ''' named "Descripcion_&lt;counter&gt;", until a whole pass finds no such field.
     ''' </summary>
     Private Function ValidateMaxControlId() As Integer
+        Dim Found As Boolean = True
+        Do While Found
+        Found = False
         For Each ItemTabPage As DevExpress.XtraTab.XtraTabPage In HeaderXtraTabControl.TabPages
             ' Every control on a header tab page is cast to BuildHeaderFieldXtraUserControl, so
             ' any other control placed there throws.
             For Each ControlUser As CLS_CoreUserControl In ItemTabPage.Controls
                 If String.Compare(CType(ControlUser, BuildHeaderFieldXtraUserControl).FieldName, String.Format("{0}_{1}", DESCRIPTIONCONTROLNAME, MaxControlId), True) = 0 Then
                     MaxControlId += 1
+                    Found = True
                 End If
             Next
         Next
+        Loop
         Return MaxControlId
     End Function
 
