@@ -91,7 +91,7 @@ Public Class xEBC120013
                         ' The first column of the first match is taken as the template id.
                         ' GetTemplate stays 0 when no template applies, and the dialog then opens
                         ' without a preset.
-                        GetTemplate = rows(0).Item(0)
+                        If rows.Length > 0 Then GetTemplate = rows(0).Item(0)
                     End If
                 End If
 
@@ -158,6 +158,7 @@ Public Class xEBC120013
                                 If xValue = DialogResult.OK Then
                                     Dim bll As New BusinessLayer.CLS_Book
                                     BookListGridControl.DataSource = bll.GetBookSimpleReport
+                                    BookCollectionGridView.ExpandAllGroups()
                                 End If
 
                             End With
@@ -194,6 +195,7 @@ Public Class xEBC120013
                             bll.DeleteLogic(BookCollectionGridView.GetRowCellValue(BookCollectionGridView.FocusedRowHandle, "cve_bloq"))
                             'Actualizar data source
                             BookListGridControl.DataSource = New BusinessLayer.CLS_Book().GetBookSimpleReport
+                            BookCollectionGridView.ExpandAllGroups()
                             MessageBox.Show("Book eliminado correctamente", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Catch ex As Exception
                             MessageBox.Show(ex.Message)
