@@ -96,7 +96,7 @@ Public Class xEBC220012
                             Next
                         End If
                     Else
-                        If GetType(System.Windows.Forms.Panel).Equals(Me.Panel.GetType) Then
+                        If Me.Panel IsNot Nothing AndAlso GetType(System.Windows.Forms.Panel).Equals(Me.Panel.GetType) Then
                             For Each Ctrl As Control In Me.Panel.Controls
                                 If Ctrl.Tag IsNot Nothing Then
                                     Dim type As Type = Ctrl.Tag.GetType()
@@ -116,7 +116,7 @@ Public Class xEBC220012
                                 End If
                             Next
 
-                        ElseIf GetType(TabControl).Equals(Me.Panel.GetType) Then
+                        ElseIf Me.Panel IsNot Nothing AndAlso GetType(TabControl).Equals(Me.Panel.GetType) Then
                             For Each TabPage As TabPage In CType(Me.Panel, TabControl).TabPages
                                 For Each Ctrl As Control In TabPage.Controls
                                     If Ctrl.Tag IsNot Nothing Then
