@@ -63,14 +63,13 @@ Namespace eBook.Forms
                             Next
                         End If
                         For Each DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle In dgDetalle_.TableStyles
-                            ' Each column style must be a DataGridTextBoxColumn, or the cast in
-                            ' this loop throws and the catch below reports it, leaving only the
-                            ' fields listed so far.
-                            For Each dgye As System.Windows.Forms.DataGridTextBoxColumn In DataGridTableStyle1.GridColumnStyles
+                            ' Column styles of any type are read; only CLS_TextBoxColumn styles
+                            ' are listed.
+                            For Each dgye As System.Windows.Forms.DataGridColumnStyle In DataGridTableStyle1.GridColumnStyles
                                 If GetType(LORVAVEX.MINETRA.WinForms.eBook.CLS_TextBoxColumn).Equals(dgye.GetType) Then
                                     If String.Compare(CType(dgye, LORVAVEX.MINETRA.WinForms.eBook.CLS_TextBoxColumn).Oculto, "Si", True) = 0 Then
                                         Dim lvi As New LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem(True)
-                                        lvi.setPropertiesAsThisColumn(dgye)
+                                        lvi.setPropertiesAsThisColumn(CType(dgye, LORVAVEX.MINETRA.WinForms.eBook.CLS_TextBoxColumn))
                                         lvi.addItem(Me.lsvCampos)
                                     End If
                                 End If
@@ -129,11 +128,12 @@ Namespace eBook.Forms
                         End If
                     Else
                         For Each style As System.Windows.Forms.DataGridTableStyle In Me.dgDetalle_.TableStyles
-                            ' Here every column style must be a CLS_TextBoxColumn; any other type
-                            ' makes the loop throw, and the catch below reports it before the item
-                            ' is removed.
-                            For Each ColHeader As LORVAVEX.MINETRA.WinForms.eBook.CLS_TextBoxColumn In style.GridColumnStyles
-                                If ColHeader.Descripcion.Trim = CType(Me.lsvCampos.FocusedItem, LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem).Descripcion.Trim AndAlso _
+                            ' Only CLS_TextBoxColumn styles are compared; other column styles
+                            ' are skipped.
+                            For Each colStyle As System.Windows.Forms.DataGridColumnStyle In style.GridColumnStyles
+                                Dim ColHeader As LORVAVEX.MINETRA.WinForms.eBook.CLS_TextBoxColumn = TryCast(colStyle, LORVAVEX.MINETRA.WinForms.eBook.CLS_TextBoxColumn)
+                                If ColHeader IsNot Nothing AndAlso _
+                                    ColHeader.Descripcion.Trim = CType(Me.lsvCampos.FocusedItem, LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem).Descripcion.Trim AndAlso _
                                     ColHeader.Nombre.Trim = CType(Me.lsvCampos.FocusedItem, LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem).Nombre.Trim AndAlso _
                                     ColHeader.TipoCampo.Trim = CType(Me.lsvCampos.FocusedItem, LORVAVEX.MINETRA.WinForms.eBOOK.CLS_ListViewItem).TipoCampo.Trim Then
                                     ColHeader.MuestraColumna()
