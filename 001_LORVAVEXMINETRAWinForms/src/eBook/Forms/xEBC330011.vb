@@ -154,8 +154,9 @@ Public Class xEBC330011
 
     Private Sub txtBuscar_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBuscar.TextChanged
         ' The pattern has % on both sides, so the text matches anywhere in the label, including
-        ' indented child rows. dtSource must already exist.
-        dtSource.DefaultView.RowFilter = "COLUMNA LIKE '%" & sender.Text.Trim & "%'"
+        ' indented child rows. Does nothing until dtSource exists.
+        If dtSource Is Nothing Then Exit Sub
+        dtSource.DefaultView.RowFilter = "COLUMNA LIKE '%" & sender.Text.Trim.Replace("'", "''") & "%'"
     End Sub
 
     Private Sub dtgNiveles_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtgNiveles.CurrentCellChanged
@@ -656,7 +657,7 @@ Public Class xEBC330011
                     If sDescColumna <> "" Then
                         ' The display text is the code, two spaces, then the description. Without
                         ' a description column it is the code alone.
-                        DisplayMember &= "RTRIM(CONVERT(nvarchar(100), ISNULL(" & sColumna & ",''))) COLLATE DATABASE_DEFAULT + '  ' + RTRIM(CONVERT(nvarchar(100) COLLATE DATABASE_DEFAULT, " & sDescColumna & ")) AS DISPLAYMEMBER, "
+                        DisplayMember &= "RTRIM(CONVERT(nvarchar(100), ISNULL(" & sColumna & ",''))) COLLATE DATABASE_DEFAULT + '  ' + RTRIM(CONVERT(nvarchar(100), ISNULL(" & sDescColumna & ",''))) COLLATE DATABASE_DEFAULT AS DISPLAYMEMBER, "
                         strColunas &= ", RTRIM(CONVERT(nvarchar(100), ISNULL(" & sDescColumna & ",'')))"
                     Else
                         DisplayMember &= "RTRIM(CONVERT(nvarchar(100), ISNULL(" & sColumna & ",''))) COLLATE DATABASE_DEFAULT AS DISPLAYMEMBER, "
@@ -891,6 +892,7 @@ Public Class xEBC330011
             Me.tvNiveles.SelectedNode.ExpandAll()
 
             Me.tvNiveles.SelectedNode.Expand()
+            If dtSource Is Nothing Then Me.tvNiveles.Nodes.Clear()
             Call getNodosPadre()
         Catch ex As Exception
             MessageBox.Show("BarButtonItem3_ItemClick:" & ex.Message)
