@@ -148,6 +148,11 @@ Public Class xEBC400012
                     End If
                 Next
 
+                'Convertimos los órdenes de las fórmulas modificadas antes de escribir ningún campo
+                For Each row As DataRow In dtFormulas.Select("", "", DataViewRowState.ModifiedCurrent)
+                    Dim orderValue As Integer = CInt(row("order"))
+                Next
+
                 SetProgramMessage("Sobreescribimos las letras...")
                 'Buscamos las letras modificadas
                 Dim oField As CLS_Template_Fields
