@@ -202,8 +202,11 @@ Public Class xEBC440013
                                 If .Save >= 0 Then
                                     Call GetObjects()
                                     MessageBox.Show("Registro borrado correctamente.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                                Else
+                                    .FilterId *= -1
                                 End If
                             Catch ex As Exception
+                                .FilterId *= -1
                                 MessageBox.Show(ex.Message)
                             End Try
                         End With
