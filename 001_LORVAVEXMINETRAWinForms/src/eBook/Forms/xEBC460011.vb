@@ -61,12 +61,17 @@ Public Class xEBC460011
                 If (TabPagesGridView.GetFocusedRow IsNot Nothing) Then
                     Dim dr As DataRow
                     Dim oTabPage As TabPage
-                    ' This uses one index for the view row, the tab page and the PageCollection
-                    ' item. It assumes all three hold the same page at that position.
+                    ' This uses one index for the view row and the tab page. The PageCollection
+                    ' item is the visible page whose Order equals that index.
                     dr = dvObjects.Item(TabPagesGridView.GetFocusedDataSourceRowIndex()).Row
                     oTabPage = TabControl.TabPages.Item(TabPagesGridView.GetFocusedDataSourceRowIndex())
-                    PageCollection.Item(TabPagesGridView.GetFocusedDataSourceRowIndex()).Name = dr("pagename").ToString().Trim()
-                    PageCollection.Item(TabPagesGridView.GetFocusedDataSourceRowIndex()).Description = dr("pagedescription").ToString().Trim()
+                    For Each oPage As CLS_TemplateHeaderPageInfo In PageCollection
+                        If oPage IsNot Nothing AndAlso oPage.Id >= 0 AndAlso oPage.Order = TabPagesGridView.GetFocusedDataSourceRowIndex() Then
+                            oPage.Name = dr("pagename").ToString().Trim()
+                            oPage.Description = dr("pagedescription").ToString().Trim()
+                            Exit For
+                        End If
+                    Next
                     oTabPage.Text = dr("pagename").ToString().Trim()
                 End If
             Catch ex As Exception
