@@ -801,8 +801,8 @@ Partial Public Class xEBC560013
                                 ' The base title ends in a space, so a second-column value of 4021
                                 ' gives "Historial de Seguimientos a 4021". An empty value leaves
                                 ' the base title.
-                                If Not String.IsNullOrEmpty(Me.SubSetGridView.GetFocusedDataRow()(1).ToString) Then
-                                    .GridTitle += String.Format("a {0}", Me.SubSetGridView.GetFocusedDataRow()(1).ToString)
+                                If Not String.IsNullOrEmpty(DirectCast(Me.TempGridCheckMarksSelection.GetSelectedRow(0), System.Data.DataRowView).Item(1).ToString) Then
+                                    .GridTitle += String.Format("a {0}", DirectCast(Me.TempGridCheckMarksSelection.GetSelectedRow(0), System.Data.DataRowView).Item(1).ToString)
                                 End If
 
                                 .ShowDialog()
