@@ -146,7 +146,7 @@ Namespace eBOOK.Forms
 
                 Dim currentButton As BarButtonItem = DirectCast(e.Item, BarButtonItem)
                 ' The button's Tag must hold a CLS_ButtonInfo. Any exception in this method ends
-                ' it without a message, and only the Finally cleanup runs.
+                ' it with a message, and the Finally cleanup runs.
                 Dim CurrentButtonInfo As CLS_ButtonInfo = DirectCast(currentButton.Tag, CLS_ButtonInfo)
 
                 '----------------------------------------------------------------------------------------
@@ -254,12 +254,11 @@ Namespace eBOOK.Forms
                                                     Dim Varibles As String = String.Empty
 
                                                     If Not ReportParameters Is Nothing AndAlso ReportParameters.Count > 0 Then
-                                                        ' The environment-variable code comes from
-                                                        ' ReportParameters at index i. That index is the
-                                                        ' position of this space-separated token in the
-                                                        ' button's parameter string, not the position of
-                                                        ' each pair, so one code covers the whole token.
-                                                        Select Case ReportParameters(i).EnvironmentVariable
+                                                        ' The environment-variable code comes from the
+                                                        ' first report variable, which matches the first
+                                                        ' pair of the token, so one code covers the whole
+                                                        ' token.
+                                                        Select Case ReportParameters(0).EnvironmentVariable
                                                             Case 2
                                                                 Varibles = gUsuario.Password
                                                             Case 3
@@ -345,7 +344,7 @@ Namespace eBOOK.Forms
                     'Actualizando la consulta del grid (si hay preguntas, estas se deben de poner en la consulta del grid)
                     If SubsetWinForms.HasFilterQuestions = False Then
                         SetProgramMessage("Cargando los datos del subconjunto...")
-                        If m_Subset.Processes Is Nothing = False And m_Subset.Processes.Count > 0 Then
+                        If m_Subset.Processes Is Nothing = False AndAlso m_Subset.Processes.Count > 0 Then
                             For Each xProcess As CLS_SubsetProcessInfo In m_Subset.Processes
                                 If xProcess.ProcessName = CurrentButtonInfo.Prompt And xProcess.UpdateAfterExecution = True Then
                                     SubsetWinForms.LoadDataSource()
@@ -359,10 +358,11 @@ Namespace eBOOK.Forms
                 End If
 
             Catch ex As Exception
+                MessageBox.Show(String.Format("ProcessesButtonItem_ItemClick: {0}", ex.Message))
             Finally
                 SetProgramMessage("")
                 ' Check marks are cleared after every run in multi-select mode, successful or not.
-                If m_Subset.MultiSelect = True Then
+                If m_Subset IsNot Nothing AndAlso m_Subset.MultiSelect = True Then
                     TempGridCheckMarksSelection.ClearSelection()
                 End If
 
