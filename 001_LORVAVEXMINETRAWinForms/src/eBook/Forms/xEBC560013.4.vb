@@ -179,6 +179,7 @@ FIN:
 
                 Dim docs() As Integer = Nothing
 
+                Me.Invoke(New System.Windows.Forms.MethodInvoker(Sub()
                 Dim docColumnView As DevExpress.XtraGrid.Columns.GridColumn = SubSetGridView.Columns.ColumnByFieldName("Id")
 
                 If docColumnView Is Nothing Then
@@ -214,10 +215,13 @@ FIN:
                     End If
 
 				End If
+				End Sub))
 
-				' gru is declared outside this loop, so a group found for an earlier document
-				' stays set when no group matches this one.
+				' gru is reset for each document, so a group found for an earlier document
+				' is not reused when no group matches this one.
 				For Each docID As Integer In docs
+
+					gru = Nothing
 
 					If Me.m_CicloFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.ByUsuario Or Me.m_CicloFirmasInfo.TipodeCiclo = CLS_CicloDeFirmasInfo.eTipoDeCiclo.ByUsuario_ByGrupo Then
 
@@ -259,7 +263,7 @@ FIN:
 							' This branch takes the first group whose first signer has the current
 							' user's initials and for which GetFirmas returned Nothing. Because
 							' And does not short-circuit, both sides are always evaluated.
-							If usrs.AsEnumerable().ElementAtOrDefault(0)("Iniciales") = FirmarIniciales And f Is Nothing Then
+							If Not usrs Is Nothing AndAlso usrs.Rows.Count > 0 AndAlso usrs.AsEnumerable().ElementAtOrDefault(0)("Iniciales") = FirmarIniciales And f Is Nothing Then
 								gru = gpsBal.GetEntityObject(CInt(row("NUM_DOC")))
 
 								Exit For
@@ -288,7 +292,7 @@ FIN:
 								If Not bizDocFirmas.GetUsuarioFirmante(gru.Id, FirmarIniciales) Is Nothing And Not bizDocFirmas.IsDocFirmado(Me.m_CicloFirmasInfo.Id, gru.Id, docID, FirmarIniciales, idfir) Then
                                     hisBal.Save(hisBal.CreateRegistroHistorialFirmasWF(Me.m_CicloFirmasInfo.Id, gru.Id, docID, FirmarIniciales, 0, idfir, gru.OrdenJerarquico, Me.m_CicloFirmasInfo.BookId, False))
                                     Dim bita As New CLS_Bitacora
-                                    bita.PushBitacora(gUsuario.ID, CLS_BitacoraInfo.eType.LecturaLogica, String.Format("Se visualizó el documento [{0}] por el usuario con iniciales [{1}]{2}.", docID, FirmarIniciales, If(gru.Id > 0, String.Format(", grupofirmanteId [{0}]", Me.m_GrupoFirmanteId), "")))
+                                    bita.PushBitacora(gUsuario.ID, CLS_BitacoraInfo.eType.LecturaLogica, String.Format("Se visualizó el documento [{0}] por el usuario con iniciales [{1}]{2}.", docID, FirmarIniciales, If(gru.Id > 0, String.Format(", grupofirmanteId [{0}]", gru.Id), "")))
 
 								End If
                             End If
@@ -419,6 +423,9 @@ FIN:
 
                 If GruposFirmantesEstado IsNot Nothing Then
 					MatriculaInfo = MatriculaBAL.GetMatriculas(GruposFirmantesEstado.Clave)
+				Else
+					MessageBox.Show("No se encontró el grupo firmante.")
+					Exit Sub
 				End If
 
 				' MatriculaInfo starts as a new instance, so this prompt appears only when
@@ -484,6 +491,7 @@ FIN:
 						S.MatriculaInfo = MatriculaInfo
 						S.ClaveGrupoFirmante = GruposFirmantesEstado.Clave
 						S.ShowDialog()
+						S.Dispose()
 
                         ' The refresh rebinds the grid to a new table. The Mensaje column, icons
                         ' and substitution field are therefore added again after it, never before.
@@ -616,6 +624,7 @@ FIN:
                     End With
 
                     S.ShowDialog()
+                    S.Dispose()
 
                     Me.UpdateBarButtonItem.PerformClick()
                     Me.SubsetDataTable = Me.SubSetGridView.GridControl.DataSource
