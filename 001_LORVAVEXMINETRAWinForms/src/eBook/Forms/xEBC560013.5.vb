@@ -45,6 +45,9 @@ Namespace eBOOK.Forms
                     ' gives "GF01_ANTICIPO". matricula starts as a new instance, so the prompt
                     ' below appears only when this lookup returns Nothing.
                     matricula = matriculaBAL.GetMatriculas(CStr(String.Format("{0}_ANTICIPO", oCicloDeFirmas.Clave)))
+                Else
+                    MessageBox.Show("No se encontró el grupo firmante.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Exit Sub
                 End If
                 If matricula Is Nothing Then
                     ' Cancel leaves without creating the series or opening the signing dialog.
