@@ -145,6 +145,10 @@ Namespace eBOOK.Forms
                             End If
 
                             If Not ButtonImage Is Nothing Then
+                                Dim iPrevious As Integer = LargeImageCollection.Images.IndexOf(LargeImageCollection.Images("Button" & iButton))
+                                If iPrevious >= 0 Then
+                                    LargeImageCollection.Images.SetKeyName(iPrevious, String.Empty)
+                                End If
                                 LargeImageCollection.AddImage(ButtonImage, "Button" & iButton)
                             End If
 
