@@ -70,6 +70,7 @@ Namespace eBOOK.Forms
 
 
         Private Sub SubSetGridView_CellValueChanged(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles SubSetGridView.CellValueChanged
+            If Not bEnableEvents Then Exit Sub
             Try
                 ' Nothing is filled unless the subset allows editing on the grid.
                 If m_Subset.AllowEditOnGrid Then
@@ -118,16 +119,16 @@ Namespace eBOOK.Forms
                                                         ' in quotes. For example, a binding field Codigo and
                                                         ' value A1 give "Codigo = 'A1'". The lookup column
                                                         ' is compared as a string.
-                                                        Dim lSelAyuda As DataRow() = lAyuda.Select(String.Format("{0} = '{1}'", field.BindingField, e.Value))
+                                                        Dim lSelAyuda As DataRow() = lAyuda.Select(String.Format("{0} = '{1}'", field.BindingField, Convert.ToString(e.Value).Replace("'", "''")))
                                                         ' A DBNull in the lookup row leaves the target
                                                         ' cell's current value in place.
-                                                        If Not IsDBNull(lSelAyuda(0)(cpoAyudante.FieldName)) Then
+                                                        If lSelAyuda.Length > 0 AndAlso Not IsDBNull(lSelAyuda(0)(cpoAyudante.FieldName)) Then
                                                             CType(SubSetGridView, DevExpress.XtraGrid.Views.Grid.GridView).SetRowCellValue(e.RowHandle, cpoAyudante.FieldName, lSelAyuda(0)(cpoAyudante.FieldName))
                                                         End If
                                                     Else
                                                         If lAyuda.Columns.Contains(cpoAyudante.BindingField) Then
-                                                            Dim lSelAyuda As DataRow() = lAyuda.Select(String.Format("{0} = '{1}'", field.BindingField, e.Value))
-                                                            If Not IsDBNull(lSelAyuda(0)(cpoAyudante.BindingField)) Then
+                                                            Dim lSelAyuda As DataRow() = lAyuda.Select(String.Format("{0} = '{1}'", field.BindingField, Convert.ToString(e.Value).Replace("'", "''")))
+                                                            If lSelAyuda.Length > 0 AndAlso Not IsDBNull(lSelAyuda(0)(cpoAyudante.BindingField)) Then
                                                                 CType(SubSetGridView, DevExpress.XtraGrid.Views.Grid.GridView).SetRowCellValue(e.RowHandle, cpoAyudante.FieldName, lSelAyuda(0)(cpoAyudante.BindingField))
                                                             End If
                                                         End If
@@ -144,7 +145,7 @@ Namespace eBOOK.Forms
                     End If
                 End If
             Catch ex As Exception
-
+                MessageBox.Show(String.Format("SubSetGridView_CellValueChanged: {0}", ex.Message))
             Finally
                 SetProgramMessage("")
                 Me.Cursor = Cursors.Default
