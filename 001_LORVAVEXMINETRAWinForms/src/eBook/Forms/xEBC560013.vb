@@ -140,7 +140,7 @@ Partial Public Class xEBC560013
             ' A background load may still be running when the form closes. It is cancelled and
             ' aborted first so it stops touching the grid while the layout is saved and the form
             ' is torn down.
-            If SubsetWinForms.CallBack.ThreadToRun IsNot Nothing AndAlso SubsetWinForms.CallBack.ThreadToRun.IsAlive Then
+            If SubsetWinForms IsNot Nothing AndAlso SubsetWinForms.CallBack.ThreadToRun IsNot Nothing AndAlso SubsetWinForms.CallBack.ThreadToRun.IsAlive Then
                 SubsetWinForms.CallBack.CancelTask()
                 SubsetWinForms.CallBack.Abort()
             End If
