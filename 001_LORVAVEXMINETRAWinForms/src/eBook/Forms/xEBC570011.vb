@@ -253,6 +253,7 @@ Public Class xEBC570011
                                     LoadEmailTemplates()
                                 End If
                             Catch ex As Exception
+                                template.Id *= -1
                                 MessageBox.Show(ex.Message)
                             End Try
                         End If
