@@ -140,6 +140,8 @@ Public Class xEBC580012
     Private Sub SourceTypeComboBoxEdit_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SourceTypeComboBoxEdit.SelectedIndexChanged
         Me.SourceIdButtonEdit.Tag = 0
         Me.SourceIdButtonEdit.Text = ""
+        Me.FilterButtonEdit.Tag = 0
+        Me.FilterButtonEdit.Text = ""
 
         ' Index 0 is the first enum name, which GetSourceHelp treats as no type selected.
         If Me.SourceTypeComboBoxEdit.SelectedIndex = 0 Then
@@ -696,13 +698,13 @@ Public Class xEBC580012
     ''' </summary>
     Private Function FormIsValid() As Boolean
         Try
-            If String.IsNullOrEmpty(Me.CodeTextEdit.Text) Then
+            If String.IsNullOrEmpty(Me.CodeTextEdit.Text.Trim) Then
                 MessageBox.Show("Debe indicar la Clave del subconjunto.")
                 Me.CodeTextEdit.Focus()
                 Return False
             End If
 
-            If String.IsNullOrEmpty(Me.TitleTextEdit.Text) Then
+            If String.IsNullOrEmpty(Me.TitleTextEdit.Text.Trim) Then
                 MessageBox.Show("Debe indicar el nombre del subconjunto.")
                 Me.TitleTextEdit.Focus()
                 Return False
@@ -720,6 +722,7 @@ Public Class xEBC580012
             ' Indexes 1, 2 and 3 follow the enum order used to fill the combo, so reordering
             ' eSubSetSourceType changes which help opens. Index 0 only gets the warning.
             If Me.SourceTypeComboBoxEdit.SelectedIndex > 0 Then
+                Dim oldSourceId As Object = Me.SourceIdButtonEdit.Tag
                 Select Case Me.SourceTypeComboBoxEdit.SelectedIndex
                     Case 1                                                  'Libro
                         CLS_BasicHelps.BookHelp(Me.SourceIdButtonEdit)
@@ -730,6 +733,10 @@ Public Class xEBC580012
                     Case 3                                                  'Reportes
                         CLS_BasicHelps.ReportHelp(Me.SourceIdButtonEdit)
                 End Select
+                If Convert.ToString(oldSourceId) <> Convert.ToString(Me.SourceIdButtonEdit.Tag) Then
+                    Me.FilterButtonEdit.Tag = 0
+                    Me.FilterButtonEdit.Text = ""
+                End If
             Else
                 MessageBox.Show("Debe seleccionar primero el tipo de fuente para el subconjunto.")
             End If
