@@ -281,10 +281,14 @@ Partial Public Class xEBC580013
                 IsNumeric(Me.SourceIdButtonEdit.Tag) AndAlso
                 CInt(Me.SourceIdButtonEdit.Tag) > 0 Then
 
-                Dim Book As CLS_BookInfo = New CLS_Book().GetBook(CInt(Me.SourceIdButtonEdit.Tag))
-                ' The template comes from the book whose id is in SourceIdButtonEdit.Tag. "E" and
+                Dim TemplateId As Integer = CInt(Me.SourceIdButtonEdit.Tag)
+                If Me.SourceTypeComboBoxEdit.SelectedIndex = 1 Then
+                    TemplateId = New CLS_Book().GetBook(TemplateId).TemplateId
+                End If
+                ' For a book the template comes from the book whose id is in SourceIdButtonEdit.Tag;
+                ' for a view the id itself is the template. "E" and
                 ' True are passed to CLS_BasicHelps.FieldHelp as they stand.
-                CLS_BasicHelps.FieldHelp(sender, Book.TemplateId, "E", True)
+                CLS_BasicHelps.FieldHelp(sender, TemplateId, "E", True)
 
 
                 If (sender.Tag IsNot Nothing) Then
@@ -311,10 +315,14 @@ Partial Public Class xEBC580013
                 IsNumeric(Me.SourceId2ButtonEdit.Tag) AndAlso
                 CInt(Me.SourceId2ButtonEdit.Tag) > 0 Then
 
-                Dim Book As CLS_BookInfo = New CLS_Book().GetBook(CInt(Me.SourceId2ButtonEdit.Tag))
-                ' The field help always reads the template of the book whose id is in
-                ' SourceId2ButtonEdit.Tag. An id of 0 or a non-numeric id gets the prompt instead.
-                CLS_BasicHelps.FieldHelp(sender, Book.TemplateId, "E", True)
+                Dim TemplateId As Integer = CInt(Me.SourceId2ButtonEdit.Tag)
+                If Me.SourceType2ComboBoxEdit.SelectedIndex = 1 Then
+                    TemplateId = New CLS_Book().GetBook(TemplateId).TemplateId
+                End If
+                ' The field help reads the template of the book whose id is in
+                ' SourceId2ButtonEdit.Tag, or for a view the id itself as the template. An id of 0
+                ' or a non-numeric id gets the prompt instead.
+                CLS_BasicHelps.FieldHelp(sender, TemplateId, "E", True)
 
                 If (sender.Tag IsNot Nothing) Then
                     sender.Text = sender.Tag
