@@ -148,7 +148,7 @@ Public Class xEBC590011
     End Sub
 
     ''' <summary>
-    ''' Deletes the focused subset after a Yes/No confirmation; any exception is swallowed, and
+    ''' Deletes the focused subset after a Yes/No confirmation; any exception is shown in a message, and
     ''' Finally still re-enables events.
     ''' </summary>
     Private Sub DeleteBarButtonItem_ItemClick( _
@@ -184,6 +184,8 @@ Public Class xEBC590011
                 End If
 
             Catch ex As Exception
+                MessageBox.Show( _
+                    String.Format("DeleteBarButtonItem_ItemClick: {0}", ex.Message))
 
             Finally
                 Cursor = Cursors.Default
