@@ -285,23 +285,18 @@ Public Class xEBC820010
                 IntegradorSeguimientoEmpresa.CtrL_SeguimientoEmpresas1.idConfigIntegrador = intIdConfiguration
                 With IntegradorSeguimientoEmpresa
                     ' Inside an MDI parent the window opens as a non-blocking child. Otherwise it
-                    ' is modal, and the lines after this block run only once it has been closed.
+                    ' is modal, its columns are sized once it is shown, and it is disposed on close.
                     If Me.ParentForm IsNot Nothing Then
                         .MdiParent = Me.ParentForm
                         .Show()
+                        Me.FitSeguimientoColumns(IntegradorSeguimientoEmpresa)
                     Else
+                        AddHandler .Shown, Sub(s2 As Object, ev2 As EventArgs) Me.FitSeguimientoColumns(IntegradorSeguimientoEmpresa)
                         .ShowDialog()
+                        .Dispose()
                     End If
 
                 End With
-
-                ' ColumnAutoWidth must be off before BestFitColumns, or the columns stay squeezed
-                ' to the view width instead of sizing to their content.
-                IntegradorSeguimientoEmpresa.CtrL_SeguimientoEmpresas1.ClientGridView.OptionsView.ColumnAutoWidth = False
-                IntegradorSeguimientoEmpresa.CtrL_SeguimientoEmpresas1.ClientGridView.BestFitColumns()
-                ' Detalle
-                IntegradorSeguimientoEmpresa.CtrL_SeguimientoEmpresas1.ClientGridViewDET.OptionsView.ColumnAutoWidth = False
-                IntegradorSeguimientoEmpresa.CtrL_SeguimientoEmpresas1.ClientGridViewDET.BestFitColumns()
             Else
                 MessageBox.Show("No ha seleccionado ningún registro.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
@@ -386,7 +381,7 @@ Public Class xEBC820010
             If idConfig > 0 Then
 
 
-                ' This is not disposed here, for the same MDI reason as the execute window.
+                ' This is disposed here only when modal, for the same MDI reason as the execute window.
                 Dim IntegradorSubConjuntos As New xEBC880010()
                 IntegradorSubConjuntos.SubConjuntosIntegradorInfo = cls_subconjunto
 
@@ -396,6 +391,7 @@ Public Class xEBC820010
                         .Show()
                     Else
                         .ShowDialog()
+                        .Dispose()
                     End If
 
                 End With
@@ -429,6 +425,16 @@ Public Class xEBC820010
         ' refreshes the list.
         Dim xBAL As New eBookLogic.CLS_IntegradorConfigBAL
         Me.AdditionalGridControl.DataSource = xBAL.GetSimpleReport()
+    End Sub
+
+    Private Sub FitSeguimientoColumns(IntegradorSeguimientoEmpresa As xEBC860010)
+        ' ColumnAutoWidth must be off before BestFitColumns, or the columns stay squeezed
+        ' to the view width instead of sizing to their content.
+        IntegradorSeguimientoEmpresa.CtrL_SeguimientoEmpresas1.ClientGridView.OptionsView.ColumnAutoWidth = False
+        IntegradorSeguimientoEmpresa.CtrL_SeguimientoEmpresas1.ClientGridView.BestFitColumns()
+        ' Detalle
+        IntegradorSeguimientoEmpresa.CtrL_SeguimientoEmpresas1.ClientGridViewDET.OptionsView.ColumnAutoWidth = False
+        IntegradorSeguimientoEmpresa.CtrL_SeguimientoEmpresas1.ClientGridViewDET.BestFitColumns()
     End Sub
 
 #End Region
