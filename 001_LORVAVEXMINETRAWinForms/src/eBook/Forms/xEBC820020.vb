@@ -238,16 +238,12 @@ Public Class xEBC820020
                 If (Me.ParentForm IsNot Nothing) Then
                     frmIntegration.MdiParent = Me.ParentForm
                     frmIntegration.Show()
+                    FitRunnerColumns(frmIntegration)
                 Else
+                    AddHandler frmIntegration.Shown, Sub() FitRunnerColumns(frmIntegration)
                     frmIntegration.ShowDialog()
+                    frmIntegration.Dispose()
                 End If
-
-                ' Auto width has to be off before BestFitColumns. Otherwise the view keeps
-                ' stretching columns to fill the grid and the fitted widths are lost.
-                frmIntegration.CTRL_Integrator1.DataGridView.OptionsView.ColumnAutoWidth = False
-                frmIntegration.CTRL_Integrator1.DataGridView.BestFitColumns()
-                frmIntegration.CTRL_Integrator1.DataDetGridView.OptionsView.ColumnAutoWidth = False
-                frmIntegration.CTRL_Integrator1.DataDetGridView.BestFitColumns()
             Else
                 MessageBox.Show("No ha seleccionado ningún registro.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
@@ -319,6 +315,15 @@ Public Class xEBC820020
     Private Sub GetDataSource()
         Dim bal As New CLS_IntegratorConfig_BAL
         Me.AdditionalGridControl.DataSource = bal.GetSimpleReport()
+    End Sub
+
+    Private Sub FitRunnerColumns(frmIntegration As xEBC860020)
+        ' Auto width has to be off before BestFitColumns. Otherwise the view keeps
+        ' stretching columns to fill the grid and the fitted widths are lost.
+        frmIntegration.CTRL_Integrator1.DataGridView.OptionsView.ColumnAutoWidth = False
+        frmIntegration.CTRL_Integrator1.DataGridView.BestFitColumns()
+        frmIntegration.CTRL_Integrator1.DataDetGridView.OptionsView.ColumnAutoWidth = False
+        frmIntegration.CTRL_Integrator1.DataDetGridView.BestFitColumns()
     End Sub
 
 #End Region
