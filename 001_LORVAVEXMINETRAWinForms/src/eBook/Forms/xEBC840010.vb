@@ -242,6 +242,7 @@ Public Class xEBC840010
 
         Catch ex As Exception
             MessageBox.Show(String.Format("{0}: {1}", "EndCurrentEdit", ex.Message))
+            Throw
         End Try
     End Sub
 
