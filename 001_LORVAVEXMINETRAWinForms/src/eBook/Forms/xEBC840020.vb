@@ -275,7 +275,7 @@ Partial Public Class xEBC840020
                 Return False
             End If
 
-            If RelationTypeComboBoxEdit.SelectedIndex = 1 AndAlso RelationTypeComboBoxEdit.SelectedIndex < 0 Then
+            If PageTypeComboBoxEdit.SelectedIndex = 0 AndAlso RelationTypeComboBoxEdit.SelectedIndex < 0 Then
                 MessageBox.Show("Debe especificar el tipo de relación a utilizar para este book.",
                             "Información",
                             MessageBoxButtons.OK,
