@@ -416,6 +416,15 @@ Namespace eBook.Forms
             End Try
         End Sub
 
+        Private Function GetRelationValue(ByVal info As CLS_IntegradorPestanasInfo) As Object
+            If info.CampoPadreRelacional IsNot Nothing AndAlso info.CampoPadreRelacional <> "NUM_DOC" AndAlso
+                    RowSelected IsNot Nothing AndAlso Not IsDBNull(RowSelected(info.CampoPadreRelacional)) Then
+                Dim relValue As String = CStr(RowSelected(info.CampoPadreRelacional))
+                If relValue <> "" Then Return relValue
+            End If
+            Return ClientId
+        End Function
+
         Private Function SaveAdditionalBooks() As Boolean
             Try
                 If AditionalInfoXtraTabControl.TabPages.Count > 1 AndAlso AdditionalBooks.Count > 0 Then
@@ -436,11 +445,10 @@ Namespace eBook.Forms
                                 Next
 
                                 If additionalInfo IsNot Nothing Then
-                                    ' The relation field is rewritten with ClientId just before
-                                    ' saving. A record opened before the client had an Id is
-                                    ' linked this way, and any parent value written at load is
-                                    ' replaced.
-                                    headerEditor.objDocumentUI.WriteinHeaderField(additionalInfo.RelationFieldName, ClientId)
+                                    ' The relation field is rewritten with the parent value, or
+                                    ' ClientId when there is none, just before saving. A record
+                                    ' opened before the client had an Id is linked this way.
+                                    headerEditor.objDocumentUI.WriteinHeaderField(additionalInfo.RelationFieldName, GetRelationValue(additionalInfo))
                                     headerEditor.Save()
                                 End If
 
@@ -457,9 +465,10 @@ Namespace eBook.Forms
 
                                 If additionalInfo IsNot Nothing Then
                                     ' CurrentRows leaves out deleted rows; every remaining row is
-                                    ' pointed at this client.
+                                    ' pointed at the parent value, or this client when there is none.
+                                    Dim relationValue As Object = GetRelationValue(additionalInfo)
                                     For Each row As DataRow In CType(headerEditor.BookGridControl.DataSource, DataTable).Select("", "", DataViewRowState.CurrentRows)
-                                        row.Item(additionalInfo.RelationFieldName) = ClientId
+                                        row.Item(additionalInfo.RelationFieldName) = relationValue
                                     Next
 
                                     ' Rows are written before their files are uploaded.
@@ -472,6 +481,7 @@ Namespace eBook.Forms
                         End If
                     Next
                 End If
+                Return True
             Catch ex As Exception
                 MessageBox.Show(String.Format("SaveAdditionalBooks: {0}", ex.Message))
             End Try
@@ -581,6 +591,7 @@ Namespace eBook.Forms
                     Me.ProcessesRibbonPageGroup.Visible = False
                 End If
 
+                Return True
             Catch ex As Exception
                 ' After an error the function returns False.
                 MessageBox.Show(ex.Message)
