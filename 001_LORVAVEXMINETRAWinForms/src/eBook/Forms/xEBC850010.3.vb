@@ -118,8 +118,8 @@ Partial Public Class xEBC850010
 						btnClave.Name = String.Format("lookupedit{0}", objField.FieldName)
 						btnClave.Properties.NullText = String.Format("Seleccione un(a) {0}", objField.Description)
 						' Only row 0 is written, and only when the header table has rows; the
-						' default overwrites any loaded value before the binding below shows it.
-						If Not String.IsNullOrEmpty(objField.DefaultValue) AndAlso BookHeaderXtraUserControlPrincipal.BookDataset.HeaderTable IsNot Nothing AndAlso BookHeaderXtraUserControlPrincipal.BookDataset.HeaderTable.Rows.Count > 0 Then
+						' default fills the field only when no value was loaded for it.
+						If Not String.IsNullOrEmpty(objField.DefaultValue) AndAlso BookHeaderXtraUserControlPrincipal.BookDataset.HeaderTable IsNot Nothing AndAlso BookHeaderXtraUserControlPrincipal.BookDataset.HeaderTable.Rows.Count > 0 AndAlso String.IsNullOrEmpty(BookHeaderXtraUserControlPrincipal.BookDataset.HeaderTable.Rows(0).Item(objField.FieldName).ToString) Then
 							BookHeaderXtraUserControlPrincipal.BookDataset.HeaderTable.Rows(0).Item(objField.FieldName) = objField.DefaultValue
 						End If
 
