@@ -163,7 +163,9 @@ Partial Public Class xEBC850010
                     ' schedule.
                     Me.IntegradorConfig = oIntConfig.GetEntityObject(Me.idConfigIntegrador)
 
-                    LoadBookSpecialEvents(IntegradorConfig.BookId)
+                    If Not IntegradorConfig Is Nothing Then
+                        LoadBookSpecialEvents(IntegradorConfig.BookId)
+                    End If
 
                     SetProgramMessage("Creando campos del book o vista principal...")
                     Me.Show()
@@ -393,7 +395,7 @@ Partial Public Class xEBC850010
             If Not Me.ContactsGridView.DataSource Is Nothing Then
                 If Me.ContactsGridView.DataRowCount > 0 Then
                     If MessageBox.Show("¿Confirma que desea eliminar el registro actual?", "Pregunta", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                        Me.ContactsGridView.DeleteRow(Me.ContactsGridView.GetFocusedDataSourceRowIndex)
+                        Me.ContactsGridView.DeleteRow(Me.ContactsGridView.FocusedRowHandle)
                     End If
                 End If
             End If
