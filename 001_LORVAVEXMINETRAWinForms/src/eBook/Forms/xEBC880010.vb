@@ -156,11 +156,15 @@ Public Class xEBC880010
                                     ' Deleting is signalled by saving the row with its Id negated;
                                     ' for example, Id 25 is saved as -25. An Id of 0 stays 0 when
                                     ' negated. The grid's row object is changed in place, so if
-                                    ' Save throws, no reload happens and the grid keeps showing
-                                    ' the negated Id.
+                                    ' Save throws, the Id is negated back to its original value.
                                     .Id = (.Id * -1)
                                 End With
-                                Call oBusiness.Save(oSubConjuntos)
+                                Try
+                                    Call oBusiness.Save(oSubConjuntos)
+                                Catch
+                                    oSubConjuntos.Id = (oSubConjuntos.Id * -1)
+                                    Throw
+                                End Try
                                 MessageBox.Show("Proceso borrado correctamente.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 Call LoadDatasource()
                             End If
