@@ -8,8 +8,8 @@ Public Class xEBC900010
         ' while this one is still running, for example when the error message box closes and the
         ' form is activated again.
         If bStart Then
-            bStart = False
             If bEnableEvents Then
+                bStart = False
                 bEnableEvents = False
 
                 Cursor = Cursors.WaitCursor
