@@ -135,8 +135,10 @@ Public Class xEBC920010
                     Me.ClientGridView.ShowFindPanel()
                     Me.ClientGridView.OptionsView.ShowAutoFilterRow = True
 
-                    Me.LoadButtons()
-                    Me.LoadData(SemaforoConfig.PrincipalReportId, "< TODOS > " & SemaforoConfig.Description)
+                    If SemaforoConfig IsNot Nothing Then
+                        Me.LoadButtons()
+                        Me.LoadData(SemaforoConfig.PrincipalReportId, "< TODOS > " & SemaforoConfig.Description)
+                    End If
                     Me.LoadNumericalTotals()
                     Me.FilterColumns()
                     Me.LoadScheduleConfiguration()
@@ -464,6 +466,7 @@ Public Class xEBC920010
                         MessageBox.Show("Esta Cuenta no está relacionada a ningún Cliente, del Catálogo Principal de Clientes.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Else
                         If frmNotes Is Nothing OrElse frmNotes.DialogResult = Windows.Forms.DialogResult.Cancel Then
+                            If frmNotes IsNot Nothing Then frmNotes.Dispose()
                             frmNotes = New xEBN180021(Table, ClientId)
                         End If
 
@@ -472,6 +475,7 @@ Public Class xEBC920010
                             Me.Cursor = Cursors.WaitCursor
                             frmNotes.Num_Doc = ClientId
                             frmNotes.SaveNote()
+                            frmNotes.Dispose()
                             frmNotes = Nothing
                         End If
                     End If
@@ -584,6 +588,7 @@ Public Class xEBC920010
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MessageBox.Show(ex.Message)
         End Try
     End Sub
