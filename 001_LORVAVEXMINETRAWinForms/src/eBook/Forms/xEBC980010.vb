@@ -118,6 +118,7 @@ Public Class xEBC980010
                 .CtrL_ButtonConfig.SeccionComboBoxEdit.Text = "Alertas"
                 .CtrL_ButtonConfig.SeccionComboBoxEdit.Properties.ReadOnly = True
                 .ShowDialog()
+                .Dispose()
             End With
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Informacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
