@@ -302,6 +302,8 @@ Public Class xEBD100010
 
         Catch ex As Exception
             MessageBox.Show("CapturaTabularBarButtonItem_ItemClick: " & ex.Message)
+        Finally
+            SetProgramMessage("")
         End Try
     End Sub
 
