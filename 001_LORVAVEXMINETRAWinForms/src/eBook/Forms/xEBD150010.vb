@@ -74,7 +74,7 @@ Public Class xEBD150010
                             End If
                     End Select
                     If Not bExistsValueonHelp Then
-                        Throw New Exception(String.Format("Valor '{0}' del campo '{1}' no se encuentra dentro de las opciones disponibles de la ayuda.", i_FilterControl.FilterValueTextEdit.Text, i_FilterControl.FieldNameTextEdit.Text))
+                        Throw New Exception(String.Format("Valor '{0}' del campo '{1}' no se encuentra dentro de las opciones disponibles de la ayuda.", If(i_FilterControl.FieldType = "FECHA", i_FilterControl.FilterValueDateEdit.Text, i_FilterControl.FilterValueTextEdit.Text), i_FilterControl.FieldNameTextEdit.Text))
                     End If
                 End If
             Next
@@ -105,7 +105,7 @@ Public Class xEBD150010
         For Each i_FilterControl As FilterSelectionXtraUserControl In ClientPanel.Controls
             With i_FilterControl
                 If String.Compare(.FieldType, "FECHA", True) = 0 Then
-                    ht.Add(.FieldName, .FilterValueDateEdit.EditValue)
+                    ht.Add(.FilterName.Trim.ToUpper, .FilterValueDateEdit.EditValue)
                 Else
                     If String.Compare(.FieldType, "NUMERO", True) = 0 Then
                         If String.IsNullOrEmpty(.FilterValueTextEdit.Text.Trim) Then
@@ -115,7 +115,7 @@ Public Class xEBD150010
                         End If
                     End If
                     ' Non-date answers are keyed by the trimmed, upper-cased FilterName and hold
-                    ' trimmed text. Date answers use FieldName as is and hold the editor's
+                    ' trimmed text. Date answers use the same key and hold the editor's
                     ' EditValue. Hashtable.Add throws on a repeated key.
                     ht.Add(.FilterName.Trim.ToUpper, .FilterValueTextEdit.Text.Trim)
                 End If
