@@ -107,8 +107,10 @@ Public Class xEBD180010
                 CodigoSATLayoutControlItem.Visibility = LayoutVisibility.Never
                 BancoSATTextEdit.Enabled = False
                 BancoSATLayoutControlItem.Visibility = LayoutVisibility.Never
-                CtaBeneficiarioTextEdit.Enabled = False
-                CtaBeneficiarioLayoutControlItem.Visibility = LayoutVisibility.Never
+                If String.Compare(CategoriaTextEdit.Text, "B", True) <> 0 Then
+                    CtaBeneficiarioTextEdit.Enabled = False
+                    CtaBeneficiarioLayoutControlItem.Visibility = LayoutVisibility.Never
+                End If
             End If
 
         Catch err As Exception
