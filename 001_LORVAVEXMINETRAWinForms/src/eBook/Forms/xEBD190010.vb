@@ -91,7 +91,7 @@ Public Class xEBD190010
 
                     If Not chkHelpValue Then _
                         Throw New Exception(String.Format("Valor '{0}' del campo '{1}' no se encuentra dentro de las opciones disponibles de la ayuda.",
-                                                          ctrl.FilterValueTextEdit.Text, ctrl.FieldNameTextEdit.Text))
+                                                          If(ctrl.FieldType = "FECHA", ctrl.FilterValueDateEdit.Text, ctrl.FilterValueTextEdit.Text), ctrl.FieldNameTextEdit.Text))
                 End If
             Next
 
@@ -337,6 +337,7 @@ Public Class xEBD190010
                     'Una vez cargado como todos los filtros, se procede a la ejecucion automatica del proceso
                     'siempre y cuando tengan ya todos los filtros valores por defecto
                     If AllFiltersChoosen() Then
+                        bEnableEvents = True
                         ExecuteSimpleButton.PerformClick()
                     End If
 
