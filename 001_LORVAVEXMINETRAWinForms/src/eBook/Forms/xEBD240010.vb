@@ -58,9 +58,11 @@ Public Class xEBD240010
 
             Try
 
-                ' Moving focus off the grid posts any cell still being edited to the table before
+                ' Any cell still being edited is closed and its row posted to the table before
                 ' the changed rows are read.
                 RibbonControl.Focus()
+                Me.CuentaDeptoGridView.CloseEditor()
+                Me.CuentaDeptoGridView.UpdateCurrentRow()
 
                 SetProgramMessage("Obteniendo información...")
                 SplashScreenManager1.ShowWaitForm()
