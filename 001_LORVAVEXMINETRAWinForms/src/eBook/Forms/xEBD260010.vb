@@ -26,11 +26,12 @@ Public Class xEBD260010
                 ' The find panel opens on load so the list can be searched at once. The Search
                 ' button reopens it.
                 CicloDeFirmasGridView.ShowFindPanel()
+                Try
                 ' creando campo para el devuelto automatico y su trigre de captura
                 Dim m_CicloDocDevuelto As New CLS_CicloDocDevueltoBAL
-                ' This runs on every load, before the Try, in this order: remove the fields,
+                ' This runs on every load, inside the Try, in this order: remove the fields,
                 ' update the trigger string field, then create the default trigger. An exception
-                ' here leaves Load before the Finally that restores bStart and bEnableEvents.
+                ' here skips the list load, and the Finally still restores bStart and bEnableEvents.
                 m_CicloDocDevuelto.DeleteFieldsIfExists()
                 m_CicloDocDevuelto.ActualizaCampoTriggerString()
                 m_CicloDocDevuelto.CreateDefaultTrigger_A()
@@ -39,7 +40,6 @@ Public Class xEBD260010
                 ' Called once with 0 and once with 1. Both calls are needed before the list loads.
                 Call m_FirmasDelDocumentoBAL.CreateDefaultTrigger_A(0)
                 Call m_FirmasDelDocumentoBAL.CreateDefaultTrigger_A(1)
-                Try
                     Call LoadConfiguration()
                 Catch ex As Exception
                     MessageBox.Show(ex.Message, "Informacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -134,6 +134,7 @@ Public Class xEBD260010
 
         Dim m_CicloBal As New CLS_CicloDeFirmasBAL
         Dim m_CicloInfo As New CLS_CicloDeFirmasInfo
+        Try
         If CicloDeFirmasGridView.GetFocusedDataRow IsNot Nothing Then
             ' IdGridColumn is bound to NUM_DOC, the cycle id. CInt throws on a DBNull cell, and
             ' ids of 0 or less are ignored.
@@ -155,6 +156,9 @@ Public Class xEBD260010
                 SetFocusRow(IndexEditSelected)
             End If
         End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Informacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
     End Sub
 
     Private Sub DeleteBarButtonItem_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles DeleteBarButtonItem.ItemClick
@@ -323,6 +327,7 @@ Public Class xEBD260010
                             ' The report runs only when the dialog returns a group id above zero.
                             ' Otherwise the handler ends without a message.
                             If frmasd.m_IdGrupoSelect > 0 Then Call ejecutaSubset(frmasd.TipoFirma, frmasd.m_IdGrupoSelect, frmasd.CicloDeFirmas)
+                            frmasd.Dispose()
                         Else
                             If Not String.IsNullOrEmpty(m_MsgInfo) Then
                                 MessageBox.Show(m_MsgInfo, "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -404,6 +409,7 @@ Public Class xEBD260010
                                 .ShowDialog()
                             End With
                             If frmasd.m_IdGrupoSelect > 0 Then Call ejecutaSubset(frmasd.TipoFirma, frmasd.m_IdGrupoSelect, frmasd.CicloDeFirmas)
+                            frmasd.Dispose()
                         Else
                             If Not String.IsNullOrEmpty(m_MsgInfo) Then
                                 MessageBox.Show(m_MsgInfo, "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -572,6 +578,7 @@ Public Class xEBD260010
                                 .ShowDialog()
                             End With
                             If frmasd.m_IdGrupoSelect > 0 Then Call ejecutaSubset(frmasd.TipoFirma, frmasd.m_IdGrupoSelect, frmasd.CicloDeFirmas)
+                            frmasd.Dispose()
                         Else
                             If Not String.IsNullOrEmpty(m_MsgInfo) Then
                                 MessageBox.Show(m_MsgInfo, "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
