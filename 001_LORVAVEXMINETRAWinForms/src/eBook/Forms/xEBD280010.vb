@@ -457,7 +457,7 @@ Public Class xEBD280010
     Private Sub DownSimpleButton_Click(sender As Object, e As EventArgs) Handles DownSimpleButton.Click
         Try
             If Not GruposFirmantesGridView.GetFocusedRow() Is Nothing Then
-                If GruposFirmantesGridView.GetFocusedDataSourceRowIndex() > 0 Then
+                If GruposFirmantesGridView.FocusedRowHandle < GruposFirmantesGridView.DataRowCount - 1 Then
                     Dim oBAL As New CLS_GruposFirmantesBAL
                     Dim obtenerFilaSeleccionada As Data.DataRow = GruposFirmantesGridView.GetFocusedDataRow()
                     ' Same swap as UpSimpleButton_Click, but with the row below: selected 2 and
