@@ -347,8 +347,8 @@ Public Class xEBD400010
 
     ''' <summary>
     ''' This returns one more than the highest OrdenDelPaso in the grid. Example: orders 1, 2 and 5
-    ''' give 6. When no row has an order above zero the result is 1. If an exception occurs, the
-    ''' function falls through and returns 0.
+    ''' give 6. When no row has an order above zero the result is 1. If an exception occurs,
+    ''' NumMayor is reset and the exception is passed on to the caller.
     ''' </summary>
     Private Function UltimoOrdenPaso() As Integer
         Dim iRowscount As Integer
@@ -368,7 +368,8 @@ Public Class xEBD400010
             NumMayor = 0
             Return iReturn
         Catch ex As Exception
-            Exit Try
+            NumMayor = 0
+            Throw
         End Try
     End Function
 
