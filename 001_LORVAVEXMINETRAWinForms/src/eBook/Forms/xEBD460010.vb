@@ -131,7 +131,8 @@ Public Class xEBD460010
     End Sub
     Private Sub StandartDashboardViewer_ConfigureDataConnection(sender As Object, e As DashboardConfigureDataConnectionEventArgs) Handles StandartDashboardViewer.ConfigureDataConnection
         Dim MsSqlParameters = TryCast(e.ConnectionParameters, MsSqlConnectionParameters)
-        ' The configured server always replaces whatever connection the dashboard file stores.
+        If MsSqlParameters Is Nothing Then Exit Sub
+        ' The configured server always replaces the MS SQL connection the dashboard file stores.
         MsSqlParameters.ServerName = LORVAVEX.EVRERA.GLOBAL.CONFIG.Server
         MsSqlParameters.DatabaseName = LORVAVEX.EVRERA.GLOBAL.CONFIG.DbSystem
         MsSqlParameters.UserName = LORVAVEX.EVRERA.GLOBAL.CONFIG.Username
