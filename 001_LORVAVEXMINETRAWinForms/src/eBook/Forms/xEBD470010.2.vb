@@ -168,7 +168,7 @@ Partial Public Class xEBD470010
                             End If
                             ' The row is removed only after DeleteQuestion returned. If
                             ' DeleteQuestion throws, the grid still shows the parameter.
-                            Me.ParameterGridView.DeleteRow(Me.ParameterGridView.GetFocusedDataSourceRowIndex())
+                            Me.ParameterGridView.DeleteRow(Me.ParameterGridView.FocusedRowHandle)
                             Me.ParameterGridControl.RefreshDataSource()
                         Catch ex As Exception
                             MessageBox.Show(String.Format("No fue posible borrar el parámetro debido al siguiente problema: {0}", ex.Message))
@@ -231,12 +231,14 @@ Partial Public Class xEBD470010
             Me.CancelControlCurrentEdit(Me.DefaultValueTextEdit, "Text")
             Me.CancelControlCurrentEdit(Me.ParameterHelpTextEdit, "Tag")
             Me.CancelControlCurrentEdit(Me.EnvironmentVariableComboBoxEdit, "SelectedIndex")
+            Me.CancelControlCurrentEdit(Me.ObligatorioComboBoxEdit, "SelectedIndex")
+            Me.CancelControlCurrentEdit(Me.ReadOnlyComboBoxEdit, "SelectedIndex")
             Me.CancelControlCurrentEdit(Me.FiltroPadreComboBoxEdit, "EditValue")
             Me.CancelControlCurrentEdit(Me.AyudaMultipleComboBoxEdit, "SelectedIndex")
 
             'Si era un row en estado nuevo (isNewRow=true), entonces lo eliminamos
             If Me.bParameterNewRow AndAlso Me.ParameterGridView.DataSource IsNot Nothing AndAlso Me.ParameterGridView.DataRowCount > 0 Then
-                Me.ParameterGridView.DeleteRow(Me.ParameterGridView.GetFocusedDataSourceRowIndex())
+                Me.ParameterGridView.DeleteRow(Me.ParameterGridView.FocusedRowHandle)
             End If
             Me.bParameterNewRow = False
 
