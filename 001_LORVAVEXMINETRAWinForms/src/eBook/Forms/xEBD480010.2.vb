@@ -161,6 +161,7 @@ Partial Public Class xEBD480010
     Private Sub DashboardDesigner1_ConfigureDataConnection(sender As Object, e As DashboardConfigureDataConnectionEventArgs) Handles DashboardDesigner1.ConfigureDataConnection
         If IsEditing Then
             Dim msSqlParams = TryCast(e.ConnectionParameters, MsSqlConnectionParameters)
+            If msSqlParams IsNot Nothing Then
             With msSqlParams
                 ' When editing, the global configuration replaces the server and credentials
                 ' stored in the layout.
@@ -175,6 +176,7 @@ Partial Public Class xEBD480010
                     .AuthorizationType = MsSqlAuthorizationType.Windows
                 End If
             End With
+            End If
 
             Dim reportInfo = New CLS_ReportInfo
             Dim reportBal = New CLS_ReportBAL
