@@ -133,10 +133,11 @@ Public Class xEBD560020
                 .ValueMember = "FieldName"
                 .DataSource = _lstFields
             End With
-        Catch
+        Catch ex As Exception
             ' Any failure while loading leaves the parent lookup empty rather than showing a
             ' partial list.
             Me.ParentFieldNameLookUpEdit.Properties.DataSource = Nothing
+            MessageBox.Show($"CargarCamposPadre: {ex.Message}", "Información", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
     Public Sub CargarCamposRelacionalesBook()
