@@ -300,8 +300,8 @@ Public Class xEBR110014
     End Sub
 
     ''' <summary>
-    ''' Errors are shown here and not rethrown, so the caller's Catch never sees a failed export and
-    ''' the caller carries on. This method serves both the Word export and the e-mail PDF.
+    ''' Errors are shown here and then rethrown, so the caller's Catch sees a failed export and
+    ''' the caller stops. This method serves both the Word export and the e-mail PDF.
     ''' </summary>
     Private Sub ExportReport(ByVal ExportFormat As ExportFormatType, ByVal FileName As String)
         Try
@@ -317,6 +317,7 @@ Public Class xEBR110014
             CrDiskFileDestinationOptions = Nothing
         Catch ex As Exception
             MessageBox.Show(String.Format("ExportReportToWord: {0}", ex.Message))
+            Throw
         End Try
     End Sub
 
@@ -337,6 +338,7 @@ Public Class xEBR110014
             CrDiskFileDestinationOptions = Nothing
         Catch ex As Exception
             MessageBox.Show(String.Format("ExportReportPDF: {0}", ex.Message))
+            Throw
         End Try
     End Sub
 
@@ -366,8 +368,13 @@ Public Class xEBR110014
                 ' Each load replaces ReportDoc with a new document, so print and every export act
                 ' on the last loaded report. Until the first load they act on the empty document
                 ' created in the designer.
+                Dim OldReportDoc As ReportDocument = Me.ReportDoc
                 Me.ReportDoc = CLS_Report.LoadRPT(RPTFilePath, ReportAnswer)
                 ReportViewer.ReportSource = ReportDoc
+                If OldReportDoc IsNot Nothing AndAlso OldReportDoc IsNot Me.ReportDoc Then
+                    OldReportDoc.Close()
+                    OldReportDoc.Dispose()
+                End If
                 ReportViewer.Refresh()
             End If
         Catch ex As Exception
