@@ -122,7 +122,7 @@ Partial Class xEBR120011
             If Me.ReportInfo IsNot Nothing Then
                 If Me.ReportInfo.Id > 0 Then
                     If Not String.IsNullOrEmpty(Me.ReportInfo.Configuration) Then
-                        If InStr("@BQM=", Me.ReportInfo.Configuration) > 0 Then
+                        If InStr(Me.ReportInfo.Configuration, "@BQM=") > 0 Then
                             Return LoadReportFiltersOldWay(ReportInfo.Configuration)
                         End If
                     End If
@@ -171,6 +171,8 @@ Partial Class xEBR120011
                                                                         RemoveHandler Control.FieldDoubleClick, AddressOf FilterFieldDoubleClick
                                                                         ' select
                                                                         Item.Checked = True
+                                                                        ' hook 
+                                                                        AddHandler Control.FieldDoubleClick, AddressOf FilterFieldDoubleClick
 
                                                                         Dim Book As CLS_BookInfo =
                                                                             (New CLS_Book).GetBook(CInt(FilterString(1).ToString.Trim))
@@ -204,8 +206,6 @@ Partial Class xEBR120011
                                                                                 .AskFilterCheckEdit.Checked = True
                                                                             End If
                                                                         End With
-                                                                        ' hook 
-                                                                        AddHandler Control.FieldDoubleClick, AddressOf FilterFieldDoubleClick
                                                                         If Me.FilterId <= CInt(FilterString(0).Trim) Then
                                                                             Me.FilterId = CInt(FilterString(0).Trim) + 1
                                                                         End If
@@ -215,7 +215,8 @@ Partial Class xEBR120011
                                                             End If
                                                         Next
                                                     Catch ex As Exception
-
+                                                        MessageBox.Show("LoadReportFiltersOldWay(" & ex.TargetSite.Name & "): " &
+                                                                        ex.Message, "Error")
                                                     End Try
                                                 End If
                                             End If
@@ -307,7 +308,7 @@ Partial Class xEBR120011
             If Me.ReportInfo IsNot Nothing Then
                 If Me.ReportInfo.Id > 0 Then
                     If Not String.IsNullOrEmpty(Me.ReportInfo.Configuration) Then
-                        If InStr("@BQM=", Me.ReportInfo.Configuration) > 0 Then
+                        If InStr(Me.ReportInfo.Configuration, "@BQM=") > 0 Then
                             Return LoadSelectFieldsOldWay(Me.ReportInfo.Configuration)
                         End If
                     End If
@@ -385,6 +386,8 @@ Partial Class xEBR120011
                                                                             RemoveHandler Control.FieldChecked, AddressOf SelectFieldChecked
                                                                             ' select
                                                                             Item.Checked = True
+                                                                            ' hook 
+                                                                            AddHandler Control.FieldChecked, AddressOf SelectFieldChecked
 
                                                                             Dim FieldsRow As DataRow = FieldsTable.NewRow
 
@@ -403,9 +406,6 @@ Partial Class xEBR120011
                                                                             End If
                                                                             FieldsTable.Rows.Add(FieldsRow)
 
-                                                                            ' hook 
-                                                                            AddHandler Control.FieldChecked, AddressOf SelectFieldChecked
-
                                                                             Exit For
                                                                         End If
                                                                     Next
@@ -421,6 +421,8 @@ Partial Class xEBR120011
                                                                         RemoveHandler Control.FieldChecked, AddressOf SelectFieldChecked
                                                                         ' select
                                                                         Item.Checked = True
+                                                                        ' hook 
+                                                                        AddHandler Control.FieldChecked, AddressOf SelectFieldChecked
 
                                                                         Dim FieldsRow As DataRow = FieldsTable.NewRow
 
@@ -439,9 +441,6 @@ Partial Class xEBR120011
                                                                         End If
                                                                         FieldsTable.Rows.Add(FieldsRow)
 
-                                                                        ' hook 
-                                                                        AddHandler Control.FieldChecked, AddressOf SelectFieldChecked
-
                                                                         Exit For
                                                                     End If
                                                                 Next
@@ -450,6 +449,8 @@ Partial Class xEBR120011
                                                     End If
 
                                                 Catch ex As Exception
+                                                    MessageBox.Show("LoadSelectFieldsOldWay(" & ex.TargetSite.Name & "): " &
+                                                                    ex.Message, "Error")
                                                 End Try
                                             End If
                                         End If
