@@ -84,6 +84,8 @@ Partial Public Class xEBR120011
                 Dim rowsMasterbookheader = dtFieldsGrid.Select("BLOQUE = " & bookMaster.BookId & " AND TIPOSEC = 'D'", "", DataViewRowState.CurrentRows)
                 Dim masterBookHaveDetail As Boolean = (rowsMasterbookheader.Length > 0)
 
+                Dim extraDetailAliasCount As Integer = 0
+
                 ' Each relation control adds one joined complementary table, in control order.
                 For Each ctrl As Control In Me.BookRelationsXtraUserControl1.RelationConainerXtraScrollableControl.Controls
                     If GetType(BookRelationXtraUserControl).Equals(ctrl.GetType()) Then
@@ -158,7 +160,7 @@ Partial Public Class xEBR120011
                         If masterFieldTypeName <> complementaryFieldTypeName Then
                             If (masterFieldMultiple = 1) OrElse (complementaryFieldMultiple = 1) Then
                                 If masterFieldTypeName = "NUMERO" Then
-                                    If InStr(complementaryFieldNameAlias, "AND") > 0 Then
+                                    If InStr(masterFieldNameAlias, " AND") > 0 Then
                                         masterFieldNameAlias = "Convert(nvarchar(10), " & Replace(masterFieldNameAlias, " AND", ") AND")
                                     Else
                                         masterFieldNameAlias = "Convert(nvarchar(10), " & masterFieldNameAlias & ")"
@@ -188,17 +190,19 @@ Partial Public Class xEBR120011
                         If masterFieldHaveMultiple Then
                             If complementaryBookHaveHeader Then
 
-                                ' The complementary detail table gets alias T(n+1), the next
-                                ' number after the tablesAlias entries; e.g. with 3 entries it is
-                                ' T4. This alias is not added to tablesAlias.
+                                ' The complementary detail table gets the next unused T number
+                                ' after the tablesAlias entries and earlier detail aliases; e.g.
+                                ' with 3 entries the first is T4, the next T5. These aliases are
+                                ' not added to tablesAlias.
                                 strGvFrom = strGvFrom & " " & serverdb & relationBetweenBooksCtrl.ComplementaryBookInfo.HeaderTableName &
                             String.Format(" {0}", tablesAlias(String.Format("[{0}]", relationBetweenBooksCtrl.ComplementaryBookInfo.HeaderTableName))) &
                                             " ON (" & masterFieldNameAlias & " = " & complementaryFieldNameAlias & ")" &
                                             " LEFT OUTER JOIN " & serverdb & relationBetweenBooksCtrl.ComplementaryBookInfo.DetailTableName &
-                            String.Format(" T{0}", tablesAlias.Count + 1) &
+                            String.Format(" T{0}", tablesAlias.Count + 1 + extraDetailAliasCount) &
                                             " ON " & String.Format("{0}", tablesAlias(String.Format("[{0}]", relationBetweenBooksCtrl.ComplementaryBookInfo.HeaderTableName))) & ".CVE_ENC = " &
-                                            String.Format("T{0}", tablesAlias.Count + 1) & ".CVE_ENC" &
+                                            String.Format("T{0}", tablesAlias.Count + 1 + extraDetailAliasCount) & ".CVE_ENC" &
                                             " LEFT OUTER JOIN "
+                                extraDetailAliasCount += 1
 
                             Else
                                 strGvFrom = strGvFrom & " " & serverdb & relationBetweenBooksCtrl.ComplementaryBookInfo.DetailTableName &
@@ -261,8 +265,8 @@ Partial Public Class xEBR120011
                         ' the detail-side ones.
                         GenerateFrom = " " + serverDbName + bookMaster.HeaderTableName &
                                String.Format(" {0}", tablesAlias(String.Format("[{0}]", bookMaster.HeaderTableName))) & " LEFT OUTER JOIN " &
-                               IIf(strGvFrom <> String.Empty, strGvFrom, "") & " " & serverDbName & bookMaster.DetailTableName & " ON " & serverDbName & bookMaster.HeaderTableName & ".CVE_ENC = " &
-                               serverDbName & bookMaster.DetailTableName & ".CVE_ENC " &
+                               IIf(strGvFrom <> String.Empty, strGvFrom, "") & " " & serverDbName & bookMaster.DetailTableName & String.Format(" {0}", tablesAlias(String.Format("[{0}]", bookMaster.DetailTableName))) & " ON " & String.Format("{0}", tablesAlias(String.Format("[{0}]", bookMaster.HeaderTableName))) & ".CVE_ENC = " &
+                               String.Format("{0}", tablesAlias(String.Format("[{0}]", bookMaster.DetailTableName))) & ".CVE_ENC " &
                                IIf(strInvFrom <> String.Empty, " LEFT OUTER JOIN " & strInvFrom, "")
                     End If
 
@@ -270,8 +274,8 @@ Partial Public Class xEBR120011
 
                     GenerateFrom = " " + serverDbName + bookMaster.HeaderTableName &
                             String.Format(" {0}", tablesAlias(String.Format("[{0}]", bookMaster.HeaderTableName))) & " LEFT OUTER JOIN " &
-                            IIf(strGvFrom <> String.Empty, strGvFrom, "") & " " & serverDbName & bookMaster.DetailTableName & " ON " & serverDbName & bookMaster.HeaderTableName & ".CVE_ENC = " &
-                            serverDbName & bookMaster.DetailTableName & ".CVE_ENC " &
+                            IIf(strGvFrom <> String.Empty, strGvFrom, "") & " " & serverDbName & bookMaster.DetailTableName & String.Format(" {0}", tablesAlias(String.Format("[{0}]", bookMaster.DetailTableName))) & " ON " & String.Format("{0}", tablesAlias(String.Format("[{0}]", bookMaster.HeaderTableName))) & ".CVE_ENC = " &
+                            String.Format("{0}", tablesAlias(String.Format("[{0}]", bookMaster.DetailTableName))) & ".CVE_ENC " &
                             IIf(strInvFrom <> String.Empty, " LEFT OUTER JOIN " & strInvFrom, "")
                 End If
 
@@ -377,6 +381,8 @@ Partial Public Class xEBR120011
         Next
 
         grafo.Save()
+        grafo.Dispose()
+        lapiz.Dispose()
 
     End Sub
 
