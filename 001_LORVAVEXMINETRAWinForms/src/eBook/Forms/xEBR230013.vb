@@ -80,7 +80,7 @@ Public Class xEBR230013
                     End Select
 
                     If Not ok Then
-                        Throw New Exception(String.Format("Valor '{0}' del campo '{1}' no se encuentra dentro de las opciones disponibles de la ayuda.", de.FilterValueTextEdit.Text, de.FieldNameTextEdit.Text))
+                        Throw New Exception(String.Format("Valor '{0}' del campo '{1}' no se encuentra dentro de las opciones disponibles de la ayuda.", If(de.FieldType = "FECHA", de.FilterValueDateEdit.Text, de.FilterValueTextEdit.Text), de.FieldNameTextEdit.Text))
                     End If
                 End If
             Next
