@@ -307,9 +307,10 @@ Public Class xEBR240010
                 fileOpen.Title = FileDialogTitle
                 fileOpen.Filter = FileDialogFilter
                 fileOpen.RestoreDirectory = True
-                fileOpen.ShowDialog()
-                ' The dialog result is not checked. On Cancel FileName is empty, which passes this
-                ' test and clears the box. The limit is 99 characters of full path.
+                If fileOpen.ShowDialog() <> DialogResult.OK Then
+                    Exit Sub
+                End If
+                ' On Cancel the box keeps its current text. The limit is 99 characters of full path.
                 If fileOpen.FileName.Length <= 99 Then
                     Me.FileNameButtonEdit.Text = fileOpen.FileName
                 Else
