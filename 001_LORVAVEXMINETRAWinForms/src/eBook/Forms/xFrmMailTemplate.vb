@@ -1,5 +1,6 @@
 Imports System.ComponentModel
 Imports System.IO
+Imports System.Linq
 Imports DevExpress.XtraBars
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
@@ -24,6 +25,7 @@ Public Class xFrmMailTemplate
                 Me.Cursor = Cursors.WaitCursor
                 Me.Text = My.Resources.AssemblyName
                 FormName = "xFrmMailTemplate"
+                Dim bLoaded As Boolean = False
                 Try
                     If m_IntegradorId > 0 Then
                         Dim oIntegradorConfigBal As CLS_IntegradorConfigBAL = New CLS_IntegradorConfigBAL
@@ -45,15 +47,16 @@ Public Class xFrmMailTemplate
                                             VariablesRepositoryItemComboBox.Items.Add("")
                                             For Each oColumn As DataColumn In oDataSource.HeaderTable.Columns
                                                 VariablesRepositoryItemComboBox.Items.Add(String.Format("@{0}", oColumn.ColumnName))
+                                            Next
+                                            For Each oColumn As DataColumn In oDataSource.HeaderTable.Columns.Cast(Of DataColumn)().OrderByDescending(Function(c) c.ColumnName.Length)
                                                 ' Placeholders are replaced only when the Save
                                                 ' button is hidden, so DisplaySaveButton must be set
                                                 ' before the form loads. In template editing the
                                                 ' "@Column" text stays as typed.
-                                                If SaveBarButtonItem.Visibility = BarItemVisibility.Never Then
-                                                    ' Values come from the first header row. Columns are
-                                                    ' replaced in table order by plain text match, so
-                                                    ' "@NUM" handled before "@NUM_DOC" also rewrites the
-                                                    ' start of the longer placeholder.
+                                                If SaveBarButtonItem.Visibility = BarItemVisibility.Never AndAlso oDataSource.HeaderTable.Rows.Count > 0 Then
+                                                    ' Values come from the first header row. Longer
+                                                    ' column names are replaced first by plain text
+                                                    ' match, so "@NUM_DOC" is handled before "@NUM".
                                                     BodyHtmlEditor.BodyInnerHTML = BodyHtmlEditor.BodyInnerHTML.Replace(String.Format("@{0}", oColumn.ColumnName), oDataSource.HeaderTable.Rows(0).Item(oColumn.ColumnName).ToString())
                                                     SubjectTextEdit.Text = SubjectTextEdit.Text.Replace(String.Format("@{0}", oColumn.ColumnName), oDataSource.HeaderTable.Rows(0).Item(oColumn.ColumnName).ToString())
                                                 End If
@@ -72,7 +75,7 @@ Public Class xFrmMailTemplate
                         ' The book is looked up by the name "eClient", then loaded again by its
                         ' id.
                         Dim oBookbinfo As CLS_BookInfo = oBookBal.GetBook("eClient")
-                        Dim oBookInfo As CLS_BookInfo = oBookBal.GetBook(oBookbinfo.Id)
+                        Dim oBookInfo As CLS_BookInfo = If(oBookbinfo IsNot Nothing, oBookBal.GetBook(oBookbinfo.Id), Nothing)
                         If oBookInfo IsNot Nothing Then
                             If oBookInfo.Id > 0 Then
                                 Dim sFilter As String = CStr(IIf(DocumentId > 0, String.Format("NUM_DOC = {0}", DocumentId), "1 > 2"))
@@ -81,6 +84,8 @@ Public Class xFrmMailTemplate
                                     VariablesRepositoryItemComboBox.Items.Add("")
                                     For Each oColumn As DataColumn In oDataSource.HeaderTable.Columns
                                         VariablesRepositoryItemComboBox.Items.Add(String.Format("@{0}", oColumn.ColumnName))
+                                    Next
+                                    For Each oColumn As DataColumn In oDataSource.HeaderTable.Columns.Cast(Of DataColumn)().OrderByDescending(Function(c) c.ColumnName.Length)
                                         If SaveBarButtonItem.Visibility = BarItemVisibility.Never Then
                                             BodyHtmlEditor.BodyInnerHTML = BodyHtmlEditor.BodyInnerHTML.Replace(String.Format("@{0}", oColumn.ColumnName), oDataSource.HeaderTable.Rows(0).Item(oColumn.ColumnName).ToString())
                                             SubjectTextEdit.Text = SubjectTextEdit.Text.Replace(String.Format("@{0}", oColumn.ColumnName), oDataSource.HeaderTable.Rows(0).Item(oColumn.ColumnName).ToString())
@@ -126,6 +131,7 @@ Public Class xFrmMailTemplate
                         ' loaded.
                         CtL_MailFilesAttached1.MailTemplateId = m_IdMailTemplate
                     End If
+                    bLoaded = True
                 Catch ex As Exception
                     MessageBox.Show(String.Format("xFrmMailTemplate_Load: {0}", ex.Message))
                 Finally
@@ -134,8 +140,8 @@ Public Class xFrmMailTemplate
                     Me.Cursor = Cursors.Default
                     ' This sits in Finally and runs after bEnableEvents is set back to True,
                     ' because the Send handler does nothing while it is False. With a document and
-                    ' no integrator, the form sends by itself even when loading failed.
-                    If DocumentId > 0 And m_IntegradorId = 0 Then SendBarButtonItem.PerformClick()
+                    ' no integrator, the form sends by itself only when loading finished.
+                    If bLoaded AndAlso DocumentId > 0 And m_IntegradorId = 0 Then SendBarButtonItem.PerformClick()
                 End Try
             End If
         End If
@@ -149,9 +155,8 @@ Public Class xFrmMailTemplate
                 If ActualDataisValid() Then
                     ' DoEvents lets the form repaint before the slow save and export work.
                     Application.DoEvents()
-                    ' DialogResult is set before the messages are saved, so it is already OK if a
-                    ' later step throws.
-                    Me.DialogResult = Windows.Forms.DialogResult.OK
+                    ' DialogResult is set to OK only after all messages are saved and reports
+                    ' exported.
                     Dim IdMensaje As Integer = 0
                     Dim oMessage As New CoreFoundation.ABCP.BusinessLayer.CLS_Message
                     Dim oUsusarioAdmin = New PROCNASA.Classes.CLS_USUARIO
@@ -223,6 +228,7 @@ Public Class xFrmMailTemplate
                             End If
                         Next
                     End If
+                    Me.DialogResult = Windows.Forms.DialogResult.OK
                     Me.Close()
                 End If
             Catch ex As Exception
