@@ -224,9 +224,8 @@ Partial Public Class FrmPropiedades
 
                     Try
 
-                        ' The lookup row is created or reused only when the field was found among
-                        ' the header columns and a table name was chosen.
-                        If ByCorrecto = True AndAlso _Tabla_Binding.Trim <> String.Empty Then 'Si existe el campo
+                        ' The lookup row is created or reused only when a table name was chosen.
+                        If _Tabla_Binding.Trim <> String.Empty Then
                             da_.DataAdapter.Fill(ds, "TabEst")
 
                             If ds.Tables("TabEst").Rows.Count = 0 Then
@@ -282,8 +281,8 @@ Partial Public Class FrmPropiedades
                                     da_.DataAdapter.Fill(ds, "TabEst")
 
                                     For Each dr In ds.Tables("TabEst").Rows
-                                        Ctrl.Tabla_BNG = CInt(dr.Item("TAB_ID"))
-                                        Ctrl.Nombre_Campo_BNG = txtnomcampoNUM.Text
+                                        Column.Tabla_BNG = CInt(dr.Item("TAB_ID"))
+                                        Column.Nombre_Campo_BNG = txtnomcampoNUM.Text
                                     Next
 
                                 End If
