@@ -117,9 +117,9 @@ Partial Public Class FrmPropiedades
                     ' the external binding keys are used.
                     If Me.Servidor = "" Then
 
-                        If Not Me.txttablabindingFHA.Tag Is Nothing AndAlso IsNumeric(Me.txttablabindingFHA.Tag) AndAlso CInt(Me.txttablabindingFHA.Tag) > 0 Then
+                        If Not Me.SINOImportationBookTextEdit.Tag Is Nothing AndAlso IsNumeric(Me.SINOImportationBookTextEdit.Tag) AndAlso CInt(Me.SINOImportationBookTextEdit.Tag) > 0 Then
                             Dim book As New CLS_Book
-                            Dim info As CLS_BookInfo = book.GetBook(CInt(Me.txttablabindingFHA.Tag))
+                            Dim info As CLS_BookInfo = book.GetBook(CInt(Me.SINOImportationBookTextEdit.Tag))
                             If info.HeaderTableName <> String.Empty Then
                                 ' "1 > 2" is never true, so only the header table's column schema
                                 ' is read, no rows.
@@ -145,18 +145,18 @@ Partial Public Class FrmPropiedades
 
                         ' Looks for an existing dbTAB_EST row for this binding so it is reused
                         ' rather than added again. Single quotes are doubled inside the literals.
-                        CType(ClsDatos2, EVRERA.DataAccess.CLS_SQL_DATA).SetDataAdapter_("SELECT * FROM dbTAB_EST WHERE CLAVE = '" & Replace(CStr(Me.txttablabindingFHA.Tag), "'", "''") & "-" & Replace(CStr(Me.txtnomCampoFHA.Tag), "'", "''") & "' AND DESCRIP = '" & "Binding-" & Replace(Me.txttablabindingFHA.Text, "'", "''") & "' AND TABNOM = '" & Replace(NombreTablaCampoImportacion, "'", "''") & "' AND CAMPO1 = '" & Replace(CStr(Me.txtnomCampoFHA.Tag), "'", "''") & "' AND HEADER1 = '" & Replace(Me.txtnomCampoFHA.Text, "'", "''") & "'")
+                        CType(ClsDatos2, EVRERA.DataAccess.CLS_SQL_DATA).SetDataAdapter_("SELECT * FROM dbTAB_EST WHERE CLAVE = '" & Replace(CStr(Me.SINOImportationBookTextEdit.Tag), "'", "''") & "-" & Replace(CStr(Me.SINOImportationFieldNameTextEdit.Tag), "'", "''") & "' AND DESCRIP = '" & "Binding-" & Replace(Me.SINOImportationBookTextEdit.Text, "'", "''") & "' AND TABNOM = '" & Replace(NombreTablaCampoImportacion, "'", "''") & "' AND CAMPO1 = '" & Replace(CStr(Me.SINOImportationFieldNameTextEdit.Tag), "'", "''") & "' AND HEADER1 = '" & Replace(Me.SINOImportationFieldNameTextEdit.Text, "'", "''") & "'")
                     Else
-                        NombreTablaCampoImportacion = Me.txttablabindingFHA.Text
+                        NombreTablaCampoImportacion = Me.SINOImportationBookTextEdit.Text
 
-                        CType(ClsDatos2, EVRERA.DataAccess.CLS_SQL_DATA).SetDataAdapter_("SELECT * FROM dbTAB_EST WHERE CLAVE = '" & "BV-" & Replace(Me.txtnomCampoFHA.Text, "'", "''") & "' AND DESCRIP = '" & "BookVirual-" & Replace(Me.txttablabindingFHA.Text, "'", "''") & "' AND TABNOM = '" & Replace(NombreTablaCampoImportacion, "'", "''") & "' AND CAMPO1 = '" & Replace(Me.txtnomCampoFHA.Text, "'", "''") & "' AND HEADER1 = '" & Replace(Me.txtnomCampoFHA.Text, "'", "''") & "'")
+                        CType(ClsDatos2, EVRERA.DataAccess.CLS_SQL_DATA).SetDataAdapter_("SELECT * FROM dbTAB_EST WHERE CLAVE = '" & "BV-" & Replace(Me.SINOImportationFieldNameTextEdit.Text, "'", "''") & "' AND DESCRIP = '" & "BookVirual-" & Replace(Me.SINOImportationBookTextEdit.Text, "'", "''") & "' AND TABNOM = '" & Replace(NombreTablaCampoImportacion, "'", "''") & "' AND CAMPO1 = '" & Replace(Me.SINOImportationFieldNameTextEdit.Text, "'", "''") & "' AND HEADER1 = '" & Replace(Me.SINOImportationFieldNameTextEdit.Text, "'", "''") & "'")
 
                     End If
 
                     Try
-                        ' Rows are read or written only when the field was found among the header
-                        ' columns and a table name was resolved.
-                        If EsEncabezado AndAlso Not NombreTablaCampoImportacion.Trim = String.Empty Then
+                        ' Rows are read or written only when a table name was resolved for the
+                        ' import field.
+                        If Not NombreTablaCampoImportacion.Trim = String.Empty Then
 
                             CType(ClsDatos2, EVRERA.DataAccess.CLS_SQL_DATA).DataAdapter.Fill(DsTabEst, "TabEst")
                             If DsTabEst.Tables("TabEst").Rows.Count = 0 Then
@@ -236,15 +236,15 @@ Partial Public Class FrmPropiedades
 
                 Ctrl.Descripcion = Me.txtDescripcionSINO.Text
                 Ctrl.TabIndex = Me.SINOTabIndexSpinEdit.Text
-                Ctrl.Es_Campo_Llave_BNG = Me.SINOIsKeyFieldComboBoxEdit.SelectedText
-                Ctrl.Oculto = Me.SINOHideComboBoxEdit.SelectedText
-                Ctrl.ActualizaChecka = Me.SINOactualizaCheckaComboBoxEdit.SelectedText
-                Ctrl.SoloLectura = Me.SINOReadOnlyComboBoxEdit.SelectedText
+                Ctrl.Es_Campo_Llave_BNG = Me.SINOIsKeyFieldComboBoxEdit.Text
+                Ctrl.Oculto = Me.SINOHideComboBoxEdit.Text
+                Ctrl.ActualizaChecka = Me.SINOactualizaCheckaComboBoxEdit.Text
+                Ctrl.SoloLectura = Me.SINOReadOnlyComboBoxEdit.Text
                 Ctrl.Nombre = Me.SINOFieldNameTextEdit.Text
                 Ctrl.Documentacion = Me.SINODocumentationMemoEdit.Text.Trim
                 Ctrl.ValidacionEspecial = Me.SINOSpecialValidationTextEdit.Text.Trim
                 Ctrl.FuncionEspecial = Me.SINOSpecialFunctionTextEdit.Text.Trim
-                Ctrl.FuncionAutomatica = Me.SINOIsAutomaticComboBoxEdit.SelectedText
+                Ctrl.FuncionAutomatica = Me.SINOIsAutomaticComboBoxEdit.Text
                 Ctrl.DefValue = Me.SINODefaultValueCheckEdit.Checked.ToString
 
                 Ctrl.FunctionInParameters = Me.SINOInParameterTextEdit.Text
