@@ -153,7 +153,7 @@ Partial Public Class FrmPropiedades
                     End If
 
                     Try
-                        If headList = True AndAlso Not TablaEstNombre.Trim = String.Empty Then
+                        If Not TablaEstNombre.Trim = String.Empty Then
                             ClsUpdateTabla.DataAdapter.Fill(dsTablaEst, "TabEst")
                             ' No matching row: insert one, then re-read it to obtain its TAB_ID.
                             If dsTablaEst.Tables("TabEst").Rows.Count = 0 Then
@@ -205,8 +205,8 @@ Partial Public Class FrmPropiedades
                                     dsTablaEst.Tables("TabEst").Clear()
                                     ClsUpdateTabla.DataAdapter.Fill(dsTablaEst, "TabEst")
                                     For Each drTabla In dsTablaEst.Tables("TabEst").Rows
-                                        Ctrl.Tabla_BNG = drTabla("TAB_ID")
-                                        Ctrl.Nombre_Campo_BNG = SINOImportationFieldNameTextEdit.Text
+                                        Column.Tabla_BNG = drTabla("TAB_ID")
+                                        Column.Nombre_Campo_BNG = SINOImportationFieldNameTextEdit.Text
 
                                     Next
 
