@@ -20,6 +20,7 @@ Partial Public Class FrmPropiedades
         ' only the grid columns are checked.
         If GetType(Panel).Equals(PnlEncabezado.GetType) Then
             For Each ctl In PnlEncabezado.Controls
+                If ctl.Tag Is Nothing Then Continue For
                 tipo = ctl.Tag.GetType
                 If tipo.Equals(Type.GetType("System.String")) Then
                     If ctl.Tag = "Control" Then
@@ -200,6 +201,7 @@ Partial Public Class FrmPropiedades
 
                 'Recorremos los controles existentes en el Panel Encabezado
                 For Each ctl In PnlEncabezado.Controls
+                    If ctl.Tag Is Nothing Then Continue For
                     'Revisamos el tipo de objeto (campo)
                     tipo = ctl.Tag.GetType
                     If tipo.Equals(Type.GetType("System.String")) Then
@@ -219,6 +221,7 @@ Partial Public Class FrmPropiedades
 
                 For Each Pestaña As TabPage In CType(PnlEncabezado, TabControl).TabPages
                     For Each ctl In Pestaña.Controls
+                        If ctl.Tag Is Nothing Then Continue For
                         'Revisamos el tipo de objeto (campo)
                         tipo = ctl.Tag.GetType
                         If tipo.Equals(Type.GetType("System.String")) Then
