@@ -96,7 +96,7 @@ Partial Public Class FrmPropiedades
                 Dim Dt_ As New DataTable("TabCol")
                 Try
                     If TipoBD = "SQL" Then
-                        Dim SqlDa As New SqlDataAdapter("SELECT * FROM " & txttablabindingCVE.Text & txttablabindingFHA.Text & txttablabindingNUM.Text & txtTablaBindingTXT.Text & SINOImportationBookTextEdit.Text, "server=" & Servidor & ";uid=" & Usuario & ";pwd=" & Password & ";database=" & BaseDatos)
+                        Dim SqlDa As New SqlDataAdapter("SELECT * FROM " & QuoteTableName(txttablabindingCVE.Text & txttablabindingFHA.Text & txttablabindingNUM.Text & txtTablaBindingTXT.Text & SINOImportationBookTextEdit.Text, "[", "]"), "server=" & Servidor & ";uid=" & Usuario & ";pwd=" & Password & ";database=" & BaseDatos)
                         Ds_.Tables.Add("ColTabla")
                         SqlDa.FillSchema(Ds_.Tables("ColTabla"), SchemaType.Mapped)
                     ElseIf TipoBD = "ORACLE" Then
@@ -128,6 +128,18 @@ Partial Public Class FrmPropiedades
             MessageBox.Show("Se necesita especificar el campo Tabla Binding para desplegar la ayuda", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
     End Sub
+
+    Private Function QuoteTableName(ByVal sName As String, ByVal sOpen As String, ByVal sClose As String) As String
+        Dim sParts() As String = sName.Trim().Split("."c)
+        For i As Integer = 0 To sParts.Length - 1
+            Dim sPart As String = sParts(i).Trim()
+            If sPart.Length >= 2 AndAlso sPart.StartsWith(sOpen) AndAlso sPart.EndsWith(sClose) Then
+                sPart = sPart.Substring(1, sPart.Length - 2)
+            End If
+            sParts(i) = sOpen & sPart.Replace(sClose, sClose & sClose) & sClose
+        Next
+        Return String.Join(".", sParts)
+    End Function
 
     Private Sub txtIDplantilla_KeyDown(sender As Object, e As KeyEventArgs)
         If e.KeyCode = Keys.F4 Then
