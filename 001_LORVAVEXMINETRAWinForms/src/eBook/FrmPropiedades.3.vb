@@ -170,10 +170,9 @@ Partial Public Class FrmPropiedades
                         _DataEnc.SetDataAdapter_("SELECT * FROM dbTAB_EST WHERE CLAVE = '" & "BV-" & ValorSql(txtnomcampoCVE.Text) & "' AND DESCRIP = '" & "BookVirual-" & ValorSql(txttablabindingCVE.Text) & "' AND TABNOM = '" & ValorSql(_TabNom) & "' AND CAMPO1 = '" & ValorSql(txtnomcampoCVE.Text) & "' AND HEADER1 = '" & ValorSql(txtnomcampoCVE.Text) & "'")
                     End If
                     Try
-                        ' correcta is set only in the book branch, when the field is a header
-                        ' column, so a detail-table field or an external binding skips the lookup
-                        ' and insert and leaves Ctrl's binding as it was.
-                        If correcta AndAlso _TabNom.Trim <> String.Empty Then
+                        ' A binding with no table name skips the lookup and insert and leaves
+                        ' Ctrl's binding as it was.
+                        If _TabNom.Trim <> String.Empty Then
                             _DataEnc.DataAdapter.Fill(_DTS, "TabEst")
                             If _DTS.Tables.Item("TabEst").Rows.Count = 0 Then
                                 If Servidor = "" Then
@@ -245,7 +244,7 @@ Partial Public Class FrmPropiedades
                 Ctrl.Width = CVEWidthTextEdit.Text
                 Ctrl.DefValue = CVEDefaultValueTextEdit.Text
                 Ctrl.Es_Campo_Llave_BNG = cmbcampollaveCVE.GetItemText(cmbcampollaveCVE.SelectedItem)
-                Ctrl.Oculto = CVEHideComboBoxEdit.SelectedText
+                Ctrl.Oculto = CVEHideComboBoxEdit.Text
                 Ctrl.ActualizaChecka = IIf(CVEactualizcheckaComboBoxEdit.SelectedIndex = 0, "Si", "No")
                 Ctrl.SoloLectura = CVEReadOnlyComboBoxEdit.Text
                 Ctrl.Campo_Padre = cmbcampopadreCVE.SelectedValue
