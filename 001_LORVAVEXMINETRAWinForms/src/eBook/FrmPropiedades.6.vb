@@ -161,9 +161,9 @@ Partial Public Class FrmPropiedades
                         Rst2.SetDataAdapter_("SELECT * FROM dbTAB_EST WHERE CLAVE = '" & "BV-" & Replace(Me.txtnomCampoTXT.Text, "'", "''") & "' AND DESCRIP = '" & "BookVirual-" & Replace(Me.txtTablaBindingTXT.Text, "'", "''") & "' AND TABNOM = '" & Replace(nombreTabla, "'", "''") & "' AND CAMPO1 = '" & Replace(Me.txtnomCampoTXT.Text, "'", "''") & "' AND HEADER1 = '" & Replace(Me.txtnomCampoTXT.Text, "'", "''") & "'")
                     End If
                     Try
-                        ' Nothing is written unless the field was found in the header table and a
-                        ' table name was resolved; otherwise Tabla_BNG keeps its previous value.
-                        If esEncabezado AndAlso nombreTabla.Trim <> String.Empty Then
+                        ' Nothing is written unless a table name was resolved; otherwise
+                        ' Tabla_BNG keeps its previous value.
+                        If nombreTabla.Trim <> String.Empty Then
                             Rst2.DataAdapter.Fill(Ds_DatosLocales, "TabEst")
                             If Ds_DatosLocales.Tables("TabEst").Rows.Count = 0 Then
                                 If Me.Servidor = "" Then
@@ -203,8 +203,8 @@ Partial Public Class FrmPropiedades
                                     Ds_DatosLocales.Tables("TabEst").Clear()
                                     Rst2.DataAdapter.Fill(Ds_DatosLocales, "TabEst")
                                     For Each Rw In Ds_DatosLocales.Tables("TabEst").Rows
-                                        Ctrl.Tabla_BNG = Rw.Item("TAB_ID")
-                                        Ctrl.Nombre_Campo_BNG = Me.txtnomCampoTXT.Text
+                                        Column.Tabla_BNG = Rw.Item("TAB_ID")
+                                        Column.Nombre_Campo_BNG = Me.txtnomCampoTXT.Text
                                     Next
                                 End If
                             Else
