@@ -140,7 +140,6 @@ Partial Public Class FrmPropiedades
                         _CLS_DATA2.SetDataAdapter_("SELECT * FROM dbTAB_EST WHERE CLAVE = 'BV" & "-" & Replace(txtnomCampoFHA.Text, "'", "''") & "' AND DESCRIP = '" & "BookVirual-" & Replace(txttablabindingFHA.Text, "'", "''") & "' AND TABNOM = '" & Replace(tabla, "'", "''") & "' AND CAMPO1 = '" & Replace(txtnomCampoFHA.Text, "'", "''") & "' AND HEADER1 = '" & Replace(txtnomCampoFHA.Text, "'", "''") & "'")
                     End If
                     Try
-                        If esEnca Then
                             If tabla.Trim <> String.Empty Then
                                 _CLS_DATA2.DataAdapter.Fill(ds, "TabEst")
                                 If ds.Tables("TabEst").Rows.Count = 0 Then
@@ -194,7 +193,6 @@ Partial Public Class FrmPropiedades
                                     Ctrl.Nombre_Campo_BNG = ds.Tables("TabEst").Rows(0).Item("CAMPO1")
                                 End If
                             End If
-                        End If
                     Catch ex As Exception
                         ' Catalog failures are caught here so the remaining properties below are
                         ' still saved.
