@@ -158,10 +158,9 @@ Partial Public Class FrmPropiedades
                     End If
 
                     Try
-                        ' The catalog row is looked up or inserted only when the field was found
-                        ' among the header columns. Otherwise nothing is registered, and Tabla_BNG
+                        ' The catalog row is looked up or inserted only when a table name was
+                        ' resolved. Otherwise nothing is registered, and Tabla_BNG
                         ' keeps its previous value.
-                        If appendData Then
                             If TABNOM.Trim <> String.Empty Then
                                 DtsBD2.DataAdapter.Fill(Ds2_, "TabEst")
 
@@ -215,8 +214,8 @@ Partial Public Class FrmPropiedades
                                         DtsBD2.DataAdapter.Fill(Ds2_, "TabEst")
 
                                         For Each dr In Ds2_.Tables("TabEst").Rows
-                                            Ctrl.Tabla_BNG = dr.Item("TAB_ID")
-                                            Ctrl.Nombre_Campo_BNG = txtnomCampoFHA.Text
+                                            Column.Tabla_BNG = dr.Item("TAB_ID")
+                                            Column.Nombre_Campo_BNG = txtnomCampoFHA.Text
                                         Next
                                     End If
                                 Else
@@ -226,7 +225,6 @@ Partial Public Class FrmPropiedades
                                     Column.Nombre_Campo_BNG = Ds2_.Tables("TabEst").Rows(0).Item("CAMPO1")
                                 End If
                             End If
-                        End If
                     Catch Excep As Exception
                         MessageBox.Show("No es posible hacer la importación en este campo." & vbNewLine & _
                                         "La tabla regresa el siguiente mensaje: " & Excep.Message, "Información", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
