@@ -185,10 +185,10 @@ Partial Public Class FrmPropiedades
                End If
 
                Try
-                  ' A new binding is recorded only when the field was found among the header
-                  ' table's columns. Otherwise Tabla_BNG and Nombre_Campo_BNG keep their previous
+                  ' A new binding is recorded only when a table was resolved for the field.
+                  ' Otherwise Tabla_BNG and Nombre_Campo_BNG keep their previous
                   ' values.
-                  If esEncabezado AndAlso cTabla.Trim <> String.Empty Then
+                  If cTabla.Trim <> String.Empty Then
                      daUpd.DataAdapter.Fill(dsData, "TabEst")
 
                      If dsData.Tables("TabEst").Rows.Count = 0 Then
