@@ -41,6 +41,8 @@ Namespace eBook
                                         End If
                                     End With
                                 Next
+                            Else
+                                Exit Sub
                             End If
                             If Not String.IsNullOrEmpty(FilterSelection.ToString) Then
                                 If WorkSpace.SessionWorkSpaceInfo Is Nothing Then WorkSpace.SessionWorkSpaceInfo = New CoreFoundation.eBook.BusinessLayer.CLS_SessionWorkSpace
