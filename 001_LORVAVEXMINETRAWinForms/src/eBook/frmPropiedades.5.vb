@@ -174,10 +174,9 @@ Partial Public Class FrmPropiedades
                     End If
 
                     Try
-                        ' The catalog is read or written only when the field was found among the
-                        ' header columns and a table name was resolved. Otherwise Tabla_BNG keeps
-                        ' its previous value.
-                        If existeCampo AndAlso (eNot.Trim <> String.Empty) Then
+                        ' The catalog is read or written only when a table name was resolved.
+                        ' Otherwise Tabla_BNG keeps its previous value.
+                        If eNot.Trim <> String.Empty Then
                             datdtp.DataAdapter.Fill(dsTab, "TabEst")
                             If dsTab.Tables("TabEst").Rows.Count = 0 Then
                                 If Servidor = "" Then
