@@ -364,8 +364,10 @@ Partial Public Class xEBC110014
 
                         oReportes.PerformReport(iIdtipo_reporte, xParams2, 0)
                     End If
-                    ' This line runs whether or not a report was executed.
-                    m_BookDoc.SetNumDocto(CInt(txtNumDoc.Text))
+                    ' This runs whether or not a report was executed, when the box holds a number.
+                    If txtNumDoc.Text.Trim <> "" AndAlso IsNumeric(txtNumDoc.Text) Then
+                        m_BookDoc.SetNumDocto(CInt(txtNumDoc.Text))
+                    End If
                 Else
                     MessageBox.Show("No existe un reporte configurado para este book.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
