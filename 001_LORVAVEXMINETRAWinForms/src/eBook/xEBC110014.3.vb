@@ -88,6 +88,7 @@ Partial Public Class xEBC110014
                         ' cursor and event flag.
                         If m_BookDoc.ValidateDocumentforModification <= 0 Then
                             MessageBox.Show("El documento pertenece a otra persona y no puede ser alterado. Favor de revisar el permiso TODOS LOS DOCUMENTOS con su administrador.", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                            valid = False
                             Exit Sub
                         End If
                     End If
@@ -103,6 +104,7 @@ Partial Public Class xEBC110014
                 valid = False
             End If
         Catch ex As Exception
+            valid = False
             MessageBox.Show($"tsbSave_Click: {ex.Message}")
         Finally
             If Not Me.ProgressBarEditItem Is Nothing Then
@@ -119,8 +121,8 @@ Partial Public Class xEBC110014
             Me.Cursor = Cursors.Default
             bEnableEvents = True
             ' With a parent book, the form always closes with OK, even if validation failed or an
-            ' error occurred. In one-document mode it closes only if formIsValid passed, because
-            ' valid is cleared only by that check.
+            ' error occurred. In one-document mode it closes only if formIsValid passed, the
+            ' permission check passed and no error occurred, because each of these clears valid.
             If m_BookParent > 0 OrElse (m_OneDocument AndAlso valid) Then
                 DialogResult = Windows.Forms.DialogResult.OK
                 Close()
