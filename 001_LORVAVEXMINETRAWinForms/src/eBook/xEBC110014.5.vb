@@ -349,7 +349,7 @@ Partial Public Class xEBC110014
 
     Private Function SaveDocumentToExecuteThisOption() As Boolean
         ' When the save button is not fully visible, nothing is saved and True is returned. False
-        ' is returned only when the user declines to save a new document.
+        ' is returned only when the user declines to save a new document or its save fails.
         If SaveBarButtonItem.Visibility = BarItemVisibility.Always Then
             If Not String.IsNullOrEmpty(Me.txtNumDoc.Text.Trim) Then
                 'Documento existe
@@ -360,8 +360,10 @@ Partial Public Class xEBC110014
                                     "Pregunta", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                     'Guardar el documento.
 
-                    Me.txtNumDoc.Text = CStr(SaveDocument(False))
-                    FindDocument(CInt(Me.txtNumDoc.Text))
+                    Dim savedNumber As Integer = SaveDocument(False)
+                    If savedNumber <= 0 Then Return False
+                    Me.txtNumDoc.Text = CStr(savedNumber)
+                    FindDocument(savedNumber)
                 Else
                     Return False
                 End If
@@ -589,14 +591,14 @@ Partial Public Class xEBC110014
                     ' Edición de CRM Completa
                     Me.SetProgramMessage("Guardando cambios en book maestro (CRM)...")
                     Try
-                        ' Errors saving the CRM master document are ignored, so the remaining
+                        ' Errors saving the CRM master document are reported, and the remaining
                         ' steps still run.
                         If Me.objCRM.CurrentBookisCRMList AndAlso Not Me.objCRM.MasterDocument Is Nothing AndAlso Not Me.objCRM.MasterDocument.dtEnc Is Nothing Then
                             Dim errMasterDocument As Exception = Nothing
                             Me.objCRM.MasterDocument.Save()
                         End If
                     Catch ex As Exception
-
+                        MessageBox.Show(String.Format("Ocurrió el siguiente error al tratar de grabar el book maestro (CRM): {0}{1}", vbCrLf, ex.Message), "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End Try
 
 
@@ -636,14 +638,14 @@ Partial Public Class xEBC110014
                             ' backslash, InStrRev returns 0 and the directory is empty.
                             ProcessInfo.WorkingDirectory = m_objBook.MandatoryProcess.Substring(0, InStrRev(m_objBook.MandatoryProcess, "\"))
 
-                            Dim eBook_Process As System.Diagnostics.Process
-                            eBook_Process = New System.Diagnostics.Process()
+                            Using eBook_Process As New System.Diagnostics.Process()
                             eBook_Process.StartInfo = ProcessInfo
                             eBook_Process.Start()
                             ' This waits on the UI thread until the process ends, so the
                             ' after-save event and the clearing of the form only happen after it
                             ' exits.
                             eBook_Process.WaitForExit()
+                            End Using
                         Else
                             MessageBox.Show(String.Format("No fue posible ejecutar el proceso obligatorio ya que no encuentro el archivo {0}", m_objBook.MandatoryProcess.Trim()))
                         End If
