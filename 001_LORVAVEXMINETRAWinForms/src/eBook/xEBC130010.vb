@@ -22,7 +22,7 @@ Public Class xEBC130010
     Private BookId As Integer
 
     ''' <summary>
-    ''' New entry: Project and Connections stay Nothing until the project help sets them.
+    ''' New entry: Project and Connections stay Nothing until the project help or validation sets them.
     ''' </summary>
     Public Sub New()
 
@@ -110,6 +110,7 @@ Public Class xEBC130010
                 MessageBox.Show("El Proyecto selecionado no existe.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return False
             End If
+            Connections = New CLS_Project().GetConnectionStringsObject(Project)
             If String.IsNullOrWhiteSpace(BookButtonEdit.Text) Then
                 MessageBox.Show("El campo Book es obligatorio", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return False
