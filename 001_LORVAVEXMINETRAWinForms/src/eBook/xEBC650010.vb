@@ -395,6 +395,8 @@ Public Class xEBC650010
                 Me.SetProgramMessage("Obteniendo los campos del book desesado...")
                 ' Each forward entry to the fields page builds both lists again. Fields picked
                 ' before going back are not carried into the new selected list.
+                If Me.BookControl IsNot Nothing Then Me.BookControl.Dispose()
+                If Me.SelectedFieldsBookControl IsNot Nothing Then Me.SelectedFieldsBookControl.Dispose()
                 Me.BookControl = New BookFieldsXtraUserControl(CInt(Me.BookLookUpEdit.EditValue))
                 Me.BookControl.EnableCheck = False
 
