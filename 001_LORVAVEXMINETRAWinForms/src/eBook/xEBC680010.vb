@@ -291,6 +291,7 @@ Public Class xEBC680010
             Next
         Catch ex As Exception
             MessageBox.Show(String.Format("EndCurrentEdit: {0}", ex.Message))
+            Throw
         End Try
     End Sub
 
@@ -336,15 +337,15 @@ Public Class xEBC680010
                 Else
                     ' The loop count comes from the selected row's subitems, so the neighbour must
                     ' have at least as many subitems.
+                    iImage = .Items(iSelectedIndex - 1).ImageIndex
+                    .Items(iSelectedIndex - 1).ImageIndex = .Items(iSelectedIndex).ImageIndex
+                    .Items(iSelectedIndex).ImageIndex = iImage
                     For i = 0 To .Items(iSelectedIndex).SubItems.Count - 1
                         sText = .Items(iSelectedIndex - 1).SubItems(i).Text
-                        iImage = .Items(iSelectedIndex - 1).ImageIndex
 
                         .Items(iSelectedIndex - 1).SubItems(i).Text = .Items(iSelectedIndex).SubItems(i).Text
-                        .Items(iSelectedIndex - 1).ImageIndex = .Items(iSelectedIndex).ImageIndex
 
                         .Items(iSelectedIndex).SubItems(i).Text = sText
-                        .Items(iSelectedIndex).ImageIndex = iImage
                     Next
                     ' Selecting the neighbour makes the selection follow the moved content, so
                     ' repeated clicks keep moving the same field.
@@ -357,15 +358,15 @@ Public Class xEBC680010
                 If iSelectedIndex = .Items.Count - 1 Then
                     Exit Sub
                 Else
+                    iImage = .Items(iSelectedIndex + 1).ImageIndex
+                    .Items(iSelectedIndex + 1).ImageIndex = .Items(iSelectedIndex).ImageIndex
+                    .Items(iSelectedIndex).ImageIndex = iImage
                     For i = 0 To .Items(iSelectedIndex).SubItems.Count - 1
                         sText = .Items(iSelectedIndex + 1).SubItems(i).Text
-                        iImage = .Items(iSelectedIndex + 1).ImageIndex
 
                         .Items(iSelectedIndex + 1).SubItems(i).Text = .Items(iSelectedIndex).SubItems(i).Text
-                        .Items(iSelectedIndex + 1).ImageIndex = .Items(iSelectedIndex).ImageIndex
 
                         .Items(iSelectedIndex).SubItems(i).Text = sText
-                        .Items(iSelectedIndex).ImageIndex = iImage
                     Next
                     .Items(iSelectedIndex + 1).Selected = True
 
