@@ -139,8 +139,8 @@ Public Class xEBC710011
                         'Preparamos la tabla de configuracion de las columnas
                         Me.FieldCfgBookDataset = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_BookDataset("eOLAPCubeField_Sist")
                         ' FieldCfgBookDataset must be created before this call, or SaveFieldConfig
-                        ' fails on Nothing. SaveFieldConfig shows its own errors and does not
-                        ' rethrow, so the flow always continues to the message below.
+                        ' fails on Nothing. SaveFieldConfig rethrows its errors, so the message
+                        ' below is only reached when the field update went through.
                         Me.SaveFieldConfig(intCubeId)
 
                         MessageBox.Show("Configuración realizada correctamente.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -337,7 +337,7 @@ Public Class xEBC710011
                 MessageBox.Show("No especificó el cubo a guardar.")
             End If
         Catch ex As Exception
-            MessageBox.Show(String.Format("SaveFieldConfig: {0}", ex.Message))
+            Throw New Exception(String.Format("SaveFieldConfig: {0}", ex.Message), ex)
         End Try
     End Sub
 
@@ -415,11 +415,11 @@ Public Class xEBC710011
             'Salvamos el archivo.
             Me.OlapCubeXtraUserControl1.OLAPCubePivotGridControl.SaveLayoutToXml(DestFileName)
 
-            ' On any failure the error is shown and an empty string is returned instead. The save
-            ' still goes ahead with that empty name.
+            ' On any failure the error is thrown with a prefix, so the save does not go ahead
+            ' without its layout.
             Return DestFileName
         Catch ex As Exception
-            MessageBox.Show(String.Format("SaveCubeLayout: {0}", ex.Message))
+            Throw New Exception(String.Format("SaveCubeLayout: {0}", ex.Message), ex)
         End Try
 
         Return ""
