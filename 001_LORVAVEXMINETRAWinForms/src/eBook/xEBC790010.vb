@@ -85,7 +85,7 @@ Public Class xEBC790010
                 Finally
                     ' This runs in Finally, so these buttons are turned off even when loading
                     ' failed.
-                    If ProjectName Is "InvertXML" Then
+                    If ProjectName = "InvertXML" Then
                         SaveBarButtonItem.Enabled = False
                         HeaderDetail_Editor.btnBorrar.Enabled = False
                         HeaderDetail_Editor.btnDelete.Enabled = False
@@ -168,7 +168,8 @@ Public Class xEBC790010
         With Entity
             ' Rebuilt from its parts so fractions of a second are dropped, e.g. 10:15:30.457 is
             ' stored as 10:15:30.
-            .FechaDeInicio = New Date(Now.Year, Now.Month, Now.Day, Now.Hour, Now.Minute, Now.Second)
+            Dim ahora As Date = Now
+            .FechaDeInicio = New Date(ahora.Year, ahora.Month, ahora.Day, ahora.Hour, ahora.Minute, ahora.Second)
             .IdCaptura = ConfigurationId
             .Seccion = "Polizas"
             .UsuarioActivo = PROCNASA.[GLOBAL].gUsuario.Login
