@@ -719,8 +719,8 @@ Public Class xEBC810010
     End Sub
     ''' <summary>
     ''' BookId is taken from the tag left by the help only when that tag is numeric. TemplateId
-    ''' changes only when the chosen book has a template above 0. Otherwise the earlier TemplateId
-    ''' stays, and LoadFields then reloads the earlier template's fields.
+    ''' takes the chosen book's template when it is above 0. Otherwise TemplateId and Fields are
+    ''' cleared, so no earlier template's fields remain.
     ''' </summary>
     Private Sub BookNameHelp()
         Try
@@ -731,6 +731,8 @@ Public Class xEBC810010
                     BookId = CInt(BookButtonEdit.Tag)
                     Dim BOKB As New CLS_Book
                     Dim BOK As CLS_BookInfo = BOKB.GetBook(BookId)
+                    TemplateId = 0
+                    Fields = Nothing
                     If BOK IsNot Nothing AndAlso BOK.TemplateId > 0 Then
                         TemplateId = BOK.TemplateId
                     End If
@@ -1042,14 +1044,22 @@ Public Class xEBC810010
         AsignaCamposNumericos()
 
         ' Nothing clears the slots when the user goes back and changes the sections. A charge or
-        ' credit field picked earlier may therefore no longer be a header or detail field. Only
-        ' charge and credit are rechecked here; group and IdCaptura are not.
+        ' credit field picked earlier may therefore no longer be a header or detail field. Charge
+        ' and credit are rechecked here, and group and IdCaptura against the header fields.
         If ValidaCampoCargo() = False Then
             Throw New Exception("El campo elegido para Cargo, no está seleccionado en el primer panel de esta configuración.")
         End If
 
         If ValidaCampoAbono() = False Then
             Throw New Exception("El campo elegido para Abono, no está seleccionado en el primer panel de esta configuración.")
+        End If
+
+        If FieldIsInHeaderFields(FieldNameGrupo) = False Then
+            Throw New Exception("El campo elegido para Agrupación, no está seleccionado en el primer panel de esta configuración.")
+        End If
+
+        If FieldIsInHeaderFields(FieldNameIdCaptura) = False Then
+            Throw New Exception("El campo elegido para Id Captura, no está seleccionado en el primer panel de esta configuración.")
         End If
 
         RS = True
