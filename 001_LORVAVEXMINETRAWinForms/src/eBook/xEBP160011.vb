@@ -79,6 +79,7 @@ Public Class xEBP160011
     ''' Set by LoadData and used by delete, copy and move; it is Nothing until the first load.
     ''' </summary>
     Private BookDataset As CLS_BookDataset
+    Private m_LoadedBookId As Integer
 
     Private Sub xEBP160011_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The load body runs only once. bEnableEvents then blocks the other handlers until the
@@ -140,7 +141,7 @@ Public Class xEBP160011
                 ' An Id of 0 or less means the book could not be read.
                 If bookInfo.Id > 0 Then
                     SetProgramMessage("Cargando formulario para selección de filtros...")
-                    Dim xFrm As New xEBC410011
+                    Using xFrm As New xEBC410011
                     With xFrm
                         ' Offers the fixed "E" fields plus the template's "E" fields, ordered by
                         ' tab index.
@@ -157,6 +158,7 @@ Public Class xEBP160011
                             End If
                         End If
                     End With
+                    End Using
                 Else
                     MessageBox.Show("No fue posible obtener los datos del book a utilizar.")
                 End If
@@ -349,6 +351,7 @@ Public Class xEBP160011
                 ' Replaces the previous dataset, so later delete, copy and move act only on this
                 ' load.
                 BookDataset = New CLS_BookDataset(bookId, strFilter)
+                m_LoadedBookId = bookId
                 RowsToDeleteGridControl.DataSource = BookDataset.HeaderTable
                 RowsToDeleteGridView.BestFitColumns()
             Else
@@ -407,7 +410,7 @@ Public Class xEBP160011
                         .InstructionsLabelControl.Text = "Seleccione el book al cual va a copiar la información de los registros seleccionados."
                         .LabelControl.Text = "Book:"
                         Dim bookBs As New CLS_Book
-                        Dim bookInfoSource As CLS_BookInfo = bookBs.GetBook(CInt(BookBarEditItem.EditValue))
+                        Dim bookInfoSource As CLS_BookInfo = bookBs.GetBook(m_LoadedBookId)
                         ' Only books sharing the source book's template are offered, so the
                         ' imported fields match the target layout.
                         Dim bookList As List(Of CLS_BookInfo) = bookBs.FindBy(New CLS_BookInfo() With {.TemplateId = bookInfoSource.TemplateId})
@@ -420,7 +423,7 @@ Public Class xEBP160011
                             If .LookUpEdit.EditValue IsNot Nothing Then
                                 ' For a copy the same book is allowed after a confirmation, which
                                 ' appends duplicates. For a move it is refused.
-                                If .LookUpEdit.EditValue = BookBarEditItem.EditValue Then
+                                If CInt(.LookUpEdit.EditValue) = m_LoadedBookId Then
                                     If Not AllowSameTargetBook Then
                                         MessageBox.Show("Eligió como book destino el mismo book de origen. Esta opción no se puede utilizar de esa forma.",
                                             "Importante", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -459,10 +462,10 @@ Public Class xEBP160011
                                     For Each drHeader As DataRow In BookDataset.HeaderTable.Rows
                                         drProgress("Message") = String.Format("Actualizando registro {0} de {1}...", drProgress("Value"), BookDataset.HeaderTable.Rows.Count)
                                         With New CoreFoundation.eBook.BusinessLayer.CLS_Book_Document(bookInfo)
-                                            ' The source book is read again from the book
-                                            ' selector, so it must still hold the book the grid
-                                            ' rows were loaded from.
-                                            .ImportDocument(CInt(BookBarEditItem.EditValue), CInt(drHeader("NUM_DOC")))
+                                            ' The source book is the book the grid rows were
+                                            ' loaded from, whatever the book selector holds
+                                            ' now.
+                                            .ImportDocument(m_LoadedBookId, CInt(drHeader("NUM_DOC")))
                                             .Save()
                                         End With
                                         drProgress("Value") += 1
