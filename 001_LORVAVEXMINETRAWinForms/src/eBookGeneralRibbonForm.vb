@@ -80,12 +80,16 @@ Public Class eBookGeneralRibbonForm
         End Get
     End Property
 
+    Private m_GridLayoutApplied As Boolean = False
     ''' <summary>
     ''' Activated fires every time this form regains focus, not only on first show. So the saved
-    ''' layout is reapplied on each activation.
+    ''' layout is applied only on the first activation that has a grid.
     ''' </summary>
     Private Sub eBookGeneralRibbonForm_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        Me.SetGeneralGridControl()
+        If Not Me.m_GridLayoutApplied AndAlso Me.m_GridView IsNot Nothing Then
+            Me.m_GridLayoutApplied = True
+            Me.SetGeneralGridControl()
+        End If
     End Sub
 
     Protected Sub eBookGeneralRibbonForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
