@@ -452,9 +452,13 @@ Partial Public Class xfrm_Teclas
     Private Sub RibbonSimpleButto_Click(sender As Object, e As EventArgs) Handles RibbonSimpleButto.Click
 
 
-        ' Runs without the bEnableEvents guard or a Try block. It needs WelraviaTrigger from the
-        ' first activation, and any exception goes up to the caller.
-        WelraviaTrigger.PerformRibbonConfigurationForm()
+        ' Runs without the bEnableEvents guard. It needs WelraviaTrigger from the
+        ' first activation, and any exception is shown in a message box.
+        Try
+            WelraviaTrigger.PerformRibbonConfigurationForm()
+        Catch ex As Exception
+            MessageBox.Show(String.Format("RibbonSimpleButton_Click: {0}", ex.Message))
+        End Try
 
 
     End Sub
