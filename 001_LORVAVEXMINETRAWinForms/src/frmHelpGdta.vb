@@ -138,6 +138,7 @@ Public Class frmHelpGdta
                 Dim sSql As String = ""
                 sSql = "SELECT * FROM " & NombreDeTabla & " WHERE num_doc > 0"
                 sSql = sSql & " AND Origen = '" & tipoComprobante & "'"
+                sSql = sSql & " AND Mes = @Mes AND Anio = @Anio"
                 ' Doubling single quotes keeps the value inside the literal, for example
                 ' O'Neil becomes 'O''Neil'.
                 sSql = sSql & IIf(FolioFactura = "", "", " AND Folio = '" & Replace(FolioFactura, "'", "''") & "'")
@@ -186,7 +187,7 @@ Public Class frmHelpGdta
                 ' binds AND tighter than OR. When the account has no usable RFC, every row of
                 ' that Origen is listed.
                 sSql = sSql & IIf(filtrarCuenta = String.Empty, "", " AND (" & filtrarCuenta & ")")
-                ds = SqlHelper.ExecuteDatatable(sSql, ZalrevikStringConexion)
+                ds = SqlHelper.ExecuteDatatable(sSql, New Hashtable From {{"Mes", mes}, {"Anio", CInt(anio)}}, ZalrevikStringConexion, 30)
 
                 If ds IsNot Nothing AndAlso ds.Rows.Count > 0 Then
                     ' Payroll receipts show the receptor columns, the same as clients.
