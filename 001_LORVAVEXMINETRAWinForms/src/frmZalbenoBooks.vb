@@ -135,6 +135,7 @@ Public Class frmZalbenoBooks
                     oPlantilla.Alto_Pnlenc = 256
                     oPlantilla.Tipo_Doc = CoreFoundation.eBook.EntityObjects.CLS_TemplateInfo.eType.Separated
                     plantillaID = oPlantilla.Insert()
+                    oPlan = New CoreFoundation.eBook.BusinessLayer.CLS_Template(plantillaID)
                 Else 'ya existe plantilla
                     plantillaID = oPlan.Id
                 End If
@@ -157,6 +158,7 @@ Public Class frmZalbenoBooks
                 ' The block id also names the detail table and the numbering trigger, so it must
                 ' be set before either is built.
                 bookInfo.Id = BloqId
+                bookInfo.DetailTableName = String.Format("dbDET{0}", BloqId)
 
                 conviertePlantilla(oPlan, bookInfo)
 
@@ -465,12 +467,12 @@ Public Class frmZalbenoBooks
                     Str_Query &= ""
                     ' When an insert leaves NUM_DOC empty, the row takes the current FOL_ACT and
                     ' FOL_ACT moves on by one.
-                    Str_Query &= vbTab & "IF (SELECT inserted.NUM_DOC FROM inserted) IS NULL "
+                    Str_Query &= vbTab & "IF EXISTS (SELECT 1 FROM inserted WHERE inserted.NUM_DOC IS NULL) "
                     Str_Query &= vbTab & vbTab & "BEGIN"
                     Str_Query &= vbTab & vbTab & vbTab & "declare @next_num_Doc INT;"
                     Str_Query &= vbTab & vbTab & vbTab & "SELECT @next_num_Doc=FOL_ACT FROM dbConf_Bloq WHERE cve_bloq=" & bookInfo.Id & ";"
-                    Str_Query &= vbTab & vbTab & vbTab & "UPDATE [" & bookInfo.HeaderTableName.ToString.Trim & "] SET NUM_DOC = @next_num_Doc WHERE NUM_DOC IS NULL"
-                    Str_Query &= vbTab & vbTab & vbTab & "UPDATE dbConf_Bloq SET FOL_ACT = (FOL_ACT+1) WHERE cve_bloq=" & bookInfo.Id & ";"
+                    Str_Query &= vbTab & vbTab & vbTab & "UPDATE [" & bookInfo.HeaderTableName.ToString.Trim & "] SET NUM_DOC = @next_num_Doc, @next_num_Doc = @next_num_Doc + 1 WHERE NUM_DOC IS NULL"
+                    Str_Query &= vbTab & vbTab & vbTab & "UPDATE dbConf_Bloq SET FOL_ACT = @next_num_Doc WHERE cve_bloq=" & bookInfo.Id & ";"
                     Str_Query &= vbTab & vbTab & "END"
                     Str_Query &= " END"
                     result = CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteNonQuery(Str_Query, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
