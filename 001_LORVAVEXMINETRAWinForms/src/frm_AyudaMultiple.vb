@@ -183,7 +183,7 @@ Public Class frm_AyudaMultiple
 
     ''' <summary>
     ''' objDocument is created only here, so SaveinTables, Save and Clear have a document to work on
-    ''' only in multiple-book mode. Errors here are swallowed without a message.
+    ''' only in multiple-book mode. Errors here are reported in a message.
     ''' </summary>
     Private Sub SetBookItems()
         Try
@@ -207,7 +207,7 @@ Public Class frm_AyudaMultiple
                                     ' ticks only exact matches of the trimmed text.
                                     If item.Text.Trim.ToUpper = r.Item(m_objHelp.Field1.Trim).ToString.Trim.ToUpper Then
                                         item.Checked = True
-                                        SelectionList.Add(item)
+                                        If Not SelectionList.Contains(item) Then SelectionList.Add(item)
                                     End If
                                 Next
                             End If
@@ -234,7 +234,7 @@ Public Class frm_AyudaMultiple
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show("Error en la función frm_AyudaMultiple.SetBookItems(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -434,7 +434,7 @@ Public Class frm_AyudaMultiple
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -471,8 +471,8 @@ Public Class frm_AyudaMultiple
 
     Public Sub Clear()
         Try
-            If objDocument.dtEnc IsNot Nothing Then objDocument.dtEnc.Clear()
-            If objDocument.dtDet IsNot Nothing Then objDocument.dtDet.Clear()
+            If objDocument IsNot Nothing AndAlso objDocument.dtEnc IsNot Nothing Then objDocument.dtEnc.Clear()
+            If objDocument IsNot Nothing AndAlso objDocument.dtDet IsNot Nothing Then objDocument.dtDet.Clear()
             m_numdoc = 0
         Catch ex As Exception
 
