@@ -136,9 +136,9 @@ IterateCode:
     End Sub
 
     Private Sub CodigoPostalTextEdit_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CodigoPostalFiscalTextEdit.KeyPress
-        ' Every non-digit key is swallowed, control keys included. Text pasted in does not pass
+        ' Every non-digit key except control keys is swallowed. Text pasted in does not pass
         ' through KeyPress.
-        If Char.IsDigit(e.KeyChar) = False Then
+        If Char.IsDigit(e.KeyChar) = False AndAlso Char.IsControl(e.KeyChar) = False Then
             e.Handled = True
         End If
     End Sub
@@ -261,7 +261,7 @@ IterateCode:
             ' must still be on that row.
             If Me.bContactNewRow = True Then
                 If Me.ContactsGridView.DataSource IsNot Nothing AndAlso Me.ContactsGridView.DataRowCount > 0 Then
-                    Me.ContactsGridView.DeleteRow(Me.ContactsGridView.GetFocusedDataSourceRowIndex)
+                    Me.ContactsGridView.DeleteRow(Me.ContactsGridView.FocusedRowHandle)
                 End If
             End If
             ' Cleared in every case, so a later cancel after editing an existing row never deletes
@@ -313,7 +313,7 @@ IterateCode:
                 If MessageBox.Show("¿Confirma que desea eliminar el registro actual?", "Pregunta", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                     ' The row is removed through the grid, so the change reaches the database only
                     ' on the next ContactDataset.Update during save.
-                    Me.ContactsGridView.DeleteRow(Me.ContactsGridView.GetFocusedDataSourceRowIndex())
+                    Me.ContactsGridView.DeleteRow(Me.ContactsGridView.FocusedRowHandle)
                 End If
             End If
         Catch ex As Exception
