@@ -155,6 +155,7 @@ Partial Public Class xCRC150410
                 Next
             End If
 
+            Return True
         Catch ex As Exception
             MessageBox.Show(String.Format("SaveAdditionalBooks: {0}", ex.Message))
         End Try
@@ -392,6 +393,7 @@ Partial Public Class xCRC150410
                     Dim DiskOpts As New CrystalDecisions.Shared.DiskFileDestinationOptions
                     DiskOpts.DiskFileName = rutaCompleta
 
+                    Try
                     With oRptDoc
                         .ExportOptions.ExportDestinationType = CrystalDecisions.Shared.ExportDestinationType.DiskFile
                         .ExportOptions.ExportFormatType = CrystalDecisions.Shared.ExportFormatType.WordForWindows
@@ -402,6 +404,12 @@ Partial Public Class xCRC150410
                         .ExportOptions.DestinationOptions = DiskOpts
                         .Export()
                     End With
+                    Finally
+                        If oRptDoc IsNot Nothing Then
+                            oRptDoc.Close()
+                            oRptDoc.Dispose()
+                        End If
+                    End Try
 
                     Return rutaCompleta
                 Else
