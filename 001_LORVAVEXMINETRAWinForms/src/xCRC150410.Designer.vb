@@ -1508,9 +1508,10 @@ Partial Class xCRC150410
         'tsbCancelContact
         '
         Me.tsbCancelContact.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.tsbCancelContact.Image = My.Resources.Resources.cancel_24
         Me.tsbCancelContact.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.tsbCancelContact.Name = "tsbCancelContact"
-        Me.tsbCancelContact.Size = New System.Drawing.Size(26, 4)
+        Me.tsbCancelContact.Size = New System.Drawing.Size(26, 28)
         Me.tsbCancelContact.Text = "Cancelar"
         '
         'xCRC150410
