@@ -425,15 +425,15 @@ Partial Public Class xCRC150510
 
     ''' <summary>
     ''' Works through NombreComercialTextEdit's binding manager only; the other header controls are
-    ''' bound to dtEnc as well, and EndCurrentEdit commits the current row rather than discarding
-    ''' it.
+    ''' bound to dtEnc as well, and CancelCurrentEdit discards the pending edit of the current row
+    ''' rather than committing it.
     ''' </summary>
     Private Sub CancelEdit()
 
         If NombreComercialTextEdit.DataBindings.Count > 0 Then
             ' Unlike EndControlCurrentEdit, there is no check here that a "Text" binding or its
             ' manager exists.
-            NombreComercialTextEdit.DataBindings.Item("Text").BindingManagerBase.EndCurrentEdit()
+            NombreComercialTextEdit.DataBindings.Item("Text").BindingManagerBase.CancelCurrentEdit()
         End If
 
     End Sub
