@@ -507,6 +507,11 @@ Partial Public Class xCRC150510
 
                     pdfPath = oReportLoader.ExportReportToPDF(ReportName, arguments, baseDirectory)
 
+                    If Not oReportDocument Is Nothing Then
+                        oReportDocument.Close()
+                        oReportDocument.Dispose()
+                    End If
+
                     Return pdfPath
 
                 Else
@@ -773,7 +778,7 @@ Partial Public Class xCRC150510
 
                             For Each contacto As DataRow In dtContacts.Rows
 
-                                If Not IsDBNull(contacto("num_doc")) AndAlso IsNumeric(contacto("num_doc")) AndAlso CInt(contacto("num_doc")) > 0 Then
+                                If contacto.RowState <> DataRowState.Deleted AndAlso Not IsDBNull(contacto("num_doc")) AndAlso IsNumeric(contacto("num_doc")) AndAlso CInt(contacto("num_doc")) > 0 Then
                                     .clbOptions.Items.Add(String.Format("{0} - {1}", contacto("nombre").ToString.Trim(), contacto("puesto").ToString.Trim()))
                                     ' The checklist skips rows without a positive num_doc, so a
                                     ' checklist position is not a row index. This list maps one to
