@@ -24,7 +24,7 @@ Partial Public Class xCRC150510
                     For Each dr As DataRow In tRemitentes.Rows
                         Dim sEmail As String = dr.Item("email").ToString.Trim
                         Dim sNombre As String = dr.Item("nombre").ToString.Trim
-                        Dim intCod As Integer
+                        Dim intCod As Integer = 0
                         ' Checking for DBNull and for a numeric value first keeps CInt from
                         ' throwing on an empty or non-numeric document number.
                         If Not IsDBNull(dr.Item("num_doc")) AndAlso IsNumeric(dr.Item("num_doc")) AndAlso CInt(dr.Item("num_doc")) > 0 Then intCod = CInt(dr.Item("num_doc"))
