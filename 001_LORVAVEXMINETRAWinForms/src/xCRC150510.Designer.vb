@@ -682,9 +682,9 @@ Partial Class xCRC150510
         ' ContactsXtraTabPage
         ' 
         ContactsXtraTabPage.AutoScroll = True
+        ContactsXtraTabPage.Controls.Add(ContactGridPanelControl)
         ContactsXtraTabPage.Controls.Add(SplitterControl1)
         ContactsXtraTabPage.Controls.Add(ContactEditPanelControl)
-        ContactsXtraTabPage.Controls.Add(ContactGridPanelControl)
         ContactsXtraTabPage.Name = "ContactsXtraTabPage"
         ContactsXtraTabPage.Size = New Size(678, 207)
         ContactsXtraTabPage.Text = "Contactos"
