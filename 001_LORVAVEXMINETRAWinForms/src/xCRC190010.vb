@@ -292,6 +292,7 @@ Public Class xCRC190010
                     .ShowPrintPreview()
                 End With
             Catch ex As Exception
+                MessageBox.Show($"PrintPreviewBarLargeButtonItem_ItemClick: {ex.Message}")
             Finally
                 SetProgramMessage("")
                 Me.bEnableEvents = True
