@@ -624,7 +624,7 @@ Partial Class xCRR110010
         Me.TarifaPromedioBandedGridColumn.OptionsColumn.AllowEdit = False
         Me.TarifaPromedioBandedGridColumn.OptionsColumn.AllowFocus = False
         Me.TarifaPromedioBandedGridColumn.OptionsColumn.ReadOnly = True
-        Me.TarifaPromedioBandedGridColumn.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Sum, "TarifaPromedioBandedGridColumn", "{0:c2}")})
+        Me.TarifaPromedioBandedGridColumn.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Average, "TarifaPromedioBandedGridColumn", "{0:c2}")})
         Me.TarifaPromedioBandedGridColumn.ToolTip = "Tarifa Promedio"
         Me.TarifaPromedioBandedGridColumn.UnboundExpression = "Iif([CtosDia] > 0,  [TarifaDia] / [CtosDia], 0)"
         Me.TarifaPromedioBandedGridColumn.UnboundType = DevExpress.Data.UnboundColumnType.[Decimal]
@@ -642,7 +642,7 @@ Partial Class xCRR110010
         Me.PorOcupBandedGridColumn.OptionsColumn.ReadOnly = True
         Me.PorOcupBandedGridColumn.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Sum, "PorOcupBandedGridColumn", "{0:n1}")})
         Me.PorOcupBandedGridColumn.ToolTip = "% de ocupación"
-        Me.PorOcupBandedGridColumn.UnboundExpression = "[CtosDia] / [CtosProDia] * 100"
+        Me.PorOcupBandedGridColumn.UnboundExpression = "Iif([CtosProDia] > 0, [CtosDia] / [CtosProDia] * 100, 0)"
         Me.PorOcupBandedGridColumn.UnboundType = DevExpress.Data.UnboundColumnType.[Decimal]
         Me.PorOcupBandedGridColumn.Visible = True
         Me.PorOcupBandedGridColumn.Width = 55
@@ -743,7 +743,7 @@ Partial Class xCRR110010
         Me.PorOcupMesBandedGridColumn.OptionsColumn.ReadOnly = True
         Me.PorOcupMesBandedGridColumn.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Sum, "PorOcupMesBandedGridColumn", "{0:n1}")})
         Me.PorOcupMesBandedGridColumn.ToolTip = "Porcentaje de ocupación del mes"
-        Me.PorOcupMesBandedGridColumn.UnboundExpression = "[CtosMes] / [CtosProMes] * 100"
+        Me.PorOcupMesBandedGridColumn.UnboundExpression = "Iif([CtosProMes] > 0, [CtosMes] / [CtosProMes] * 100, 0)"
         Me.PorOcupMesBandedGridColumn.UnboundType = DevExpress.Data.UnboundColumnType.[Decimal]
         Me.PorOcupMesBandedGridColumn.Visible = True
         Me.PorOcupMesBandedGridColumn.Width = 55
