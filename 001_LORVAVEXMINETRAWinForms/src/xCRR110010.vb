@@ -117,6 +117,9 @@ Public Class xCRR110010
 
                 StatsReportGridControl.ShowPrintPreview()
             Catch ex As Exception
+                Dim message As String = String.Format("PrintPreviewBarLargeButtonItem_ItemClick: {0}", ex.Message)
+                CLS_EventLog.WriteToEventLog(message, "Welravia", EventLogEntryType.Error, "Application")
+                MessageBox.Show(message)
             Finally
                 SetProgramMessage("")
                 bEnableEvents = True
