@@ -95,6 +95,7 @@ Public Class xCRR120010
 
                 ClientTreeList.ShowPrintPreview()
             Catch ex As Exception
+                MessageBox.Show(String.Format("PrintPreviewBarLargeButtonItem_ItemClick: {0}", ex.Message))
             Finally
                 SetProgramMessage("")
                 bEnableEvents = True
