@@ -58,8 +58,8 @@ Public Class xEBD430010
         Try
             ' These are captured before any button is hidden, so the reductions below start from
             ' the loaded size.
-            FormWidth = Me.ClientSize.Width
-            FormHeight = Me.ClientSize.Height
+            FormWidth = Me.Size.Width
+            FormHeight = Me.Size.Height
 
             Me.Text = "Ciclo de Firmas"
             FormNameBarStaticItem.Caption = Me.Name
@@ -82,8 +82,8 @@ Public Class xEBD430010
                     'No puede ver las firmas de los documentos del ciclo de firmas
                     Me.LayoutControlItem3.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                     ' Each hidden button shrinks the height by 45, and the reductions add up. From
-                    ' a client height of 498, hiding two buttons sets a height of 408, and hiding
-                    ' all four sets 318.
+                    ' a client height of 498, hiding two buttons leaves a client height of 408,
+                    ' and hiding all four leaves 318.
                     FormHeight -= 45
                     Me.Size = New Size(FormWidth, FormHeight)
                 End If
@@ -185,9 +185,9 @@ Public Class xEBD430010
                                 End If
                             End If
 
-                            ' A table that is Nothing is the only case treated as not belonging to
-                            ' any step. An empty table sets no message.
-                            If dtWorkFlowSteps Is Nothing Then
+                            ' A table that is Nothing or empty is treated as not belonging to any
+                            ' step, and sets the message.
+                            If dtWorkFlowSteps Is Nothing OrElse dtWorkFlowSteps.Rows.Count = 0 Then
                                 'No puede llenar las firmas del ciclo de firmas
                                 strMessage = String.Format("Se ha detectado que el usuario [{0}] no pertenece a ningún paso del flujo de trabajo del ciclo de firmas seleccionado!!", PROCNASA.GLOBAL.gUsuario.Nombre)
                             End If
@@ -202,7 +202,7 @@ Public Class xEBD430010
                                 End If
                             End If
 
-                            If dtWorkFlowSteps Is Nothing Then
+                            If dtWorkFlowSteps Is Nothing OrElse dtWorkFlowSteps.Rows.Count = 0 Then
                                 'No puede llenar las firmas del ciclo de firmas
                                 strMessage = String.Format("Se ha detectado que el usuario [{0}] no pertenece a nungún grupo firmante del ciclo de firmas seleccionado!!", PROCNASA.GLOBAL.gUsuario.Nombre)
                             End If
@@ -241,9 +241,10 @@ Public Class xEBD430010
                                     ' "por realizar" path.
                                     ejecutaSubset(.TipoFirma, .m_IdGrupoSelect)
                                 End If
+                                .Dispose()
                             End With
                         Else
-                            ' A non-empty message means no table was returned, so the report is
+                            ' A non-empty message means no table or an empty table was returned, so the report is
                             ' skipped. Otherwise the GrupoId of the first row chooses the group.
                             If strMessage IsNot Nothing AndAlso strMessage.Length > 0 Then
                                 MessageBox.Show(strMessage, "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -295,7 +296,7 @@ Public Class xEBD430010
                                 End If
                             End If
 
-                            If dtWorkFlowSteps Is Nothing Then
+                            If dtWorkFlowSteps Is Nothing OrElse dtWorkFlowSteps.Rows.Count = 0 Then
                                 'No puede llenar las firmas del ciclo de firmas
                                 strMessage = String.Format("Se ha detectado que el usuario [{0}] no pertenece a ningún paso del flujo de trabajo del ciclo de firmas seleccionado!!", PROCNASA.GLOBAL.gUsuario.Nombre)
                             End If
@@ -310,7 +311,7 @@ Public Class xEBD430010
                                 End If
                             End If
 
-                            If dtWorkFlowSteps Is Nothing Then
+                            If dtWorkFlowSteps Is Nothing OrElse dtWorkFlowSteps.Rows.Count = 0 Then
                                 'No puede llenar las firmas del ciclo de firmas
                                 strMessage = String.Format("Se ha detectado que el usuario [{0}] no pertenece a nungún grupo firmante del ciclo de firmas seleccionado!!", PROCNASA.GLOBAL.gUsuario.Nombre)
                             End If
@@ -343,6 +344,7 @@ Public Class xEBD430010
                                 If .m_IdGrupoSelect > 0 Then
                                     ejecutaSubset(.TipoFirma, .m_IdGrupoSelect)
                                 End If
+                                .Dispose()
                             End With
                         Else
                             If strMessage IsNot Nothing AndAlso strMessage.Length > 0 Then
@@ -398,7 +400,7 @@ Public Class xEBD430010
                                 End If
                             End If
 
-                            If dtWorkFlowSteps Is Nothing Then
+                            If dtWorkFlowSteps Is Nothing OrElse dtWorkFlowSteps.Rows.Count = 0 Then
                                 'No puede llenar las firmas del ciclo de firmas
                                 strMessage = String.Format("Se ha detectado que el usuario [{0}] no pertenece a nungún grupo firmante del ciclo de firmas seleccionado!!", PROCNASA.GLOBAL.gUsuario.Nombre)
                             End If
@@ -413,7 +415,7 @@ Public Class xEBD430010
                                 End If
                             End If
 
-                            If dtWorkFlowSteps Is Nothing Then
+                            If dtWorkFlowSteps Is Nothing OrElse dtWorkFlowSteps.Rows.Count = 0 Then
                                 'No puede llenar las firmas del ciclo de firmas
                                 strMessage = String.Format("Se ha detectado que el usuario [{0}] no pertenece a nungún grupo firmante del ciclo de firmas seleccionado!!", PROCNASA.GLOBAL.gUsuario.Nombre)
                             End If
@@ -446,6 +448,7 @@ Public Class xEBD430010
                                 If .m_IdGrupoSelect > 0 Then
                                     ejecutaSubset(.TipoFirma, .m_IdGrupoSelect)
                                 End If
+                                .Dispose()
                             End With
                         Else
                             If strMessage IsNot Nothing AndAlso strMessage.Length > 0 Then
