@@ -311,7 +311,7 @@ Public Class xEBD440010
 
         Dim IFBal As New CLS_FirmaDelDocumentoBAL
         Dim iniciales As String = ""
-        Dim winUser As New xPWC310010
+        Using winUser As New xPWC310010
         If winUser.ShowDialog = Windows.Forms.DialogResult.OK Then
 
             iniciales = winUser.Usuario.Iniciales
@@ -323,6 +323,7 @@ Public Class xEBD440010
 
             Return
         End If
+        End Using
 
         ' Workflow cycles load only the groups tied to the signer's initials. Other cycles load
         ' every group of the cycle. Both overloads throw when no group is found.
@@ -331,6 +332,8 @@ Public Class xEBD440010
                                      getGruposFirmantes(Ciclo.Id))
 
         For Each Id As Integer In docId
+
+            grupoFirmante = Nothing
 
             Dim Bitacora As New CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
             ' An attempt is logged for every document before any group is chosen, so documents
@@ -907,7 +910,7 @@ Public Class xEBD440010
                             sCampo = item.Description
                             Try
                                 Valor = PendXFirmarGridView.GetFocusedRowCellValue(sCampo)
-                                vacio = If(String.IsNullOrEmpty(Valor), 0, 1)
+                                vacio = If(String.IsNullOrEmpty(Valor), 1, 0)
                             Catch ex As Exception
                                 vacio = 1
                             End Try
@@ -1594,7 +1597,7 @@ Public Class xEBD440010
 
                     End If
                 Else
-                    MessageBox.Show(String.Format("No encontré el ciclo de firmas especificado [{0}]", CicloFirmasInfo.Id), "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    MessageBox.Show(String.Format("No encontré el ciclo de firmas especificado [{0}]", CicloFirmasInfo?.Id), "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
 
             Catch ex As Exception
