@@ -183,7 +183,7 @@ Public Class xEBD500010
                 MessageBox.Show(String.Format("El documento [{0}] esta actualmente firmado, el archivo [{1}] solo puede ser eliminado por un administrador.", m_DocId, strFileName), "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -301,7 +301,7 @@ Public Class xEBD500010
                 GridViewDocumentos.GridControl.DataSource = dtDefault
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
