@@ -21,6 +21,7 @@ Public Class xEBD530010
 
     End Sub
     Dim OrdenPasoActual As Integer = 0
+    Private OrdenesPasoDestino As New List(Of Integer)
 
     Dim m_CicloDeFirmas As EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo
     Public Property CicloDeFirmas() As EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo
@@ -127,7 +128,7 @@ Public Class xEBD530010
             End If
 
             'Cargar Combo
-            If workFlowStepsTable IsNot Nothing AndAlso workFlowStepsTable.Rows.Count > 1 Then
+            If workFlowStepsTable IsNot Nothing AndAlso workFlowStepsTable.Rows.Count > 0 Then
                 'Solo quiero los renglones obsoletos.
                 Dim oldRows = workFlowStepsTable.Select(String.Format("OrdenDelPaso >= {0}", GruposFirmantes.OrdenJerarquico))
                 For Each oldrow As DataRow In oldRows
@@ -140,12 +141,12 @@ Public Class xEBD530010
                 'Cargar los que vienen en el xml
                 For Each dr As DataRow In workFlowStepsTable.Rows
                     OrdenPasoDestinoComboBoxEdit.Properties.Items.Add(dr.Item("ClavePaso"))
+                    OrdenesPasoDestino.Add(CInt(dr.Item("OrdenDelPaso")))
                 Next
 
             Else
-                ' With zero or one row, the single entry added is the first row's OrdenJerarquico,
-                ' not a ClavePaso.
-                OrdenPasoDestinoComboBoxEdit.Properties.Items.Add(workFlowStepsTable.AsEnumerable.ElementAtOrDefault(0).Item("OrdenJerarquico"))
+                ' With no rows there is no earlier step, so the list stays empty.
+                OrdenPasoDestinoComboBoxEdit.Properties.Items.Clear()
             End If
         Catch ex As Exception
 
@@ -237,10 +238,8 @@ Public Class xEBD530010
                 .GrupoFirmanteId = m_GrupoFirmanteId
                 .FechaDevolucion = Now()
                 .MotivoDevolucion = MotivoDevolucionMemoEdit.Text
-                ' The destination order comes from the item's position, not its text: the third
-                ' item (index 2) is saved as step 3. This holds only while the combo lists every
-                ' earlier step in ascending order starting at order 1.
-                .OrdenPasoDestino = OrdenPasoDestinoComboBoxEdit.SelectedIndex + 1
+                ' The destination order is the OrdenDelPaso of the row behind the selected item.
+                .OrdenPasoDestino = OrdenesPasoDestino(OrdenPasoDestinoComboBoxEdit.SelectedIndex)
                 .OrdenPasoOrigen = OrdenPasoTextEdit.Tag
                 .ClaveSerie = m_MatriculaInfo.Serie
                 ' NextFol is read before UpdateFol advances the series. The header, every detail
@@ -274,10 +273,12 @@ Public Class xEBD530010
             CicloDocDevueltoInfo.Detalle = CicloDocDevueltoDETColl
             ' All documents are saved in one call, and only after that is the series folio
             ' advanced.
-            CicloDocDevueltoBAL.Save(CicloDocDevueltoInfo)
+            If bTrack Then
+                CicloDocDevueltoBAL.Save(CicloDocDevueltoInfo)
 
-            'Actualizar
-            MatriculaBal.UpdateFol(m_MatriculaInfo.Serie)
+                'Actualizar
+                MatriculaBal.UpdateFol(m_MatriculaInfo.Serie)
+            End If
 
             If bTrack Then
                 ' m_DocIds(0) is read only when there is exactly one document, because bTrack
