@@ -21,7 +21,7 @@ Partial Public Class FrmPropiedades
     ''' <summary>
     ''' Leer = True copies Column into the SINO controls. False validates nothing and writes the
     ''' controls back to Column, creating or reusing a dbTAB_EST row for the import link first when
-    ''' txttablabindingFHA holds a value.
+    ''' SINOImportationBookTextEdit holds a value.
     ''' </summary>
     Private Sub PropiedadesSINO2(ByVal Leer As Boolean)
         Try
@@ -102,7 +102,7 @@ Partial Public Class FrmPropiedades
             Else
                 ' Without a binding value, the link is taken straight from the controls at 222 and
                 ' no dbTAB_EST work is done.
-                If txttablabindingFHA.Text <> "" And txttablabindingFHA.Text <> "0" Then
+                If SINOImportationBookTextEdit.Text <> "" And SINOImportationBookTextEdit.Text <> "0" Then
 
                     Dim clsBD, ClsUpdateTabla As New CLS_DATA(CONFIG.SystemConnectionString)
                     Dim dsTablaEst As New DataSet("Ds")
@@ -142,7 +142,7 @@ Partial Public Class FrmPropiedades
 
                         ' Looks for an identical binding row before inserting, so repeated saves
                         ' reuse it.
-                        ClsUpdateTabla.SetDataAdapter_("SELECT * FROM dbTAB_EST WHERE CLAVE = '" & TextoSQL(SINOImportationBookTextEdit.Tag) & "-" & TextoSQL(SINOImportationFieldNameTextEdit.Tag) & "' AND DESCRIP = '" & "Binding-" & TextoSQL(txttablabindingFHA.Text) & "' AND TABNOM = '" & TextoSQL(TablaEstNombre) & "' AND CAMPO1 = '" & TextoSQL(SINOImportationFieldNameTextEdit.Tag) & "' AND HEADER1 = '" & TextoSQL(SINOImportationFieldNameTextEdit.Text) & "'")
+                        ClsUpdateTabla.SetDataAdapter_("SELECT * FROM dbTAB_EST WHERE CLAVE = '" & TextoSQL(SINOImportationBookTextEdit.Tag) & "-" & TextoSQL(SINOImportationFieldNameTextEdit.Tag) & "' AND DESCRIP = '" & "Binding-" & TextoSQL(SINOImportationBookTextEdit.Text) & "' AND TABNOM = '" & TextoSQL(TablaEstNombre) & "' AND CAMPO1 = '" & TextoSQL(SINOImportationFieldNameTextEdit.Tag) & "' AND HEADER1 = '" & TextoSQL(SINOImportationFieldNameTextEdit.Text) & "'")
                     Else
 
                         TablaEstNombre = SINOImportationBookTextEdit.Text
@@ -161,7 +161,7 @@ Partial Public Class FrmPropiedades
                                 'nuenasparteaqui para grabar
                                 If Servidor = "" Then
                                     Dim drTabla As DataRow = dsTablaEst.Tables("TabEst").NewRow
-                                    drTabla("CLAVE") = txttablabindingFHA.Tag & "-" & SINOImportationFieldNameTextEdit.Tag
+                                    drTabla("CLAVE") = SINOImportationBookTextEdit.Tag & "-" & SINOImportationFieldNameTextEdit.Tag
                                     drTabla("DESCRIP") = "Binding-" & SINOImportationBookTextEdit.Text
                                     drTabla("TABNOM") = TablaEstNombre
                                     drTabla("CAMPO1") = SINOImportationFieldNameTextEdit.Tag
@@ -234,15 +234,15 @@ Partial Public Class FrmPropiedades
                 End If
                 Column.Descripcion = txtDescripcionSINO.Text
                 Column.TabIndex = SINOTabIndexSpinEdit.Text
-                Column.Es_Campo_Llave_BNG = SINOIsKeyFieldComboBoxEdit.SelectedText
-                Column.Oculto = SINOHideComboBoxEdit.SelectedText
-                Column.ActualizaCheca = SINOactualizaCheckaComboBoxEdit.SelectedText 'Campos checa
-                Column.SoloLectura = SINOReadOnlyComboBoxEdit.SelectedText
+                Column.Es_Campo_Llave_BNG = SINOIsKeyFieldComboBoxEdit.Text
+                Column.Oculto = SINOHideComboBoxEdit.Text
+                Column.ActualizaCheca = SINOactualizaCheckaComboBoxEdit.Text 'Campos checa
+                Column.SoloLectura = SINOReadOnlyComboBoxEdit.Text
                 Column.Nombre = SINOFieldNameTextEdit.Text
                 Column.Documentacion = SINODocumentationMemoEdit.Text.Trim
                 Column.ValidacionEspecial = SINOSpecialValidationTextEdit.Text.Trim
                 Column.FuncionEspecial = SINOSpecialFunctionTextEdit.Text.Trim
-                Column.FuncionAutomatica = SINOIsAutomaticComboBoxEdit.SelectedText
+                Column.FuncionAutomatica = SINOIsAutomaticComboBoxEdit.Text
                 Column.DefValue = SINODefaultValueCheckEdit.Checked.ToString
                 Column.FunctionInParameters = SINOInParameterTextEdit.Text
                 Column.FunctionOutParameters = SINOOutParametersTextEdit.Text
