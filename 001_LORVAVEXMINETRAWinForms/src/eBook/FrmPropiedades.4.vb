@@ -171,10 +171,9 @@ Partial Public Class FrmPropiedades
                         DA_C_TabEst.SetDataAdapter_("SELECT * FROM dbTAB_EST WHERE CLAVE = 'BV-" & Replace(txtnomcampoCVE.Text, "'", "''") & "' AND DESCRIP = 'BookVirual-" & Replace(txttablabindingCVE.Text, "'", "''") & "' AND TABNOM = '" & Replace(vTabla, "'", "''") & "' AND CAMPO1 = '" & Replace(txtnomcampoCVE.Text, "'", "''") & "' AND HEADER1 = '" & Replace(txtnomcampoCVE.Text, "'", "''") & "'")
                     End If
                     Try
-                        ' A lookup or insert only happens when the field was found among the
-                        ' header columns and a table name was resolved. Otherwise the binding
-                        ' properties on Column are left unchanged.
-                        If bExist = True AndAlso vTabla.Trim <> String.Empty Then
+                        ' A lookup or insert only happens when a table name was resolved.
+                        ' Otherwise the binding properties on Column are left unchanged.
+                        If vTabla.Trim <> String.Empty Then
                             Dim dr As DataRow
                             DA_C_TabEst.DataAdapter.Fill(DS_C, "TabEst")
                             If DS_C.Tables("TabEst").Rows.Count = 0 Then
@@ -217,8 +216,8 @@ Partial Public Class FrmPropiedades
                                     DS_C.Tables("TabEst").Clear()
                                     DA_C_TabEst.DataAdapter.Fill(DS_C, "TabEst")
                                     For Each dr In DS_C.Tables("TabEst").Rows
-                                        Ctrl.Tabla_BNG = CInt(dr("TAB_ID"))
-                                        Ctrl.Nombre_Campo_BNG = txtnomcampoCVE.Text
+                                        Column.Tabla_BNG = CInt(dr("TAB_ID"))
+                                        Column.Nombre_Campo_BNG = txtnomcampoCVE.Text
                                     Next
                                 End If
                             Else
@@ -255,8 +254,8 @@ Partial Public Class FrmPropiedades
                 Column.Width = CInt(CVEWidthTextEdit.Text)
                 Column.DefValue = CVEDefaultValueTextEdit.Text
                 Column.Es_Campo_Llave_BNG = cmbcampollaveCVE.GetItemText(cmbcampollaveCVE.SelectedItem)
-                Column.Oculto = CVEHideComboBoxEdit.SelectedText
-                Column.ActualizaCheca = CVEactualizcheckaComboBoxEdit.SelectedText
+                Column.Oculto = CVEHideComboBoxEdit.Text
+                Column.ActualizaCheca = CVEactualizcheckaComboBoxEdit.Text
                 Column.SoloLectura = CVEReadOnlyComboBoxEdit.Text
                 Column.Campo_Padre = CStr(cmbcampopadreCVE.SelectedValue)
                 Column.Campo_Filtro = txtcampofiltroCVE.Text
