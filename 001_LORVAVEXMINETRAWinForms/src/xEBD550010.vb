@@ -127,7 +127,7 @@ Public Class xEBD550010
             'Si no tiene un total de pasos mayor  a uno, significa que no hay opciones de pasaje
             'en el caso de que existan más de 1 pasajes, se filtran para que no salga disponible en el combo
             'del formulario, quitamos los pasos menores o iguales al actual.
-            If dt IsNot Nothing AndAlso dt.Rows.Count > 1 Then
+            If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
                 ' Drops the current step and all earlier ones, leaving only later targets.
                 ' AcceptChanges removes the deleted rows from Rows; without it the loop below
                 ' would read deleted rows and throw.
@@ -143,10 +143,8 @@ Public Class xEBD550010
                 Next
             Else
 
-                ' With one row or fewer there is no later step to filter. An empty or missing
-                ' table throws here, and the empty Catch leaves the combo empty, which
-                ' ValidaCampos then rejects.
-                OPFirmaDestinoComboBoxEdit.Properties.Items.Add(dt(0).Item("OrdenJerarquico"))
+                ' With no rows there is no later step, so the list stays empty.
+                OPFirmaDestinoComboBoxEdit.Properties.Items.Clear()
 
             End If
 
