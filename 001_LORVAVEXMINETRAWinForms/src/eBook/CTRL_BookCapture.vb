@@ -936,8 +936,10 @@ Public Class CTRL_BookCapture
                         End If
                     End If
                     ' The document is reloaded by its number afterwards, whether or not a report
-                    ' ran.
-                    m_BookDoc.SetNumDocto(txtNumDoc.Text)
+                    ' ran, when the box holds a number.
+                    If txtNumDoc.Text.Trim <> "" AndAlso IsNumeric(txtNumDoc.Text) Then
+                        m_BookDoc.SetNumDocto(txtNumDoc.Text)
+                    End If
                 Else
                     MessageBox.Show("No existe un reporte configurado para este book.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
