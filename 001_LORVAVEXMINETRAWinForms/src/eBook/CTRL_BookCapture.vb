@@ -588,17 +588,19 @@ Public Class CTRL_BookCapture
                             If Not m_BookDoc.ValidateDocumentforModification > 0 Then
                                 MessageBox.Show("El documento pertenece a otra persona y no puede ser alterado. Favor de revisar el permiso TODOS LOS DOCUMENTOS con su administrador.", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 ' Exit Sub still runs the Finally block, and that block closes a
-                                ' child window or a one-document window.
+                                ' child window.
+                                saved = False
                                 Exit Sub
                             End If
                         End If
                         If m_BookParent = 0 Then SaveDocument(True)
                     End If
                 Else
-                    ' Only a failed validation sets saved to False. An exception leaves it True.
+                    ' A failed validation, a refused permission or an exception sets saved to False.
                     saved = False
                 End If
             Catch ex As Exception
+                saved = False
                 MessageBox.Show($"Guardar: {ex.Message}", "Información", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Finally
                 If ProgressBarEditItem IsNot Nothing Then ProgressBarEditItem.EditValue = RepositoryItemProgressBar1.Maximum
@@ -607,7 +609,7 @@ Public Class CTRL_BookCapture
                 Cursor = Windows.Forms.Cursors.Default
                 bEnableEvents = True
                 ' A child window closes after any attempt. A one-document window closes only when
-                ' validation passed.
+                ' validation and the permission check passed and no error occurred.
                 If m_BookParent > 0 OrElse (m_OneDocument AndAlso saved) Then
                     m_SavedDocument = True
                     If FormParent IsNot Nothing Then FormParent.DialogResult = DialogResult.OK
