@@ -2257,10 +2257,11 @@ Public Class CTRL_BookCapture
             Else
                 If MessageBox.Show("El documento no se ha guardado. Debe primero guardar este documento para poder utilizar esta opción. ¿Desea guardar el documento?", "Pregunta", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                     ' A new document is saved on request and then loaded by its new number. A
-                    ' failed save returns 0 or -1, which FindDocument reports as no number
-                    ' received.
-                    txtNumDoc.Text = SaveDocument(False)
-                    FindDocument(txtNumDoc.Text)
+                    ' failed save returns 0 or -1, and the option does not run.
+                    Dim savedNumber As Integer = SaveDocument(False)
+                    If savedNumber <= 0 Then Return False
+                    txtNumDoc.Text = savedNumber
+                    FindDocument(savedNumber)
                 Else
                     Return False
                 End If
@@ -2524,7 +2525,7 @@ Public Class CTRL_BookCapture
                 If CurrentDocNumber > 0 AndAlso CurrentVoucherId > 0 Then
                     SetProgramMessage("Guardando cambios en book maestro (CRM)...")
                     Try
-                        ' An error while saving the CRM master is ignored, and the remaining steps
+                        ' An error while saving the CRM master is reported, and the remaining steps
                         ' still run.
                         If objCRM.CurrentBookisCRMList Then
                             If objCRM.MasterDocument IsNot Nothing AndAlso objCRM.MasterDocument.dtEnc IsNot Nothing Then
@@ -2533,6 +2534,7 @@ Public Class CTRL_BookCapture
                             End If
                         End If
                     Catch ex As Exception
+                        MessageBox.Show(String.Format("Ocurrió el siguiente error al tratar de grabar el book maestro (CRM): {0}{1}", vbCrLf, ex.Message), "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End Try
 
                     ' Guardar la nota del documento
@@ -2573,12 +2575,13 @@ Public Class CTRL_BookCapture
                             ' backslash, so C:\proc\run.exe gives C:\proc\. With no backslash the
                             ' value is empty, which means the current directory.
                             oInfo.WorkingDirectory = m_objBook.MandatoryProcess.Substring(0, InStrRev(m_objBook.MandatoryProcess, "\"))
-                            Dim oProcess As Process = New Process()
+                            Using oProcess As Process = New Process()
                             oProcess.StartInfo = oInfo
                             oProcess.Start()
                             ' WaitForExit blocks the UI thread until the process ends. The
                             ' after-save event and the screen clearing wait for it.
                             oProcess.WaitForExit()
+                            End Using
                         Else
                             MessageBox.Show($"No fue posible ejecutar el proceso obligatorio ya que no encuentro el archivo {m_objBook.MandatoryProcess.Trim}")
                         End If
