@@ -875,6 +875,32 @@ Public Class EBookProgramTests
         Assert.IsType(Of MINETRA.WinForms.eBook.xEBP160011)(Perform("DA"))
     End Sub
 
+    ''' <summary>
+    ''' DA's Copiar copies the rows that Cargar put in the grid, from the book they came from, even
+    ''' when another book has been picked since: here into the same book, after its confirmation.
+    ''' </summary>
+    <Fact>
+    Public Sub RecordDeletion_CopyAfterAnotherBookIsPicked_CopiesTheLoadedRows()
+        SignInOnTheOwnProject()
+        Dim Loaded As Integer = NewBook("Origen", ("Folio", "TEXTO"))
+        Dim Other As Integer = NewBook("Otro", ("Folio", "TEXTO"))
+        NewDocument(Loaded, ("Folio", "ORIGEN-1"))
+        NewDocument(Other, ("Folio", "OTRO-1"))
+        Dim Screen As Form = Perform("DA")
+        Dim Book = MainWindowTests.Member(Of DevExpress.XtraBars.BarEditItem)(Screen, "BookBarEditItem")
+        Book.EditValue = Loaded
+        MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "LoadDataBarButtonItem").PerformClick(), DialogResult.Yes)
+        Book.EditValue = Other
+        MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "CopyRowsBarButtonItem").PerformClick(),
+            New Dictionary(Of String, Action(Of Form)) From {
+            {"xFrmSimpleLookUpSelector", Sub(Selector)
+                                             CType(Selector.GetType.GetField("LookUpEdit").GetValue(Selector), DevExpress.XtraEditors.LookUpEdit).EditValue = Loaded
+                                             Selector.DialogResult = DialogResult.OK
+                                         End Sub},
+            {"MessageBoxForm", Sub(Box) Box.DialogResult = DialogResult.Yes}})
+        Assert.Equal({"ORIGEN-1", "ORIGEN-1"}, SqlHelper.ExecuteDatatable("select Folio from " & New CLS_Book().GetBook(Loaded).HeaderTableName & " order by NUM_DOC", [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r("Folio").ToString.Trim))
+    End Sub
+
     ''' <summary>Users and permissions: XPWC120011 opens the positions.</summary>
     <Fact>
     Public Sub PositionsCode_OpensThePositions()
