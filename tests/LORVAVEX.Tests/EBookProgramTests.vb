@@ -1956,6 +1956,20 @@ Public Class EBookProgramTests
             Application.DoEvents()
         Loop
         Assert.Equal({"Acme:12"}, Written())
+
+        ' Issue 68: with both values given beforehand (each parameter's default), xEBD190010 runs it by itself once shown.
+        Dim Parameters As New MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ProgramParametersBAL
+        For Each Parameter In Parameters.GetEntityObjectsList(CInt(Procedures.GetFocusedRowCellValue("Id")))
+            Parameter.DefaultValue = If(Parameter.Name = "@Cliente", "Beta", "7")
+            Parameters.Save(Parameter)
+        Next
+        Assert.Equal({"xEBD190010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "ExecuteProcedureBarButtonItem").PerformClick(),
+                                                                     New Dictionary(Of String, Action(Of Form)) From {{"xEBD190010", AddressOf Activate}}))
+        Until = Date.Now.AddSeconds(20)
+        Do While Written().Count < 2 AndAlso Date.Now < Until
+            Application.DoEvents()
+        Loop
+        Assert.Equal({"Acme:12", "Beta:7"}, Written())
     End Sub
 
     ''' <summary>
