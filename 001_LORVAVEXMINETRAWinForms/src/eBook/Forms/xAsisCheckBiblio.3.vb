@@ -316,6 +316,10 @@ Partial Class xAsisCheckBiblio
                 ContadorF4TEMP = TempGridCheckMarksSelectionF4.SelectedCount
 
             Catch ex As Exception
+                If SplashScreenManager1.IsSplashFormVisible Then
+                    SplashScreenManager1.CloseWaitForm()
+                End If
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             Finally
                 ' Runs even after an exception, so the guard is always released and the cursor
@@ -389,6 +393,10 @@ Partial Class xAsisCheckBiblio
             End If
 
         Catch ex As Exception
+            If SplashScreenManager1.IsSplashFormVisible Then
+                SplashScreenManager1.CloseWaitForm()
+            End If
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             Cursor = Cursors.Default
@@ -463,6 +471,10 @@ Partial Class xAsisCheckBiblio
             End If
 
         Catch ex As Exception
+            If SplashScreenManager1.IsSplashFormVisible Then
+                SplashScreenManager1.CloseWaitForm()
+            End If
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             Cursor = Cursors.Default
@@ -526,6 +538,10 @@ Partial Class xAsisCheckBiblio
                 End If
             End If
         Catch ex As Exception
+            If SplashScreenManager1.IsSplashFormVisible Then
+                SplashScreenManager1.CloseWaitForm()
+            End If
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             Cursor = Cursors.Default
@@ -596,6 +612,10 @@ Partial Class xAsisCheckBiblio
                 End If
             End If
         Catch ex As Exception
+            If SplashScreenManager1.IsSplashFormVisible Then
+                SplashScreenManager1.CloseWaitForm()
+            End If
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             Cursor = Cursors.Default
