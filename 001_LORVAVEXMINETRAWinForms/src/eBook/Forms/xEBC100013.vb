@@ -464,7 +464,7 @@ Namespace eBook.Forms
                 ' drop reads pic5/pic6 instead, and that is why exactly one pic flag is set before
                 ' each drag.
                 ToolBarCampos.DoDragDrop(data:=CType(Me.tbbFile, ToolBarButton), allowedEffects:=DragDropEffects.Copy)
-                tbbnumero.PartialPush = Not (tbbnumero.PartialPush)
+                tbbCheckBox.PartialPush = Not (tbbCheckBox.PartialPush)
 
             End If
         End Sub
