@@ -1255,19 +1255,22 @@ Public Class CLS_ChkLibrary_BAL
                 End If
             End While
             bkc = New CLS_Book With {.ConnectionString = NewConnectionString}
+            Dim newNames As New Dictionary(Of String, String)
             For Each name In dic.Keys
                 ' The book is copied to the target (never overwritten) before its table name is
                 ' looked up there. Without that copy, the name lookup in the new database could
                 ' come back empty.
                 GetOrCreateBook(dic(name), OldConnectionString, NewConnectionString, False)
                 If name.Contains("DBENC") Then
-                    SQL = SQL.ToUpper().Replace(name, CStr(GetHeaderTableName(dic(name), NewConnectionString)))
+                    newNames(name) = CStr(GetHeaderTableName(dic(name), NewConnectionString))
                 Else
-                    SQL = SQL.ToUpper().Replace(name, CStr(GetDetailtableName(dic(name), NewConnectionString)))
+                    newNames(name) = CStr(GetDetailtableName(dic(name), NewConnectionString))
                 End If
             Next
-            ' The returned statement is upper-cased throughout, string literals included, because
-            ' every Replace above also works on an upper-cased copy.
+            ' All names are replaced in one pass and only as whole words, so DBENC1 leaves DBENC12
+            ' alone and a name already replaced is not replaced again.
+            If newNames.Count > 0 Then SQL = System.Text.RegularExpressions.Regex.Replace(SQL.ToUpper(), "\b(" & String.Join("|", newNames.Keys.Select(AddressOf System.Text.RegularExpressions.Regex.Escape)) & ")\b", Function(m As System.Text.RegularExpressions.Match) newNames(m.Value))
+            ' The returned statement is upper-cased throughout, string literals included.
             Return SQL.ToUpper()
         Catch ex As Exception
             Throw New Exception(String.Format("GetReportString: {0}", ex.Message))
