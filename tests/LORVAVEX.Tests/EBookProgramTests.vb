@@ -122,6 +122,22 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' Issue 68: a field whose default value and display format are empty (NULL, as CHK_NET's import leaves the
+    ''' display format) keeps them empty when the template editor saves its template; they don't become "0".
+    ''' </summary>
+    <Fact>
+    Public Sub TemplateEditor_FieldWithoutDefaultValue_IsSavedWithoutOne()
+        SignInOnTheOwnProject()
+        Dim TemplateId As Integer = New CLS_Book().GetBook(NewBook("Bodega", ("Folio", "TEXTO"))).TemplateId
+        SqlHelper.ExecuteNonQuery("update dbDOC_GRL01 set DEFVALUE = NULL, DisplayFormat = NULL where CVE_DOC = " & TemplateId, [GLOBAL].CONFIG.SystemConnectionString)
+        Using Editor As New MINETRA.WinForms.eBook.Forms.xEBC100013(TemplateId)
+            Editor.Show()
+            Assert.Equal({"El documento fue grabado exitosamente"}, MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Editor, "SaveBarButtonItem").PerformClick()))
+        End Using
+        Assert.Equal({"|"}, SqlHelper.ExecuteDatatable("select DEFVALUE, DisplayFormat from dbDOC_GRL01 where CVE_DOC = " & TemplateId, [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString.Trim & "|" & r(1).ToString.Trim))
+    End Sub
+
+    ''' <summary>
     ''' Issue 42 (3): ABE's process buttons (xEBC750010), Agregar: the add dialog (xEBC750011) shows the program,
     ''' section and group lists; a save with none chosen says that the program is needed; two buttons made with
     ''' the three picked from their lists are saved, listed and stored. Issue 45 (1): their group is made on the
