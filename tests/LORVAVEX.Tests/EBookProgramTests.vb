@@ -104,6 +104,19 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' Issue 68: AAB's Agregar on a book whose template was deleted (a logical delete, as the template list does)
+    ''' opens the new book's dialog without a template preset.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfigurationCode_NewBookOnABookOfADeletedTemplate_OpensTheBookDialog()
+        NewBook("Ventas", ("Folio", "TEXTO"))
+        Call New CLS_Template(New CLS_Book().GetBook(NewBook("Compras", ("Folio", "TEXTO"))).TemplateId).DeleteLogic()
+        Dim Screen As Form = Perform("AAB")
+        Dim Add As DevExpress.XtraBars.BarItem = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "NewBookBarButtonItem")
+        Assert.Equal({"EC200020"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() Add.PerformClick()))
+    End Sub
+
+    ''' <summary>
     ''' Issue 22: in the template editor xEBC100013 (as the template list edits a book's template), a
     ''' field's properties (FrmPropiedades, opened by a double click on its label) dispose themselves
     ''' on Aceptar while shown modally; the editor is enabled again and saves the template.
