@@ -339,7 +339,7 @@ Partial Public Class xEBC850010
             If Me.bContactNewRow Then
                 If Not Me.ContactsGridView.DataSource Is Nothing Then
                     If Me.ContactsGridView.DataRowCount > 0 Then
-                        Me.ContactsGridView.DeleteRow(Me.ContactsGridView.GetFocusedDataSourceRowIndex())
+                        Me.ContactsGridView.DeleteRow(Me.ContactsGridView.FocusedRowHandle)
                     End If
                 End If
             End If
