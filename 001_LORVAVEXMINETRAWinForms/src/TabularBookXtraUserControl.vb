@@ -109,7 +109,7 @@ Public Class TabularBookXtraUserControl
             If bNewRow Then
                 If Not BookGridView.DataSource Is Nothing Then
                     If BookGridView.DataRowCount > 0 Then
-                        BookGridView.DeleteRow(BookGridView.GetFocusedDataSourceRowIndex())
+                        BookGridView.DeleteRow(BookGridView.FocusedRowHandle)
                     End If
                 End If
             End If
