@@ -1844,7 +1844,7 @@ Public Class EBookProgramTests
         Dim Fields As New CLS_Template_Field_Collection
         For Each Field In {("Nombre", "TEXTO", 0), ("Zona", "CLAVE", HelpId)}
             Fields.Add(New CLS_Template_Fields With {.FieldName = Field.Item1, .Description = Field.Item1, .FieldType = Field.Item2, .HelpId = Field.Item3,
-                       .SectionType = "E"c, .Length = 50, .Width = 112, .Coord_Y = 5 + 25 * Fields.Count, .TabIndex = Fields.Count})
+                       .SectionType = "E"c, .Length = 50, .Width = 112, .Coord_Y = 5 + 25 * Fields.Count, .TabIndex = Fields.Count, .DefaultValue = If(Field.Item3 > 0, "SUR", "")})
         Next
         Dim BookId As Integer = New CLS_Book().CreateBook(New CLS_BookStructure("Minetra", New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Name = "ClientesZona", .HeaderTableName = "ClientesZona", .Description = "ClientesZona"},
                                                                                "ClientesZona", New CLS_Template With {.Description = "ClientesZona", .Fields = Fields}))
@@ -1864,6 +1864,14 @@ Public Class EBookProgramTests
             Next
             Assert.Equal({"Datos actualizados correctamente."}, MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Record, "SaveBarButtonItem").PerformClick()))
         End Using
+        ' Issue 68: the record opened again with Editar and saved keeps its zone, not the field's default (SUR).
+        CType(Run, MINETRA.WinForms.eBook.Forms.xEBC860010).CtrL_SeguimientoEmpresas1.ClientGridView.FocusedRowHandle = 0
+        Assert.Equal({"Datos actualizados correctamente."}, MessagesOf(Sub()
+                                                                          MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Run, "EditBarButtonItem").PerformClick()
+                                                                          Dim Again As Form = m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC850010).Single
+                                                                          Activate(Again)
+                                                                          MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Again, "SaveBarButtonItem").PerformClick()
+                                                                      End Sub))
         Run.Dispose()
         Assert.Equal({"Cliente del norte|NORTE"}, SqlHelper.ExecuteDatatable("select Nombre, Zona from " & New CLS_Book().GetBook(BookId).HeaderTableName, [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r("Nombre").ToString.Trim & "|" & r("Zona").ToString.Trim))
     End Sub
