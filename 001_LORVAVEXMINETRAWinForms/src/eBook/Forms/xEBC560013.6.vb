@@ -274,6 +274,7 @@ Namespace eBOOK.Forms
 
                         i = i + 1
                     Next
+                    Return True
 
                 Else
                 End If
@@ -312,7 +313,7 @@ Namespace eBOOK.Forms
                     If ProcessButtonInfo.ProcessType = eType.ExecutableFile Then
                         ' Parameters are split on single spaces, and doubled spaces yield empty
                         ' items, which are skipped below. A null ExeParameters or
-                        ' MinetraParameters throws here and the click does nothing.
+                        ' MinetraParameters throws here and the click only shows the error.
                         CurrentParameters = ProcessButtonInfo.ExeParameters.Trim.Split(CType(" ", Char))
                     Else
                         CurrentParameters = ProcessButtonInfo.MinetraParameters.Trim.Split(CType(" ", Char))
@@ -329,8 +330,8 @@ Namespace eBOOK.Forms
                                 Select Case CurrentParameterItem.Trim().ToUpper()
                                     Case "&USR"
                                         ' Hashtable.Add throws on a duplicate key, so a token
-                                        ' repeated in the button's parameters ends in the silent
-                                        ' Catch and the process is not run.
+                                        ' repeated in the button's parameters ends in the Catch,
+                                        ' which shows the error, and the process is not run.
                                         ParamsHash.Add(CurrentParameterItem, PROCNASA.[GLOBAL].gUsuario.Login)
                                     Case "&PASS"
                                         ParamsHash.Add(CurrentParameterItem, PROCNASA.[GLOBAL].gUsuario.Password)
@@ -389,7 +390,7 @@ Namespace eBOOK.Forms
                                                 For Each CurrentItem As String In CurrentParams
                                                     ' Every ';'-separated item must contain '='.
                                                     ' Otherwise InStr returns 0, Substring(0, -1)
-                                                    ' throws, the outer Catch swallows it and the
+                                                    ' throws, the outer Catch shows it and the
                                                     ' process is not run. For "DOC=&IdDoc" the key is
                                                     ' "DOC" and the value comes from column IdDoc.
                                                     Dim CurrentParamName As String = CurrentItem.Substring(0, InStr(CurrentItem, "=") - 1)
@@ -471,11 +472,11 @@ Namespace eBOOK.Forms
                 End If
 
             Catch ex As Exception
-
+                MessageBox.Show(String.Format("ProcessButtonItem_ItemClick: {0}", ex.Message))
             Finally
                 SetProgramMessage("")
 
-                If m_Subset.MultiSelect = True Then
+                If Not m_Subset Is Nothing AndAlso m_Subset.MultiSelect = True Then
                     ' Check marks are cleared after every click, whether the process ran, was
                     ' cancelled or failed.
                     Me.TempGridCheckMarksSelection.ClearSelection()
