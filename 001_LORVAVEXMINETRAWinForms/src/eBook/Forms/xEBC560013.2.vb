@@ -673,9 +673,8 @@ Partial Public Class xEBC560013
                                     .Help1Answer = String.Format("{0}: {1}", help1BALObj.Header1, answer1)
                                 Else
                                     ' Without a Help1, the label uses column index 1, the second
-                                    ' column of the focused row, which need not be the checked
-                                    ' row.
-                                    .Help1Answer = String.Format("Documento: {0}", Me.SubSetGridView.GetFocusedDataRow()(1).ToString)
+                                    ' column of the checked row.
+                                    .Help1Answer = String.Format("Documento: {0}", DirectCast(Me.TempGridCheckMarksSelection.GetSelectedRow(0), System.Data.DataRowView).Item(1).ToString)
                                 End If
 
                                 .ShowDialog()
