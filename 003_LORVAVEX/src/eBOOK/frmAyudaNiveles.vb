@@ -178,9 +178,10 @@ Public Class frmAyudaNiveles
     End Sub
 
     Private Sub txtBuscar_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBuscar.TextChanged
-        ' Matches the text anywhere inside COLUMNA, the indented display text. dtSource must
-        ' exist, or this throws.
-        Me.dtSource.DefaultView.RowFilter = "COLUMNA LIKE '%" & sender.Text.Trim & "%'"
+        ' Matches the text anywhere inside COLUMNA, the indented display text. Does nothing
+        ' until dtSource exists.
+        If Me.dtSource Is Nothing Then Exit Sub
+        Me.dtSource.DefaultView.RowFilter = "COLUMNA LIKE '%" & sender.Text.Trim.Replace("'", "''") & "%'"
     End Sub
 
     Private Sub dtgNiveles_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtgNiveles.CurrentCellChanged
