@@ -236,6 +236,8 @@ Partial Public Class xEBC580013
         ' reset.
         SourceIdButtonEdit.Tag = 0
         SourceIdButtonEdit.Text = ""
+        FilterButtonEdit.Tag = 0
+        FilterButtonEdit.Text = ""
 
         ' Table sources disable the option group, and every other type enables it.
         If SourceTypeComboBoxEdit.SelectedIndex = CLS_SubsetInfo.eSubSetSourceType.Table Then
