@@ -23,12 +23,12 @@ Partial Public Class xEBC580013
     ''' </summary>
     Private Function FormIsValid() As Boolean
         Try
-            If String.IsNullOrEmpty(CodeTextEdit.Text) Then
+            If String.IsNullOrEmpty(CodeTextEdit.Text.Trim) Then
                 MessageBox.Show("Debe indicar la Clave del subconjunto.")
                 CodeTextEdit.Focus()
                 Return False
             End If
-            If String.IsNullOrEmpty(TitleTextEdit.Text) Then
+            If String.IsNullOrEmpty(TitleTextEdit.Text.Trim) Then
                 MessageBox.Show("Debe indicar el nombre del subconjunto.")
                 TitleTextEdit.Focus()
                 Return False
@@ -87,6 +87,7 @@ Partial Public Class xEBC580013
         Try
             ' Index 0 means no source type chosen. 1 is book, 2 is view and 3 is report.
             If Me.SourceTypeComboBoxEdit.SelectedIndex > 0 Then
+                Dim oldSourceId As Object = Me.SourceIdButtonEdit.Tag
                 Select Case SourceTypeComboBoxEdit.SelectedIndex
                     Case 1
                         CLS_BasicHelps.BookHelp(Me.SourceIdButtonEdit)
@@ -95,6 +96,10 @@ Partial Public Class xEBC580013
                     Case 3
                         CLS_BasicHelps.ReportHelp(Me.SourceIdButtonEdit)
                 End Select
+                If Convert.ToString(oldSourceId) <> Convert.ToString(Me.SourceIdButtonEdit.Tag) Then
+                    Me.FilterButtonEdit.Tag = 0
+                    Me.FilterButtonEdit.Text = ""
+                End If
                 ' If the help sets no Tag, CInt(Nothing) gives 0. While SelectedSourceId is still
                 ' 0, nothing is loaded. A non-numeric Tag throws and is reported by the Catch.
                 LoadSubSetSource(Me.SourceTypeComboBoxEdit.SelectedIndex,
