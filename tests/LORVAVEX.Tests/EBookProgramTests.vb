@@ -1737,6 +1737,24 @@ Public Class EBookProgramTests
             End Using
         Next
         Assert.Equal({"NORTE:1,3", "ZONAS:1,2,3"}, Shown)
+
+        ' Issue 68: a filter picked for the book is dropped when the source becomes the view before Grabar.
+        Answers("xEBC580013") = Sub(Screen)
+                                    Activate(Screen)
+                                    Find(Screen, "CodeTextEdit").Text = "CAMBIO"
+                                    Find(Screen, "TitleTextEdit").Text = "Ventas CAMBIO"
+                                    Dim SourceType = CType(Find(Screen, "SourceTypeComboBoxEdit"), DevExpress.XtraEditors.ComboBoxEdit)
+                                    For Each Source In {("Documental", {"SourceIdButtonEdit", "FilterButtonEdit"}), ("ViewDocument", {"SourceIdButtonEdit"})}
+                                        SourceType.SelectedIndex = SourceType.Properties.Items.IndexOf(Source.Item1)
+                                        For Each Help As String In Source.Item2
+                                            Dim Field = CType(Find(Screen, Help), DevExpress.XtraEditors.ButtonEdit)
+                                            Field.PerformClick(Field.Properties.Buttons(0))
+                                        Next
+                                    Next
+                                    MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()
+                                End Sub
+        Assert.Equal({"xEBC580013", "xEBA210010", "xEBC440013", "ayudaF4x", Saved}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() Add.PerformClick(), Answers))
+        Assert.Equal(0, New MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_SubSet().GetSubSetConfiguration("CAMBIO").FilterId)
     End Sub
 
     ''' <summary>
