@@ -335,7 +335,7 @@ Partial Public Class xCRC150510
             If bContactNewRow AndAlso ContactsGridView.DataSource IsNot Nothing AndAlso ContactsGridView.DataRowCount > 0 Then
                 ' The row deleted is whichever one has focus. It is the new row because MoveLast
                 ' focused it when it was added.
-                ContactsGridView.DeleteRow(ContactsGridView.GetFocusedDataSourceRowIndex())
+                ContactsGridView.DeleteRow(ContactsGridView.FocusedRowHandle)
             End If
             bContactNewRow = False
             DisableContactEditingControl()
@@ -384,7 +384,7 @@ Partial Public Class xCRC150510
                                    MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     ' This removes the focused row from the grid's data source. It reaches the
                     ' database only through the contacts update at the next Save.
-                    ContactsGridView.DeleteRow(ContactsGridView.GetFocusedDataSourceRowIndex())
+                    ContactsGridView.DeleteRow(ContactsGridView.FocusedRowHandle)
                 End If
             End If
         Catch ex As Exception
