@@ -311,7 +311,7 @@ Partial Public Class xCRC150410
 
                             Dim lstRowIndexes As New List(Of Integer)
                             For Each row As DataRow In dtContacts.Rows
-                                If Not IsDBNull(row("num_doc")) AndAlso IsNumeric(row("num_doc")) AndAlso CInt(row("num_doc")) > 0 Then
+                                If row.RowState <> DataRowState.Deleted AndAlso Not IsDBNull(row("num_doc")) AndAlso IsNumeric(row("num_doc")) AndAlso CInt(row("num_doc")) > 0 Then
                                     .clbOptions.Items.Add(String.Format("{0} - {1}", row("Name").ToString.Trim(), row("Position").ToString.Trim()))
                                     ' Only rows with a positive num_doc are listed, so the list
                                     ' index differs from the table row index. For example, if row
