@@ -214,7 +214,7 @@ Partial Public Class xCRC150410
                         For Each row As DataRow In dtRemitente.Rows
                             Dim strEmail As String = row("Email").ToString.Trim()
                             Dim EstadoNombre As String = row("Name").ToString.Trim()
-                            Dim numDoc As Integer
+                            Dim numDoc As Integer = 0
 
                             ' numDoc stays 0 for a null, non-numeric or non-positive num_doc, and
                             ' that contact is skipped without a message.
