@@ -608,7 +608,7 @@ Partial Public Class xCRC150510
 
                             Dim contactName As String = remitente("nombre").ToString.Trim
 
-                            Dim contactId As Integer
+                            Dim contactId As Integer = 0
 
                             ' Only a positive num_doc identifies a saved contact the agreement
                             ' report can be built for.
