@@ -564,20 +564,16 @@ Public Class xCheckBiblio
                             End If
                         Next
                         If ArrayCad1.Count > 0 Then
-                            Dim count2 As Integer = 0
-                            Dim count3 As Integer = ArrayCad1.Count - 1
-                            Dim patron As String = ""
-                            count2 = 0
-                            Do While count2 <= count3
-                                ' The replacement runs on the upper-cased statement, so any
-                                ' rewritten statement is saved entirely in upper case, string
-                                ' literals included. For example, with library table dbENC12
-                                ' mapped to current DBENC30, "select * from dbENC12 a" becomes
-                                ' "SELECT * FROM DBENC30 A".
-                                patron &= If(count2 > 0, "|", "") & System.Text.RegularExpressions.Regex.Escape(ArrayCad1(count2).ToString())
-                                count2 = count2 + 1
-                            Loop
-                            SQLToBook1 = System.Text.RegularExpressions.Regex.Replace(SQLToBook1.ToUpper, "\b(" & patron & ")\b", Function(m As System.Text.RegularExpressions.Match) ArrayCad2(ArrayCad1.IndexOf(m.Value)).ToString())
+                            Dim NewNames As New Dictionary(Of String, String)
+                            For count2 As Integer = 0 To ArrayCad1.Count - 1
+                                If Not NewNames.ContainsKey(ArrayCad1(count2).ToString()) Then NewNames.Add(ArrayCad1(count2).ToString(), ArrayCad2(count2).ToString())
+                            Next
+                            ' The replacement runs on the upper-cased statement, so any
+                            ' rewritten statement is saved entirely in upper case, string
+                            ' literals included. For example, with library table dbENC12
+                            ' mapped to current DBENC30, "select * from dbENC12 a" becomes
+                            ' "SELECT * FROM DBENC30 A".
+                            SQLToBook1 = CoreFoundation.eBook.BusinessLayer.CLS_ChkLibrary_BAL.ReplaceTableNames(SQLToBook1, NewNames)
                         End If
 
                         PROCNASA.GLOBAL.CONFIG.SystemConnectionString = ConnectionStringActual

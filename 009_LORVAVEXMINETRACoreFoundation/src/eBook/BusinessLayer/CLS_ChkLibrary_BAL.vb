@@ -1204,6 +1204,16 @@ Public Class CLS_ChkLibrary_BAL
         End Try
     End Function
 
+    ''' <summary>
+    ''' Sql upper-cased, with every key of NewNames (an upper-case table name) replaced by its value in
+    ''' one pass and only as a whole word, so DBENC1 leaves DBENC12 alone and a name already replaced is
+    ''' not replaced again.
+    ''' </summary>
+    Public Shared Function ReplaceTableNames(Sql As String, NewNames As Dictionary(Of String, String)) As String
+        If NewNames.Count = 0 Then Return Sql.ToUpper()
+        Return System.Text.RegularExpressions.Regex.Replace(Sql.ToUpper(), "\b(" & String.Join("|", NewNames.Keys.Select(AddressOf System.Text.RegularExpressions.Regex.Escape)) & ")\b", Function(m As System.Text.RegularExpressions.Match) NewNames(m.Value))
+    End Function
+
 
     Public Function GetReportString(SQL As String, OldConnectionString As String, NewConnectionString As String, CheckBook As Boolean) As String
         Try
@@ -1267,11 +1277,8 @@ Public Class CLS_ChkLibrary_BAL
                     newNames(name) = CStr(GetDetailtableName(dic(name), NewConnectionString))
                 End If
             Next
-            ' All names are replaced in one pass and only as whole words, so DBENC1 leaves DBENC12
-            ' alone and a name already replaced is not replaced again.
-            If newNames.Count > 0 Then SQL = System.Text.RegularExpressions.Regex.Replace(SQL.ToUpper(), "\b(" & String.Join("|", newNames.Keys.Select(AddressOf System.Text.RegularExpressions.Regex.Escape)) & ")\b", Function(m As System.Text.RegularExpressions.Match) newNames(m.Value))
             ' The returned statement is upper-cased throughout, string literals included.
-            Return SQL.ToUpper()
+            Return ReplaceTableNames(SQL, newNames)
         Catch ex As Exception
             Throw New Exception(String.Format("GetReportString: {0}", ex.Message))
         End Try
