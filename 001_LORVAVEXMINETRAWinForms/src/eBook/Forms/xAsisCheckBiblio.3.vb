@@ -316,10 +316,7 @@ Partial Class xAsisCheckBiblio
                 ContadorF4TEMP = TempGridCheckMarksSelectionF4.SelectedCount
 
             Catch ex As Exception
-                If SplashScreenManager1.IsSplashFormVisible Then
-                    SplashScreenManager1.CloseWaitForm()
-                End If
-                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                ShowCheckError(ex)
 
             Finally
                 ' Runs even after an exception, so the guard is always released and the cursor
@@ -393,10 +390,7 @@ Partial Class xAsisCheckBiblio
             End If
 
         Catch ex As Exception
-            If SplashScreenManager1.IsSplashFormVisible Then
-                SplashScreenManager1.CloseWaitForm()
-            End If
-            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ShowCheckError(ex)
 
         Finally
             Cursor = Cursors.Default
@@ -471,10 +465,7 @@ Partial Class xAsisCheckBiblio
             End If
 
         Catch ex As Exception
-            If SplashScreenManager1.IsSplashFormVisible Then
-                SplashScreenManager1.CloseWaitForm()
-            End If
-            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ShowCheckError(ex)
 
         Finally
             Cursor = Cursors.Default
@@ -538,10 +529,7 @@ Partial Class xAsisCheckBiblio
                 End If
             End If
         Catch ex As Exception
-            If SplashScreenManager1.IsSplashFormVisible Then
-                SplashScreenManager1.CloseWaitForm()
-            End If
-            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ShowCheckError(ex)
 
         Finally
             Cursor = Cursors.Default
@@ -612,10 +600,7 @@ Partial Class xAsisCheckBiblio
                 End If
             End If
         Catch ex As Exception
-            If SplashScreenManager1.IsSplashFormVisible Then
-                SplashScreenManager1.CloseWaitForm()
-            End If
-            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ShowCheckError(ex)
 
         Finally
             Cursor = Cursors.Default

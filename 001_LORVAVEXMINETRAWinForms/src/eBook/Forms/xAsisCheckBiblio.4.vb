@@ -78,10 +78,7 @@ Partial Public Class xAsisCheckBiblio
                 End If
             End If
         Catch ex As Exception
-            If SplashScreenManager1.IsSplashFormVisible Then
-                SplashScreenManager1.CloseWaitForm()
-            End If
-            XtraMessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ShowCheckError(ex)
 
         Finally
             Me.Cursor = Cursors.Default
@@ -140,10 +137,7 @@ Partial Public Class xAsisCheckBiblio
             End If
 
         Catch ex As Exception
-            If SplashScreenManager1.IsSplashFormVisible Then
-                SplashScreenManager1.CloseWaitForm()
-            End If
-            XtraMessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ShowCheckError(ex)
 
         Finally
             Me.Cursor = Cursors.Default
@@ -270,10 +264,7 @@ Partial Public Class xAsisCheckBiblio
             End If
 
         Catch ex As Exception
-            If SplashScreenManager1.IsSplashFormVisible Then
-                SplashScreenManager1.CloseWaitForm()
-            End If
-            XtraMessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ShowCheckError(ex)
 
         Finally
             Me.Cursor = Cursors.Default
@@ -294,6 +285,16 @@ Partial Public Class xAsisCheckBiblio
 
         Return Bookid
     End Function
+
+    ''' <summary>
+    ''' Closes the wait form, then shows the error of a check that failed.
+    ''' </summary>
+    Private Sub ShowCheckError(ByVal ex As Exception)
+        If SplashScreenManager1.IsSplashFormVisible Then
+            SplashScreenManager1.CloseWaitForm()
+        End If
+        MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+    End Sub
 
 End Class
 End Namespace
