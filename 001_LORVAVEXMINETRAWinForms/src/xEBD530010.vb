@@ -278,9 +278,7 @@ Public Class xEBD530010
 
                 'Actualizar
                 MatriculaBal.UpdateFol(m_MatriculaInfo.Serie)
-            End If
 
-            If bTrack Then
                 ' m_DocIds(0) is read only when there is exactly one document, because bTrack
                 ' guarantees at least one.
                 MessageBox.Show(If(m_DocIds.Length > 1, String.Format("Los documentos se devolvieron. al paso [{0}].", OrdenPasoDestinoComboBoxEdit.Text), String.Format("El documento [{0}] se devolvió al paso [{1}].", m_DocIds(0), OrdenPasoDestinoComboBoxEdit.Text)), "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
