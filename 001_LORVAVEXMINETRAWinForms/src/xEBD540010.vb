@@ -177,11 +177,16 @@ Public Class xEBD540010
                 IdDoctoSustitucionTextEdit.Text = nRow("IdDoctoSustituido")
                 IdDoctoButtonEdit.Text = nRow("IdDoctoSustituido")
                 FechaSolicitudDateEdit.EditValue = nRow("FHA_ALTA")
-                ' The requesting step is found by its order number. If no step matches, row(0)
-                ' throws and the empty Catch leaves the remaining controls unchanged.
+                ' The requesting step is found by its order number. If no step matches, the step
+                ' editor is left empty and the remaining controls are still loaded.
                 Dim row As DataRow() = dtPasos.Select($"OrdenDelPaso = {nRow("OrdenPasoOrigenSustitucion")}")
-                PasoSolicitanteTextEdit.Text = row(0)("ClavePaso")
-                PasoSolicitanteTextEdit.Tag = row(0)("OrdenDelPaso")
+                If row.Length > 0 Then
+                    PasoSolicitanteTextEdit.Text = row(0)("ClavePaso")
+                    PasoSolicitanteTextEdit.Tag = row(0)("OrdenDelPaso")
+                Else
+                    PasoSolicitanteTextEdit.Text = ""
+                    PasoSolicitanteTextEdit.Tag = Nothing
+                End If
                 MotivoSustitucionMemoEdit.Text = nRow("MotivoSustitucion")
                 ' LoadDataOnControls reads nRow, so it must run after nRow is set above.
                 LoadDataOnControls()
@@ -240,7 +245,7 @@ Public Class xEBD540010
             ' In list mode DocId is 0, so the signatures are read for the pending document loaded
             ' by CargaDocPorSustituir.
             firmas = FirmaDelDocumento.GetFirmas3(Me.m_CicloDeFirmas.Id, If(Me.m_DocId = 0, idDoctoActual(0), Me.m_DocId))
-            ' False here sends the substitute handler down the path that creates the whole record
+            ' False here sends the substitute handler down the path that saves the record
             ' without copying signatures.
             If Not firmas Is Nothing AndAlso firmas.Rows.Count > 0 Then
                 Return True
@@ -248,7 +253,7 @@ Public Class xEBD540010
                 Return False
             End If
         Catch ex As Exception
-            Return False
+            Throw New Exception(ex.Message)
         End Try
     End Function
 
@@ -376,7 +381,7 @@ Public Class xEBD540010
                         ' Maps the chosen help row back to its index in dtPendSustitucion by
                         ' NUM_DOC. If no row matches, IndexRow stays -1 and nothing is reloaded.
                         For y As Integer = 0 To Me.dtPendSustitucion.Rows.Count - 1
-                            If dtPendSustitucion(y)("NUM_DOC") = row("NUM_DOC") Then
+                            If dtPendSustitucion.Rows(y)("NUM_DOC") = row("NUM_DOC") Then
                                 Me.IndexRow = y
                                 Exit For
                             End If
@@ -542,13 +547,14 @@ Public Class xEBD540010
                 For Each campo As String In campos
                     For Each field As CLS_Template_Fields In fields
                         If field.FieldName = campo Then
-                            For Each ele As LayoutControlItem In Me.Root.Items
-                                If ele.Control.Name = field.FieldName Then
+                            For Each baseItem As BaseLayoutItem In Me.Root.Items
+                                Dim ele As LayoutControlItem = TryCast(baseItem, LayoutControlItem)
+                                If ele IsNot Nothing AndAlso ele.Control IsNot Nothing AndAlso ele.Control.Name = field.FieldName Then
                                     Select Case field.FieldType
                                         Case "TEXTO"
-                                            ele.Control.Text = nRow(field.FieldName)
+                                            ele.Control.Text = If(IsDBNull(nRow(field.FieldName)), "", CStr(nRow(field.FieldName)))
                                         Case "NUMERO"
-                                            ele.Control.Text = nRow(field.FieldName)
+                                            ele.Control.Text = If(IsDBNull(nRow(field.FieldName)), "", CStr(nRow(field.FieldName)))
                                         Case "SINO"
                                             ' A CheckEdit is set through Checked because its Text
                                             ' is the caption set when it was created. A DBNull
@@ -558,7 +564,7 @@ Public Class xEBD540010
                                             inchkoChk.Checked = If(Not IsDBNull(nRow(field.FieldName)), nRow(field.FieldName), False)
                                             ele.Control = inchkoChk
                                         Case "FECHA"
-                                            ele.Control.Text = nRow(field.FieldName)
+                                            ele.Control.Text = If(IsDBNull(nRow(field.FieldName)), "", CStr(nRow(field.FieldName)))
                                     End Select
                                 End If
                             Next
@@ -683,6 +689,24 @@ Public Class xEBD540010
                 Usr = FrmValidaUsuario.Usuario.Iniciales
                 ' CInt throws when no substitute row is focused; the Catch shows the message.
                 Me.DocIdSustituto(0) = CInt(Me.SustitutoGridView.GetFocusedRowCellValue("Id"))
+                ' The pending request is fetched before any signature is copied: by the NUM_DOC
+                ' of the list row, or else the open request of DocId. Only its completion fields
+                ' are filled, so the request data saved at authorization is kept. With no request
+                ' (Id 0) the request fields are filled as authorization does, and one new record
+                ' is saved.
+                ObjCicloDocSustituto = If(Me.dtPendSustitucion Is Nothing, Bal.GetEntityObjectByIdDocto(Me.m_DocId), Bal.GetEntityObject(nRow("NUM_DOC")))
+                If ObjCicloDocSustituto.Id = 0 Then
+                    With ObjCicloDocSustituto
+                        .BookId = Me.m_CicloDeFirmas.BookId
+                        .IdCiclo = Me.m_CicloDeFirmas.Id
+                        .GrupoFirmanteIdSolicitud = Me.m_GF.Id
+                        .InicialesSolicitante = Procnasa.GLOBAL.gUsuario.Iniciales
+                        .IdDoctoSustituido = Me.idDoctoActual(0)
+                        .MotivoSustitucion = MotivoSustitucionMemoEdit.Text
+                        .OrdenPasoOrigenSustitucion = Me.m_GF.OrdenJerarquico
+                        .DescartaDoctoSustituido = 1
+                    End With
+                End If
                 If CargaFirmasDelDocumento() Then
                     If Not Me.SustitucionSplashScreenManager.IsSplashFormVisible Then
                         Me.SustitucionSplashScreenManager.ShowWaitForm()
@@ -695,10 +719,6 @@ Public Class xEBD540010
                         FirmaDelDocumento.FirmarDocumentoFAKE(Me.m_CicloDeFirmas, Me.DocIdSustituto, 0, ObtenUsuario(row("Iniciales")), row("GrupoFirmante"))
                         Threading.Thread.Sleep(3000)
                     Next
-                    ' The pending request is fetched by the NUM_DOC of nRow and only its
-                    ' completion fields are filled, so the request data saved at authorization is
-                    ' kept.
-                    ObjCicloDocSustituto = Bal.GetEntityObject(nRow("NUM_DOC"))
                     With ObjCicloDocSustituto
                         .GrupoFirmanteIdSustituyo = Me.m_GF.Id
                         .InicialesSustituyo = Procnasa.GLOBAL.gUsuario.Iniciales
@@ -722,9 +742,8 @@ Public Class xEBD540010
                     Me.SustitutoGridView.DeleteSelectedRows()
                     EstatusSustituidoLabelControl.Text = "OK"
                 Else
-                    ' When the original has no signatures, the request and the completion are
-                    ' saved together as one new record with discard turned on, so the original is
-                    ' always discarded on this path.
+                    ' When the original has no signatures, the completion is saved with discard
+                    ' turned on, so the original is always discarded on this path.
                     If ValidateFieldsAutorizaSustitucion() Then
                         If Not Me.SustitucionSplashScreenManager.IsSplashFormVisible Then
                             Me.SustitucionSplashScreenManager.ShowWaitForm()
@@ -732,13 +751,6 @@ Public Class xEBD540010
                         End If
                         Threading.Thread.Sleep(3000)
                         With ObjCicloDocSustituto
-                            .BookId = Me.m_CicloDeFirmas.BookId
-                            .IdCiclo = Me.m_CicloDeFirmas.Id
-                            .GrupoFirmanteIdSolicitud = Me.m_GF.Id
-                            .InicialesSolicitante = Procnasa.GLOBAL.gUsuario.Iniciales
-                            .IdDoctoSustituido = Me.m_DocId
-                            .MotivoSustitucion = MotivoSustitucionMemoEdit.Text
-                            .OrdenPasoOrigenSustitucion = Me.m_GF.OrdenJerarquico
                             .GrupoFirmanteIdSustituyo = Me.m_GF.Id
                             .InicialesSustituyo = Procnasa.GLOBAL.gUsuario.Iniciales
                             .IdDoctoSustituto = Me.DocIdSustituto(0)
@@ -750,6 +762,9 @@ Public Class xEBD540010
                         PasoUnoDocsSustituido = True
                         If CBool(ObjCicloDocSustituto.DescartaDoctoSustituido) Then
                             FirmaDelDocumento.DescartarDocumento(Me.idDoctoActual, Me.m_CicloDeFirmas.BookId)
+                        End If
+                        If Not Me.dtPendSustitucion Is Nothing AndAlso Me.dtPendSustitucion.Rows.Count > 0 Then
+                            Me.dtPendSustitucion.Rows(Me.DocVisibleActual)("Sustituido") = 1
                         End If
                         Me.SustitutoGridView.DeleteSelectedRows()
                         EstatusSustituidoLabelControl.Text = "OK"
@@ -833,13 +848,14 @@ Public Class xEBD540010
     End Sub
 
     ''' <summary>
-    ''' Rows whose Id equals DocId are deleted as they are drawn, so a document can never be offered
+    ''' Rows whose Id equals the document being replaced (DocId, or the pending document shown in
+    ''' list mode) are deleted as they are drawn, so a document can never be offered
     ''' as its own substitute.
     ''' </summary>
     Private Sub SustitutoGridView_RowStyle(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowStyleEventArgs) Handles SustitutoGridView.RowStyle
         Dim View As DevExpress.XtraGrid.Views.Grid.GridView = CType(sender, DevExpress.XtraGrid.Views.Grid.GridView)
         If e.RowHandle >= 0 Then
-            Dim SameDoc As Boolean = If(Me.SustitutoGridView.GetRowCellValue(e.RowHandle, "Id") = Me.m_DocId, True, False)
+            Dim SameDoc As Boolean = If(Me.SustitutoGridView.GetRowCellValue(e.RowHandle, "Id") = If(Me.m_DocId = 0, Me.idDoctoActual(0), Me.m_DocId), True, False)
             If SameDoc Then
                 Me.SustitutoGridView.DeleteRow(e.RowHandle)
             End If
