@@ -170,13 +170,14 @@ Public Class xEP110021
             dr = LORVAVEX.EVRERA.Funciones.ayudaF4x_(dt, ebtnBook.Text, "Ayuda de Books", "des_bloq", "Descripcion", "cve_bloq", "Clave", "", "", "", "")
             ' Nothing means the lookup returned no row, and the previous book stays selected.
             If Not dr Is Nothing Then
-                ebtnBook.Text = dr("DES_BLOQ").ToString.Trim
-                ebtnBook.Tag = dr("CVE_BLOQ").ToString.Trim
                 ' CVE_BLOQ must parse as an Integer, because LoadBookFieldsStructure looks the
                 ' book up by mBookId.
-                mBookId = CInt(ebtnBook.Tag)
+                mBookId = CInt(dr("CVE_BLOQ").ToString.Trim)
+                ebtnBook.Text = dr("DES_BLOQ").ToString.Trim
+                ebtnBook.Tag = dr("CVE_BLOQ").ToString.Trim
             End If
         Catch ex As Exception
+            MessageBox.Show("BooksHelp" & ex.Message)
         Finally
             Me.Cursor = Windows.Forms.Cursors.Default
         End Try
