@@ -356,6 +356,11 @@ Public Class CLS_AccesoDirecto
                     HostPanel_.Controls.Remove(Me.picBox)
                     HostPanel_.Controls.Remove(Me)
 
+                    Dim imgIcono_ As Image = Me.picBox.Image
+                    Me.picBox.Dispose()
+                    Me.Label.Dispose()
+                    If imgIcono_ IsNot Nothing Then imgIcono_.Dispose()
+
                     Dispose()
                 End If
             End If
