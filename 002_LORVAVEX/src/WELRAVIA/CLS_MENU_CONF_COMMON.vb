@@ -94,6 +94,7 @@ Namespace WELRAVIA
                 End If
 
             Catch ex As Exception
+                MessageBox.Show("Error en ayudaBOOKs_: " & ex.Message, "Aviso")
             Finally
                 sConexion.Dispose()
                 adp.Dispose()
@@ -120,6 +121,7 @@ Namespace WELRAVIA
                 End If
 
             Catch ex As Exception
+                MessageBox.Show("Error en ayudaVIRTUALBOOKs_: " & ex.Message, "Aviso")
             Finally
                 sConexion.Dispose()
                 adp.Dispose()
@@ -147,6 +149,7 @@ Namespace WELRAVIA
                 End If
 
             Catch ex As Exception
+                MessageBox.Show("Error en ayudaWS_: " & ex.Message, "Aviso")
             Finally
                 sConexion.Dispose()
                 adp.Dispose()
@@ -272,6 +275,7 @@ Namespace WELRAVIA
 
 
             Catch ex As Exception
+                MessageBox.Show("Error en ayudaREPORTES_: " & ex.Message, "Aviso")
             Finally
 
             End Try
@@ -279,6 +283,8 @@ Namespace WELRAVIA
 
         Private Shared Sub ayudaVISTAs_(ByRef txtarchivo0 As TextBox)
             Dim sSql As String
+            Dim textoPrevio As String = txtarchivo0.Text
+            Dim tagPrevio As Object = txtarchivo0.Tag
             Dim sConexion As SqlConnection = Nothing
             Dim adp As SqlDataAdapter = Nothing
             Try
@@ -335,6 +341,9 @@ Namespace WELRAVIA
                 End If
 
             Catch ex As Exception
+                txtarchivo0.Text = textoPrevio
+                txtarchivo0.Tag = tagPrevio
+                MessageBox.Show("Error en ayudaVISTAs_: " & ex.Message, "Aviso")
             Finally
                 sConexion.Dispose()
                 adp.Dispose()
