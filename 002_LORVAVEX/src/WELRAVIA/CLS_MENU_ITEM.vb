@@ -78,7 +78,7 @@ Public Class CLS_MENU_ITEM
         ' Matches the state's flag names as text, so "Selected, Focus" also counts as selected.
         If InStr(E.State.ToString(), DrawItemState.Selected.ToString()) > 0 Then
             TextBrush = New SolidBrush(SystemColors.HighlightText)
-            E.Graphics.FillRectangle(New SolidBrush(SystemColors.ActiveCaption), E.Bounds)
+            E.Graphics.FillRectangle(SystemBrushes.ActiveCaption, E.Bounds)
         Else
             TextBrush = New SolidBrush(SystemColors.MenuText)
         End If
