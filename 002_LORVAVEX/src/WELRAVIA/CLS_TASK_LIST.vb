@@ -205,7 +205,7 @@ Public Class CLS_TASK_LIST
         ' is 0.
         ReDim MenuItems_(0)
         sqlStr = "select h.tasklist_name, h.enabled_status, h.create_date, h.create_user, h.current_step, h.silence_mode, " &
-             "d.item_id, d.item_desc, d.pre_proc, d.post_proc, d.next_item_succ, d.run_status, d.last_run  " &
+             "d.item_id, d.item_desc, d.pre_proc, d.post_proc, d.next_item_succ, d.next_item_fail, d.run_status, d.last_run  " &
              "from dbTASKLIST_HDR h, dbTASKLIST_DET d " &
              "where h.TASKLIST_ID=d.TASKLIST_ID  and h.TASKLIST_ID=" & taskId &
              " order by d.tasklist_id, d.item_order"
@@ -244,7 +244,7 @@ Public Class CLS_TASK_LIST
                 ItemPreProc_(i - 1) = taskTable.Rows(i - 1)("PRE_PROC").ToString.Trim
                 ItemPostProc_(i - 1) = taskTable.Rows(i - 1)("POST_PROC").ToString.Trim
                 NextItemSucc_(i - 1) = IIf(IsDBNull(taskTable.Rows(i - 1)("NEXT_ITEM_SUCC")), 0, taskTable.Rows(i - 1)("NEXT_ITEM_SUCC"))
-                NextItemFail_(i - 1) = (ItemDesc_(i - 1) = taskTable.Rows(i - 1)("ITEM_DESC").ToString.Trim)
+                NextItemFail_(i - 1) = IIf(IsDBNull(taskTable.Rows(i - 1)("NEXT_ITEM_FAIL")), 0, taskTable.Rows(i - 1)("NEXT_ITEM_FAIL"))
                 ItemRunStatus = IIf(IsDBNull(taskTable.Rows(i - 1)("RUN_STATUS")), 0, taskTable.Rows(i - 1)("RUN_STATUS"))
                 ItemRunStatus_(i - 1) = ItemRunStatus
                 ' A NULL LAST_RUN becomes Nothing, which a Date holds as Date.MinValue.
@@ -323,8 +323,8 @@ Public Class CLS_TASK_LIST
             ' A negative step builds no update statement.
             If currentStep >= 0 Then
                 sqlStr = sqlStr & "update dbTASKLIST_HDR set CURRENT_STEP=" & currentStep & " where tasklist_id=" & TaskListId_ & ";"
+                DbResult = SqlHelper.ExecuteNonQuery(sqlStr, CONFIG.CONN_STRING_SIST)
             End If
-            DbResult = SqlHelper.ExecuteNonQuery(sqlStr, CONFIG.CONN_STRING_SIST)
             Return DbResult
         Catch ex As Exception
             MessageBox.Show("Error en CLS_TASK_LIST.updateNextStep: " & ex.Message)
