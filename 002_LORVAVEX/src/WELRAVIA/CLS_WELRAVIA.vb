@@ -88,9 +88,9 @@ Public Class CLS_WELRAVIA
     Public Shared Function GetPermisosMenuByUsuario(Usuario As String) As DataTable
         Dim dt As New DataTable
         Dim query As String
-        Dim Connection As SqlConnection
-        Dim Command As SqlCommand
-        Dim adapter As SqlDataAdapter
+        Dim Connection As SqlConnection = Nothing
+        Dim Command As SqlCommand = Nothing
+        Dim adapter As SqlDataAdapter = Nothing
 
         GetPermisosMenuByUsuario = Nothing
         Try
@@ -108,6 +108,11 @@ Public Class CLS_WELRAVIA
             GetPermisosMenuByUsuario = dt
         Catch ex As Exception
             System.Windows.Forms.MessageBox.Show("CLS_WELRAVIA.GetPermisosMenuByUsuario : " + ex.Message)
+        Finally
+            If adapter IsNot Nothing Then adapter.Dispose()
+            If Connection IsNot Nothing Then Connection.Close()
+            If Command IsNot Nothing Then Command.Dispose()
+            If Connection IsNot Nothing Then Connection.Dispose()
         End Try
     End Function
 #End Region
@@ -222,9 +227,8 @@ Public Class CLS_ITEMS
                    "VALUES(" & IDPADRE00.ToString & ",'" & Replace(CVEITEM00, "'", "''") & "','" & Replace(OPCITEM00, "'", "''") & "','" & Replace(DESITEM00, "'", "''") & "'," & IIf(ACTITEM00 = True, "1", "0") & "," & IIf(ACCITEM00 = True, "1", "0") & "," & PERITEM00.ToString & "," & SISITEM00.ToString & ") " & _
                    "SELECT @@IDENTITY As 'Identity'"
 
-            ' This local m_ID hides the field, so the ID property keeps its old value after an
-            ' insert. The new ID comes only from the return value.
-            Dim m_ID As Integer = PROCNASA.DataAccess.SqlHelper.ExecuteScalar(StrSQL, PROCNASA.GLOBAL.CONFIG.WelraviaConnectionString)
+            ' The new ID is stored in the ID property and is also returned.
+            m_ID = PROCNASA.DataAccess.SqlHelper.ExecuteScalar(StrSQL, PROCNASA.GLOBAL.CONFIG.WelraviaConnectionString)
 
             Return m_ID
 
@@ -527,7 +531,7 @@ Public Class CLS_ITEMS_FILE
             End If
             newRow("UrlDocumentation") = UrlDocumentation
             dt.Rows.Add(newRow)
-            da.DataAdapter.Update(dt)
+            Insert = da.DataAdapter.Update(dt)
         Catch ex As Exception
             System.Windows.Forms.MessageBox.Show("Insert: " & ex.Message)
         End Try
