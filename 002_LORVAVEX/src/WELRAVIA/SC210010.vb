@@ -66,10 +66,9 @@ Partial Public Class SC210010
         End If
 
         ' The box forces upper case, so codes are matched and stored in capitals. The filter uses
-        ' the text untrimmed. "BOOK " does not match a stored "BOOK", so it takes the new-row
-        ' path.
+        ' the trimmed text. "BOOK " matches a stored "BOOK", so it takes the edit path.
         Try
-            Dim rowList() As DataRow = ds.Tables("TIPO").Select("TIPO02='" & Me.txtTipo.Text & "'")
+            Dim rowList() As DataRow = ds.Tables("TIPO").Select("TIPO02='" & Me.txtTipo.Text.Trim().Replace("'", "''") & "'")
             Dim row As DataRow
             Dim mnuName As String
             Dim rows As Integer
@@ -80,7 +79,7 @@ Partial Public Class SC210010
                 ' Only the first matching row is edited.
                 row = rowList(0)
 
-                row("TIPO02") = Me.txtTipo.Text
+                row("TIPO02") = Me.txtTipo.Text.Trim()
                 row("RUTA02") = Me.txtPrograma.Text
 
                 row("ICON02") = Me.txtIcono.Text
@@ -91,18 +90,22 @@ Partial Public Class SC210010
 
             Else
                 row = ds.Tables("TIPO").NewRow
-                row("TIPO02") = Me.txtTipo.Text
+                row("TIPO02") = Me.txtTipo.Text.Trim()
                 row("RUTA02") = Me.txtPrograma.Text
 
                 row("ICON02") = Me.txtIcono.Text
 
-                ' The new row's ID is not read back after the save.
+                ' The new row's ID is read back by reloading TIPO after the save.
                 ds.Tables("TIPO").Rows.Add(row)
             End If
 
             ' Writes added or changed TIPO rows first. If this throws, the file-record update
             ' never runs.
             da.DataAdapter.Update(ds.Tables("TIPO"))
+            If rowList.Length = 0 Then
+                ds.Tables("TIPO").Clear()
+                da.DataAdapter.Fill(ds, "TIPO")
+            End If
 
             If idARC > 0 Then
                 ' Every branch, Case Else included, runs the same UPDATE. The type code does not
@@ -208,20 +211,19 @@ Partial Public Class SC210010
         Try
             Dim row As DataRow
             ' Loads an existing type's values when leaving the box. Errors are swallowed silently.
-            Dim rowList() As DataRow = ds.Tables("TIPO").Select("TIPO02='" & Me.txtTipo.Text & "'")
+            Dim rowList() As DataRow = ds.Tables("TIPO").Select("TIPO02='" & Me.txtTipo.Text.Trim().Replace("'", "''") & "'")
 
             If rowList.Length > 0 Then
                 row = rowList(0)
 
                 Me.txtTipo.Text = CStr(row("TIPO02"))
-                ' CStr throws on DBNull. If RUTA02 or ICON02 is null, the boxes set before the
-                ' failure keep their new values and the rest keep their old ones.
-                Me.txtPrograma.Text = CStr(row("RUTA02"))
+                ' A null RUTA02 or ICON02 loads as an empty box.
+                Me.txtPrograma.Text = row("RUTA02").ToString()
 
                 ' The extension is never stored, so it is always blanked.
                 Me.txtExtencion.Text = ""
 
-                Me.txtIcono.Text = CStr(row("ICON02"))
+                Me.txtIcono.Text = row("ICON02").ToString()
             End If
         Catch ex As Exception
         End Try
