@@ -160,7 +160,7 @@ Public Class frmConfigAccesoDirecto
 #Region " Botones/Tabs "
     Private Sub btnAccesoDirecto_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAccesoDirecto.Click
         Try
-            Dim openFile As New OpenFileDialog()
+            Using openFile As New OpenFileDialog()
             openFile.Title = "Seleccione el Archivo del que desea cear un acceso directo"
             openFile.Filter = "Todos los ficheros (*.*)|*.*"
             If openFile.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -169,6 +169,7 @@ Public Class frmConfigAccesoDirecto
                 'Buscamos el icono en el archivo
                 ExtraerIcono(Me.txtAccesoDirecto.Text, imgImagenAccesoDirecto)
             End If
+            End Using
         Catch ex As Exception
             MessageBox.Show(String.Format("btnAccesoDirecto_Click : {0}", ex.Message))
         End Try
