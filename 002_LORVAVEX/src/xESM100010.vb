@@ -263,8 +263,8 @@ Public Class xESM100010
                         Dim MenuOptionBAL As New CLS_MENU_FILE()
                         'Obtengo los datos del archivo y su ejecutable
                         Dim MenuOptionInfo As CLS_MenuOptionInfo = MenuOptionBAL.GetMenuOption(nIdFile)
-                        SetProgramMessage(String.Format("Ejecutando {0}...", MenuOptionInfo.ShortDescription))
                         If MenuOptionInfo IsNot Nothing AndAlso MenuOptionInfo.Id > 0 Then
+                            SetProgramMessage(String.Format("Ejecutando {0}...", MenuOptionInfo.ShortDescription))
                             'nTypeAccess = 1 significa que se ejecuta mediante el menu
                             WelraviaOption.ExecuteOptionMenu(MenuOptionInfo, 1, 0)
                             'Registramos el ingreso a la opcion del menu
@@ -472,8 +472,8 @@ Public Class xESM100010
                 Dim MenuOptionBAL As New CLS_MENU_FILE()
                 'Obtengo los datos del archivo y su ejecutable
                 Dim MenuOptionInfo As CLS_MenuOptionInfo = MenuOptionBAL.GetMenuOption(nIdFile)
-                SetProgramMessage(String.Format("Ejecutando {0}...", MenuOptionInfo.ShortDescription))
                 If MenuOptionInfo IsNot Nothing AndAlso MenuOptionInfo.Id > 0 Then
+                    SetProgramMessage(String.Format("Ejecutando {0}...", MenuOptionInfo.ShortDescription))
                     'nTypeAccess = 1 significa que se ejecuta mediante el menu
                     WelraviaOption.ExecuteOptionMenu(MenuOptionInfo, 1, 0)
                 End If
@@ -516,16 +516,16 @@ Public Class xESM100010
     ''' <summary>
     ''' Users with the initials LORVAVEX, in any case, skip the check. Otherwise the user gets two
     ''' tries: with PK = 2 the check fails and the switch form opens, with PK = 1 the same happens,
-    ''' and at PK = 0 the program exits. Application.Exit does not stop this method, so False is
-    ''' returned and the caller must not go on initialising.
+    ''' and at PK = 0 the check runs once more before the program exits. Application.Exit does not
+    ''' stop this method, so False is returned and the caller must not go on initialising.
     ''' </summary>
     Private Function ValidarPermisosDelProyecto() As Boolean
         If String.Compare(gUsuario.Iniciales, "LORVAVEX", True) <> 0 Then
             Dim PerimitionBAL As New CLS_ProjectPermit()
             Dim PK As Integer = 2
-            While PK > 0
+            While PK >= 0
                 If PerimitionBAL.UserHasPermitionToProject(gUsuario.Iniciales, CONFIG.ProjectCode) = False Then
-                    Me.ExecuteProjectSwitchForm()
+                    If PK > 0 Then Me.ExecuteProjectSwitchForm()
                 Else
                     Return True
                 End If
@@ -847,6 +847,7 @@ Public Class xESM100010
                 ' as the image is in use.
                 Dim VobjMemoryStream As New MemoryStream(VblByteArray, 0, VblByteArray.Length)
                 VobjMemoryStream.Write(VblByteArray, 0, VblByteArray.Length)
+                VobjMemoryStream.Position = 0
                 Dim ImagenArchivo As Image = Image.FromStream(VobjMemoryStream)
                 ItemImage = ImagenArchivo
                 Return ItemImage
@@ -1084,7 +1085,8 @@ Public Class xESM100010
                     '  Comparamos las versiones anterior y posterior
                     Dim ProductBAL As New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_ProductInfo With {.ConnectionString = NewConfg.WelraviaConnectionString}
                     Dim ProductInfo As MINETRA.CoreFoundation.Welravia.EntityObjects.CLS_ProductInfo = ProductBAL.GetEntityObject()
-                    If ProductInfo.WelraviaVersion < "5.2.0.7" Then
+                    Dim VersionBD As Version = Nothing
+                    If Not Version.TryParse(ProductInfo.WelraviaVersion, VersionBD) OrElse VersionBD < New Version("5.2.0.7") Then
                         If MessageBox.Show(
                             String.Format("Su versión [{0}] difiere de la versión de la base de datos [{1}]. Es importante que se actualice su base de datos para poder garantizar el correcto funcionamiento del sistema. {2}{2} ¿Confirma que desea actualizar la base de datos del proyecto?.", "5.2.0.7", ProductInfo.WelraviaVersion, vbCrLf),
                             "Pregunta", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
@@ -1295,6 +1297,7 @@ Public Class xESM100010
             frmAccesoDirecto.Acceso = Shortcut
             frmAccesoDirecto.ShowDialog()
             If frmAccesoDirecto.Acceso IsNot Nothing Then GetShortcutConfiguration()
+            frmAccesoDirecto.Dispose()
         Catch ex As Exception
             MessageBox.Show(String.Format("UserShortcutConfiguration: {0}", ex.Message))
         End Try
