@@ -217,7 +217,11 @@ Public Class MenuOptions
                 If Me.ParameterList.Count = 2 Then
                     params = Me.ParameterList.Item(1).ToString.Trim()
                 End If
-                Performsp(Me.ParameterList.Item(0).ToString.Trim(), params)
+                If Me.ParameterList.Count > 0 Then
+                    Performsp(Me.ParameterList.Item(0).ToString.Trim(), params)
+                Else
+                    MessageBox.Show("No se recibió el nombre del procedimiento, favor de verificar.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End If
             Case "XEBD450010" 'Administración de dashboards
                 PerformAdministracionDashboards()
             Case "XEBD480010" 'Diseñador de Dashboards
@@ -236,13 +240,14 @@ Public Class MenuOptions
 
     Private Sub Performsp(spname As String, Optional params As String = "")
         Try
-            Dim cnn As New System.Data.SqlClient.SqlConnection(CONFIG.SystemConnectionString)
-            Dim command As New System.Data.SqlClient.SqlCommand("exec sp_executesql " + spname + " " + params, cnn)
-            cnn.Open()
-            command.ExecuteNonQuery()
-            cnn.Close()
+            Using cnn As New System.Data.SqlClient.SqlConnection(CONFIG.SystemConnectionString)
+                Dim command As New System.Data.SqlClient.SqlCommand("exec sp_executesql " + spname + " " + params, cnn)
+                cnn.Open()
+                command.ExecuteNonQuery()
+                cnn.Close()
+            End Using
         Catch ex As Exception
-
+            MessageBox.Show("Performsp: " & ex.Message)
         End Try
     End Sub
 #Region "Generales"
@@ -308,10 +313,12 @@ Public Class MenuOptions
 
             If Not accountingSystemInfo Is Nothing Then
                 If accountingSystemInfo.BookRelacionCuentaDepto > 0 Then
-                    With New WinForms.eBook.Forms.xEBD240010
-                        .AccountingSystemInfo = accountingSystemInfo
-                        .ShowDialog()
-                    End With
+                    Using frmRelac As New WinForms.eBook.Forms.xEBD240010
+                        With frmRelac
+                            .AccountingSystemInfo = accountingSystemInfo
+                            .ShowDialog()
+                        End With
+                    End Using
                 Else
                     MessageBox.Show("PerformAccountingSystem_RelacCuentaDepto: Sistema Contable " & systemCode & " no tiene book de relación Cuenta-Depto.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
@@ -408,7 +415,7 @@ Public Class MenuOptions
                     Dim bookBalFacturaCli As CoreFoundation.eBook.EntityObjects.CLS_BookInfo = bookBal.GetBook(IdBookFacturasClientes)
 
                     Dim frm As New WinForms.eBook.Forms.xEBN180021(bookBalFacturaCli.HeaderTableName, IdPreFactura)
-                    PerformForm(frm)
+                    frm.ShowDialog()
                     If Not frm Is Nothing AndAlso frm.DialogResult = Windows.Forms.DialogResult.OK Then
                         frm.Num_Doc = IdPreFactura
                         frm.SaveNote()
@@ -828,7 +835,7 @@ Public Class MenuOptions
                     .TipoDeProceso = "CIERRE"
                     .Text = String.Format("Cierre de mes {0}", accountingsystemInfo.Nombre)
                 End With
-                PerformForm(Frm)
+                Frm.ShowDialog()
             End Using
         End If
     End Sub
@@ -851,7 +858,7 @@ Public Class MenuOptions
                         .TipoDeProceso = "APERTURA"
                         .Text = String.Format("Apertura de mes {0}", accountingsystemInfo.Nombre)
                     End With
-                    PerformForm(Frm)
+                    Frm.ShowDialog()
                 End Using
             End If
         End If
@@ -954,7 +961,7 @@ Public Class MenuOptions
             Dim ProductInfo As CoreFoundation.Welravia.EntityObjects.CLS_ProductInfo = ProductBAL.GetEntityObject()
 
             If ProductInfo.WelraviaVersion < "5.0.0.1" Then
-                If IO.Directory.Exists("Temp") Then
+                If IO.Directory.Exists(String.Format("{0}\Temp\", Application.StartupPath)) Then
                     Dim filesXML As String() = Directory.GetFiles(String.Format("{0}\Temp\", Application.StartupPath), "*.xml")
                     For Each xmlFile As String In filesXML
                         File.Delete(xmlFile)
