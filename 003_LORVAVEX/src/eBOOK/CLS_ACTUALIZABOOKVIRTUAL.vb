@@ -103,6 +103,9 @@ Public Class CLS_ACTUALIZABOOKVIRTUAL
             Else
                 obtenSchemaOrigen(oWTABLE)
             End If
+            If dtSchemaOrigen Is Nothing Then
+                Exit Sub
+            End If
             '************************************************************************************
             'Obtener el código del stored procedure que actualiza la tabla a partir del resulset que 
             'contiene la definición del proceso
@@ -194,7 +197,7 @@ Public Class CLS_ACTUALIZABOOKVIRTUAL
                                     ' cast to Modern_Spanish_CI_AS. An explicit collation stops
                                     ' SQL Server from raising a collation conflict across servers,
                                     ' and CI makes the match case-insensitive.
-                                    vBOOK_ORIG_INS = vBOOK_ORIG_INS + "RTRIM(ORIGEN.[" + dr("COLUMN_NAME").ToString().Trim() + "]) COLLATE Modern_Spanish_CI_AS = RTRIM(DESTINO.[" + dr("COLUMN_NAME").ToString().Trim() + "]) AND "
+                                    vBOOK_ORIG_INS = vBOOK_ORIG_INS + "(RTRIM(ORIGEN.[" + dr("COLUMN_NAME").ToString().Trim() + "]) COLLATE Modern_Spanish_CI_AS = RTRIM(DESTINO.[" + dr("COLUMN_NAME").ToString().Trim() + "]) OR (ORIGEN.[" + dr("COLUMN_NAME").ToString().Trim() + "] IS NULL AND DESTINO.[" + dr("COLUMN_NAME").ToString().Trim() + "] IS NULL)) AND "
                                 End If
                             Else
                                 columnas = columnas + "@" + dr("COLUMN_NAME").ToString().Trim() + ","
@@ -205,7 +208,7 @@ Public Class CLS_ACTUALIZABOOKVIRTUAL
                                 vBOOK_UPD = vBOOK_UPD + "[" + dr("COLUMN_NAME").ToString().Trim() + "] = " + "@" + dr("COLUMN_NAME").ToString().Trim() + ","
                                 vBOOK_INS = vBOOK_INS + "@" + dr("COLUMN_NAME").ToString().Trim() + ","
                                 vBOOK_SEL_ORIG_INS = vBOOK_SEL_ORIG_INS + "ORIGEN.[" + dr("COLUMN_NAME").ToString().Trim() + "],"
-                                vBOOK_ORIG_INS = vBOOK_ORIG_INS + "ORIGEN.[" + dr("COLUMN_NAME").ToString().Trim() + "]  = DESTINO.[" + dr("COLUMN_NAME").ToString().Trim() + "] AND "
+                                vBOOK_ORIG_INS = vBOOK_ORIG_INS + "(ORIGEN.[" + dr("COLUMN_NAME").ToString().Trim() + "]  = DESTINO.[" + dr("COLUMN_NAME").ToString().Trim() + "] OR (ORIGEN.[" + dr("COLUMN_NAME").ToString().Trim() + "] IS NULL AND DESTINO.[" + dr("COLUMN_NAME").ToString().Trim() + "] IS NULL)) AND "
                             End If
                         End If
 
@@ -429,6 +432,7 @@ Public Class CLS_ACTUALIZABOOKVIRTUAL
 
         Catch ex As Exception
             MessageBox.Show("Error en la función obtenSchemaOrigen(" & ex.TargetSite.Name.Trim & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+            dtSchemaOrigen = Nothing
         End Try
     End Sub
     Private Function ExisteenOrigen(ByVal colName As String) As Boolean
@@ -446,8 +450,8 @@ Public Class CLS_ACTUALIZABOOKVIRTUAL
         End Try
     End Function
     Private Sub obtenSchemaOrigenOracle(ByVal OwnerOrigen As String, ByVal TablaOrigen As String)
+        Dim objConn As OracleConnection = Nothing
         Try
-            Dim objConn As OracleConnection
             objConn = New OracleConnection(connString)
             objConn.Open()
             Dim da As OracleDataAdapter
@@ -460,6 +464,9 @@ Public Class CLS_ACTUALIZABOOKVIRTUAL
             objConn.Close()
         Catch ex As Exception
             MessageBox.Show("Error en la función obtenSchemaOrigen(" & ex.TargetSite.Name.Trim & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+            dtSchemaOrigen = Nothing
+        Finally
+            If objConn IsNot Nothing Then objConn.Close()
         End Try
     End Sub
     Private Shared Function QuoteIdentifier(ByVal name As String) As String
