@@ -32,7 +32,7 @@ Public Class frmEsperaRep
     'Se agrega la propiedad Tabla
     Public ReadOnly Property Tabla() As DataTable
         Get
-            ' Nothing when loading failed before the schema was read.
+            ' Nothing when loading failed.
             Return _dtTABLA
         End Get
     End Property
@@ -61,10 +61,12 @@ Public Class frmEsperaRep
 #Region "METODOS"
 
     Private Sub LlenaTabla()
+        Dim _dbConnection As SqlConnection = Nothing
+        Dim _dataReader As SqlDataReader = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
             '
-            Dim _dbConnection As New SqlConnection(CONFIG.SystemConnectionString())
+            _dbConnection = New SqlConnection(CONFIG.SystemConnectionString())
             ' Counts the rows from the query's first FROM onward, so "select a from T where x=1"
             ' becomes "SELECT COUNT(*) FROM T WHERE X=1;".
             Dim _dbCommand As New SqlCommand("SELECT COUNT(*) " & Mid(_Query.Trim.ToUpper, InStr(_Query.Trim.ToUpper, "FROM")) & ";", _dbConnection)
@@ -72,7 +74,12 @@ Public Class frmEsperaRep
             pgbReporte.Visible = True
             ' COUNT(*) returns a boxed Integer, which DirectCast needs; one PerformStep per row
             ' then fills the bar exactly.
-            pgbReporte.Maximum = DirectCast(_dbCommand.ExecuteScalar, Integer)
+            Try
+                pgbReporte.Maximum = DirectCast(_dbCommand.ExecuteScalar, Integer)
+            Catch exCount As Exception
+                ' The count only drives the bar; when the query cannot be counted the bar keeps
+                ' its default maximum.
+            End Try
             pgbReporte.Step = 1
             pgbReporte.Minimum = 0
             ' The load runs on the UI thread, so DoEvents is what lets the bar and form repaint.
@@ -80,7 +87,7 @@ Public Class frmEsperaRep
             '
             _dbCommand.CommandText = _Query
             _dbCommand.CommandTimeout = 9999
-            Dim _dataReader As SqlDataReader = _dbCommand.ExecuteReader
+            _dataReader = _dbCommand.ExecuteReader
             ' Get row(s) for schema.
             Dim _dTableName As DataTable = _dataReader.GetSchemaTable
             ' Create table.
@@ -107,11 +114,13 @@ Public Class frmEsperaRep
                 Application.DoEvents()
                 '
                 _dtNewRow = _dtTABLA.NewRow
-                ' The array is sized to the table's columns, which skip duplicate names, and
-                ' GetValues fills only as many values as the array holds.
-                ReDim _array(_dtTABLA.Columns.Count - 1)
+                ' The array holds every reader field; each table column, which skips duplicate
+                ' names, takes the value of the first field with its name.
+                ReDim _array(_dataReader.FieldCount - 1)
                 _dataReader.GetValues(_array)
-                _dtNewRow.ItemArray() = _array
+                For Each _col As DataColumn In _dtTABLA.Columns
+                    _dtNewRow(_col) = _array(_dataReader.GetOrdinal(_col.ColumnName))
+                Next
                 _dtTABLA.Rows.Add(_dtNewRow)
             End While
             ' Un problema
@@ -121,7 +130,10 @@ Public Class frmEsperaRep
             _dbConnection.Dispose()
         Catch ex As Exception
             MessageBox.Show("Error en la función LlenaTabla(" & ex.TargetSite.Name.Trim & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            _dtTABLA = Nothing
         Finally
+            If _dataReader IsNot Nothing Then _dataReader.Close()
+            If _dbConnection IsNot Nothing Then _dbConnection.Dispose()
             pgbReporte.Visible = False
             Me.Cursor = Cursors.Default
         End Try
