@@ -76,14 +76,23 @@ Public Class frmFormulas2
             If txtformula.Text.Trim <> String.Empty Then
                 Dim FormulaTemp As String = txtformula.Text.Trim
                 Dim Letra As DataRow
+                Dim Codigos As New System.Collections.Hashtable
+                Dim sbFormula As New System.Text.StringBuilder
 
                 For Each Letra In dtLetras.Rows
-                    ' Names go in lower case so that later letters cannot match capitals inside
-                    ' names already inserted, since Replace compares case by default. For example,
-                    ' A becomes "precio" and a later P leaves it alone. The ToUpper below restores
-                    ' the case.
-                    FormulaTemp = Replace(FormulaTemp, Letra("LETRA").ToString.Trim, Letra("DESCRIPCION").ToString.Trim.ToLower)
+                    ' Names go in lower case. Each letter of the typed formula is swapped in a
+                    ' single pass below, so a name already inserted is never scanned again. The
+                    ' ToUpper below restores the case.
+                    Codigos(Letra("LETRA").ToString.Trim) = Letra("DESCRIPCION").ToString.Trim.ToLower
                 Next
+                For Each c As Char In FormulaTemp
+                    If Codigos.ContainsKey(c.ToString) Then
+                        sbFormula.Append(Codigos(c.ToString))
+                    Else
+                        sbFormula.Append(c)
+                    End If
+                Next
+                FormulaTemp = sbFormula.ToString
                 _Formula = FormulaTemp.ToUpper
                 ' The caller reads the result from Formula once the dialog closes.
                 Me.Close()
@@ -159,8 +168,8 @@ Public Class frmFormulas2
                     dtLetras.Rows.Add(FilaLetra)
                     If _Formula.Trim <> String.Empty Then
                         ' This counts the field names that contain this name. Quotes are doubled
-                        ' for the filter syntax.
-                        rowsCampo = _dtCAMPOS.Select(NomColCampo & " LIKE '%" & FilaCampo(NomColCampo).ToString.Trim.Replace("'", "''") & "%'", String.Empty, DataViewRowState.CurrentRows)
+                        ' and wildcard characters bracketed for the filter syntax.
+                        rowsCampo = _dtCAMPOS.Select(NomColCampo & " LIKE '%" & EscapaLike(FilaCampo(NomColCampo).ToString.Trim) & "%'", String.Empty, DataViewRowState.CurrentRows)
                         If rowsCampo.Length = 1 Then
                             ' Only a name that no other name contains is swapped for its letter,
                             ' in ORDEN order.
@@ -182,6 +191,21 @@ Public Class frmFormulas2
             MessageBox.Show("Error en la función GeneraLetras(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
+
+    Private Function EscapaLike(ByVal Texto As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In Texto
+            Select Case c
+                Case "["c, "]"c, "*"c, "%"c
+                    sb.Append("[").Append(c).Append("]")
+                Case "'"c
+                    sb.Append("''")
+                Case Else
+                    sb.Append(c)
+            End Select
+        Next
+        Return sb.ToString
+    End Function
 
     Private Sub btncancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncancelar.Click
     End Sub
