@@ -31,9 +31,10 @@ Partial Public Class xEBM100012
             Dim clientConfiguration As New LORVAVEX.MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_ClientConfiguration()
             Dim configurationInfo As LORVAVEX.MINETRA.CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo = clientConfiguration.GetConfig()
             If String.IsNullOrEmpty(configurationInfo.ClientName) Then
-                Dim wizardForm As New LORVAVEX.MINETRA.WinForms.Welravia.Forms.xESC320010()
-                ' The dialog is modal, so the cursor reset in Finally waits until it closes.
-                wizardForm.ShowDialog()
+                Using wizardForm As New LORVAVEX.MINETRA.WinForms.Welravia.Forms.xESC320010()
+                    ' The dialog is modal, so the cursor reset in Finally waits until it closes.
+                    wizardForm.ShowDialog()
+                End Using
             End If
         Catch ex As Exception
             Throw ex
