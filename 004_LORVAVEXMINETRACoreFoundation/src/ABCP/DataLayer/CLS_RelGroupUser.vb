@@ -230,7 +230,7 @@ Namespace ABCP.DataLayer
                             where.Append(String.Format("{0} = {1}", "User_Id", .UserId))
                         End If
                     End With
-                    Dim query As String = String.Format("select * from dbrel_group_user where {0}", where.ToString)
+                    Dim query As String = If(where.Length > 0, String.Format("select * from dbrel_group_user where {0}", where.ToString), "select * from dbrel_group_user")
                     Dim data As DataTable = CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteDatatable(query, Me.ConnectionString)
                     ' When no row matches, nothing is assigned and the function returns Nothing,
                     ' not an empty list, so callers must check for Nothing.
