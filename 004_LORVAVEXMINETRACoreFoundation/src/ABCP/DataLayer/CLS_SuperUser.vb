@@ -107,7 +107,7 @@ Namespace ABCP.DataLayer
                                         Funciones.sqlEscape(User.Login), _
                                         Funciones.sqlEscape(User.Name))
                     Values.AppendFormat("'{0}', '{1}', {2}, ", _
-                                        Funciones.Codifica_(Funciones.sqlEscape(User.Password)), _
+                                        Funciones.sqlEscape(Funciones.Codifica_(User.Password)), _
                                         "SIST", _
                                         IIf(User.UseMail, 1, 0))
                     Values.AppendFormat("'{0}','{1}',1) ", _
@@ -233,8 +233,9 @@ Namespace ABCP.DataLayer
         Public Function Update(ByVal User As EntityObjects.CLS_SuperUserInfo) As Integer
             Try
                 If Not User Is Nothing Then
-                    Dim Query As String = String.Format("{0}; select @@rowcount as modified;",
-                                                        GetUpdateScript(User))
+                    Dim Query As New SqlClient.SqlCommand(String.Format("{0}; select count(*) as modified from dbtabpass where CVE_ENC = @Id;",
+                                                        GetUpdateScript(User)))
+                    Query.Parameters.AddWithValue("@Id", User.Id)
                     Dim Modified As Integer = CType(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(Query, m_ConnectionString), Integer)
                     Return Modified
                 Else
@@ -308,8 +309,8 @@ Namespace ABCP.DataLayer
                             Where.Append(String.Format("{0} = {1}", "PUESTO", .PositionId))
                         End If
                     End With
-                    Dim Query As String = String.Format("select * from dbtabpass where {0}",
-                                                        Where.ToString)
+                    Dim Query As String = String.Format("select * from dbtabpass{0}",
+                                                        IIf(Where.Length > 0, " where " & Where.ToString, ""))
                     Dim dt As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable(Query, m_ConnectionString)
                     If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                         Dim list As New List(Of EntityObjects.CLS_SuperUserInfo)
