@@ -121,7 +121,9 @@ Namespace ABCP.DataLayer
 
                     'execute the script to insert and then return the id for that row
                     Dim SQL As String = String.Format("{0} {1}", GetInsertScript(SystemInfo), "select @@Identity;")
-                    Return CInt(SQLDisconectedSchema.ExecuteScalar(SQL, CONFIG.PassConnectionString))
+                    Dim Res As Object = SQLDisconectedSchema.ExecuteScalar(SQL, CONFIG.PassConnectionString)
+                    If Res Is Nothing OrElse IsDBNull(Res) Then Return GetEntityObject(SystemInfo.Code).Id
+                    Return CInt(Res)
 
                 Else
                     Throw New Exception("No recibí los parámetros necesarios para ejecutar esta función.")
