@@ -101,7 +101,7 @@ Namespace ABCP.DataLayer
                             .PositionId = CInt(Row("PUESTO"))
                         End If
                         If Not IsDBNull(Row("USAR_EMAIL")) AndAlso
-                            Row("PUESTO") = 1 Then
+                            Convert.ToInt32(Row("USAR_EMAIL")) = 1 Then
 
                             .UseMail = True
                         End If
@@ -135,7 +135,7 @@ Namespace ABCP.DataLayer
                     SQLInsert.Append(String.Format("'{0}', {1}, '{2}', ", Funciones.sqlEscape(User.Email), User.FinalDay, Format(User.FinalHour, "HH:mm:ss")))
                     SQLInsert.Append(String.Format("{0}, '{1}', '{2}', ", User.InitialDay, Format(User.InitialHour, "HH:mm:ss"), Funciones.sqlEscape(User.Initials)))
                     SQLInsert.Append(String.Format("{0}, '{1}', '{2}', ", User.Level, Funciones.sqlEscape(User.Login), Funciones.sqlEscape(User.Name)))
-                    SQLInsert.Append(String.Format("'{0}', {1}, {2}) ", Funciones.Codifica_(Funciones.sqlEscape(User.Password)), User.PositionId, IIf(User.UseMail, 1, 0)))
+                    SQLInsert.Append(String.Format("'{0}', {1}, {2}) ", Funciones.sqlEscape(Funciones.Codifica_(User.Password)), User.PositionId, IIf(User.UseMail, 1, 0)))
 
                     Return SQLInsert.ToString
                 Else
@@ -166,7 +166,7 @@ Namespace ABCP.DataLayer
                 SQLUpdate.Append(String.Format("{0} = {1}, ", "NIVEL", User.Level))
                 SQLUpdate.Append(String.Format("{0} = '{1}', ", "LOGIN", Funciones.sqlEscape(User.Login)))
                 SQLUpdate.Append(String.Format("{0} = '{1}', ", "NOMBREPW", Funciones.sqlEscape(User.Name)))
-                SQLUpdate.Append(String.Format("{0} = '{1}', ", "PASET", Funciones.Codifica_(Funciones.sqlEscape(User.Password))))
+                SQLUpdate.Append(String.Format("{0} = '{1}', ", "PASET", Funciones.sqlEscape(Funciones.Codifica_(User.Password))))
                 SQLUpdate.Append(String.Format("{0} = {1}, ", "PUESTO", User.PositionId))
                 SQLUpdate.Append(String.Format("{0} = {1} ", "USAR_EMAIL", IIf(User.UseMail, 1, 0)))
                 SQLUpdate.Append(String.Format("where {0} = {1}", "Id", User.Id))
@@ -316,7 +316,10 @@ Namespace ABCP.DataLayer
                         End If
                     End With
 
-                    Dim SQLSelect As String = String.Format("select * from dbtabpass where {0}", FieldString.ToString)
+                    Dim SQLSelect As String = "select * from dbtabpass"
+                    If FieldString.ToString.Trim <> "" Then
+                        SQLSelect = String.Format("select * from dbtabpass where {0}", FieldString.ToString)
+                    End If
                     Dim DT As DataTable = SqlHelper.ExecuteDatatable(SQLSelect, ConnectionString)
                     If Not DT Is Nothing AndAlso DT.Rows.Count > 0 Then
                         Dim List As New List(Of CLS_UserInfo)
