@@ -65,7 +65,9 @@ Namespace CHK_NET.DataLayer
 
                 ' This retries until the new database accepts a connection, because it may not be
                 ' reachable right after CREATE DATABASE. A failed open is swallowed and tried
-                ' again at once. The loop ends only when an open succeeds.
+                ' again after a short pause. Once the connection timeout has passed, the last
+                ' error is raised.
+                Dim _Deadline As DateTime = Now.AddSeconds(_Cnn_TMP.ConnectionTimeout)
                 Do
                     Try
                         _Cnn_TMP.Open()
@@ -74,6 +76,8 @@ Namespace CHK_NET.DataLayer
 
                     Catch ex As Exception
                         _Cnn_TMP.Close()
+                        If Now >= _Deadline Then Throw
+                        Threading.Thread.Sleep(1000)
                     Finally
                         If _Cnn_TMP.State = ConnectionState.Open Then _Cnn_TMP.Close()
                     End Try
@@ -133,6 +137,7 @@ Namespace CHK_NET.DataLayer
 
                 _Cnn_TMP.ConnectionString = String.Format("Persist Security Info=False; Integrated Security=True; Initial Catalog={0}; Server={1}", Database, Server)
 
+                Dim _Deadline As DateTime = Now.AddSeconds(_Cnn_TMP.ConnectionTimeout)
                 Do
                     Try
                         _Cnn_TMP.Open()
@@ -140,6 +145,8 @@ Namespace CHK_NET.DataLayer
                         Exit Do
                     Catch ex As Exception
                         _Cnn_TMP.Close()
+                        If Now >= _Deadline Then Throw
+                        Threading.Thread.Sleep(1000)
                     Finally
                         If _Cnn_TMP.State = ConnectionState.Open Then _Cnn_TMP.Close()
                     End Try
@@ -393,7 +400,7 @@ Namespace CHK_NET.DataLayer
                 ' example, 2'1 is written as '2''1'. Nothing is written as an empty string.
                 sSQL.AppendFormat("EXE_VERSION = '{0}' ", If(Version, "").Replace("'", "''"))
                 ' ProjectId is an Integer, so it goes in as a bare number without quotes.
-                sSQL.AppendFormat("WHERE PROJECTID = {0}", ProjectId)
+                sSQL.AppendFormat("WHERE PROJECTID = {0}; SELECT @@ROWCOUNT", ProjectId)
 
                 Return CInt(SqlHelper.ExecuteScalar(sSQL.ToString, PROCNASA.GLOBAL.CONFIG_CORP.DbMinetraConnectionString))
 
