@@ -34,8 +34,9 @@ Public Class CLS_BaseDataObject
                                 ByVal ParamValues As Object()) As Integer
 
         Dim _Connection As New SqlConnection(Me.ConnectionString)
-        Dim _Command As SqlCommand
+        Dim _Command As SqlCommand = Nothing
 
+        Try
         _Connection.Open()
         _Command = New SqlCommand(CommandText, _Connection)
         ' 120 seconds, the same as ExecuteScalar. ExecuteDatatable allows 480.
@@ -50,6 +51,7 @@ Public Class CLS_BaseDataObject
         End If
 
         ExecuteNonQuery = _Command.ExecuteNonQuery()
+        Finally
         _Connection.Close()
 
         If Not _Connection Is Nothing Then
@@ -63,6 +65,7 @@ Public Class CLS_BaseDataObject
             _Command = Nothing
 
         End If
+        End Try
 
     End Function
 
@@ -75,8 +78,9 @@ Public Class CLS_BaseDataObject
                                 ByVal ParamValues As Object()) As Object
 
         Dim _Connection As New SqlConnection(Me.ConnectionString)
-        Dim _Command As SqlCommand
+        Dim _Command As SqlCommand = Nothing
 
+        Try
         _Connection.Open()
         _Command = New SqlCommand(CommandText, _Connection)
         _Command.CommandTimeout = 120
@@ -86,6 +90,7 @@ Public Class CLS_BaseDataObject
         End If
 
         ExecuteScalar = _Command.ExecuteScalar()
+        Finally
         _Connection.Close()
 
         If Not _Connection Is Nothing Then
@@ -98,6 +103,7 @@ Public Class CLS_BaseDataObject
             _Command = Nothing
 
         End If
+        End Try
 
     End Function
 
@@ -111,9 +117,10 @@ Public Class CLS_BaseDataObject
 
         Dim _DataTable As New DataTable
         Dim _Connection As New SqlConnection(Me.ConnectionString)
-        Dim _Command As SqlCommand
-        Dim _DataAdapter As SqlDataAdapter
+        Dim _Command As SqlCommand = Nothing
+        Dim _DataAdapter As SqlDataAdapter = Nothing
 
+        Try
         _Connection.Open()
 
         _Command = New SqlCommand(CommandText, _Connection)
@@ -132,6 +139,7 @@ Public Class CLS_BaseDataObject
         ' needed.
         _DataAdapter.Fill(_DataTable)
 
+        Finally
         _Connection.Close()
 
         If Not _Connection Is Nothing Then
@@ -153,6 +161,7 @@ Public Class CLS_BaseDataObject
             _DataAdapter = Nothing
 
         End If
+        End Try
 
         Return _DataTable
 
