@@ -276,7 +276,7 @@ Public Class CLS_BasicReportsDAL
 
             With sqlScript
                 .AppendLine("SELECT * ")
-                .AppendLine(String.Format("FROM {0} A ", ActivitiesTable))
+                .AppendLine(String.Format("FROM {0} A ", ViewName))
             End With
 
             Return sqlScript.ToString()
