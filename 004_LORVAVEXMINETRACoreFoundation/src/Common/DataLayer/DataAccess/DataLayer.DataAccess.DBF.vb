@@ -71,14 +71,15 @@ Public Class DBF
             ' The count query reuses everything from " FROM " on. For example, "select a from t
             ' where x=1" becomes "select count(*) from t where x=1". InStr is 1-based, as Mid
             ' expects.
-            Dim CountQuery As String = "select count(*) " & Mid(Query, InStr(Query.Trim.ToUpper, " FROM "))
+            Dim FlatQuery As String = Query.Replace(vbCr, " ").Replace(vbLf, " ").Replace(vbTab, " ")
+            Dim CountQuery As String = "select count(*) " & Mid(FlatQuery, InStr(FlatQuery.ToUpper, " FROM "))
             ProgressMaximum = DBF.ExecuteScalar(Connection, CountQuery)
             ProgressValue = 0
 
             Dim Table As DataTable
             Dim NewRow As DataRow
             Using Cmd As New OleDb.OleDbCommand(Query, Connection)
-                Dim Dr As OleDbDataReader = Cmd.ExecuteReader()
+                Using Dr As OleDbDataReader = Cmd.ExecuteReader()
 
                 ' Result columns are built from the reader's schema, so their types follow the
                 ' provider's. An empty schema throws.
@@ -109,6 +110,7 @@ Public Class DBF
                 End If
 
                 Dr.Close()
+                End Using
             End Using
             ReturnValue = Table
         Catch ex As Exception
@@ -178,8 +180,9 @@ Public Class DBF
         Dim ReturnValue As DataTable = Nothing
         Try
             Using Cmd As New OleDb.OleDbCommand(Query, Connection)
-                Dim Dr As OleDbDataReader = Cmd.ExecuteReader()
-                ReturnValue = Dr.GetSchemaTable
+                Using Dr As OleDbDataReader = Cmd.ExecuteReader()
+                    ReturnValue = Dr.GetSchemaTable
+                End Using
             End Using
         Catch ex As Exception
             Dim Message As String = String.Format("DBF.GetSchemaTable: {0}", ex.Message)
