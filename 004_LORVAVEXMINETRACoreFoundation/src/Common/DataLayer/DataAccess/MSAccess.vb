@@ -207,7 +207,7 @@ Public Class MSAccess
             ' Construcción del DataTable temporal
             ' **************************************
             Using cmd As New OleDbCommand(Query, Connection)
-                Dim dr As OleDb.OleDbDataReader = cmd.ExecuteReader
+              Using dr As OleDb.OleDbDataReader = cmd.ExecuteReader
                 Dim SchemaTable As DataTable = dr.GetSchemaTable
 
 
@@ -240,6 +240,7 @@ Public Class MSAccess
                 End If
 
                 dr.Close()
+              End Using
             End Using
 
             Retorno = dtTemp
