@@ -19,7 +19,7 @@ Public Class SQLDisconectedSchema
             If Not SelectStatement Is Nothing AndAlso SelectStatement.Trim <> "" _
                         AndAlso Not ConnectionString Is Nothing AndAlso ConnectionString.Trim <> "" Then
 
-                Dim cnx_SQL As New SqlConnection(ConnectionString)
+                Using cnx_SQL As New SqlConnection(ConnectionString)
                 cnx_SQL.Open()
 
                 Dim cmd As New SqlCommand(SelectStatement, cnx_SQL)
@@ -35,7 +35,7 @@ Public Class SQLDisconectedSchema
                     ' El SchemaTable contiene los parámetros físicos de los datos en la instancia SQL Server
                     dtTemp = New DataTable()
                     For Each dtr As DataRow In SchemaTable.Rows
-                        dtTemp.Columns.Add(dtr("ColumnName").ToString, Type.GetType(dtr("DataType").ToString))
+                        dtTemp.Columns.Add(If(dtTemp.Columns.Contains(dtr("ColumnName").ToString), "", dtr("ColumnName").ToString), Type.GetType(dtr("DataType").ToString))
                     Next
                 Else
                     Throw New Exception("No fue posible obtener el schema.")
@@ -57,6 +57,7 @@ Public Class SQLDisconectedSchema
                 cnx_SQL.Dispose()
 
                 Return dtTemp
+                End Using
 
             Else
                 Throw New Exception("No recibí los parámetros completos.")
@@ -78,7 +79,7 @@ Public Class SQLDisconectedSchema
             If Not SelectStatement Is Nothing AndAlso SelectStatement.Trim <> "" _
                         AndAlso Not ConnectionString Is Nothing AndAlso ConnectionString.Trim <> "" Then
 
-                Dim cnx_SQL As New SqlConnection(ConnectionString)
+                Using cnx_SQL As New SqlConnection(ConnectionString)
 
                 cnx_SQL.Open()
 
@@ -140,6 +141,7 @@ Public Class SQLDisconectedSchema
                 cnx_SQL.Dispose()
 
                 Return dtTemp
+                End Using
             Else
                 Throw New Exception("No recibí los parámetros completos.")
             End If
@@ -313,7 +315,7 @@ Public Class SQLDisconectedSchema
         Try
             If Not String.IsNullOrEmpty(SPName) AndAlso Not String.IsNullOrEmpty(ConnectionString) Then
 
-                Dim cnx_SQL As New SqlConnection(ConnectionString)
+                Using cnx_SQL As New SqlConnection(ConnectionString)
                 cnx_SQL.Open()
 
                 Dim cmd As New SqlCommand(SPName, cnx_SQL)
@@ -361,6 +363,7 @@ Public Class SQLDisconectedSchema
                 cnx_SQL.Dispose()
 
                 Return dtTemp
+                End Using
             Else
                 Throw New Exception("No recibí los parámetros completos.")
             End If
@@ -381,7 +384,7 @@ Public Class SQLDisconectedSchema
         Try
             If Not String.IsNullOrEmpty(SPName) AndAlso Not String.IsNullOrEmpty(ConnectionString) Then
 
-                Dim cnx_SQL As New SqlConnection(ConnectionString)
+                Using cnx_SQL As New SqlConnection(ConnectionString)
                 cnx_SQL.Open()
 
                 Dim retval As Object
@@ -403,6 +406,7 @@ Public Class SQLDisconectedSchema
                 cnx_SQL.Dispose()
 
                 Return retval
+                End Using
             Else
                 Throw New Exception("No recibí los parámetros completos.")
             End If
