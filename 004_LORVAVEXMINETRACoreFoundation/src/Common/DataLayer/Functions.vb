@@ -42,11 +42,11 @@ Public Module Functions
         Dim dt As DataTable = Nothing
         Try
             If Not SQLStatement Is Nothing AndAlso SQLStatement.Trim <> "" AndAlso Not ConnectionString Is Nothing AndAlso ConnectionString.Trim <> "" Then
-                Dim cn As SqlClient.SqlConnection = New SqlClient.SqlConnection(ConnectionString)
+                Using cn As SqlClient.SqlConnection = New SqlClient.SqlConnection(ConnectionString)
                 cn.Open()
 
                 'Se saca la cuenta de registros a procesar:
-                Dim cmd As New SqlClient.SqlCommand("select count(*) " & Mid(SQLStatement, InStr(SQLStatement.Trim.ToUpper, " FROM ")), cn)
+                Dim cmd As New SqlClient.SqlCommand("select count(*) " & SQLStatement.Substring(System.Text.RegularExpressions.Regex.Match(SQLStatement, "\sFROM\s", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index), cn)
                 ProgressMaximum = CInt(cmd.ExecuteScalar)
                 ProgressValue = 0
 
@@ -75,6 +75,7 @@ Public Module Functions
                 dr.Close()
                 cn.Close()
                 cn.Dispose()
+                End Using
             Else
                 Throw New Exception("No recibí los parámetros completos.")
             End If
@@ -89,7 +90,7 @@ Public Module Functions
         Dim dt As DataTable = Nothing
         Try
             If Not SQLStatement Is Nothing AndAlso SQLStatement.Trim <> "" AndAlso Not ConnectionString Is Nothing AndAlso ConnectionString.Trim <> "" Then
-                Dim cn As SqlClient.SqlConnection = New SqlClient.SqlConnection(ConnectionString)
+                Using cn As SqlClient.SqlConnection = New SqlClient.SqlConnection(ConnectionString)
                 cn.Open()
 
                 Dim cmd As New SqlClient.SqlCommand(SQLStatement, cn)
@@ -114,6 +115,7 @@ Public Module Functions
                 dr.Close()
                 cn.Close()
                 cn.Dispose()
+                End Using
             Else
                 Throw New Exception("No recibí los parámetros completos.")
             End If
