@@ -11,7 +11,7 @@ Namespace Corp.DataLayer
             Try
 
                 Dim sql As String = "SELECT * FROM [dbPROJECTS]"
-                Dim dt As DataTable = ExecuteDatatable(sql, [GLOBAL].CONFIG_CORP.DbMinetraConnectionString)
+                Dim dt As DataTable = ExecuteDatatable(sql, If(String.IsNullOrEmpty(connectionString), [GLOBAL].CONFIG_CORP.DbMinetraConnectionString, connectionString))
                 If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                     Return dt
                 Else
