@@ -27,7 +27,8 @@ Public Class CLS_StatisticReportsDAL
                     Dim RHUEsplACTHeaderTable = eBOOK.DataLayer.Functions.GetHeaderTableName(RHU_ESPLACTable)
 
                     If Not String.IsNullOrEmpty(TSHotelsHeaderTable) AndAlso _
-                    Not String.IsNullOrEmpty(RHUEmplPlazaHeaderTable) Then
+                    Not String.IsNullOrEmpty(RHUEmplPlazaHeaderTable) AndAlso _
+                    Not String.IsNullOrEmpty(RHUEsplACTHeaderTable) Then
 
                         Dim EstCode As Object = Nothing
                         ' Starts at 0 rather than Nothing, so that with no StatCode2 the "> 0"
@@ -74,6 +75,9 @@ Public Class CLS_StatisticReportsDAL
                             Dim SQL_Select = New System.Text.StringBuilder()
                             SQL_Select.AppendLine(String.Format("SELECT {0}.Grupal, ", RHUEsplACTHeaderTable))
                             SQL_Select.AppendLine(String.Format("{0} + ' ' + {1}.[Desc] as Clave, ", RHUEmplplazaClave, RHUEsplACTHeaderTable))
+                            If Not String.IsNullOrEmpty(RHUEmplplazaClave2) Then
+                                SQL_Select.AppendLine(String.Format("{0} as Clave2, ", RHUEmplplazaClave2))
+                            End If
                             ' The dateadd/datediff pair drops the time of day, so every row dated
                             ' on CloseDate matches. The date is written month-first.
                             SQL_Select.AppendLine(String.Format("sum(case when dateadd(dd, datediff(dd, 0, {0}.fecha), 0) = '{1}' then isnull({0}.NoPerdia, 0) else 0 end) as NoPerdia, ", RHUEmplPlazaHeaderTable, Format(CloseDate, "MM/dd/yyyy")))
