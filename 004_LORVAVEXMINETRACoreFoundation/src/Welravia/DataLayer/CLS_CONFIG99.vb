@@ -300,9 +300,9 @@ Namespace Welravia.DataLayer
                 ' Only a connection opened by this method is closed and disposed here. A shared
                 ' transactional connection stays open for its owner.
                 If Not IsInTransaction Then
-                    SqlConn.Close()
-                    SqlCmd.Dispose()
-                    SqlConn.Dispose()
+                    If SqlConn IsNot Nothing Then SqlConn.Close()
+                    If SqlCmd IsNot Nothing Then SqlCmd.Dispose()
+                    If SqlConn IsNot Nothing Then SqlConn.Dispose()
                 End If
             End Try
         End Function
@@ -427,9 +427,9 @@ Namespace Welravia.DataLayer
                 ' Only a connection opened by this method is closed and disposed here. A shared
                 ' transactional connection stays open for its owner.
                 If Not IsInTransaction Then
-                    SqlConn.Close()
-                    SqlCmd.Dispose()
-                    SqlConn.Dispose()
+                    If SqlConn IsNot Nothing Then SqlConn.Close()
+                    If SqlCmd IsNot Nothing Then SqlCmd.Dispose()
+                    If SqlConn IsNot Nothing Then SqlConn.Dispose()
                 End If
             End Try
         End Function
@@ -484,6 +484,7 @@ Namespace Welravia.DataLayer
             ' LastProductionProjectId.
             Dim sql As String = String.Format("UPDATE dbconfig99 SET IsTraining = 1, LastProductionProjectId = {0}", LastProductionProjectId)
             SqlHelper.ExecuteNonQuery(sql, ConnectionString)
+            Return True
         End Function
 
         Public Function GetOptionType() As Integer
