@@ -62,7 +62,13 @@ Public Class CLS_FILE01
     Public Function Insert(MenuOption As EntityObjects.CLS_MenuOptionInfo) As Integer
         If MenuOption IsNot Nothing Then
             With MenuOption
+                Dim IconData As Byte() = .Icon
+                Dim FileBytes As Byte() = .FileData
+                .Icon = Nothing
+                .FileData = Nothing
                 Dim SQl As String = GetInsertString(MenuOption)
+                .Icon = IconData
+                .FileData = FileBytes
                 Dim result As Integer = Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteScalar(SQl, Me.m_ConnectionString)
                 ' When the id is 0 or less, or both arrays are empty, this call writes nothing and
                 ' the row keeps no icon or file.
@@ -154,7 +160,7 @@ Public Class CLS_FILE01
                     ' Binary data is written only when the text update actually matched a row.
                     If modifiedrows > 0 Then
                         If (.Icon IsNot Nothing AndAlso .Icon.Length > 0) OrElse (.FileData IsNot Nothing AndAlso .FileData.Length > 0) Then
-                            Dim data As New PROCNASA.DataAccess.CLS_DATA(PROCNASA.GLOBAL.CONFIG.WelraviaConnectionString)
+                            Dim data As New PROCNASA.DataAccess.CLS_DATA(Me.m_ConnectionString)
                             data.SetDataAdapter_("select id, icono01, file01 from dbdbFile01 where id = " & .Id)
                             Dim dt As New DataTable
                             data.DataAdapter.Fill(dt)
@@ -210,7 +216,7 @@ Public Class CLS_FILE01
                 'Saves icon image and file data into dbdbFile01 table
                 If result > 0 Then
                     If (Icon IsNot Nothing AndAlso Icon.Length > 0) OrElse (FileData IsNot Nothing AndAlso FileData.Length > 0) Then
-                        Dim data As New PROCNASA.DataAccess.CLS_DATA(PROCNASA.GLOBAL.CONFIG.WelraviaConnectionString)
+                        Dim data As New PROCNASA.DataAccess.CLS_DATA(Me.m_ConnectionString)
                         data.SetDataAdapter_("select id, icono01, file01 from dbdbFile01 where id = " & result)
                         Dim dt As New DataTable
                         data.DataAdapter.Fill(dt)
