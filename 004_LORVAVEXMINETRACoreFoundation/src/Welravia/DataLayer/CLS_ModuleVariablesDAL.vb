@@ -50,7 +50,7 @@ Public Class CLS_ModuleVariablesDAL
                                        sqlEscape(ModuleVariablesInfo.VariableName) & "', '" & _
                                        sqlEscape(ModuleVariablesInfo.Description) & "', '" & _
                                        sqlEscape(ModuleVariablesInfo.Type) & "', '" & _
-                                       ModuleVariablesInfo.CreateDate & "', '" & _
+                                       ModuleVariablesInfo.CreateDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "', '" & _
                                        sqlEscape(ModuleVariablesInfo.Mode) & "'); select @@rowcount as Insertados"
          
             
@@ -83,7 +83,7 @@ Public Class CLS_ModuleVariablesDAL
                     "var_name = '" & sqlEscape(ModuleVariablesInfo.VariableName) & "', " & _
                     "var_desc = '" & sqlEscape(ModuleVariablesInfo.Description) & "', " & _
                     "var_type = '" & sqlEscape(ModuleVariablesInfo.Type) & "', " & _
-                    "create_date = '" & ModuleVariablesInfo.CreateDate & "', " & _
+                    "create_date = '" & ModuleVariablesInfo.CreateDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "', " & _
                     "var_mode = '" & sqlEscape(ModuleVariablesInfo.Mode) & "' " & _
                     "where module_name = '" & sqlEscape(ModuleVariablesInfo.ModuleName) & "' and " & _
                     "var_name = '" & sqlEscape(ModuleVariablesInfo.VariableName) & "'; select @@rowcount as Modificados;"
@@ -188,6 +188,7 @@ Public Class CLS_ModuleVariablesDAL
             End If
         Catch ex As Exception
             Console.WriteLine("Error en la función CLS_ModuleVariablesDAL.getTaskList(" & ex.TargetSite.Name & "): " & ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -274,6 +275,8 @@ Public Class CLS_ModuleVariablesDAL
                     For Each row As DataRow In tabla.Rows
                         ReDim Preserve rVar(rVar.Length)
                         rVar(rVar.Length - 1) = New CLS_ModuleVariablesInfo
+                        rVar(rVar.Length - 1).ModuleName = row.Item("module_name").ToString.Trim
+                        rVar(rVar.Length - 1).VariableName = row.Item("var_name").ToString.Trim
                     Next
                     resultado = rVar
                 End If
@@ -283,6 +286,7 @@ Public Class CLS_ModuleVariablesDAL
             End If
         Catch ex As Exception
             Console.WriteLine("Error en la función CLS_ModuleVariablesDAL.FindBy(" & ex.TargetSite.Name & "): " & ex.Message)
+            Throw
         End Try
         Return resultado
     End Function
