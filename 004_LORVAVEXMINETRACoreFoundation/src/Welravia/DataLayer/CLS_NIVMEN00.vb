@@ -532,20 +532,23 @@ Public Class CLS_NIVMEN00
                     ' Errors in this block are written to the event log and not rethrown.
                     ' IgnoreCommit then forces a rollback of a transaction opened here.
                     IgnoreCommit = True
+                    MenuId = Nothing
                     PROCNASA.BusinessLayer.CLS_EventLog.WriteToEventLog(ex.Message, "Minetra", EventLogEntryType.Error, "Application")
                 Finally
                     If PROCNASA.DataAccess.SqlHelper.CHKConnections Is Nothing Then
                         ' Commit requires a numeric, non-negative MenuId and no logged error.
                         ' Every other case rolls back.
-                        If MenuId IsNot Nothing AndAlso Not IsDBNull(MenuId) AndAlso IsNumeric(MenuId) AndAlso MenuId >= 0 AndAlso IgnoreCommit = False Then
-                            trans.Commit()
-                        Else
-                            trans.Rollback()
-                        End If
-
-                        If sqlCmd IsNot Nothing Then
-                            sqlCmd.Close()
-                        End If
+                        Try
+                            If MenuId IsNot Nothing AndAlso Not IsDBNull(MenuId) AndAlso IsNumeric(MenuId) AndAlso MenuId >= 0 AndAlso IgnoreCommit = False Then
+                                trans.Commit()
+                            Else
+                                trans.Rollback()
+                            End If
+                        Finally
+                            If sqlCmd IsNot Nothing Then
+                                sqlCmd.Close()
+                            End If
+                        End Try
                     End If
                 End Try
 
@@ -687,7 +690,7 @@ Public Class CLS_NIVMEN00
                 Return PROCNASA.DataAccess.SqlHelper.ExecuteScalar(Query, ConnectionString)
             End If
 
-            Return False
+            Return Nothing
         Catch ex As Exception
             Throw New Exception(String.Format("FindProgramCodeItem: {0}", ex.Message))
         End Try
