@@ -72,7 +72,7 @@ Namespace Welravia.DataLayer
             Dim intRes As Object
 
             CommandSQL.AppendLine($"if exists(select id from dbRibbonConfiguration where (Description = '{SqlText(PageName)}' or {NameOf(CLS_RibbonConfigurationInfo.ProgramCode)} = '{SqlText(PageName)}') and {NameOf(CLS_RibbonConfigurationInfo.ItemType)} = 0)")
-            CommandSQL.AppendLine($"select id from dbRibbonConfiguration where Description = '{SqlText(PageName)}' and {NameOf(CLS_RibbonConfigurationInfo.ItemType)} = 0;")
+            CommandSQL.AppendLine($"select top 1 id from dbRibbonConfiguration where (Description = '{SqlText(PageName)}' or {NameOf(CLS_RibbonConfigurationInfo.ProgramCode)} = '{SqlText(PageName)}') and {NameOf(CLS_RibbonConfigurationInfo.ItemType)} = 0;")
             CommandSQL.AppendLine("else")
             CommandSQL.AppendLine("select 0;")
             intRes = SqlHelper.ExecuteScalar(CommandSQL.ToString, ConnectionString)
@@ -292,9 +292,8 @@ Namespace Welravia.DataLayer
             ' A group counts as empty when no row has it as ParentId. Only groups directly under
             ' PageId are checked.
             strSQL &= "(select top 1 count(*) from dbRibbonConfiguration where ParentId = Ribbon.Id)<=0)"
-            ' This runs against [GLOBAL].CONFIG.WelraviaConnectionString, not the ConnectionString
-            ' property, so CONFIG must be set when it is called.
-            SqlHelper.ExecuteNonQuery(strSQL, [GLOBAL].CONFIG.WelraviaConnectionString)
+            ' This runs against the ConnectionString property, like the other queries here.
+            SqlHelper.ExecuteNonQuery(strSQL, ConnectionString)
         End Sub
 
         Public Sub RibbonRemoveMissingItems(GroupId As Integer, CurrentOptionsList As List(Of String))
@@ -348,7 +347,7 @@ Namespace Welravia.DataLayer
                     strSQL = $"SELECT TOP 1 ProgramCode from dbRibbonConfiguration where ParentId = {ItemId} and ISNULL(ProgramCode,'') <> '' GROUP BY ProgramCode"
                     Return SqlHelper.ExecuteScalar(strSQL, ConnectionString)
                 Else
-                    Return False
+                    Return Nothing
                 End If
 
             Catch ex As Exception
