@@ -104,7 +104,7 @@ Namespace Welravia.DataLayer
             Try
                 Dim insertQuery As String = "insert into dbSess_Vars_Cat " & _
                     "(module_name, var_name, var_desc, var_type, create_date, var_mode) " & _
-                    "values ('" & PROCNASA.Funciones.sqlEscape(m_module_name) & "', '" & PROCNASA.Funciones.sqlEscape(m_var_name) & "', '" & PROCNASA.Funciones.sqlEscape(m_var_desc) & "', '" & PROCNASA.Funciones.sqlEscape(m_var_type) & "', '" & m_create_date & "', '" & PROCNASA.Funciones.sqlEscape(m_var_mode) & "'); " & _
+                    "values ('" & PROCNASA.Funciones.sqlEscape(m_module_name) & "', '" & PROCNASA.Funciones.sqlEscape(m_var_name) & "', '" & PROCNASA.Funciones.sqlEscape(m_var_desc) & "', '" & PROCNASA.Funciones.sqlEscape(m_var_type) & "', '" & m_create_date.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "', '" & PROCNASA.Funciones.sqlEscape(m_var_mode) & "'); " & _
                     "select @@rowcount as Insertados"
 
                 Return CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(insertQuery, PROCNASA.GLOBAL.CONFIG.WelraviaConnectionString))
@@ -122,7 +122,7 @@ Namespace Welravia.DataLayer
             Try
                 Dim updateQuery As String = "update dbSess_Vars_Cat set module_name = '" & PROCNASA.Funciones.sqlEscape(m_module_name) & "', " & _
                     "var_name = '" & PROCNASA.Funciones.sqlEscape(m_var_name) & "', var_desc = '" & PROCNASA.Funciones.sqlEscape(m_var_desc) & "', " & _
-                    "var_type = '" & PROCNASA.Funciones.sqlEscape(m_var_type) & "', create_date = '" & m_create_date & "', var_mode = '" & PROCNASA.Funciones.sqlEscape(m_var_mode) & "' " & _
+                    "var_type = '" & PROCNASA.Funciones.sqlEscape(m_var_type) & "', create_date = '" & m_create_date.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "', var_mode = '" & PROCNASA.Funciones.sqlEscape(m_var_mode) & "' " & _
                     "where module_name = '" & PROCNASA.Funciones.sqlEscape(m_module_name) & "' and var_name = '" & PROCNASA.Funciones.sqlEscape(m_var_name) & "'; " & _
                     "select @@rowcount as Modificados;"
 
@@ -173,6 +173,7 @@ Namespace Welravia.DataLayer
                 End If
             Catch ex As Exception
                 Console.WriteLine("Error en la función CLS_TASKLIST_HDR.getTaskList(" & ex.TargetSite.Name & "): " & ex.Message)
+                Throw
             End Try
         End Sub
 
@@ -185,9 +186,9 @@ Namespace Welravia.DataLayer
                     Dim refValue As New CLS_SESS_VARS_CAT
                     If Not Var.Create_Date = refValue.Create_Date Then
                         If filter.Trim = String.Empty Then
-                            filter += "create_date = '" & Var.Create_Date & "'"
+                            filter += "create_date = '" & Var.Create_Date.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
                         Else
-                            filter += " and create_date = '" & Var.Create_Date & "'"
+                            filter += " and create_date = '" & Var.Create_Date.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
                         End If
                     End If
 
