@@ -101,7 +101,8 @@ Public Class CLS_TASKLIST_DET
                     .ExecutionStatus & ", " & _
                    "getdate(), " & _
                    "@p2, " & _
-                   "@p3); "
+                   "@p3); " & _
+                   "select @@rowcount as Insertados;"
 
                     Dim ret As Integer = ExecuteScalarWith(sQuery, .ItemDescription, .ItemParam, .InputVariables, .OutputVariables)
 
