@@ -129,7 +129,7 @@ Public Class CLS_TASKLIST_LOG
             Dim strSQL As String = "insert into dbTaskList_LOG " & _
                                    "(tasklist_id, tasklist_name, item_id, item_desc, item_order, event_type, event_date, event_desc, event_result, event_user) " & _
                                    "values (" & m_tasklist_id & ", '" & sqlEscape(m_tasklist_name) & "', " & m_item_id & ", " & _
-                                   "'" & sqlEscape(m_item_desc) & "', " & m_item_order & ", " & m_event_type & ", '" & m_event_date & "', " & _
+                                   "'" & sqlEscape(m_item_desc) & "', " & m_item_order & ", " & m_event_type & ", '" & m_event_date.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "', " & _
                                    "'" & sqlEscape(m_event_desc) & "', " & m_event_result & ", '" & sqlEscape(m_event_user) & "'); " & _
                                    "select @@rowcount as Insertados"
             ' The trailing select returns @@rowcount, so a successful insert yields 1.
@@ -148,7 +148,7 @@ Public Class CLS_TASKLIST_LOG
     Private Sub getTaskList_Log(ByVal TaskList_id As Integer, ByVal Event_Date As Date)
         Try
             Dim strSQL As String = "select * from dbTaskList_LOG where tasklist_id = " & TaskList_id & " " & _
-                                   "and event_date = '" & Event_Date & "'"
+                                   "and event_date = '" & Event_Date.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
             Dim dt As DataTable = SqlHelper.ExecuteDatatable(strSQL, [GLOBAL].CONFIG.WelraviaConnectionString)
             ' An empty result leaves every field untouched.
             If Not (dt Is Nothing) AndAlso dt.Rows.Count > 0 Then
@@ -184,9 +184,9 @@ Public Class CLS_TASKLIST_LOG
                 Dim TemporalObj As New CLS_TASKLIST_LOG
                 If TaskListLog.Event_Date <> TemporalObj.Event_Date Then
                     If strSQL.Trim = String.Empty Then
-                        strSQL &= "event_date = '" & TaskListLog.Event_Date & "'"
+                        strSQL &= "event_date = '" & TaskListLog.Event_Date.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
                     Else
-                        strSQL &= " and event_date = '" & TaskListLog.Event_Date & "'"
+                        strSQL &= " and event_date = '" & TaskListLog.Event_Date.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
                     End If
                 End If
                 ' Text fields count as set only when they differ from the default after trimming
