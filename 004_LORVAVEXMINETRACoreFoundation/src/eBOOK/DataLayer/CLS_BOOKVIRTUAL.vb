@@ -1157,7 +1157,7 @@ Namespace eBOOK.DataLayer
                             End If
                             If IsNumeric(valor) Then
                                 dnvalor = CDbl(valor)
-                                valores = valores & "," & dnvalor
+                                valores = valores & "," & dnvalor.ToString(System.Globalization.CultureInfo.InvariantCulture)
                             Else
                                 valores = valores & ",0"
                             End If
@@ -1278,7 +1278,7 @@ Namespace eBOOK.DataLayer
                         End If
                         If IsNumeric(valor) Then
                             dnvalor = CDbl(valor)
-                            valores = valores & dnvalor
+                            valores = valores & dnvalor.ToString(System.Globalization.CultureInfo.InvariantCulture)
                         Else
                             valores = valores & "0"
                         End If
