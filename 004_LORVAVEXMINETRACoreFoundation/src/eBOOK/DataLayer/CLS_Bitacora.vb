@@ -114,9 +114,9 @@ Public Class CLS_Bitacora
         Try
             Dim strSentence As New System.Text.StringBuilder()
 
-            ' Here LogDate uses its default string form, which depends on the current culture, not
-            ' the fixed pattern the insert uses.
-            strSentence.Append(String.Format("update dbbitacora set {0} = '{1}'", "fhabita", Bitacora.LogDate))
+            ' Here LogDate is written month first, then day, with the invariant culture, so the
+            ' current culture does not change the text.
+            strSentence.Append(String.Format(System.Globalization.CultureInfo.InvariantCulture, "update dbbitacora set {0} = '{1:MM/dd/yyyy HH:mm:ss}'", "fhabita", Bitacora.LogDate))
             strSentence.Append(String.Format(", {0} = '{1}'", "descbita", sqlEscape(Bitacora.Message)))
             strSentence.Append(String.Format(", {0} = '{1}'", "tipobita", Bitacora.LogType))
             strSentence.Append(String.Format(", {0} = '{1}'", "UserBita", Bitacora.UserId))
