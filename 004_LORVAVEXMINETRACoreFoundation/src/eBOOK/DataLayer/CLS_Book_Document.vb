@@ -84,15 +84,19 @@ Public Class CLS_Book_Document
                 ' Obtiene el esquema
                 '
                 Call m_da.DataAdapter.FillSchema(m_dtDocument, SchemaType.Mapped)
-                ' DefaultValue holds this single Guid, so every row added without its own RowGuid
-                ' gets the same value until SetNumDocTo sets a new one.
+                ' DefaultValue holds a single Guid; each row made with NewRow gets its own RowGuid
+                ' from Document_TableNewRow.
                 If m_dtDocument IsNot Nothing AndAlso m_dtDocument.Columns.Contains("RowGuid") Then m_dtDocument.Columns("RowGuid").DefaultValue = Guid.NewGuid
+                If m_dtDocument IsNot Nothing Then AddHandler m_dtDocument.TableNewRow, AddressOf Document_TableNewRow
             End If
         Catch ex As Exception
             Dim exMessage As String = "CLS_Book_Document.Schema: " & ex.Message
             Console.WriteLine(exMessage)
             Throw New Exception(exMessage)
         End Try
+    End Sub
+    Private Sub Document_TableNewRow(ByVal sender As Object, ByVal e As DataTableNewRowEventArgs)
+        If e.Row.Table.Columns.Contains("RowGuid") Then e.Row("RowGuid") = Guid.NewGuid
     End Sub
     Private Sub SetNumDocTo(ByVal Num_Doc As Integer)
         Try
@@ -182,7 +186,7 @@ Public Class CLS_Book_Document
                     ' The folio read, the original insert and the counter bump run in one
                     ' transaction. For example, fol_act 120 gives the new header num_doc 120 and
                     ' leaves fol_act at 121 for the next header.
-                    Dim strScript As String = "begin tran; select " & num_doc_name & " = fol_act from dbconf_bloq where cve_bloq = " & cve_bloq_name & ";" & vbCrLf & _
+                    Dim strScript As String = "begin tran; select " & num_doc_name & " = fol_act from dbconf_bloq with (updlock, holdlock) where cve_bloq = " & cve_bloq_name & ";" & vbCrLf & _
                                               m_da.DataAdapter.InsertCommand.CommandText & vbCrLf & _
                                               "update dbconf_bloq set fol_act = fol_act + 1 where cve_bloq = " & cve_bloq_name & "; commit tran;"
                     Dim SelectCommand As New SqlCommand
