@@ -364,13 +364,13 @@ Public Class CLS_CONF_DOC
                         Sql_Where &= " and tipo_doc = " & CInt(Template.Tipo_Doc)
                     End If
                 End If
-                ' The date is turned into text by the current culture, so the database must read
-                ' that same format for this match to work.
+                ' The date is sent as fixed-format ISO 8601 text with milliseconds, so the match
+                ' does not depend on the current culture.
                 If Template.Ult_Acc <> blank_Template.Ult_Acc Then
                     If Sql_Where.Trim = String.Empty Then
-                        Sql_Where &= "ult_acc = '" & Template.Ult_Acc & "'"
+                        Sql_Where &= "ult_acc = '" & Template.Ult_Acc.ToString("yyyy-MM-dd'T'HH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture) & "'"
                     Else
-                        Sql_Where &= " and ult_acc = '" & Template.Ult_Acc & "'"
+                        Sql_Where &= " and ult_acc = '" & Template.Ult_Acc.ToString("yyyy-MM-dd'T'HH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture) & "'"
                     End If
                 End If
                 If Template.Ult_Pasw.Trim.ToUpper <> blank_Template.Ult_Pasw.Trim.ToUpper Then
