@@ -136,6 +136,7 @@ Public Class CLS_CONF_NIVEL
                     m_Tipo = .Item("tipo").ToString.ToUpper
                     If Not IsDBNull(.Item("orden")) Then m_Orden = CInt(.Item("orden"))
                     If Not IsDBNull(.Item("tablero")) Then m_Tablero = CInt(.Item("tablero"))
+                    m_Estatus = .Item("estatus").ToString.Trim
                     If Not IsDBNull(.Item("ocultar")) Then m_Ocultar = CBool(.Item("ocultar"))
                     If Not IsDBNull(.Item("showpercentage")) Then m_ShowPercentage = CBool(.Item("showpercentage"))
                 End With
