@@ -355,9 +355,9 @@ Public Class CLS_CONF_REPORTES
                     End If
                     If .Common_Template <> Template_vacio.Common_Template Then
                         If sSql.Trim = String.Empty Then
-                            sSql &= "common_template = " & .Common_Template
+                            sSql &= "common_template = " & IIf(.Common_Template, 1, 0)
                         Else
-                            sSql &= " and Common_template = " & .Common_Template
+                            sSql &= " and Common_template = " & IIf(.Common_Template, 1, 0)
                         End If
                     End If
                     ' Estatus is always filtered, with default 'A', so the where clause is never
@@ -408,15 +408,15 @@ Public Class CLS_CONF_REPORTES
                 If sSql.Trim <> String.Empty Then
                     sSql = String.Format(" where {0}", sSql)
                 End If
-                Dim strSQL As String = String.Format("select id from dbConf_Reportes {0}", sSql)
+                Dim strSQL As String = String.Format("select * from dbConf_Reportes {0}", sSql)
                 Dim dt As DataTable = Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteDatatable(strSQL, [GLOBAL].CONFIG.SystemConnectionString)
                 If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
                     Dim reportes As New List(Of CLS_CONF_REPORTES)
                     For Each reporte_db As DataRow In dt.Rows
-                        ' Each id is reloaded through the id constructor, which loads only rows
-                        ' with estatus 'A'. For any other status, the list holds objects with
-                        ' default fields.
-                        reportes.Add(New CLS_CONF_REPORTES(CInt(reporte_db.Item("id"))))
+                        ' Each object is filled straight from its row, whatever its estatus.
+                        Dim reporte_item As New CLS_CONF_REPORTES
+                        reporte_item.GetConf_Reporte(reporte_db)
+                        reportes.Add(reporte_item)
                     Next
                     result = reportes
                 End If
@@ -452,9 +452,9 @@ Public Class CLS_CONF_REPORTES
                     End If
                     If .Common_Template <> Template_vacio.Common_Template Then
                         If sSql.Trim = String.Empty Then
-                            sSql &= "common_template = " & .Common_Template
+                            sSql &= "common_template = " & IIf(.Common_Template, 1, 0)
                         Else
-                            sSql &= " and Common_template = " & .Common_Template
+                            sSql &= " and Common_template = " & IIf(.Common_Template, 1, 0)
                         End If
                     End If
                     If sSql.Trim = String.Empty Then
