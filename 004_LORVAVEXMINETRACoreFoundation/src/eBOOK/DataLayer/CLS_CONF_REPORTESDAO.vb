@@ -28,7 +28,7 @@ Partial Public Class CLS_Conf_ReportesDAL
 
 	Public Function ClearQuestions(ReportInfo As CLS_ReportInfo) As Integer
 		Try
-			Dim sqlQry As String = String.Format("Delete dbconf_variablesx where id_Conf = {0}", ReportInfo.Id)
+			Dim sqlQry As String = String.Format("Delete dbconf_variablesx where id_Conf = {0} select @@Rowcount ", ReportInfo.Id)
 			Return CType(SqlHelper.ExecuteScalar(sqlQry, ConnectionString), Integer)
 		Catch ex As Exception
 			Throw New Exception(ex.Message)
@@ -124,24 +124,30 @@ Partial Public Class CLS_Conf_ReportesDAL
 				createSQL.ExecuteNonQuery()
 			End Using
 			sql = String.Format("UPDATE dbCONF_REPORTES SET " +
-				 "STOREDPROC = '{0}{1}' WHERE ID = {2}; select @@rowcount as updated", SPBaseName, Replace(ReportInfo.Name, "'", "''"), ReportInfo.Id)
+				 "STOREDPROC = '{0}{1}' WHERE ID = {2}; select @@rowcount as updated", SPBaseName, Replace(ReportInfo.Name.Trim.ToUpper, "'", "''"), ReportInfo.Id)
 			Using updateSQL As New SqlClient.SqlCommand(sql, dataBase, transaction)
 				result = updateSQL.ExecuteScalar()
 			End Using
 
 			ReportInfo.StoredProcedure = String.Format("{0}{1}", SPBaseName, ReportInfo.Name.Trim.ToUpper)
+			Return True
 
+		Catch
+			result = -1
+			Throw
 		Finally
 			If SqlHelper.CHKConnections Is Nothing Then
-				If result >= 0 Then
-					transaction.Commit()
-				Else
-					transaction.Rollback()
-				End If
-
-				If dataBase IsNot Nothing Then
-					dataBase.Close()
-				End If
+				Try
+					If result >= 0 Then
+						transaction.Commit()
+					Else
+						transaction.Rollback()
+					End If
+				Finally
+					If dataBase IsNot Nothing Then
+						dataBase.Close()
+					End If
+				End Try
 			End If
 		End Try
 	End Function
