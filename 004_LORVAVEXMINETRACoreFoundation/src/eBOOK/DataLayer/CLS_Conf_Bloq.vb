@@ -94,10 +94,10 @@ Namespace eBOOK.DataLayer
                             "', sobrenombre = '" & sqlEscape(.sobrenombre) &
                             "', nom_largo = '" & sqlEscape(.Description) &
                             "', cve_doc = " & .TemplateId &
-                            ", fha_cierr = '" & Format(.CloseDate, "MM/dd/yyyy") &
+                            ", fha_cierr = '" & Format(.CloseDate, "yyyyMMdd HH\:mm\:ss") &
                             "', estatus = '" & IIf(.Status = CLS_BookInfo.eStatus.Active, "A", "D") &
                             "', ult_pasw = '" & sqlEscape(.LastUser) &
-                            "', ult_acc = '" & Format(.LastModification, "MM/dd/yyyy") &
+                            "', ult_acc = '" & Format(.LastModification, "yyyyMMdd HH\:mm\:ss") &
                             "', reporte = '" & sqlEscape(If(.Report1, "")) &
                             "', puesto = " & .Position &
                             ", blqxmes = '" & IIf(.isMonthlyBook, "Si", "No") &
@@ -157,11 +157,11 @@ Namespace eBOOK.DataLayer
                 sSql.AppendLine("update dbconf_reportes set estatus = 'D' where tablero = " & BookId & "; ")
                 sSql.AppendLine("delete from dbconf_transfvirtual where ucve_bloq = " & BookId & "; ")
 
-                sSql.AppendLine("update dbconf_bloq set estatus = 'D' where cve_bloq = " & BookId & "; ")
+                sSql.AppendLine("declare @borrados int; update dbconf_bloq set estatus = 'D' where cve_bloq = " & BookId & "; set @borrados = @@rowcount; ")
 
                 Dim cHeaderTableName As String = Functions.GetHeaderTableName("AppExtAssembly_Sist")
                 Dim cDetailTableName As String = Functions.GetDetailTableName("AppExtAssembly_Sist")
-                sSql.AppendLine(String.Format("update {0} set num_doc = num_doc * -1 where assemblybookid = {1}", cHeaderTableName, BookId))
+                sSql.AppendLine(String.Format("update {0} set num_doc = num_doc * -1 where assemblybookid = {1}; select @borrados as borrados;", cHeaderTableName, BookId))
 
                 Return CInt(SQLDisconectedSchema.ExecuteScalar(sSql.ToString(), m_ConnectionString))
 
@@ -275,9 +275,9 @@ Namespace eBOOK.DataLayer
 
                     If Book.Id <> oBookTmp.Id Then
                         If sWhereStatement.Trim = String.Empty Then
-                            sWhereStatement &= "cve_bloq = " & Book.Id
+                            sWhereStatement &= "bloq.cve_bloq = " & Book.Id
                         Else
-                            sWhereStatement &= " and cve_bloq = " & Book.Id
+                            sWhereStatement &= " and bloq.cve_bloq = " & Book.Id
                         End If
                     End If
                     If Book.TemplateId <> oBookTmp.TemplateId Then
@@ -741,7 +741,7 @@ Namespace eBOOK.DataLayer
                 Dim sSql As String = String.Format("select cve_bloq from dbconf_bloq where rtrim(des_bloq) = '{0}' and estatus = 'A';", sqlEscape(BookName.Trim()))
 
                 If Transaction Is Nothing Then
-                    GetBookId = SqlHelper.ExecuteScalar(sSql, IIf(String.IsNullOrEmpty(m_ConnectionString), CONFIG.SystemConnectionString, m_ConnectionString))
+                    GetBookId = SqlHelper.ExecuteScalar(sSql, If(String.IsNullOrEmpty(m_ConnectionString), CONFIG.SystemConnectionString, m_ConnectionString))
                 Else
                     GetBookId = Transaction.ExecuteScalar(sSql)
                 End If
