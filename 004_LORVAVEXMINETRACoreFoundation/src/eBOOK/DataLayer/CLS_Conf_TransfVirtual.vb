@@ -454,9 +454,9 @@ Public Class CLS_Conf_TransfVirtual
                 m_WorkSheet = dtrow.Rows(0).Item("uwork_sheet").ToString.Trim
             End If
 
-            ' ReDim takes the upper bound, so the array has Rows.Count + 1 slots. With one row
-            ' that is two slots: index 0 holds ukeycol and index 1 stays Nothing.
-            ReDim KeyColNames_(dtrow.Rows.Count)
+            ' ReDim takes the upper bound, so the array has Rows.Count slots. With one row
+            ' that is one slot: index 0 holds ukeycol.
+            ReDim KeyColNames_(dtrow.Rows.Count - 1)
             Dim i As Integer
             For i = 1 To dtrow.Rows.Count
                 ' Every slot is filled from row 0, so each filled slot holds the same ukeycol
@@ -491,9 +491,9 @@ Public Class CLS_Conf_TransfVirtual
             End If
 
         Catch ex As Exception
-            ' Failures are only written to the console. The object stays filled up to the column
-            ' that failed and no exception reaches the caller.
+            ' Failures are written to the console and then raised to the caller.
             Console.WriteLine("Error en la función CLS_CONF_TRANSFVIRTUAL.getConf_Virtual(" & ex.TargetSite.Name & "): " & ex.Message)
+            Throw
         End Try
     End Sub
     Public Function getConf_VirtualFromProcedure(ByVal Procedure As String) As DataTable
