@@ -215,7 +215,8 @@ Namespace eBOOK.DataLayer
                 Dim strSQL As String = "insert into dbconf_variablesx (variable, descripcion, tipo_dato, tabladato, campo, comparativo, defvalue, id_conf, helpid, EnvironmentVariable) " & vbCrLf & _
                     "values('" & sqlEscape(m_Variable) & "', '" & sqlEscape(m_Descripcion) & "', " & _
                     "'" & sqlEscape(m_Tipo_Dato) & "', '" & sqlEscape(m_TablaDato) & "', '" & sqlEscape(m_Campo) & "', " & _
-                    "'" & sqlEscape(m_Comparativo) & "', '" & sqlEscape(m_DefValue) & "', " & m_Id_Conf & ", " & m_HelpId & ", " & m_EnvironmentVariable & ");" & vbCrLf
+                    "'" & sqlEscape(m_Comparativo) & "', '" & sqlEscape(m_DefValue) & "', " & m_Id_Conf & ", " & m_HelpId & ", " & m_EnvironmentVariable & ");" & vbCrLf & _
+                    "select SCOPE_IDENTITY() as Id;"
                 Return CType(SQL.SQLDisconectedSchema.ExecuteScalar(strSQL, CONFIG.SystemConnectionString), Integer)
             Catch ex As Exception
                 Console.WriteLine("CLS_CONF_VARIABLESX.Insert: " & ex.Message)
