@@ -220,7 +220,7 @@ Public Class CLS_DOC_CVE02
     End Function
     Public Function Update(FieldInfo As CLS_TemplateFieldInfo) As Integer
         Try
-            Dim SqlQuery As String = $"{GetUpdateScript(FieldInfo)}select @@rowcount as Modificados;"
+            Dim SqlQuery As String = $"{GetUpdateScript(FieldInfo)}select count(*) as Modificados from dbDoc_Cve02 WHERE CVE_DOC = {FieldInfo.TemplateId} AND TIPO_SEC = '{eBook.ModFunciones.sqlEscape(FieldInfo.SectionType)}' AND NOMBRE = '{eBook.ModFunciones.sqlEscape(FieldInfo.FieldName)}';"
             Return SqlHelper.ExecuteScalar(SqlQuery, ConnectionString)
         Catch ex As Exception
             Dim msg As String = $"CLS_DOC_CVE02.Update: {ex.Message}"
