@@ -852,8 +852,8 @@ Public Class CLS_DOC_GRL01
                 If Row("oculto").ToString.Trim <> "" Then
                     m_oculto = CStr(Row("oculto").ToString.Trim)
                 End If
-                If Row("ActualizaChecka").ToString.Trim.ToUpper = "SI" Then
-                    m_ActualizaChecka = CStr(True)
+                If Row("ActualizaChecka").ToString.Trim <> "" Then
+                    m_ActualizaChecka = CStr(Row("ActualizaChecka").ToString.Trim)
                 End If
 
                 If Row("unico").ToString.Trim <> "" Then
