@@ -623,7 +623,7 @@ Public Class CLS_Doc_Num03
                     "     , DOCUMENTACION = '" & sqlEscape(m_documentacion) & "', VALIDACIONESP = '" & sqlEscape(m_validacionesp) & "' " & _
                     "     , FUNCIONESP = '" & sqlEscape(m_funcionesp) & "' " & _
                     "     , FUNCIONAUTOMATICA = '" & sqlEscape(m_funcionautomatica) & "' " & _
-                    "     , LINKBOOK = " & IIf(m_LinkBook = 0, 0, 1) & _
+                    "     , LINKBOOK = " & Me.m_LinkBook & _
                     "     , USECOLOR = " & If(Me.m_UseColor, 1, 0) & _
                     "     , LINKVISTA = " & m_linkvista & _
                     "     , DISPLAYFORMAT= '" & sqlEscape(m_DisplayFormat) & "' " & _
@@ -1179,6 +1179,13 @@ Public Class CLS_Doc_Num03
       FindBy = Nothing
       If Not Numero Is Nothing Then
         Def = New CLS_Doc_Num03
+        If Numero.UseColor <> Def.UseColor Then
+          If Where.Trim = String.Empty Then
+            Where += "usecolor = " & If(Numero.UseColor, 1, 0)
+          Else
+            Where += " and usecolor = " & If(Numero.UseColor, 1, 0)
+          End If
+        End If
         If Numero.C_Num <> Def.C_Num Then
           If Where.Trim = String.Empty Then
             Where += "c_num = " & Numero.C_Num
@@ -1748,6 +1755,13 @@ Public Class CLS_Doc_Num03
       SimpleHelp_FindBy = Nothing
       If Not Numero Is Nothing Then
         Def = New CLS_Doc_Num03
+        If Numero.UseColor <> Def.UseColor Then
+          If Where.Trim = String.Empty Then
+            Where += "usecolor = " & If(Numero.UseColor, 1, 0)
+          Else
+            Where += " and usecolor = " & If(Numero.UseColor, 1, 0)
+          End If
+        End If
         If Numero.C_Num <> Def.C_Num Then
           If Where.Trim = String.Empty Then
             Where += "c_num = " & Numero.C_Num
