@@ -965,7 +965,7 @@ Namespace eBook.DataLayer
                         End If
 
                         If .XlsFormateado20.Trim.ToUpper <> cLEFCONF20Empty.XlsFormateado20.Trim.ToUpper Then
-                            If sWhere.Trim = "" Then sWhere &= "xlsformateado = '" & Funciones.sqlEscape(.XlsFormateado20) & "'" Else sWhere &= " and xlsformateado = '" & Funciones.sqlEscape(.XlsFormateado20) & "'"
+                            If sWhere.Trim = "" Then sWhere &= "xlsformateado20 = '" & Funciones.sqlEscape(.XlsFormateado20) & "'" Else sWhere &= " and xlsformateado20 = '" & Funciones.sqlEscape(.XlsFormateado20) & "'"
                         End If
 
                         ' Estatus = 'A' is added only when at least one filter exists. With no
