@@ -16,7 +16,7 @@ Namespace eBOOK.DataLayer
         Public Shared Function sqlEscape(ByVal s As String) As String
             Dim j As Integer = 0
             Dim str As String
-            If IsDBNull(s) Then Return ""
+            If s Is Nothing OrElse IsDBNull(s) Then Return ""
             str = s
             Do
                 j = str.IndexOf("'", j)
