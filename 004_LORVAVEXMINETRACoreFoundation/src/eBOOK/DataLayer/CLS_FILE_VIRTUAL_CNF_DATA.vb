@@ -188,6 +188,8 @@ Public Class CLS_FILE_VIRTUAL_CNF_DATA
         Dim SQLstring As String, i As Integer, rowCount As Integer
         Dim j As Integer = 0
 
+        keyColumn_ = New String(0) {}
+
         Try
             SQLstring = "SELECT * FROM dbFileVirtualConf where CVE_BLOQ=" & bookCode & " and ID_DOC=" & templatecode & " and DES_BLOQ='" & SqlText(bookname) & "'  ORDER BY id;"
             myData.SetDataAdapter_(SQLstring)
@@ -267,7 +269,7 @@ Public Class CLS_FILE_VIRTUAL_CNF_DATA
                 WorkSheetName_ = myDataSet2.Tables("List").Rows(0)("HOJA_TRABAJO").ToString().Trim()
                 BookName_ = myDataSet2.Tables("List").Rows(0)("DES_BLOQ").ToString().Trim()
                 Me.bookCode_ = BookId
-                Me.templateCode_ = templateCode
+                Me.templateCode_ = myDataSet2.Tables("List").Rows(0)("ID_DOC")
                 Me.lastImportDate_ = myDataSet2.Tables("List").Rows(0)("ULT_IMPORT")
                 Me.lastfileImported_ = myDataSet2.Tables("List").Rows(0)("ULT_ARCHIVO")
 
