@@ -138,7 +138,7 @@ Namespace eBOOK.DataLayer
                 Throw New Exception(msg)
             Finally
                 oConnection.Close()
-                oCommand.Dispose()
+                If oCommand IsNot Nothing Then oCommand.Dispose()
                 oConnection.Dispose()
             End Try
         End Sub
@@ -282,9 +282,9 @@ Namespace eBOOK.DataLayer
                 ' cannot be expressed, and that field is ignored.
                 If AttachFile.AttachDate <> v_AttachFile.AttachDate Then
                     If Where_Filter.Trim = String.Empty Then
-                        Where_Filter += String.Format("attachfile = '{0}'", AttachFile.AttachDate)
+                        Where_Filter += String.Format("attachdate = '{0}'", AttachFile.AttachDate)
                     Else
-                        Where_Filter += String.Format(" and attachfile = '{0}'", AttachFile.AttachDate)
+                        Where_Filter += String.Format(" and attachdate = '{0}'", AttachFile.AttachDate)
                     End If
                 End If
 
@@ -370,9 +370,9 @@ Namespace eBOOK.DataLayer
 
                 If AttachFile.AttachDate <> v_AttachFile.AttachDate Then
                     If Where_Filter.Trim = String.Empty Then
-                        Where_Filter += String.Format("attachfile = '{0}'", AttachFile.AttachDate)
+                        Where_Filter += String.Format("attachdate = '{0}'", AttachFile.AttachDate)
                     Else
-                        Where_Filter += String.Format(" and attachfile = '{0}'", AttachFile.AttachDate)
+                        Where_Filter += String.Format(" and attachdate = '{0}'", AttachFile.AttachDate)
                     End If
                 End If
 
@@ -421,10 +421,9 @@ Namespace eBOOK.DataLayer
 
 
                 Dim sql As String = "select id, programsec, idsec, filename from dbfilesattach " & Where_Filter
-                ' This query uses [GLOBAL].CONFIG.SystemConnectionString, not the ConnectionString
-                ' property, so a connection string assigned after construction does not apply
-                ' here.
-                Dim dt As DataTable = DataAccess.SqlHelper.ExecuteDatatable(sql, [GLOBAL].CONFIG.SystemConnectionString)
+                ' This query uses the ConnectionString property, so a connection string assigned
+                ' after construction applies here too.
+                Dim dt As DataTable = DataAccess.SqlHelper.ExecuteDatatable(sql, ConnectionString)
                 If Not (dt Is Nothing) AndAlso (dt.Rows.Count > 0) Then
                     Dim records As New List(Of CLS_FileAttachInfo)
                     For Each row As DataRow In dt.Rows
@@ -475,7 +474,7 @@ Namespace eBOOK.DataLayer
                     Throw New Exception(msg)
                 Finally
                     oConnection.Close()
-                    oCommand.Dispose()
+                    If oCommand IsNot Nothing Then oCommand.Dispose()
                     oConnection.Dispose()
                 End Try
             End If
