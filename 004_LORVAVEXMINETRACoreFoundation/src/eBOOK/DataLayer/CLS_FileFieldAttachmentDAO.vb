@@ -53,6 +53,7 @@ Namespace eBook.DataLayer
                     Dim objData As New CLS_DATA(ConnectionString)
 
                     With objData
+                        Try
                         .SetConnection_()
                         .Command.Connection = .Connection
                         ' The command needs an open connection before ExecuteScalar.
@@ -92,6 +93,9 @@ Namespace eBook.DataLayer
 
                         ' The result of select Scope_Identity() becomes the Integer return value.
                         Return .Command.ExecuteScalar()
+                        Finally
+                            If .Connection IsNot Nothing Then .Connection.Close()
+                        End Try
                     End With
 
                 Else
@@ -116,6 +120,7 @@ Namespace eBook.DataLayer
 
                     Dim objData As New CLS_DATA(ConnectionString)
                     With objData
+                        Try
                         .SetConnection_()
                         .Command.Connection = .Connection
                         .Command.Connection.Open()
@@ -154,6 +159,9 @@ Namespace eBook.DataLayer
                         .Command.Parameters("@Usuario").Value = FileFieldInfo.UserInitials
 
                         Return .Command.ExecuteScalar()
+                        Finally
+                            If .Connection IsNot Nothing Then .Connection.Close()
+                        End Try
 
                     End With
                 Else
