@@ -301,7 +301,7 @@ Namespace eBOOK.DataLayer
                 Cve_Bloq & ", " & Id_Doc & ", '" & _
                 PROCNASA.Funciones.sqlEscape(Hoja_Trabajo) & "', '" & _
                 PROCNASA.Funciones.sqlEscape(Des_Bloq) & "', '" & _
-                Format(Ult_Import, "MM/dd/yyyy") & "', '" & _
+                Format(Ult_Import, "MM/dd/yyyy HH:mm:ss") & "', '" & _
                 PROCNASA.Funciones.sqlEscape(Ult_Archivo) & "', '" & _
                 PROCNASA.Funciones.sqlEscape(Inc_Col) & "', '" & _
                 PROCNASA.Funciones.sqlEscape(Nom_Col) & "', '" & _
@@ -331,7 +331,7 @@ Namespace eBOOK.DataLayer
                     "id_doc = " & Id_Doc & ", " & _
                     "hoja_trabajo = '" & PROCNASA.Funciones.sqlEscape(Hoja_Trabajo) & "', " & _
                     "des_bloq = '" & PROCNASA.Funciones.sqlEscape(Des_Bloq) & "', " & _
-                    "ult_import = '" & Format(Ult_Import, "MM/dd/yyyy") & "', " & _
+                    "ult_import = '" & Format(Ult_Import, "MM/dd/yyyy HH:mm:ss") & "', " & _
                     "ult_archivo = '" & PROCNASA.Funciones.sqlEscape(Ult_Archivo) & "', " & _
                     "inc_col = '" & PROCNASA.Funciones.sqlEscape(Inc_Col) & "', " & _
                     "nom_col = '" & PROCNASA.Funciones.sqlEscape(Nom_Col) & "', " & _
