@@ -140,7 +140,7 @@ Namespace eBOOK.DataLayer
 
                             ' Header, detail rows and the fol_act increment run as one batch in a
                             ' single transaction.
-                            Q = "begin tran " & vbCrLf & Q & " commit tran"
+                            Q = "set xact_abort on; " & vbCrLf & "begin tran " & vbCrLf & Q & " commit tran"
                             Res = DataAccess.SqlHelper.ExecuteScalar(Q, [GLOBAL].CONFIG.SystemConnectionString)
                             Return Res
                         Else
@@ -257,7 +257,7 @@ Namespace eBOOK.DataLayer
                 Dim TbEnc As String = Functions.GetHeaderTableName(BookName)
                 Dim TbDet As String = Functions.GetDetailTableName(BookName)
 
-                If Not TbEnc Is Nothing And TbEnc.Trim <> "" AndAlso Not TbDet Is Nothing AndAlso TbDet.Trim <> "" Then
+                If Not TbEnc Is Nothing AndAlso TbEnc.Trim <> "" AndAlso Not TbDet Is Nothing AndAlso TbDet.Trim <> "" Then
 
                     ' Logical delete: num_doc is negated in both tables (7 becomes -7), and every
                     ' read here filters on num_doc > 0, so the record drops out of FindBy, the
@@ -371,6 +371,7 @@ Namespace eBOOK.DataLayer
                 Dim JoinFields As String = ""
                 Dim idxRel As Integer
                 Dim FolAct As Integer
+                Dim Usr As String = ""
 
                 CpoHdr = ""
                 CpoHdrS = ""
@@ -429,16 +430,22 @@ Namespace eBOOK.DataLayer
 
                         FolAct = DataAccess.SqlHelper.ExecuteScalar(q, [GLOBAL].CONFIG.SystemConnectionString)
 
+                        ' Usr stays empty when no user is logged in.
+                        If Not [GLOBAL].gUsuario Is Nothing Then
+                            Usr = Replace([GLOBAL].gUsuario.Login, "'", "''")
+                        End If
+
                         ' With TruncateTables the target tables are emptied first. Source headers
                         ' with num_doc > 0 are copied into #HeaderTemp, keyed by the relationship
-                        ' fields. Consecutive99 then numbers them 1..n and becomes the new num_doc
-                        ' in the import book. fol_act grows by the inserted count: 40 headers add
-                        ' 40.
+                        ' fields. Row numbers in num_doc order then number them 1..n (after the
+                        ' current fol_act unless the tables were truncated) and become the new
+                        ' num_doc in the import book. fol_act grows by the inserted count: 40
+                        ' headers add 40.
                         q = IIf(TruncateTables, "truncate table " & TbFinalEnc & ";" & vbCrLf & "truncate table " & TbFinalDet & ";", "") & vbCrLf &
                             "select " & JoinFields & ", num_doc, fha_alta, " & CpoHdrS & " into #HeaderTemp from " & TbEnc & " where num_doc > 0 order by num_doc;" & vbCrLf &
                             "alter table #HeaderTemp add Consecutive99 int identity (1, 1) not null; " & vbCrLf &
                             "insert into " & TbFinalEnc & " (cve_bloq, num_doc, fha_alta, usuario, " & CpoHdr & ") " & vbCrLf &
-                            "select " & m_ImportBook & ", consecutive99, fha_alta, '" & Replace([GLOBAL].gUsuario.Login, "'", "''") & "', " & CpoHdrS & " from #HeaderTemp order by num_doc;" & vbCrLf &
+                            "select " & m_ImportBook & ", " & If(TruncateTables, 0, FolAct - 1) & " + row_number() over (order by num_doc), fha_alta, '" & Usr & "', " & CpoHdrS & " from #HeaderTemp order by num_doc;" & vbCrLf &
                             "update dbconf_bloq set fol_act = fol_act + @@rowcount where cve_bloq = " & m_ImportBook & ";" & vbCrLf
 
 
@@ -447,7 +454,7 @@ Namespace eBOOK.DataLayer
                         ' found a header. With no DETAIL entries this insert is skipped, but
                         ' #HeaderTemp is still dropped.
                         q += IIf(CpoDet.Trim <> "", "insert into " & TbFinalDet & " (cve_bloq, cve_enc, num_doc, fha_alta, usuario, " & CpyDet & ") " & vbCrLf &
-                         "select " & TbFinalEnc & ".cve_bloq, " & TbFinalEnc & ".cve_enc, " & TbFinalEnc & ".num_doc, getdate(), '" & Replace([GLOBAL].gUsuario.Login, "'", "''") & "', " & CpoDet & " from " & TbDet & " left outer join " & TbFinalEnc & " on " & Relationship & " where " & TbFinalEnc & ".num_doc > 0 order by " & TbFinalEnc & ".num_doc; ", "") & vbCrLf & "drop table #HeaderTemp;"
+                         "select " & TbFinalEnc & ".cve_bloq, " & TbFinalEnc & ".cve_enc, " & TbFinalEnc & ".num_doc, getdate(), '" & Usr & "', " & CpoDet & " from " & TbDet & " left outer join " & TbFinalEnc & " on " & Relationship & " where " & TbFinalEnc & ".num_doc > 0 order by " & TbFinalEnc & ".num_doc; ", "") & vbCrLf & "drop table #HeaderTemp;"
 
 
                         ' The whole batch runs in one transaction, so truncation, copies and the
