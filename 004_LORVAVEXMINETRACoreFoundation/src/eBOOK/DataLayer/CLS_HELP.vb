@@ -46,7 +46,7 @@ Namespace eBook.DataLayer
 
                     End If
 
-                    Dim sqlStr As String = "if exists(select [" & .Field1 & "] from " & .TableName & " where [" & .Field1 & "] = '" & sqlEscape(sOption) & "' " & IIf(Filter.Trim <> String.Empty, "AND " & Filter, "")
+                    Dim sqlStr As String = "if exists(select [" & .Field1 & "] from " & .TableName & " where [" & .Field1 & "] = '" & sqlEscape(sOption) & "' " & IIf(Filter.Trim <> String.Empty, "AND (" & Filter & ")", "")
                     sqlStr &= " and num_doc > 0) select 1; else select 0;"
                     Dim Count As Integer = SqlHelper.ExecuteScalar(sqlStr, ConnectionString)
 
@@ -84,7 +84,7 @@ Namespace eBook.DataLayer
                         If fields_list.Trim <> "" Then
 
                             If Not sFilter Is Nothing AndAlso sFilter.Trim <> "" Then
-                                sFilter &= " and num_doc > 0"
+                                sFilter = "(" & sFilter & ") and num_doc > 0"
                             Else
                                 sFilter = "num_doc > 0"
                             End If
@@ -122,7 +122,7 @@ Namespace eBook.DataLayer
                         If fields_list.Trim <> "" Then
 
                             If Not sFilter Is Nothing AndAlso sFilter.Trim <> "" Then
-                                sFilter &= " and num_doc > 0"
+                                sFilter = "(" & sFilter & ") and num_doc > 0"
                             Else
                                 sFilter = "num_doc > 0"
                             End If
