@@ -203,9 +203,9 @@ Namespace eBOOK.DataLayer
         _cmd.Parameters.AddWithValue("@num_doc", NUM_DOC)
         _cmd.ExecuteNonQuery()
       Catch ex As Exception
-        ' Errors are only written to the console and not rethrown, so callers get no signal that
-        ' the save failed.
+        ' Errors are written to the console and rethrown, so callers know that the save failed.
         Console.WriteLine("CLS_IDRELACIONAL_GUARDAR : " & ex.Message)
+        Throw
       Finally
         ' Closing a connection that never opened is harmless, so this runs whether or not Open
         ' succeeded.
@@ -236,8 +236,9 @@ Namespace eBOOK.DataLayer
         _cmd.Parameters.AddWithValue("@id_encDet", CVE_ENC)
         _cmd.ExecuteNonQuery()
       Catch ex As Exception
-        ' As in GUARDAR_, failures are only logged, never raised to the caller.
+        ' As in GUARDAR_, failures are logged and raised to the caller.
         Console.WriteLine("CLS_IDRELACIONAL_ACTUALIZAR : " & ex.Message)
+        Throw
       Finally
         If _cn IsNot Nothing Then _cn.Close()
         If _cmd IsNot Nothing Then _cmd.Dispose()
