@@ -331,9 +331,9 @@ Public Class CLS_MAESTRA
                 ' Quotes are doubled so each name stays inside its string literal. A Nothing
                 ' NewBookName becomes an empty string.
                 sql = String.Format("EXEC sp_rename '{0}','{1}';", Tab_Enc.Replace("'", "''"), If(NewBookName, String.Empty).Replace("'", "''"))
-                ' Tab_Det is set to the new name plus "Det", so renaming to Ventas stores Tab_Enc
-                ' 'Ventas' and Tab_Det 'VentasDet'. The row is matched by its old header name.
-                sql &= String.Format("Update dbMaestra Set Tab_Enc = '{1}',Tab_Det = '{1}Det' Where Tab_Enc = '{0}'", Tab_Enc.Replace("'", "''"), If(NewBookName, String.Empty).Replace("'", "''"))
+                ' Only Tab_Enc changes, so renaming to Ventas stores Tab_Enc 'Ventas' and leaves
+                ' Tab_Det as it was. The row is matched by its old header name.
+                sql &= String.Format("Update dbMaestra Set Tab_Enc = '{1}' Where Tab_Enc = '{0}'", Tab_Enc.Replace("'", "''"), If(NewBookName, String.Empty).Replace("'", "''"))
                 SqlHelper.ExecuteNonQuery(sql, m_ConnectionString)
 
                 Return True
@@ -357,7 +357,7 @@ Public Class CLS_MAESTRA
 
             If Not String.IsNullOrWhiteSpace(Tab_Enc) Then
                 sql = String.Format("EXEC sp_rename '{0}','{1}';", Tab_Enc.Replace("'", "''"), If(NewBookName, String.Empty).Replace("'", "''"))
-                sql &= String.Format("Update dbMaestra Set Tab_Enc = '{1}',Tab_Det = '{1}Det' Where Tab_Enc = '{0}'", Tab_Enc.Replace("'", "''"), If(NewBookName, String.Empty).Replace("'", "''"))
+                sql &= String.Format("Update dbMaestra Set Tab_Enc = '{1}' Where Tab_Enc = '{0}'", Tab_Enc.Replace("'", "''"), If(NewBookName, String.Empty).Replace("'", "''"))
                 SqlHelper.ExecuteNonQuery(sql, m_ConnectionString)
 
                 Return True
@@ -471,10 +471,10 @@ Public Class CLS_MAESTRA
         Dim result As Boolean = False
 
         Try
-            ' These lookups run on new instances, which take the connection string from the global
-            ' configuration rather than this instance's ConnectionString.
-            Dim tab_enc As String = New CLS_MAESTRA().GetHeaderTableName(BookName)
-            Dim tab_det As String = New CLS_MAESTRA().GetDetailTableName(BookName)
+            ' These lookups run on this instance and use its ConnectionString, the same one the
+            ' rename batch uses.
+            Dim tab_enc As String = GetHeaderTableName(BookName)
+            Dim tab_det As String = GetDetailTableName(BookName)
 
             ' False when the name matches no active book.
             If tab_enc Is Nothing OrElse String.IsNullOrEmpty(tab_enc) Then
