@@ -118,6 +118,7 @@ Public Class CLS_Report
                 cn.Open()
 
                 Dim T As SqlClient.SqlTransaction = cn.BeginTransaction(IsolationLevel.ReadCommitted)
+                Dim completed As Boolean = False
 
                 Try
 
@@ -126,14 +127,15 @@ Public Class CLS_Report
                     End Using
 
                     Query = String.Format("UPDATE dbCONF_REPORTES SET STOREDPROC = '{0}{1}' WHERE ID = {2}; select @@rowcount as updated",
-                                  SPBaseName, SqlText(Nombre), Id)
+                                  SPBaseName, SqlText(Nombre.Trim.ToUpper), Id)
                     Using Cm As New SqlClient.SqlCommand(Query, cn, T)
                         response = CInt(Cm.ExecuteScalar)
                     End Using
+                    completed = True
 
                 Finally
 
-                    If response >= 0 Then
+                    If completed AndAlso response >= 0 Then
                         T.Commit()
                     Else
                         T.Rollback()
