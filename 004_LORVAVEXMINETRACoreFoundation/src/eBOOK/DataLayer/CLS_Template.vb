@@ -89,7 +89,7 @@ Public Class CLS_Template
                       "case @fieldtype " &
                       "when 'CLAVE' then 'nvarchar(50) ' " &
                       "when 'TEXTO' then 'nvarchar(' +  @LengthMax +') ' " &
-                      "when 'ARCHIVO' then 'nvarchar(' + convert(nvarchar(10), @fieldlength) +') ' " &
+                      "when 'ARCHIVO' then 'nvarchar(' +  @LengthMax +') ' " &
                       "when 'FECHA' then 'datetime ' " &
                       "when 'SINO' then 'bit ' " &
                       "when 'NUMERO' then 'float ' " &
