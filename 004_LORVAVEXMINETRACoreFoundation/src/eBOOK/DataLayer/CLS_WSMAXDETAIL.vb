@@ -146,7 +146,7 @@ Namespace eBOOK.DataLayer
                             qrySelect = "declare @num_doc numeric(18,0) ;" & vbCrLf & _
                                         "declare @cve_enc numeric(18,0) ;" & vbCrLf & _
                                         "declare @cve_bloq numeric(18,0) ;" & vbCrLf & _
-                                        "select @cve_bloq = cve_bloq, @num_doc = fol_act from dbconf_bloq where des_bloq = '" & BookName & "' and estatus = 'A' and interno = 1; " & vbCrLf
+                                        "select @cve_bloq = cve_bloq, @num_doc = fol_act from dbconf_bloq with (updlock, holdlock) where des_bloq = '" & BookName & "' and estatus = 'A' and interno = 1; " & vbCrLf
                             'insert del encabezado 
                             qrySelect &= "insert into " & tab_enc & "(cve_bloq, num_doc, fha_alta, usuario, wsid, detailbook, detailview, numdoccolumn) values (@cve_bloq, @num_doc, getdate(), '" & Replace(current_initials, "'", "''") & "', " & m_Wsid & ", " & m_DetailBook & ", " & m_DetailView & ", '" & LORVAVEX.EVRERA.Funciones.sqlEscape(m_NumDocColumn) & "'); " & vbCrLf
                             qrySelect &= "select @cve_enc = @@identity ;" & vbCrLf
