@@ -15,14 +15,14 @@ Public Class CLS_BookDataAdapter
             ' The new document takes the block's current number. For example, fol_act 57 gives
             ' NUM_DOC 57 and leaves fol_act at 58. The base insert must use parameters named
             ' @NUM_DOC and @CVE_BLOQ.
-            sqlCommandText.AppendLine("select @NUM_DOC = fol_act from dbconf_bloq where cve_bloq = @CVE_BLOQ;")
+            sqlCommandText.AppendLine("update dbconf_bloq set @NUM_DOC = fol_act, fol_act = fol_act + 1 where cve_bloq = @CVE_BLOQ;")
             sqlCommandText.AppendLine(insert.CommandText)
             ' SCOPE_IDENTITY is read right after the base insert, so CVE_ENC is the key of the row
             ' just inserted.
             sqlCommandText.AppendLine("Declare @CVE_ENC numeric(9, 0); SET @CVE_ENC = SCOPE_IDENTITY();")
             ' The final SELECT returns CVE_ENC. With UpdatedRowSource.Both, that first row and any
             ' output parameters are written back into the DataRow.
-            sqlCommandText.AppendLine("update dbconf_bloq set fol_act = fol_act + 1 where cve_bloq = @CVE_BLOQ; SELECT @CVE_ENC as CVE_ENC;")
+            sqlCommandText.AppendLine("SELECT @CVE_ENC as CVE_ENC;")
             Dim cmd As New SqlCommand
             With cmd
                 .CommandText = sqlCommandText.ToString
@@ -69,15 +69,16 @@ Public Class CLS_BookDataAdapter
         Try
             Dim insert As SqlCommand = BaseInsertCommand
             Dim sqlCommandText As New StringBuilder
-            sqlCommandText.AppendLine("select @NUM_DOC = fol_act from dbconf_bloq where cve_bloq = @CVE_BLOQ;")
+            sqlCommandText.AppendLine("update dbconf_bloq set @NUM_DOC = fol_act, fol_act = fol_act + 1 where cve_bloq = @CVE_BLOQ;")
             sqlCommandText.AppendLine(insert.CommandText)
             sqlCommandText.AppendLine("Declare @CVE_ENC numeric(9, 0); SET @CVE_ENC = SCOPE_IDENTITY();")
-            sqlCommandText.AppendLine("update dbconf_bloq set fol_act = fol_act + 1 where cve_bloq = @CVE_BLOQ; SELECT @CVE_ENC as CVE_ENC;")
+            sqlCommandText.AppendLine("SELECT @CVE_ENC as CVE_ENC;")
             Dim cmd As New SqlCommand
             With cmd
                 .CommandText = sqlCommandText.ToString
                 .CommandTimeout = BaseInsertCommand.CommandTimeout
                 .CommandType = BaseInsertCommand.CommandType
+                .Connection = Transaction.Transaction.Connection
                 .Transaction = Transaction.Transaction
                 .UpdatedRowSource = UpdateRowSource.Both
                 If BaseInsertCommand.Parameters.Count > 0 Then
@@ -131,6 +132,7 @@ Public Class CLS_BookDataAdapter
             Dim del As New SqlCommand
             With del
                 .CommandText = String.Format("update {0} set num_doc = num_doc * (-1) where cve_enc = @CVE_ENC", TableName)
+                .Connection = Transaction.Transaction.Connection
                 .Transaction = Transaction.Transaction
                 .Parameters.Add(New SqlParameter("@CVE_ENC", SqlDbType.BigInt, 0, "CVE_ENC"))
             End With
