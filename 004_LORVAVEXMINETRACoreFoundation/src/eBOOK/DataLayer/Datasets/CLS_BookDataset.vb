@@ -195,6 +195,7 @@ Namespace eBOOK.DataLayer.Datasets
                     daBook.SelectCommand.CommandText = String.Format("select * from {0} where num_doc > 0 {1}", TableName, IIf(predefinedFilter.Trim <> "", " and " + predefinedFilter, ""))
 
                     'Debe refrescar la tabla
+                    If DetailsTable IsNot Nothing Then DetailsTable.Clear()
                     HeaderTable.Clear()
 
                     daBook.Fill(HeaderTable)
@@ -458,7 +459,6 @@ Namespace eBOOK.DataLayer.Datasets
                     Dim fecha As Date = Now
                     For Each row As DataRow In rows
                         row("fha_cambio") = fecha
-                        row("usuario") = gUsuario.Login
                     Next
                 End If
 
