@@ -121,6 +121,7 @@ Public Class CLS_ClientDAL
         Catch ex As Exception
             Dim msg As String = String.Format("Client.GetClients: {0}", ex.Message)
             Console.WriteLine(msg)
+            Throw New Exception(msg)
         End Try
 
     End Function
@@ -518,6 +519,7 @@ Public Class CLS_ClientDAL
         Catch ex As Exception
             Dim msg As String = String.Format("Client.Update: {0}", ex.Message)
             Console.WriteLine(msg)
+            Throw New Exception(msg)
         End Try
 
     End Function
@@ -1218,7 +1220,7 @@ Public Class CLS_ClientDAL
             Dim prodtable As String = book.GetHeaderTableName(config.FR240010BookId)
             Dim systable As String = book.GetHeaderTableName(ABCP.EntityObjects.CLS_UserInfo.BookName)
 
-            sql.AppendLine("create table #Report(Id int, ParentId int, Code nvarchar(10), [Description] nvarchar(100), Rooms int, Rate decimal, Executive int)")
+            sql.AppendLine("create table #Report(Id int, ParentId int, Code nvarchar(10), [Description] nvarchar(100), Rooms int, Rate money, Executive int)")
             sql.AppendLine("-- Inserto la producción de empresas corporativas...")
             sql.AppendLine("insert into #Report")
             sql.AppendLine(String.Format("select emp.{0}, emp.{1}, emp.{2}, ", CLS_ClientInfo.NumDocField, _
