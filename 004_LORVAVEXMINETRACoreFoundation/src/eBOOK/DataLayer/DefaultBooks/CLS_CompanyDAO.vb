@@ -106,9 +106,9 @@ Public Class CLS_CompanyDAO
                     lstFieldValues.Add(New CLS_FieldValues("RFC", .RFC, FieldType.Texto))
                     lstFieldValues.Add(New CLS_FieldValues("Telefono", .Telefono1, FieldType.Texto))
                     lstFieldValues.Add(New CLS_FieldValues("Telefono2", .Telefono2, FieldType.Texto))
-                    ' CodigoPostal is the only field sent as Numero, even though it is read back
+                    ' CodigoPostal is sent as Texto, like the other fields, and is read back
                     ' as trimmed text. Update's list must stay identical to this one.
-                    lstFieldValues.Add(New CLS_FieldValues("CodigoPostal", .CodigoPostal, FieldType.Numero))
+                    lstFieldValues.Add(New CLS_FieldValues("CodigoPostal", .CodigoPostal, FieldType.Texto))
                     lstFieldValues.Add(New CLS_FieldValues("Estado", .Estado, FieldType.Texto))
                     lstFieldValues.Add(New CLS_FieldValues("Correo", .Correo, FieldType.Texto))
                     lstFieldValues.Add(New CLS_FieldValues("Pais", .Pais, FieldType.Texto))
@@ -149,7 +149,7 @@ Public Class CLS_CompanyDAO
                     lstFieldValues.Add(New CLS_FieldValues("RFC", .RFC, FieldType.Texto))
                     lstFieldValues.Add(New CLS_FieldValues("Telefono", .Telefono1, FieldType.Texto))
                     lstFieldValues.Add(New CLS_FieldValues("Telefono2", .Telefono2, FieldType.Texto))
-                    lstFieldValues.Add(New CLS_FieldValues("CodigoPostal", .CodigoPostal, FieldType.Numero))
+                    lstFieldValues.Add(New CLS_FieldValues("CodigoPostal", .CodigoPostal, FieldType.Texto))
                     lstFieldValues.Add(New CLS_FieldValues("Estado", .Estado, FieldType.Texto))
                     lstFieldValues.Add(New CLS_FieldValues("Correo", .Correo, FieldType.Texto))
                     lstFieldValues.Add(New CLS_FieldValues("Pais", .Pais, FieldType.Texto))
