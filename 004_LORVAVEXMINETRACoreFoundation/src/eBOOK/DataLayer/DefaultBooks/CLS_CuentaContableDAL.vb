@@ -320,7 +320,7 @@ Public Class CLS_CuentaContableDAL
                 Str = String.Format("Select CveCtaContable, FolioPoliza from ePoliza where Num_doc > 0 and CveCtaContable = '{0}'", EscapeSql(CveCtaContable))
                 TblPolizas = SqlHelper.ExecuteDatatable(Str, [GLOBAL].CONFIG.SystemConnectionString)
                 If (TblPolizas Is Nothing) Or (TblPolizas.Rows.Count <= 0) Then  ' Eliminar la Cuenta
-                    Str = String.Format("update eCuentaContable set Num_Doc = Num_doc*-1 where CveCtaContable = '{0}' ", EscapeSql(CveCtaContable))
+                    Str = String.Format("update eCuentaContable set Num_Doc = Num_doc*-1 where CveCtaContable = '{0}' and num_doc > 0", EscapeSql(CveCtaContable))
                     Return SqlHelper.ExecuteNonQuery(Str, [GLOBAL].CONFIG.SystemConnectionString)
                 Else
                     Dim sb As New StringBuilder
@@ -332,12 +332,12 @@ Public Class CLS_CuentaContableDAL
             Else
                 Str = String.Format("Select Num_Doc from eCuentaContable where CveCtaContable = '{0}' ", EscapeSql(CveCtaContable))
                 Dim NumDocCuenta As Integer = SqlHelper.ExecuteScalar(Str, [GLOBAL].CONFIG.SystemConnectionString)
-                Str = String.Format("Select CveCtaContable from eCuentaContable where IdCuentaPadre = {0}", NumDocCuenta) ' Revisar que no existan cuentas de menor nivel previo a su eliminación
+                Str = String.Format("Select CveCtaContable from eCuentaContable where IdCuentaPadre = {0} and num_doc > 0", NumDocCuenta) ' Revisar que no existan cuentas de menor nivel previo a su eliminación
                 Dim CuentaHijos As DataTable = SqlHelper.ExecuteDatatable(Str, [GLOBAL].CONFIG.SystemConnectionString)
                 If (CuentaHijos IsNot Nothing) AndAlso (CuentaHijos.Rows.Count > 0) Then
                     Throw New Exception(String.Format("Antes de eliminar esta Cuenta debe de eliminar primero las cuentas de menor nivel"))
                 Else  ' Eliminar la Cuenta
-                    Str = String.Format("update eCuentaContable set Num_Doc = Num_doc*-1 where CveCtaContable = '{0}' ", EscapeSql(CveCtaContable))
+                    Str = String.Format("update eCuentaContable set Num_Doc = Num_doc*-1 where CveCtaContable = '{0}' and num_doc > 0", EscapeSql(CveCtaContable))
                     Return SqlHelper.ExecuteNonQuery(Str, [GLOBAL].CONFIG.SystemConnectionString)
                 End If
             End If
@@ -405,7 +405,7 @@ Public Class CLS_CuentaContableDAL
                     End If
                 End If
                 Dim TblCuentasDepto As DataTable = SqlHelper.ExecuteDatatable(SQLStatement, [GLOBAL].CONFIG.SystemConnectionString)
-                TblSaldos = SqlHelper.ExecuteDatatable(SQLStmnt, [GLOBAL].CONFIG.SystemConnectionString)
+                If Not String.IsNullOrEmpty(SQLStmnt) Then TblSaldos = SqlHelper.ExecuteDatatable(SQLStmnt, [GLOBAL].CONFIG.SystemConnectionString)
                 If (TblCuentasDepto Is Nothing) OrElse (TblCuentasDepto.Rows.Count <= 0) Then
                     If (TblSaldos Is Nothing) OrElse (TblSaldos.Rows.Count <= 0) Then  ' Eliminar la Cuenta o Depto
                         SQLStatement = String.Format("UPDATE {0} SET Num_Doc = Num_doc*-1 WHERE CveCtaContable = '{1}' AND num_doc > 0", TableName, EscapeSql(CveCtaContable))
@@ -506,7 +506,7 @@ Public Class CLS_CuentaContableDAL
                 sb.Clear()
                 If Not CuentaTieneRelacion(Row) Then
                     sb.AppendLine(String.Format("update {0} set num_doc = num_doc * (-1) where num_doc in (select num_doc from {1} where CveCtaContable = '{2}' and num_Doc > 0);", DetTable, EncTable, EscapeSql(Row("Cuenta").ToString.Trim)))
-                    sb.AppendLine(String.Format("update {0} set num_doc = num_Doc * (-1) where CveCtaContable = '{1}';", EncTable, EscapeSql(Row("Cuenta").ToString.Trim)))
+                    sb.AppendLine(String.Format("update {0} set num_doc = num_Doc * (-1) where CveCtaContable = '{1}' and num_Doc > 0;", EncTable, EscapeSql(Row("Cuenta").ToString.Trim)))
                     SqlHelper.ExecuteNonQuery(sb.ToString, ConnectionString)
                 Else
                     sb.AppendLine(String.Format("if exists(select num_doc from {0} where CveCtaContable = '{1}' and num_Doc > 0)", EncTable, EscapeSql(Row("Cuenta").ToString.Trim)))
@@ -543,7 +543,7 @@ Public Class CLS_CuentaContableDAL
     Private Function CuentaTieneRelacion(ByVal Row As DataRow) As Boolean
         For Each column As DataColumn In Row.Table.Columns
             If GetType(Boolean).Equals(column.DataType) Then
-                If CBool(Row(column)) Then
+                If Not IsDBNull(Row(column)) AndAlso CBool(Row(column)) Then
                     Return True
                 End If
             End If
