@@ -237,7 +237,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                     Values.Add(New CLS_FieldValues("Name", .Name, ModEnums.FieldType.Texto))
                     Values.Add(New CLS_FieldValues("Password", .Password, ModEnums.FieldType.Texto))
                     Values.Add(New CLS_FieldValues("Position", .Position, ModEnums.FieldType.Texto))
-                    Values.Add(New CLS_FieldValues("PostCode", .PostCode, ModEnums.FieldType.Numero))
+                    Values.Add(New CLS_FieldValues("PostCode", .PostCode, ModEnums.FieldType.Texto))
                     Values.Add(New CLS_FieldValues("StateId", CStr(.StateId), ModEnums.FieldType.Numero))
                     Values.Add(New CLS_FieldValues("Street", .Street, ModEnums.FieldType.Texto))
                     Values.Add(New CLS_FieldValues("Telephone", .Telephone, ModEnums.FieldType.Texto))
@@ -399,7 +399,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                                 If filter.ToString.Trim <> "" Then
                                     filter.Append(" and ")
                                 End If
-                                filter.AppendFormat("{0} = {1}", "EnvioAutomatico", .EnvioAutomatico)
+                                filter.AppendFormat("{0} = {1}", "EnvioAutomatico", IIf(.EnvioAutomatico, 1, 0))
                             End If
                         End With
                         If filter.ToString.Trim <> "" Then
