@@ -273,7 +273,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                     newRow.Add(New CLS_FieldValues("Name", .Name, ModEnums.FieldType.Texto))
                     newRow.Add(New CLS_FieldValues("Password", .Password, ModEnums.FieldType.Texto))
                     newRow.Add(New CLS_FieldValues("Position", .Position, ModEnums.FieldType.Texto))
-                    newRow.Add(New CLS_FieldValues("PostCode", .PostCode, ModEnums.FieldType.Numero))
+                    newRow.Add(New CLS_FieldValues("PostCode", .PostCode, ModEnums.FieldType.Texto))
                     newRow.Add(New CLS_FieldValues("StateId", .StateId, ModEnums.FieldType.Numero))
                     newRow.Add(New CLS_FieldValues("Street", .Street, ModEnums.FieldType.Texto))
                     newRow.Add(New CLS_FieldValues("Telephone", .Telephone, ModEnums.FieldType.Texto))
