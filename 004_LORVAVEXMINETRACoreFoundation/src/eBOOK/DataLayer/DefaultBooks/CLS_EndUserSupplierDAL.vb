@@ -238,7 +238,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                     FieldVALUES.Add(New CLS_FieldValues("Name", .Name, FieldType.Texto))
                     FieldVALUES.Add(New CLS_FieldValues("Password", .Password, FieldType.Texto))
                     FieldVALUES.Add(New CLS_FieldValues("Position", .Position, FieldType.Texto))
-                    FieldVALUES.Add(New CLS_FieldValues("PostCode", .PostCode, FieldType.Numero))
+                    FieldVALUES.Add(New CLS_FieldValues("PostCode", .PostCode, FieldType.Texto))
                     FieldVALUES.Add(New CLS_FieldValues("StateId", .StateId, FieldType.Numero))
                     FieldVALUES.Add(New CLS_FieldValues("Street", .Street, FieldType.Texto))
                     FieldVALUES.Add(New CLS_FieldValues("Telephone", .Telephone, FieldType.Texto))
