@@ -192,7 +192,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                             whereClause.Append(" num_doc > 0")
                         End If
                         sql = $"select * from {tableHeaderName} where {whereClause.ToString()} order by Name01;"
-                        datos = ExecuteDatatable(sql, PROCNASA.[GLOBAL].CONFIG.SystemConnectionString)
+                        datos = ExecuteDatatable(sql, ConnectionString)
                         If Not datos Is Nothing AndAlso datos.Rows.Count > 0 Then
                             Dim temp As New List(Of CLS_ProductCategoryInfo)
                             For Each dr As DataRow In datos.Rows
