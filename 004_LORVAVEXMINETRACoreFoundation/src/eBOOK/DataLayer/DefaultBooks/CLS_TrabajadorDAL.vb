@@ -438,7 +438,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                                     sb.Append(" and ")
                                 End If
 
-                                sb.AppendFormat("{0} = {1}", "RFCType", .RFCType)
+                                sb.AppendFormat("{0} = {1}", "RFCType", CInt(.RFCType))
                             End If
 
                             'StatusId
@@ -992,7 +992,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                                 sbQuery.AppendLine(String.Format("left outer join {0} ", sisHeader))
                                 sbQuery.AppendLine(String.Format("on (Clientes.executiveId = {0}.tabpass_id)", sisHeader))
                                 sbQuery.AppendLine(String.Format("left outer join {0} ParentClient", EmpHeader))
-                                sbQuery.AppendLine("on (Clientes.EmpresaPadre = ParentClient.num_doc)")
+                                sbQuery.AppendLine("on (Clientes.ParentId = ParentClient.num_doc)")
                                 ' month() and year() are both compared, so the same month of
                                 ' another year is excluded.
                                 sbQuery.AppendLine(String.Format("where month({0}.fecha) = month('{1}') and year({0}.fecha) = year('{1}') ", Est, Format(CloseDate, "MM/dd/yyyy")))
