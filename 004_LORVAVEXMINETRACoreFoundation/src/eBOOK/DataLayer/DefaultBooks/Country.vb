@@ -271,18 +271,23 @@ Namespace eBOOK.DataLayer.DefaultBooks
                         ' closes the values list.
                         cmd = String.Format("insert into {0} ({1}, {2}) values (" & CLS_Book.MinetraWrite(CStr((New CLS_Conf_Bloq).GetBookId(BookName))) & ",", TableName, CLS_Book.MinetraVariables(), NameField)
                         CmdCommand.AppendLine(String.Format("{0} '{1}');", cmd.ToString, Funciones.sqlEscape("México")))
+                        CmdCommand.AppendLine("set @err = @err + @@error;")
                         ' This must run after the insert so the fol_act update below sees num_doc
                         ' > 0. It sets num_doc on every row of the table, not only the new one.
                         CmdCommand.AppendLine(String.Format("update {0} set num_doc = cve_enc;", TableName))
+                        CmdCommand.AppendLine("set @err = @err + @@error;")
                         ' fol_act becomes one past the highest cve_enc among numbered rows. For
                         ' example, if the seeded row gets cve_enc 1, fol_act becomes 2.
                         CmdCommand.AppendLine(String.Format("update dbconf_bloq set fol_act = (select max(cve_enc)+1 from {0} where num_doc > 0) where cve_bloq = {1};", TableName, (New CLS_Conf_Bloq).GetBookId(BookName)))
+                        CmdCommand.AppendLine("set @err = @err + @@error;")
                         Dim strQuery As New System.Text.StringBuilder
                         ' All statements run in one transaction. Commit or rollback is decided by
-                        ' a single @@error check placed after the last statement.
+                        ' the @@error values accumulated after every statement.
+                        strQuery.AppendLine("declare @err int;")
+                        strQuery.AppendLine("set @err = 0;")
                         strQuery.AppendLine("begin tran;")
                         strQuery.Append(CmdCommand.ToString)
-                        strQuery.AppendLine("if @@error = 0")
+                        strQuery.AppendLine("if @err = 0")
                         strQuery.AppendLine("commit tran;")
                         strQuery.AppendLine("else")
                         strQuery.AppendLine("rollback tran;")
