@@ -479,6 +479,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                         Dim transaction As New System.Text.StringBuilder
                         ' The transaction wrapper and @@error check are text inside the batch.
                         ' SqlHelper.ExecuteNonQuery sends the whole script as a single call.
+                        transaction.AppendLine("set xact_abort on;")
                         transaction.AppendLine("begin tran;")
                         transaction.Append(strQuery.ToString)
                         transaction.AppendLine("if @@error = 0")
