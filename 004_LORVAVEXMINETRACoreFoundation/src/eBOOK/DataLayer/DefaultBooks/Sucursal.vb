@@ -253,7 +253,7 @@ Public Class Sucursal
                     Me.Estado = CStr(Row.Item(PostalCodeField))
                 End If
                 If Not IsDBNull(Row.Item(StateIdField)) Then
-                    Me.Estado = CStr(Row.Item(StateIdField))
+                    Me.IdEstado = CInt(Row.Item(StateIdField))
                 End If
                 Me.Localidad = Row.Item(LocalityField).ToString.Trim
                 Me.Municipio = Row.Item(CityField).ToString.Trim
