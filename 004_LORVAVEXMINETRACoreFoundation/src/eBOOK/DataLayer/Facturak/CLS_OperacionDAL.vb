@@ -30,6 +30,7 @@ Namespace eBook.DataLayer.Facturak
                       "(isCancelled = 1 AND (cxcFolioPolizaCanc=''  or cxcFolioPolizaCanc is NULL) AND (year(CancelledOn) = " & AnioProceso & " AND MONTH(CancelledOn) = " & MesProceso & "))"
             Next
 
+            If String.IsNullOrEmpty(strCmd) Then Return New DataTable()
             dtb = SqlHelper.ExecuteDatatable(strCmd, ConnectionString)
             Return dtb
         End Function
