@@ -186,7 +186,7 @@ Namespace eBOOK.DataLayer.InternalBooks
 
                 List = New List(Of CLS_AccountingSystemInfo)
 
-                If Me.HeaderTableName IsNot Nothing Then
+                If Not String.IsNullOrEmpty(Me.HeaderTableName) Then
                     Dim Sql As String = String.Format("Select * from {0} where num_doc > 0", HeaderTableName)
                     Dim Datos As DataTable
 
@@ -349,9 +349,9 @@ Namespace eBOOK.DataLayer.InternalBooks
                     ' positive.
                     Dim Sql As String = String.Format("update {0} set num_doc = num_Doc * (-1) where Num_Doc = {1}; select @@RowCount;", Me.HeaderTableName, Id)
 
-                    ' This runs against CONFIG.SystemConnectionString, not the ConnectionString
-                    ' property, so a different value set on the property does not apply here.
-                    Return CInt(Procnasa.DataAccess.SqlHelper.ExecuteScalar(Sql, CONFIG.SystemConnectionString))
+                    ' This runs against the ConnectionString property, the same database the
+                    ' reads and writes above use.
+                    Return CInt(Procnasa.DataAccess.SqlHelper.ExecuteScalar(Sql, Me.ConnectionString))
                 End If
             Catch ex As Exception
                 Dim Mensaje As String = ex.Message
