@@ -292,7 +292,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                 ' For example, num_doc 15 becomes -15 and the call returns 1. Deleting 15 again
                 ' matches no row and returns 0.
                 Dim strSQL As String = String.Format("update {0} set num_doc = num_Doc * (-1) where {1} = {2}; select @@RowCount;", tablename, EnumAlertaConfig.Num_Doc.ToString, AvisoId)
-                Return SqlHelper.ExecuteScalar(strSQL, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+                Return SqlHelper.ExecuteScalar(strSQL, Me.ConnectionString)
 
             End If
 
