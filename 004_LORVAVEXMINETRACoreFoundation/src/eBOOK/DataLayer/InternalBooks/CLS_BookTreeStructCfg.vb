@@ -228,7 +228,7 @@ Namespace eBOOK.DataLayer.InternalBooks
             Try
                 Dim RT As List(Of CLS_BookTreeStructCfgInfo) = Nothing
                 If TreeCfgInfo IsNot Nothing Then
-                    Dim MaestraDAL As New CLS_MAESTRA
+                    Dim MaestraDAL As New CLS_MAESTRA With {.ConnectionString = ConnectionString}
                     Dim HeaderBookName As String = MaestraDAL.GetHeaderTableName(BookName)
                     If Not String.IsNullOrEmpty(HeaderBookName) Then
                         Dim DefaultEntity As New CLS_BookTreeStructCfgInfo
@@ -379,7 +379,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                             SQL.Append(String.Format("where num_doc = {0};", Convert.ToInt64(TreeRowID("id"))))
                         Next
 
-                        SqlHelper.ExecuteNonQuery(SQL.ToString(), [GLOBAL].CONFIG.SystemConnectionString)
+                        SqlHelper.ExecuteNonQuery(SQL.ToString(), ConnectionString)
                     End If
 
                     Return True
