@@ -180,7 +180,7 @@ Namespace eBOOK.DataLayer.InternalBooks
             Catch ex As Exception
                 Dim message = String.Format("CLS_ScheduleAppointment.Update: {0}", ex.Message)
                 Console.WriteLine(message)
-                Return -1
+                Throw ex
             End Try
         End Function
 
