@@ -276,7 +276,7 @@ Public Class CLS_EmailTemplate
         Dim DT As DataTable = Nothing
         Try
             Dim M As New CLS_MAESTRA With {.ConnectionString = ConnectionString}
-            Dim HeaderTable As String = Functions.GetHeaderTableName(BookName)
+            Dim HeaderTable As String = M.GetHeaderTableName(BookName)
             ' Unlike the other lookups, a missing header table does not throw here, and the
             ' function returns Nothing.
             If Not String.IsNullOrEmpty(HeaderTable) Then
