@@ -60,14 +60,14 @@ Public Class CLS_FirmasPorLoteDAL
                     Return Rw("FOL_ACT")
 
                 Else
-                    ' When the query yields no table or throws, execution falls through and the
+                    ' When the query yields no table, execution falls through and the
                     ' function returns 0, the Integer default.
                     Return 0
 
                 End If
             End If
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 
