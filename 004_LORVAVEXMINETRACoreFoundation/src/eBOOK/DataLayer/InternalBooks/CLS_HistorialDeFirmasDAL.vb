@@ -166,8 +166,8 @@ Public Class CLS_HistorialDeFirmasDAL
                 End If
             End If
         Catch ex As Exception
-            ' Errors also give Nothing, so a failed query looks the same as finding no match.
-            Return Nothing
+            ' Errors are passed on to the caller, so a failed query is not taken for finding no match.
+            Throw
         End Try
         Return mDataTable
 
