@@ -233,7 +233,8 @@ Namespace eBook.DataLayer.InternalBooks
                 ' script.
                 Dim serieSql As String = Replace(Serie, "'", "''")
                 Dim sqlSelect As New StringBuilder
-                sqlSelect.AppendLine(String.Format("If exists(select NextFol from {0} where num_doc > 0 And serie = '{1}')", headerTableName, serieSql))
+                sqlSelect.AppendLine("Begin Tran")
+                sqlSelect.AppendLine(String.Format("If exists(select NextFol from {0} with (updlock, holdlock) where num_doc > 0 And serie = '{1}')", headerTableName, serieSql))
                 sqlSelect.AppendLine("begin")
                 sqlSelect.AppendLine("Declare @FolioPoliza nvarchar(50)")
                 ' The folio is read before the increment, so the caller gets the current NextFol
@@ -259,6 +260,7 @@ Namespace eBook.DataLayer.InternalBooks
                 ' A new series always gets folio 1, so "ABCDE" gives "BCDE00001".
                 sqlSelect.AppendLine(String.Format("Select right(Serie, 4) + RIGHT('00000' + Ltrim(Rtrim('1')),5) from {0} where num_doc > 0 and serie = '{1}'", headerTableName, serieSql))
                 sqlSelect.AppendLine("End")
+                sqlSelect.AppendLine("Commit Tran")
 
                 Return sqlSelect.ToString()
             Catch ex As Exception
