@@ -300,7 +300,7 @@ Public Class CLS_OLAPCube
                 Dim str As New Text.StringBuilder
                 str.AppendLine(String.Format("select {0} ", "num_doc"))
                 ' A null name is searched as an empty string.
-                str.AppendLine(String.Format("from {0} where {1} = '{2}';", CfgTable, "name", Funciones.sqlEscape(If(OLAPCubeName, ""))))
+                str.AppendLine(String.Format("from {0} where {1} = '{2}' and {3} > 0;", CfgTable, "name", Funciones.sqlEscape(If(OLAPCubeName, "")), "num_doc"))
                 ' The Try has no other Return, so when the header table name is empty the function
                 ' falls through and returns 0.
                 Return CInt(SqlHelper.ExecuteScalar(str.ToString, ConnectionString))
