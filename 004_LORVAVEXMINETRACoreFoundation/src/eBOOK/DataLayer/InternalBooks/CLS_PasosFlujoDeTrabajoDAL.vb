@@ -351,9 +351,8 @@ Public Class CLS_PasosFlujoDeTrabajoDAL
 
 
     ''' <summary>
-    ''' Errors are caught and not rethrown. Callers get Nothing both when the query fails and before
-    ''' any result exists, so they must check for Nothing. Besides the cycle, FilterId must also
-    ''' match.
+    ''' Errors are logged and rethrown with the method name as a prefix. Besides the cycle, FilterId
+    ''' must also match.
     ''' </summary>
     Public Function GetFilterByID(ByVal CicloId As Integer, ByRef FilterId As Integer) As DataTable
 
@@ -384,7 +383,9 @@ Public Class CLS_PasosFlujoDeTrabajoDAL
             DtFilter = SqlHelper.ExecuteDatatable(queryString, Me.m_ConnectionString)
 
         Catch ex As Exception
-
+            Dim msg As String = String.Format("CLS_PasosFlujoDeTrabajoDAL.GetFilterByID: {0}", ex.Message)
+            Console.WriteLine(msg)
+            Throw New Exception(msg)
         End Try
 
         Return DtFilter
@@ -393,7 +394,7 @@ Public Class CLS_PasosFlujoDeTrabajoDAL
 
     ''' <summary>
     ''' The step is found by the group's cycle and its PasoFlujoTrabajo order, not by a step key.
-    ''' Like GetFilterByID, this method returns Nothing on any error instead of throwing.
+    ''' Like GetFilterByID, this method logs and rethrows any error.
     ''' </summary>
     Public Function GetOrdenPasoById(ByVal GrupoFirmante As CLS_GruposFirmantesInfo) As DataTable
 
@@ -409,7 +410,9 @@ Public Class CLS_PasosFlujoDeTrabajoDAL
             DtOrden = SqlHelper.ExecuteDatatable(queryString, Me.m_ConnectionString)
 
         Catch ex As Exception
-
+            Dim msg As String = String.Format("CLS_PasosFlujoDeTrabajoDAL.GetOrdenPasoById: {0}", ex.Message)
+            Console.WriteLine(msg)
+            Throw New Exception(msg)
         End Try
 
         Return DtOrden
