@@ -385,7 +385,7 @@ Namespace eBook.DataLayer.InternalBooks
                 sqlstr.AppendLine(String.Format("select @NextFolio = isnull({0}, 1) from {1} where num_doc = {2};", "FolioAct_Grupo", tableName, ConfigurationId))
                 ' The increment runs in the same batch right after the read, so the stored folio
                 ' always stays one ahead of the value just handed out.
-                sqlstr.AppendLine(String.Format("update {0} set {1} = {1} + 1 where num_doc = {2};", tableName, "FolioAct_Grupo", ConfigurationId))
+                sqlstr.AppendLine(String.Format("update {0} set {1} = isnull({1}, 1) + 1 where num_doc = {2};", tableName, "FolioAct_Grupo", ConfigurationId))
                 ' The earlier select only assigns a variable and returns no rows, so this is the
                 ' only result set the scalar call can read.
                 sqlstr.AppendLine("select @NextFolio as NextFolio;")
