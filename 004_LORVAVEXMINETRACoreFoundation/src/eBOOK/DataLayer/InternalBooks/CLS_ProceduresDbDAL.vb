@@ -336,6 +336,9 @@ Namespace eBook.DataLayer.InternalBooks
                             comand.ExecuteNonQuery()
                         End Using
 
+                    Catch
+                        response = -1
+                        Throw
                     Finally
                         If response >= 0 Then
                             'Hacemos el Commit de la transacci¢n si todo esta bien.
@@ -350,6 +353,7 @@ Namespace eBook.DataLayer.InternalBooks
                     End Try
                 End Using
             End If
+            result = True
             Return result
         End Function
         Public Shared Function UpdateTableShema() As String
