@@ -439,7 +439,7 @@ Public Class CLS_ScheduleAppointment
             bookCode = BookName
         End If
         Dim Query As String = String.Format("select isnull(count(num_doc), 0) from {0} ", tableName)
-        If ScheduleConfigInfo.IsPublic Then
+        If ScheduleConfigInfo IsNot Nothing AndAlso ScheduleConfigInfo.IsPublic Then
             Query &= String.Format("where fechainicio < '{0}' and estatus < 3 and num_Doc > 0 and {1} = '{2}'", Format(ReferenceDate, "MM/dd/yyyy HH:mm:ss"), "ScheduleConfigCode", Funciones.sqlEscape(bookCode))
         Else
             Query &= String.Format("where UsuarioAsignado = '{0}' and fechainicio < '{1}' and estatus < 3 and num_Doc > 0 and {2} = '{3}'", Funciones.sqlEscape(UserLogin), Format(ReferenceDate, "MM/dd/yyyy HH:mm:ss"), "ScheduleConfigCode", Funciones.sqlEscape(bookCode))
