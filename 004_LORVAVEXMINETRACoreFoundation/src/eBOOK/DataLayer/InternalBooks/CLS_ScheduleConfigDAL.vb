@@ -176,8 +176,8 @@ Public Class CLS_ScheduleConfigDAL
             sUpdateCab = String.Format("update {0} set num_doc = num_Doc * (-1) where {1} = {2}; select @@RowCount;", sTableCabecero,
                                         "NUM_DOC", ConfigurationID)
             ' Returns @@RowCount, which is 1 when a live row had this id and 0 otherwise. This
-            ' runs on CONFIG.SystemConnectionString, not on the ConnectionString property.
-            Return SqlHelper.ExecuteScalar(sUpdateCab, CONFIG.SystemConnectionString)
+            ' runs on the ConnectionString property.
+            Return SqlHelper.ExecuteScalar(sUpdateCab, ConnectionString)
         Else
 
         End If
@@ -348,7 +348,7 @@ Public Class CLS_ScheduleConfigDAL
                                   "case Agenda.estatus when 1 then 'Programado' when 2 then 'En Proceso' when 3 then 'Terminado' when 4 then 'Cancelado' end as estatus, " &
                                   "Agenda.Estatus as StatusId, Agenda.AltaPrioridad " &
                                   "from {0} Agenda ", sCabeceraLibroTareas))
-            sHeader.Append(String.Format("where '{0}' = '{1}' and Agenda.num_doc > 0", "ScheduleConfigCode", PROCNASA.Funciones.sqlEscape(ScheduleConfigInfo.Code)))
+            sHeader.Append(String.Format("where Agenda.{0} = '{1}' and Agenda.num_doc > 0", "ScheduleConfigCode", PROCNASA.Funciones.sqlEscape(ScheduleConfigInfo.Code)))
             ' The code goes straight into the view's DDL name. For example, code AG1 gives Vw_AG1.
             Dim sViewName As String = String.Format("Vw_{0}", ScheduleConfigInfo.Code)
             ' This check runs before the drop, so a code such as AG-1 throws before any existing
