@@ -138,6 +138,22 @@ Namespace eBOOK.DataLayer.InternalBooks
                             .ScheduleId = CType(Row("ScheduleId"), Integer)
                         End If
 
+                        If Not IsDBNull(Row("WorkspaceId")) Then
+                            .WorkspaceId = CType(Row("WorkspaceId"), Integer)
+                        End If
+
+                        If Not IsDBNull(Row("YellowFilterId")) Then
+                            .YellowFilterId = CType(Row("YellowFilterId"), Integer)
+                        End If
+
+                        If Not IsDBNull(Row("GreenFilterId")) Then
+                            .GreenFilterId = CType(Row("GreenFilterId"), Integer)
+                        End If
+
+                        If Not IsDBNull(Row("RedFilterId")) Then
+                            .RedFilterId = CType(Row("RedFilterId"), Integer)
+                        End If
+
                         If Not IsDBNull(Row("ReportGreenId")) Then
                             .ReportGreenId = CType(Row("ReportGreenId"), Integer)
                         End If
@@ -295,8 +311,8 @@ Namespace eBOOK.DataLayer.InternalBooks
             If Not String.IsNullOrEmpty(headerTableName) Then
                 Dim Query As String = String.Format("update {0} set num_doc = num_Doc * (-1) where {1} = {2}; select @@RowCount;", _
                     headerTableName, "NUM_DOC", ConfigurationID)
-                ' This runs against the global system connection string, not Me.ConnectionString.
-                Return CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(Query, PROCNASA.GLOBAL.CONFIG.SystemConnectionString))
+                ' This runs against Me.ConnectionString, like the other methods.
+                Return CInt(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(Query, Me.ConnectionString))
             End If
             ' A missing header table yields 0 here instead of an exception as in the other
             ' methods.
