@@ -195,6 +195,8 @@ Public Class CLS_TemplateFilters
                                 "ultimousr = '" & strIniciales & "', " & _
                                 " num_doc = " & CStr(m_FilterId) & ", " & _
                                 " filterstring = '" & PROCNASA.Funciones.sqlEscape(Mid(m_FilterSelection, 1, 4000)) & "', " & _
+                                " filterdescrip = '" & PROCNASA.Funciones.sqlEscape(Mid(m_FilterDescription, 1, 1000)) & "', " & _
+                                " templateid = " & CStr(m_TemplateId) & ", " & _
                                 " modifiedquery = " & IIf(m_ModifiedQuery, "1", "0") & _
                                 " where num_doc = " & Math.Abs(m_FilterId) & "; " & vbCrLf & _
                                 " select @actualizado = @@rowcount ;" & vbCrLf
@@ -383,13 +385,13 @@ Public Class CLS_TemplateFilters
                     If (linea IsNot Nothing AndAlso linea.FieldName.Trim() <> "" AndAlso linea.FieldBookType.Trim() <> "" AndAlso linea.Operator.Trim() <> "" AndAlso linea.DefValue.Trim() <> "") Then
                         If (linea.FieldBookType.Trim().ToUpper() = "TEXTO" OrElse linea.FieldBookType.Trim().ToUpper() = "CLAVE") Then
                             If (linea.Operator = "=") Then
-                                strFilters = "[" & linea.FieldName & "] LIKE '%" & linea.DefValue & "%'"
+                                strFilters = "[" & linea.FieldName & "] LIKE '%" & Replace(linea.DefValue, "'", "''") & "%'"
                             Else
-                                strFilters = "[" & linea.FieldName & "] " & linea.Operator & " '" & linea.DefValue & "'"
+                                strFilters = "[" & linea.FieldName & "] " & linea.Operator & " '" & Replace(linea.DefValue, "'", "''") & "'"
                             End If
-                        ElseIf (linea.FieldBookType = "FECHA") Then
+                        ElseIf (linea.FieldBookType.Trim().ToUpper() = "FECHA") Then
                             If (IsDate(linea.DefValue)) Then
-                                strFilters = "[" & linea.FieldName & "] " & linea.Operator & " '" & linea.DefValue & "'"
+                                strFilters = "[" & linea.FieldName & "] " & linea.Operator & " '" & Replace(linea.DefValue, "'", "''") & "'"
                             End If
                         Else
                             strFilters = "[" & linea.FieldName & "] " & linea.Operator & " " & linea.DefValue
@@ -619,7 +621,7 @@ Public Class CLS_TemplateFilters
             tableName = Functions.GetHeaderTableName(bookName)
             If (Not String.IsNullOrEmpty(tableName)) Then
                 Dim sql As String
-                sql = String.Format("select enc.num_doc, enc.filterdescrip,enc.TemplateId,t.desc_doc from TemplateFilters_Sist enc left outer join dbconf_doc T on enc.TemplateId=T.cve_doc where enc.num_doc > 0;", tableName)
+                sql = String.Format("select enc.num_doc, enc.filterdescrip,enc.TemplateId,t.desc_doc from {0} enc left outer join dbconf_doc T on enc.TemplateId=T.cve_doc where enc.num_doc > 0;", tableName)
                 dt = LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteDatatable(sql, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
             End If
         Catch ex As Exception
