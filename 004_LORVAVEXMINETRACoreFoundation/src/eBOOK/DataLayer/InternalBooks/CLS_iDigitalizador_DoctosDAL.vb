@@ -330,25 +330,28 @@ Public Class CLS_iDigitalizador_DoctosDAL
                     ' The file was checked to exist just above, so OpenOrCreate opens it rather
                     ' than creating an empty one.
                     Dim LoadFile As New IO.FileStream(file.FullName, IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
-                    Dim bytes(LoadFile.Length - 1) As Byte
-                    LoadFile.Read(bytes, 0, LoadFile.Length)
+                    Try
+                        Dim bytes(LoadFile.Length - 1) As Byte
+                        LoadFile.Read(bytes, 0, LoadFile.Length)
 
-                    ' 3145728 is 3 × 1024 × 1024. The check runs after the whole file is already
-                    ' in memory. A file of exactly 3145728 bytes is accepted.
-                    If LoadFile.Length > 3145728L Then
-                        Throw New Exception("El archivo no puede ser mayor a 3 MB")
-                    End If
+                        ' 3145728 is 3 × 1024 × 1024. The check runs after the whole file is already
+                        ' in memory. A file of exactly 3145728 bytes is accepted.
+                        If LoadFile.Length > 3145728L Then
+                            Throw New Exception("El archivo no puede ser mayor a 3 MB")
+                        End If
 
-                    'Cargamos el archivo'
-                    With ProcnasaFileAttachInfo
-                        .FileName = file.Name
-                        .FileData = bytes
-                        ' FileInfo.Extension includes the dot, so a scan named a.pdf is stored
-                        ' with ContentType ".pdf".
-                        .ContentType = file.Extension
-                        .AttachDate = Now
-                    End With
-                    LoadFile.Close()
+                        'Cargamos el archivo'
+                        With ProcnasaFileAttachInfo
+                            .FileName = file.Name
+                            .FileData = bytes
+                            ' FileInfo.Extension includes the dot, so a scan named a.pdf is stored
+                            ' with ContentType ".pdf".
+                            .ContentType = file.Extension
+                            .AttachDate = Now
+                        End With
+                    Finally
+                        LoadFile.Close()
+                    End Try
                     Dim nReturn As Integer = 0
                     ' An existing attachment for this folio is replaced by a delete followed by an
                     ' insert, not updated in place under nFileAttachId.
@@ -428,16 +431,18 @@ WHERE CF.NUM_DOC = {3} AND GF.NUM_DOC = {4};", strHeadCF, strHeadGF, strHeadPF, 
         Dim cn As New SqlConnection(ConnectionString)
         cn.Open()
         Dim cm As New SqlCommand(CommandText, cn)
-        ' Writes get 120 seconds, while ExecuteDatatable allows 480 for reads.
-        cm.CommandTimeout = 120
+        Try
+            ' Writes get 120 seconds, while ExecuteDatatable allows 480 for reads.
+            cm.CommandTimeout = 120
 
-        'asignamos los parámetros a la base de datos
-        If ParamNames IsNot Nothing Then SetCommandParameters(cm, ParamNames, ParamValues)
-        lRes = cm.ExecuteNonQuery()
-
-        cn.Close()
-        If Not cn Is Nothing Then cn.Dispose()
-        If Not cm Is Nothing Then cm.Dispose()
+            'asignamos los parámetros a la base de datos
+            If ParamNames IsNot Nothing Then SetCommandParameters(cm, ParamNames, ParamValues)
+            lRes = cm.ExecuteNonQuery()
+        Finally
+            cn.Close()
+            If Not cn Is Nothing Then cn.Dispose()
+            If Not cm Is Nothing Then cm.Dispose()
+        End Try
 
         Return lRes
     End Function
@@ -455,17 +460,20 @@ WHERE CF.NUM_DOC = {3} AND GF.NUM_DOC = {4};", strHeadCF, strHeadGF, strHeadPF, 
         Dim cn As New SqlConnection(ConnectionString)
         cn.Open()
         Dim cm As New SqlCommand(CommandText, cn)
-        cm.CommandTimeout = 480
-        'asignamos los parámetros a la base de datos
-        If ParamNames IsNot Nothing Then SetCommandParameters(cm, ParamNames, ParamValues)
-        'asignamos los parametros al adaptador de datos
-        Dim da As New SqlDataAdapter(cm)
-        da.Fill(Dt)
-
-        cn.Close()
-        If Not cn Is Nothing Then cn.Dispose()
-        If Not cm Is Nothing Then cm.Dispose()
-        If Not da Is Nothing Then da.Dispose()
+        Dim da As SqlDataAdapter = Nothing
+        Try
+            cm.CommandTimeout = 480
+            'asignamos los parámetros a la base de datos
+            If ParamNames IsNot Nothing Then SetCommandParameters(cm, ParamNames, ParamValues)
+            'asignamos los parametros al adaptador de datos
+            da = New SqlDataAdapter(cm)
+            da.Fill(Dt)
+        Finally
+            cn.Close()
+            If Not cn Is Nothing Then cn.Dispose()
+            If Not cm Is Nothing Then cm.Dispose()
+            If Not da Is Nothing Then da.Dispose()
+        End Try
 
         Return Dt
     End Function
