@@ -89,6 +89,7 @@ Public Class CLS_NOTAS
             End If
         Catch ex As Exception
             Console.WriteLine("Error en la función CLS_NOTAS.getTaskList(" & ex.TargetSite.Name & "): " & ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -231,6 +232,7 @@ Public Class CLS_NOTAS_CAMPO
             End If
         Catch ex As Exception
             Console.WriteLine("Error en la función CLS_NOTAS_CAMPO.getNotaCampo(" & ex.TargetSite.Name & "): " & ex.Message)
+            Throw
         End Try
     End Sub
 
