@@ -71,7 +71,7 @@ Namespace eBook.DataLayer.Sinf
                             ''se valida que columna puede ser para cta baja coparmex
                             If column.ColumnName.Contains("Baja") Then
                                 ''se consigue valor
-                                value = CType(dtb.Rows(0).Item(column.ColumnName), String)
+                                If Not IsDBNull(dtb.Rows(0).Item(column.ColumnName)) Then value = CType(dtb.Rows(0).Item(column.ColumnName), String)
                                 ' Later columns that also contain "Baja" are ignored.
                                 Exit For
                             End If
