@@ -314,10 +314,11 @@ Namespace eBOOK.DataLayer
                 End If
             Catch ex As Exception
                 Console.WriteLine("Error en la función CLS_VIEW.FindBy(" & ex.TargetSite.Name & "): " & ex.Message)
+                Throw
             End Try
-            ' Vists is Nothing when the input is Nothing, when no row matches, and when any
-            ' exception occurs. Errors are written to the console and not rethrown, so callers
-            ' must check for Nothing rather than an empty array.
+            ' Vists is Nothing when the input is Nothing and when no row matches. Errors are
+            ' written to the console and rethrown, so callers must check for Nothing rather than
+            ' an empty array.
             Return Vists
         End Function
 
@@ -450,6 +451,7 @@ Namespace eBOOK.DataLayer
                 End If
             Catch ex As Exception
                 Console.WriteLine("Error en la función CLS_VIEW.SimpleHelp_FindBy(" & ex.TargetSite.Name & "): " & ex.Message)
+                Throw
             End Try
             Return Vists
         End Function
