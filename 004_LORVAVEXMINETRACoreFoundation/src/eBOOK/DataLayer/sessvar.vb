@@ -286,9 +286,9 @@ Namespace eBOOK.DataLayer
 
         Public Function Update() As Integer
             Try
-                ' The date is turned into text with the current culture before it is quoted.
+                ' The date is turned into culture-independent ISO 8601 text before it is quoted.
                 Dim strQuery As String = "update dbSessVars_HDR set" & _
-                " create_date = '" & m_create_date & "'," & _
+                " create_date = '" & m_create_date.ToString("yyyy-MM-ddTHH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture) & "'," & _
                 " session_status = " & m_session_status & "," & _
                 " create_user = '" & sqlEscape(m_create_user) & "'" & _
                 " where session_id = " & m_session_id & ";" & _
@@ -358,11 +358,11 @@ Namespace eBOOK.DataLayer
                     ' no filter. Status 0 cannot be searched for either.
                     If Session.Create_Date <> aSession.Create_Date Then
                         If strWhere.Trim = String.Empty Then
-                            ' The date is turned into text using the current culture's format
+                            ' The date is turned into culture-independent ISO 8601 text
                             ' before it is quoted.
-                            strWhere = strWhere & "create_date = '" & Session.Create_Date & "'"
+                            strWhere = strWhere & "create_date = '" & Session.Create_Date.ToString("yyyy-MM-ddTHH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture) & "'"
                         Else
-                            strWhere = strWhere & " and create_date = '" & Session.Create_Date & "'"
+                            strWhere = strWhere & " and create_date = '" & Session.Create_Date.ToString("yyyy-MM-ddTHH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture) & "'"
                         End If
                     End If
                     If Session.Create_User.Trim.ToUpper <> aSession.Create_User.Trim.ToUpper Then
