@@ -408,6 +408,7 @@ Public Class CLS_AccesoDirecto
             With New frmConfigAccesoDirecto
                 .Acceso = Me
                 .ShowDialog()
+                .Dispose()
             End With
 
         Catch ex As Exception
