@@ -132,7 +132,8 @@ Public Class xCNC180010
             ' The upgrade runs without asking when the stored version is lower than the version
             ' caption. Otherwise, because of OrElse, the user is asked and can still force it. A
             ' No answer skips the upgrade and selection continues.
-            If EO_Product.WelraviaVersion < VersionBarStaticItem.Caption OrElse _
+            Dim VersionBD As Version = Nothing
+            If Not Version.TryParse(EO_Product.WelraviaVersion, VersionBD) OrElse VersionBD < New Version(VersionBarStaticItem.Caption) OrElse _
                 MessageBox.Show(String.Format("¿Desea ejecutar el proceso de actualización de la base de datos del proyecto?.", ProductVersion, EO_Product.WelraviaVersion, vbCrLf), "Pregunta", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 SetProgramMessage("Actualizando el proyecto...")
                 Dim BAL_SetupProject As New LORVAVEX.MINETRA.Chk_Net.BusinessLayer.CLS_Project
