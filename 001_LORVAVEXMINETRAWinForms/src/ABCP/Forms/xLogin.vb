@@ -357,7 +357,8 @@ Partial Public Class xLogin
                             prodInfoBL.ConnectionString = newConn.WelraviaConnectionString
                             Dim prodInfoEO As LORVAVEX.MINETRA.CoreFoundation.Welravia.EntityObjects.CLS_ProductInfo = prodInfoBL.GetEntityObject()
 
-                            If (prodInfoEO.WelraviaVersion < Me.ProductVersion) Then
+                            Dim VersionBD As Version = Nothing
+                            If Not Version.TryParse(prodInfoEO.WelraviaVersion, VersionBD) OrElse VersionBD < New Version(Me.ProductVersion) Then
                                 If MessageBox.Show(String.Format("Su versión [{0}] difiere de la versión de la base de datos [{1}]. Es importante que se actualice su base de datos para poder garantizar el correcto funcionamiento del sistema. {2}{2} ¿Confirma que desea actualizar la base de datos del proyecto?.",
                                                                  Me.ProductVersion, prodInfoEO.WelraviaVersion, vbCrLf),
                                                   "Pregunta",
