@@ -122,6 +122,49 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
+    ''' J03: a user without permission on the project of the start is offered the project switch twice;
+    ''' cancelling the first and picking a project she is permitted on in the second, she goes on there.
+    ''' The shipped Lorvavex.sys is put back afterwards.
+    ''' </summary>
+    <Fact>
+    Public Sub MainWindow_UserWithoutPermission_GoesOnInTheProjectPickedAtTheSecondSwitch()
+        Dim config As CLS_Config99 = MainProgramTests.NewProjectWithUser()
+        Dim Settings As String = Path.Combine(Path.GetDirectoryName(GetType(CLS_Config99).Assembly.Location), "Lorvavex.sys")
+        Dim Shipped As Byte() = File.ReadAllBytes(Settings)
+        Dim Permitted As Integer = CInt(config.ProjectCode) + 1
+        Dim Project As New MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo With {.Id = Permitted, .ConfigurationName = "Sucursal Norte", .ProjectKey = "Sucursal Norte",
+            .LicenseObjectId = "1", .LicenseSerial = config.LicenseSerial,
+            .EbookServer = config.Server, .EbookUser = config.Username, .EbookPassword = config.Password, .EbookDatabase = config.DbSystem,
+            .PasswordServer = config.Server, .PasswordUser = config.Username, .PasswordPassword = config.Password, .PasswordDatabase = config.DbPass,
+            .WelraviaServer = config.Server, .WelraviaUser = config.Username, .WelraviaPassword = config.Password, .WelraviaDatabase = config.DbWelravia}
+        Dim Switches As Integer = 0
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xESP110011", Sub(Screen)
+                               Switches += 1
+                               If Switches = 1 Then
+                                   CType(Find(Screen, "CancelSimpleButton"), Button).PerformClick()
+                                   Return
+                               End If
+                               GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Screen, {EventArgs.Empty})
+                               CType(Find(Screen, "OKSimpleButton"), Button).PerformClick()
+                           End Sub}}
+        Try
+            Assert.True(New MINETRA.CoreFoundation.Chk_Net.BusinessLayer.CLS_Project().SerializeProjects(New List(Of MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo) From {Project}))
+            Assert.True(New MINETRA.CoreFoundation.ABCP.BusinessLayer.CLS_ProjectPermit().SaveProjectPermitions("ANB", New Hashtable From {{CInt(config.ProjectCode), False}, {Permitted, True}}))
+            Dim Main As MinetraMainMenuRibbonMDIForm = CType(Activator.CreateInstance(MainProgramTests.MainProgramType("LORVAVEX.xESM100010")), MinetraMainMenuRibbonMDIForm)
+            Using Main
+                Dim Opened As List(Of String) = MainProgramTests.ScreensOpenedBy(Main, AddressOf Main.Show, Answers)
+                Assert.Equal(2, Switches)
+                Assert.Contains("Proyecto seleccionado correctamente.", Opened)
+                Assert.DoesNotContain("Favor de revisar los permisivos de su usuario a los proyectos con su administrador del sistema.", Opened)
+                Assert.Equal(CStr(Permitted), [GLOBAL].CONFIG.ProjectCode)
+            End Using
+        Finally
+            File.WriteAllBytes(Settings, Shipped)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' J08: an active alert, saved by the program's own CLS_AlertasConfigBAL, is announced at Load by
     ''' the status bar's alert item while the alert panel stays hidden; clicking the item shows the
     ''' panel with the alert's title, value and instructions, whose link runs the alert's process (here
