@@ -131,10 +131,10 @@ Public Class frmArbolTableros
         If Update_Item.TreeView IsNot Nothing Then Return
 
         ' treeMenu_Moved has already saved the new parent and removed the node from its old place,
-        ' so here it is only re-added under the target, or at the top level when there is no
-        ' target.
+        ' so here it is only re-added under the target, or under "Inicio" (parent id 0) when there
+        ' is no target; only "Inicio" itself goes back to the top level.
         If TargetNode Is Nothing Then
-            MyTreeView.Nodes.Add(Update_Item)
+            If MyTreeView.Nodes.Count > 0 Then MyTreeView.Nodes(0).Nodes.Add(Update_Item) Else MyTreeView.Nodes.Add(Update_Item)
         Else
             If TargetNode.GetNodeCount(True) = 0 Then
                 Dim Parent As TreeNode = TargetNode.Parent
