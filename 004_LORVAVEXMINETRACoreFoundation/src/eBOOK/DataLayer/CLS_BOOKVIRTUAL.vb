@@ -321,8 +321,8 @@ Namespace eBOOK.DataLayer
 
                                                                         'Sección de Origen
                                                                         udOrigenValues = udOrigenValues & "RTRIM(ORIGEN.[" & colRow("COLUMN_NAME").ToString.Trim & "])" & ","
-                                                                        udOrigenWhere = udOrigenWhere & "RTRIM(ORIGEN.[" & colRow("COLUMN_NAME").ToString.Trim & "]) COLLATE Modern_Spanish_CI_AS = " & _
-                                                                        "RTRIM(DESTINO.[" & colRow("COLUMN_NAME").ToString.Trim & "]) AND "
+                                                                        udOrigenWhere = udOrigenWhere & "(RTRIM(ORIGEN.[" & colRow("COLUMN_NAME").ToString.Trim & "]) COLLATE Modern_Spanish_CI_AS = " & _
+                                                                        "RTRIM(DESTINO.[" & colRow("COLUMN_NAME").ToString.Trim & "]) OR (ORIGEN.[" & colRow("COLUMN_NAME").ToString.Trim & "] IS NULL AND DESTINO.[" & colRow("COLUMN_NAME").ToString.Trim & "] IS NULL)) AND "
 
                                                                     End If
 
@@ -348,7 +348,7 @@ Namespace eBOOK.DataLayer
 
                                                                     'Sección de Origen
                                                                     udOrigenValues = udOrigenValues & "ORIGEN.[" & colRow("COLUMN_NAME").ToString.Trim & "]" & ","
-                                                                    udOrigenWhere = udOrigenWhere & "ORIGEN.[" & colRow("COLUMN_NAME").ToString.Trim & "] " & " = DESTINO.[" & colRow("COLUMN_NAME").ToString.Trim & "] AND "
+                                                                    udOrigenWhere = udOrigenWhere & "(ORIGEN.[" & colRow("COLUMN_NAME").ToString.Trim & "] " & " = DESTINO.[" & colRow("COLUMN_NAME").ToString.Trim & "] OR (ORIGEN.[" & colRow("COLUMN_NAME").ToString.Trim & "] IS NULL AND DESTINO.[" & colRow("COLUMN_NAME").ToString.Trim & "] IS NULL)) AND "
 
                                                                 End If
                                                                 '*************************************************************************************
