@@ -1075,12 +1075,12 @@ Public Class EBookProgramTests
     ''' <summary>
     ''' Issue 42 (2): ABAD on a SQL Server virtual book whose source table was renamed says that the book could not
     ''' be updated, and its progress window's clock stops: eBOOK's main window stays open and opens another option,
-    ''' and ABAD once the table has its name again updates the book.
+    ''' and ABAD once the table has its name again updates the book; a second update keeps a row with a NULL column.
     ''' </summary>
     <Fact>
     Public Sub VirtualBookUpdate_FailedOnARenamedSource_LeavesEBookRunning()
         Dim config As CLS_Config99 = [GLOBAL].CONFIG
-        SQLDisconectedSchema.ExecuteNonQuery("create table dbo.Cuentas (Clave varchar(10), Saldo money); insert into dbo.Cuentas values ('K01', 5)", config.SystemConnectionString, 999)
+        SQLDisconectedSchema.ExecuteNonQuery("create table dbo.Cuentas (Clave varchar(10), Saldo money); insert into dbo.Cuentas values ('K01', 5), ('K02', NULL)", config.SystemConnectionString, 999)
         Dim Book As New CLS_BookVirtual With {.BookName = "Cuentas", .Server = config.Server, .Database = config.DbSystem, .UserName = config.Username, .Password = config.Password, .TableSchema = "dbo", .TableName = "Cuentas"}
         For Each Column In {("Clave", True, CLS_Template_Fields.eFieldTypes.Texto), ("Saldo", False, CLS_Template_Fields.eFieldTypes.Numero)}
             Book.FieldConfigurations.Add(New CLS_VirtualBookField With {.ColumnName = Column.Item1, .OriginalColumn = Column.Item1, .IncludeColumn = True, .IsKeyColumn = CStr(Column.Item2), .ColumnType = Column.Item3})
@@ -1100,8 +1100,10 @@ Public Class EBookProgramTests
         Application.DoEvents()
         Assert.Single(m_Main.MdiChildren.OfType(Of MINETRA.WinForms.eBook.Forms.xEBC120013))
         SQLDisconectedSchema.ExecuteNonQuery("exec sp_rename 'dbo.CuentasAnteriores', 'Cuentas'", config.SystemConnectionString, 999)
-        Assert.Equal({"ayudaF4x", "EP300010", "Book Actualizado correctamente."}, UpdateVirtualBook(Update, "Cuentas"))
-        Assert.Equal({"K01"}, SqlHelper.ExecuteDatatable("select Clave from " & New CLS_Book().GetBook(New CLS_Book().GetId("Cuentas")).HeaderTableName, config.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r("Clave").ToString.Trim))
+        For Each Pass In {1, 2}
+            Assert.Equal({"ayudaF4x", "EP300010", "Book Actualizado correctamente."}, UpdateVirtualBook(Update, "Cuentas"))
+        Next
+        Assert.Equal({"K01", "K02"}, SqlHelper.ExecuteDatatable("select Clave from " & New CLS_Book().GetBook(New CLS_Book().GetId("Cuentas")).HeaderTableName & " order by Clave", config.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r("Clave").ToString.Trim))
     End Sub
 
     ''' <summary>
