@@ -169,7 +169,7 @@ Namespace ABCP.DataLayer
                                          Funciones.sqlEscape(User.Name))
                 Responsible.AppendFormat("{0} = '{1}', ", _
                                          "PASET", _
-                                         Funciones.Codifica_(Funciones.sqlEscape(User.Password)))
+                                         Funciones.sqlEscape(Funciones.Codifica_(User.Password)))
                 Responsible.AppendFormat("{0} = {1}, ", _
                                          "CVEPUESS", _
                                          "'SIST'")
