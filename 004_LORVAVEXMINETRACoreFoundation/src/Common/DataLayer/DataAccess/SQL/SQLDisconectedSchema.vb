@@ -86,10 +86,10 @@ Public Class SQLDisconectedSchema
                 ' Obtener el RecordCount para usarlo en el control de link
                 ' ====================================================================
 
-                Dim str_cmd As String = "select count(*) " & Mid(SelectStatement, InStr(SelectStatement.Trim.ToUpper, " FROM "))
+                Dim str_cmd As String = "select count(*) " & SelectStatement.Substring(RegularExpressions.Regex.Match(SelectStatement, "\sFROM\s", RegularExpressions.RegexOptions.IgnoreCase).Index)
 
-                ' The count is derived as in the OleDb loader: "SELECT a FROM t" gives InStr 9 and
-                ' "select count(*)  FROM t". With no " FROM ", Mid gets a start of 0 and throws.
+                ' The count reuses everything from the first FROM set off by white space: "SELECT a
+                ' FROM t" gives "select count(*)  FROM t". With no FROM the count query throws.
                 Dim cmd As New SqlCommand(str_cmd, cnx_SQL)
 
 
