@@ -114,7 +114,7 @@ Public Class SQLDisconectedSchema
                     ' El SchemaTable contiene los parámetros físicos de los datos en la instancia SQL Server
                     dtTemp = New DataTable()
                     For Each dtr As DataRow In SchemaTable.Rows
-                        dtTemp.Columns.Add(dtr("ColumnName").ToString, Type.GetType(dtr("DataType").ToString))
+                        dtTemp.Columns.Add(If(dtTemp.Columns.Contains(dtr("ColumnName").ToString), "", dtr("ColumnName").ToString), Type.GetType(dtr("DataType").ToString))
                     Next
                 Else
                     Throw New Exception("No fue posible obtener el schema.")
