@@ -1331,7 +1331,7 @@ Public Class CLS_ClientDAL
                     Dim systable As String = book.GetHeaderTableName(ABCP.EntityObjects.CLS_UserInfo.BookName)
 
 
-                    If Not String.IsNullOrEmpty(tabconftable) AndAlso Not String.IsNullOrEmpty(prodtable) Then
+                    If Not String.IsNullOrEmpty(tabconftable) AndAlso Not String.IsNullOrEmpty(prodtable) AndAlso Not String.IsNullOrEmpty(statstable) Then
 
                         Dim Level1 As Object
                         Dim Level2 As Object = 0
