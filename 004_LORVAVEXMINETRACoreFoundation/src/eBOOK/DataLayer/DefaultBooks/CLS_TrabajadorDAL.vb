@@ -916,9 +916,9 @@ Namespace eBOOK.DataLayer.DefaultBooks
                         Dim EmpHeader As String = oMaestra.GetHeaderTableName(BookName)
                         Dim sisHeader As String = oMaestra.GetHeaderTableName("TabPass_Sistema")
 
-                        ' Only the configuration and statistic books are checked. The other header
-                        ' tables are used as returned.
-                        If Not String.IsNullOrEmpty(Tab) AndAlso Not String.IsNullOrEmpty(Est) Then
+                        ' Only the configuration, statistic and estimate books are checked. The other
+                        ' header tables are used as returned.
+                        If Not String.IsNullOrEmpty(Tab) AndAlso Not String.IsNullOrEmpty(Est) AndAlso Not String.IsNullOrEmpty(TabEsta) Then
                             Dim estNum1 As Object
                             ' estNum2 starts at 0 so that an empty StatCode2 leaves codigo2 empty
                             ' and no second statistic column is added.
