@@ -154,6 +154,16 @@ Public Class AbcpTests
         Assert.Equal(Id, CInt(BookRows(1).Rows.Cast(Of DataRow).Single()("TabPass_ID")))
     End Sub
 
+    ''' <summary>The administrator that a new project's set-up creates signs in with the password as typed.</summary>
+    <Fact>
+    Public Sub AdminUser_CreatedWithAQuoteInItsPassword_SignsInWithIt()
+        Dim cs As String = NewDatabases(False)
+        Dim Id As Integer = New MINETRA.CoreFoundation.ABCP.BusinessLayer.CLS_User(cs).CreateAdminUser("Ana Beltrán", "ANB", "ana@lorvavex.mx", "ANA", "D'Angelo1")
+
+        Assert.True(Id > 0)
+        Assert.True(CLS_USUARIO.ExistUsuario_("ANA", "D'Angelo1"))
+    End Sub
+
     ''' <summary>J21: option BAA copies every user, position and group that the books lack, once.</summary>
     <Fact>
     Public Sub OptionBAA_SynchronisesUsersPositionsAndGroupsIntoTheirBooks()
