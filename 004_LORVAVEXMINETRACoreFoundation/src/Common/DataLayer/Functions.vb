@@ -56,7 +56,7 @@ Public Module Functions
                 If Not dtSchema Is Nothing AndAlso dtSchema.Rows.Count > 0 Then
                     dt = New DataTable
                     For Each row As DataRow In dtSchema.Rows
-                        dt.Columns.Add(row("ColumnName").ToString, Type.GetType(row("DataType").ToString))
+                        dt.Columns.Add(If(dt.Columns.Contains(row("ColumnName").ToString), "", row("ColumnName").ToString), Type.GetType(row("DataType").ToString))
                     Next
                 Else
                     Throw New Exception("No fue posible obtener el schema.")
@@ -99,7 +99,7 @@ Public Module Functions
                 If Not dtSchema Is Nothing AndAlso dtSchema.Rows.Count > 0 Then
                     dt = New DataTable
                     For Each row As DataRow In dtSchema.Rows
-                        dt.Columns.Add(row("ColumnName").ToString, Type.GetType(row("DataType").ToString))
+                        dt.Columns.Add(If(dt.Columns.Contains(row("ColumnName").ToString), "", row("ColumnName").ToString), Type.GetType(row("DataType").ToString))
                     Next
                 Else
                     Throw New Exception("No fue posible obtener el schema.")
