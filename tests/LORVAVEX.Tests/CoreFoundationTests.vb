@@ -76,6 +76,20 @@ Public Class CoreFoundationTests
         Assert.Equal("Cliente con operaciones", Read.Description)
     End Sub
 
+    ''' <summary>A query joining two tables that share a column name, as a book's complementary grid runs it, loads every column.</summary>
+    <Fact>
+    Public Sub GetDataTable_JoinWhoseColumnsShareAName_LoadsEveryColumn()
+        Dim cs As String = NewEbookDatabase()
+        SqlHelper.ExecuteNonQuery("INSERT INTO dbCONF_BLOQ (DES_BLOQ, CVE_DOC, FHA_CREA, FOL_INIT, FOL_ACT, ESTATUS) VALUES ('iCRM_Status', 1, GETDATE(), 1, 5, 'A'); " &
+                                  "INSERT INTO dbMAESTRA (CVE_BLOQ, ID_DOC, TAB_ENC, TAB_DET) VALUES (1, 1, 'dbENC1', 'dbDET1')", cs)
+        Dim Sql As String = "SELECT c.CVE_BLOQ, c.DES_BLOQ, m.CVE_BLOQ, m.TAB_ENC FROM dbCONF_BLOQ c JOIN dbMAESTRA m ON m.CVE_BLOQ = c.CVE_BLOQ"
+
+        Dim Table As DataTable = ModCommonFunctions.GetDataTable(Sql, cs)
+        Assert.Equal(4, Table.Columns.Count)
+        Assert.Equal("dbENC1", Table.Rows.Cast(Of DataRow).Single()("TAB_ENC").ToString.Trim)
+        Assert.Equal(Table.Rows(0).ItemArray, SQLDisconectedSchema.ExecuteDatatable(Sql, cs).Rows(0).ItemArray)
+    End Sub
+
     <Fact>
     Public Sub ReportSession_SavedThenFoundByReport_AndSavedAgainInPlace()
         NewEbookDatabase()
