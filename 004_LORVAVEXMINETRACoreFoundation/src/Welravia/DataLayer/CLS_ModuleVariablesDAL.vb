@@ -216,9 +216,9 @@ Public Class CLS_ModuleVariablesDAL
 
                 If Var.CreateDate <> aux.CreateDate Then
                     If where.Trim = String.Empty Then
-                        where &= "create_date = '" & Var.CreateDate & "'"
+                        where &= "create_date = '" & Var.CreateDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
                     Else
-                        where &= " and create_date = '" & Var.CreateDate & "'"
+                        where &= " and create_date = '" & Var.CreateDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
                     End If
                 End If
 
