@@ -249,7 +249,7 @@ Public Class CLS_MENU
         Else
             m_MenuDAL.Update(MenuInfo)
             If Not OptionInfo Is Nothing AndAlso OptionInfo.Id > 0 Then
-                Dim oFileDAL As New DataLayer.CLS_FILE01
+                Dim oFileDAL As New DataLayer.CLS_FILE01(ConnectionString)
                 oFileDAL.Update(OptionInfo)
             End If
             Return MenuInfo.Id
@@ -260,7 +260,7 @@ Public Class CLS_MENU
         If MenuInfo.Id = 0 Then
             Return m_MenuDAL.CreateMenuItem(MenuInfo, OptionInfo)
         Else
-            Dim oFileDAL As New DataLayer.CLS_FILE01
+            Dim oFileDAL As New DataLayer.CLS_FILE01(ConnectionString)
             m_MenuDAL.Update(MenuInfo)
             If Not OptionInfo Is Nothing Then
                 ' The option is linked to its menu item before the insert or update, so a new
