@@ -54,6 +54,25 @@ Public Class WinFormsTests
         End Using
     End Sub
 
+    ''' <summary>An event a task list logs under a day-first culture (es-MX) is stored with its date and shown in the log.</summary>
+    <Fact>
+    Public Sub TaskListLog_AnEventLoggedUnderADayFirstCulture_IsShownWithItsDate()
+        NewWelraviaDatabase()
+        Dim Previous As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-MX")
+        Try
+            Assert.Equal(1, New MINETRA.CoreFoundation.Welravia.DataLayer.CLS_TASKLIST_LOG With {.TaskList_id = 7, .Event_Date = New Date(2024, 3, 15, 9, 15, 0), .Event_Desc = "Inicio de la lista", .Event_User = "ABC"}.Insert())
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Previous
+        End Try
+
+        Using Log As New LORVAVEX.MINETRA.WinForms.Welravia.SC280020 With {.TaskList_Id = 7}
+            Log.Show()
+            Application.DoEvents()
+            Assert.Equal({"15/03/2024 09:15 Inicio de la lista Usuario: ABC"}, Find(Of ListBox)(Log, "lstLog").Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray())
+        End Using
+    End Sub
+
     ''' <summary>A list with no events opens with an empty log.</summary>
     <Fact>
     Public Sub TaskListLog_OfAListWithoutEvents_IsEmpty()
