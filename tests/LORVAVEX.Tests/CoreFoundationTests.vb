@@ -166,6 +166,18 @@ Public Class CoreFoundationTests
         Rows = SqlHelper.ExecuteDatatable("select Clave, Nombre, Saldo from " & Table & " order by Clave", cs)
         Assert.Equal({"C02", "C03"}, Rows.Rows.Cast(Of DataRow).Select(Function(r) r("Clave").ToString.Trim).ToArray)
         Assert.Equal("Beta Nueva", Rows.Rows(0)("Nombre").ToString.Trim)
+
+        ' Under a culture with a decimal comma (es-ES) a fractional amount still goes in as one number.
+        WriteClientsWorkbook("CoreFoundationTests_clients.xls", New Object() {"C02", "Beta Nueva", 4.25}, New Object() {"C04", "Delta", 2.75})
+        Dim Previous As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
+        Try
+            Assert.Equal(0, MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_BookVirtual.UpdateVirtualBook(BookId))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Previous
+        End Try
+        Rows = SqlHelper.ExecuteDatatable("select Clave, Saldo from " & Table & " order by Clave", cs)
+        Assert.Equal({"C02:4.25", "C04:2.75"}, Rows.Rows.Cast(Of DataRow).Select(Function(r) r("Clave").ToString.Trim & ":" & CDbl(r("Saldo")).ToString(Globalization.CultureInfo.InvariantCulture)).ToArray)
     End Sub
 
     <Fact>
