@@ -370,9 +370,9 @@ Public Class CLS_Template
 
                 If Template.Ult_Acc <> ObjTemp.Ult_Acc Then
                     If sWhere.Trim = String.Empty Then
-                        sWhere += "ult_acc = '" & Template.Ult_Acc & "'"
+                        sWhere += "ult_acc = '" & Template.Ult_Acc.ToString("yyyy-MM-dd'T'HH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture) & "'"
                     Else
-                        sWhere += " and ult_acc = '" & Template.Ult_Acc & "'"
+                        sWhere += " and ult_acc = '" & Template.Ult_Acc.ToString("yyyy-MM-dd'T'HH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture) & "'"
                     End If
                 End If
 
@@ -516,9 +516,9 @@ Public Class CLS_Template
 
                 If Template.Ult_Acc <> ObjTemp.Ult_Acc Then
                     If sWhere.Trim = String.Empty Then
-                        sWhere += $"ult_acc = '{Template.Ult_Acc}'"
+                        sWhere += $"ult_acc = '{Template.Ult_Acc.ToString("yyyy-MM-dd'T'HH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture)}'"
                     Else
-                        sWhere += $" and ult_acc = '{Template.Ult_Acc}'"
+                        sWhere += $" and ult_acc = '{Template.Ult_Acc.ToString("yyyy-MM-dd'T'HH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture)}'"
                     End If
                 End If
 
