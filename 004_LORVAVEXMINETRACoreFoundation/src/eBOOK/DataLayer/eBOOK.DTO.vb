@@ -270,9 +270,9 @@ Namespace eBOOK.DataLayer
 
                     If View.Ult_Acc <> NullView.Ult_Acc Then
                         If sqlstr.Trim = String.Empty Then
-                            sqlstr = sqlstr & "ult_acc = '" & SqlText(View.Ult_Acc) & "'"
+                            sqlstr = sqlstr & "ult_acc = '" & View.Ult_Acc.ToString("yyyy-MM-dd'T'HH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture) & "'"
                         Else
-                            sqlstr = sqlstr & " and ult_acc = '" & SqlText(View.Ult_Acc) & "'"
+                            sqlstr = sqlstr & " and ult_acc = '" & View.Ult_Acc.ToString("yyyy-MM-dd'T'HH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture) & "'"
                         End If
                     End If
 
@@ -408,9 +408,9 @@ Namespace eBOOK.DataLayer
 
                     If View.Ult_Acc <> NullView.Ult_Acc Then
                         If sqlstr.Trim = String.Empty Then
-                            sqlstr = sqlstr & "ult_acc = '" & SqlText(View.Ult_Acc) & "'"
+                            sqlstr = sqlstr & "ult_acc = '" & View.Ult_Acc.ToString("yyyy-MM-dd'T'HH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture) & "'"
                         Else
-                            sqlstr = sqlstr & " and ult_acc = '" & SqlText(View.Ult_Acc) & "'"
+                            sqlstr = sqlstr & " and ult_acc = '" & View.Ult_Acc.ToString("yyyy-MM-dd'T'HH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture) & "'"
                         End If
                     End If
 
