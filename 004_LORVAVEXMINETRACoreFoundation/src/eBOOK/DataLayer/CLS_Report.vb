@@ -174,9 +174,9 @@ Public Class CLS_Report
 
                 If Not Reporte.Common_Template = defaultReport.Common_Template Then
                     If Criterios.Trim = String.Empty Then
-                        Criterios &= "common_template = " & Reporte.Common_Template
+                        Criterios &= "common_template = " & IIf(Reporte.Common_Template, 1, 0)
                     Else
-                        Criterios &= " and Common_template = " & Reporte.Common_Template
+                        Criterios &= " and Common_template = " & IIf(Reporte.Common_Template, 1, 0)
                     End If
                 End If
 
@@ -273,9 +273,9 @@ Public Class CLS_Report
 
                 If Not Report.Common_Template = defaultReport.Common_Template Then
                     If Criterios.Trim = String.Empty Then
-                        Criterios &= "common_template = " & Report.Common_Template
+                        Criterios &= "common_template = " & IIf(Report.Common_Template, 1, 0)
                     Else
-                        Criterios &= " and Common_template = " & Report.Common_Template
+                        Criterios &= " and Common_template = " & IIf(Report.Common_Template, 1, 0)
                     End If
                 End If
 
