@@ -117,6 +117,26 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' Issue 70: AAB's Modificar on a book, its description changed and saved (EC200020), keeps the book's
+    ''' closing date with its time.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfigurationCode_BookEdited_KeepsItsClosingDateAndTime()
+        Dim BookId As Integer = NewBook("Compras", ("Folio", "TEXTO"))
+        SqlHelper.ExecuteNonQuery("update dbCONF_BLOQ set FHA_CIERR = '2026-03-15T17:30:45' where CVE_BLOQ = " & BookId, [GLOBAL].CONFIG.SystemConnectionString)
+        Dim Screen As Form = Perform("AAB")
+        Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "BookCollectionGridView")
+        Grid.FocusedRowHandle = Grid.LocateByValue("cve_bloq", BookId)
+        Assert.Equal({"EC200020", "Book actualizado correctamente."},
+                     MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "EditBookBarButtonItem").PerformClick(), New Dictionary(Of String, Action(Of Form)) From {
+                                                      {"EC200020", Sub(Book)
+                                                                       Find(Book, "txtDescription").Text = "Compras del mes"
+                                                                       MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Book, "saveBarButtonItem").PerformClick()
+                                                                   End Sub}}))
+        Assert.Equal(New Date(2026, 3, 15, 17, 30, 45), CDate(SqlHelper.ExecuteScalar("select FHA_CIERR from dbCONF_BLOQ where CVE_BLOQ = " & BookId, [GLOBAL].CONFIG.SystemConnectionString)))
+    End Sub
+
+    ''' <summary>
     ''' Issue 22: in the template editor xEBC100013 (as the template list edits a book's template), a
     ''' field's properties (FrmPropiedades, opened by a double click on its label) dispose themselves
     ''' on Aceptar while shown modally; the editor is enabled again and saves the template.
