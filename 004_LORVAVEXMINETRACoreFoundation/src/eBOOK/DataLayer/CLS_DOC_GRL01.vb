@@ -737,10 +737,8 @@ Public Class CLS_DOC_GRL01
     Public Function Update(ByVal ConnString As String) As Integer
         Try
             Dim txt As String
-            ' @@rowcount reports only the last statement of the batch, which is the update of the
-            ' derived templates. The result therefore counts derived rows, and it is 0 when the
-            ' template has no children even though the row itself was written.
-            txt = GetUpdateScript() & "select @@rowcount as Modificados;"
+            ' The row itself is counted: @@rowcount would only report the derived templates' update.
+            txt = GetUpdateScript() & "select count(*) as Modificados from dbDoc_Grl01 where id_dato01 = " & m_id_dato01 & ";"
             Update = CType(SqlHelper.ExecuteScalar(txt, ConnString), Integer)
         Catch ex As Exception
             Dim txt As String
