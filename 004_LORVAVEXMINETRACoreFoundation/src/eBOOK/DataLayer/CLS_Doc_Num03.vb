@@ -740,10 +740,8 @@ Public Class CLS_Doc_Num03
   Public Function Update(ByVal ConnString As String) As Integer
     Try
       Dim Sqlstr As String
-      ' @@rowcount reports only the last statement in the batch. That statement is the push to
-      ' derived templates, not the update of this row. So the returned number counts derived rows
-      ' changed, and it can be 0 even when this row was saved.
-      Sqlstr = Me.GetUpdateScript & "select @@rowcount as Modificados;"
+      ' The row itself is counted: @@rowcount would only report the push to derived templates.
+      Sqlstr = Me.GetUpdateScript & "select count(*) as Modificados from dbDoc_Num03 where id_num = " & m_id_num & ";"
       Return CInt(SqlHelper.ExecuteScalar(Sqlstr, ConnString))
     Catch ex As Exception
       Dim msg As String = String.Format("CLS_DOC_NUM03.Update: {0}", ex.Message)
