@@ -115,7 +115,7 @@ Namespace eBOOK.DataLayer
                             Q = "declare @num_doc numeric(18,0) ;" & vbCrLf &
                                 "declare @cve_enc numeric(18,0) ;" & vbCrLf &
                                 "declare @cve_bloq numeric(18,0) ;" & vbCrLf &
-                                "select @cve_bloq = cve_bloq, @num_doc = fol_act from dbconf_bloq where des_bloq = '" & BookName & "' and estatus = 'A' and interno = 1; " & vbCrLf
+                                "select @cve_bloq = cve_bloq, @num_doc = fol_act from dbconf_bloq with (updlock, holdlock) where des_bloq = '" & BookName & "' and estatus = 'A' and interno = 1; " & vbCrLf
 
                             ' @@identity after the header insert is kept in @cve_enc so every
                             ' detail row points to its header.
