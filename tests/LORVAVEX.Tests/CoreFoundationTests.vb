@@ -90,6 +90,24 @@ Public Class CoreFoundationTests
         Assert.Equal(Table.Rows(0).ItemArray, SQLDisconectedSchema.ExecuteDatatable(Sql, cs).Rows(0).ItemArray)
     End Sub
 
+    ''' <summary>Issue 70: a book's dataset with its details saves an edited detail row, which keeps its creator.</summary>
+    <Fact>
+    Public Sub BookDataset_EditedDetailRow_IsSavedAndKeepsItsCreator()
+        Dim cs As String = NewEbookDatabase()
+        SqlHelper.ExecuteNonQuery("INSERT INTO dbCONF_BLOQ (DES_BLOQ, CVE_DOC, FHA_CREA, FOL_INIT, FOL_ACT, ESTATUS) VALUES ('Pedidos', 1, GETDATE(), 1, 2, 'A'); " &
+                                  "INSERT INTO dbMAESTRA (CVE_BLOQ, ID_DOC, TAB_ENC, TAB_DET) VALUES (1, 1, 'dbENC1', 'dbDET1'); " &
+                                  "CREATE TABLE dbENC1 (" & MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA.sqlEncCreateFields & "); " &
+                                  "CREATE TABLE dbDET1 (" & MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA.sqlDetCreateFields & ", Cantidad float); " &
+                                  "INSERT INTO dbENC1 (CVE_BLOQ, NUM_DOC, USUARIO) VALUES (1, 1, 'XYZ'); INSERT INTO dbDET1 (CVE_BLOQ, CVE_ENC, NUM_DOC, FHA_ALTA, USUARIO, Cantidad) VALUES (1, 1, 1, '01/02/2024', 'XYZ', 3)", cs)
+        Dim Book As New MINETRA.CoreFoundation.eBOOK.DataLayer.Datasets.CLS_BookDataset(1, "", "", True)
+        Book.DetailsTable.Rows(0)("Cantidad") = 5
+        Book.Update()
+        Dim Row As DataRow = SqlHelper.ExecuteDatatable("SELECT Cantidad, USUARIO, FHA_CAMBIO FROM dbDET1", cs).Rows(0)
+        Assert.Equal(5.0, CDbl(Row("Cantidad")))
+        Assert.Equal("XYZ", Row("USUARIO").ToString.Trim)
+        Assert.False(IsDBNull(Row("FHA_CAMBIO")))
+    End Sub
+
     <Fact>
     Public Sub ReportSession_SavedThenFoundByReport_AndSavedAgainInPlace()
         NewEbookDatabase()
