@@ -227,7 +227,7 @@ Namespace eBOOK.DataLayer
                             ' num_doc was found.
                             Q += "select @actualizado ; " & vbCrLf
 
-                            Q = "begin tran " & vbCrLf & Q & " commit tran"
+                            Q = "set xact_abort on; " & vbCrLf & "begin tran " & vbCrLf & Q & " commit tran"
                             Tot = DataAccess.SqlHelper.ExecuteScalar(Q, [GLOBAL].CONFIG.SystemConnectionString)
 
                             Return Tot
@@ -459,7 +459,7 @@ Namespace eBOOK.DataLayer
 
                         ' The whole batch runs in one transaction, so truncation, copies and the
                         ' fol_act update are committed together.
-                        q = "begin tran; " & vbCrLf &
+                        q = "set xact_abort on; " & vbCrLf & "begin tran; " & vbCrLf &
                             q & vbCrLf &
                              "commit tran;"
 
