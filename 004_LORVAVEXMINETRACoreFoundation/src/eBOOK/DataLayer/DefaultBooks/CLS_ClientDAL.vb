@@ -1402,7 +1402,7 @@ Public Class CLS_ClientDAL
                             sqlbase.AppendLine(String.Format("on (Clientes.executiveId = {0}.tabpass_id)", systable))
 
                             sqlbase.AppendLine(String.Format("left outer join {0} ParentClient", clientstable))
-                            sqlbase.AppendLine("on (Clientes.EmpresaPadre = ParentClient.num_doc)")
+                            sqlbase.AppendLine("on (Clientes.ParentId = ParentClient.num_doc)")
 
 
                             sqlbase.AppendLine(String.Format("where month({0}.fecha) = month('{1}') and year({0}.fecha) = year('{1}') ", _
