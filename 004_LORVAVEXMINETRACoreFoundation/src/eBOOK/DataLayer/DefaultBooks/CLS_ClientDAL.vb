@@ -649,7 +649,7 @@ Public Class CLS_ClientDAL
 
                         If .RFCType <> defValues.RFCType Then
                             If SQL.ToString.Trim <> "" Then SQL.Append(" and ")
-                            SQL.AppendFormat("{0} = {1}", CLS_ClientInfo.RFCTypeField, .RFCType)
+                            SQL.AppendFormat("{0} = {1}", CLS_ClientInfo.RFCTypeField, CInt(.RFCType))
                         End If
 
                         If .StatusId <> defValues.StatusId Then
@@ -850,7 +850,7 @@ Public Class CLS_ClientDAL
 
                         If .RFCType <> defValues.RFCType Then
                             If SQL.ToString.Trim <> "" Then SQL.Append(" and ")
-                            SQL.AppendFormat("{0} = {1}", CLS_ClientInfo.RFCTypeField, .RFCType)
+                            SQL.AppendFormat("{0} = {1}", CLS_ClientInfo.RFCTypeField, CInt(.RFCType))
                         End If
 
                         If .StatusId <> defValues.StatusId Then
