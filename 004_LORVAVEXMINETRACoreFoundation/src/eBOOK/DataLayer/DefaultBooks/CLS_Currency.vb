@@ -260,11 +260,12 @@ Namespace eBOOK.DataLayer.DefaultBooks
                         Dim strQuery As New Text.StringBuilder
                         ' When CHKConnections is not Nothing, the batch runs without the
                         ' begin/commit wrapper. Otherwise it is wrapped in one transaction,
-                        ' checked by @@error after the last statement.
+                        ' which a failed statement rolls back.
                         If LORVAVEX.EVRERA.DataAccess.SqlHelper.CHKConnections Is Nothing = False Then
                             strQuery.Append(CmdCommand.ToString)
                             Return LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(strQuery.ToString, CONFIG.SystemConnectionString)
                         Else
+                            strQuery.AppendLine("set xact_abort on;")
                             strQuery.AppendLine("begin tran;")
                             strQuery.Append(CmdCommand.ToString)
                             strQuery.AppendLine("if @@error = 0")
