@@ -1561,6 +1561,28 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' Code ABJ lists the semaphore configurations (xEBC900010); one edited there (xEBC910010, a new name
+    ''' and OK) keeps the workspace and the colour filters that it had.
+    ''' </summary>
+    <Fact>
+    Public Sub SemaphoreCode_AConfigurationEdited_KeepsItsWorkspaceAndFilters()
+        SignInOnTheOwnProject()
+        Dim Id As Integer = New CLS_SemaphoreConfigBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SemaphoreConfigInfo With {.Code = "COBROS", .Name = "Cobros", .WorkspaceId = 4, .GreenFilterId = 5, .YellowFilterId = 6, .RedFilterId = 7})
+        Dim Screen As Form = Perform("ABJ")
+        Activate(Screen)
+        Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "SemaphoreGridView")
+        Grid.FocusedRowHandle = Grid.LocateByValue("Code", "COBROS")
+        Assert.Equal({"xEBC910010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "EditSemaphoreBarButtonItem").PerformClick(), New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBC910010", Sub(Edit)
+                               CType(CType(Find(Edit, "InfoPropertyGrid"), PropertyGrid).SelectedObject, MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SemaphoreConfigInfo).Name = "Cobranza"
+                               CType(Find(Edit, "OkSimpleButton"), Button).PerformClick()
+                           End Sub}}))
+        Screen.Close()
+        Dim Stored As DataRow = SqlHelper.ExecuteDatatable("SELECT Nombre, WorkspaceId, GreenFilterId, YellowFilterId, RedFilterId FROM " & New CLS_Book().GetBook(New CLS_Book().GetId(CLS_SemaphoreConfigBAL.m_BookName)).HeaderTableName & " WHERE NUM_DOC = " & Id, [GLOBAL].CONFIG.SystemConnectionString).Rows(0)
+        Assert.Equal("Cobranza:4:5:6:7", String.Join(":", Stored("Nombre").ToString.Trim, CInt(Stored("WorkspaceId")), CInt(Stored("GreenFilterId")), CInt(Stored("YellowFilterId")), CInt(Stored("RedFilterId"))))
+    End Sub
+
+    ''' <summary>
     ''' Issue 41: on XAGENDA, the activity of each of two agendas is double-clicked; its dialog's Agenda box shows
     ''' that agenda, and Guardar saves a new subject and time, which Agenda_Sistema holds and XAGENDA opened again shows.
     ''' </summary>
