@@ -214,10 +214,14 @@ Friend Class TSqlRewriter
 
     Private Shared ReadOnly UsDate As New Text.RegularExpressions.Regex("^\d{1,2}/\d{1,2}/\d{4}( \d{1,2}:\d{2}(:\d{2}(\.\d+)?)?( ?[AaPp]\.? ?[Mm]\.?)?)?$")
 
+    Private Shared ReadOnly UnseparatedDate As New Text.RegularExpressions.Regex("^(\d{4})(\d{2})(\d{2}) (\d{1,2}:\d{2}(:\d{2}(\.\d+)?)?)$")
+
     ''' <summary>A string such as '12/31/2024' or '12/31/2024 5:30:00 PM', which SQL Server (us_english) reads as
     ''' month/day/year (day/month/year after SET DATEFORMAT dmy), goes to MariaDB as '2024-12-31 17:30:00';
-    ''' other strings stay as they are.</summary>
+    ''' so does '20241231 17:30:00', which SQL Server reads the same under any date setting; other strings stay as they are.</summary>
     Private Shared Function DateLiteral(t As Tok, order As String) As Tok
+        Dim unseparated = UnseparatedDate.Match(t.Value)
+        If unseparated.Success Then Return MkStr(unseparated.Result("$1-$2-$3 $4"))
         If Not UsDate.IsMatch(t.Value) Then Return t
         Dim value As Date
         Dim text = t.Value.Replace(".", "").Replace(" m", "m").Replace(" M", "M").Replace("p", "P").Replace("a", "A").Replace("m", "M")
