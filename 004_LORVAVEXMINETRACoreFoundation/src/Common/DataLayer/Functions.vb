@@ -5,6 +5,16 @@ Public Module Functions
 
 #Region "Functions"
 
+    ''' <summary>
+    ''' The count query of a select: everything from its first FROM set off by white space, a line
+    ''' break included, under "select count(*)". "SELECT a, b FROM t WHERE x=1" gives
+    ''' "select count(*)  FROM t WHERE x=1". Without such a FROM the result is not valid SQL, and
+    ''' running it fails.
+    ''' </summary>
+    Public Function CountQuery(ByVal SelectStatement As String) As String
+        Return "select count(*) " & SelectStatement.Substring(System.Text.RegularExpressions.Regex.Match(SelectStatement, "\sFROM\s", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index)
+    End Function
+
     Public Function GetDataTable(ByVal Fields As List(Of String), ByVal TableName As String, ByVal FilterString As String, ByVal ConnectionString As String, ByRef ProgressValue As Integer, ByRef ProgressMaximum As Integer) As DataTable
         Dim dt As DataTable = Nothing
         Try
@@ -46,7 +56,7 @@ Public Module Functions
                 cn.Open()
 
                 'Se saca la cuenta de registros a procesar:
-                Dim cmd As New SqlClient.SqlCommand("select count(*) " & SQLStatement.Substring(System.Text.RegularExpressions.Regex.Match(SQLStatement, "\sFROM\s", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index), cn)
+                Dim cmd As New SqlClient.SqlCommand(CountQuery(SQLStatement), cn)
                 ProgressMaximum = CInt(cmd.ExecuteScalar)
                 ProgressValue = 0
 

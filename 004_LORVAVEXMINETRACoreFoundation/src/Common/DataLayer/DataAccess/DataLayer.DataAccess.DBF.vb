@@ -68,11 +68,7 @@ Public Class DBF
         Dim ReturnValue As DataTable = Nothing
         Try
 
-            ' The count query reuses everything from " FROM " on. For example, "select a from t
-            ' where x=1" becomes "select count(*) from t where x=1". InStr is 1-based, as Mid
-            ' expects.
-            Dim FlatQuery As String = Query.Replace(vbCr, " ").Replace(vbLf, " ").Replace(vbTab, " ")
-            Dim CountQuery As String = "select count(*) " & Mid(FlatQuery, InStr(FlatQuery.ToUpper, " FROM "))
+            Dim CountQuery As String = Functions.CountQuery(Query)
             ProgressMaximum = DBF.ExecuteScalar(Connection, CountQuery)
             ProgressValue = 0
 

@@ -190,10 +190,8 @@ Public Class MSAccess
                 ' NOTA: el ProgressMaximum estimado es un poco mayor que el real dado el número de registros 
                 '       que puede descartar el query original en el momento de la ejecución
                 ' ************************************************************************************************
-                Dim str_count As String = String.Format("select count(*) {0}", Query.Substring(System.Text.RegularExpressions.Regex.Match(Query, "\sFROM\s", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index))
-                ' The count reuses everything from the first FROM set off by white space: "SELECT
-                ' a, b FROM t WHERE x=1" gives "select count(*)  FROM t WHERE x=1". With no FROM
-                ' the count query is not valid and fails. The empty catch then leaves
+                Dim str_count As String = Functions.CountQuery(Query)
+                ' With no FROM the count query is not valid and fails. The empty catch then leaves
                 ' ProgressMaximum and ProgressValue as the caller passed them, and loading goes
                 ' on.
                 ProgressMaximum = ExecuteScalar(Connection, str_count)

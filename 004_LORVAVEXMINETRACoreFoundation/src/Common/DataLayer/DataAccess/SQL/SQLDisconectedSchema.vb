@@ -86,10 +86,8 @@ Public Class SQLDisconectedSchema
                 ' Obtener el RecordCount para usarlo en el control de link
                 ' ====================================================================
 
-                Dim str_cmd As String = "select count(*) " & SelectStatement.Substring(RegularExpressions.Regex.Match(SelectStatement, "\sFROM\s", RegularExpressions.RegexOptions.IgnoreCase).Index)
-
-                ' The count reuses everything from the first FROM set off by white space: "SELECT a
-                ' FROM t" gives "select count(*)  FROM t". With no FROM the count query throws.
+                ' With no FROM the count query throws.
+                Dim str_cmd As String = Functions.CountQuery(SelectStatement)
                 Dim cmd As New SqlCommand(str_cmd, cnx_SQL)
 
 
