@@ -4,6 +4,7 @@ Imports LORVAVEX.EVRERA
 Imports LORVAVEX.EVRERA.[GLOBAL]
 Imports System.Windows.Forms
 Imports System.Globalization
+Imports System.Text.RegularExpressions
 
 Namespace eBook
 <Obsolete("You MUST not use this routine any more. Use minetra_logic.eBook.cls_book instead.", False)> Public Class CLS_BLOQUE
@@ -417,6 +418,7 @@ Namespace eBook
 
         Dim dtResult As New DataTable
         Try
+            cve_bloq_ = CVE_BLOQ
             If cve_bloq_ > 0 Then
                 dtDatosBloque_ = New DataTable("DatosBloque")
                 If dtDatosBloque_ IsNot Nothing Then
@@ -439,6 +441,7 @@ Namespace eBook
 
                 dataadapter = New SqlDataAdapter(cmd)
                 dataadapter.Fill(dtResult)
+                conn.Close()
 
                 If dtResult.Rows.Count > 0 Then
                     tmpRow = dtResult.Rows(0)
@@ -504,6 +507,7 @@ Namespace eBook
 
                     dataadapter = New SqlDataAdapter(cmd)
                     dataadapter.Fill(dtResult)
+                    conn.Close()
                     GetDescVistas = dtResult
                     Exit Function
                 End If
@@ -712,6 +716,7 @@ Namespace eBook
                 cmd.CommandText = sec
                 dataadapter = New SqlDataAdapter(cmd)
                 dataadapter.Fill(dsCampos, "Numero")
+                conn.Close()
                 For Each dr1 As DataRow In dsCampos.Tables("Numero").Rows
                     dr = dtResult.NewRow
                     dr.Item("ID") = dr1.Item("ID_NUM")
@@ -769,9 +774,11 @@ Namespace eBook
                 m_list_id1 & ", " & _
                 m_list_id2 & ",'" & _
                 Replace(folder_, "'", "''") & "');" & _
-                "SELECT @@IDENTITY As 'Identity'"
+                "SELECT SCOPE_IDENTITY() As 'Identity'"
 
-                Return SqlHelper.ExecuteScalar(sSQL, CONFIG.CONN_STRING_BOOK)
+                Dim newId As Object = SqlHelper.ExecuteScalar(sSQL, CONFIG.CONN_STRING_BOOK)
+                If newId Is Nothing OrElse IsDBNull(newId) Then Return 0
+                Return newId
             End If
 
         Catch ex As Exception
@@ -829,6 +836,7 @@ Namespace eBook
 
                 dataadapter = New SqlDataAdapter(cmd)
                 dataadapter.Fill(dtResult)
+                conn.Close()
                 If dtResult.Rows.Count > 0 Then
                     tmpRow = dtResult.Rows(0)
                     If Not IsDBNull(tmpRow.Item("CVE_BLOQ")) Then
@@ -893,7 +901,7 @@ Namespace eBook
         Dim isOK As Integer
         Dim strCon As String
         Dim dt As DataTable
-        Dim conn As SqlClient.SqlConnection
+        Dim conn As SqlClient.SqlConnection = Nothing
         Dim cmd As SqlClient.SqlCommand
         Dim dataadapter As SqlDataAdapter
         Dim da As New CLS_DATA(CONFIG.CONN_STRING_BOOK)
@@ -931,7 +939,7 @@ Namespace eBook
                     strCon = Replace(strCon, "''", "'")
                     For Each filtro As CTRL_SELFILTRO In f.pnlAreaTrabajo.Controls
                         If filtro.tipoCampo = "FECHA" OrElse filtro.tipoCampo = "DATETIME" Then
-                            strCon = Replace(strCon, filtro.nomFiltro.Trim.ToUpper, filtro.dtpFiltro.Value)
+                            strCon = Replace(strCon, filtro.nomFiltro.Trim.ToUpper, filtro.dtpFiltro.Value.ToString("yyyyMMdd", CultureInfo.InvariantCulture))
                         ElseIf filtro.tipoCampo = "CLAVE" OrElse filtro.tipoCampo = "TEXTO" Then
                             strCon = ReplaceFilterLiteral(strCon, filtro.nomFiltro.Trim.ToUpper, filtro.txtFiltro.Text.Trim)
                         Else
@@ -956,7 +964,8 @@ Namespace eBook
             Catch
                 'No me importa mucho que por alguna razón no pueda eliminarla, continuo.
             End Try
-            sSQL = Mid(strCon.Trim.ToUpper, 1, InStr(strCon.Trim.ToUpper, "FROM") - 1) & " INTO " & TAB_ENC.Trim & " " & Mid(strCon.Trim.ToUpper, InStr(strCon.Trim.ToUpper, "FROM")) & ";" & vbCrLf
+            Dim fromPos As Integer = Regex.Match(strCon.Trim, "\bFROM\b", RegexOptions.IgnoreCase).Index
+            sSQL = strCon.Trim.Substring(0, fromPos) & " INTO " & TAB_ENC.Trim & " " & strCon.Trim.Substring(fromPos) & ";" & vbCrLf
 
             dt.Clear()
             Try
@@ -996,7 +1005,7 @@ Namespace eBook
             dt.Clear()
             dataadapter.Fill(dt)
 
-            sSQL = "UPDATE " & TAB_ENC.Trim & " SET CVE_BLOQ = " & CVE_BLOQ & ", NUM_DOC = CVE_ENC, FHA_ALTA = '" & Now.ToShortDateString & "', USUARIO = '" & gUsuario.Iniciales & "', NUMDOCPADRE = 0, BLQPADRE = 0, CONT_ENC = 1"
+            sSQL = "UPDATE " & TAB_ENC.Trim & " SET CVE_BLOQ = " & CVE_BLOQ & ", NUM_DOC = CVE_ENC, FHA_ALTA = '" & Now.ToString("yyyyMMdd", CultureInfo.InvariantCulture) & "', USUARIO = '" & gUsuario.Iniciales & "', NUMDOCPADRE = 0, BLQPADRE = 0, CONT_ENC = 1"
             isOK = SqlHelper.ExecuteNonQuery(sSQL, CONFIG.CONN_STRING_BOOK)
 
             Application.DoEvents()
@@ -1004,6 +1013,7 @@ Namespace eBook
         Catch ex As Exception
             MessageBox.Show("Error en la función refreshWorkSpace(" & ex.TargetSite.Name & "): " & ex.Message & vbCrLf & ex.StackTrace, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            If conn IsNot Nothing Then conn.Close()
             Application.DoEvents()
         End Try
 
@@ -1140,7 +1150,7 @@ Namespace eBook
                                     If GetType(String).Equals(dtTabla.Columns(objTabla.CAMPO1).DataType) OrElse GetType(Date).Equals(dtTabla.Columns(objTabla.CAMPO1).DataType) Then
                                         strWhere = " where [" & objTabla.CAMPO1 & "] = '" & Replace(VAlHelper, "'", "''") & "' and num_doc > 0"
                                     Else
-                                        strWhere = " where [" & objTabla.CAMPO1 & "] = " & VAlHelper & " and num_doc > 0"
+                                        strWhere = " where [" & objTabla.CAMPO1 & "] = '" & Replace(VAlHelper, "'", "''") & "' and num_doc > 0"
 
                                     End If
                                 End If
@@ -1202,6 +1212,7 @@ Namespace eBook
 
             dataadapter = New SqlDataAdapter(cmd)
             dataadapter.Fill(dtResult)
+            conn.Close()
             GetAllDescBloques = dtResult
 
         Catch ex As Exception
@@ -1230,6 +1241,7 @@ Namespace eBook
 
             dataadapter = New SqlDataAdapter(cmd)
             dataadapter.Fill(dt)
+            conn.Close()
             If dt.Rows.Count > 0 Then
                 Dim dr As DataRow = dt.Rows(0)
                 Return dr.Item("CVE_BLOQ")
@@ -1258,6 +1270,7 @@ Namespace eBook
 
             dataadapter = New SqlDataAdapter(cmd)
             dataadapter.Fill(dt)
+            conn.Close()
             If dt.Rows.Count > 0 Then
                 Dim dr As DataRow = dt.Rows(0)
                 Return dr.Item("ID_DOC")
@@ -1288,6 +1301,7 @@ Namespace eBook
 
             dataadapter = New SqlDataAdapter(cmd)
             dataadapter.Fill(dt)
+            conn.Close()
             getBooksInfo_from_CveDoc = dt
         Catch ex As Exception
             MessageBox.Show("Error en la función GetTemplateFromBook(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -1315,6 +1329,7 @@ Namespace eBook
 
             dataadapter = New SqlDataAdapter(cmd)
             dataadapter.Fill(dtResult)
+            conn.Close()
             If dtResult.Rows.Count > 0 Then
                 tmpRow = dtResult.Rows(0)
                 If Not IsDBNull(tmpRow.Item("CVE_BLOQ")) Then
