@@ -18,13 +18,13 @@ Namespace eBook
             Try
                 ' With AndAlso, the connection string is read only when CONFIG exists.
                 If Not LORVAVEX.EVRERA.GLOBAL.CONFIG Is Nothing AndAlso LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK <> String.Empty Then
-                    ' A result of 0 or below leads to creating a new book. getInternalBookId also
-                    ' returns 0 after an error.
+                    ' A result of 0 leads to creating a new book. getInternalBookId returns -1
+                    ' after an error, and then nothing is created.
                     Dim currBookId As Integer = getInternalBookId(bookName)
 
                     If (currBookId > 0) Then
                         oInternalBookStruct.chkTableStruct(bookName)
-                    Else
+                    ElseIf currBookId = 0 Then
                         oInternalBookStruct.createInternalBook(bookName)
                     End If
                 Else
@@ -225,7 +225,7 @@ Namespace eBook
                                     .Longitud = 20
                                 ElseIf bookname.Trim().ToUpper() = "TemplateFilters_Sist".Trim().ToUpper() AndAlso (dr("CAMPO").ToString().Trim().ToUpper() = "SEC_TYPE") Then
                                     .TipoCampo = TipoCampo.texto
-                                    .Longitud = 10
+                                    .Longitud = 8
                                 ElseIf bookname.Trim().ToUpper() = "TemplateFilters_Sist".Trim().ToUpper() AndAlso (dr("CAMPO").ToString().Trim().ToUpper() = "OPERATOR") Then
                                     .TipoCampo = TipoCampo.texto
                                     .Longitud = 30
@@ -514,14 +514,15 @@ Namespace eBook
                     varSQL = "select cve_bloq from dbconf_bloq where des_bloq = '" & Replace(bookName, "'", "''") & "' and interno = 1 and estatus = 'A';"
                     currBookId = CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(varSQL, LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK))
 
-                    ' When CONFIG is missing or an error occurs, the function falls through and
-                    ' returns 0.
+                    ' When CONFIG is missing, the function falls through and returns 0. After an
+                    ' error it returns -1.
                     Return currBookId
                 Else
                     MessageBox.Show("No recibí el objeto que contiene los parámetros de conexión (LORVAVEX.PROCNASA.CONFIG)", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             Catch ex As Exception
                 MessageBox.Show("Error en la función CLS_INTERNALBOOKSTRUCT.getInternalBookId(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return -1
             End Try
         End Function
 
