@@ -180,7 +180,7 @@ Public Class CLS_PLANTILLA
             End If
 
             'En este momento guardamos los datos de las páginas
-            If identity >= 0 Then
+            If identity > 0 Then
                 ' This reads the field rather than the property, so pages that were never loaded
                 ' or assigned are not fetched here and are left as stored.
                 If _arrPages IsNot Nothing Then
@@ -290,7 +290,7 @@ Public Class CLS_PLANTILLA
         Dim dtplantillas As DataTable = Nothing
         Try
             Dim query As String = "SELECT * FROM dbCONF_DOC WHERE ESTATUS<>'D' AND CVE_DOC = " & CVE_DOC
-            Dim conn As New SqlConnection([GLOBAL].CONFIG.CONN_STRING_BOOK)
+            Using conn As New SqlConnection([GLOBAL].CONFIG.CONN_STRING_BOOK)
             conn.Open()
             Dim cmd As New SqlCommand()
             cmd.Connection = conn
@@ -299,6 +299,7 @@ Public Class CLS_PLANTILLA
             Dim adapter As New SqlDataAdapter(cmd)
             adapter.Fill(dttemplate)
             dtplantillas = dttemplate
+            End Using
         Catch ex As Exception
             MessageBox.Show("Error en la función getTemplateConf(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -313,7 +314,7 @@ Public Class CLS_PLANTILLA
         Dim dsinfo As New DataSet
         Dim dsplantillas As DataSet = Nothing
         Try
-            Dim conn As New SqlConnection([GLOBAL].CONFIG.CONN_STRING_BOOK)
+            Using conn As New SqlConnection([GLOBAL].CONFIG.CONN_STRING_BOOK)
             Dim cmdinfo As New SqlCommand()
             conn.Open()
             cmdinfo.Connection = conn
@@ -341,6 +342,7 @@ Public Class CLS_PLANTILLA
             adapterinfo.Fill(dsinfo, "NUMERO")
 
             dsplantillas = dsinfo
+            End Using
 
         Catch ex As Exception
             MessageBox.Show("Error en la función GetAllPlantillas(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -355,7 +357,7 @@ Public Class CLS_PLANTILLA
         Dim dsinfo As New DataSet
         Dim dsplantillas As DataSet = Nothing
         Try
-            Dim conn As New SqlConnection([GLOBAL].CONFIG.CONN_STRING_BOOK)
+            Using conn As New SqlConnection([GLOBAL].CONFIG.CONN_STRING_BOOK)
             Dim cmdinfo As New SqlCommand()
             conn.Open()
             cmdinfo.Connection = conn
@@ -386,6 +388,7 @@ Public Class CLS_PLANTILLA
             adapterinfo.Fill(dsinfo, "NUMERO")
 
             dsplantillas = dsinfo
+            End Using
 
         Catch ex As Exception
             MessageBox.Show("Error en la función getEncTemplateFieldsInfo(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -399,7 +402,7 @@ Public Class CLS_PLANTILLA
             ' Only top-level templates are listed. Views are rows whose PLANTILLAPADRE holds the
             ' key of their parent.
             Dim query As String = "SELECT CVE_DOC, DESC_DOC FROM dbCONF_DOC WHERE PLANTILLAPADRE = 0 AND ESTATUS <> 'D'"
-            Dim conn As New SqlConnection([GLOBAL].CONFIG.CONN_STRING_BOOK)
+            Using conn As New SqlConnection([GLOBAL].CONFIG.CONN_STRING_BOOK)
             conn.Open()
             Dim cmd As New SqlCommand()
             cmd.Connection = conn
@@ -408,6 +411,7 @@ Public Class CLS_PLANTILLA
             Dim adapter As New SqlDataAdapter(cmd)
             adapter.Fill(dttemplate)
             dtplantillas = dttemplate
+            End Using
         Catch ex As Exception
             MessageBox.Show("Error en la función GetAllPlantillas(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -421,7 +425,7 @@ Public Class CLS_PLANTILLA
         Dim dtplantillas As DataTable = Nothing
         Try
             Dim query As String = "SELECT DESC_DOC, CVE_DOC FROM dbCONF_DOC WHERE PLANTILLAPADRE = 0 AND ESTATUS <> 'D' ORDER BY DESC_DOC"
-            Dim conn As New SqlConnection([GLOBAL].CONFIG.CONN_STRING_BOOK)
+            Using conn As New SqlConnection([GLOBAL].CONFIG.CONN_STRING_BOOK)
             conn.Open()
             Dim cmd As New SqlCommand()
             cmd.Connection = conn
@@ -430,6 +434,7 @@ Public Class CLS_PLANTILLA
             Dim adapter As New SqlDataAdapter(cmd)
             adapter.Fill(dttemplate)
             dtplantillas = dttemplate
+            End Using
         Catch ex As Exception
             MessageBox.Show("Error en la función GetAllDescPlantillas(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -447,7 +452,7 @@ Public Class CLS_PLANTILLA
         Dim dt As New DataTable
         Try
             tabId = 0
-            Dim conn As New SqlConnection([GLOBAL].CONFIG.CONN_STRING_BOOK)
+            Using conn As New SqlConnection([GLOBAL].CONFIG.CONN_STRING_BOOK)
             conn.Open()
             Dim cmd As New SqlCommand()
             cmd.Connection = conn
@@ -463,6 +468,7 @@ Public Class CLS_PLANTILLA
             Else
                 Return ""
             End If
+            End Using
 
         Catch ex As Exception
             MessageBox.Show("Error en la función GetHelpConf(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -478,7 +484,7 @@ Public Class CLS_PLANTILLA
         Dim query As String = "update dbDOC_CVE02 set c_clave=" & tabId & " where cve_doc=" & templateCode & " and clave=@clave;"
         Dim dt As New DataTable
         Try
-            Dim conn As New SqlConnection([GLOBAL].CONFIG.CONN_STRING_BOOK)
+            Using conn As New SqlConnection([GLOBAL].CONFIG.CONN_STRING_BOOK)
             conn.Open()
             Dim cmd As New SqlCommand()
             cmd.Connection = conn
@@ -489,6 +495,7 @@ Public Class CLS_PLANTILLA
             ' Fill runs the UPDATE, and the table stays empty.
             adapter.Fill(dt)
             Return True
+            End Using
         Catch ex As Exception
             MessageBox.Show("Error en la función SaveHelpConf(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
@@ -505,7 +512,7 @@ Public Class CLS_PLANTILLA
         Dim dtTab As New DataTable
         Try
 
-            Dim conn As New SqlConnection([GLOBAL].CONFIG.CONN_STRING_BOOK)
+            Using conn As New SqlConnection([GLOBAL].CONFIG.CONN_STRING_BOOK)
             conn.Open()
             Dim cmd As New SqlCommand()
             cmd.Connection = conn
@@ -536,6 +543,7 @@ Public Class CLS_PLANTILLA
                     Return False
                 End If
             End If
+            End Using
         Catch ex As Exception
             MessageBox.Show("Error en la función isInHelpTable(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
@@ -548,7 +556,7 @@ Public Class CLS_PLANTILLA
     Public Shared Function getAllVistasfromTemplate(TemplateID As Integer) As DataTable
         Dim dtVistas As New DataTable
         Dim dtPlantillas As DataTable = Nothing
-        Dim conn As SqlConnection
+        Dim conn As SqlConnection = Nothing
         Dim cmd As SqlCommand
         Dim adapter As SqlDataAdapter
         Dim query As String = ""
@@ -565,6 +573,8 @@ Public Class CLS_PLANTILLA
             dtPlantillas = dtVistas
         Catch ex As Exception
             MessageBox.Show("Error en la función CLS_PLANTILLA.getAllVistasfromTemplate(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
         Return dtPlantillas
     End Function
