@@ -214,7 +214,7 @@ Public Class CLS_Reportes
                 sLine3 = Mid(sentenciasql_, 8001, 4000)
 
 
-                Dim strSql As String = "UPDATE dbCONF_REPORTES SET CADENA = '" & sqlEscape(cadena1) & "', CADENA2 = '" & sqlEscape(cadena2) & "', CADENA3 = '" & sqlEscape(cadena3) & "', SENTENCIASQL = '" & sqlEscape(sLine1) & "', SENTENCIASQL2 = '" & sqlEscape(sLine2) & "', SENTENCIASQL3 = '" & sqlEscape(sLine3) & "' WHERE ID = " & CStr(id_) & " ; " & vbNewLine &
+                Dim strSql As String = "UPDATE dbCONF_REPORTES SET NOMBRE = '" & sqlEscape(nombre_) & "', CADENA = '" & sqlEscape(cadena1) & "', CADENA2 = '" & sqlEscape(cadena2) & "', CADENA3 = '" & sqlEscape(cadena3) & "', SENTENCIASQL = '" & sqlEscape(sLine1) & "', SENTENCIASQL2 = '" & sqlEscape(sLine2) & "', SENTENCIASQL3 = '" & sqlEscape(sLine3) & "', BASICO = " & IIf(basico_, 1, 0) & ", TABLERO = " & tablero_ & ", COMMON_TEMPLATE = " & IIf(m_commontemplate, 1, 0) & " WHERE ID = " & CStr(id_) & " ; " & vbNewLine &
                                        "select @@rowcount as actualizado; " + vbNewLine
 
                 actualizado = CInt(DataAccess.SqlHelper.ExecuteScalar(strSql, [GLOBAL].CONFIG.CONN_STRING_BOOK))
@@ -231,7 +231,7 @@ Public Class CLS_Reportes
     Public Function deletelog() As Integer
         Try
             If id_ > 0 Then
-                CLS_Reportes.deletelog(id_)
+                Return CLS_Reportes.deletelog(id_)
             Else
                 System.Windows.Forms.MessageBox.Show("Debe indicar el id del reporte a eliminar", "Importante", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
             End If
@@ -258,7 +258,7 @@ Public Class CLS_Reportes
 
     Public Shared Function getReportConf(IdReporte As Integer) As DataTable
         Dim strSql As String
-        Dim sqlConn As SqlConnection
+        Dim sqlConn As SqlConnection = Nothing
         Dim sqlCmd As SqlCommand
         Dim sqlDa As SqlDataAdapter
         Dim dtx As DataTable = New DataTable
@@ -283,13 +283,15 @@ Public Class CLS_Reportes
 
         Catch ex As Exception
             System.Windows.Forms.MessageBox.Show("Error en la función getReportConf(" + ex.TargetSite.Name + "): " + ex.Message, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+        Finally
+            If sqlConn IsNot Nothing Then sqlConn.Dispose()
         End Try
     End Function
 
 
     Public Shared Function getAllReports() As DataTable
         Dim strSql As String
-        Dim sqlConn As SqlConnection
+        Dim sqlConn As SqlConnection = Nothing
         Dim sqlCmd As SqlCommand
         Dim sqlDa As SqlDataAdapter
         Dim dtx As DataTable = New DataTable
@@ -314,6 +316,8 @@ Public Class CLS_Reportes
 
         Catch ex As Exception
             System.Windows.Forms.MessageBox.Show("Error en la función CLS_Reportes.GetAllReports(" + ex.TargetSite.Name + "): " + ex.Message, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+        Finally
+            If sqlConn IsNot Nothing Then sqlConn.Dispose()
         End Try
     End Function
 
