@@ -7,6 +7,7 @@ Namespace eBook
 Public Class CLS_SESS_VARS
     Private m_sessionId As String
     Private m_ConnectionString As String
+    Private m_readFailed As Boolean
 
     Public Property ConnectionString() As String
         Get
@@ -79,6 +80,7 @@ Public Class CLS_SESS_VARS
 
     Public Function getVar(varName As String, ByRef found As Boolean) As String
         found = False
+        m_readFailed = False
 
         Dim strsql As String = "select * from dbSessVars_DET where session_id=" & m_sessionId & _
                                " and var_name='" & Replace(varName.Trim.ToUpper, "'", "''") & "';"
@@ -94,6 +96,8 @@ Public Class CLS_SESS_VARS
                 getVar = ""
             End If
         Catch ex As Exception
+            m_readFailed = True
+            System.Windows.Forms.MessageBox.Show("Error en funcion getVar: " + ex.Message)
             getVar = ""
         End Try
 
@@ -102,6 +106,7 @@ Public Class CLS_SESS_VARS
     Public Function putVar(varName As String, varValue As String) As Boolean
         Dim found As Boolean
         Dim oldVar As String = getVar(varName, found)
+        If m_readFailed Then Return False
         Dim strSql As String
 
         If found Then
@@ -118,6 +123,7 @@ Public Class CLS_SESS_VARS
             Dim rsp As Integer
 
             rsp = DataAccess.SqlHelper.ExecuteNonQuery(strSql, ConnectionString)
+            putVar = True
         Catch ex As Exception
             System.Windows.Forms.MessageBox.Show("Error en funcion putVar: " + ex.Message)
         End Try
