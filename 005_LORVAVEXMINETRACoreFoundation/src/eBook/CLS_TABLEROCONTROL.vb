@@ -1149,7 +1149,7 @@ Public Class CLS_TABLEROCONTROL
                     _dsVariables.Tables.Add(dtSaldo)
                 Else
                     _dsVariables.Tables(Variable).Rows.Clear()
-                    For Each drSaldo As DataRow In _dsAcum.Tables(0).Rows
+                    For Each drSaldo As DataRow In Saldo.Rows
                         _dsVariables.Tables(Variable).ImportRow(drSaldo)
                     Next
                 End If
@@ -1345,7 +1345,7 @@ Public Class CLS_TABLEROCONTROL
                         'es o no diferente de Nulo (en lugar de Double.NaN) y si lo es, entonces pongo un 0
                         nRow(dtCol.ColumnName.Trim) = IIf(Not IsDBNull(Saldo.Rows(0).Item(dtCol.ColumnName.Trim)) AndAlso Not Double.IsNaN(CDbl(Saldo.Rows(0).Item(dtCol.ColumnName.Trim))), Saldo.Rows(0).Item(dtCol.ColumnName.Trim), 0)
                         'Verifiquemos que tengamos algo en porcentaje
-                        If Not IsDBNull(Saldo.Rows(0).Item(dtCol.ColumnName.Trim)) AndAlso IsNumeric(Saldo.Rows(0).Item(dtCol.ColumnName.Trim)) AndAlso Porcentaje IsNot Nothing AndAlso Porcentaje.Rows.Count > 0 AndAlso Not IsDBNull(Porcentaje.Rows(0).Item(dtCol.ColumnName.Trim)) AndAlso IsNumeric(Porcentaje.Rows(0).Item(dtCol.ColumnName.Trim)) AndAlso CInt(Porcentaje.Rows(0).Item(dtCol.ColumnName.Trim)) <> 0 Then
+                        If Not IsDBNull(Saldo.Rows(0).Item(dtCol.ColumnName.Trim)) AndAlso IsNumeric(Saldo.Rows(0).Item(dtCol.ColumnName.Trim)) AndAlso Porcentaje IsNot Nothing AndAlso Porcentaje.Rows.Count > 0 AndAlso Not IsDBNull(Porcentaje.Rows(0).Item(dtCol.ColumnName.Trim)) AndAlso IsNumeric(Porcentaje.Rows(0).Item(dtCol.ColumnName.Trim)) AndAlso CDbl(Porcentaje.Rows(0).Item(dtCol.ColumnName.Trim)) <> 0 Then
                             ' The percentage is stored as a fraction, not multiplied by 100. A
                             ' balance of 250 over a base of 1000 writes 0.25 into the "<column> %"
                             ' column.
@@ -1413,6 +1413,7 @@ Public Class CLS_TABLEROCONTROL
                             drNew("DEPTOMEMBER") = Department
                             EscribeSaldoenRenglon(drNew, dtSaldo, dtPorcentaje)
                             _dtTablero.Rows.Add(drNew)
+                            SumaalAcumulador(1, dtSaldo)
                             Exit Sub
                         Else
                             If _dsSaldosCalculados.Tables(Account & "|" & Department) IsNot Nothing AndAlso _dsSaldosCalculados.Tables(Account & "|" & Department).Rows.Count > 0 Then
@@ -1424,6 +1425,7 @@ Public Class CLS_TABLEROCONTROL
                                 drNew("DEPTOMEMBER") = Department
                                 EscribeSaldoenRenglon(drNew, dtSaldo, dtPorcentaje)
                                 _dtTablero.Rows.Add(drNew)
+                                SumaalAcumulador(1, dtSaldo)
 
                                 Exit Sub
                             End If
@@ -1677,9 +1679,9 @@ Public Class CLS_TABLEROCONTROL
                     Next
                 End If
 
-                ' The file name is cut to 19 characters and the dashboard name to 49 before being
+                ' A new file name is cut to 19 characters and the dashboard name to 49 before being
                 ' shown. The user may still edit both in the dialog.
-                .txtArchivoConfiguracion.Text = IIf(Not UsaNombreExistente, (ModFunciones.sqlEscape(Mid("dbEFC" & _cveAreaTrabajo & ArchivoConfRandom, 1, 19))), ModFunciones.sqlEscape(Mid(_ArchivoConfiguracion, 1, 19)))
+                .txtArchivoConfiguracion.Text = IIf(Not UsaNombreExistente, (ModFunciones.sqlEscape(Mid("dbEFC" & _cveAreaTrabajo & ArchivoConfRandom, 1, 19))), ModFunciones.sqlEscape(_ArchivoConfiguracion))
                 .txtArchivoConfiguracion.ReadOnly = UsaNombreExistente
                 .txtNombreTablero.Text = ModFunciones.sqlEscape(Mid(_nombre & "_" & ArchivoConfRandom, 1, 49))
                 .ShowDialog()
@@ -2160,6 +2162,7 @@ Public Class CLS_TABLEROCONTROL
         Catch ex As Exception
             MessageBox.Show("Error en la función GeneraStoredProcedure(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+        Return -1
 
     End Function
 
