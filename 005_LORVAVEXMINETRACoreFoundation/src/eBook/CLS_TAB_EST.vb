@@ -216,7 +216,7 @@ Public Class CLS_TAB_EST
       ' An id of 0 or less runs no query, and the function returns False.
       If _tab_id > 0 Then
         Dim strSQL As String = "SELECT * FROM dbTAB_EST WHERE TAB_ID = " & _tab_id
-        Dim conexion As New SqlConnection(LORVAVEX.EVRERA.[GLOBAL].CONFIG.CONN_STRING_BOOK)
+        Using conexion As New SqlConnection(LORVAVEX.EVRERA.[GLOBAL].CONFIG.CONN_STRING_BOOK)
         conexion.Open()
         Dim comand As New SqlCommand
         comand.Connection = conexion
@@ -224,6 +224,7 @@ Public Class CLS_TAB_EST
         comand.CommandText = strSQL
         Dim adapter As New SqlDataAdapter(comand)
         adapter.Fill(dt)
+        End Using
         If dt.Rows.Count > 0 Then
           Dim dr As DataRow = dt.Rows(0)
           ' CLAVE and STATUS are not read from the row, so they keep their defaults.
@@ -253,6 +254,11 @@ Public Class CLS_TAB_EST
     ' Concatenating with "" turns Nothing into an empty string. Doubling quotes keeps the value
     ' inside a single-quoted SQL literal, e.g. it's becomes it''s.
     Return ("" & valor).Replace("'", "''")
+  End Function
+  '---------------------------------------------------------------------------------------------------------------------
+  Private Shared Function TextoInvariante(ByVal valor As Object) As String
+    If TypeOf valor Is Date Then Return CDate(valor).ToString("yyyy-MM-ddTHH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
+    Return Convert.ToString(valor, System.Globalization.CultureInfo.InvariantCulture)
   End Function
   '---------------------------------------------------------------------------------------------------------------------
   Private Shared Function CitarIdentificador(ByVal nombre As String) As String
@@ -301,9 +307,9 @@ Public Class CLS_TAB_EST
               ' the column's type for the comparison.
               strSql = "SELECT " & columna & " FROM " & tabla & " WHERE " & columna & " = '" & EscaparTexto(Value) & "'"
             ElseIf GetType(Date).Equals(table.Columns(_campo1).DataType) Then
-              strSql = "SELECT " & columna & " FROM " & tabla & " WHERE " & columna & " = '" & EscaparTexto(Value) & "'"
+              strSql = "SELECT " & columna & " FROM " & tabla & " WHERE " & columna & " = '" & EscaparTexto(TextoInvariante(If(IsDate(Value), CDate(Value), Value))) & "'"
             Else
-              strSql = "SELECT " & columna & " FROM " & tabla & " WHERE " & columna & " = '" & EscaparTexto(Value) & "'"
+              strSql = "SELECT " & columna & " FROM " & tabla & " WHERE " & columna & " = '" & EscaparTexto(TextoInvariante(If(IsNumeric(Value), CDec(Value), Value))) & "'"
             End If
             command.CommandText = strSql
             adapter = New SqlDataAdapter(command)
@@ -324,6 +330,8 @@ Public Class CLS_TAB_EST
       End If
     Catch ex As Exception
       MessageBox.Show("Error en la función ExisteenAyuda(" + ex.TargetSite.Name + "): " + ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+    Finally
+      If cnn IsNot Nothing Then cnn.Dispose()
     End Try
   End Function
   '-----------------------------------------------------------------------------------------------------------------------
@@ -387,7 +395,7 @@ Public Class CLS_TAB_EST
     Try
       ' Lists only active entries whose description starts with AYUDA-.
       Dim strSQL As String = "SELECT * FROM dbTAB_EST WHERE DESCRIP LIKE 'AYUDA-%' AND ESTATUS = 'A'"
-      Dim conexion As New SqlConnection(LORVAVEX.EVRERA.[GLOBAL].CONFIG.CONN_STRING_BOOK)
+      Using conexion As New SqlConnection(LORVAVEX.EVRERA.[GLOBAL].CONFIG.CONN_STRING_BOOK)
       conexion.Open()
       Dim comand As New SqlCommand
       comand.Connection = conexion
@@ -395,6 +403,7 @@ Public Class CLS_TAB_EST
       comand.CommandText = strSQL
       Dim adapter As New SqlDataAdapter(comand)
       adapter.Fill(dt)
+      End Using
       Return dt
     Catch ex As Exception
       MessageBox.Show("Error en la función GetAyudasTab_Est(" + ex.TargetSite.Name + "): " + ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -411,7 +420,7 @@ Public Class CLS_TAB_EST
     isHelpUsed = Nothing
     Try
       If idAyuda > 0 Then
-        Dim conexion As New SqlConnection(LORVAVEX.EVRERA.[GLOBAL].CONFIG.CONN_STRING_BOOK)
+        Using conexion As New SqlConnection(LORVAVEX.EVRERA.[GLOBAL].CONFIG.CONN_STRING_BOOK)
         conexion.Open()
         Dim comand As New SqlCommand
         comand.Connection = conexion
@@ -426,6 +435,7 @@ Public Class CLS_TAB_EST
         comand.CommandText = strSQL
         adapter = New SqlDataAdapter(comand)
         adapter.Fill(dt)
+        End Using
         Return dt
       End If
     Catch ex As Exception
