@@ -182,7 +182,7 @@ Namespace eBook
                                 sSQL = "declare @num_doc numeric(18,0) ;" & vbNewLine &
                                         "declare @cve_enc numeric(18,0) ;" & vbNewLine &
                                         "declare @cve_bloq numeric(18,0) ;" & vbNewLine &
-                                        "select @cve_bloq = cve_bloq, @num_doc = fol_act from dbconf_bloq where des_bloq = '" & bookName_ & "' and estatus = 'A' and interno = 1; " & vbNewLine
+                                        "select @cve_bloq = cve_bloq, @num_doc = fol_act from dbconf_bloq with (updlock, holdlock) where des_bloq = '" & bookName_ & "' and estatus = 'A' and interno = 1; " & vbNewLine
                                 ' The new page's document number is the block counter fol_act as
                                 ' read before the increment below. If fol_act is 41, the page is
                                 ' stored with num_doc 41, the counter becomes 42 and 41 is
