@@ -234,6 +234,8 @@ Namespace eBook
 
                                 strSql &= "update " & tabEnc & " set fha_cambio = getdate(), ultimousr = '" & LORVAVEX.EVRERA.Funciones.sqlEscape(usr) & "', " & _
                                           " filterstring = " & "'" & LORVAVEX.EVRERA.Funciones.sqlEscape(Mid(_filterSelection, 1, 4000)) & "', " & _
+                                          " filterdescrip = " & "'" & LORVAVEX.EVRERA.Funciones.sqlEscape(Mid(_filterDescription, 1, 1000)) & "', " & _
+                                          " templateid = " & CStr(_templateId) & ", " & _
                                           " modifiedquery = " & IIf(m_modifiedQuery = True, "1", "0") & _
                                           " where num_doc = " & _filterId & "; " & vbCrLf & _
                                           " select @actualizado = @@rowcount ;" & vbCrLf
@@ -307,6 +309,7 @@ Namespace eBook
 
                     _filterSelection = dt.Rows(0).Item("filterstring").ToString().Trim()
                     _filterDescription = dt.Rows(0).Item("filterdescrip").ToString().Trim()
+                    If IsDBNull(dt.Rows(0).Item("modifiedquery")) = False Then m_modifiedQuery = CBool(dt.Rows(0).Item("modifiedquery"))
 
                     ' Obtenemos la colección de filtros.
 
@@ -708,9 +711,9 @@ Namespace eBook
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Shared Function getTemplateFilterString(ByVal filter_Id As Integer) As String
+            Dim frmIFT As frmInputTemplateFilters = Nothing
             Try
 
-                Dim frmIFT As frmInputTemplateFilters
                 Dim ctrlFilter As CTRL_SELFILTRO
                 Dim dt As DataTable
                 Dim dtenc As DataTable
@@ -876,6 +879,8 @@ Namespace eBook
 
             Catch ex As Exception
                 MessageBox.Show("Error en la función CLS_TEMPLATEFILTERS.getTemplateFilterString(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Finally
+                If frmIFT IsNot Nothing Then frmIFT.Dispose()
             End Try
         End Function
         ''' <summary>
@@ -887,9 +892,9 @@ Namespace eBook
         ''' <remarks></remarks>
         Public Shared Function getTemplateFilterString(ByVal filter_Id As Integer, ByVal arrParams As ArrayList) As String
             getTemplateFilterString = ""
+            Dim frmIFT As frmInputTemplateFilters = Nothing
             Try
 
-                Dim frmIFT As frmInputTemplateFilters
                 Dim ctrlFilter As CTRL_SELFILTRO
                 Dim dt As DataTable
                 Dim dtenc As DataTable
@@ -924,6 +929,7 @@ Namespace eBook
                                     ' Asignamos el valor en el array de parametros.
                                     arrFilter(intIndex).Item("defvalue") = arrParams.Item(intIndex).ToString().Trim()
                                     arrFilter(intIndex).Item("ask") = 0
+                                    dtenc.Rows(0).Item("filterstring") = Replace(dtenc.Rows(0).Item("filterstring").ToString(), arrFilter(intIndex).Item("variablename").ToString().Trim(), variableLiteral(arrFilter(intIndex), arrFilter(intIndex).Item("defvalue").ToString()), 1, -1)
                                 End If
 
                             Next
@@ -1076,6 +1082,8 @@ Namespace eBook
 
             Catch ex As Exception
                 MessageBox.Show("Error en la función CLS_TEMPLATEFILTERS.getTemplateFilterString(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Finally
+                If frmIFT IsNot Nothing Then frmIFT.Dispose()
             End Try
         End Function
         ''' <summary>
@@ -1108,7 +1116,7 @@ Namespace eBook
                             ' Probamos que sea convertible a fecha.
                             If IsDate(defvalue.Trim()) Then
                                 filterSring &= dbFieldName.ToString().Trim() & " " & _
-                                                [operator].ToString().Trim() & " '" & defvalue.ToString().Trim() & "'"
+                                                [operator].ToString().Trim() & " '" & CDate(defvalue.Trim()).ToString("yyyyMMdd", CultureInfo.InvariantCulture) & "'"
                             End If
 
                         Case Else
@@ -1136,6 +1144,19 @@ Namespace eBook
                 Return value
             End If
             Return "'" & value.Replace("'", "''") & "'"
+        End Function
+        ''' <summary>
+        ''' Devuelve el valor del parámetro con el formato que usa la consulta prefijada.
+        ''' </summary>
+        Private Shared Function variableLiteral(ByVal dr As DataRow, ByVal value As String) As String
+            Select Case dr.Item("fieldbooktype").ToString().Trim().ToUpper()
+                Case "TEXTO", "CLAVE"
+                    Return IIf(dr.Item("operator").ToString().Trim() = "=", "'%" & value.Trim().Replace("'", "''") & "%'", "'" & value.Trim().Replace("'", "''") & "'")
+                Case "FECHA"
+                    Return "'" & If(IsDate(value.Trim()), CDate(value.Trim()).ToString("yyyyMMdd", CultureInfo.InvariantCulture), value.Trim().Replace("'", "''")) & "'"
+                Case Else
+                    Return sqlLiteral(value.Trim())
+            End Select
         End Function
     End Class
 End Namespace
