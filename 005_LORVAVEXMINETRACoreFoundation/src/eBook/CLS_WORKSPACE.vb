@@ -89,6 +89,10 @@ Public Class CLS_WORKSPACE
     Public Function refresh() As Boolean
         Dim filters As String = ""
         Try
+            If (m_objReport Is Nothing) Then
+                MessageBox.Show("No tengo la información del query de está área de trabajo.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Return False
+            End If
             Dim sqlstatement As String = m_objReport.SentenciaSql
 
             Dim dtvariables As DataTable = m_objReport.dtVariables()
@@ -106,7 +110,7 @@ Public Class CLS_WORKSPACE
                             sqlstatement = replaceFilterLiteral(sqlstatement, controlFiltro.nomFiltro.Trim.ToUpper, controlFiltro.txtFiltro.Text.Trim)
                             filters &= IIf(filters = "", controlFiltro.txtNomCampo.Text.Trim & " " & controlFiltro.cboCompara.Text.Trim & " " & controlFiltro.txtFiltro.Text.Trim, "|" & controlFiltro.txtNomCampo.Text.Trim & " " & controlFiltro.cboCompara.Text.Trim & " " & controlFiltro.txtFiltro.Text.Trim)
                         Else
-                            sqlstatement = Replace(sqlstatement, controlFiltro.nomFiltro.Trim.ToUpper, controlFiltro.txtFiltro.Text.Trim)
+                            sqlstatement = replaceFilterLiteral(sqlstatement, controlFiltro.nomFiltro.Trim.ToUpper, controlFiltro.txtFiltro.Text.Trim)
                             filters &= IIf(filters = "", controlFiltro.txtNomCampo.Text.Trim & " " & controlFiltro.cboCompara.Text.Trim & " " & controlFiltro.txtFiltro.Text.Trim, "|" & controlFiltro.txtNomCampo.Text.Trim & " " & controlFiltro.cboCompara.Text.Trim & " " & controlFiltro.txtFiltro.Text.Trim)
                         End If
                     Next
@@ -192,7 +196,9 @@ Public Class CLS_WORKSPACE
 
                     Dim reportQuery As String = frm_PromptsYFilters.REPORTQUERY
 
-                    frm_PromptsYFilters.REPORTQUERY = CambiaTablasWS(reportQuery, m_objReport.Cadena, arg1, arg2)
+                    Dim queryWS As String = CambiaTablasWS(reportQuery, m_objReport.Cadena, arg1, arg2)
+                    If queryWS Is Nothing Then Return False
+                    frm_PromptsYFilters.REPORTQUERY = queryWS
 
 
                     If ModFunciones.reconstructEnc(frm_PromptsYFilters.REPORTQUERY, m_objBook.TAB_ENC & "_" & PROCNASA.GLOBAL.gUsuario.Iniciales, m_objBook) Then
@@ -244,14 +250,14 @@ Public Class CLS_WORKSPACE
 
             Try
                 'OBTENER LOS NOMBRES DE LAS TABLAS ORIGINALES
-                LoadReportDataset(REPORTCADENA)
+                If Not LoadReportDataset(REPORTCADENA) Then Return Nothing
 
                 'OBTIENE EL NOMBRE DE LA TABLA REAL PARA ESA EMPRESA Y EJERCICIO
                 Dim tablaReal As String = getBookNamePHR_EF("R", arg1, CInt(arg2))
-                If (Not tablaReal Is Nothing) Then
+                If (Not String.IsNullOrEmpty(tablaReal)) Then
                     id = objBloque.GetBloquebyNombre(tablaReal)
                     objBloque = New CLS_BLOQUE(id)
-                    If objBloque Is Nothing Then
+                    If id <= 0 OrElse objBloque Is Nothing Then
                         MessageBox.Show("Book de Información Real:[" & tablaReal & "]; no existe, favor de verificar.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Return Nothing
                     End If
@@ -266,10 +272,10 @@ Public Class CLS_WORKSPACE
 
                 'OBTIENE EL NOMBRE DE LA TABLA PLAN PARA ESA EMPRESA Y EJERCICIO
                 Dim tablaPlan As String = getBookNamePHR_EF("P", arg1, CInt(arg2))
-                If (Not tablaPlan Is Nothing) Then
+                If (Not String.IsNullOrEmpty(tablaPlan)) Then
                     id = objBloque.GetBloquebyNombre(tablaPlan)
                     objBloque = New CLS_BLOQUE(id)
-                    If objBloque Is Nothing Then
+                    If id <= 0 OrElse objBloque Is Nothing Then
                         MessageBox.Show("Book de Información Plan:[" & tablaPlan & "]; no existe, favor de verificar.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Return Nothing
                     End If
@@ -283,10 +289,10 @@ Public Class CLS_WORKSPACE
 
                 'OBTIENE EL NOMBRE DE LA TABLA HISTÓRICA PARA ESA EMPRESA Y EJERCICIO
                 Dim tablaHist As String = getBookNamePHR_EF("H", arg1, CInt(arg2))
-                If (Not tablaHist Is Nothing) Then
+                If (Not String.IsNullOrEmpty(tablaHist)) Then
                     id = objBloque.GetBloquebyNombre(tablaHist)
                     objBloque = New CLS_BLOQUE(id)
-                    If objBloque Is Nothing Then
+                    If id <= 0 OrElse objBloque Is Nothing Then
                         MessageBox.Show("Book de Información Hist:[" & tablaHist & "]; no existe, favor de verificar.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Return Nothing
                     End If
@@ -300,6 +306,7 @@ Public Class CLS_WORKSPACE
 
             Catch ex As Exception
                 MessageBox.Show("Error en la función CLS_WORKSPACE.CambiaTablasWS(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return Nothing
             End Try
         End If
 
