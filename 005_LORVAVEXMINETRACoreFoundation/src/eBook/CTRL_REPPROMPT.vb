@@ -66,7 +66,7 @@ Public Class CTRL_REPPROMPT
                     ' rows of height 0 add nothing.
                     Me.Location = New Point(0, getNextLocation())
                     If dtBooks_ IsNot Nothing Then
-                        If dtBooks_.Rows.Count > 0 Then
+                        If dtBooks_.Rows.Count > 0 AndAlso Not IsDBNull(Row_("IDBOOK")) Then
                             Dim rwBooks As DataRow() = dtBooks_.Select("CVE_BLOQ = " & Row_("IDBOOK"), "", DataViewRowState.CurrentRows)
                             If rwBooks.Length > 0 Then
                                 lblTable.Text = rwBooks(0)("DES_BLOQ").ToString.Trim
