@@ -120,6 +120,7 @@ Public Class CTRL_SELPROMPT
                         MessageBox.Show("El valor capturado no existe en la ayuda, presione F4 para elegir una de las opciones.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         ' Focus returns to the box, and dependents are not notified for a value
                         ' missing from the list.
+                        e.Cancel = True
                         sender.focus()
                     Else
                         ' The control itself is the sender, so handlers can read PROMPT and idCtrl
@@ -141,7 +142,7 @@ Public Class CTRL_SELPROMPT
         Try
             Dim frm As Form
             frm = Me.FindForm
-            If GetType(eBook.frmInputReportQuestions).Equals(frm.GetType) Then
+            If GetType(eBook.frmInputReportQuestions).Equals(frm.GetType) AndAlso Not objHelp Is Nothing Then
 
                 ' The hint is shown only when hosted in frmInputReportQuestions; Leave clears the
                 ' same panel.
