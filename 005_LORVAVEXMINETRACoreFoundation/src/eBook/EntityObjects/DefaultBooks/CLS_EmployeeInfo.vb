@@ -1,5 +1,6 @@
 Imports LORVAVEX.MINETRA.CoreFoundation.DBFramework.Attributes
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.DataAccessLayer
+Imports System.Globalization
 
 Namespace eBook.EntityObjects.DefaultBooks
     ''' <summary>
@@ -154,10 +155,11 @@ Namespace eBook.EntityObjects.DefaultBooks
 
         Public Property FechaInicioRelLaboral() As Date
             Get
-                Return m_FechaInicioRelLaboral
+                If String.IsNullOrEmpty(m_FechaInicioRelLaboral) Then Return Nothing
+                Return Date.Parse(m_FechaInicioRelLaboral, CultureInfo.InvariantCulture, DateTimeStyles.RoundtripKind)
             End Get
             Set(ByVal Value As Date)
-                m_FechaInicioRelLaboral = Value
+                m_FechaInicioRelLaboral = Value.ToString("o", CultureInfo.InvariantCulture)
             End Set
         End Property
 
