@@ -108,7 +108,7 @@ Public Module ModFunciones
     End Function
     Public Function reconstructEnc(sqlstatement As String, table_name As String, Book As CLS_BLOQUE) As Boolean
         Dim dtAltaBook As New DataTable
-        Dim sqlConn As SqlConnection
+        Dim sqlConn As SqlConnection = Nothing
         Dim sqlCmd As SqlCommand
         Dim sqlAdapter As SqlDataAdapter
         Dim rows As Integer
@@ -120,7 +120,7 @@ Public Module ModFunciones
                      vbCrLf & "drop table " & sqlIdent(table_name)
             rows = SqlHelper.ExecuteNonQuery(sqlText, CONFIG.CONN_STRING_BOOK)
             'Crear la tabla con select into
-            sqlText = Mid(sqlstatement.Trim().ToUpper(), 1, InStr(sqlstatement.Trim().ToUpper(), "FROM") - 1) & " INTO " & sqlIdent(table_name) & " " & Mid(sqlstatement.Trim().ToUpper(), InStr(sqlstatement.Trim().ToUpper(), "FROM")) & ";" & vbCrLf
+            sqlText = Mid(sqlstatement.Trim(), 1, InStr(sqlstatement.Trim().ToUpper(), "FROM") - 1) & " INTO " & sqlIdent(table_name) & " " & Mid(sqlstatement.Trim(), InStr(sqlstatement.Trim().ToUpper(), "FROM")) & ";" & vbCrLf
 
             dtAltaBook.Clear()
             Try
@@ -188,6 +188,8 @@ Public Module ModFunciones
         Catch ex As Exception
             MessageBox.Show("Error en la función ModFunciones.reconstructEnc(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
+        Finally
+            If sqlConn IsNot Nothing Then sqlConn.Dispose()
         End Try
     End Function
 
@@ -222,6 +224,8 @@ Public Module ModFunciones
             Return ""
         Catch ex As Exception
             MessageBox.Show("Error en la función ModFunciones.ModifyQuery(" & ex.TargetSite.Name & "): " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            frm.Dispose()
         End Try
 
     End Function
