@@ -115,9 +115,9 @@ Namespace eBook
                     ' A ListOrder that is not an integer throws here. The handler returns -1, and
                     ' the rows inserted so far remain.
                     configImportExcel.ListOrder = CInt(dt.Rows(i - 1)("ListOrder").ToString.Trim)
-                    ' Each insert shows its own message on failure and returns -1. The loop goes
-                    ' on regardless, so a result of 0 does not mean every row was written.
-                    configImportExcel.insert()
+                    ' Each insert shows its own message on failure and returns -1. The loop stops
+                    ' at the first such failure and the function returns -1.
+                    If configImportExcel.insert() < 0 Then Return -1
                 Next
                 replaceConfigInfo = 0
             Catch ex As Exception
