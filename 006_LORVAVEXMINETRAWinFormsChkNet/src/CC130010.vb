@@ -246,6 +246,9 @@ Public Class CC130010
             If CreateProjectXtraUserControl1.ValidateActualConfiguration() AndAlso CanCreateProject() Then
                 e.ErrorText = ""
                 e.Valid = True
+            Else
+                e.ErrorText = "La configuración actual del proyecto no es válida."
+                e.Valid = False
             End If
         Catch ex As Exception
             e.ErrorText = ex.Message
