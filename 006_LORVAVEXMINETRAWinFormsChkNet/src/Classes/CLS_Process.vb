@@ -322,7 +322,7 @@ Namespace Classes
         Public Sub AddMessageToStep(ByVal paso As StepType, ByVal ErrorMessage As String)
             ProcessTable.Rows(paso - 1).BeginEdit()
             ' ErrorMessage is added after the current text with one space between them.
-            ProcessTable.Rows(paso - 1)("Mensaje") = String.Format("{0} {1}", ProcessTable.Rows.Find(paso)("Mensaje").ToString, ErrorMessage)
+            ProcessTable.Rows(paso - 1)("Mensaje") = String.Format("{0} {1}", ProcessTable.Rows(paso - 1)("Mensaje").ToString, ErrorMessage)
             ProcessTable.Rows(paso - 1).EndEdit()
         End Sub
 
