@@ -52,9 +52,8 @@ Namespace Classes
             Try
                 Dim Objeto As Object = Nothing
 
-                ' Resolved against the current working directory, which need not be the startup
-                ' folder.
-                Dim Filexml = Path.Combine(Environment.CurrentDirectory, filename)
+                ' Resolved against the startup folder, whatever the current working directory is.
+                Dim Filexml = Path.Combine(Application.StartupPath, filename)
 
                 If IO.File.Exists(Filexml) Then
                     Using sr As New StreamReader(Filexml)
@@ -86,7 +85,7 @@ Namespace Classes
                         x.Serialize(sr, Satelite)
                         Dim xml As String = System.Text.Encoding.UTF8.GetString(ms.ToArray)
 
-                        Dim Filexml = Path.Combine(Environment.CurrentDirectory, filename)
+                        Dim Filexml = Path.Combine(Application.StartupPath, filename)
 
                         ' The file is overwritten only after serialization has finished in memory,
                         ' so a failing serialize leaves it untouched.
@@ -112,7 +111,7 @@ Namespace Classes
                 End If
 
                 Dim dInfo = New DirectoryInfo(Application.StartupPath)
-                Dim Files = dInfo.GetFiles
+                Dim Files = dInfo.GetFiles("*.dll")
 
                 Dim FileVersion As String = "1.0.0.0"
                 Dim PathWinForms = $"{Application.StartupPath}\eBook.exe"
