@@ -259,8 +259,10 @@ Namespace Classes
                     Dim bytes() As Byte = Convert.FromBase64String(ImageBase64)
                     Dim ms As New System.IO.MemoryStream(bytes, 0, bytes.Length)
                     Using ms
-                        Dim returnImage As Image = Image.FromStream(ms, True)
-                        Return returnImage
+                        Using sourceImage As Image = Image.FromStream(ms, True)
+                            Dim returnImage As Image = New Bitmap(sourceImage)
+                            Return returnImage
+                        End Using
                     End Using
                 End If
             Catch vException As Exception
@@ -467,12 +469,12 @@ Namespace Classes
                 ' GetVersionInfo throws when eBOOK.exe is missing. The catch then returns False,
                 ' and nothing is deleted.
                 Dim versionMinetra = FileVersionInfo.GetVersionInfo(MinetraHistorial).FileVersion
-                Dim productoMinetra = GetURLBySatelliteVersion("Minetra", versionMinetra)
+                Dim productoMinetra = GetInstalacionFromService("Minetra", versionMinetra)
                 Dim ArchivosMinetraOldVersion = If(productoMinetra IsNot Nothing AndAlso productoMinetra.Archivos IsNot Nothing AndAlso productoMinetra.Archivos.Count > 0, productoMinetra.Archivos, Nothing)
 
                 Dim ArchivosNewVersion As ProductsService.CLS_ArchivoInfo() = Nothing
                 If Not String.IsNullOrWhiteSpace(newVersion) Then
-                    Dim productoNewVersion = GetURLBySatelliteVersion(programCode, newVersion)
+                    Dim productoNewVersion = GetInstalacionFromService(programCode, newVersion)
                     ArchivosNewVersion = If(productoNewVersion IsNot Nothing AndAlso productoNewVersion.Archivos IsNot Nothing AndAlso productoNewVersion.Archivos.Count > 0, productoNewVersion.Archivos, Nothing)
                 End If
 
@@ -492,7 +494,7 @@ Namespace Classes
                         ' A satellite with no exe in the startup folder adds no files to the keep
                         ' list.
                         Dim versionFileSat = If(IO.File.Exists(fileSatVersion), FileVersionInfo.GetVersionInfo(fileSatVersion).FileVersion, Nothing)
-                        Dim productoSat = If(versionFileSat IsNot Nothing, GetURLBySatelliteVersion(sat.ProgramCode, versionFileSat), Nothing)
+                        Dim productoSat = If(versionFileSat IsNot Nothing, GetInstalacionFromService(sat.ProgramCode, versionFileSat), Nothing)
                         Dim ArchivosSatOldVersion = If(productoSat IsNot Nothing AndAlso productoSat.Archivos IsNot Nothing AndAlso productoSat.Archivos.Count > 0, productoSat.Archivos, Nothing)
                         If ArchivosSatOldVersion IsNot Nothing Then ArchivosVsns.AddRange(ArchivosSatOldVersion)
                     End If
@@ -529,6 +531,18 @@ Namespace Classes
             Catch vException As Exception
                 Return False
             End Try
+        End Function
+
+        ''' <summary>
+        ''' Same lookup as GetURLBySatelliteVersion, but a service failure is thrown to the caller.
+        ''' </summary>
+        Private Shared Function GetInstalacionFromService(ByVal Satellite As String, ByVal Version As String) As ProductsService.CLS_InstalacionInfo
+            Using oService As New ProductsService.Service
+                oService.AuthSoapHdValue = New ProductsService.AuthSoapHd
+                oService.AuthSoapHdValue.UserName = CLS_Encryption.Encrypt(WebServiceUser)
+                oService.AuthSoapHdValue.Password = CLS_Encryption.Encrypt(WebServicePass)
+                Return oService.GetInstalacion(Satellite, Version)
+            End Using
         End Function
 
         Private Shared Function IsInsideFolder(ByVal baseFolder As String, ByVal filePath As String) As Boolean
