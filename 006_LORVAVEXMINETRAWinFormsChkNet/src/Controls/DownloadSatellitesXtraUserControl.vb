@@ -255,7 +255,7 @@ Public Class DownloadSatellitesXtraUserControl
                 Dim ChkVersionFileDownloadPath As String = Path.Combine(DownloadsFolder, ChkVersionFileName)
                 Dim LastVersion As Version = Me.GetLastChkVersion(DownloadsFolder, Me.CallBack)
                 Dim LocalChkVersion As String = CLS_ProductsProcess.GetAssemblyVersion("ChkVersion.exe")
-                Dim AppVersion As New Version(IIf(String.IsNullOrEmpty(LocalChkVersion), "1.0", LocalChkVersion.Trim))
+                Dim AppVersion As New Version(If(String.IsNullOrEmpty(LocalChkVersion), "1.0", LocalChkVersion.Trim))
                 If AppVersion < LastVersion Then
                     Call CallBack.FireEvent(New BackgroundTask.CLS_BackgroundResponseInfo With {.StepCustom = "PROGRESS_UPDATE", .MssgGral = "Descargando", .MssgDet = "Descargando complemento por favor espere..."})
                     Dim Intent As Integer = 0
@@ -483,6 +483,16 @@ Public Class DownloadSatellitesXtraUserControl
             Form.SetProgramMessage(Message)
         End If
     End Sub
+    Private Function CompareVersionText(a As String, b As String) As Integer
+        Dim pa As String() = a.Trim().Split("."c)
+        Dim pb As String() = b.Trim().Split("."c)
+        For k As Integer = 0 To Math.Max(pa.Length, pb.Length) - 1
+            Dim va As Double = If(k < pa.Length, Convert.ToDouble(pa(k)), 0)
+            Dim vb As Double = If(k < pb.Length, Convert.ToDouble(pb(k)), 0)
+            If va <> vb Then Return va.CompareTo(vb)
+        Next
+        Return 0
+    End Function
     Public Sub LoadData()
         Try
             If Not String.IsNullOrEmpty(CONFIG.SystemConnectionString) AndAlso PROCNASA.DataAccess.SqlHelper.VerifyDatabaseConnection(CONFIG.SystemConnectionString) Then
@@ -516,9 +526,9 @@ Public Class DownloadSatellitesXtraUserControl
                                                 SatellitesLayoutView.SetRowCellValue(i, ExpirationDateLayoutViewColumn, String.Format("Expira: {0}", satelliteInfo.ExpirationDate.ToShortDateString()))
                                             End If
                                             If String.Compare(SatellitesLayoutView.GetDataRow(i).Item(NewVersionLayoutViewColumn.FieldName).ToString.Trim(), SatellitesLayoutView.GetDataRow(i).Item(AssemblyVersionLayoutViewColumn.FieldName).ToString.Trim(), True) <> 0 Then
-                                                Dim OldVersion As Double = Convert.ToDouble(SatellitesLayoutView.GetDataRow(i).Item(AssemblyVersionLayoutViewColumn.FieldName).ToString.Trim().Replace(".", ""))
-                                                Dim NewVersion As Double = Convert.ToDouble(SatellitesLayoutView.GetDataRow(i).Item(NewVersionLayoutViewColumn.FieldName).ToString.Trim().Replace(".", ""))
-                                                If OldVersion < NewVersion Then
+                                                Dim OldVersion As String = SatellitesLayoutView.GetDataRow(i).Item(AssemblyVersionLayoutViewColumn.FieldName).ToString.Trim()
+                                                Dim NewVersion As String = SatellitesLayoutView.GetDataRow(i).Item(NewVersionLayoutViewColumn.FieldName).ToString.Trim()
+                                                If CompareVersionText(OldVersion, NewVersion) < 0 Then
                                                     SatellitesLayoutView.SetRowCellValue(i, HasUpdateLayoutViewColumn, True)
                                                 End If
                                             End If
@@ -537,9 +547,9 @@ Public Class DownloadSatellitesXtraUserControl
                             SatellitesLayoutView.SetRowCellValue(i, ServerVersionLayoutViewColumn, StrVersion)
                             If String.Compare(SatellitesLayoutView.GetDataRow(i).Item(NewVersionLayoutViewColumn.FieldName).ToString.Trim(), SatellitesLayoutView.GetDataRow(i).Item(AssemblyVersionLayoutViewColumn.FieldName).ToString.Trim(), True) <> 0 Then
                                 If SatellitesLayoutView.GetDataRow(i).Item(NewVersionLayoutViewColumn.FieldName).ToString <> "" AndAlso SatellitesLayoutView.GetDataRow(i).Item(AssemblyVersionLayoutViewColumn.FieldName) <> "" Then
-                                    Dim OldVersion As Double = Convert.ToDouble(SatellitesLayoutView.GetDataRow(i).Item(AssemblyVersionLayoutViewColumn.FieldName).ToString.Trim().Replace(".", ""))
-                                    Dim NewVersion As Double = Convert.ToDouble(SatellitesLayoutView.GetDataRow(i).Item(NewVersionLayoutViewColumn.FieldName).ToString.Trim().Replace(".", ""))
-                                    If OldVersion < NewVersion Then
+                                    Dim OldVersion As String = SatellitesLayoutView.GetDataRow(i).Item(AssemblyVersionLayoutViewColumn.FieldName).ToString.Trim()
+                                    Dim NewVersion As String = SatellitesLayoutView.GetDataRow(i).Item(NewVersionLayoutViewColumn.FieldName).ToString.Trim()
+                                    If CompareVersionText(OldVersion, NewVersion) < 0 Then
                                         SatellitesLayoutView.SetRowCellValue(i, HasUpdateLayoutViewColumn, True)
                                     End If
                                 End If
