@@ -484,7 +484,7 @@ Public Class MigrateProjectsXtraUserControl
 
                                     ' Notificar el progreso
                                     With downloadStatus
-                                        .Progress += 0.8
+                                        .Progress += 0.6
                                     End With
 
                                     SetProgressStatusDownload(downloadStatus)
@@ -500,7 +500,6 @@ Public Class MigrateProjectsXtraUserControl
                                         rowRelation(0)("Compartido") = "SI"
                                     End If
 
-                                    processIndex += 1
                                 Else
                                     ' Creador Projecto Nuevo a importar
 
@@ -599,7 +598,7 @@ Public Class MigrateProjectsXtraUserControl
                         Catch ex As Exception
                             With downloadStatus
                                 .Status = MINETRA.WinForms.Chk_Net.Classes.Funciones.StatusProcess.Fail
-                                .Index = projectIndex
+                                .Index = processIndex
                                 ' Rounds up to the next whole project so the failed one counts as
                                 ' finished; 1.4 becomes 2.
                                 .Progress = Math.Ceiling(.Progress)
@@ -626,6 +625,10 @@ Public Class MigrateProjectsXtraUserControl
                     .ProjectId = CInt(ProjectId)
                     .MessageError = $"GetDataProjects: {ex.Message}"
                 End With
+
+                SetProgressStatusDownload(downloadStatus)
+                CallBack.FireEvent(New PROCNASA.BackgroundTask.CLS_BackgroundResponseInfo With {.StepCustom = "ERROR", .StrValue = String.Format("GetDataProjects: {0}", ex.Message)})
+                CallBack.FireEvent(New PROCNASA.BackgroundTask.CLS_BackgroundResponseInfo With {.StepCustom = "FINISHED"})
             End If
         Finally
             CallBack.FireEvent(New PROCNASA.BackgroundTask.CLS_BackgroundResponseInfo With {.StepCustom = "HIDELOADING"})
@@ -725,7 +728,7 @@ Public Class MigrateProjectsXtraUserControl
 
                 ' Groups are duplicates when both name and description match. The central database
                 ' is searched first, and this run's queue only when it has no match.
-                Dim selecciona = String.Format("GROUP_NAME = '{0}' AND GROUP_DESCRIPTION = '{1}'", row("GROUP_NAME"), row("GROUP_DESCRIPTION"))
+                Dim selecciona = String.Format("GROUP_NAME = '{0}' AND GROUP_DESCRIPTION = '{1}'", row("GROUP_NAME").ToString().Replace("'", "''"), row("GROUP_DESCRIPTION").ToString().Replace("'", "''"))
                 Dim importados = dtGruposImported.Select(selecciona)
 
                 If importados.Length = 0 Then
@@ -891,6 +894,7 @@ Public Class MigrateProjectsXtraUserControl
                 End If
 
                 For Each row As DataRow In ListUsuarios.Rows
+                    Try
 
                     Dim projectPermitBal As New CoreFoundation.ABCP.BusinessLayer.CLS_ProjectPermit
                     Dim result = projectPermitBal.GetProjectPermitions(CStr(row("INICPW")))
@@ -943,6 +947,9 @@ Public Class MigrateProjectsXtraUserControl
                         row("IdInterno") = IdInternoUsuario
                         dtUsuariosToImport.ImportRow(row)
                     End If
+                    Catch ex As Exception
+                        MessageBox.Show(String.Format("Import: {0}", ex.Message), "Información", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    End Try
 
                 Next
             Catch ex As Exception
@@ -1112,13 +1119,13 @@ Public Class MigrateProjectsXtraUserControl
                                     ' A group is resolved by name in this order: the central
                                     ' database (CVE_ENC), then this run's queue when its save gave
                                     ' a positive NewId, else id 1 when the name is in neither.
-                                    Dim groups = dtGruposImported.Select($"GROUP_NAME = '{UserInfo("GROUP_NAME")}'")
+                                    Dim groups = dtGruposImported.Select($"GROUP_NAME = '{UserInfo("GROUP_NAME").ToString().Replace("'", "''")}'")
 
                                     'Relacion de Usuario Grupos
                                     If groups.Length > 0 Then
                                         user.GroupId = groups(0)("CVE_ENC")
                                     Else
-                                        Dim groupsImported = dtGruposToImport.Select($"GROUP_NAME = '{UserInfo("GROUP_NAME")}'")
+                                        Dim groupsImported = dtGruposToImport.Select($"GROUP_NAME = '{UserInfo("GROUP_NAME").ToString().Replace("'", "''")}'")
                                         If groupsImported.Length > 0 Then
                                             If groupsImported(0)("NewId") > 0 Then
                                                 user.GroupId = groupsImported(0)("NewId")
