@@ -78,8 +78,10 @@ Public Class UpdateProductsXtraUserControl
 
             ' Both tables are named "Projects" and "Products" again below, and a DataSet rejects
             ' two tables with the same name, so the previous pair is removed first.
+            dbMinetra.Relations.Clear()
             dbMinetra.Tables.Clear()
             dtProjects = GetProjects()
+            If dtProjects Is Nothing Then Return
             dtProjects.TableName = "Projects"
             ' The tables returned by the loaders may lack the computed status columns, and the
             ' grid columns bind to them by FieldName.
@@ -205,10 +207,12 @@ Public Class UpdateProductsXtraUserControl
                     Dim project As CLS_ProjectInfo = ProjBal.GetEntityObject(row)
                     If project IsNot Nothing Then
                         Dim prods As List(Of CLS_ProductoSatelliteInfo) = CLS_ProductsProcess.GetProducts(project)
+                        If prods Is Nothing Then Continue For
                         Dim rowsProducts() As DataRow = dtProducts.Select(String.Format("PROJECT_ID = '{0}'", project.Id))
                         If rowsProducts IsNot Nothing AndAlso rowsProducts.Length > 0 Then
                             For Each prod As DataRow In rowsProducts
                                 Dim prodUpdated As CLS_ProductoSatelliteInfo = prods.Find(Function(x) x.Name.Equals(prod.Item(ProductNameGridColumn.FieldName).ToString, StringComparison.OrdinalIgnoreCase))
+                                If prodUpdated Is Nothing Then Continue For
                                 ' Product status is 2 when the installed version equals the
                                 ' version CLS_ProductsProcess.GetProducts reports for the same
                                 ' name, and 4 when they differ. Names are compared ignoring case.
