@@ -199,7 +199,7 @@ Public Class xCNC100014
                 Case "ERROR"
                     bEnableEvents = True
                     LoadingSplash.Hide()
-                    MessageBox.Show(e.Response.MssgGral, "Error", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                    MessageBox.Show(e.Response.MssgGral, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Case "FINISHED"
                     bEnableEvents = True
                     Me.Cursor = Cursors.Default
