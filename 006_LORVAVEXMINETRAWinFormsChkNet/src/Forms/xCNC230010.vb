@@ -190,6 +190,8 @@ Public Class xCNC230010
                             e.Valid = False
                         End If
 
+                    Else
+                        e.Valid = False
                     End If
 
                 Catch ex As Exception
@@ -269,9 +271,11 @@ Public Class xCNC230010
                         ' Credentials must be a NetworkCredential; any other type throws here, and
                         ' the page fails with that message.
                         crdtls = CType(LicenseServiceProxy.Proxy.Credentials, System.Net.NetworkCredential)
-                        objConfig.ProxyDomain = crdtls.Domain
-                        objConfig.ProxyLogin = crdtls.UserName
-                        objConfig.ProxyPass = crdtls.Password
+                        If Not crdtls Is Nothing Then
+                            objConfig.ProxyDomain = crdtls.Domain
+                            objConfig.ProxyLogin = crdtls.UserName
+                            objConfig.ProxyPass = crdtls.Password
+                        End If
                     End If
                     objClientConfig.Save(objConfig)
                 End If
