@@ -137,6 +137,9 @@ Public Class xCNC260010
                             e.ErrorText = "El proyecto no se creó."
                             e.Valid = False
                         End If
+                    Else
+                        e.ErrorText = "La configuración del proyecto no es válida."
+                        e.Valid = False
                     End If
 
                 Catch ex As Exception
