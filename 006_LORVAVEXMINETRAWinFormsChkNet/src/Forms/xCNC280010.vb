@@ -241,19 +241,21 @@ Public Class xCNC280010
     End Sub
 
     Private Sub BoletinSimpleButton_Click(sender As System.Object, e As System.EventArgs) Handles BoletinSimpleButton.Click
+        Dim wasEnabled As Boolean = bEnableEvents
         Try
             ' bEnableEvents blocks re-entry while the browser is being opened. Finally restores it
             ' even if Start throws.
             If bEnableEvents Then
                 bEnableEvents = False
-                If Not String.IsNullOrEmpty(InstalacionInfo.URLBoletin) Then
+                If InstalacionInfo Is Nothing Then InstalacionInfo = Classes.CLS_ProductsProcess.GetURLBySatelliteVersion(SatelliteName, SatelliteVersion)
+                If InstalacionInfo IsNot Nothing AndAlso Not String.IsNullOrEmpty(InstalacionInfo.URLBoletin) Then
                     Process.Start(InstalacionInfo.URLBoletin)
                 End If
             End If
         Catch ex As Exception
             MessageBox.Show(String.Format("BoletinSimpleButton_Click: {0}", ex.Message), "Informacion", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         Finally
-            bEnableEvents = True
+            If wasEnabled Then bEnableEvents = True
         End Try
     End Sub
 
@@ -427,10 +429,12 @@ Public Class xCNC280010
                             Else
                                 VerifyWizardPage.AllowNext = True
                                 If Install.Status = Classes.CLS_Process.StatusStepType._Completed Then
-                                    ' A completed dependence check skips the Verify page's Next
-                                    ' and moves straight to the install page. SelectedPageChanging
-                                    ' still asks about verifyOK.
+                                    ' A completed dependence check skips the Verify page's Next,
+                                    ' moves straight to the install page and runs the Verify page
+                                    ' commit. SelectedPageChanging still asks about verifyOK.
+                                    Dim FromVerifyPage As Boolean = Me.InstallWizardControl.SelectedPage Is VerifyWizardPage
                                     Me.InstallWizardControl.SelectedPage = InstallWizardPage
+                                    If FromVerifyPage AndAlso Me.InstallWizardControl.SelectedPage Is InstallWizardPage Then VerifyWizardPage_PageCommit(VerifyWizardPage, EventArgs.Empty)
                                 End If
                             End If
                         Else
@@ -442,8 +446,8 @@ Public Class xCNC280010
                     ' Errors containing "Subproceso anulado", and any error after the user
                     ' cancelled, skip the dialog and the jump to the summary. The splash is hidden
                     ' in every case.
-                    If Not e.Response.StrValue.Contains("Subproceso anulado") AndAlso Not isCancelled Then
-                        MessageBox.Show(e.Response.MssgGral, "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    If (e.Response.StrValue Is Nothing OrElse Not e.Response.StrValue.Contains("Subproceso anulado")) AndAlso Not isCancelled Then
+                        MessageBox.Show(If(String.IsNullOrEmpty(e.Response.MssgGral), e.Response.StrValue, e.Response.MssgGral), "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Me.InstallWizardPage.AllowCancel = False
                         Me.InstallWizardControl.SelectedPage = Me.CompletionWizardPage1
                     End If
