@@ -41,7 +41,7 @@ Public Class xCNC290010
             ' other entity stays as literal text.
             ret_val = ret_val.Replace("&quot;", """")
             ret_val = ret_val.Replace("&nbsp;", " ")
-            ret_val = ret_val.Replace("&apos;", Chr(145))
+            ret_val = ret_val.Replace("&apos;", "'")
             ret_val = ret_val.Replace("&ntilde;", "ñ")
             ret_val = ret_val.Replace("&Ntilde;", "Ñ")
             ret_val = ret_val.Replace("&aacute;", "á")
