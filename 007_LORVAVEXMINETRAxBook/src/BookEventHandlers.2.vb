@@ -177,8 +177,8 @@ Partial Public Class BookEventHandlers
                             dt_TABS_DET = EVRERA.DataAccess.SqlHelper.ExecuteDatatable(Sql, EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                             If dt_TABS_DET IsNot Nothing AndAlso dt_TABS_DET.Rows.Count > 0 Then
                                 'PorcIVA
-                                If row.Item("PorcIVA") = 0 Then
-                                    ' Rates are filled only when the line's PorcIVA is 0, so a
+                                If IsDBNull(row.Item("PorcIVA")) OrElse row.Item("PorcIVA") = 0 Then
+                                    ' Rates are filled only when the line's PorcIVA is 0 or null, so a
                                     ' nonzero rate already on the line is kept. A null catalogue
                                     ' value gives 0.
                                     If Not IsDBNull(dt_TABS_DET.Rows(0).Item("Impuesto")) Then
@@ -189,7 +189,7 @@ Partial Public Class BookEventHandlers
                                 End If
 
                                 ' The IEPS rate follows the same rule as PorcIVA above.
-                                If row.Item("PorcIEPS") = 0 Then
+                                If IsDBNull(row.Item("PorcIEPS")) OrElse row.Item("PorcIEPS") = 0 Then
                                     If Not IsDBNull(dt_TABS_DET.Rows(0).Item("IEPS")) Then
                                         row.Item("PorcIEPS") = CDbl(dt_TABS_DET.Rows(0).Item("IEPS").ToString)
                                     Else
