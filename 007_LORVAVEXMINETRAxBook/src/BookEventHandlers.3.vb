@@ -42,11 +42,11 @@ Partial Public Class BookEventHandlers
                         ' number. The first row found is the order that gets updated.
                         Dim dsComprabook As New CLS_BookDataset("COM_DocumentoGeneral", "ordendecompra='" & strOrdenCompraSql & "' and estatus<> 'C'")
                         Dim setting2 As New CLS_Book_Document(New CLS_Book().GetBook("COM_DocumentoGeneral"))
-                        ' Loads that order as a document, so the pending quantities of its detail
-                        ' lines can be changed and saved.
-                        setting2.SetNumDocto(dsComprabook.HeaderTable.Rows(0)("num_doc"))
 
                         If dsComprabook.HeaderTable IsNot Nothing AndAlso dsComprabook.HeaderTable.Rows.Count > 0 Then
+                            ' Loads that order as a document, so the pending quantities of its detail
+                            ' lines can be changed and saved.
+                            setting2.SetNumDocto(dsComprabook.HeaderTable.Rows(0)("num_doc"))
                             Dim intNumDoc As Integer
                             If eBookForm.txtnumdoc.text.trim <> String.Empty Then
                                 intNumDoc = Convert.ToInt32(eBookForm.txtnumdoc.text.trim)
@@ -456,6 +456,8 @@ Partial Public Class BookEventHandlers
                                 End If
 
                                 Articulo = _fila("Codigo").ToString()
+                                Proveedor = 0
+                                PrecioUnitario = 0
                                 If Not IsDBNull(_fila("FolioProveedor")) Then
                                     Proveedor = _fila("FolioProveedor").ToString()
                                 End If
