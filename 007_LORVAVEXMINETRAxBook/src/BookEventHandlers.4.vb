@@ -100,8 +100,8 @@ Partial Public Class BookEventHandlers
                 Dim counterAdv As Integer = 0
                 For Each dr As DataRow In drCurrent
                     codeP = dr.Item("Articulo").ToString()
-                    If Not IsDBNull(dr.Item("PrecioPromedio")) Then PrecioUnitario = dr.Item("PrecioPromedio")
-                    If Not IsDBNull(dr.Item("Diferencia")) Then Diferencia = dr.Item("Diferencia")
+                    If Not IsDBNull(dr.Item("PrecioPromedio")) Then PrecioUnitario = dr.Item("PrecioPromedio") Else PrecioUnitario = 0.0
+                    If Not IsDBNull(dr.Item("Diferencia")) Then Diferencia = dr.Item("Diferencia") Else Diferencia = 0.0
                     If PintaCamposErroneos(codeP, grdProductos, counterG, strTablaEnc, PrecioUnitario, Diferencia) > 0 Then
                         numeroErrores += 1
                     End If
@@ -242,7 +242,7 @@ Partial Public Class BookEventHandlers
                             If num_doc > 0 Then
 
                                 Dim sql As String = $"select ESTATUS from dbenc135 where num_doc = {num_doc};"
-                                Dim Estatus_current As String = CStr(SqlHelper.ExecuteScalar(sql, CONFIG.SystemConnectionString))
+                                Dim Estatus_current As String = Convert.ToString(SqlHelper.ExecuteScalar(sql, CONFIG.SystemConnectionString))
 
                                 If String.Compare(Estatus_current, "TERMINADO", True) <> 0 Then
                                     ' Only documents of type Proyecto trigger the mail.
