@@ -73,8 +73,11 @@ Partial Public Class BookEventHandlers
 
             End With
 
+            Return True
+
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            Return False
         End Try
 
     End Function
@@ -330,7 +333,8 @@ Partial Public Class BookEventHandlers
             Return GarberexValidaNotaCredito
 
         Catch ex As Exception
-
+            MessageBox.Show(String.Format("GarberexValidaNotaCredito: {0}", ex.Message))
+            Return False
         End Try
     End Function
 
