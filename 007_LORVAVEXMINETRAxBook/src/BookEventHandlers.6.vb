@@ -262,8 +262,8 @@ Partial Public Class BookEventHandlers
 #Region "xEBC850010"
 
     Public Shared Function EventosNetCancelarEvento(ByVal eBookForm As Object) As Boolean
-        ' The default is True, so an exception caught below is reported and the function still
-        ' returns True.
+        ' The default is True. An exception caught below is reported and the function returns
+        ' False.
         EventosNetCancelarEvento = True
         Try
             If eBookForm IsNot Nothing Then
@@ -338,6 +338,7 @@ Partial Public Class BookEventHandlers
             End If
         Catch ex As Exception
             MessageBox.Show(String.Format("EventosNetCancelarEvento: {0}", ex.Message), "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            EventosNetCancelarEvento = False
         End Try
     End Function
 
