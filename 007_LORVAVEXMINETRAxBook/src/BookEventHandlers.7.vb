@@ -333,7 +333,7 @@ Partial Public Class BookEventHandlers
                 dtbResults = ExecuteDatatable(strSqlCmd, SystemConnStr)
 
                 If dtbResults IsNot Nothing AndAlso dtbResults.Rows.Count > 0 Then
-                    strContacto = dtbResults.Rows(0)("Nombre")
+                    strContacto = dtbResults.Rows(0)("Nombre").ToString().Trim()
                     strTelefonoFijo = dtbResults.Rows(0)("TelefonoFijo").ToString().Trim()
                     strTelefonoMovil = dtbResults.Rows(0)("TelefonoMovil").ToString().Trim()
                 End If
