@@ -293,7 +293,7 @@ Partial Public Class BookEventHandlers
             Next
             ' SECCION DE CONSTANTES
             Parameters = Parameters.Trim()
-            Dim wParts As String() = Parameters.Split(New Char() {" "c})
+            Dim wParts As String() = Parameters.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
             For Each wWord As String In wParts
                 ' Words still holding [, ] or & are not constants; they stay in Parameters and
                 ' come out under "X".
