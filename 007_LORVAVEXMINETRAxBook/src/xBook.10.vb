@@ -29,9 +29,9 @@ Partial Public Class xBook
                     SqlIban = "SELECT num_Doc FROM dbEnc334 WHERE IdProveedor= '" & pIdProveedor.Replace("'", "''") & "' AND FolioRetencion='" & pFolioRetencion.Replace("'", "''") & "' AND num_doc>0"
                     iDt = SqlHelper.ExecuteDatatable(SqlIban, CONFIG.SystemConnectionString)
                     If iDt IsNot Nothing Then
-                        If iDt.Rows.Count > 0 Then
-                            ' Only the first row returned is compared with the open document.
-                            vpNumDoc_Exist = iDt.Rows(0)("num_Doc").ToString.Trim
+                        For Each iRow As DataRow In iDt.Rows
+                            ' Each row returned is compared with the open document.
+                            vpNumDoc_Exist = iRow("num_Doc").ToString.Trim
                             ' Reopening the document that already holds this folio is not a
                             ' duplicate.
                             If vpNumDoc = vpNumDoc_Exist Then
@@ -40,7 +40,7 @@ Partial Public Class xBook
                                 MessageBox.Show("El FolioRetención [#" & pFolioRetencion & "], del proveedor IdProveedor[#" & pIdProveedor & "]; ya ha sido capturado en el Documento " & vpNumDoc_Exist, "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 Return False
                             End If
-                        End If
+                        Next
                     End If
                 End If
             End If
@@ -59,17 +59,19 @@ Partial Public Class xBook
                 Dim iwsConsultaCiudadano As New WSConsultaCiudadano.ConsultaCiudadanoClient
                 Dim ogetPerson As New WSConsultaCiudadano.ciudadano
                 ogetPerson = iwsConsultaCiudadano.BusquedaPorNui("<CODIGO_INSTITUCION>", "<CODIGO_AGENCIA>", "<USUARIO>", "<CLAVE>", pCedula)
-                ' Header fields are written before CodigoError is checked, so a failed lookup
-                ' still overwrites them.
-                Book.objDocumentUI.WriteinHeaderField("nomCompleto", ogetPerson.Nombre)
-                Book.objDocumentUI.WriteinHeaderField("fhaNacimiento", ogetPerson.FechaNacimiento)
-                ' Any value other than exactly "HOMBRE", including empty, becomes "F".
-                Book.objDocumentUI.WriteinHeaderField("sexo", IIf(ogetPerson.Sexo = "HOMBRE", "M", "F"))
-                Book.objDocumentUI.WriteinHeaderField("domicilio ", ogetPerson.Calle & " " & ogetPerson.NumeroCasa & " " & ogetPerson.Domicilio)
-                Book.objDocumentUI.WriteinHeaderField("instruccion", ogetPerson.Instruccion)
-                Book.objDocumentUI.WriteinHeaderField("lugarNacimiento", ogetPerson.LugarNacimiento)
-                Book.objDocumentUI.WriteinHeaderField("estadoCivil", ogetPerson.EstadoCivil)
-                Book.objDocumentUI.WriteinHeaderField("profesion", ogetPerson.Profesion)
+                iwsConsultaCiudadano.Close()
+                ' Header fields are written only when CodigoError reports the ID was found.
+                If ogetPerson.CodigoError = "000" Then
+                    Book.objDocumentUI.WriteinHeaderField("nomCompleto", ogetPerson.Nombre)
+                    Book.objDocumentUI.WriteinHeaderField("fhaNacimiento", ogetPerson.FechaNacimiento)
+                    ' Any value other than exactly "HOMBRE", including empty, becomes "F".
+                    Book.objDocumentUI.WriteinHeaderField("sexo", IIf(ogetPerson.Sexo = "HOMBRE", "M", "F"))
+                    Book.objDocumentUI.WriteinHeaderField("domicilio ", ogetPerson.Calle & " " & ogetPerson.NumeroCasa & " " & ogetPerson.Domicilio)
+                    Book.objDocumentUI.WriteinHeaderField("instruccion", ogetPerson.Instruccion)
+                    Book.objDocumentUI.WriteinHeaderField("lugarNacimiento", ogetPerson.LugarNacimiento)
+                    Book.objDocumentUI.WriteinHeaderField("estadoCivil", ogetPerson.EstadoCivil)
+                    Book.objDocumentUI.WriteinHeaderField("profesion", ogetPerson.Profesion)
+                End If
                 If ogetPerson.CodigoError = "000" Then
                     'se encuentra cedula
                 Else
