@@ -317,11 +317,14 @@ Partial Public Class xBook
         Dim Tab_enc As String = ""
         Dim objectBook As New CoreFoundation.eBook.BusinessLayer.CLS_Book_Document(New CoreFoundation.eBOOK.BusinessLayer.CLS_Book().GetBook("INV_Config_General"))
         objectBook.SetNumDocto(1)
-        Dim Val_TipoDoc As String = ClientForm.objDocumentUI.GetFieldValue("TipodeDocumento").ToString.Trim()
+        Dim Val_TipoDoc As String = Nothing
+        If ClientForm.objDocumentUI IsNot Nothing Then
+            Val_TipoDoc = ClientForm.objDocumentUI.GetFieldValue("TipodeDocumento").ToString.Trim()
+        End If
 
         ' The header document type must be chosen before any item code is checked. True is
         ' returned so the edit is not cancelled while that happens.
-        If Val_TipoDoc = "" Or Val_TipoDoc = "0" Then
+        If Val_TipoDoc IsNot Nothing AndAlso (Val_TipoDoc = "" Or Val_TipoDoc = "0") Then
             System.Windows.Forms.MessageBox.Show("Primero debe capturar Tipo de Documento", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return True
         End If
