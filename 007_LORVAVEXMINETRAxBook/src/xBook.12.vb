@@ -115,7 +115,7 @@ Partial Public Class xBook
                                             ' the saved document allows up to 13.
                                             If Math.Round(Unidades, 4) > Math.Round(Existencia + Salida, 4) Then
                                                 MsgBox(String.Format("Solo puede dar salida a {0} unidades.", Math.Round(Existencia + Salida, 4)))
-                                                grid.CurrentRow.Cells("Cantidad").Value = Existencia
+                                                grid.CurrentRow.Cells("Cantidad").Value = Existencia + Salida
                                                 Return False
                                             End If
                                         End If
@@ -257,6 +257,7 @@ Partial Public Class xBook
             End If
         End If
 
+        Return True
     End Function
 
     Private Shared Function ClaveCorrecta(ClientForm) As Boolean
