@@ -28,11 +28,11 @@ Partial Public Class xBook
             End Try
 
 
-            If Not (gvdetalle.CurrentRow.Cells("Cantidad").ToString.Trim = "") Then
+            If Not (Convert.ToString(gvdetalle.CurrentRow.Cells("Cantidad").Value).Trim = "") Then
 
                 If Not IsDBNull(gvdetalle.CurrentRow.Cells("Cantidad").Value) Then
 
-                    If Not (gvdetalle.CurrentRow.Cells("Codigo").ToString.Trim = "") Then
+                    If Not (Convert.ToString(gvdetalle.CurrentRow.Cells("Codigo").Value).Trim = "") Then
 
                         If Not IsDBNull(gvdetalle.CurrentRow.Cells("Codigo").Value) Then
 
@@ -74,11 +74,11 @@ Partial Public Class xBook
                             Dim precioTotal As Double = 0
                             Dim ImpuestosTotal As Double = 0
 
-                            If Not (gvdetalle.CurrentRow.Cells("Cantidad").ToString.Trim = "") Then
-                                If Not (gvdetalle.CurrentRow.Cells("PrecioUnitario").ToString.Trim = "") Then
+                            If Not (Convert.ToString(gvdetalle.CurrentRow.Cells("Cantidad").Value).Trim = "") Then
+                                If Not (Convert.ToString(gvdetalle.CurrentRow.Cells("PrecioUnitario").Value).Trim = "") Then
                                     If (Not IsDBNull(gvdetalle.CurrentRow.Cells("Cantidad").Value)) Then
                                         If (Not IsDBNull(gvdetalle.CurrentRow.Cells("PrecioUnitario").Value)) Then
-                                            If Not (gvdetalle.CurrentRow.Cells("Codigo").ToString.Trim = "") Then
+                                            If Not (Convert.ToString(gvdetalle.CurrentRow.Cells("Codigo").Value).Trim = "") Then
                                                 If Not IsDBNull(gvdetalle.CurrentRow.Cells("Codigo").Value) Then
 
                                                     ' A failed price check stops here, before any cell
