@@ -28,7 +28,11 @@ Partial Public Class xBook
             Dim dblTotalIEPS As Double = 0
             Dim strTipoDescuento As String = ClientForm.objDocumentUI.GetFieldValue("TipoDescuento").ToString.Trim
             Dim dblDescuento As Double = 0
-            dblDescuento = ClientForm.objDocumentUI.GetFieldValue("Descuento").ToString.Trim
+            Try
+                dblDescuento = ClientForm.objDocumentUI.GetFieldValue("Descuento").ToString.Trim
+            Catch ex As Exception
+                dblDescuento = 0
+            End Try
             Dim strTipoIva As String = ClientForm.objDocumentUI.GetFieldValue("TipodeIVA").ToString.Trim
 
             '*************** Totales *****************
@@ -259,6 +263,7 @@ Partial Public Class xBook
                 End If
             End If
         End If
+        Return True
 
 
     End Function
