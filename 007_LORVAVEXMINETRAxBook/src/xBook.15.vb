@@ -18,10 +18,10 @@ Partial Public Class xBook
                 If sNodeOrden = "" Or sNodeOrden.Trim = "0" Then
                     Return True
                 End If
-                If sNodeOrden.Substring(0, 2).ToUpper = "FG" Then
+                If sNodeOrden.ToUpper.StartsWith("FG") Then
                     Return True
                 End If
-                If sNodeOrden.Substring(0, 5).ToUpper = "GRUPO" Then
+                If sNodeOrden.ToUpper.StartsWith("GRUPO") Then
                     Return True
                 End If
             Catch ex As Exception
@@ -53,9 +53,13 @@ Partial Public Class xBook
             End If
             'veo si ya está en pre, una sola vez
             Dim strsql As String
-            ' Only the first character and the rest are compared here, even for numeric orders.
-            ' The header nodeorden match still finds numeric orders captured on a header.
-            strsql = String.Format("SELECT top(1) ENC.NUM_DOC, ENC.folioserie, ENC.folionumber FROM {0} ENC INNER JOIN {1} DET ON ENC.CVE_ENC = DET.CVE_ENC WHERE (ENC.NUM_DOC > 0) and (ISNULL(ENC.IsGenerated,0) = 0) and (ISNULL(ENC.IsCancelled,0) = 0) and ((ENC.nodeorden = '{2}') or (DET.extranumericodet10 = '{3}' AND DET.OBSERVACIONESDET10 = '{4}')) ORDER BY ENC.NUM_DOC DESC", BookInfo.HeaderTableName, BookInfo.DetailTableName, sNodeOrden.Replace("'", "''"), sNodeOrden.Substring(1).Replace("'", "''"), sNodeOrden.Substring(0, 1).Replace("'", "''"))
+            ' A numeric order is compared whole, as the detail grid stores it. Otherwise the first
+            ' character and the rest are compared. The header nodeorden match still applies.
+            If Microsoft.VisualBasic.IsNumeric(sNodeOrden) Then
+                strsql = String.Format("SELECT top(1) ENC.NUM_DOC, ENC.folioserie, ENC.folionumber FROM {0} ENC INNER JOIN {1} DET ON ENC.CVE_ENC = DET.CVE_ENC WHERE (ENC.NUM_DOC > 0) and (ISNULL(ENC.IsGenerated,0) = 0) and (ISNULL(ENC.IsCancelled,0) = 0) and ((ENC.nodeorden = '{2}') or (DET.extranumericodet10 = '{3}')) ORDER BY ENC.NUM_DOC DESC", BookInfo.HeaderTableName, BookInfo.DetailTableName, sNodeOrden.Replace("'", "''"), sNodeOrden.Replace("'", "''"))
+            Else
+                strsql = String.Format("SELECT top(1) ENC.NUM_DOC, ENC.folioserie, ENC.folionumber FROM {0} ENC INNER JOIN {1} DET ON ENC.CVE_ENC = DET.CVE_ENC WHERE (ENC.NUM_DOC > 0) and (ISNULL(ENC.IsGenerated,0) = 0) and (ISNULL(ENC.IsCancelled,0) = 0) and ((ENC.nodeorden = '{2}') or (DET.extranumericodet10 = '{3}' AND DET.OBSERVACIONESDET10 = '{4}')) ORDER BY ENC.NUM_DOC DESC", BookInfo.HeaderTableName, BookInfo.DetailTableName, sNodeOrden.Replace("'", "''"), sNodeOrden.Substring(1).Replace("'", "''"), sNodeOrden.Substring(0, 1).Replace("'", "''"))
+            End If
 
             Dim tPreFactura As New DataTable
             tPreFactura = ExecuteDatatable(strsql, CONFIG.SystemConnectionString)
@@ -125,7 +129,7 @@ Partial Public Class xBook
 
             Dim sSQL As String
             'veo si ya está facturado, una o más veces.
-            sSQL = String.Format("SELECT top(1) ENC.folioserie, ENC.folionumber FROM {0} ENC INNER JOIN {1} DET ON ENC.CVE_ENC = DET.CVE_ENC WHERE (ENC.NUM_DOC > 0) AND (ISNULL(ENC.IsGenerated,0) = 1) AND (ISNULL(ENC.IsCancelled,0) = 0) and ((ENC.nodeorden = '{2}') or (DET.extranumericodet10 = '{2}' and DET.ObservacionesDET10 = '{3}')) ORDER BY ENC.NUM_DOC DESC", BookInfo.HeaderTableName, BookInfo.DetailTableName, sNodeDetOrden.Replace("'", "''"), dgv_Det.CurrentRow.Cells("ObservacionesDet10").Value.ToString.Replace("'", "''"))
+            sSQL = String.Format("SELECT top(1) ENC.folioserie, ENC.folionumber FROM {0} ENC INNER JOIN {1} DET ON ENC.CVE_ENC = DET.CVE_ENC WHERE (ENC.NUM_DOC > 0) AND (ISNULL(ENC.IsGenerated,0) = 1) AND (ISNULL(ENC.IsCancelled,0) = 0) and ((ENC.nodeorden = '{4}') or (DET.extranumericodet10 = '{2}' and DET.ObservacionesDET10 = '{3}')) ORDER BY ENC.NUM_DOC DESC", BookInfo.HeaderTableName, BookInfo.DetailTableName, sNodeDetOrden.Replace("'", "''"), dgv_Det.CurrentRow.Cells("ObservacionesDet10").Value.ToString.Replace("'", "''"), sNodeOrden.Replace("'", "''"))
 
             Dim tResultado As New DataTable
             tResultado = ExecuteDatatable(sSQL, CONFIG.SystemConnectionString)
@@ -136,7 +140,7 @@ Partial Public Class xBook
 
             Dim strsql As String
             'veo si ya está en pre, una sola vez
-            strsql = String.Format("SELECT top(1) ENC.NUM_DOC, ENC.folioserie, ENC.folionumber FROM {0} ENC INNER JOIN {1} DET ON ENC.CVE_ENC = DET.CVE_ENC WHERE (ENC.NUM_DOC > 0)  AND (ISNULL(ENC.IsGenerated,0) = 0) AND (ISNULL(ENC.IsCancelled,0) = 0) and ((ENC.nodeorden = '{2}') or (DET.extranumericodet10 = '{2}' and DET.ObservacionesDET10 = '{3}')) ORDER BY ENC.NUM_DOC DESC", BookInfo.HeaderTableName, BookInfo.DetailTableName, sNodeDetOrden.Replace("'", "''"), dgv_Det.CurrentRow.Cells("ObservacionesDet10").Value.ToString.Replace("'", "''"))
+            strsql = String.Format("SELECT top(1) ENC.NUM_DOC, ENC.folioserie, ENC.folionumber FROM {0} ENC INNER JOIN {1} DET ON ENC.CVE_ENC = DET.CVE_ENC WHERE (ENC.NUM_DOC > 0)  AND (ISNULL(ENC.IsGenerated,0) = 0) AND (ISNULL(ENC.IsCancelled,0) = 0) and ((ENC.nodeorden = '{4}') or (DET.extranumericodet10 = '{2}' and DET.ObservacionesDET10 = '{3}')) ORDER BY ENC.NUM_DOC DESC", BookInfo.HeaderTableName, BookInfo.DetailTableName, sNodeDetOrden.Replace("'", "''"), dgv_Det.CurrentRow.Cells("ObservacionesDet10").Value.ToString.Replace("'", "''"), sNodeOrden.Replace("'", "''"))
             Dim tPreFactura As New DataTable
             tPreFactura = ExecuteDatatable(strsql, CONFIG.SystemConnectionString)
 
