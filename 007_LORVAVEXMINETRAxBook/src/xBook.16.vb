@@ -70,9 +70,10 @@ Partial Public Class xBook
                     ' Single quotes are doubled before both values are placed inside SQL string
                     ' literals.
                     strSQL.AppendFormat("where e.CodigoProducto = '{0}' and d.Tipo = '{1}'", strCLaveProducto.Replace("'", "''"), strTipoDeEvento.Replace("'", "''"))
+                    strSQL.Append(" Order By e.Num_Doc Desc")
 
-                    Dim strCostoUnitario As String = SqlHelper.ExecuteScalar(strSQL.ToString, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
-                    objDataGrid.CurrentRow.Cells("ValorUnitario").Value = strCostoUnitario.ToString
+                    Dim strCostoUnitario As String = Convert.ToString(SqlHelper.ExecuteScalar(strSQL.ToString, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString))
+                    objDataGrid.CurrentRow.Cells("ValorUnitario").Value = If(strCostoUnitario = "", CObj(DBNull.Value), strCostoUnitario)
                 End If
 
             End If
