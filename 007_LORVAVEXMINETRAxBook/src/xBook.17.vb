@@ -216,27 +216,36 @@ Partial Public Class xBook
             Cmd = Cmd & " FROM " & TableName
             Cmd = Cmd & " WHERE (ProgramName = 'Minetra') AND (SectionName = 'Minetra') AND (VariableName = 'Matricula')"
             Cmd = Cmd & " And num_Doc > 0"
+            Dim SelectCmd As String = Cmd
             Table = SqlHelper.ExecuteDatatable(Cmd, [GLOBAL].CONFIG.SystemConnectionString)
 
             If Not Table Is Nothing AndAlso Table.Rows.Count > 0 Then
 
                 Dim NumValue As String = ""
+                Dim Actualizado As Boolean = False
 
-                NumValue = Table.Rows(0)("TextoValue").ToString.Trim
-                ' The editor gets the stored value and the stored value is then raised by one, so
-                ' the table always holds the next number to hand out.
+                Do
+                    NumValue = Table.Rows(0)("TextoValue").ToString.Trim
+                    ' The stored value is raised by one only if it still holds the value just read,
+                    ' and the editor then gets that value, so the table always holds the next
+                    ' number to hand out.
+
+                    'Incremento Numero.
+                    Cmd = ""
+                    Cmd = "UPDATE " & TableName
+                    ' The addition runs before the concatenation, so "1041" is stored as '1042'. A
+                    ' non-numeric TextoValue throws here before the editor gets the value, and
+                    ' the counter is not advanced.
+                    Cmd = Cmd & " SET TextoValue = '" & CDbl(NumValue) + 1 & "'"
+                    Cmd = Cmd & " WHERE (ProgramName = 'Minetra') AND (SectionName = 'Minetra') AND (VariableName = 'Matricula')"
+                    Cmd = Cmd & " And num_Doc > 0"
+                    Dim Incremento As New SqlClient.SqlCommand(Cmd & " AND TextoValue = @TextoValue; SELECT @@ROWCOUNT")
+                    Incremento.Parameters.AddWithValue("@TextoValue", Table.Rows(0)("TextoValue"))
+                    Actualizado = CInt(SqlHelper.ExecuteScalar(Incremento, [GLOBAL].CONFIG.SystemConnectionString)) > 0
+                    If Not Actualizado Then Table = SqlHelper.ExecuteDatatable(SelectCmd, [GLOBAL].CONFIG.SystemConnectionString)
+                Loop Until Actualizado
+
                 Sender.Editor.Text = NumValue
-
-                'Incremento Numero.
-                Cmd = ""
-                Cmd = "UPDATE " & TableName
-                ' The addition runs before the concatenation, so "1041" is stored as '1042'. A
-                ' non-numeric TextoValue throws here after the editor already holds the value, and
-                ' the counter is not advanced.
-                Cmd = Cmd & " SET TextoValue = '" & CDbl(NumValue) + 1 & "'"
-                Cmd = Cmd & " WHERE (ProgramName = 'Minetra') AND (SectionName = 'Minetra') AND (VariableName = 'Matricula')"
-                Cmd = Cmd & " And num_Doc > 0"
-                SqlHelper.ExecuteNonQuery(Cmd, [GLOBAL].CONFIG.SystemConnectionString)
 
             Else
                 MsgBox("No encuentro variable 'Matricula' en book iProjectVariables")
