@@ -146,7 +146,7 @@ Partial Public Class xBook
 
             Dim cveBusqueda1 As String = ""
 
-            If Book.HeaderDetail_Editor.objDocumentUI_Det IsNot Nothing Then
+            If Book.HeaderDetail_Editor.objDocumentUI_Enc IsNot Nothing Then
                 cveBusqueda1 = Book.HeaderDetail_Editor.objDocumentUI_Enc.GetFieldValue("CveBusqueda1").ToString.Trim()
             End If
 
