@@ -54,7 +54,7 @@ Partial Public Class xBook
             Dim vListaDePrecios As String = ""
             Dim vCtaPaciente As String = ""
 
-            If Not Book.HeaderDetail_Editor.objDocumentUI_Enc Is Nothing Then
+            If (Not Book.HeaderDetail_Editor.objDocumentUI_Enc Is Nothing And Not Book.HeaderDetail_Editor.objDocumentUI_Det Is Nothing) Then
                 vListaDePrecios = Book.HeaderDetail_Editor.objDocumentUI_Enc.GetFieldValue("ListaDePrecios").ToString().Trim()
                 vCtaPaciente = Book.HeaderDetail_Editor.objDocumentUI_Det.GetFieldValue("CveCtaContable").ToString().Trim()
 
@@ -112,9 +112,9 @@ Partial Public Class xBook
                 Dim vFhaNacimiento As Date = CDate(Book.BookHeaderXtraUserControlPrincipal.objDocumentUI.GetFieldValue("FhaNacimiento"))
                 Dim dblAno As Double = 0
                 ' DateDiff with "m" counts calendar month boundaries crossed and ignores the day,
-                ' so the age can go up at the start of the birth month. Example: 125 months / 12 =
-                ' 10.41, which Fix truncates to 10.
-                dblAno = DateDiff("m", vFhaNacimiento, Date.Now) / 12
+                ' so one month is taken off while the day of the birth is not yet reached. Example:
+                ' 125 months / 12 = 10.41, which Fix truncates to 10.
+                dblAno = (DateDiff("m", vFhaNacimiento, Date.Now) + If(Date.Now.Day < vFhaNacimiento.Day, -1, 0)) / 12
 
                 Dim intAno As Integer = CInt(Fix(dblAno))
                 Book.BookHeaderXtraUserControlPrincipal.objDocumentUI.WriteinHeaderField("Edad", intAno)
