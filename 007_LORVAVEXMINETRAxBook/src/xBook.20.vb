@@ -94,9 +94,10 @@ Partial Public Class xBook
                     End If
                 End If
             End If
+            Return True
         Catch ex As Exception
-            ' Errors are only shown, never rethrown. No return value is assigned on any path,
-            ' so the caller always gets False.
+            ' Errors are only shown, never rethrown. The caller gets False on this path and
+            ' when the setup book is missing.
             MessageBox.Show(String.Format("Ecuador_DatosFacturaManual: {0}", ex.Message))
         End Try
     End Function
@@ -138,6 +139,7 @@ Partial Public Class xBook
                 End If
 
             End If
+            Return True
         Catch ex As Exception
             MessageBox.Show(String.Format("GSM_Contratos_TipoDeRenta: {0}", ex.Message))
         End Try
@@ -211,6 +213,7 @@ Partial Public Class xBook
                     Renglon.objDocumentUI.ChangeHeaderControlReadOnlyProperty("Importe", True)
                 End If
             End If
+            Return True
         Catch ex As Exception
             MessageBox.Show(String.Format("GSM_ContratosRentas_CalculaImporte: {0}", ex.Message))
         End Try
