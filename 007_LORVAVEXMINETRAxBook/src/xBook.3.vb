@@ -30,7 +30,6 @@ Partial Public Class xBook
                 CurrentTable = dt_Encabezado.Rows(0)("TAB_ENC").ToString.Trim
             End If
 
-            MsgBox("pASO")
             ' Quotes are doubled so the RFC can sit inside a SQL literal. Rows with a blank RFC
             ' are never counted as matches.
             sql = String.Format("select count (*) from {0} where NUM_DOC>0 and RFC='{1}' and RFC<>'';", CurrentTable, If(RFC, String.Empty).Replace("'", "''"))
@@ -39,8 +38,9 @@ Partial Public Class xBook
             If iNumDoc = 0 Then
                 _resultado = True
             Else
-                ' ExecuteScalar returns only the first row's num_doc. With several matching
-                ' documents, only that one is compared to the open document.
+                ' ExecuteScalar returns only the first row's num_doc, so it is compared to the open
+                ' document only when it is the sole matching document.
+                Dim iTotal As Integer = iNumDoc
                 sql = String.Format("select num_doc from {0} where NUM_DOC>0 and RFC='{1}' and RFC<>'';", CurrentTable, If(RFC, String.Empty).Replace("'", "''"))
                 iNumDoc = DataAccess.SqlHelper.ExecuteScalar(sql, CONFIG.SystemConnectionString)
 
@@ -49,7 +49,7 @@ Partial Public Class xBook
                 If ClientForm.txtnumdoc.text.trim <> String.Empty Then
                     iSelectText = Convert.ToInt32(ClientForm.txtnumdoc.text.trim)
                 End If
-                If iSelectText = iNumDoc Then
+                If iTotal = 1 AndAlso iSelectText = iNumDoc Then
                     _resultado = True
                 Else
                     _resultado = False
@@ -216,12 +216,12 @@ Partial Public Class xBook
                                 ' FLOOR on the float value drops the time so only the day is
                                 ' compared with sFecha. Style 114 turns the hours into hh:mi:ss
                                 ' text, compared as strings against the HH:mm:ss bounds. An
-                                ' existing booking clashes if its start or end falls inside the
-                                ' new range, both ends included. When editing, the open document's
+                                ' existing booking clashes if it starts no later than the new end
+                                ' and ends no earlier than the new start. When editing, the open document's
                                 ' own num_doc is excluded.
                                 sql = "select * from " & dt_Evt.Rows(0)("TAB_ENC").ToString.Trim & " where num_doc > 0 and " & dr("CVESALONFIELD02").ToString.Trim & " = '" & sSalon.Replace("'", "''") & "' and CAST(FLOOR(CAST(" & dr("FHAEVENTFIELD").ToString.Trim & " AS float)) AS datetime) = '" & sFecha & "' and " &
-                                                                                      "(CONVERT(varchar(30), " & dr("HRAINICIALFIELD").ToString.Trim & ", 114) between '" & sHraInicial & "' and '" & sHraFinal & "' OR CONVERT(varchar(30), " & dr("HRAFINALFIELD").ToString.Trim &
-                                                                                       ", 114) between '" & sHraInicial & "' and '" & sHraFinal & "')" & IIf(Book.txtnumdoc.text.trim <> String.Empty AndAlso IsNumeric(Book.txtnumdoc.text.trim) AndAlso CInt(Book.txtnumdoc.text.trim) > 0, " and num_doc <> " & Book.txtnumdoc.text.trim, "") & ";"
+                                                                                      "(CONVERT(varchar(30), " & dr("HRAINICIALFIELD").ToString.Trim & ", 114) <= '" & sHraFinal & "' AND CONVERT(varchar(30), " & dr("HRAFINALFIELD").ToString.Trim &
+                                                                                       ", 114) >= '" & sHraInicial & "')" & IIf(Book.txtnumdoc.text.trim <> String.Empty AndAlso IsNumeric(Book.txtnumdoc.text.trim) AndAlso CInt(Book.txtnumdoc.text.trim) > 0, " and num_doc <> " & Book.txtnumdoc.text.trim, "") & ";"
 
                                 Dim dt_Validacion As DataTable = DataAccess.SqlHelper.ExecuteDatatable(sql, CONFIG.SystemConnectionString)
                                 If dt_Validacion IsNot Nothing AndAlso dt_Validacion.Rows.Count > 0 Then
