@@ -183,6 +183,9 @@ Partial Public Class xBook
                                             Dim CveTmp As String = resultDt.Rows(0)("CODIGO").ToString.Trim
                                             If Clave = CveTmp Then
                                                 PorcIVA = resultDt.Rows(0)("PORCIVA").ToString.Trim
+                                            Else
+                                                strSQL = String.Format("select isnull(impuesto,0) from " & strTable & " where num_doc > 0 and CLAVE = '{0}';", ClaveSql)
+                                                PorcIVA = CDbl(SqlHelper.ExecuteScalar(strSQL, CONFIG.SystemConnectionString))
                                             End If
                                         Else
                                             strSQL = String.Format("select isnull(impuesto,0) from " & strTable & " where num_doc > 0 and CLAVE = '{0}';", ClaveSql)
@@ -206,7 +209,7 @@ Partial Public Class xBook
                                     If mRow.Cells("Codigo").Value = Clave Then
                                         'Para Orden de Compra, No se valida Clave repetida si el parámetro "Doctos Origen" está capturado con un valor diferente de 0
                                         If String.Compare(cEstruct.HeaderTable.Rows(0)("TipoDeDocumento"), Book_Document.dtEnc.Rows(0)("ID_OC"), True) = 0 AndAlso DoctoOrigen <> "0" Then
-                                            Return True
+                                            Exit For
                                         Else
                                             MsgBox(String.Format("Codigo de Articulo ya fue capturado : {0} ", Clave))
                                             Return False
