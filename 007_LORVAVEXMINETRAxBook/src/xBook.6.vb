@@ -42,7 +42,7 @@ Partial Public Class xBook
                         ' configured in the first configuration row.
                         If bookConfiguracion.dtEnc.Rows(0).Item("ID_REQ") = _IdDocto Then
                             If .Columns("CantSurtir").Visible = True Then
-                                If Not String.IsNullOrEmpty(.CurrentRow.Cells("CantSurtir").Value) Then
+                                If Not IsDBNull(.CurrentRow.Cells("CantSurtir").Value) AndAlso Not String.IsNullOrEmpty(.CurrentRow.Cells("CantSurtir").Value) Then
                                     If Not .CurrentRow.Cells("CantSurtir").Value.ToString.Trim() = "" Then
                                         If Not String.IsNullOrEmpty(.CurrentRow.Cells("Cantidad").Value) Then
                                             If Not .CurrentRow.Cells("Cantidad").Value.ToString.Trim() = "" Then
@@ -65,6 +65,10 @@ Partial Public Class xBook
                                                     ' The value to supply is reset to the requested
                                                     ' quantity, and CantSalidas and CantReqAlmacen keep
                                                     ' their previous values.
+                                                    .CurrentRow.Cells("CantSurtir").Value = dblCantReq
+                                                    Return False
+                                                ElseIf dblCantSurtir > dblCantReq Then
+                                                    MsgBox("La cantidad a surtir no puede ser mayor que la Cantidad solicitada")
                                                     .CurrentRow.Cells("CantSurtir").Value = dblCantReq
                                                     Return False
                                                 Else
