@@ -139,9 +139,8 @@ Partial Public Class xBook
             Dim ConfigGeneralDocument As CLS_Book_Document = New CLS_Book_Document(ConfigGeneralBook.GetBook("COM_Config_General"))
             Dim Query As String = ""
             ConfigGeneralDocument.SetNumDocto(1)
-            ' Proceeds only when ID_RC converts to True under CBool. For a string this means
-            ' "True" or a nonzero number.
-            If ConfigGeneralDocument.dtEnc IsNot Nothing AndAlso ConfigGeneralDocument.dtEnc.Rows.Count > 0 AndAlso CBool(ConfigGeneralDocument.dtEnc.Rows(0).Item("ID_RC")) Then
+            ' Proceeds only when the document type equals ID_RC in the general configuration.
+            If ConfigGeneralDocument.dtEnc IsNot Nothing AndAlso ConfigGeneralDocument.dtEnc.Rows.Count > 0 AndAlso ConfigGeneralDocument.dtEnc.Rows(0).Item("ID_RC") = TipoDocumentoOrdenCompraxx Then
                 If Not String.IsNullOrEmpty(ControlGrid.CurrentRow.Cells("Codigo").Value) AndAlso ControlGrid.CurrentRow.Cells("Codigo").Value.ToString.Trim <> "" _
                     AndAlso Not String.IsNullOrEmpty(ControlGrid.CurrentRow.Cells("FolioProveedor").Value) AndAlso ControlGrid.CurrentRow.Cells("FolioProveedor").Value.ToString.Trim <> "" Then
                     Dim CaracteristicaEsSuppiler As String = ""
@@ -242,7 +241,7 @@ Partial Public Class xBook
                     If dtCat IsNot Nothing AndAlso dtCat.Rows.Count > 0 Then
                         Try
                             'Inicializar valores
-                            pmin = 0 : pmax = 0
+                            pmin = 0 : pmax = Double.MaxValue
                             drCat = dtCat.Rows(0)
                             precio = DGVX.CurrentRow.Cells("PrecioUnitario").Value()
                             'Obtener precios límite
