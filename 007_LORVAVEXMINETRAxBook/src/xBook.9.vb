@@ -220,9 +220,9 @@ Partial Public Class xBook
                 intSumarPares = 0
                 intSumarImpares = 0
 
-                ' The first two digits must be 01 to 22. Both 00 and anything from 23 up return
+                ' The first two digits must be 01 to 24. Both 00 and anything from 25 up return
                 ' False before any sums are made.
-                If intValorProvincia > 0 And intValorProvincia < 23 Then
+                If intValorProvincia > 0 And intValorProvincia < 25 Then
                     intBandera = 1
 
                     ' Odd positions 1, 3, 5, 7 and 9 are doubled, and 9 is taken off any result
@@ -341,9 +341,11 @@ Partial Public Class xBook
             ' number exists.
             If Book.objDocumentUI IsNot Nothing Then
                 Dim NumFactura As String = Book.objDocumentUI.GetFieldValue("NumFactura").ToString.Trim
-                ' CDate and CInt raise an error on an empty or unparsable field. A missing date,
-                ' folio or validity date therefore ends in the Catch and returns False.
-                Dim FechaFactura As DateTime = CDate(Book.objDocumentUI.GetFieldValue("FechaFactura").ToString.Trim)
+                ' CDate and CInt raise an error on an empty or unparsable field. When an invoice
+                ' number exists, a missing date, folio or validity date therefore ends in the
+                ' Catch and returns False.
+                Dim FechaFactura As DateTime
+                If NumFactura <> "" Then FechaFactura = CDate(Book.objDocumentUI.GetFieldValue("FechaFactura").ToString.Trim)
                 If NumFactura <> "" And Not String.IsNullOrEmpty(FechaFactura) Then
 
                     Dim FolioIni As Integer = CInt(Book.objDocumentUI.GetFieldValue("FolioIni").ToString.Trim)
