@@ -69,13 +69,6 @@ Partial Public Class xBook
       dr("CODIGO") = ""
       dt.Rows.Add(dr)
 
-      dr = dt.NewRow
-      dr("ID") = 6
-      dr("NOMBRE") = "VillBanqEventoDuracPrecio"
-      dr("DESCRIPCION") = "Esta es una función es para Sistema Eventos-La Villa y ejecuta las VALIDACIONES y CALCULOS"
-      dr("CODIGO") = ""
-      dt.Rows.Add(dr)
-
       ' AppendLine ends each line with Environment.NewLine, which on Windows matches the vbNewLine
       ' used in the earlier rows.
       Dim strCodigo As New System.Text.StringBuilder
