@@ -30,7 +30,7 @@ Partial Public Class xBook
             Book.SetNumDocto(1)
             Dim ClaveDeProveedor As String = ClientForm.objDocumentUI.GetFieldValue("ClaveProveedor").ToString.Trim()
             Dim FACTURA As String = ClientForm.objDocumentUI.GetFieldValue("Factura").ToString.Trim()
-            Dim Documento As Integer = ClientForm.objDocumentUI.GetFieldValue("Documento").ToString.Trim()
+            Dim Documento As String = ClientForm.objDocumentUI.GetFieldValue("Documento").ToString.Trim()
             Dim TipodeDocumento As Integer = ClientForm.objDocumentUI.GetFieldValue("TipodeDocumento").ToString.Trim()
 
             ' A blank ID_EDI setting becomes 0, so the EDI comparison below only matches type 0.
@@ -289,7 +289,7 @@ Partial Public Class xBook
                         ' PrecioDist is the price of the whole promotional quantity, so the unit
                         ' value is that price divided by the quantity and rounded to 5 decimals:
                         ' 100 for 3 units gives 33.33333.
-                        Grid.CurrentRow.Cells("ValorUnitario").Value = Math.Round(Array.Item("PrecioDist") / Cantidad, 5)
+                        Grid.CurrentRow.Cells("ValorUnitario").Value = Math.Round(Array.Item("PrecioDist") / Decimal.Parse(Cantidad, NumberStyles.Number, CultureInfo.InvariantCulture), 5)
                         Return True
                     Else
                         ' With no promotion for this exact quantity, list every quantity defined
