@@ -192,7 +192,7 @@ Public Class CR_VISOR
                 myCRTable.ApplyLogOnInfo(myTableLogonInfo)
             Next
 
-            Cursor.Current = Cursors.Default
+            Cursor = Cursors.Default
             rptReporte = reporte
         Catch ex As CrystalDecisions.CrystalReports.Engine.DataSourceException
 
@@ -228,9 +228,8 @@ Out:
             CRDatabase = reporte.Database()
             Dim CRTables As Tables
             CRTables = CRDatabase.Tables
-            ' Only single-table reports are touched. With more tables this overload applies no
-            ' logon at all and still returns the report.
-            If CRTables.Count = 1 Then
+            ' Every table gets the logon. Only a single-table report is redirected to
+            ' SourceTableName.
                 ' Loop through the TableLogOnInfos to set the connection 
                 ' information.
                 ' You need to apply the information to the table.
@@ -239,6 +238,7 @@ Out:
                     Dim myTableLogonInfo As TableLogOnInfo = myCRTable.LogOnInfo
                     myTableLogonInfo.ConnectionInfo = myConnectionInfo
                     myCRTable.ApplyLogOnInfo(myTableLogonInfo)
+                    If CRTables.Count = 1 Then
                     Try
                         ' Points the one table at the configured database's dbo schema, e.g.
                         ' DbSystem "Ventas" and " Clientes " give "Ventas.dbo.Clientes". A failure
@@ -249,8 +249,8 @@ Out:
                     Catch ex As Exception
                         MessageBox.Show("No pude cambiar la tabla: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
+                    End If
                 Next
-            End If
 
             Cursor.Current = Cursors.Default
             rptReporte = reporte
