@@ -146,6 +146,7 @@ Namespace ABCP.BusinessLayer
                         FlagInfo.FinalDate,
                         FlagInfo.Ubicacion
                         )
+                        Return True
                     End If
                 End If
             End If
@@ -262,6 +263,7 @@ Namespace ABCP.BusinessLayer
         Public Function SendByMail(ByVal SmtpServer As String, ByVal SmtpPort As String, ByVal SmtpLogin As String, ByVal SmtpPass As String, ByVal StrFrom As String, ByVal DisplayNameFrom As String, ByVal StrTo As List(Of String), ByVal StrSubject As String, ByVal StrMessage As String, ByVal HighPriority As Boolean, ByVal UseHTML As Boolean, ByVal AttachFileList As List(Of String), ByVal EnableSSL As Boolean) As Boolean
             Try
                 CLS_Email.SendEmailMessage(SmtpServer, CInt(SmtpPort), SmtpLogin, SmtpPass, StrFrom, DisplayNameFrom, StrTo, StrSubject, StrMessage, HighPriority, UseHTML, AttachFileList, EnableSSL)
+                Return True
             Catch ex As Exception
                 Throw New Exception(ex.Message)
             End Try
