@@ -61,7 +61,7 @@ Public Class CLS_ClientSubsetBAL
         If (String.IsNullOrEmpty(ViewConfig.Nombre)) Then
             Throw New Exception("Debe especificar el nombre de la vista.")
         End If
-        If (String.IsNullOrEmpty(ViewConfig.Nombre)) Then
+        If (String.IsNullOrEmpty(ViewConfig.Sentencia)) Then
             Throw New Exception("Debe especificar la sentencia a utilizar para la vista.")
         End If
         Return True
