@@ -955,6 +955,7 @@ Namespace Chk_Net.BusinessLayer
                 Dim ResultInfoTam As DataTable = InfoBackUpToRestore(archivoBAK)
                 If (ResultInfoTam IsNot Nothing AndAlso ResultInfoTam.Rows.Count > 0) Then
                     Common.DataLayer.DataAccess.SQL.SQLFunctions.RestoreDatabase(nombreBase, archivoBAK, directRestauro, ResultInfoTam)
+                    Return True
                 End If
             Catch ex As Exception
                 Dim ErrorMsg As String = String.Format("CLS_ProjectConfiguration.RestoreBDD_SQL: {0}", ex.Message)
