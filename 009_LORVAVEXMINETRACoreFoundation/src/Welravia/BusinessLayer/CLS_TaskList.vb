@@ -432,6 +432,7 @@ Namespace Welravia.BusinessLayer
                             Me.m_TaskItemDAO.Delete(ListItem.TaskListId, ListItem.ItemOrder)
                         End If
                     Next
+                    Me.ListDetail.Clear()
                 End If
                 'Inserting again the list of tasks
                 For i As Integer = 0 To Me.MenuItems_.Length - 1
