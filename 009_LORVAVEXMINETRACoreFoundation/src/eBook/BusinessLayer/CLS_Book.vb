@@ -553,15 +553,13 @@ Namespace eBOOK.BusinessLayer
                                 .MandatoryProcess = Book.MandatoryProcess
                                 .MandatoryParameters = Book.MandatoryParameters
 
-                                ' The save goes through a new CLS_Book, which takes its connection
-                                ' string from the global configuration rather than from this
-                                ' instance. Any error it raises is discarded, so the returned Id
-                                ' does not confirm the update.
+                                ' The save goes through a new CLS_Book that uses this instance's
+                                ' connection string. Any error it raises reaches the caller.
                                 Try
-                                    Dim BookBal As New CLS_Book()
+                                    Dim BookBal As New CLS_Book() With {.ConnectionString = m_ConnectionString}
                                     BookBal.Save(BookInfo)
                                 Catch ex As Exception
-
+                                    Throw
                                 End Try
 
                                 ' The template is verified only when the stored book already has
