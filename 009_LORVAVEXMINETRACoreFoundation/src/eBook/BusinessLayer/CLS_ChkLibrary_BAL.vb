@@ -276,7 +276,7 @@ Public Class CLS_ChkLibrary_BAL
     End Function
 
     Public Function CreateOrUpdateMenuItem(MenuInfo As Welravia.EntityObjects.CLS_MenuInfo, OldConfig99Info As CLS_Config99, NewConfig99Info As CLS_Config99, OverWrite As Boolean) As Integer
-        If MenuInfo Is Nothing AndAlso MenuInfo.Id <= 0 Then Return 0
+        If MenuInfo Is Nothing OrElse MenuInfo.Id <= 0 Then Return 0
         Dim MenuBAL As New CLS_MENU With {.ConnectionString = NewConfig99Info.WelraviaConnectionString}
         ' Id of the matching entry in the target, or 0. Without OverWrite an existing match is
         ' returned untouched and its option is not rewritten.
@@ -861,8 +861,7 @@ Public Class CLS_ChkLibrary_BAL
                 BookInfo.TemplateId = template.Id
             End If
             Dim StructUpdated As Boolean
-            BookBal.VerifyBookStruct(BookInfo, oBookTemplate, StructUpdated)
-            Return bookeId
+            Return BookBal.VerifyBookStruct(BookInfo, oBookTemplate, StructUpdated)
         Catch ex As Exception
             Throw New Exception(String.Format("GetOrCreateBook: {0}", ex.Message))
         End Try
@@ -901,7 +900,7 @@ Public Class CLS_ChkLibrary_BAL
             Dim OldView As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_View(Id) With {.ConnectionString = OldConnectionString}
             Dim OldViewTemplate As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_View(OldView.ParentTemplate) With {.ConnectionString = OldConnectionString}
             If OldView Is Nothing OrElse Not OldView.Id > 0 Then Throw New Exception(String.Format("No se encontró la configuración de la vista [{0}]", Id))
-            OldView.BookId = GetOrCreateBook(OldView.BookId, OldConnectionString, NewConnectionString, False)
+            GetOrCreateBook(OldView.BookId, OldConnectionString, NewConnectionString, False)
 
             PROCNASA.GLOBAL.CONFIG.SystemConnectionString = NewConnectionString
             Dim NewView As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_View With {.ConnectionString = NewConnectionString}
@@ -919,6 +918,7 @@ Public Class CLS_ChkLibrary_BAL
                     OldViewTemplate.Id = 0
                     OldViewTemplate.ConnectionString = NewConnectionString
                     OldViewTemplate.BookId = GetOrCreateBook(OldViewTemplate.BookId, OldConnectionString, NewConnectionString, False)
+                    OldViewTemplate.Save()
                     OldView.ParentTemplate = NewView.GetId(OldViewTemplate.Description)
                 End If
             End If
@@ -936,7 +936,7 @@ Public Class CLS_ChkLibrary_BAL
 
     Private Function GetOrCreateReport(Id As Integer, OldConnectionString As String, NewConnectionString As String, OverWrite As Boolean) As Integer
         Try
-            If String.IsNullOrEmpty(Id) Then Return 0
+            If Id <= 0 Then Return 0
             Dim reportBal = New CLS_ReportBAL With {.ConnectionString = OldConnectionString}
             Dim reportInfo = reportBal.GetReport(Id)
             If reportInfo Is Nothing OrElse Not reportInfo.Id > 0 Then Throw New Exception(String.Format("No se encontró la configuración del reporte [{0}]", Id))
@@ -997,7 +997,7 @@ Public Class CLS_ChkLibrary_BAL
             If ayudaInfo.TableName.ToUpper().Contains("DBENC") Or ayudaInfo.TableName.ToUpper().Contains("DBDET") Then
                 ' A table name such as DBENC12 is read as book Id 12 in the source; other names
                 ' are resolved as header tables there.
-                tableName = bookBal.GetBookName(Convert.ToInt32(ayudaInfo.TableName.ToUpper().Replace("DBENC", "")))
+                tableName = bookBal.GetBookName(Convert.ToInt32(ayudaInfo.TableName.ToUpper().Replace("DBENC", "").Replace("DBDET", "")))
             Else
                 tableName = GetHeaderTableName(ayudaInfo.TableName)
             End If
@@ -1141,7 +1141,7 @@ Public Class CLS_ChkLibrary_BAL
             SubSetInfo.SourceId = NewSourceId
 
             If SubSetInfo.SourceDetail = True Then
-                Dim NewDetailSourceId As Integer = SubSetInfo.SourceIdDetail = NewSubSetBAL.GetSourceId_BySourceTypeSourceName(SubSetInfo.SourceType, OldSourceName)
+                Dim NewDetailSourceId As Integer = NewSubSetBAL.GetSourceId_BySourceTypeSourceName(SubSetInfo.SourceTypeDetail, OldSourceNameDetail)
                 If NewDetailSourceId <= 0 Then
                     NewDetailSourceId = CreateElement(SubSetInfo.SourceTypeDetail,
                                                 SubSetInfo.SourceIdDetail,
@@ -1176,7 +1176,7 @@ Public Class CLS_ChkLibrary_BAL
             TemplateFiltersInfo.FilterId = FilterId
             PROCNASA.GLOBAL.CONFIG.SystemConnectionString = NewConnectionString
             TemplateFiltersInfo.Save()
-            Return FilterId
+            Return InternalBooks.CLS_TemplateFilters.GetFilterId(TemplateFiltersInfo.FilterDescription)
         Catch ex As Exception
             Throw New Exception(String.Format("GetOrCreateFilter: {0}", ex.Message))
         End Try
