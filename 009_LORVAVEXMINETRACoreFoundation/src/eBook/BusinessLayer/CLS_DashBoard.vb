@@ -1007,7 +1007,7 @@ Public Class CLS_DashBoard
                             End If
                         End If
                         If Not Me.LevelColumns(Me.LevelColumns.Count - 1).DescriptionColumn.Trim = "" Then
-                            strDes &= Me.LevelColumns(Me.LevelColumns.Count - 1).ColumnName.Trim & "   " & Me.LevelColumns(Me.LevelColumns.Count - 1).DescriptionColumn.Trim & " as AccountDescription"
+                            strDes &= "RTRIM(CONVERT(nvarchar(100), " & Me.LevelColumns(Me.LevelColumns.Count - 1).ColumnName.Trim & ")) COLLATE DATABASE_DEFAULT + '  ' + RTRIM(CONVERT(nvarchar(100), " & Me.LevelColumns(Me.LevelColumns.Count - 1).DescriptionColumn.Trim & ")) COLLATE DATABASE_DEFAULT as AccountDescription"
                         Else
                             strDes &= Me.LevelColumns(Me.LevelColumns.Count - 1).ColumnName.Trim & " as AccountDescription"
                         End If
@@ -1016,7 +1016,7 @@ Public Class CLS_DashBoard
                         ' Account rebuilds the full path of every level joined with '|', the same
                         ' shape GetDrillDownTable splits.
                         For i = 0 To Me.LevelColumns.Count - 1
-                            sValAcum = sValAcum & IIf(sValAcum.Trim = "", Me.LevelColumns(i).ColumnName.Trim, " + '|' + " & Me.LevelColumns(i).ColumnName.Trim)
+                            sValAcum = sValAcum & IIf(sValAcum.Trim = "", "RTRIM(CONVERT(nvarchar(100), " & Me.LevelColumns(i).ColumnName.Trim & ")) COLLATE DATABASE_DEFAULT", " + '|' + RTRIM(CONVERT(nvarchar(100), " & Me.LevelColumns(i).ColumnName.Trim & ")) COLLATE DATABASE_DEFAULT")
                         Next
                         If Not sValAcum.Trim = "" Then
                             strDes = strDes & ", " & sValAcum & " as Account"
