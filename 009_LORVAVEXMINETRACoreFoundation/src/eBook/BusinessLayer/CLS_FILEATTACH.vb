@@ -128,7 +128,7 @@ Namespace eBook.BusinessLayer
         ''' </summary>
         Public Function UploadFileData(ByVal FileAttachInfo As CLS_FileAttachInfo, ByVal FileFullName As String) As Integer
             Dim fFileInfo As FileInfo
-            Dim fFileStream As FileStream
+            Dim fFileStream As FileStream = Nothing
             Dim array As Byte()
 
             Try
@@ -158,6 +158,8 @@ Namespace eBook.BusinessLayer
                 End If
             Catch ex As Exception
                 Throw (ex)
+            Finally
+                If fFileStream IsNot Nothing Then fFileStream.Close()
             End Try
         End Function
 
