@@ -252,8 +252,8 @@ Namespace eBook.BusinessLayer
     End Class
 
     ''' <summary>
-    ''' Records links between documents. Both methods write any error to the console and swallow it,
-    ''' so the caller gets no sign that a save or update failed.
+    ''' Records links between documents. Both methods write any error to the console and rethrow it,
+    ''' so the caller learns that a save or update failed.
     ''' </summary>
     Public Class CLS_IDRELACIONAL
 
@@ -262,6 +262,7 @@ Namespace eBook.BusinessLayer
                 LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_IDRELACIONAL.GUARDAR_(cve_bloq, num_doc)
             Catch ex As System.Exception
                 Console.WriteLine("Error en la función CLS_IDRELACIONAL.Save(" & ex.TargetSite.Name & "): " & ex.Message)
+                Throw
             End Try
         End Sub
 
@@ -270,6 +271,7 @@ Namespace eBook.BusinessLayer
                 LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_IDRELACIONAL.ACTUALIZAR_(cve_bloq, num_doc, cve_enc)
             Catch ex As System.Exception
                 Console.WriteLine("Error en la función CLS_IDRELACIONAL.Update(" & ex.TargetSite.Name & "): " & ex.Message)
+                Throw
             End Try
         End Sub
     End Class
