@@ -179,11 +179,11 @@ Namespace eBook.BusinessLayer
                         Template.TemplateType = eBook.EntityObjects.CLS_TemplateInfo.eType.Internal
                         Template.Fields = Fields
 
-                        ' Saves when BookVersion is empty or compares greater as a
-                        ' case-insensitive string, not a number. Example: "1.10" compares lower
-                        ' than "1.9", so no save. An empty BookVersion overwrites the stored
-                        ' version.
-                        If String.IsNullOrEmpty(BookVersion) OrElse String.Compare(BookVersion, Template.Version, True) > 0 Then
+                        ' Saves when BookVersion is empty or compares greater. Dotted numeric
+                        ' versions compare part by part, e.g. "1.10" is greater than "1.9";
+                        ' others compare as case-insensitive strings. An empty BookVersion
+                        ' overwrites the stored version.
+                        If String.IsNullOrEmpty(BookVersion) OrElse CompareBookVersions(BookVersion, Template.Version) > 0 Then
                             Template.Version = BookVersion
                             Template.Save()
                         End If
@@ -234,6 +234,15 @@ Namespace eBook.BusinessLayer
                     VerifyBookStruct = Book.CreateNormalBookTables(BookInfo)
                 End If
             End If
+        End Function
+
+        Private Shared Function CompareBookVersions(ByVal First As String, ByVal Second As String) As Integer
+            Dim ParsedFirst As System.Version = Nothing
+            Dim ParsedSecond As System.Version = Nothing
+            If System.Version.TryParse(First, ParsedFirst) AndAlso System.Version.TryParse(Second, ParsedSecond) Then
+                Return ParsedFirst.CompareTo(ParsedSecond)
+            End If
+            Return String.Compare(First, Second, True)
         End Function
 
     End Class
