@@ -298,7 +298,7 @@ Public Class CLS_RH_DESEMPENO_ACADEMICO
                 .FieldType = "TEXTO"
                 .isMandatory = False
                 .Length = 50
-                .Letter = "I"
+                .Letter = "J"
                 .Read_Only = False
                 .SectionType = "E"
                 .TabIndex = 60
