@@ -79,7 +79,7 @@ Public Class CLS_RH_MAT_CUR
                 .Letter = "A"
                 .Read_Only = False
                 .SectionType = "E"
-                .TabIndex = 4
+                .TabIndex = 8
             End With
             lista.Add(field_3)
 
