@@ -97,7 +97,7 @@ Namespace eBook.BusinessLayer
                 NewField = New CLS_Template_Fields()
                 With NewField
                     .Coord_X = 5
-                    .Coord_Y = 45
+                    .Coord_Y = 65
                     ' Orden is TEXTO with length 50, not NUMERO, and is optional. Its TabIndex of
                     ' 12 continues the step of 4.
                     .Description = "Orden"
