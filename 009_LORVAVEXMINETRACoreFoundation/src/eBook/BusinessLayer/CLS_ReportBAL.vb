@@ -170,6 +170,14 @@ Namespace eBook.BusinessLayer
                         Next
                     End If
                 Else
+                    If Not ReportQuestionInfo Is Nothing Then
+                        For Each question As CLS_ReportQuestionInfo In ReportQuestionInfo
+                            If Not question Is Nothing Then
+                                question.ReportId = ReportInfo.Id
+                                ActualConfigurationIsValid(question)
+                            End If
+                        Next
+                    End If
                     m_ReportDal.Update(ReportInfo)
                     ret = ReportInfo.Id
                     m_ReportDal.ClearQuestions(ReportInfo)
@@ -227,7 +235,7 @@ Namespace eBook.BusinessLayer
         End Function
         Public Function Delete(ByVal ReportId As Integer) As Integer
 
-            m_ReportDal.Delete(ReportId)
+            Return m_ReportDal.Delete(ReportId)
 
         End Function
         Public Function DeleteLogic(ByVal ReportId As Integer) As Integer
@@ -443,9 +451,10 @@ Namespace eBook.BusinessLayer
         ''' <returns>ReportDocument. Si se recibe Nothing especifica que no pudo cargar el reporte.</returns>
         Public Shared Function LoadRPT(ByVal FilePath As String, ByVal ReportParameters As Hashtable) As ReportDocument
             Dim ret As ReportDocument = Nothing
+            Dim _reporte As ReportDocument = Nothing
             Try
                 If Not FilePath Is Nothing AndAlso Not FilePath.Trim = "" Then
-                    Dim _reporte As New ReportDocument
+                    _reporte = New ReportDocument
                     _reporte.Load(FilePath, OpenReportMethod.OpenReportByTempCopy)
 
 
@@ -502,6 +511,10 @@ Namespace eBook.BusinessLayer
                 End If
 
             Catch ex As Exception
+                If _reporte IsNot Nothing Then
+                    _reporte.Close()
+                    _reporte.Dispose()
+                End If
                 MessageBox.Show(String.Format("ModFunciones.LoadRPT: {0}{1}{2}", ex.Message, vbCrLf, ex.StackTrace))
             End Try
             Return ret
@@ -516,9 +529,10 @@ Namespace eBook.BusinessLayer
         ''' <returns>ReportDocument. Si se recibe Nothing especifica que no pudo cargar el reporte.</returns>
         Public Shared Function LoadRPT(ByVal FilePath As String, ByVal ReportParameters As Hashtable, ByVal p_connectionString As String) As ReportDocument
             Dim ret As ReportDocument = Nothing
+            Dim _reporte As ReportDocument = Nothing
             Try
                 If Not FilePath Is Nothing AndAlso Not FilePath.Trim = "" Then
-                    Dim _reporte As New ReportDocument
+                    _reporte = New ReportDocument
                     _reporte.Load(FilePath, OpenReportMethod.OpenReportByTempCopy)
 
 
@@ -622,6 +636,10 @@ Namespace eBook.BusinessLayer
                 End If
 
             Catch ex As Exception
+                If _reporte IsNot Nothing Then
+                    _reporte.Close()
+                    _reporte.Dispose()
+                End If
                 MessageBox.Show(String.Format("ModFunciones.LoadRPT: {0}{1}{2}", ex.Message, vbCrLf, ex.StackTrace))
             End Try
             Return ret
