@@ -34,6 +34,7 @@ Public Class CLS_SESS_VARS
             If ret > 0 Then sessionId = ret
         Catch ex As Exception
             Console.WriteLine("Error en sub createSession: " + ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -90,8 +91,10 @@ Public Class CLS_SESS_VARS
                     .Insert()
                 End If
             End With
+            putVar = True
         Catch ex As Exception
             Console.WriteLine("Error en la función CLS_SESS_VARS.putVar(" + ex.TargetSite.Name + "): " + ex.Message)
+            putVar = False
         End Try
     End Function
 
