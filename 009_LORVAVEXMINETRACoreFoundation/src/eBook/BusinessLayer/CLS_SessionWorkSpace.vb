@@ -84,6 +84,7 @@ Public Class CLS_SessionWorkSpace
 
                 If Me.Id = 0 Then
                     res = .Insert
+                    Me.Id = .Id
 
                 Else
                     res = .Update
