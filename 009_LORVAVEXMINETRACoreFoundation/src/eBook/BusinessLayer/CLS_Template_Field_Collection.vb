@@ -716,10 +716,12 @@ Namespace eBOOK.BusinessLayer
                     Dim vDataTable As New DataTable("Fields")
                     vDataTable.Columns.Add("fieldname", GetType(String))
                     vDataTable.Columns.Add("order", GetType(Integer))
+                    vDataTable.Columns.Add("idx", GetType(Integer))
                     For Each Field As CLS_Template_Fields In Fields
                         Dim Row As DataRow = vDataTable.NewRow
                         Row("fieldname") = Field.FieldName
                         Row("order") = Field.TabIndex
+                        Row("idx") = vDataTable.Rows.Count
                         vDataTable.Rows.Add(Row)
                     Next
 
@@ -727,14 +729,15 @@ Namespace eBOOK.BusinessLayer
 
                     If ArDat.Length > 0 Then
                         For Each dr As DataRow In ArDat
+                            Dim Pos As Integer = 0
                             For Each Item As CLS_Template_Fields In Fields
-                                ' Each sorted row is matched back to a field by trimmed,
-                                ' upper-cased name and by tab index. Only the first match is taken
-                                ' for each row.
-                                If dr("fieldname").ToString.Trim.ToUpper = Item.FieldName.Trim.ToUpper AndAlso dr("order") = Item.TabIndex Then
+                                ' Each sorted row is matched back to its own field by position,
+                                ' trimmed, upper-cased name and tab index.
+                                If Pos = dr("idx") AndAlso dr("fieldname").ToString.Trim.ToUpper = Item.FieldName.Trim.ToUpper AndAlso dr("order") = Item.TabIndex Then
                                     NewColFields.Add(Item)
                                     Exit For
                                 End If
+                                Pos += 1
                             Next
                         Next
                     End If
