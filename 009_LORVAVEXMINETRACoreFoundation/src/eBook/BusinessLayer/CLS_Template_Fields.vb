@@ -1430,6 +1430,8 @@ Namespace eBook.BusinessLayer
                      .SpecialValidation = Me.SpecialValidation
                      .WebService = Me.WebService
                      .Width = Me.Width
+                     .EnvironmentVariable = Me.EnvironmentVariable
+                     .DisplayFormat = Me.DisplayFormat
                      .FunctionInParameters = Me.FunctionInParameters
                      .FunctionOutParameters = Me.FunctionOutParameters
                      'PROPIEDADES PARA CUANDO UNA FUNCION ACTUALICE UNA PROPIEDAD DE UN CHECKBOX
@@ -1482,6 +1484,7 @@ Namespace eBook.BusinessLayer
                      .FunctionInParameters = Me.FunctionInParameters
                      .FunctionOutParameters = Me.FunctionOutParameters
                      .DisplayFormat = Me.DisplayFormat
+                     .EnvironmentVariable = Me.EnvironmentVariable
                      'PROPIEDADES PARA CUANDO UNA FUNCION ACTUALICE UNA PROPIEDAD DE UN CHECKBOX
                      .ActualizaChecka = Me.ActualizaChecka
                   End With
@@ -1510,7 +1513,7 @@ Namespace eBook.BusinessLayer
 
             If Me.FieldName.Trim = "" Then Throw New Exception("Debe especificar el nombre del campo.")
             If Me.FieldType.Trim = "" Then Throw New Exception("Debe especificar el tipo del campo.")
-            If Me.SectionType = "" Then Throw New Exception("Debe especificar la sección a la que pertenece el campo.")
+            If Me.SectionType = ControlChars.NullChar Then Throw New Exception("Debe especificar la sección a la que pertenece el campo.")
             If Not Me.TemplateId > 0 Then Throw New Exception("Debe especificar la plantilla a la cual pertenece este campo.")
             ' A numeric field must have a Letter before it can be saved.
             If Me.FieldType.Trim.ToUpper() = "NUMERO" AndAlso Me.Letter.Trim() = "" Then Throw New Exception("Debe especificar una letra para este número.")
@@ -1795,7 +1798,7 @@ Namespace eBook.BusinessLayer
                         LetterIndex += 1
                      End If
                      ' Text fields take ColumnSize as their length; every other type gets 50.
-                     If .FieldType.Trim.ToUpper = "TEXTO" Then .Length = CType(r("ColumnSize"), Integer) Else .Length = 50
+                     If .FieldType.Trim.ToUpper = "TEXTO" Then .Length = Math.Min(CType(r("ColumnSize"), Integer), CInt(Int16.MaxValue)) Else .Length = 50
                      .SectionType = "E"c
                   End With
                   FieldCollection.Add(Field)
