@@ -240,8 +240,12 @@ Namespace eBook.BusinessLayer
                         Dim iWsTableSchema As DataTable = SqlHelper.GetSchemaTable(SQLStatement, CONFIG.SystemConnectionString)
                         Dim iWsFields As CLS_Template_Field_Collection = CLS_Template_Fields.GetFieldCollection(iWsTableSchema)
                         'Validate the Reserved Field Names.
+                        Dim iReservedFields As New List(Of CLS_Template_Fields)
                         For Each iField As CLS_Template_Fields In iWsFields
-                            If DataLayer.CLS_Book.isReservedName(iField.FieldName) Then iWsFields.Remove(iField)
+                            If DataLayer.CLS_Book.isReservedName(iField.FieldName) Then iReservedFields.Add(iField)
+                        Next
+                        For Each iField As CLS_Template_Fields In iReservedFields
+                            iWsFields.Remove(iField)
                         Next
                         'Generar la estructura.
                         Dim iTemplate As New CLS_Template(iBook.TemplateId)
