@@ -389,7 +389,7 @@ Public Class CLS_CompanyBAL
                 .isMandatory = False
                 .Length = 100
                 .Letter = ""
-                .IsEmail = True
+                .IsEmail = False
                 .Read_Only = False
                 .SectionType = "E"
                 .TabIndex = 64
