@@ -1722,7 +1722,7 @@ Public Class CLS_CuentaContableBAL
 
             'Refreso mi Dataset con base en lo que cambié...
             '------------------------------------------------------------------------------
-            BookDataSet.Update()
+            If BookDataSet IsNot Nothing Then BookDataSet.Update()
 
 
             ' The caller gets the generated key. On any failure the method throws instead, with
@@ -1839,9 +1839,11 @@ Public Class CLS_CuentaContableBAL
 
             'Inserto la CveCtaContable en el book respectivo...
             '--------------------------------------------------------------------------------
-            bookDoc.dtEnc.Rows(0).Item("CveCtaContable") = CveCtaNueva
-            ' The key is written back to the source record only after the account is saved.
-            bookDoc.Save()
+            If bookDoc.dtEnc.Rows.Count > 0 Then
+                bookDoc.dtEnc.Rows(0).Item("CveCtaContable") = CveCtaNueva
+                ' The key is written back to the source record only after the account is saved.
+                bookDoc.Save()
+            End If
 
             Return True
 
@@ -2836,6 +2838,7 @@ Public Class CLS_CuentaContableBAL
     Public Function CreateCtaContable(dr As DataRow, CveCtaContable As String, Descripcion As String, TipoCuenta As Integer, NivelSum As Integer) As DataRow
 
         Try
+            If eCuentaContable_Dataset Is Nothing Then eCuentaContable_Dataset = New CLS_BookDataset(BookName, "num_doc > 0")
             dr = eCuentaContable_Dataset.HeaderTable.NewRow
             dr("CveCtaContable") = CveCtaContable
             dr("Descripcion") = Descripcion
@@ -3087,7 +3090,7 @@ Public Class CLS_CuentaContableBAL
 
                     dr = eCuentaContable_Dataset.HeaderTable.NewRow
                     dr.Item("CveCtaContable") = CtaMayorBancos
-                    dr.Item("Descripcion") = "BANCOS M.N"
+                    dr.Item("Descripcion") = "BANCOS M.N."
                     dr.Item("TipoCuenta") = 1
                     dr.Item("NivelSum") = 3
                     eCuentaContable_Dataset.HeaderTable.Rows.Add(dr)
