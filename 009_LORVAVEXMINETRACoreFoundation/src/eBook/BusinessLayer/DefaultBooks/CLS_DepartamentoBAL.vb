@@ -125,12 +125,11 @@ Public Class CLS_DepartamentoBAL
 
         If lvBookId > 0 Then
 
-            Dim lvCuentasBAL As New CLS_CuentaContableBAL
             Dim lvHasChanges As Boolean
 
             'Garantiza que las propiedades de los campos de
             'siempre se generen para este book.
-            lvBook.VerifyBookStruct(lvCuentasBAL.GetBookStructure("CxC"), lvHasChanges)
+            lvBook.VerifyBookStruct(GetBookStructure("CxC"), lvHasChanges)
 
             Dim lvBookTreeStructCfgBAL As New CLS_BookTreeStructCfg
             Dim lvBookTreeStructCfgList As List(Of CLS_BookTreeStructCfgInfo)
