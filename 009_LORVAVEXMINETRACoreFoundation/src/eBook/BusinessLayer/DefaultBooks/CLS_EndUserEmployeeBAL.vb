@@ -40,7 +40,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
 
 
         Public Function GetContactInfoByNumEmpleado(NumEmpleado As String) As CLS_EmployeeUserInfo
-            Return Me.m_ContactDAL.GetContactInfo(NumEmpleado)
+            Return Me.m_ContactDAL.GetContactInfoByNumEmpleado(NumEmpleado)
         End Function
 
         Public Function GetContactsList() As List(Of CLS_EmployeeUserInfo)
@@ -123,6 +123,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                                 emailTemplate.Body = Replace(emailTemplate.Body, "{@telephone}", Contact.Telephone)
                                 emailTemplate.Body = Replace(emailTemplate.Body, "{@username}", Contact.UserName)
                                 emailTemplate.Body = Replace(emailTemplate.Body, "{@email}", Contact.Email)
+                                emailTemplate.Body = Replace(emailTemplate.Body, "{@userId}", CStr(Contact.Id))
 
                                 Dim recipients As New List(Of String)
                                 recipients.Add(Contact.Email)
@@ -158,6 +159,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                                 emailTemplate.Body = Replace(emailTemplate.Body, "{@telephone}", Contact.Telephone)
                                 emailTemplate.Body = Replace(emailTemplate.Body, "{@username}", Contact.UserName)
                                 emailTemplate.Body = Replace(emailTemplate.Body, "{@email}", Contact.Email)
+                                emailTemplate.Body = Replace(emailTemplate.Body, "{@userId}", CStr(Contact.Id))
 
                                 Dim recipients As New List(Of String)
                                 recipients.Add(Contact.Email)
