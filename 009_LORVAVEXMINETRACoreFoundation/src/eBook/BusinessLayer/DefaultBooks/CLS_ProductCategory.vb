@@ -198,7 +198,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                     .Letter = "B"
                     .Read_Only = False
                     .SectionType = "E"c
-                    .TabIndex = 12
+                    .TabIndex = 16
                 End With
                 oFieldCol.Add(oTFi)
 
