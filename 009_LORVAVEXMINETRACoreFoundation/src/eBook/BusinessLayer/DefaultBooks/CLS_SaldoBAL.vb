@@ -825,7 +825,7 @@ Public Class CLS_SaldoBAL
             For Each dtRow As DataRow In DvBalanza.Rows
                 Dim CuentaContable As String = dtRow("Cuenta").ToString.Trim
                 Dim Departamento As String = dtRow("CveDeptoMaestro").ToString.Trim
-                Dim Saldo As Double = dtRow("SaldoFinal")
+                Dim Saldo As Double = IIf(IsDBNull(dtRow("SaldoFinal")), 0, dtRow("SaldoFinal"))
                 Dim DRowSaldos() As DataRow = DsSaldos.HeaderTable.Select("CveCtaContable='" & CuentaContable & "' AND CveDepartamento='" & Departamento & "' AND CveAnioEjer=" & Anio)
                 If Not DRowSaldos Is Nothing AndAlso DRowSaldos.Count > 0 Then
                     'si existe un saldo para la Cuenta y Depto, se actualiza el saldo para el mes de Cierre
