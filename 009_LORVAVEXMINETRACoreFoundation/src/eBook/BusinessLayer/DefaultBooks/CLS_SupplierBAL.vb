@@ -78,8 +78,9 @@ Namespace eBook.BusinessLayer.DefaultBooks
         Public Function Save(ByVal SupplierInfo As CLS_SupplierInfo) As Integer
             Dim ResultId As Integer
             Try
+                Dim lConnectionString As String = ConnectionString
                 m_SupplierDAO = New CLS_SupplierDAO
-                m_SupplierDAO.ConnectionString = ConnectionString
+                m_SupplierDAO.ConnectionString = lConnectionString
                 ' An Id of 0 marks a new supplier and is inserted. Any other Id, including a
                 ' negative one, goes to Update.
                 If (SupplierInfo.Id = 0) Then
