@@ -1277,6 +1277,8 @@ Namespace eBook.BusinessLayer.DefaultBooks
                     .SectionType = "E"
                     .TabIndex = 165
                 End With
+                FieldCollection.Add(Field)
+
                 '01 Grupo
                 Field = New CLS_Template_Fields()
                 With Field
