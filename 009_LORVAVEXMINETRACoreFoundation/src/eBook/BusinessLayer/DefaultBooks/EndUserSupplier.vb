@@ -149,6 +149,11 @@ Public Class EndUserSupplier
                             template.Body = Replace(template.Body, "{@telephone}", .Telephone)
                             template.Body = Replace(template.Body, "{@username}", .UserName)
                             template.Body = Replace(template.Body, "{@email}", .Email)
+                            template.Body = Replace(template.Body, "{@userId}", CStr(.Id))
+                            template.Body = Replace(template.Body, "{@address}", .Street)
+                            template.Body = Replace(template.Body, "{@city}", .City)
+                            template.Body = Replace(template.Body, "{@estate}", CStr(.StateId))
+                            template.Body = Replace(template.Body, "{@cp}", CStr(.PostCode))
 
                             Dim receiver As New List(Of String)()
                             receiver.Add(.Email)
@@ -183,6 +188,11 @@ Public Class EndUserSupplier
                             template.Body = Replace(template.Body, "{@telephone}", .Telephone)
                             template.Body = Replace(template.Body, "{@username}", .UserName)
                             template.Body = Replace(template.Body, "{@email}", .Email)
+                            template.Body = Replace(template.Body, "{@userId}", CStr(.Id))
+                            template.Body = Replace(template.Body, "{@address}", .Street)
+                            template.Body = Replace(template.Body, "{@city}", .City)
+                            template.Body = Replace(template.Body, "{@estate}", CStr(.StateId))
+                            template.Body = Replace(template.Body, "{@cp}", CStr(.PostCode))
 
                             Dim receiver As New List(Of String)()
                             receiver.Add(.Email)
