@@ -524,7 +524,7 @@ Public Class Sucursal
             '------------------------------------------------------------
             BookField = New CLS_Template_Fields
             With BookField
-                .Coord_X = 5
+                .Coord_X = 205
                 .Coord_Y = 145
                 .Description = "Pais"
                 .Documentation = "Pais en donde esta la Sucursal y/o Matriz."
@@ -566,7 +566,7 @@ Public Class Sucursal
             '------------------------------------------------------------
             BookField = New CLS_Template_Fields
             With BookField
-                .Coord_X = 5
+                .Coord_X = 205
                 .Coord_Y = 165
                 .Description = "Codigo Postal"
                 .Documentation = "Codigo Postal"
