@@ -1084,8 +1084,8 @@ Namespace eBook.BusinessLayer.DefaultBooks
                 If lBookId > 0 Then
                     ' The schedule is fetched or created first because its Id goes into ScheduleId
                     ' below. Creating it needs the Agenda_Sistema book. Without that book
-                    ' GetOrCreateDefaultSchedule returns Nothing, reading lSch.Id then throws a
-                    ' NullReferenceException, and no integrator is saved.
+                    ' GetOrCreateDefaultSchedule returns Nothing, and the integrator is saved
+                    ' without a schedule and with UsarAgenda False.
                     Dim lSch As CLS_ScheduleConfigInfo = GetOrCreateDefaultSchedule()
                     ' lIntegrador is Nothing only when nothing came back for the default code.
                     ' Otherwise the object that came back is reused.
@@ -1097,8 +1097,8 @@ Namespace eBook.BusinessLayer.DefaultBooks
                         .Clave = m_DefaultIntegradorCode
                         .Descripcion = "Integrador default del sistema para ver los clientes."
                         .Nombre = "Integrador Clientes"
-                        .ScheduleId = lSch.Id
-                        .UsarAgenda = True
+                        If Not lSch Is Nothing Then .ScheduleId = lSch.Id
+                        .UsarAgenda = Not lSch Is Nothing
                     End With
                     ' The integrator is saved before the subset link and the tab are written,
                     ' because both of those rows take lIntegrador.Id as their key. The Id returned
