@@ -96,6 +96,10 @@ Public Module Functions
         Dim parteEntera As Double = Math.Floor(Cantidad)
         ' CInt rounds the cents half to even, so a fraction of exactly .125 gives 12 cents.
         Dim parteDecimal As Double = CInt((Cantidad - parteEntera) * 100)
+        If parteDecimal >= 100 Then
+            parteEntera += 1
+            parteDecimal -= 100
+        End If
 
         If (parteDecimal > 0) Then
             ' The "0#" format pads the cents to two digits, so 5 cents prints as 05.
