@@ -609,7 +609,7 @@ Public Class CLS_AccountingSystemBAL
             .FieldName = "IdBookPresupuestos"
             .FieldType = "NUMERO"
             .isMandatory = False
-            .Letter = "T"
+            .Letter = "U"
             .Length = 50
             .Read_Only = False
             .SectionType = "E"
