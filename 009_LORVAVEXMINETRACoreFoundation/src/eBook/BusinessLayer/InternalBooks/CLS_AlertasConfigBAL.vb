@@ -120,9 +120,8 @@ Public Class CLS_AlertasConfigBAL
         PV_Month = project_bal.GetProjectVariable(ProgramName, SectionName, MonthVariable)
         PV_Year = project_bal.GetProjectVariable(ProgramName, SectionName, YearVariable)
         If Not PV_Month Is Nothing AndAlso Not PV_Year Is Nothing Then
-            ' The lookup and save run through a new instance. A ConnectionString set on this
-            ' instance is not passed to it.
-            Dim Alert_bal As New CLS_AlertasConfigBAL
+            ' The lookup and save run through this instance, so its ConnectionString is used.
+            Dim Alert_bal As CLS_AlertasConfigBAL = Me
             Dim Alerta As CLS_AlertasConfigInfo
             Alerta = Alert_bal.GetEntityObject(TituloAlerta)
             If Not Alerta Is Nothing Then
