@@ -198,7 +198,9 @@ Namespace eBook.BusinessLayer.InternalBooks
                     ' Id 0 marks an unsaved record, which is inserted. Any other Id is updated.
                     ' The result is whatever the data layer's Insert or Update returns.
                     If Me.Id = 0 Then
-                        Return .Insert
+                        Dim _result As Integer = .Insert
+                        Me.Id = _result
+                        Return _result
                     Else
                         Return .Update
                     End If
