@@ -79,8 +79,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                     With SpecialEventInfo
                         If Not .BookId > 0 Then Throw New Exception("Debe seleccionar un book válido.")
                         If Not .EventTypeId >= 0 Then Throw New Exception("Debe seleccionar un tipo de evento válido.")
-                        ' Required here even though the template field marks it as not mandatory,
-                        ' so the form can submit a blank value that is then rejected at save.
+                        ' Required here, and the template field marks it as mandatory as well.
                         If String.IsNullOrEmpty(.xBookDelegateName) Then Throw New Exception("Debe indicar la función que controla este evento.")
                     End With
                 End If
@@ -134,8 +133,9 @@ Namespace eBook.BusinessLayer.InternalBooks
         End Property
 
         ''' <summary>
-        ''' Builds the event edit form, with a new collection on every call. BookId and EventTypeId
-        ''' are the mandatory fields, in line with the checks in ConfigurationIsValid. Coord_Y goes
+        ''' Builds the event edit form, with a new collection on every call. BookId, EventTypeId and
+        ''' xBookDelegateName are the mandatory fields, in line with the checks in
+        ''' ConfigurationIsValid. Coord_Y goes
         ''' down the form in steps of 20, starting at 5.
         ''' </summary>
         Public Function GetTemplateFieldStruct() As BusinessLayer.CLS_Template_Field_Collection Implements IInternalBook.GetTemplateFieldStruct
@@ -209,7 +209,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                     .Description = "Procedimiento"
                     .FieldName = "xBookDelegateName"
                     .FieldType = "TEXTO"
-                    .isMandatory = False
+                    .isMandatory = True
                     ' The delegate name holds up to 100 characters.
                     .Length = 100
                     .Letter = ""
