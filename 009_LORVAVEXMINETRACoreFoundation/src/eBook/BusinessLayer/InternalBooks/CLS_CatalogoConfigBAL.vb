@@ -141,7 +141,7 @@ Public Class CLS_CatalogoConfigBAL
     End Function
     ''' <summary>
     ''' Goes from catalog to tree config by IdTreeConfig, then from tree config to book by BookId.
-    ''' CLS_BookTreeStructCfg and CLS_Book are created here without this class's ConnectionString.
+    ''' CLS_BookTreeStructCfg and CLS_Book are created here with this class's ConnectionString.
     ''' </summary>
     Public Shadows Function GetBookInfo(ByVal CatalagoInfo As CLS_CatalogoConfigInfo) As CLS_BookInfo
         Dim InfoBook As CLS_BookInfo
@@ -150,8 +150,10 @@ Public Class CLS_CatalogoConfigBAL
         Dim bookTree As CLS_BookTreeStructCfgInfo
         ' IdTreeConfig is optional in the field layout below, yet this lookup needs it to reach
         ' the book.
+        BookTreeBal.ConnectionString = ConnectionString
         bookTree = BookTreeBal.GetEntityObject(CatalagoInfo.IdTreeConfig)
         Book = New CLS_Book
+        Book.ConnectionString = ConnectionString
         InfoBook = Book.GetBook(bookTree.BookId)
         Return InfoBook
     End Function
