@@ -127,12 +127,12 @@ Namespace eBook.BusinessLayer.InternalBooks
                 ' Indica si es un CREATE o ALTER ...
                 If VerifyIfTriggerExist("iCicloDocDevueltoDet_AI") = True Then ScriptTrigger = ScriptTrigger.Replace("CREATE TRIGGER", "ALTER TRIGGER")
 
-                ScriptTrigger = ScriptTrigger.Replace("#CicloDocDevuelto", CicloDocDevueltoTableName)
                 ScriptTrigger = ScriptTrigger.Replace("#CicloDocDevueltoDET", CicloDocDevueltoHijoTableName)
+                ScriptTrigger = ScriptTrigger.Replace("#CicloDocDevuelto", CicloDocDevueltoTableName)
                 ScriptTrigger = ScriptTrigger.Replace("#iFirmaDelDocumento", iFirmaDelDocumentoTableName)
                 ScriptTrigger = ScriptTrigger.Replace("#iHistorialDeFirmas", iHistorialDeFirmasTableName)
-                ScriptTrigger = ScriptTrigger.Replace("#iFirmasPorLote", iFirmasPorLoteTableName)
                 ScriptTrigger = ScriptTrigger.Replace("#iFirmasPorLoteDet", iFirmasPorLoteTableDetName)
+                ScriptTrigger = ScriptTrigger.Replace("#iFirmasPorLote", iFirmasPorLoteTableName)
 
                 PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery(ScriptTrigger, ConnectionString)
 
@@ -204,7 +204,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                 End If
 
             Catch ex As Exception
-                Resultado = 0
+                Resultado = -1
             End Try
 
             Return Resultado
