@@ -262,8 +262,8 @@ Public Class CLS_ClaveBusquedaBAL
                     bookDS.HeaderTable.Rows.Add(row)
 
                     row = bookDS.HeaderTable.NewRow
-                    row("CveBusqueda") = "TRANSFERENCIA"
-                    row("Descripcion") = "TRF"
+                    row("CveBusqueda") = "TRF"
+                    row("Descripcion") = "TRANSFERENCIA"
                     bookDS.HeaderTable.Rows.Add(row)
 
                     ' All ten rows are added to the table first and then sent in this single
