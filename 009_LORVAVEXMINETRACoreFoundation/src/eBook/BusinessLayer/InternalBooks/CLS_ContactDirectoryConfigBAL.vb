@@ -241,7 +241,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                                                                            .Code = m_DefaultDirectory,
                                                                            .Description = "Configuración principal para el directorio del sistema.",
                                                                            .Name = "Directorio del sistema"}
-                m_ContactDirectoryDAL.Insert(directoryInfo)
+                Return m_ContactDirectoryDAL.Insert(directoryInfo)
             Else
                 ' Reached when neither the lookup nor VerifyBookStruct gave an Id above 0.
                 Throw New Exception("No se encontró el book principal del directorio del sistema.")
