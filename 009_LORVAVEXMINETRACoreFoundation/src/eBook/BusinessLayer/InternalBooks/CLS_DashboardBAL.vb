@@ -73,12 +73,12 @@ Namespace eBook.BusinessLayer.InternalBooks
         End Sub
 
         ''' <summary>
-        ''' Only the dashboard DAL receives this connection string. The question DAL is built
-        ''' without it, and the ConnectionString property never reaches it either.
+        ''' Both the dashboard DAL and the question DAL receive this connection string, but the
+        ''' ConnectionString property never reaches the question DAL.
         ''' </summary>
         Public Sub New(ByVal ConnectionString As String)
             m_DashboardDAO = New DataLayer.InternalBooks.CLS_DashboardDAL(ConnectionString)
-            m_DashboardQuestionDal = New DataLayer.InternalBooks.CLS_DashboardQuestionDAL
+            m_DashboardQuestionDal = New DataLayer.InternalBooks.CLS_DashboardQuestionDAL With {.ConnectionString = ConnectionString}
         End Sub
 
 #End Region
