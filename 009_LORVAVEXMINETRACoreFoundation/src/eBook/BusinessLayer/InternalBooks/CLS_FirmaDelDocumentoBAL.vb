@@ -381,7 +381,7 @@ Public Class CLS_FirmaDelDocumentoBAL
             .Length = 50,
             .Read_Only = False,
             .SectionType = "E",
-            .TabIndex = 35
+            .TabIndex = 55
            }
         fieldCollection.Add(newField)
 
