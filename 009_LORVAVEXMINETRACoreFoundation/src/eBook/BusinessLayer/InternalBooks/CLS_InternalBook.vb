@@ -698,7 +698,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                     ' it is not in the database. The procedure is then called with no parameters.
                     If LORVAVEX.EVRERA.DataAccess.SqlHelper.StoreProcedureExists(ProcedureInfo.Name) Then
                         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteStoredProcedure(ProcedureInfo.Name, Nothing, ConnectionString)
-                        Throw New Exception("Se ejecuto el procedimiento correctamente.")
+                        Return True
                     Else
                         Throw New Exception("No encontre el stored procedure {'" & ProcedureInfo.Name & "'}")
                     End If
