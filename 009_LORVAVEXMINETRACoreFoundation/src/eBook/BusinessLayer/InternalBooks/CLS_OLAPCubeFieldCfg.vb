@@ -249,7 +249,7 @@ Public Class CLS_OLAPCubeFieldCfg
                 .Letter = "C"                                ' formato para mostrar el campo
                 .Read_Only = True                           ' Solo lectura?
                 .SectionType = "E"                          ' tipo de seccion: Encabezado
-                .TabIndex = 24                              ' orden del tabulador
+                .TabIndex = 28                              ' orden del tabulador
             End With
             FieldCollection.Add(FieldInfo)
 
