@@ -31,6 +31,9 @@ Namespace eBook.BusinessLayer.InternalBooks
                             ' file. Only their null values are skipped.
                             If Not IsDBNull(row.Item("INTER")) Then .Interval = CInt(row.Item("INTER"))
                             If Not IsDBNull(row.Item("DANT")) Then .AnticipationDays = CInt(row.Item("DANT"))
+                            If XMLds.Tables(0).Columns.Contains("PVEN") Then
+                                If Not IsDBNull(row.Item("PVEN")) Then .ViewExpiredActivities = row.Item("PVEN").ToString.Trim
+                            End If
 
                             ' Colours are stored as the signed 32-bit value from Color.ToArgb,
                             ' e.g. opaque red is -65536. The text is trimmed and parsed back with
