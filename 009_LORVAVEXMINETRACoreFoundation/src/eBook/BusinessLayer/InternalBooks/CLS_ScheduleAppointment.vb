@@ -314,9 +314,9 @@ Public Class CLS_ScheduleAppointment
                     ' Sending is skipped without any error when the SMTP server or the password is
                     ' empty.
                     If Not String.IsNullOrEmpty(.SmtpServer) AndAlso Not String.IsNullOrEmpty(.SmtpPass) Then
-                        ' SmtpLogin serves as both the login and the sender address. gUsuario must
-                        ' be set here; unlike NotifyActivity, there is no fallback sender name.
-                        CLS_Email.SendEmailMessage(.SmtpServer, .SmtpPort, .SmtpLogin, .SmtpPass, .SmtpLogin, gUsuario.Nombre, v_aDestinatario, "Nueva Actividad Asignada", li_MessageBody.ToString, False, True, Nothing, WelraviaCfg.SmtpSSL)
+                        ' SmtpLogin serves as both the login and the sender address. Without a
+                        ' session user, the sender name is left empty.
+                        CLS_Email.SendEmailMessage(.SmtpServer, .SmtpPort, .SmtpLogin, .SmtpPass, .SmtpLogin, If(gUsuario Is Nothing, String.Empty, gUsuario.Nombre), v_aDestinatario, "Nueva Actividad Asignada", li_MessageBody.ToString, False, True, Nothing, WelraviaCfg.SmtpSSL)
                     End If
                 End With
             End If
