@@ -81,7 +81,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         End Function
 
         Public Function Delete(ByVal ConfigurationID As Integer) As Integer
-            m_SemaphoreConfigDAL.Delete(ConfigurationID)
+            Return m_SemaphoreConfigDAL.Delete(ConfigurationID)
         End Function
 
         Public Function GetEntityObject(ByVal Id As Integer) As CLS_SemaphoreConfigInfo
