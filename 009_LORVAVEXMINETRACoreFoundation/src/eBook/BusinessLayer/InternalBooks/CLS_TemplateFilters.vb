@@ -218,9 +218,9 @@ Public Property FilterCollection() As List(Of CLS_TemplateFilters_Detail)
                 .FilterSelection = Me.FilterSelection
                 .ModifiedQuery = Me.ModifiedQuery
                 .TemplateId = Me.TemplateId
+                .FilterCollection = New List(Of eBOOK.DataLayer.CLS_TemplateFilters_Detail)
                 If (Me.FilterCollection IsNot Nothing) Then
                     If Me.FilterCollection.Count > 0 Then
-                        .FilterCollection = New List(Of eBOOK.DataLayer.CLS_TemplateFilters_Detail)
                         For Each det In Me.FilterCollection
                             If (det IsNot Nothing) Then
                                 Dim NewDetail As New eBOOK.DataLayer.CLS_TemplateFilters_Detail
@@ -393,7 +393,9 @@ Public Property FilterCollection() As List(Of CLS_TemplateFilters_Detail)
                                             strFilter = IIf(UseBrackets, "[", "") & .FieldName & IIf(UseBrackets, "] ", " ") & .Operator & " '" & IIf(Not .Ask, EscapeLiteral(.DefValue), .VariableName.Trim) & "'"
                                         End If
                                     Case Else
-                                        strFilter = IIf(UseBrackets, "[", "") & .FieldName & IIf(UseBrackets, "] ", " ") & .Operator & " " & IIf(Not .Ask, .DefValue, .VariableName.Trim)
+                                        If .Ask OrElse IsNumeric(.DefValue) Then
+                                            strFilter = IIf(UseBrackets, "[", "") & .FieldName & IIf(UseBrackets, "] ", " ") & .Operator & " " & IIf(Not .Ask, .DefValue, .VariableName.Trim)
+                                        End If
                                 End Select
                             End If
                         End With
