@@ -926,10 +926,10 @@ Public Class CLS_eSchedulesConfig_BAL
 
     Public Function Delete(ByVal Id As Integer) As Integer
         Try
-            m_eSchedulesConfig_DAL.Delete(Id)
+            Return m_eSchedulesConfig_DAL.Delete(Id)
         Catch ex As Exception
             ' A failure is rewrapped with the method name in front of the message. Otherwise the
-            ' result of the data layer is not passed on.
+            ' result of the data layer is returned.
             Throw New Exception(String.Format("Delete: {0}", ex.Message))
         End Try
     End Function
@@ -1019,7 +1019,7 @@ Public Class CLS_eSchedulesConfig_BAL
                     .SchedulesConfigInfo.EndDateInfo.AptEndDate = ParamEndDate
                 End If
 
-                Dim BAL As New CLS_eSchedulesConfig_BAL
+                Dim BAL As CLS_eSchedulesConfig_BAL = Me
 
                 Callback.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = "PROGRESS", .MssgDet = "Cargando intervalo de fechas..."})
                 .StartDate = BAL.GetStartDate(BaseDate, .SchedulesConfigInfo.StartDateInfo)
