@@ -101,7 +101,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' <summary>
         ''' Values are copied only when the data-layer Id is above 0, so a workspace with no stored
         ''' record leaves this object's properties unchanged. A failure is written to the console
-        ''' and not rethrown.
+        ''' and rethrown.
         ''' </summary>
         Public Sub getWSMaxDetail(ByVal Ws_Id As Integer)
             Try
@@ -118,6 +118,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                 End With
             Catch ex As Exception
                 Console.WriteLine("Error en la función CLS_WSMAXDETAIL.getWSMaxDetail(" & ex.TargetSite.Name & "): " & ex.Message)
+                Throw ex
             End Try
         End Sub
 
@@ -149,6 +150,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                 End With
             Catch ex As Exception
                 Console.WriteLine("Error en la función CLS_WSMAXDETAIL.Save(" & ex.TargetSite.Name & "): " & ex.Message)
+                Throw ex
             End Try
 
         End Function
