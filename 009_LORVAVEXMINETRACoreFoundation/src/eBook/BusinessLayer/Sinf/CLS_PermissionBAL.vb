@@ -46,6 +46,7 @@ Public Class CLS_PermissionBAL
                     P_BAL.CreateSystemPermission(nIdSinf, 1, "Borrar Grupo de Póliza", True)
                 End If
             End If
+            Return True
         Catch ex As Exception
             Dim msg As String = String.Format("CLS_PermisionBAL.VerifySinfPermissions: {0}", ex.Message)
             Console.WriteLine(msg)
