@@ -10,7 +10,7 @@ Public Class CLS_Banco
         Return DigitoVerificador = DigitoVerificadorClabeRGSP(CuentaClabe)
     End Function
     Public Function DigitoVerificadorClabeRGSP(ByVal CuentaClabe() As Char) As Integer
-    'Devuelve el DigitoVerificador: mod(sum(mod([Primeros 17 Digitos De La Cuenta Clabe]*[37137137137137137].Chars(), 10)), 10)
+    'Devuelve el DigitoVerificador: mod(10 - mod(sum(mod([Primeros 17 Digitos De La Cuenta Clabe]*[37137137137137137].Chars(), 10)), 10), 10)
         Dim Indice As Integer
         Dim ProductoDeDosDigitos As Integer
         Dim DigitosVerificadores As Char() = "37137137137137137".ToCharArray
@@ -28,8 +28,8 @@ Public Class CLS_Banco
         For Indice = 0 To 16
             Suma = Suma + Val(ProductosDeDosDigitos(Indice))
         Next
-        ' The result is the sum mod 10, always 0 to 9.
-        Return Suma Mod 10
+        ' The result is ten minus the sum mod 10, then mod 10, always 0 to 9.
+        Return (10 - (Suma Mod 10)) Mod 10
     End Function
     Public Function HideCreditCardDigits(ByVal CreditCardNumber As String) As String
     Dim TarjetaConAsteriscos As String
