@@ -501,7 +501,7 @@ Public NotInheritable Class Funciones
 
             'Se obtiene el número de carateres de nombres a iniciales
             If NumChars <= 0 Then
-                TotalLength = Names.Length
+                TotalLength = Math.Min(Names.Length, TotalLength)
             ElseIf NumChars < TotalLength Then
                 TotalLength = NumChars
             End If
@@ -655,6 +655,7 @@ Public NotInheritable Class Funciones
                     Myform.Titulo3 = Titulo3
                     Myform.ShowDialog()
                     slRow = Myform.SelectedRow
+                    Myform.Dispose()
                 Else
                     MessageBox.Show("No hay datos para ser desplegados", "Presione el botón para continuar", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
@@ -679,6 +680,7 @@ Public NotInheritable Class Funciones
                     ayuda.Text = Descripcion
                     ayuda.ShowDialog()
                     slRow = ayuda.RowSelected
+                    ayuda.Dispose()
                 Else
                     MessageBox.Show("No hay datos para ser desplegados", "Presione el botón para continuar", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
@@ -729,6 +731,7 @@ Public NotInheritable Class Funciones
                     Myform.Titulo4 = Titulo4
                     Myform.ShowDialog()
                     slRow = Myform.SelectedRow
+                    Myform.Dispose()
                 Else
                     MessageBox.Show("No hay datos para ser desplegados", "Presione el botón para continuar", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
@@ -784,6 +787,7 @@ Public NotInheritable Class Funciones
                     Myform.btnFactura = btnFactura 'Indico si quiero el botn al formulario para desplegar las facturas
                     Myform.ShowDialog()
                     slRow = Myform.SelectedRow
+                    Myform.Dispose()
                 Else
                     MessageBox.Show("No hay datos para ser desplegados", "Presione el botón para continuar", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
@@ -805,9 +809,10 @@ Public NotInheritable Class Funciones
             Myform.Referencia() = Referencia
             Myform.Saldo() = Saldo
             Myform.FhaCorte() = FhaCorte
-            Myform.lEsconderVentanaVacia() = True
+            Myform.lEsconderVentanaVacia() = lEsconderVentanaVacia
 
             Myform.ShowDialog()
+            Myform.Dispose()
             Return True
 
         Catch ex As Exception
@@ -825,6 +830,7 @@ Public NotInheritable Class Funciones
             Myform.Valor = Value
             Myform.ShowDialog()
             MyArray = Myform.Valores
+            Myform.Dispose()
             Return MyArray
 
         Catch ex As Exception
@@ -861,6 +867,7 @@ Public NotInheritable Class Funciones
             End If
 
             If xformMultiple IsNot Nothing Then seleccion = xformMultiple.Seleccion.Trim
+            If xformMultiple IsNot Nothing Then xformMultiple.Dispose()
 
         Catch ex As Exception
             MessageBox.Show("ayudaMultiplex_: " & ex.Message)
@@ -1010,9 +1017,9 @@ Public NotInheritable Class Funciones
     Public Shared Function ChPass_(ByRef xUsr As CLS_USUARIO) As Boolean
         Dim MyForm As New Forms.ChPass(xUsr)
         Try
-            MyForm.ShowDialog()
+            Return MyForm.ShowDialog() = DialogResult.OK
         Catch ex As Exception
-
+            MessageBox.Show("ChPass_: " & ex.Message)
         Finally
             MyForm.Dispose()
 
@@ -1021,9 +1028,9 @@ Public NotInheritable Class Funciones
     Public Shared Function ChPass_(ByRef xUsr As CLS_USUARIO, ByVal formPermisivos As Object) As Boolean
         Dim MyForm As New Forms.ChPass(xUsr, formPermisivos)
         Try
-            MyForm.ShowDialog()
+            Return MyForm.ShowDialog() = DialogResult.OK
         Catch ex As Exception
-
+            MessageBox.Show("ChPass_: " & ex.Message)
         Finally
             MyForm.Dispose()
 
@@ -1047,7 +1054,7 @@ Public NotInheritable Class Funciones
                 End If
             ElseIf e.KeyCode = Keys.L And e.Alt Then
                 If USUARIO IsNot Nothing Then Call ChPass_(USUARIO)
-            ElseIf e.KeyCode = Keys.P And e.Alt Then
+            ElseIf e.KeyCode = Keys.P And e.Alt AndAlso USUARIO IsNot Nothing Then
                 Dim qform = New Forms.Preguntas
                 qform.userInitials = USUARIO.Iniciales
                 qform.userName = USUARIO.Nombre
@@ -1073,7 +1080,7 @@ Public NotInheritable Class Funciones
                 End If
             ElseIf e.KeyCode = Keys.L And e.Alt Then
                 If USUARIO IsNot Nothing Then Call ChPass_(USUARIO)
-            ElseIf e.KeyCode = Keys.P And e.Alt Then
+            ElseIf e.KeyCode = Keys.P And e.Alt AndAlso USUARIO IsNot Nothing Then
                 Dim qform = New Forms.Preguntas
                 qform.userInitials = USUARIO.Iniciales
                 qform.userName = USUARIO.Nombre
@@ -1112,7 +1119,7 @@ Public NotInheritable Class Funciones
             numcol = 0
 
             'Obtiene los nombres de las columnas
-            If Datos.TableStyles(0) IsNot Nothing Then
+            If Datos.TableStyles.Count > 0 Then
                 xcolstm00 = Datos.TableStyles(0)
                 For Each xcolstm11 In xcolstm00.GridColumnStyles
                     encabezado(numcol) = xcolstm11.HeaderText
