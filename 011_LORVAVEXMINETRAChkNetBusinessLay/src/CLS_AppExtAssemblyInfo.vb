@@ -93,17 +93,19 @@ Public Class CLS_AppExtAssemblyInfo
 
     Public Shared Function VerifyInstalledAssemblies(ByVal Progress As Object) As Integer
         Dim odt As System.Data.DataTable = GetAssemblies()
+        Dim iCount As Integer = 0
         If Not odt Is Nothing AndAlso odt.Rows.Count > 0 Then
             Dim slAssemblies As List(Of String) = LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_AppExtAssemblyBookConfig.GetInstalledAssemblies(LORVAVEX.EVRERA.GLOBAL.CONFIG)
             If Not slAssemblies Is Nothing AndAlso slAssemblies.Count > 0 Then
                 For Each strAssemblyName As String In slAssemblies
                     Dim odrFounds() As System.Data.DataRow = odt.Select(String.Format("assemblyname = '{0}'", If(strAssemblyName, String.Empty).Replace("'", "''")), "", System.Data.DataViewRowState.CurrentRows)
                     If Not odrFounds Is Nothing AndAlso odrFounds.Length > 0 Then
-                        InstallAssembly(LORVAVEX.EVRERA.GLOBAL.CONFIG, odrFounds(0).Item("ClassFullName").ToString.Trim, Progress)
+                        If InstallAssembly(LORVAVEX.EVRERA.GLOBAL.CONFIG, odrFounds(0).Item("ClassFullName").ToString.Trim, Progress) Then iCount += 1
                     End If
                 Next
             End If
         End If
+        Return iCount
     End Function
 
 End Class
