@@ -123,11 +123,11 @@ Public Class CLS_Project
     Public Function VerifyProjectDatabases(ByVal ConnectionObject As PROCNASA.BusinessLayer.CLS_Config99) As Boolean
 
         Dim TotalSteps As Integer = 14
-        ' A value of 14 or more counts as a finished run and starts again from step 1. After a
-        ' full run that began at 1, Step ends at 15, so the next call runs every step. A
-        ' failure on step 14 leaves Step at 14, so a retry also starts from step 1.
+        ' A value of 14 or more counts as a finished run and starts again from 0, as a new
+        ' instance does, so a full run always ends at 14 and the next call runs every step. A
+        ' failure on step 14 leaves Step at 13, so a retry runs only steps 13 and 14.
         If [Step] >= TotalSteps Then
-            [Step] = 1
+            [Step] = 0
         End If
 
         Dim CurrentStep As Integer = 1
@@ -399,7 +399,7 @@ Public Class CLS_Project
 
         Try
 
-            ProgressRow.Maximum = 15
+            ProgressRow.Maximum = 17
             ProgressRow.Message = "Paso 1: Primero verificamos que la configuración del proyecto esté llena..."
             Application.DoEvents()
 
