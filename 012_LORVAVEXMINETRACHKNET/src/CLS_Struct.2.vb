@@ -659,7 +659,7 @@ Partial Public Class CLS_Struct
                             row(0) = "IDX_TAB" : row(1) = "smallint" : row(2) = " NULL" : row(3) = "" : row(4) = ""
                             dtESTRUCTURA_.Rows.Add(row)
                             row = dtESTRUCTURA_.NewRow()
-                            row(0) = "WIDTH" : row(1) = "smallint" : row(2) = " NULL" : row(3) = "UPDATE DBDOC_CVE02 SET WIDTH=112" : row(4) = ""
+                            row(0) = "WIDTH" : row(1) = "smallint" : row(2) = " NULL" : row(3) = "UPDATE DBDOC_NUM03 SET WIDTH=112" : row(4) = ""
                             dtESTRUCTURA_.Rows.Add(row)
                             row = dtESTRUCTURA_.NewRow()
                             row(0) = "NOM_COL" : row(1) = "char" : row(2) = " (50) COLLATE Traditional_Spanish_CI_AS NULL" : row(3) = "" : row(4) = ""
