@@ -51,8 +51,8 @@ Partial Public Class CLS_Struct
 
     End Function
     Public Function Chk_Tabla(Sistema As String) As DataTable
-        Dim cn As SqlConnection
-        Dim cmd As SqlCommand
+        Dim cn As SqlConnection = Nothing
+        Dim cmd As SqlCommand = Nothing
         Dim tmpDA As CLS_DATA
         Dim ds As New DataSet("DS_")
         Dim dtSchema As New DataTable
@@ -144,7 +144,10 @@ Partial Public Class CLS_Struct
         Catch ex As Exception
             ' drC is the row being processed, so the message names that table. After this the
             ' function returns Nothing.
-            MessageBox.Show("Error en función ChkTabla(" & drC("TABLA") & ")" & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show("Error en función ChkTabla(" & If(drC Is Nothing, "", drC("TABLA")) & ")" & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        Finally
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If cn IsNot Nothing Then cn.Dispose()
         End Try
 
     End Function
