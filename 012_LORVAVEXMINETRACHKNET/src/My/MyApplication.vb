@@ -169,6 +169,10 @@ Partial Class MyApplication
 
         Catch ex As Exception
             ' Manejar cualquier excepción que ocurra durante la ejecución
+            If namedPipeClientStream Is Nothing Then
+                namedPipeClientStream = New NamedPipeClientStream(Serve)
+                namedPipeClientStream.Connect()
+            End If
             SendMessage($"[ERROR]:{ex.Message}")
         End Try
     End Sub
