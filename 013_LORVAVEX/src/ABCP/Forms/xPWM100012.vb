@@ -21,6 +21,7 @@ Public Class xPWM100012
                     ' that screen is still open.
                     If Me.ParentForm Is Nothing Then
                         .ShowDialog()
+                        .Dispose()
                     Else
                         .MdiParent = Me.ParentForm
                         .Show()
