@@ -198,6 +198,27 @@ Public Class CoreFoundationTests
         Assert.Equal({"C02:4.25", "C04:2.75"}, Rows.Rows.Cast(Of DataRow).Select(Function(r) r("Clave").ToString.Trim & ":" & CDbl(r("Saldo")).ToString(Globalization.CultureInfo.InvariantCulture)).ToArray)
     End Sub
 
+    ''' <summary>Issue 72: a saved report whose name and settings change is saved again with them, and its delete counts the row.</summary>
+    <Fact>
+    Public Sub Report_ChangedAndSavedAgain_KeepsItsNameAndSettings_AndItsDeleteCountsTheRow()
+        Dim cs As String = NewEbookDatabase()
+        Dim Report As New MINETRA.CoreFoundation.eBook.CLS_Reportes With {.Nombre = "Ventas", .Cadena = "Ventas del mes", .SentenciaSql = "select * from dbENC1"}
+        Report.Id = Report.Save()
+        Assert.True(Report.Id > 0)
+
+        Report.Nombre = "VentasPorMes"
+        Report.Basico = True
+        Report.Tablero = 4
+        Report.CommonTemplate = True
+        Assert.Equal(1, Report.Save())
+        Dim Row As DataRow = SqlHelper.ExecuteDatatable("SELECT NOMBRE, BASICO, TABLERO, COMMON_TEMPLATE FROM dbCONF_REPORTES WHERE ID = " & Report.Id, cs).Rows(0)
+        Assert.Equal("VentasPorMes", Row("NOMBRE").ToString.Trim)
+        Assert.True(CBool(Row("BASICO")))
+        Assert.Equal(4, CInt(Row("TABLERO")))
+        Assert.True(CBool(Row("COMMON_TEMPLATE")))
+        Assert.Equal(1, Report.deletelog())
+    End Sub
+
     <Fact>
     Public Sub LicenceService_IsAskedAndItsRefusalReachesTheCaller()
         Dim Proxy As New Chk_Net.BusinessLayer.CLS_LicenseServiceProxy
