@@ -219,6 +219,23 @@ Public Class CoreFoundationTests
         Assert.Equal(1, Report.deletelog())
     End Sub
 
+    ''' <summary>Issue 72: a date and an amount typed as a day-first, decimal-comma culture (es-ES) writes them are found in their helps.</summary>
+    <Fact>
+    Public Sub HelpValue_DateAndAmountTypedInTheUsersCulture_AreFoundInTheirHelps()
+        Dim cs As String = NewEbookDatabase()
+        SqlHelper.ExecuteNonQuery("CREATE TABLE dbVencimientos (Dia datetime, Monto decimal(10,2)); INSERT INTO dbVencimientos (Dia, Monto) VALUES ('20241225', 1.5); " &
+                                  "INSERT INTO dbTAB_EST (DESCRIP, TABNOM, CAMPO1, ESTATUS) VALUES ('AYUDA-Dias', 'dbVencimientos', 'Dia', 'A'); " &
+                                  "INSERT INTO dbTAB_EST (DESCRIP, TABNOM, CAMPO1, ESTATUS) VALUES ('AYUDA-Montos', 'dbVencimientos', 'Monto', 'A')", cs)
+        Dim Previous As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
+        Try
+            Assert.True(New MINETRA.CoreFoundation.eBook.CLS_TAB_EST(1).ExisteenAyuda("25/12/2024"))
+            Assert.True(New MINETRA.CoreFoundation.eBook.CLS_TAB_EST(2).ExisteenAyuda("1,5"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Previous
+        End Try
+    End Sub
+
     <Fact>
     Public Sub LicenceService_IsAskedAndItsRefusalReachesTheCaller()
         Dim Proxy As New Chk_Net.BusinessLayer.CLS_LicenseServiceProxy
