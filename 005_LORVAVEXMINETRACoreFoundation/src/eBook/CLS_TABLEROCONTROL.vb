@@ -1455,9 +1455,9 @@ Public Class CLS_TABLEROCONTROL
                     End If
 
                     If Renglones(Renglones.Length - 1)("col_descri").ToString.Trim <> "" Then
-                        ' When the last level has COL_DESCRI, that text is placed verbatim after
-                        ' its column name in the select list.
-                        Selection = Selection & Renglones(Renglones.Length - 1)("columna").ToString.Trim & "   " & Renglones(Renglones.Length - 1)("col_descri").ToString.Trim & " as AccountDescription"
+                        ' When the last level has COL_DESCRI, the description is its code, two
+                        ' spaces and that column.
+                        Selection = Selection & "RTRIM(CONVERT(nvarchar(100), " & Renglones(Renglones.Length - 1)("columna").ToString.Trim & ")) COLLATE DATABASE_DEFAULT + '  ' + RTRIM(CONVERT(nvarchar(100), " & Renglones(Renglones.Length - 1)("col_descri").ToString.Trim & ")) COLLATE DATABASE_DEFAULT as AccountDescription"
                     Else
                         Selection = Selection & Renglones(Renglones.Length - 1)("columna").ToString.Trim & " as AccountDescription"
                     End If
@@ -1466,9 +1466,9 @@ Public Class CLS_TABLEROCONTROL
 
                     For f = 0 To Renglones.Length - 1
                         ' The account is rebuilt as every NIVEL column joined with '|', the same
-                        ' format used in CNIVELD. This concatenation needs character-typed level
-                        ' columns in the workspace table.
-                        Lastconcat = Lastconcat & IIf(Lastconcat.Trim = "", Renglones(f)("columna").ToString.Trim, " + '|' + " & Renglones(f)("columna").ToString.Trim)
+                        ' format used in CNIVELD. Each level column is turned into text first, so
+                        ' numeric level columns join as well.
+                        Lastconcat = Lastconcat & IIf(Lastconcat.Trim = "", "RTRIM(CONVERT(nvarchar(100), " & Renglones(f)("columna").ToString.Trim & ")) COLLATE DATABASE_DEFAULT", " + '|' + RTRIM(CONVERT(nvarchar(100), " & Renglones(f)("columna").ToString.Trim & ")) COLLATE DATABASE_DEFAULT")
                     Next
 
                     If Lastconcat.Trim <> "" Then
