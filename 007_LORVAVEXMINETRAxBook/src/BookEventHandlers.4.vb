@@ -302,7 +302,7 @@ Partial Public Class BookEventHandlers
                             Dim num_doc As Integer = Val(.txtNumDoc.Text.Trim)
                             If num_doc > 0 Then
                                 Dim sql As String = $"select ESTATUS from dbenc169 where num_doc = {num_doc};"
-                                Dim Estatus_current As String = CStr(SqlHelper.ExecuteScalar(sql, CONFIG.SystemConnectionString))
+                                Dim Estatus_current As String = Convert.ToString(SqlHelper.ExecuteScalar(sql, CONFIG.SystemConnectionString))
                                 If String.Compare(Estatus_current, "CERRADO", True) <> 0 Then
 
                                     sql = "select top 1 * from dbconfig99;"
