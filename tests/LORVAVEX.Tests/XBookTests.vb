@@ -50,6 +50,7 @@ Public Class XBookTests
         Inherits Form
         Public objDocumentUI As BookDocument
         Public SaveBarButtonItem As New ToolStripButton
+        Public txtNumDoc As New TextBox
     End Class
 
     ''' <summary>A line of a contract (a sub-book) with its document and the rows of its book.</summary>
@@ -146,6 +147,14 @@ Public Class XBookTests
             BookEventHandlers.ExecuteHandler(Integrator, "IntegradorMostrarCamposConCondicion", "[ESTATUS] = Cancelado [MotivoCancelacion]", "")
             Assert.True(Integrator.MotivoCancelacion.Visible)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExecuteHandler_LetsASavedDocumentThroughTheEnrolmentFolio()
+        ' The folio is taken only for a new document; a saved one keeps its own and is saved.
+        Dim Capture As New CaptureForm With {.objDocumentUI = New BookDocument("Matricula", "A-17")}
+        Capture.txtNumDoc.Text = "7"
+        Assert.True(BookEventHandlers.ExecuteHandler(Capture, "ActualizaFolioMatricula", "[Matricula]", "[FolioAcademico]"))
     End Sub
 
     <Fact>
