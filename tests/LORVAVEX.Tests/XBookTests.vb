@@ -158,6 +158,18 @@ Public Class XBookTests
     End Sub
 
     <Fact>
+    Public Sub ExecuteHandler_StopsAnEventWhoseEndIsNotGiven()
+        Using Integrator As New xEBC850010
+            Integrator.BookHeaderXtraUserControlPrincipal.objDocumentUI = New BookDocument("FHAEVENTO", #3/14/2026#, "HRAINICIO", #3/14/2026 9:00:00 AM#, "FHAFIN", DBNull.Value, "HRAFINAL", DBNull.Value, "ESTATUS", "Cancelado", "MotivoCancelacion", "")
+            Dim Result As Boolean = True
+            Dim Messages = MessagesOf(Sub() Result = BookEventHandlers.ExecuteHandler(Integrator, "EventosNetCancelarEvento", "", ""))
+            Assert.False(Result)
+            Assert.StartsWith("EventosNetCancelarEvento:", Assert.Single(Messages))
+            Assert.Equal("", Integrator.BookHeaderXtraUserControlPrincipal.objDocumentUI.GetFieldValue("MotivoCancelacion"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GetAvailableHandlers_ListsTheHandlersByName()
         Dim Handlers As DataTable = BookEventHandlers.GetAvailableHandlers(0)
         Assert.NotNull(Handlers)
