@@ -192,6 +192,25 @@ Public Class XBookTests
 
 End Class
 
+''' <summary>The inventory validations of xBook on the documents stored in the settings' eBook database.</summary>
+Public Class XBookInventoryTests
+    Inherits KeepsSettingsAndUser
+
+    <Fact>
+    Public Sub Validacion_Avanzada_PassesASavedDocumentWhoseStatusIsUnchanged()
+        Dim config As New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99("Lorvavex")
+        config.Read()
+        ResetDatabases(config, True, "XBookInventario")
+        config.DbSystem = "XBookInventario"
+        LORVAVEX.EVRERA.[GLOBAL].CONFIG = config
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("CREATE TABLE INV_DocumentoGeneralENC (NUM_DOC numeric(9), Estatus nvarchar(5)); " &
+                                                              "INSERT INTO INV_DocumentoGeneralENC (NUM_DOC, Estatus) VALUES (12, 'A')", config.SystemConnectionString)
+        Dim Capture As New XBookTests.CaptureForm With {.objDocumentUI = New XBookTests.BookDocument("Estatus", "A", "Id", 12)}
+        Assert.True(xBook.Validacion_Avanzada_(Capture, Nothing, "Inventarios_ValidaEstatusDocumento"))
+    End Sub
+
+End Class
+
 ''' <summary>The integrator capture form, as the integrator handlers find it by its type name.</summary>
 Public Class xEBC850010
     Inherits Form
