@@ -277,6 +277,8 @@ Friend Class TSqlRewriter
     Private Sub TopToLimit(list As List(Of Tok))
         Dim depth = 0
         For i = 0 To list.Count - 1
+            ' TOP (n) leaves two tokens fewer than LIMIT n: the list is shorter than when the loop began.
+            If i >= list.Count Then Exit For
             If list(i).IsP("(") Then depth += 1
             If list(i).IsP(")") Then depth -= 1
             If depth <> 0 OrElse Not list(i).IsWord("SELECT", "UPDATE", "DELETE") Then Continue For

@@ -51,6 +51,7 @@ Public Class XBookTests
         Public objDocumentUI As BookDocument
         Public SaveBarButtonItem As New ToolStripButton
         Public txtNumDoc As New TextBox
+        Public BookId As Integer
     End Class
 
     ''' <summary>A line of a contract (a sub-book) with its document and the rows of its book.</summary>
@@ -192,21 +193,55 @@ Public Class XBookTests
 
 End Class
 
-''' <summary>The inventory validations of xBook on the documents stored in the settings' eBook database.</summary>
-Public Class XBookInventoryTests
+''' <summary>The validations of xBook on the documents stored in the settings' eBook database.</summary>
+Public Class XBookDatabaseTests
     Inherits KeepsSettingsAndUser
+
+    ''' <summary>The shipped settings with the eBook (system) database pointed at a new, empty database.</summary>
+    Private Shared Function NewDatabase(ByVal Name As String) As String
+        Dim config As New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99("Lorvavex")
+        config.Read()
+        ResetDatabases(config, True, Name)
+        config.DbSystem = Name
+        config.CONN_STRING_BOOK = config.SystemConnectionString
+        LORVAVEX.EVRERA.[GLOBAL].CONFIG = config
+        Return config.SystemConnectionString
+    End Function
 
     <Fact>
     Public Sub Validacion_Avanzada_PassesASavedDocumentWhoseStatusIsUnchanged()
-        Dim config As New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99("Lorvavex")
-        config.Read()
-        ResetDatabases(config, True, "XBookInventario")
-        config.DbSystem = "XBookInventario"
-        LORVAVEX.EVRERA.[GLOBAL].CONFIG = config
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("CREATE TABLE INV_DocumentoGeneralENC (NUM_DOC numeric(9), Estatus nvarchar(5)); " &
-                                                              "INSERT INTO INV_DocumentoGeneralENC (NUM_DOC, Estatus) VALUES (12, 'A')", config.SystemConnectionString)
+                                                              "INSERT INTO INV_DocumentoGeneralENC (NUM_DOC, Estatus) VALUES (12, 'A')", NewDatabase("XBookInventario"))
         Dim Capture As New XBookTests.CaptureForm With {.objDocumentUI = New XBookTests.BookDocument("Estatus", "A", "Id", 12)}
         Assert.True(xBook.Validacion_Avanzada_(Capture, Nothing, "Inventarios_ValidaEstatusDocumento"))
+    End Sub
+
+    <Fact>
+    Public Sub Validacion_Avanzada_RefusesAnOrderAlreadyInvoicedOrPreInvoiced()
+        Dim cs As String = NewDatabase("XBookFacturas")
+        LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, cs, 999)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO dbCONF_BLOQ (DES_BLOQ, CVE_DOC, FHA_CREA, FOL_INIT, FOL_ACT, ESTATUS) VALUES ('Facturas', 1, GETDATE(), 1, 3, 'A'); " &
+                                                              "INSERT INTO dbMAESTRA (CVE_BLOQ, ID_DOC, TAB_ENC, TAB_DET) VALUES (1, 1, 'dbENC1', 'dbDET1'); " &
+                                                              "CREATE TABLE dbENC1 (CVE_ENC numeric(9), NUM_DOC numeric(9), NodeOrden nvarchar(30), FolioSerie nvarchar(10), FolioNumber int, IsGenerated bit, IsCancelled bit); " &
+                                                              "CREATE TABLE dbDET1 (CVE_ENC numeric(9), ExtraNumericoDet10 numeric(18), ObservacionesDet10 nvarchar(10)); " &
+                                                              "INSERT INTO dbENC1 VALUES (1, 1, 'A77', 'F', 31, 1, 0), (2, 2, '', '', 0, 0, 0); " &
+                                                              "INSERT INTO dbDET1 VALUES (1, 123, ''), (2, 456789, '')", cs)
+        Dim Capture As New XBookTests.CaptureForm With {.objDocumentUI = New XBookTests.BookDocument("NoControl", ""), .BookId = 1}
+        Dim Order As New XBookTests.FieldControl
+        Dim Result As Boolean
+
+        ' A short order, already on a line of invoice F-31.
+        Order.Editor.Text = "123"
+        Assert.Equal({"Este folio ya está facturado en el Folio :  F-31"}, MessagesOf(Sub() Result = xBook.Validacion_Avanzada_(Capture, Order, "Garberex_BuscaFactura")))
+        Assert.False(Result)
+        ' A numeric order, already on a line of the pending pre-invoice 2.
+        Order.Editor.Text = "456789"
+        Assert.Equal({"Este folio ya está en la pre factura :  2"}, MessagesOf(Sub() Result = xBook.Validacion_Avanzada_(Capture, Order, "Garberex_BuscaFactura")))
+        Assert.False(Result)
+        ' An order on no document goes to the header.
+        Order.Editor.Text = "555"
+        Assert.True(xBook.Validacion_Avanzada_(Capture, Order, "Garberex_BuscaFactura"))
+        Assert.Equal("555", Capture.objDocumentUI.GetFieldValue("NoControl"))
     End Sub
 
 End Class
