@@ -503,7 +503,9 @@ Public Class xCNC270010
                                 VerifyWizardPage.AllowNext = True
                                 ' A completed dependence check moves straight to the install page.
                                 If ObjectVerifyStep.Status = CLS_Process.StatusStepType._Completed Then
+                                    Dim FromVerifyPage As Boolean = InstallWizardControl.SelectedPage Is VerifyWizardPage
                                     InstallWizardControl.SelectedPage = InstallWizardPage
+                                    If FromVerifyPage AndAlso InstallWizardControl.SelectedPage Is InstallWizardPage Then VerifyWizardPage_PageCommit(VerifyWizardPage, EventArgs.Empty)
                                 End If
                             End If
                         Else
@@ -520,8 +522,8 @@ Public Class xCNC270010
                     ' Reports whose StrValue contains "Subproceso anulado", and any error after a
                     ' cancel, show no message and change no page. The splash is hidden in all
                     ' cases.
-                    If Not e.Response.StrValue.Contains("Subproceso anulado") AndAlso Not isCancelled Then
-                        MessageBox.Show(e.Response.MssgGral, "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    If (e.Response.StrValue Is Nothing OrElse Not e.Response.StrValue.Contains("Subproceso anulado")) AndAlso Not isCancelled Then
+                        MessageBox.Show(If(String.IsNullOrEmpty(e.Response.MssgGral), e.Response.StrValue, e.Response.MssgGral), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                         InstallWizardPage.AllowCancel = False
                         InstallWizardControl.SelectedPage = CompletionWizardPage1
