@@ -447,7 +447,7 @@ Public Class xCNC280010
                     ' cancelled, skip the dialog and the jump to the summary. The splash is hidden
                     ' in every case.
                     If (e.Response.StrValue Is Nothing OrElse Not e.Response.StrValue.Contains("Subproceso anulado")) AndAlso Not isCancelled Then
-                        MessageBox.Show(If(String.IsNullOrEmpty(e.Response.MssgGral), e.Response.StrValue, e.Response.MssgGral), "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        MessageBox.Show(If(String.IsNullOrEmpty(e.Response.MssgGral), e.Response.StrValue, e.Response.MssgGral), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Me.InstallWizardPage.AllowCancel = False
                         Me.InstallWizardControl.SelectedPage = Me.CompletionWizardPage1
                     End If
