@@ -231,7 +231,7 @@ Public Class DownloadSatellitesXtraUserControl
                     bEnableEvents = True
                     Cursor = Cursors.Default
                     LoadingSplash.Hide()
-                    MessageBox.Show(e.Response.MssgGral, "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    MessageBox.Show(e.Response.MssgGral, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Case "FINISHED"
                     bEnableEvents = True
                     Cursor = Cursors.Default
