@@ -248,6 +248,37 @@ Public Class ChkNetTests
         Assert.Contains("Licencia rechazada", Shown.Messages(0))
     End Sub
 
+    ''' <summary>
+    ''' The list of each product's libraries (DDLProducts.xml), which a satellite's uninstall reads:
+    ''' saved while a file dialog has left the working folder elsewhere, it is found again in the
+    ''' programs' folder, and the base module's entries are the libraries of that folder, not its
+    ''' other files.
+    ''' </summary>
+    <Fact>
+    Public Sub ProductsList_SavedFromAnotherWorkingFolder_IsFoundAndHoldsTheBaseLibraries()
+        Dim List As String = Path.Combine(Application.StartupPath, MINETRA.WinForms.Chk_Net.Classes.CLS_ProductsDLL.filename)
+        Dim Shipped As Byte() = If(File.Exists(List), File.ReadAllBytes(List), Nothing)
+        Dim Before As String = Environment.CurrentDirectory
+        Dim Elsewhere As String = Path.Combine(Path.GetTempPath(), "ChkNetTests.Dialog")
+        Try
+            Directory.CreateDirectory(Elsewhere)
+            Environment.CurrentDirectory = Elsewhere
+            MINETRA.WinForms.Chk_Net.Classes.CLS_ProductsDLL.SaveXML(New List(Of MINETRA.WinForms.Chk_Net.Classes.CLS_ProductsDLL.SateliteInfo) From {
+                New MINETRA.WinForms.Chk_Net.Classes.CLS_ProductsDLL.SateliteInfo With {.NameSatelite = "SAT", .VersionSatelite = "1.0.0.0", .NameDll = "SAT.dll", .VersionDll = "1.0.0.0"}})
+            Environment.CurrentDirectory = Application.StartupPath
+            MINETRA.WinForms.Chk_Net.Classes.CLS_ProductsDLL.SaveCurrentDLLs()
+            Dim Saved = MINETRA.WinForms.Chk_Net.Classes.CLS_ProductsDLL.LoadXML()
+            Assert.Contains(Saved, Function(s) s.NameSatelite = "SAT" AndAlso s.NameDll = "SAT.dll")
+            Dim Base = Saved.Where(Function(s) s.NameSatelite = "Minetra").Select(Function(s) s.NameDll).ToList
+            Assert.Contains("LORVAVEX.EVRERA.dll", Base)
+            Assert.All(Base, Sub(Name) Assert.EndsWith(".dll", Name))
+        Finally
+            Environment.CurrentDirectory = Before
+            If Shipped Is Nothing Then File.Delete(List) Else File.WriteAllBytes(List, Shipped)
+            If Directory.Exists(Elsewhere) Then Directory.Delete(Elsewhere, True)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ChkAuto_ReportsItsStepsAndTheFailureThroughThePipe()
         Dim Config As New CLS_Config99("Lorvavex")
