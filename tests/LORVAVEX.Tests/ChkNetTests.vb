@@ -279,6 +279,25 @@ Public Class ChkNetTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The update and install wizards (xCNC280010, xCNC270010): an install step that reports an
+    ''' error (StatusStep sends it with its general message only) has its message shown, and the
+    ''' wizard moves to its summary.
+    ''' </summary>
+    <Fact>
+    Public Sub InstallWizards_AnInstallStepReportsAnError_ItsMessageIsShownAndTheSummaryOpens()
+        For Each Wizard As Form In {New Forms.xCNC280010 With {.SatelliteName = "SAT", .SatelliteVersion = "2.0.0.0", .oldVersion = "1.0.0.0"},
+                                    New Forms.xCNC270010 With {.SatelliteName = "SAT", .SatelliteVersion = "2.0.0.0"}}
+            Using Wizard
+                MessagesOf(AddressOf Wizard.Show)
+                Dim Installer = CType(Wizard.GetType.GetField("InstalProcess", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Wizard), Classes.CLS_SatelliteInstaller)
+                Dim Shown = MessagesOf(Sub() Installer.CallBack.FireEvent(New BackgroundTask.CLS_BackgroundResponseInfo With {.StepCustom = "ERROR", .MssgGral = "No se pudo descomprimir el archivo."}))
+                Assert.Equal({"No se pudo descomprimir el archivo."}, Shown)
+                Assert.Same(Find(Wizard, "CompletionWizardPage1"), CType(Find(Wizard, "InstallWizardControl"), DevExpress.XtraWizard.WizardControl).SelectedPage)
+            End Using
+        Next
+    End Sub
+
     <Fact>
     Public Sub ChkAuto_ReportsItsStepsAndTheFailureThroughThePipe()
         Dim Config As New CLS_Config99("Lorvavex")
