@@ -105,7 +105,7 @@ Public Class CLS_FirmaDelDocumentoBAL
     Public Function CreateDefaultTrigger_A(trigger As Integer) As Integer
         Try
             ' If the trigger is already configured, execution falls past the Try without a Return,
-            ' so the function yields the Integer default 0. An exception also returns 0. A result
+            ' so the function yields the Integer default 0. An exception returns -1. A result
             ' of 0 therefore means nothing was registered.
             If m_FirmaDelDocumentoDAL.ExistsDefaultTrigger_Config(trigger) = False Then
                 Dim triggerSQLBAL As New CLS_TriggersSQL_BAL
@@ -144,7 +144,7 @@ Public Class CLS_FirmaDelDocumentoBAL
                 Return triggerID
             End If
         Catch ex As Exception
-            Return 0
+            Return -1
         End Try
     End Function
 
