@@ -394,9 +394,9 @@ Public Class CLS_CicloDeFirmasBAL
         End Select
 
         ' Each Replace is a plain substring replacement, applied in this order. A token that
-        ' begins a longer token also rewrites the start of that longer token when it runs first.
-        ' Examples are #FirmasPorLotes before #FirmasPorLotesDET, and #ICICLODOCDEVUELTO before
-        ' #ICICLODOCDEVUELTODET.
+        ' begins a longer token also rewrites the start of that longer token when it runs first,
+        ' so #FirmasPorLotesDET runs before #FirmasPorLotes, and #ICICLODOCDEVUELTODET before
+        ' #ICICLODOCDEVUELTO.
         sqlReporte = sqlReporte.Replace("#Campos", sFields)
         sqlReporte = sqlReporte.Replace("#Tabla", tHeaderCicloFirmas)
         sqlReporte = sqlReporte.Replace("#FirmasDelDocumento", tFirmaDeDocumento)
@@ -411,14 +411,14 @@ Public Class CLS_CicloDeFirmasBAL
         sqlReporte = sqlReporte.Replace("#OrdenDelPaso", VariableSub)
         sqlReporte = sqlReporte.Replace("#IDGRUPO", VariableSub)
         sqlReporte = sqlReporte.Replace("#HistorialDeFirmas", tHeaderHistorialFirmas)
-        sqlReporte = sqlReporte.Replace("#FirmasPorLotes", iFirmasxLote)
         sqlReporte = sqlReporte.Replace("#FirmasPorLotesDET", iFirmasxLoteDet)
+        sqlReporte = sqlReporte.Replace("#FirmasPorLotes", iFirmasxLote)
         sqlReporte = sqlReporte.Replace("#DocDescartados", tDocDescartados)
         sqlReporte = sqlReporte.Replace("#BookId", CicloInfo.BookId)
         sqlReporte = sqlReporte.Replace("#CicloDeFirmas", tCicloDeFirmas)
 
-        sqlReporte = sqlReporte.Replace("#ICICLODOCDEVUELTO", iCicloDocDevuelto)
         sqlReporte = sqlReporte.Replace("#ICICLODOCDEVUELTODET", iCicloDocDevueltoDet)
+        sqlReporte = sqlReporte.Replace("#ICICLODOCDEVUELTO", iCicloDocDevuelto)
         sqlReporte = sqlReporte.Replace("#DOCSUSTITUCION", DocSustitucion)
         ' The timestamp suffix is computed once, when the report SQL is built and stored. It is
         ' not computed each time the report runs. Every rebuild of the report gets a new suffix.
