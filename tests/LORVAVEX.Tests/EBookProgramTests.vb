@@ -1711,6 +1711,25 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' Issue 72: a template filter saved with a question, loaded again, all its questions removed and
+    ''' saved once more keeps none of them.
+    ''' </summary>
+    <Fact>
+    Public Sub TemplateFilter_QuestionsRemoved_AreNotSavedAgain()
+        SignInOnTheOwnProject()
+        Dim TemplateId As Integer = New CLS_Book().GetBook(NewBook("FiltroZona", ("Zona", "TEXTO"))).TemplateId
+        Dim FilterId As Integer = New CLS_TemplateFilters With {.FilterDescription = "Zona pedida", .TemplateId = TemplateId, .FilterSelection = "[Zona] = @Zona",
+            .FilterCollection = New List(Of CLS_TemplateFilters_Detail) From {New CLS_TemplateFilters_Detail With {.VariableName = "@Zona", .Concatena = "Y", .FieldName = "Zona",
+                .FieldDescription = "Zona", .FieldBookType = "TEXTO", .SectionType = "E", .Operator = "=", .DefValue = "NORTE", .Ask = True}}}.Save()
+        Dim Filter As New CLS_TemplateFilters(FilterId)
+        Assert.Single(Filter.FilterCollection)
+        Filter.FilterCollection.Clear()
+        Filter.FilterSelection = ""
+        Filter.Save()
+        Assert.Null(New CLS_TemplateFilters(FilterId).FilterCollection)
+    End Sub
+
+    ''' <summary>
     ''' J27: code AAE opens the subsets (xEBC590011); Agregar saves on xEBC580013 a subset over a book,
     ''' chosen as "Documental" with the book help and given a filter of the book, and one over a view
     ''' of the book, chosen with the view help; Ver runs each (xEBC560013) on the rows of its source,
