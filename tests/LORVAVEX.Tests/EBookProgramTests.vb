@@ -1730,6 +1730,22 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' Issue 72: an application's book registration saved twice on the same new instance is one record,
+    ''' the second save writing over the first.
+    ''' </summary>
+    <Fact>
+    Public Sub AppExtAssemblyBookConfig_SavedTwice_IsOneRecord()
+        SignInOnTheOwnProject()
+        Dim Registration As New CLS_AppExtAssemblyBookConfig With {.AssemblyName = "APPDOBLE", .AssemblyBookName = "Pedidos", .AssemblyBookDescription = "Primera",
+            .AssemblyBookId = NewBook("PedidosApp", ("Folio", "TEXTO")), .AssemblyBookFields = New List(Of CLS_AppExtAssemblyBookField)}
+        Registration.Save()
+        Registration.AssemblyBookDescription = "Segunda"
+        Registration.Save()
+        Dim Found = CLS_AppExtAssemblyBookConfig.FindBy(New CLS_AppExtAssemblyBookConfig With {.AssemblyName = "APPDOBLE"})
+        Assert.Equal({"Segunda"}, Found.Select(Function(r) r.AssemblyBookDescription.Trim))
+    End Sub
+
+    ''' <summary>
     ''' J27: code AAE opens the subsets (xEBC590011); Agregar saves on xEBC580013 a subset over a book,
     ''' chosen as "Documental" with the book help and given a filter of the book, and one over a view
     ''' of the book, chosen with the view help; Ver runs each (xEBC560013) on the rows of its source,
