@@ -105,6 +105,7 @@ Public Class XBookTests
         ' The name the designer picks is the one Get_Funcion_Avanzada_ lists.
         Dim Catalogue = xBook.Get_Funcion_Avanzada_("").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("NOMBRE"))).ToList
         Assert.Contains("Aldevia_NoFacturar", Catalogue)
+        Assert.Equal(Catalogue.Distinct.Count, Catalogue.Count)
         Dim Capture As New CaptureForm With {.objDocumentUI = New BookDocument("Facturado", "NO", "Total", 250)}
         xBook.Funcion_Avanzada_(Capture, Nothing, "Aldevia_NoFacturar")
         Assert.Equal(1, CInt(Capture.objDocumentUI.GetFieldValue("Total")))
