@@ -112,6 +112,19 @@ Public Class XBookTests
         Assert.Contains("Total", Capture.objDocumentUI.ReadOnlyFields)
     End Sub
 
+    ''' <summary>The age goes up on the birthday, not at the start of its month.</summary>
+    <Fact>
+    Public Sub Funcion_Avanzada_CalculatesTheAgeBeforeTheBirthday()
+        Using Patient As New xEBC850010
+            Patient.BookHeaderXtraUserControlPrincipal.objDocumentUI = New BookDocument("FhaNacimiento", Date.Today.AddYears(-10).AddDays(1), "Edad", 0)
+            xBook.Funcion_Avanzada_(Patient, Nothing, "Clinica_CalcularEdad")
+            Assert.Equal(9, CInt(Patient.BookHeaderXtraUserControlPrincipal.objDocumentUI.GetFieldValue("Edad")))
+            Patient.BookHeaderXtraUserControlPrincipal.objDocumentUI = New BookDocument("FhaNacimiento", Date.Today.AddYears(-10), "Edad", 0)
+            xBook.Funcion_Avanzada_(Patient, Nothing, "Clinica_CalcularEdad")
+            Assert.Equal(10, CInt(Patient.BookHeaderXtraUserControlPrincipal.objDocumentUI.GetFieldValue("Edad")))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Validacion_Avanzada_RunsTheValidationNamedInTheCatalogue()
         Assert.Contains("Sinf_FormatoDecimal", xBook.Get_Validacion_Avanzada_("").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("NOMBRE"))))
