@@ -136,6 +136,17 @@ Public Class XBookTests
         Assert.Equal("2.34", Field.Editor.Text)
     End Sub
 
+    ''' <summary>Provinces 23 and 24 give cédulas too.</summary>
+    <Fact>
+    Public Sub Validacion_Avanzada_AcceptsTheCedulaOfEveryProvince()
+        Using Patient As New xEBC850010
+            For Each Cedula As String In {"1712345675", "2312345677", "2412345676"}
+                Patient.BookHeaderXtraUserControlPrincipal.objDocumentUI = New BookDocument("cedula", Cedula, "TipoIdentificacion", "05")
+                Assert.True(xBook.Validacion_Avanzada_(Patient, Nothing, "Clinica_cedula_validaSRI"), Cedula)
+            Next
+        End Using
+    End Sub
+
     ''' <summary>The numbers of these books are written with a decimal point.</summary>
     <Fact>
     Public Sub ExecuteHandler_RunsTheHandlerNamedInTheBookEvents()
