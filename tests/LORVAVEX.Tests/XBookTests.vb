@@ -147,6 +147,13 @@ Public Class XBookTests
         End Using
     End Sub
 
+    ''' <summary>A supplier document without an invoice has no invoice date to check.</summary>
+    <Fact>
+    Public Sub Validacion_Avanzada_PassesASupplierDocumentWithoutInvoice()
+        Dim Capture As New CaptureForm With {.objDocumentUI = New BookDocument("IdProveedor", "", "NumFactura", "", "FechaFactura", "")}
+        Assert.True(xBook.Validacion_Avanzada_(Capture, Nothing, "Clinica_ValidaFacturaProveedor"))
+    End Sub
+
     ''' <summary>The numbers of these books are written with a decimal point.</summary>
     <Fact>
     Public Sub ExecuteHandler_RunsTheHandlerNamedInTheBookEvents()
