@@ -278,6 +278,41 @@ Public Class XBookDatabaseTests
 
 End Class
 
+''' <summary>xBook's special functions on the data of the books, on the SQL Server stand-in.</summary>
+Public Class XBookDataTests
+    Inherits KeepsSettingsAndUser
+
+    Private Shared Sub NewDatabase(ByVal Sql As String)
+        Dim config As New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99("Lorvavex")
+        config.Read()
+        ResetDatabases(config, True, "XBookDataTests")
+        config.DbSystem = "XBookDataTests"
+        LORVAVEX.EVRERA.[GLOBAL].CONFIG = config
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(Sql, config.SystemConnectionString)
+    End Sub
+
+    ''' <summary>The cost is the one of the product's latest billing of the type; a type never billed leaves none.</summary>
+    <Fact>
+    Public Sub Funcion_Avanzada_TakesTheCostOfTheLatestBillingOfTheType()
+        NewDatabase("CREATE TABLE dbEnc35 (Num_Doc int, CodigoProducto nvarchar(20)); CREATE TABLE dbDet35 (Num_Doc int, Tipo nvarchar(20), costo float); " &
+                    "INSERT INTO dbEnc35 VALUES (1, 'P1'), (2, 'P1'); INSERT INTO dbDet35 VALUES (1, 'BODA', 100), (2, 'BODA', 120)")
+        Using Capture As New XBookTests.CaptureForm With {.objDocumentUI = New XBookTests.BookDocument(), .ShowInTaskbar = False}
+            Dim Grid As New DataGridView With {.Dock = DockStyle.Fill}
+            Grid.Columns.Add("ClaveProducto", "ClaveProducto") : Grid.Columns.Add("Tipo", "Tipo") : Grid.Columns.Add("ValorUnitario", "ValorUnitario")
+            Capture.Controls.Add(Grid)
+            Capture.Show()
+            Grid.Rows.Add("P1", "BODA", 90)
+            Grid.CurrentCell = Grid.Rows(0).Cells("Tipo")
+            xBook.Funcion_Avanzada_(Capture, Grid, "ZenreVik")
+            Assert.Equal(120.0, CDbl(Grid.Rows(0).Cells("ValorUnitario").Value))
+
+            Grid.Rows(0).Cells("Tipo").Value = "XV"
+            xBook.Funcion_Avanzada_(Capture, Grid, "ZenreVik")
+            Assert.Equal(DBNull.Value, Grid.Rows(0).Cells("ValorUnitario").Value)
+        End Using
+    End Sub
+End Class
+
 ''' <summary>The integrator capture form, as the integrator handlers find it by its type name.</summary>
 Public Class xEBC850010
     Inherits Form
