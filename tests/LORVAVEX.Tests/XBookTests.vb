@@ -291,6 +291,55 @@ Public Class XBookDataTests
         LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(Sql, config.SystemConnectionString)
     End Sub
 
+    ''' <summary>
+    ''' The eBook tables with the general purchase settings (COM_Config_General: requisition 5, receipt 2, order 1), the
+    ''' suppliers (eSupplier, supplier 7) and the suppliers' price lists (COM_ListaPrecios), as header books.
+    ''' </summary>
+    Private Shared Sub NewPurchaseBooks(ByVal PriceLists As String)
+        NewDatabase("SELECT 1")
+        Dim config As LORVAVEX.EVRERA.BusinessLayer.CLS_Config99 = LORVAVEX.EVRERA.[GLOBAL].CONFIG
+        Dim cs As String = config.SystemConnectionString
+        ResetDatabases(config, True, "XBookDataTestsPass")
+        config.CONN_STRING_BOOK = cs
+        config.DbPass = "XBookDataTestsPass"
+        config.CONN_STRING_PASS = config.PassConnectionString
+        LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, cs, 999)
+        LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.PassCreateDatabaseScript, config.CONN_STRING_PASS, 999)
+        Dim Fields As String = LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA.sqlEncCreateFields
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(
+            "INSERT INTO dbCONF_BLOQ (DES_BLOQ, CVE_DOC, FHA_CREA, FOL_INIT, FOL_ACT, ESTATUS) VALUES ('COM_Config_General', 1, GETDATE(), 1, 2, 'A'), ('eSupplier', 2, GETDATE(), 1, 8, 'A'), ('COM_ListaPrecios', 3, GETDATE(), 1, 2, 'A'); " &
+            "INSERT INTO dbMAESTRA (CVE_BLOQ, ID_DOC, TAB_ENC, TAB_DET) VALUES (1, 1, 'dbENC1', ''), (2, 2, 'dbENC2', ''), (3, 3, 'dbENC3', ''); " &
+            "CREATE TABLE dbENC1 (" & Fields & ", ID_REQ nvarchar(10), ID_RC nvarchar(10), ID_OC nvarchar(10)); " &
+            "CREATE TABLE dbENC2 (" & Fields & ", RFC nvarchar(20)); " &
+            "CREATE TABLE dbENC3 (" & Fields & ", ClaveArticulo nvarchar(20), ClaveProveedor nvarchar(20), PrecioArticulo float); " &
+            "INSERT INTO dbENC1 (CVE_BLOQ, NUM_DOC, ID_REQ, ID_RC, ID_OC) VALUES (1, 1, '5', '2', '1'); " &
+            "INSERT INTO dbENC2 (CVE_BLOQ, NUM_DOC, RFC) VALUES (2, 7, 'PRO900101AB1')" & PriceLists, cs)
+    End Sub
+
+    ''' <summary>A requisition's line supplies no more than it asks for, and a line with nothing to supply yet passes.</summary>
+    <Fact>
+    Public Sub Validacion_Avanzada_SuppliesNoMoreThanTheRequisitionAsks()
+        NewPurchaseBooks("")
+        Using Capture As New XBookTests.CaptureForm With {.objDocumentUI = New XBookTests.BookDocument("TipodeDocumento", "5"), .ShowInTaskbar = False}
+            Dim Lines As New DataTable
+            For Each Name As String In {"CantSurtir", "Cantidad", "Existencia", "CantSalidas", "CantReqAlmacen"}
+                Lines.Columns.Add(Name, GetType(Double))
+            Next
+            Lines.Rows.Add(8, 5, 10)
+            Lines.Rows.Add(DBNull.Value, 5, 10)
+            Dim Grid As New DataGridView With {.Dock = DockStyle.Fill, .DataSource = Lines}
+            Capture.Controls.Add(Grid)
+            Capture.Show()
+            Grid.CurrentCell = Grid.Rows(0).Cells("CantSurtir")
+            Assert.False(xBook.Validacion_Avanzada_(Capture, Grid, "Compras_ValidaCantidadASurtir"))
+            Assert.Equal(5.0, CDbl(Grid.Rows(0).Cells("CantSurtir").Value))
+            Assert.True(IsDBNull(Lines.Rows(0)("CantReqAlmacen")))
+
+            Grid.CurrentCell = Grid.Rows(1).Cells("CantSurtir")
+            Assert.True(xBook.Validacion_Avanzada_(Capture, Grid, "Compras_ValidaCantidadASurtir"))
+        End Using
+    End Sub
+
     ''' <summary>The cost is the one of the product's latest billing of the type; a type never billed leaves none.</summary>
     <Fact>
     Public Sub Funcion_Avanzada_TakesTheCostOfTheLatestBillingOfTheType()
