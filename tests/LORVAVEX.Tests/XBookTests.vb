@@ -340,6 +340,24 @@ Public Class XBookDataTests
         End Using
     End Sub
 
+    ''' <summary>The supplier's folio sets the line's price from the supplier's price list on a receipt only.</summary>
+    <Fact>
+    Public Sub Validacion_Avanzada_TakesTheSuppliersPriceOnAReceiptOnly()
+        NewPurchaseBooks("; INSERT INTO dbENC3 (CVE_BLOQ, NUM_DOC, ClaveArticulo, ClaveProveedor, PrecioArticulo) VALUES (3, 1, 'A1', 'PRO900101AB1', 42)")
+        For Each Tipo As String In {"1", "2"}
+            Using Capture As New XBookTests.CaptureForm With {.objDocumentUI = New XBookTests.BookDocument("TipodeDocumento", Tipo), .ShowInTaskbar = False}
+                Dim Grid As New DataGridView With {.Dock = DockStyle.Fill}
+                Grid.Columns.Add("Codigo", "Codigo") : Grid.Columns.Add("FolioProveedor", "FolioProveedor") : Grid.Columns.Add("PrecioUnitario", "PrecioUnitario")
+                Capture.Controls.Add(Grid)
+                Capture.Show()
+                Grid.Rows.Add("A1", "7", 50.0)
+                Grid.CurrentCell = Grid.Rows(0).Cells("FolioProveedor")
+                Assert.True(xBook.Validacion_Avanzada_(Capture, Grid, "Compras_ValidaFolioProv"))
+                Assert.Equal(If(Tipo = "2", 42.0, 50.0), CDbl(Grid.Rows(0).Cells("PrecioUnitario").Value))
+            End Using
+        Next
+    End Sub
+
     ''' <summary>The cost is the one of the product's latest billing of the type; a type never billed leaves none.</summary>
     <Fact>
     Public Sub Funcion_Avanzada_TakesTheCostOfTheLatestBillingOfTheType()
