@@ -276,32 +276,15 @@ Public Class XBookDatabaseTests
         Assert.Equal("555", Capture.objDocumentUI.GetFieldValue("NoControl"))
     End Sub
 
-End Class
-
-''' <summary>xBook's special functions on the data of the books, on the SQL Server stand-in.</summary>
-Public Class XBookDataTests
-    Inherits KeepsSettingsAndUser
-
-    Private Shared Sub NewDatabase(ByVal Sql As String)
-        Dim config As New LORVAVEX.EVRERA.BusinessLayer.CLS_Config99("Lorvavex")
-        config.Read()
-        ResetDatabases(config, True, "XBookDataTests")
-        config.DbSystem = "XBookDataTests"
-        LORVAVEX.EVRERA.[GLOBAL].CONFIG = config
-        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery(Sql, config.SystemConnectionString)
-    End Sub
-
     ''' <summary>
     ''' The eBook tables with the general purchase settings (COM_Config_General: requisition 5, receipt 2, order 1), the
     ''' suppliers (eSupplier, supplier 7) and the suppliers' price lists (COM_ListaPrecios), as header books.
     ''' </summary>
     Private Shared Sub NewPurchaseBooks(ByVal PriceLists As String)
-        NewDatabase("SELECT 1")
+        Dim cs As String = NewDatabase("XBookCompras")
         Dim config As LORVAVEX.EVRERA.BusinessLayer.CLS_Config99 = LORVAVEX.EVRERA.[GLOBAL].CONFIG
-        Dim cs As String = config.SystemConnectionString
-        ResetDatabases(config, True, "XBookDataTestsPass")
-        config.CONN_STRING_BOOK = cs
-        config.DbPass = "XBookDataTestsPass"
+        ResetDatabases(config, True, "XBookComprasPass")
+        config.DbPass = "XBookComprasPass"
         config.CONN_STRING_PASS = config.PassConnectionString
         LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, cs, 999)
         LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.PassCreateDatabaseScript, config.CONN_STRING_PASS, 999)
@@ -315,6 +298,17 @@ Public Class XBookDataTests
             "INSERT INTO dbENC1 (CVE_BLOQ, NUM_DOC, ID_REQ, ID_RC, ID_OC) VALUES (1, 1, '5', '2', '1'); " &
             "INSERT INTO dbENC2 (CVE_BLOQ, NUM_DOC, RFC) VALUES (2, 7, 'PRO900101AB1')" & PriceLists, cs)
     End Sub
+
+    ''' <summary>A grid with the given columns, shown on the capture form.</summary>
+    Private Shared Function ShownGrid(ByVal Capture As Form, ByVal ParamArray Columns() As String) As DataGridView
+        Dim Grid As New DataGridView With {.Dock = DockStyle.Fill}
+        For Each Name As String In Columns
+            Grid.Columns.Add(Name, Name)
+        Next
+        Capture.Controls.Add(Grid)
+        Capture.Show()
+        Return Grid
+    End Function
 
     ''' <summary>A requisition's line supplies no more than it asks for, and a line with nothing to supply yet passes.</summary>
     <Fact>
@@ -346,10 +340,7 @@ Public Class XBookDataTests
         NewPurchaseBooks("; INSERT INTO dbENC3 (CVE_BLOQ, NUM_DOC, ClaveArticulo, ClaveProveedor, PrecioArticulo) VALUES (3, 1, 'A1', 'PRO900101AB1', 42)")
         For Each Tipo As String In {"1", "2"}
             Using Capture As New XBookTests.CaptureForm With {.objDocumentUI = New XBookTests.BookDocument("TipodeDocumento", Tipo), .ShowInTaskbar = False}
-                Dim Grid As New DataGridView With {.Dock = DockStyle.Fill}
-                Grid.Columns.Add("Codigo", "Codigo") : Grid.Columns.Add("FolioProveedor", "FolioProveedor") : Grid.Columns.Add("PrecioUnitario", "PrecioUnitario")
-                Capture.Controls.Add(Grid)
-                Capture.Show()
+                Dim Grid As DataGridView = ShownGrid(Capture, "Codigo", "FolioProveedor", "PrecioUnitario")
                 Grid.Rows.Add("A1", "7", 50.0)
                 Grid.CurrentCell = Grid.Rows(0).Cells("FolioProveedor")
                 Assert.True(xBook.Validacion_Avanzada_(Capture, Grid, "Compras_ValidaFolioProv"))
@@ -361,13 +352,10 @@ Public Class XBookDataTests
     ''' <summary>The cost is the one of the product's latest billing of the type; a type never billed leaves none.</summary>
     <Fact>
     Public Sub Funcion_Avanzada_TakesTheCostOfTheLatestBillingOfTheType()
-        NewDatabase("CREATE TABLE dbEnc35 (Num_Doc int, CodigoProducto nvarchar(20)); CREATE TABLE dbDet35 (Num_Doc int, Tipo nvarchar(20), costo float); " &
-                    "INSERT INTO dbEnc35 VALUES (1, 'P1'), (2, 'P1'); INSERT INTO dbDet35 VALUES (1, 'BODA', 100), (2, 'BODA', 120)")
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("CREATE TABLE dbEnc35 (Num_Doc int, CodigoProducto nvarchar(20)); CREATE TABLE dbDet35 (Num_Doc int, Tipo nvarchar(20), costo float); " &
+                                                              "INSERT INTO dbEnc35 VALUES (1, 'P1'), (2, 'P1'); INSERT INTO dbDet35 VALUES (1, 'BODA', 100), (2, 'BODA', 120)", NewDatabase("XBookCostos"))
         Using Capture As New XBookTests.CaptureForm With {.objDocumentUI = New XBookTests.BookDocument(), .ShowInTaskbar = False}
-            Dim Grid As New DataGridView With {.Dock = DockStyle.Fill}
-            Grid.Columns.Add("ClaveProducto", "ClaveProducto") : Grid.Columns.Add("Tipo", "Tipo") : Grid.Columns.Add("ValorUnitario", "ValorUnitario")
-            Capture.Controls.Add(Grid)
-            Capture.Show()
+            Dim Grid As DataGridView = ShownGrid(Capture, "ClaveProducto", "Tipo", "ValorUnitario")
             Grid.Rows.Add("P1", "BODA", 90)
             Grid.CurrentCell = Grid.Rows(0).Cells("Tipo")
             xBook.Funcion_Avanzada_(Capture, Grid, "ZenreVik")
