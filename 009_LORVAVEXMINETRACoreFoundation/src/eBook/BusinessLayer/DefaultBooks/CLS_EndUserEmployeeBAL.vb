@@ -124,6 +124,10 @@ Namespace eBook.BusinessLayer.DefaultBooks
                                 emailTemplate.Body = Replace(emailTemplate.Body, "{@username}", Contact.UserName)
                                 emailTemplate.Body = Replace(emailTemplate.Body, "{@email}", Contact.Email)
                                 emailTemplate.Body = Replace(emailTemplate.Body, "{@userId}", CStr(Contact.Id))
+                                emailTemplate.Body = Replace(emailTemplate.Body, "{@address}", Contact.Street)
+                                emailTemplate.Body = Replace(emailTemplate.Body, "{@city}", Contact.City)
+                                emailTemplate.Body = Replace(emailTemplate.Body, "{@estate}", CStr(Contact.StateId))
+                                emailTemplate.Body = Replace(emailTemplate.Body, "{@cp}", Contact.PostCode)
 
                                 Dim recipients As New List(Of String)
                                 recipients.Add(Contact.Email)
@@ -160,6 +164,10 @@ Namespace eBook.BusinessLayer.DefaultBooks
                                 emailTemplate.Body = Replace(emailTemplate.Body, "{@username}", Contact.UserName)
                                 emailTemplate.Body = Replace(emailTemplate.Body, "{@email}", Contact.Email)
                                 emailTemplate.Body = Replace(emailTemplate.Body, "{@userId}", CStr(Contact.Id))
+                                emailTemplate.Body = Replace(emailTemplate.Body, "{@address}", Contact.Street)
+                                emailTemplate.Body = Replace(emailTemplate.Body, "{@city}", Contact.City)
+                                emailTemplate.Body = Replace(emailTemplate.Body, "{@estate}", CStr(Contact.StateId))
+                                emailTemplate.Body = Replace(emailTemplate.Body, "{@cp}", Contact.PostCode)
 
                                 Dim recipients As New List(Of String)
                                 recipients.Add(Contact.Email)
