@@ -1926,7 +1926,7 @@ Public Class CLS_CuentaContableBAL
             'Refreso mi Dataset con base en lo que cambié...
             '------------------------------------------------------------------------------
 
-            BookDataSet.Update()
+            If BookDataSet IsNot Nothing Then BookDataSet.Update()
 
 
             CtaReturn = CuentaInfo.CveCtaContable
@@ -2011,7 +2011,7 @@ Public Class CLS_CuentaContableBAL
             'Refreso mi Dataset con base en lo que cambié...
             '------------------------------------------------------------------------------
 
-            BookDataSet.Update()
+            If BookDataSet IsNot Nothing Then BookDataSet.Update()
 
 
             CtaReturn = CuentaInfo.CveCtaContable
