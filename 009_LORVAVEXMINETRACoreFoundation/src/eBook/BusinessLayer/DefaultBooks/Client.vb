@@ -1589,7 +1589,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                 Dim BookId As Integer = BooksBAL.GetId(Client.BookName)
                 If BookId > 0 Then
                     ' Needs the Agenda_Sistema book. Without it GetOrCreateDefaultSchedule returns
-                    ' Nothing, and reading Schedule.Id below raises before anything is saved.
+                    ' Nothing, and the integrador is saved without a schedule and with UsarAgenda False.
                     Dim Schedule As CLS_ScheduleConfigInfo = GetOrCreateDefaultSchedule()
                     ' An object found with an Id of 0 or less is filled in and saved again rather
                     ' than replaced. The id returned by Save then becomes its Id.
@@ -1599,8 +1599,8 @@ Namespace eBook.BusinessLayer.DefaultBooks
                         .Clave = Client.m_DefaultIntegradorCode
                         .Descripcion = "Integrador default del sistema para ver los clientes."
                         .Nombre = "Integrador Clientes"
-                        .ScheduleId = Schedule.Id
-                        .UsarAgenda = True
+                        If Not Schedule Is Nothing Then .ScheduleId = Schedule.Id
+                        .UsarAgenda = Not Schedule Is Nothing
                     End With
 
                     ' The Id must be assigned from Save before the subset link and the tab are
