@@ -126,27 +126,28 @@ Public Class CLS_BOOK_GLOVALVARIABLES
                 Dim tmp_table As New DataTable("Fields")
                 tmp_table.Columns.Add("fieldname", GetType(String))
                 tmp_table.Columns.Add("order", GetType(Integer))
+                tmp_table.Columns.Add("idx", GetType(Integer))
 
                 For Each item As CLS_Template_Fields In fields
                     Dim r As DataRow = tmp_table.NewRow
                     r("fieldname") = item.FieldName
                     r("order") = item.TabIndex
+                    r("idx") = tmp_table.Rows.Count
                     tmp_table.Rows.Add(r)
                 Next
 
                 ' The DataTable only does the sorting. Each sorted row is then matched back to its
-                ' field by trimmed, case-insensitive name plus TabIndex.
+                ' own field by position, trimmed, case-insensitive name plus TabIndex.
                 Dim drs As DataRow() = tmp_table.Select("", "order asc", DataViewRowState.CurrentRows)
                 If drs.Length > 0 Then
                     For Each row As DataRow In drs
+                        Dim Pos As Integer = 0
                         For Each item As CLS_Template_Fields In fields
-                            If row("fieldname").ToString.Trim.ToUpper = item.FieldName.Trim.ToUpper AndAlso row("order") = item.TabIndex Then
+                            If Pos = row("idx") AndAlso row("fieldname").ToString.Trim.ToUpper = item.FieldName.Trim.ToUpper AndAlso row("order") = item.TabIndex Then
                                 fields_out.Add(item)
-                                ' The first match wins. If two fields share both name and
-                                ' TabIndex, the first is added twice and the second is never
-                                ' added.
                                 Exit For
                             End If
+                            Pos += 1
                         Next
                     Next
                 End If
