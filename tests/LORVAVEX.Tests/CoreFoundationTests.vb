@@ -129,6 +129,26 @@ Public Class CoreFoundationTests
     End Sub
 
     ''' <summary>
+    ''' Issue 72: a workspace saved again with a query that returns a book's fixed column (NUM_DOC) and
+    ''' a text without a length limit takes the query's other columns into its template.
+    ''' </summary>
+    <Fact>
+    Public Sub WorkSpace_SavedAgainWithAQueryReturningNumDoc_TakesTheOtherColumns()
+        Dim cs As String = NewEbookDatabase()
+        SqlHelper.ExecuteNonQuery("CREATE TABLE Notas (NUM_DOC int, Clave nvarchar(20), Nota nvarchar(max)); INSERT INTO Notas (NUM_DOC, Clave, Nota) VALUES (1, 'C01', 'Llamar el lunes')", cs)
+        Dim Report As New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportInfo With {.Name = "NotasDeClientes", .SQLStatement = "select Clave from Notas", .ReporteX = True, .IsActive = True}
+        Assert.True(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_WorkSpace().Save(Report, Nothing, Report.SQLStatement) > 0)
+        Assert.True(Report.BookWorkSpaceId > 0)
+
+        Report.SQLStatement = "select NUM_DOC, Clave, Nota from Notas"
+        Assert.True(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_WorkSpace().Save(Report, Nothing, Report.SQLStatement) > 0)
+        Dim Book = New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetBook(Report.BookWorkSpaceId)
+        Dim Fields = MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Field_Collection.getTemplateFields(Book.TemplateId, "E")
+        Assert.Equal({"CLAVE", "NOTA"}, Fields.Cast(Of MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields).Select(Function(f) f.FieldName.Trim.ToUpper).OrderBy(Function(n) n).ToArray)
+        Assert.Equal("Llamar el lunes", SqlHelper.ExecuteScalar("select Nota from " & Book.HeaderTableName, cs).ToString.Trim)
+    End Sub
+
+    ''' <summary>
     ''' A workbook of client rows (key, name, balance) under its header row, saved under the .xls name
     ''' the import accepts.
     ''' </summary>
