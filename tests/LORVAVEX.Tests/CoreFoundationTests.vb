@@ -149,6 +149,25 @@ Public Class CoreFoundationTests
     End Sub
 
     ''' <summary>
+    ''' Issue 72: the month close of the balances book takes a trial balance row with charges and no
+    ''' closing balance as a zero balance, and saves every account's balance of the month.
+    ''' </summary>
+    <Fact>
+    Public Sub MonthClose_RowWithChargesAndNoClosingBalance_IsSavedAsZero()
+        Dim cs As String = NewEbookDatabase()
+        SqlHelper.ExecuteNonQuery("INSERT INTO dbCONF_BLOQ (DES_BLOQ, CVE_DOC, FHA_CREA, FOL_INIT, FOL_ACT, ESTATUS) VALUES ('eSaldo', 1, GETDATE(), 1, 1, 'A'); " &
+                                  "INSERT INTO dbMAESTRA (CVE_BLOQ, ID_DOC, TAB_ENC, TAB_DET) VALUES (1, 1, 'dbENC1', 'dbDET1'); " &
+                                  "CREATE TABLE dbENC1 (" & MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA.sqlEncCreateFields & ", CveAnioEjer int, CveCtaContable nvarchar(20), CveDepartamento nvarchar(10), TipoInfo int, Saldo00 float, Saldo03 float); " &
+                                  "CREATE TABLE Balanza (Cuenta nvarchar(20), CveDeptoMaestro nvarchar(10), SaldoInicial float, Cargos float, Abonos float, SaldoFinal float); " &
+                                  "INSERT INTO Balanza VALUES ('1110000001', '01', 0, 100, 0, NULL); INSERT INTO Balanza VALUES ('1110000002', '01', 50, 0, 0, 50)", cs)
+        SqlHelper.ExecuteNonQuery("CREATE PROCEDURE [dbo].[usp_BALANZA_MES] @MES int, @ANIO int, @CUENTACONTABLE nvarchar(20), @DEPTO int, @NIVEL int, @AGRUPAR_COLECTIVAS nvarchar(5), @QUITAR_CEROS nvarchar(5) AS BEGIN SELECT * FROM Balanza END", cs)
+
+        Assert.True(New MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.CLS_SaldoBAL().CierreMensualSaldosIniciales(3, 2026, "usp_BALANZA_MES"))
+        Dim Saved As DataTable = SqlHelper.ExecuteDatatable("select CveCtaContable, Saldo03 from dbENC1 where CveAnioEjer = 2026 order by CveCtaContable", cs)
+        Assert.Equal({"1110000001:0", "1110000002:50"}, Saved.Rows.Cast(Of DataRow).Select(Function(r) r("CveCtaContable").ToString.Trim & ":" & CDbl(r("Saldo03")).ToString(Globalization.CultureInfo.InvariantCulture)).ToArray)
+    End Sub
+
+    ''' <summary>
     ''' A workbook of client rows (key, name, balance) under its header row, saved under the .xls name
     ''' the import accepts.
     ''' </summary>
