@@ -168,6 +168,20 @@ Public Class CoreFoundationTests
     End Sub
 
     ''' <summary>
+    ''' Issue 72: sorting a template's fields by tab index keeps each of two fields that share a name
+    ''' and a tab index, as a fixed field and a template field of the same name do.
+    ''' </summary>
+    <Fact>
+    Public Sub SortFieldsByTabIndex_TwoFieldsOfOneNameAndTabIndex_KeepsBoth()
+        Dim Fields As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Field_Collection
+        For Each Field In {("Zona", 4, "Zona fija"), ("Cliente", 0, "Cliente"), ("Zona", 4, "Zona de la plantilla")}
+            Fields.Add(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields With {.FieldName = Field.Item1, .TabIndex = Field.Item2, .Description = Field.Item3})
+        Next
+        Dim Sorted = MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Field_Collection.SortFieldsByTabIndex(Fields)
+        Assert.Equal({"Cliente", "Zona fija", "Zona de la plantilla"}, Sorted.Cast(Of MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields).Select(Function(f) f.Description).ToArray)
+    End Sub
+
+    ''' <summary>
     ''' A workbook of client rows (key, name, balance) under its header row, saved under the .xls name
     ''' the import accepts.
     ''' </summary>
