@@ -168,6 +168,26 @@ Public Class CoreFoundationTests
     End Sub
 
     ''' <summary>
+    ''' Issue 72: a key field's display format and environment variable, and a number field's
+    ''' environment variable, are stored with the book's template and read back.
+    ''' </summary>
+    <Fact>
+    Public Sub BookTemplate_KeyAndNumberFields_KeepTheirEnvironmentVariableAndDisplayFormat()
+        NewEbookDatabase()
+        Dim Fields As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Field_Collection
+        Fields.Add(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields With {.FieldName = "Vendedor", .Description = "Vendedor", .FieldType = "CLAVE", .SectionType = "E"c, .Length = 50, .Width = 112,
+                   .EnvironmentVariable = MINETRA.CoreFoundation.Common.EntityObjects.CLS_EnvironmentVariables.eVariable.InicialesDelUsuario, .DisplayFormat = ">"})
+        Fields.Add(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields With {.FieldName = "Mes", .Description = "Mes", .FieldType = "NUMERO", .Letter = "A", .SectionType = "E"c, .Length = 50, .Width = 112, .TabIndex = 1,
+                   .EnvironmentVariable = MINETRA.CoreFoundation.Common.EntityObjects.CLS_EnvironmentVariables.eVariable.MesProcesoSinf})
+        Dim BookId As Integer = New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().CreateBook(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_BookStructure("Minetra",
+            New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Name = "Ventas", .Description = "Ventas"}, "Ventas",
+            New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template With {.Description = "Ventas", .Fields = Fields}))
+
+        Dim Stored = MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Field_Collection.getTemplateFields(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetBook(BookId).TemplateId, "E").Cast(Of MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields).ToList
+        Assert.Equal({"Mes:MesProcesoSinf:", "Vendedor:InicialesDelUsuario:>"}, Stored.Select(Function(f) String.Join(":", f.FieldName.Trim, f.EnvironmentVariable.ToString, f.DisplayFormat.Trim)).OrderBy(Function(s) s).ToArray)
+    End Sub
+
+    ''' <summary>
     ''' Issue 72: sorting a template's fields by tab index keeps each of two fields that share a name
     ''' and a tab index, as a fixed field and a template field of the same name do.
     ''' </summary>
