@@ -114,6 +114,7 @@ Public Class CoreFoundationTests
         Dim Session As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_SessionWorkSpace With {.ReportId = 12, .UserInitials = "ABC", .SqlStatement = "select * from dbENC1", .FilterSelection = "Mes = 3"}
         Dim Id As Integer = Session.Save()
         Assert.True(Id > 0)
+        Session.Save()
 
         Dim Found As List(Of MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_SessionWorkSpace) = MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_SessionWorkSpace.FindBy(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_SessionWorkSpace With {.ReportId = 12, .UserInitials = "ABC"})
         Assert.Single(Found)
