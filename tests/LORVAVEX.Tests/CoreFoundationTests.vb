@@ -129,6 +129,19 @@ Public Class CoreFoundationTests
         Assert.Null(MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_SessionWorkSpace.FindBy(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_SessionWorkSpace With {.ReportId = 13}))
     End Sub
 
+    ''' <summary>A report saved again with a question that has no name is refused, and keeps the questions it had.</summary>
+    <Fact>
+    Public Sub Report_SavedAgainWithAQuestionWithoutName_IsRefused_AndKeepsItsQuestions()
+        NewEbookDatabase()
+        Dim Reports As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_ReportBAL
+        Dim Report As New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportInfo With {.Name = "LlamadasPorZona", .SQLStatement = "select @ZONA as Zona", .ReporteX = True, .IsActive = True}
+        Dim Question = Function(Name As String) New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo With {.FilterName = Name, .FilterPrompt = "Zona", .FieldType = "TEXTO", .CompareOperator = "Igual a"}
+        Reports.Save(Report, New List(Of MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo) From {Question("@ZONA")})
+
+        Assert.ThrowsAny(Of Exception)(Function() Reports.Save(Report, New List(Of MINETRA.CoreFoundation.eBook.EntityObjects.CLS_ReportQuestionInfo) From {Question("")}))
+        Assert.Equal({"@ZONA"}, Reports.GetReportVariables(Report.Id).Select(Function(q) q.FilterName))
+    End Sub
+
     ''' <summary>
     ''' Issue 72: a workspace saved again with a query that returns a book's fixed column (NUM_DOC) and
     ''' a text without a length limit takes the query's other columns into its template.
