@@ -8,8 +8,8 @@ Namespace Classes
 ''' </summary>
 <Serializable()> Public Class CLS_PERMISOS
     ''' <summary>
-    ''' Bounds 0 to 100 give 101 flags. Save walks all of them; the other save routines walk only
-    ''' 0 to 99, so through them flag 100 can be set, read and copied but is never written.
+    ''' Bounds 0 to 100 give 101 flags. Save and SavePermisos walk all of them; the position, group
+    ''' and menu option saves walk only 0 to 99, so through them flag 100 is never written.
     ''' </summary>
     Private _PERMIT(100) As Boolean
     Private _SISTEMA As String
@@ -184,7 +184,7 @@ Namespace Classes
             Dim mI As Integer
             mSQL = "DELETE FROM dbTABPERMIT WHERE CVESIST='" & SqlText(Sistema) & "' AND CVEUSER=" & UserID.ToString & ";"
             mResult = SqlHelper.ExecuteNonQuery(mSQL, ConexionStringsP)
-            For mI = 0 To 99
+            For mI = 0 To 100
                 If _PERMIT(mI) = True Then
                     mSQL = "INSERT INTO dbTABPERMIT (CVEUSER,CVESIST,PERMISO) VALUES (" & UserID.ToString & ",'" & SqlText(Sistema) & "'," & mI.ToString & ")"
                     mResult = SqlHelper.ExecuteNonQuery(mSQL, ConexionStringsP)
