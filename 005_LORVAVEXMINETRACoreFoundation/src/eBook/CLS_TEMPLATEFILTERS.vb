@@ -782,7 +782,7 @@ Namespace eBook
 
                                         Case "FECHA"
 
-                                            filterString = Replace(filterString, control.nomFiltro, "'" & control.dtpFiltro.Value.ToShortDateString() & "'", 1, -1)
+                                            filterString = Replace(filterString, control.nomFiltro, "'" & control.dtpFiltro.Value.ToString("yyyyMMdd", CultureInfo.InvariantCulture) & "'", 1, -1)
 
                                         Case Else
 
@@ -985,7 +985,7 @@ Namespace eBook
 
                                         Case "FECHA"
 
-                                            filterString = Replace(filterString, control.nomFiltro, "'" & control.dtpFiltro.Value.ToShortDateString() & "'", 1, -1)
+                                            filterString = Replace(filterString, control.nomFiltro, "'" & control.dtpFiltro.Value.ToString("yyyyMMdd", CultureInfo.InvariantCulture) & "'", 1, -1)
 
                                         Case Else
 
