@@ -189,18 +189,21 @@ Public Class EvreraTests
         For permiso As Integer = 0 To 3
             SqlHelper.ExecuteNonQuery("INSERT INTO dbPERMISOS (PERMISO, DESPERMIT, CVESIST) VALUES (" & permiso & ", 'P" & permiso & "', 1)", cs)
         Next
+        ' The last of the 101 permissions, 100, is kept as the others are.
+        SqlHelper.ExecuteNonQuery("INSERT INTO dbPERMISOS (PERMISO, DESPERMIT, CVESIST) VALUES (100, 'P100', 1)", cs)
 
         Dim puesto As New CLS_PUESTO With {.Clave = "VEN", .Descripcion = "Ventas"}
         puesto.Permisos.Sistema = "1" : puesto.Permisos(2) = True
         Dim grupo As New CLS_GROUP With {.Clave = "CAJA", .Descripcion = "Cajeros"}
         grupo.Permisos.Sistema = "1" : grupo.Permisos(3) = True
         Dim user As New CLS_USUARIO With {.Iniciales = "ABC", .Nombre = "Ana", .Login = "ANA", .Password = "X", .Puesto = puesto.Insert(), .GroupId = grupo.Insert()}
-        user.Permisos.Sistema = "1" : user.Permisos(0) = True
+        user.Permisos.Sistema = "1" : user.Permisos(0) = True : user.Permisos(100) = True
         user.Insert()
 
         Dim perms As CLS_PERMISOS = CLS_PERMISOS.GetPermissions("ANA", "EBOOK", cs)
         Assert.True(perms(0) AndAlso perms(2) AndAlso perms(3))
         Assert.False(perms(1))
+        Assert.True(perms(100))
         [GLOBAL].CONFIG.CLAVE_SISTEMA = "EBOOK"
         Assert.True(CLS_USUARIO.GetUsuaurioByLogin_("ANA").Permisos(3))
         Assert.False(CLS_PERMISOS.GetPermissions("OTRO", "EBOOK", cs)(0))
