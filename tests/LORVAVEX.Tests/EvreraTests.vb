@@ -209,4 +209,14 @@ Public Class EvreraTests
         Assert.False(CLS_PERMISOS.GetPermissions("OTRO", "EBOOK", cs)(0))
     End Sub
 
+    ''' <summary>
+    ''' The initials of a name with a word of punctuation only come back, one letter a word.
+    ''' </summary>
+    <Fact>
+    Public Sub NameInitials_OfANameWithADash_ComeBack()
+        Dim Initials = Task.Run(Function() Funciones.GetNameInitials("J. - K."))
+        Assert.True(Initials.Wait(10000), "GetNameInitials did not return")
+        Assert.Equal("JK", Initials.Result)
+    End Sub
+
 End Class
