@@ -219,4 +219,13 @@ Public Class EvreraTests
         Assert.Equal("JK", Initials.Result)
     End Sub
 
+    ''' <summary>
+    ''' An account code (CLABE) is accepted with its right check digit and refused with another.
+    ''' </summary>
+    <Fact>
+    Public Sub Clabe_IsAcceptedWithItsCheckDigitOnly()
+        Assert.True(New CLS_Banco().EsDigitoVerificadorClabeCorrecto("032180000118359719".ToCharArray()))
+        Assert.False(New CLS_Banco().EsDigitoVerificadorClabeCorrecto("032180000118359711".ToCharArray()))
+    End Sub
+
 End Class
