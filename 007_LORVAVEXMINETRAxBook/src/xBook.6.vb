@@ -182,8 +182,8 @@ Partial Public Class xBook
                 Dim dblPorcTotalIVA As Double = 0
                 '------------------------------------------------------------------------------
 
-                If .CurrentRow.Cells("Cantidad").ToString.Trim() = "" Then Return True
-                If .CurrentRow.Cells("PrecioUnitario").ToString.Trim() = "" Then Return True
+                If Convert.ToString(.CurrentRow.Cells("Cantidad").Value).Trim() = "" Then Return True
+                If Convert.ToString(.CurrentRow.Cells("PrecioUnitario").Value).Trim() = "" Then Return True
 
                 If Not IsDBNull(.CurrentRow.Cells("Cantidad").Value) Then
                     If Not IsDBNull(.CurrentRow.Cells("PrecioUnitario").Value) Then
