@@ -320,11 +320,10 @@ Partial Public Class xBook
                     SqlS = "SELECT num_Doc FROM dbEnc334 WHERE IdProveedor= '" & IdProveedor.Replace("'", "''") & "' AND NumFactura='" & NumFactura.Replace("'", "''") & "' AND num_Doc>0"
                     Dt = DataAccess.SqlHelper.ExecuteDatatable(SqlS, CONFIG.SystemConnectionString)
                     If Not Dt Is Nothing Then
-                        If Dt.Rows.Count > 0 Then
-                            Dim NumDocTmp As String = Dt.Rows(0)("num_Doc").ToString.Trim
+                        For Each Row As DataRow In Dt.Rows
+                            Dim NumDocTmp As String = Row("num_Doc").ToString.Trim
                             ' A match on this document's own number is not a duplicate, so saving
-                            ' an existing document again passes. Only the first row returned is
-                            ' compared.
+                            ' an existing document again passes. Each row returned is compared.
                             If num_doc <> NumDocTmp Then
                                 MessageBox.Show("La Factura [#" & NumFactura & "], del proveedor IdProveedor[#" & IdProveedor & "]; ya ha sido capturada en el Documento " & NumDocTmp, "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 ' The invoice number is cleared so that the user has to enter it
@@ -332,7 +331,7 @@ Partial Public Class xBook
                                 Book.objDocumentUI.WriteinHeaderField("NumFactura", "")
                                 Return False
                             End If
-                        End If
+                        Next
                     End If
 
                 End If
