@@ -289,8 +289,7 @@ Public Class CLS_ScheduleAppointment
         '
         If ScheduleAppointmentInfo Is Nothing Then
             ' Throws when the activity or the user is Nothing. No email is attempted unless the
-            ' user has an address and UseMail set. The function has no Return, so it yields False
-            ' whether or not a message was sent.
+            ' user has an address and UseMail set. It returns True once a message was sent.
             Throw New Exception("No recibí la información de la actividad a calendarizar.")
         End If
         If AssignedUser Is Nothing Then
@@ -317,6 +316,7 @@ Public Class CLS_ScheduleAppointment
                         ' SmtpLogin serves as both the login and the sender address. Without a
                         ' session user, the sender name is left empty.
                         CLS_Email.SendEmailMessage(.SmtpServer, .SmtpPort, .SmtpLogin, .SmtpPass, .SmtpLogin, If(gUsuario Is Nothing, String.Empty, gUsuario.Nombre), v_aDestinatario, "Nueva Actividad Asignada", li_MessageBody.ToString, False, True, Nothing, WelraviaCfg.SmtpSSL)
+                        Return True
                     End If
                 End With
             End If
