@@ -1081,10 +1081,8 @@ Public Class CLS_DashBoard
                         ' DBNull and NaN are written as 0. Only columns present in Saldo are
                         ' written, and each needs a same-named column plus a " %" twin in nRow.
                         nRow(nColumn.ColumnName.Trim) = IIf((Not IsDBNull(Saldo.Rows(0)(nColumn.ColumnName.Trim))) AndAlso (Not Double.IsNaN(Saldo.Rows(0)(nColumn.ColumnName.Trim))), Saldo.Rows(0)(nColumn.ColumnName.Trim), 0)
-                        ' The base is tested after CType to Integer, which rounds, so a base of
-                        ' magnitude 0.5 or less gives a ratio of 0. The ratio is a fraction, not a
-                        ' percentage: 250 over a base of 1000 writes 0.25.
-                        If Not IsDBNull(Saldo.Rows(0)(nColumn.ColumnName.Trim)) AndAlso IsNumeric(Saldo.Rows(0)(nColumn.ColumnName.Trim)) AndAlso Porcentaje IsNot Nothing AndAlso Porcentaje.Rows.Count > 0 AndAlso (Not IsDBNull(Porcentaje.Rows(0)(nColumn.ColumnName.Trim))) AndAlso IsNumeric(Porcentaje.Rows(0)(nColumn.ColumnName.Trim)) AndAlso CType(Porcentaje.Rows(0)(nColumn.ColumnName.Trim), Integer) <> 0 Then
+                        ' The ratio is a fraction, not a percentage: 250 over a base of 1000 writes 0.25.
+                        If Not IsDBNull(Saldo.Rows(0)(nColumn.ColumnName.Trim)) AndAlso IsNumeric(Saldo.Rows(0)(nColumn.ColumnName.Trim)) AndAlso Porcentaje IsNot Nothing AndAlso Porcentaje.Rows.Count > 0 AndAlso (Not IsDBNull(Porcentaje.Rows(0)(nColumn.ColumnName.Trim))) AndAlso IsNumeric(Porcentaje.Rows(0)(nColumn.ColumnName.Trim)) AndAlso CDbl(Porcentaje.Rows(0)(nColumn.ColumnName.Trim)) <> 0 Then
                             nRow(nColumn.ColumnName.Trim & " %") = Saldo.Rows(0)(nColumn.ColumnName.Trim) / Porcentaje.Rows(0)(nColumn.ColumnName.Trim)
                         Else
                             nRow(nColumn.ColumnName.Trim & " %") = 0
