@@ -932,14 +932,10 @@ Namespace eBook
                     MessageBox.Show("LoadRPT: No recibí los parámetros completos.")
                 End If
             Catch ex As Exception
-                myDatabase = Nothing
-                myTables = Nothing
-                myConnection = Nothing
-                myDatabase.Dispose()
-                myTables.Dispose()
-                myConnection.LogonProperties.Clear()
-                myReportDocument.Database.Dispose()
-                myDatabase.Dispose()
+                If myReportDocument IsNot Nothing Then
+                    myReportDocument.Close()
+                    myReportDocument.Dispose()
+                End If
                 GC.Collect()
                 MessageBox.Show("ModFunciones.LoadRPT: " & ex.Message & vbCrLf & ex.StackTrace)
             End Try
@@ -967,12 +963,11 @@ Namespace eBook
         ''' </summary>
         Private Shared Function LoadRPTForXMLData(ByVal FilePath As String, ByVal ds As DataSet) As CrystalDecisions.CrystalReports.Engine.ReportDocument
             Dim returnValue As ReportDocument = Nothing
+            Dim myReportDocument As ReportDocument = Nothing
 
             Try
 
                 If Not FilePath Is Nothing AndAlso Not FilePath.Trim() = "" Then
-                    Dim myReportDocument As ReportDocument
-
                     myReportDocument = New ReportDocument()
                     myReportDocument.Load(FilePath, OpenReportMethod.OpenReportByTempCopy)
 
@@ -983,6 +978,10 @@ Namespace eBook
                     MessageBox.Show("LoadRPTForXMLData: No recibí los parámetros completos.")
                 End If
             Catch ex As Exception
+                If myReportDocument IsNot Nothing Then
+                    myReportDocument.Close()
+                    myReportDocument.Dispose()
+                End If
                 MessageBox.Show("LoadRPTForXMLData: " & ex.Message)
             End Try
 
