@@ -104,7 +104,7 @@ Public Class CLS_WORKSPACE
                     sqlstatement = Replace(sqlstatement, "''", "'")
                     For Each controlFiltro As CTRL_SELFILTRO In frm_filters.pnlAreaTrabajo.Controls
                         If (controlFiltro.tipoCampo = "FECHA" OrElse controlFiltro.tipoCampo = "DATETIME") Then
-                            sqlstatement = replaceFilterLiteral(sqlstatement, controlFiltro.nomFiltro.Trim.ToUpper, controlFiltro.dtpFiltro.Value.ToShortDateString)
+                            sqlstatement = replaceFilterLiteral(sqlstatement, controlFiltro.nomFiltro.Trim.ToUpper, controlFiltro.dtpFiltro.Value.ToString("yyyyMMdd", Globalization.CultureInfo.InvariantCulture))
                             filters &= IIf(filters = "", controlFiltro.txtNomCampo.Text.Trim & " " & controlFiltro.cboCompara.Text.Trim & " " & controlFiltro.dtpFiltro.Value.ToShortDateString, "|" & controlFiltro.txtNomCampo.Text.Trim & " " & controlFiltro.cboCompara.Text.Trim & " " & controlFiltro.dtpFiltro.Value.ToShortDateString)
                         ElseIf (controlFiltro.tipoCampo = "CLAVE" OrElse controlFiltro.tipoCampo = "TEXTO") Then
                             sqlstatement = replaceFilterLiteral(sqlstatement, controlFiltro.nomFiltro.Trim.ToUpper, controlFiltro.txtFiltro.Text.Trim)
