@@ -274,13 +274,9 @@ Public Class CoreFoundationTests
 
         ' Under a culture with a decimal comma (es-ES) a fractional amount still goes in as one number.
         WriteClientsWorkbook("CoreFoundationTests_clients.xls", New Object() {"C02", "Beta Nueva", 4.25}, New Object() {"C04", "Delta", 2.75})
-        Dim Previous As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
-        Try
+        Using New CultureScope(New Globalization.CultureInfo("es-ES"))
             Assert.Equal(0, MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_BookVirtual.UpdateVirtualBook(BookId))
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = Previous
-        End Try
+        End Using
         Rows = SqlHelper.ExecuteDatatable("select Clave, Saldo from " & Table & " order by Clave", cs)
         Assert.Equal({"C02:4.25", "C04:2.75"}, Rows.Rows.Cast(Of DataRow).Select(Function(r) r("Clave").ToString.Trim & ":" & CDbl(r("Saldo")).ToString(Globalization.CultureInfo.InvariantCulture)).ToArray)
     End Sub
@@ -313,14 +309,10 @@ Public Class CoreFoundationTests
         SqlHelper.ExecuteNonQuery("CREATE TABLE dbVencimientos (Dia datetime, Monto decimal(10,2)); INSERT INTO dbVencimientos (Dia, Monto) VALUES ('20241225', 1.5); " &
                                   "INSERT INTO dbTAB_EST (DESCRIP, TABNOM, CAMPO1, ESTATUS) VALUES ('AYUDA-Dias', 'dbVencimientos', 'Dia', 'A'); " &
                                   "INSERT INTO dbTAB_EST (DESCRIP, TABNOM, CAMPO1, ESTATUS) VALUES ('AYUDA-Montos', 'dbVencimientos', 'Monto', 'A')", cs)
-        Dim Previous As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
-        Try
+        Using New CultureScope(New Globalization.CultureInfo("es-ES"))
             Assert.True(New MINETRA.CoreFoundation.eBook.CLS_TAB_EST(1).ExisteenAyuda("25/12/2024"))
             Assert.True(New MINETRA.CoreFoundation.eBook.CLS_TAB_EST(2).ExisteenAyuda("1,5"))
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = Previous
-        End Try
+        End Using
     End Sub
 
     <Fact>

@@ -220,3 +220,15 @@ Public Module XDisplay
     End Sub
 
 End Module
+
+''' <summary>The thread's culture set for a test's block, and put back at its end.</summary>
+Public Class CultureScope
+    Implements IDisposable
+    Private ReadOnly Previous As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+    Public Sub New(ByVal Culture As Globalization.CultureInfo)
+        Threading.Thread.CurrentThread.CurrentCulture = Culture
+    End Sub
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Threading.Thread.CurrentThread.CurrentCulture = Previous
+    End Sub
+End Class

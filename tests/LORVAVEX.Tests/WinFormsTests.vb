@@ -58,13 +58,9 @@ Public Class WinFormsTests
     <Fact>
     Public Sub TaskListLog_AnEventLoggedUnderADayFirstCulture_IsShownWithItsDate()
         NewWelraviaDatabase()
-        Dim Previous As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-MX")
-        Try
+        Using New CultureScope(New Globalization.CultureInfo("es-MX"))
             Assert.Equal(1, New MINETRA.CoreFoundation.Welravia.DataLayer.CLS_TASKLIST_LOG With {.TaskList_id = 7, .Event_Date = New Date(2024, 3, 15, 9, 15, 0), .Event_Desc = "Inicio de la lista", .Event_User = "ABC"}.Insert())
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = Previous
-        End Try
+        End Using
 
         Using Log As New LORVAVEX.MINETRA.WinForms.Welravia.SC280020 With {.TaskList_Id = 7}
             Log.Show()

@@ -79,7 +79,7 @@ Public Class XBookTests
     <Fact>
     Public Sub Funcion_Avanzada_CalculatesTheContractLineAmount()
         Dim Line As New ContractLine With {.objDocumentUI = New BookDocument("Cantidad", "3", "PrecioXUnidad", "250.5", "Unidades", "PZA", "TipoDeCargo", "FIJO", "TipoDeConcepto", "RENTA", "Importe", 0)}
-        Using New CultureScope
+        Using New CultureScope(CultureInfo.InvariantCulture)
             xBook.Funcion_Avanzada_(Nothing, Line.Field, "GSM_ContratosRentas_CalculaImporte")
         End Using
         Assert.Equal(751.5, CDbl(Line.objDocumentUI.GetFieldValue("Importe")))
@@ -93,7 +93,7 @@ Public Class XBookTests
             .Columns.Add("TipoDeCargo") : .Columns.Add("TipoDeConcepto") : .Columns.Add("Importe", GetType(Double))
             .Rows.Add("FIJO", "RENTA", 12000.0)
         End With
-        Using New CultureScope
+        Using New CultureScope(CultureInfo.InvariantCulture)
             xBook.Funcion_Avanzada_(Nothing, Line.Field, "GSM_ContratosRentas_CalculaImporte")
         End Using
         Assert.Equal(12000.0, CDbl(Line.objDocumentUI.GetFieldValue("PrecioXUnidad")))
@@ -130,7 +130,7 @@ Public Class XBookTests
         Assert.Contains("Sinf_FormatoDecimal", xBook.Get_Validacion_Avanzada_("").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("NOMBRE"))))
         Dim Field As New FieldControl
         Field.Editor.Text = "2.345"
-        Using New CultureScope
+        Using New CultureScope(CultureInfo.InvariantCulture)
             Assert.True(xBook.Validacion_Avanzada_(Nothing, Field, "Sinf_FormatoDecimal"))
         End Using
         Assert.Equal("2.34", Field.Editor.Text)
@@ -211,17 +211,6 @@ Public Class XBookTests
         Assert.Contains("IntegradorOcultarCamposConCondicion", Names)
     End Sub
 
-
-    Private Class CultureScope
-        Implements IDisposable
-        Private ReadOnly Previous As CultureInfo = Thread.CurrentThread.CurrentCulture
-        Public Sub New()
-            Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Thread.CurrentThread.CurrentCulture = Previous
-        End Sub
-    End Class
 
 End Class
 
