@@ -1183,7 +1183,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>Raises Activated on a screen that loads then, as a desktop does when it shows it (Xvfb activates no window).</summary>
-    Private Shared Sub Activate(ByVal Screen As Form)
+    Friend Shared Sub Activate(ByVal Screen As Form)
         GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Screen, {EventArgs.Empty})
     End Sub
 

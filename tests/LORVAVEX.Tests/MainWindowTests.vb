@@ -145,7 +145,7 @@ Public Class MainWindowTests
                                    CType(Find(Screen, "CancelSimpleButton"), Button).PerformClick()
                                    Return
                                End If
-                               GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Screen, {EventArgs.Empty})
+                               EBookProgramTests.Activate(Screen)
                                CType(Find(Screen, "OKSimpleButton"), Button).PerformClick()
                            End Sub}}
         Try
