@@ -415,19 +415,7 @@ Namespace Classes
         ''' </summary>
         Public Shared Function GetURLBySatelliteVersion(ByVal Satellite As String, ByVal Version As String) As ProductsService.CLS_InstalacionInfo
             Try
-                Dim instalacion As ProductsService.CLS_InstalacionInfo
-
-                Using oService As New ProductsService.Service
-                    oService.AuthSoapHdValue = New ProductsService.AuthSoapHd
-                    oService.AuthSoapHdValue.UserName = CLS_Encryption.Encrypt(WebServiceUser)
-                    oService.AuthSoapHdValue.Password = CLS_Encryption.Encrypt(WebServicePass)
-                    instalacion = oService.GetInstalacion(Satellite, Version)
-                End Using
-
-                If instalacion IsNot Nothing Then
-                    Return instalacion
-                End If
-
+                Return GetInstalacionFromService(Satellite, Version)
             Catch ex As Exception
             End Try
         End Function
@@ -534,7 +522,8 @@ Namespace Classes
         End Function
 
         ''' <summary>
-        ''' Same lookup as GetURLBySatelliteVersion, but a service failure is thrown to the caller.
+        ''' The satellite version's installation from the products service. A service failure is
+        ''' thrown to the caller; GetURLBySatelliteVersion returns Nothing instead.
         ''' </summary>
         Private Shared Function GetInstalacionFromService(ByVal Satellite As String, ByVal Version As String) As ProductsService.CLS_InstalacionInfo
             Using oService As New ProductsService.Service
