@@ -71,9 +71,6 @@ Partial Public Class xBook
                     Book.objDocumentUI.WriteinHeaderField("lugarNacimiento", ogetPerson.LugarNacimiento)
                     Book.objDocumentUI.WriteinHeaderField("estadoCivil", ogetPerson.EstadoCivil)
                     Book.objDocumentUI.WriteinHeaderField("profesion", ogetPerson.Profesion)
-                End If
-                If ogetPerson.CodigoError = "000" Then
-                    'se encuentra cedula
                 Else
                     MessageBox.Show("No existe cédula en Registro Civil; o no hay conexión a webService.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
