@@ -179,14 +179,8 @@ Partial Public Class xBook
                                         Dim strStrId As String = mDataGridView.CurrentRow.Cells("IdDet").Value.ToString()
                                         strSQL = String.Format("SELECT CODIGO, PORCIVA FROM {0} WHERE IDDET > 0 AND NUM_DOC = {1} AND IDDET = {2}", strTab_Det, NumDoc, strStrId)
                                         Dim resultDt As DataTable = SqlHelper.ExecuteDatatable(strSQL, CONFIG.SystemConnectionString)
-                                        If Not resultDt Is Nothing AndAlso resultDt.Rows.Count > 0 Then
-                                            Dim CveTmp As String = resultDt.Rows(0)("CODIGO").ToString.Trim
-                                            If Clave = CveTmp Then
-                                                PorcIVA = resultDt.Rows(0)("PORCIVA").ToString.Trim
-                                            Else
-                                                strSQL = String.Format("select isnull(impuesto,0) from " & strTable & " where num_doc > 0 and CLAVE = '{0}';", ClaveSql)
-                                                PorcIVA = CDbl(SqlHelper.ExecuteScalar(strSQL, CONFIG.SystemConnectionString))
-                                            End If
+                                        If Not resultDt Is Nothing AndAlso resultDt.Rows.Count > 0 AndAlso Clave = resultDt.Rows(0)("CODIGO").ToString.Trim Then
+                                            PorcIVA = resultDt.Rows(0)("PORCIVA").ToString.Trim
                                         Else
                                             strSQL = String.Format("select isnull(impuesto,0) from " & strTable & " where num_doc > 0 and CLAVE = '{0}';", ClaveSql)
                                             PorcIVA = CDbl(SqlHelper.ExecuteScalar(strSQL, CONFIG.SystemConnectionString))
