@@ -15,6 +15,18 @@ Public Module Functions
         Return "select count(*) " & SelectStatement.Substring(System.Text.RegularExpressions.Regex.Match(SelectStatement, "\sFROM\s", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index)
     End Function
 
+    ''' <summary>
+    ''' An empty table with a column for each column of a reader's schema, of its type. A name that
+    ''' repeats gets a generated one, so the columns stay in step with the reader's GetValues.
+    ''' </summary>
+    Public Function TableOfSchema(ByVal SchemaTable As DataTable) As DataTable
+        Dim dt As New DataTable
+        For Each row As DataRow In SchemaTable.Rows
+            dt.Columns.Add(If(dt.Columns.Contains(row("ColumnName").ToString), "", row("ColumnName").ToString), Type.GetType(row("DataType").ToString))
+        Next
+        Return dt
+    End Function
+
     Public Function GetDataTable(ByVal Fields As List(Of String), ByVal TableName As String, ByVal FilterString As String, ByVal ConnectionString As String, ByRef ProgressValue As Integer, ByRef ProgressMaximum As Integer) As DataTable
         Dim dt As DataTable = Nothing
         Try
@@ -64,10 +76,7 @@ Public Module Functions
                 Dim dr As SqlClient.SqlDataReader = cmd.ExecuteReader
                 Dim dtSchema As DataTable = dr.GetSchemaTable
                 If Not dtSchema Is Nothing AndAlso dtSchema.Rows.Count > 0 Then
-                    dt = New DataTable
-                    For Each row As DataRow In dtSchema.Rows
-                        dt.Columns.Add(If(dt.Columns.Contains(row("ColumnName").ToString), "", row("ColumnName").ToString), Type.GetType(row("DataType").ToString))
-                    Next
+                    dt = TableOfSchema(dtSchema)
                 Else
                     Throw New Exception("No fue posible obtener el schema.")
                 End If
@@ -107,10 +116,7 @@ Public Module Functions
                 Dim dr As SqlClient.SqlDataReader = cmd.ExecuteReader
                 Dim dtSchema As DataTable = dr.GetSchemaTable
                 If Not dtSchema Is Nothing AndAlso dtSchema.Rows.Count > 0 Then
-                    dt = New DataTable
-                    For Each row As DataRow In dtSchema.Rows
-                        dt.Columns.Add(If(dt.Columns.Contains(row("ColumnName").ToString), "", row("ColumnName").ToString), Type.GetType(row("DataType").ToString))
-                    Next
+                    dt = TableOfSchema(dtSchema)
                 Else
                     Throw New Exception("No fue posible obtener el schema.")
                 End If

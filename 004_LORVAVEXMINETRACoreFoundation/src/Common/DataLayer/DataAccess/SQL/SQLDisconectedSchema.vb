@@ -33,10 +33,7 @@ Public Class SQLDisconectedSchema
 
                 If Not SchemaTable Is Nothing AndAlso SchemaTable.Rows.Count > 0 Then
                     ' El SchemaTable contiene los parámetros físicos de los datos en la instancia SQL Server
-                    dtTemp = New DataTable()
-                    For Each dtr As DataRow In SchemaTable.Rows
-                        dtTemp.Columns.Add(If(dtTemp.Columns.Contains(dtr("ColumnName").ToString), "", dtr("ColumnName").ToString), Type.GetType(dtr("DataType").ToString))
-                    Next
+                    dtTemp = Functions.TableOfSchema(SchemaTable)
                 Else
                     Throw New Exception("No fue posible obtener el schema.")
                 End If
@@ -110,10 +107,7 @@ Public Class SQLDisconectedSchema
 
                 If Not SchemaTable Is Nothing AndAlso SchemaTable.Rows.Count > 0 Then
                     ' El SchemaTable contiene los parámetros físicos de los datos en la instancia SQL Server
-                    dtTemp = New DataTable()
-                    For Each dtr As DataRow In SchemaTable.Rows
-                        dtTemp.Columns.Add(If(dtTemp.Columns.Contains(dtr("ColumnName").ToString), "", dtr("ColumnName").ToString), Type.GetType(dtr("DataType").ToString))
-                    Next
+                    dtTemp = Functions.TableOfSchema(SchemaTable)
                 Else
                     Throw New Exception("No fue posible obtener el schema.")
                 End If
