@@ -714,12 +714,10 @@ Namespace eBOOK.BusinessLayer
             Try : NewColFields = New CLS_Template_Field_Collection
                 If Not Fields Is Nothing AndAlso Fields.Count > 0 Then
                     Dim vDataTable As New DataTable("Fields")
-                    vDataTable.Columns.Add("fieldname", GetType(String))
                     vDataTable.Columns.Add("order", GetType(Integer))
                     vDataTable.Columns.Add("idx", GetType(Integer))
                     For Each Field As CLS_Template_Fields In Fields
                         Dim Row As DataRow = vDataTable.NewRow
-                        Row("fieldname") = Field.FieldName
                         Row("order") = Field.TabIndex
                         Row("idx") = vDataTable.Rows.Count
                         vDataTable.Rows.Add(Row)
@@ -729,16 +727,8 @@ Namespace eBOOK.BusinessLayer
 
                     If ArDat.Length > 0 Then
                         For Each dr As DataRow In ArDat
-                            Dim Pos As Integer = 0
-                            For Each Item As CLS_Template_Fields In Fields
-                                ' Each sorted row is matched back to its own field by position,
-                                ' trimmed, upper-cased name and tab index.
-                                If Pos = dr("idx") AndAlso dr("fieldname").ToString.Trim.ToUpper = Item.FieldName.Trim.ToUpper AndAlso dr("order") = Item.TabIndex Then
-                                    NewColFields.Add(Item)
-                                    Exit For
-                                End If
-                                Pos += 1
-                            Next
+                            ' Each sorted row takes back its own field by its position.
+                            NewColFields.Add(Fields(CInt(dr("idx"))))
                         Next
                     End If
 
