@@ -119,43 +119,7 @@ Public Class CLS_BOOK_GLOVALVARIABLES
     ''' </summary>
     Public Shared Function getTemplateFields(ByVal TemplateId As Integer) As CLS_Template_Field_Collection
         Try
-            Dim fields As CLS_Template_Field_Collection = CLS_Template_Field_Collection.getTemplateFields_SimpleHelp(TemplateId, "E")
-
-            If Not fields Is Nothing AndAlso fields.Count > 0 Then
-                Dim fields_out As New CLS_Template_Field_Collection
-                Dim tmp_table As New DataTable("Fields")
-                tmp_table.Columns.Add("fieldname", GetType(String))
-                tmp_table.Columns.Add("order", GetType(Integer))
-                tmp_table.Columns.Add("idx", GetType(Integer))
-
-                For Each item As CLS_Template_Fields In fields
-                    Dim r As DataRow = tmp_table.NewRow
-                    r("fieldname") = item.FieldName
-                    r("order") = item.TabIndex
-                    r("idx") = tmp_table.Rows.Count
-                    tmp_table.Rows.Add(r)
-                Next
-
-                ' The DataTable only does the sorting. Each sorted row is then matched back to its
-                ' own field by position, trimmed, case-insensitive name plus TabIndex.
-                Dim drs As DataRow() = tmp_table.Select("", "order asc", DataViewRowState.CurrentRows)
-                If drs.Length > 0 Then
-                    For Each row As DataRow In drs
-                        Dim Pos As Integer = 0
-                        For Each item As CLS_Template_Fields In fields
-                            If Pos = row("idx") AndAlso row("fieldname").ToString.Trim.ToUpper = item.FieldName.Trim.ToUpper AndAlso row("order") = item.TabIndex Then
-                                fields_out.Add(item)
-                                Exit For
-                            End If
-                            Pos += 1
-                        Next
-                    Next
-                End If
-
-                Return fields_out
-            Else
-                Return Nothing
-            End If
+            Return CLS_Template_Field_Collection.SortFieldsByTabIndex(CLS_Template_Field_Collection.getTemplateFields_SimpleHelp(TemplateId, "E"))
         Catch ex As Exception
             Console.WriteLine("Error en la función CLS_BOOK_GLOVALVARIABLES.getTemplateFields(" & ex.TargetSite.Name & "): " & ex.Message)
             Return Nothing
