@@ -62,7 +62,7 @@ Namespace Welravia.BusinessLayer
 
                 ' Matches the option name against the second column and returns the first column
                 ' of the first match. With duplicate names, the first row wins.
-                Dim RowsMenu As DataRow() = Menu.Select(String.Format("{0} = '{1}'", Menu.Columns(1).ColumnName, If(OptionName, String.Empty).Replace("'", "''")), "", DataViewRowState.CurrentRows)
+                Dim RowsMenu As DataRow() = Menu.Select(String.Format("{0} = '{1}'", Menu.Columns(1).ColumnName, LORVAVEX.EVRERA.Funciones.sqlEscape(OptionName)), "", DataViewRowState.CurrentRows)
 
                 If RowsMenu IsNot Nothing AndAlso RowsMenu.Length > 0 Then
                     Return CInt(RowsMenu(0)(0))
