@@ -280,7 +280,8 @@ Partial Public Class xBook
                     ' as the decimal separator in the SQL literal whatever the user's culture is.
                     ' Text that is not a number throws here and ends in the catch.
                     Dim TipoNumero As String = Decimal.Parse(Tipo, NumberStyles.Number, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)
-                    Dim CantidadNumero As String = Decimal.Parse(Cantidad, NumberStyles.Number, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)
+                    Dim CantidadValor As Decimal = Decimal.Parse(Cantidad, NumberStyles.Number, CultureInfo.InvariantCulture)
+                    Dim CantidadNumero As String = CantidadValor.ToString(CultureInfo.InvariantCulture)
                     Dim Query As String = String.Format("SELECT dbENC102.Clave, dbENC102.Nombre, dbENC102.DescTpoCliente, dbDET102.CveProd, dbDET102.Descripcion, dbDET102.PrecioDist, dbDET102.PrecioPublico, dbDET102.Unidades FROM dbENC102 INNER JOIN dbDET102 ON dbENC102.CVE_ENC = dbDET102.CVE_ENC WHERE (dbENC102.TipoCliente = {0}) and (dbDET102.cveProd = '{1}') AND (dbDET102.UNIDADES = {2})", TipoNumero, cveProducto.Replace("'", "''"), CantidadNumero)
                     Dim ResultadosPromocion As DataTable = SqlHelper.ExecuteDatatable(Query, CONFIG.SystemConnectionString)
                     If Not ResultadosPromocion Is Nothing AndAlso ResultadosPromocion.Rows.Count > 0 Then
@@ -289,7 +290,7 @@ Partial Public Class xBook
                         ' PrecioDist is the price of the whole promotional quantity, so the unit
                         ' value is that price divided by the quantity and rounded to 5 decimals:
                         ' 100 for 3 units gives 33.33333.
-                        Grid.CurrentRow.Cells("ValorUnitario").Value = Math.Round(Array.Item("PrecioDist") / Decimal.Parse(Cantidad, NumberStyles.Number, CultureInfo.InvariantCulture), 5)
+                        Grid.CurrentRow.Cells("ValorUnitario").Value = Math.Round(Array.Item("PrecioDist") / CantidadValor, 5)
                         Return True
                     Else
                         ' With no promotion for this exact quantity, list every quantity defined
