@@ -443,7 +443,6 @@ Namespace eBOOK.DataLayer
                         ' headers add 40.
                         q = IIf(TruncateTables, "truncate table " & TbFinalEnc & ";" & vbCrLf & "truncate table " & TbFinalDet & ";", "") & vbCrLf &
                             "select " & JoinFields & ", num_doc, fha_alta, " & CpoHdrS & " into #HeaderTemp from " & TbEnc & " where num_doc > 0 order by num_doc;" & vbCrLf &
-                            "alter table #HeaderTemp add Consecutive99 int identity (1, 1) not null; " & vbCrLf &
                             "insert into " & TbFinalEnc & " (cve_bloq, num_doc, fha_alta, usuario, " & CpoHdr & ") " & vbCrLf &
                             "select " & m_ImportBook & ", " & If(TruncateTables, 0, FolAct - 1) & " + row_number() over (order by num_doc), fha_alta, '" & Usr & "', " & CpoHdrS & " from #HeaderTemp order by num_doc;" & vbCrLf &
                             "update dbconf_bloq set fol_act = fol_act + @@rowcount where cve_bloq = " & m_ImportBook & ";" & vbCrLf
