@@ -551,9 +551,7 @@ Public Class xEBD540010
                                 Dim ele As LayoutControlItem = TryCast(baseItem, LayoutControlItem)
                                 If ele IsNot Nothing AndAlso ele.Control IsNot Nothing AndAlso ele.Control.Name = field.FieldName Then
                                     Select Case field.FieldType
-                                        Case "TEXTO"
-                                            ele.Control.Text = If(IsDBNull(nRow(field.FieldName)), "", CStr(nRow(field.FieldName)))
-                                        Case "NUMERO"
+                                        Case "TEXTO", "NUMERO", "FECHA"
                                             ele.Control.Text = If(IsDBNull(nRow(field.FieldName)), "", CStr(nRow(field.FieldName)))
                                         Case "SINO"
                                             ' A CheckEdit is set through Checked because its Text
@@ -563,8 +561,6 @@ Public Class xEBD540010
                                             inchkoChk = ele.Control
                                             inchkoChk.Checked = If(Not IsDBNull(nRow(field.FieldName)), nRow(field.FieldName), False)
                                             ele.Control = inchkoChk
-                                        Case "FECHA"
-                                            ele.Control.Text = If(IsDBNull(nRow(field.FieldName)), "", CStr(nRow(field.FieldName)))
                                     End Select
                                 End If
                             Next
