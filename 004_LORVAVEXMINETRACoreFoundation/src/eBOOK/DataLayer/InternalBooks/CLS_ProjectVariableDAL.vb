@@ -246,8 +246,7 @@ Namespace eBook.DataLayer.InternalBooks
                 Dim sSQL As String = String.Format("delete {0} where {1} = {2}; select @@RowCount;", TableName, "Num_doc", Id)
 
                 'Monto el dataset con la información.
-                Dim dataExplorer As DataTable = ExecuteDatatable(sSQL, CONFIG.SystemConnectionString)
-                Return dataExplorer IsNot Nothing AndAlso dataExplorer.Rows.Count > 0 AndAlso CInt(dataExplorer.Rows(0)(0)) > 0
+                Return CInt(ExecuteScalar(sSQL, CONFIG.SystemConnectionString)) > 0
 
             Catch ex As Exception
                 Dim sError As String = String.Format("Error en DeleteProjectVariable: {0}", ex.Message)
