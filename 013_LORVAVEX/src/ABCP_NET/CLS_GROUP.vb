@@ -40,19 +40,23 @@ Namespace ABCP_NET
             ' row.
             actualID = SqlHelper.ExecuteScalar(sql, CONFIG.CONN_STRING_PASS)
 
-            Dim book As CoreFoundation.eBOOK.BusinessLayer.CLS_Book = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book
-            Dim idBook As Integer = book.GetId(bookName)
+            Try
+                Dim book As CoreFoundation.eBOOK.BusinessLayer.CLS_Book = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book
+                Dim idBook As Integer = book.GetId(bookName)
 
-            ' The book copy is written only when the book exists and the insert returned an ID.
-            ' Otherwise the group is saved with no catalogue entry.
-            If idBook > 0 And actualID > 0 Then
-                sqlTmp = "select * from dbGroups where id=" & actualID & ";"
-                data.SetDataAdapter_(sqlTmp)
-                data.DataAdapter.Fill(dt)
-                ' Here the header table name is built as "dbENC" plus the book id. Update instead
-                ' takes it from the book info.
-                CoreFoundation.eBook.ModFunciones.insertGroupsBook(dt, "dbENC" & idBook, idBook)
-            End If
+                ' The book copy is written only when the book exists and the insert returned an ID.
+                ' Otherwise the group is saved with no catalogue entry.
+                If idBook > 0 And actualID > 0 Then
+                    sqlTmp = "select * from dbGroups where id=" & actualID & ";"
+                    data.SetDataAdapter_(sqlTmp)
+                    data.DataAdapter.Fill(dt)
+                    ' Here the header table name is built as "dbENC" plus the book id. Update instead
+                    ' takes it from the book info.
+                    CoreFoundation.eBook.ModFunciones.insertGroupsBook(dt, "dbENC" & idBook, idBook)
+                End If
+            Catch ex As Exception
+                MessageBox.Show("Error en CLS_GROUP.Insert: " & ex.Message)
+            End Try
 
             m_PERMISOS.SetPermGroup_(actualID)
             Return actualID
@@ -84,7 +88,7 @@ Namespace ABCP_NET
                     "HORAFIN='" & Format(m_HORAFIN, "HH:mm:ss") & "' " & _
                     " WHERE GROUP_NAME='" & Replace(Clave, "'", "''") & "';"
             ' ExecuteNonQuery gives the number of rows matched by GROUP_NAME, not an ID. That
-            ' count is what goes to SetPermGroup_ and is returned.
+            ' count is what is returned.
             actualID = SqlHelper.ExecuteNonQuery(sql, CONFIG.CONN_STRING_PASS)
 
             Dim book As CoreFoundation.eBOOK.BusinessLayer.CLS_Book = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book
@@ -98,7 +102,7 @@ Namespace ABCP_NET
                 CoreFoundation.eBook.ModFunciones.updateGroupsBook(dt, bookdata.HeaderTableName, bookdata.Id)
             End If
 
-            m_PERMISOS.SetPermGroup_(actualID)
+            m_PERMISOS.SetPermGroup_(SqlHelper.ExecuteScalar("SELECT ID FROM dbGROUPS WHERE GROUP_NAME='" & Replace(Clave, "'", "''") & "';", CONFIG.CONN_STRING_PASS))
             Return actualID
         Catch ex As Exception
             MessageBox.Show("Error en CLS_GROUP.Update: " & ex.Message)
@@ -114,7 +118,7 @@ Namespace ABCP_NET
         Dim sql As String
         Dim actualID As Integer
 
-        sql = String.Format("Delete dbGroups where GroupName = '{0}' @@Identity", Replace(Code, "'", "''"))
+        sql = String.Format("DELETE FROM dbGroups OUTPUT DELETED.ID WHERE GROUP_NAME = '{0}'", Replace(Code, "'", "''"))
         actualID = SqlHelper.ExecuteScalar(sql, CONFIG.CONN_STRING_PASS)
 
         Return actualID
