@@ -24,17 +24,15 @@ Namespace ABCP_NET
         Dim data As CLS_DATA = New CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
 
         Try
-            ' This insert has no create date or user columns. Hours go in through
-            ' ToShortTimeString, which follows the current culture, while Update writes
-            ' "HH:mm:ss". So 19:05 can arrive as "19:05" or as "7:05 PM", depending on the
-            ' machine.
+            ' This insert has no create date or user columns. Hours go in as "HH:mm:ss",
+            ' the same format that Update writes.
             sql = "INSERT INTO dbTABPUESS (CVEPUESS,DESPUESS,NIVEL,DIAINI,DIAFIN,DIAS,HORAINI,HORAFIN) VALUES ('" & Replace(Clave, "'", "''") & "','" & Replace(Descripcion, "'", "''") & "'," & _
                                                         m_NIVEL.ToString & "," & _
                                                         m_DIAINI.ToString & "," & _
                                                         m_DIAFIN.ToString & "," & _
                                                         "'" & Replace(m_DIAS, "'", "''") & "'," & _
-                                                        "'" & m_HORAINI.ToShortTimeString & "'," & _
-                                                        "'" & m_HORAFIN.ToShortTimeString & "') " & _
+                                                        "'" & Format(m_HORAINI, "HH:mm:ss") & "'," & _
+                                                        "'" & Format(m_HORAFIN, "HH:mm:ss") & "') " & _
                                                         "SELECT @@IDENTITY As 'Identity'"
             ' The trailing SELECT @@IDENTITY makes the scalar the ID of the new position.
             recID = SqlHelper.ExecuteScalar(sql, CONFIG.CONN_STRING_PASS)
@@ -77,7 +75,7 @@ Namespace ABCP_NET
                                                         "HORAFIN='" & Format(m_HORAFIN, "HH:mm:ss") & "' " & _
                                                         " WHERE CVEPUESS='" & Replace(Clave, "'", "''") & "';"
             ' recID here holds the number of rows matched by CVEPUESS, not an ID. That count is
-            ' what goes to SetPermisosPuesto_ and is returned.
+            ' what is returned.
             recID = SqlHelper.ExecuteNonQuery(sql, CONFIG.CONN_STRING_PASS)
 
             Dim book As CoreFoundation.eBOOK.BusinessLayer.CLS_Book = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book
@@ -91,7 +89,7 @@ Namespace ABCP_NET
                 CoreFoundation.eBook.ModFunciones.updateTabPuessBook(dt, bookdata.HeaderTableName, bookdata.Id)
             End If
 
-            m_PERMISOS.SetPermisosPuesto_(recID)
+            m_PERMISOS.SetPermisosPuesto_(SqlHelper.ExecuteScalar("SELECT ID FROM dbTABPUESS WHERE CVEPUESS='" & Replace(Clave, "'", "''") & "';", CONFIG.CONN_STRING_PASS))
             Return recID
         Catch ex As Exception
             MessageBox.Show("Error en CLS_POSITION.Update: " & ex.Message)
