@@ -207,7 +207,7 @@ Public Class CLS_USUARIO
                     "FROM dbTABPASS a " & _
                     "FULL OUTER JOIN dbREL_GROUP_USER b ON a.id=b.user_id " & _
                     "INNER JOIN dbTABPUESS c ON a.puesto=c.id " & _
-                    "INNER JOIN dbGROUPS d ON b.GROUP_ID=d.id " & _
+                    "LEFT JOIN dbGROUPS d ON b.GROUP_ID=d.id " & _
                     "WHERE  a.INICPW='" & SqlText(cINICIALES) & "';"
 
             USURIO = GetUsuario_(sql)
@@ -283,10 +283,12 @@ Public Class CLS_USUARIO
                 QueryString = "select * from dbTabPass where id=" & m_ID.ToString & ";"
                 datax.SetDataAdapter_(QueryString)
                 datax.DataAdapter.Fill(tmpdt)
-                MINETRA.CoreFoundation.eBook.ModFunciones.DeleteTabPassBook(tmpdt, book.HeaderTableName)
             End If
 
             tmp = PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery(Sql, PROCNASA.[GLOBAL].CONFIG.CONN_STRING_PASS)
+            If book IsNot Nothing AndAlso book.Id > 0 Then
+                MINETRA.CoreFoundation.eBook.ModFunciones.DeleteTabPassBook(tmpdt, book.HeaderTableName)
+            End If
             m_PERMISOS.DeleteByUser(m_ID)
 
             Return tmp
