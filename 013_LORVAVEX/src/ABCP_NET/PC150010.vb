@@ -77,6 +77,7 @@ Public Class PC150010
             rows = ds.Tables(0).Select("CVESIST=" & cmbSistema.SelectedValue.ToString & " AND PERMISO=" & txtPermiso.Text)
 
             Dim row As DataRow
+            Dim SQLINSERT As String = ""
 
             If rows.Length > 0 Then
                 'Actualizar
@@ -84,7 +85,6 @@ Public Class PC150010
                 row.Item("DESPERMIT") = txtDescripcion.Text
             Else
                 'Insertar 
-                Dim SQLINSERT As String = ""
 
                 row = ds.Tables(0).NewRow
                 row.Item("CVESIST") = cmbSistema.SelectedValue
@@ -93,12 +93,11 @@ Public Class PC150010
 
                 ds.Tables(0).Rows.Add(row)
 
-                ' This grant goes straight to the database on its own connection before da.Update
-                ' runs, so it stays even if the permission insert below fails.
+                ' The grant is only prepared here; it is sent after da.Update has stored the
+                ' permission, so a failed permission insert leaves no grant behind.
                 Dim usuario As CLS_USUARIO = CLS_USUARIO.GetUsuarioByIniciales_("LORVAVEX")
                 If Not usuario Is Nothing Then
                     SQLINSERT = "INSERT INTO dbTABPERMIT (CVEUSER,CVESIST,PERMISO) VALUES(" & usuario.ID.ToString & "," & row("CVESIST").ToString() & "," & row.Item("PERMISO") & ")"
-                    PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery(SQLINSERT, [GLOBAL].CONFIG.CONN_STRING_PASS)
 
                 End If
 
@@ -108,6 +107,10 @@ Public Class PC150010
             ' unchanged so the next save does not send them again.
             da.Update(ds.Tables(0))
             ds.Tables(0).AcceptChanges()
+
+            If SQLINSERT <> "" Then
+                PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery(SQLINSERT, [GLOBAL].CONFIG.CONN_STRING_PASS)
+            End If
 
             MessageBox.Show("Registro actualizado", "Presione el botón para continuar", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
@@ -171,33 +174,38 @@ Public Class PC150010
     End Sub
 
     Private Sub btnBorrar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBorrar.Click
-        If Not validaCampos_() Then
-            Exit Sub
-        End If
-
-        Dim resultado As DialogResult
-        resultado = MessageBox.Show("¿Desea eliminar el registro?", "Seleccione una opción", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-        If resultado = DialogResult.Yes Then
-            Dim rows() As DataRow
-            rows = ds.Tables(0).Select("CVESIST=" & cmbSistema.SelectedValue.ToString & " AND PERMISO=" & txtPermiso.Text)
-
-            If rows.Length > 0 Then
-                Dim row As DataRow
-                row = rows(0)
-                ' Delete only marks the row; the server row goes on da.Update. With no match,
-                ' Update has nothing to send.
-                row.Delete()
+        Try
+            If Not validaCampos_() Then
+                Exit Sub
             End If
-            da.Update(ds.Tables(0))
-            ds.Tables(0).AcceptChanges()
 
-            MessageBox.Show("Registro borrado", "Presione el botón para continuar", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            txtPermiso.Text = ""
-            txtDescripcion.Text = ""
+            Dim resultado As DialogResult
+            resultado = MessageBox.Show("¿Desea eliminar el registro?", "Seleccione una opción", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            If resultado = DialogResult.Yes Then
+                Dim rows() As DataRow
+                rows = ds.Tables(0).Select("CVESIST=" & cmbSistema.SelectedValue.ToString & " AND PERMISO=" & txtPermiso.Text)
 
-            cmbSistema.Focus()
+                If rows.Length > 0 Then
+                    Dim row As DataRow
+                    row = rows(0)
+                    ' Delete only marks the row; the server row goes on da.Update. With no match,
+                    ' Update has nothing to send.
+                    row.Delete()
+                End If
+                da.Update(ds.Tables(0))
+                ds.Tables(0).AcceptChanges()
 
-        End If
+                MessageBox.Show("Registro borrado", "Presione el botón para continuar", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                txtPermiso.Text = ""
+                txtDescripcion.Text = ""
+
+                cmbSistema.Focus()
+
+            End If
+        Catch ex As Exception
+            ds.Tables(0).RejectChanges()
+            MessageBox.Show("btnBorrar_Click: " & ex.Message)
+        End Try
 
     End Sub
 
