@@ -44,6 +44,9 @@ Partial Public Class PC160010
             btnAyuda.Enabled = False
         Catch ex As Exception
             MessageBox.Show("PC160010_Load: " & ex.Message)
+            ' The screen closes once it is shown: under Mono, a window inside the main window that
+            ' closes during its Load makes Show throw.
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End Try
     End Sub
 
@@ -101,6 +104,9 @@ Partial Public Class PC160010
                 If aRows.Length > 0 Then
                     raRow = aRows(0)
                     raRow.Delete()
+                Else
+                    MessageBox.Show("No existe el registro", "Presione el botón para continuar", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Exit Sub
                 End If
                 da.Update(dt)
                 dt.AcceptChanges()
