@@ -142,7 +142,7 @@ Public Class PC190010
         Dim dt As DataTable = DataGrid1.DataSource
 
         '---If the DataGrid has no rows, return.
-        If dt.Rows.Count = 0 Then Exit Sub
+        If dt Is Nothing OrElse dt.Rows.Count = 0 Then Exit Sub
 
         '---Handle a double-click operation.
         Dim frmLocal As MINETRA.WinForms.ABCP.Forms.xPWC100011 = Nothing
