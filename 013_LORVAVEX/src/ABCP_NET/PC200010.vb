@@ -116,7 +116,7 @@ Public Class PC200010
     Private Sub DataGrid1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid1.DoubleClick
         Dim frmUsersDetail As MINETRA.WinForms.ABCP.Forms.xPWC100011 = Nothing
         Dim dtDataSource As DataTable = DataGrid1.DataSource
-        If dtDataSource.Rows.Count = 0 Then Exit Sub
+        If dtDataSource Is Nothing OrElse dtDataSource.Rows.Count = 0 Then Exit Sub
         Try
             frmUsersDetail = New MINETRA.WinForms.ABCP.Forms.xPWC100011
             ' Column 0 is Iniciales because of the column order in Style1. Reordering those
