@@ -26,7 +26,7 @@ Module SubMain
             [GLOBAL].CONFIG.CLAVE_SISTEMA = gSISTEMA
 
             ' Arguments are positional: user, password, option id, then extra parameters.
-            If aArrgs.Length > 0 Then
+            If aArrgs.Length > 1 Then
                 strUsuario = aArrgs(0)
                 strPassword = aArrgs(1)
 
@@ -135,7 +135,7 @@ Module SubMain
                         MessageBoxIcon.Exclamation)
                 Return False
             Finally
-                sqlCon.Dispose()
+                If sqlCon IsNot Nothing Then sqlCon.Dispose()
             End Try
 
             'Probamos la conexión con el sistema de usuarios
