@@ -84,9 +84,10 @@ Namespace My
 
             Catch ex As Exception
 
-                ' The error is only shown. Startup is not cancelled, so the main window still
-                ' opens.
+                ' The error is shown and startup is cancelled, so the main window does not
+                ' open.
                 MessageBox.Show(String.Format("{0} ::: {1}", ex.TargetSite.Name, ex.Message))
+                e.Cancel = True
 
             End Try
 
