@@ -227,7 +227,7 @@ Public Class CLS_USUARIO
                 "FROM dbTABPASS a " & _
                     "FULL OUTER JOIN dbREL_GROUP_USER b ON a.id=b.user_id " & _
                     "INNER JOIN dbTABPUESS c ON a.puesto=c.id " & _
-                    "INNER JOIN dbGROUPS d ON b.GROUP_ID=d.id " & _
+                    "LEFT JOIN dbGROUPS d ON b.GROUP_ID=d.id " & _
                "WHERE a.LOGIN='" & SqlText(cLOGIN) & "';"
 
             USURIO = GetUsuario_(sql)
@@ -248,7 +248,7 @@ Public Class CLS_USUARIO
                 "FROM dbTABPASS a " &
                     "FULL OUTER JOIN dbREL_GROUP_USER b ON a.id=b.user_id " &
                     "INNER JOIN dbTABPUESS c ON a.puesto=c.id " &
-                    "INNER JOIN dbGROUPS d ON b.GROUP_ID=d.id " &
+                    "LEFT JOIN dbGROUPS d ON b.GROUP_ID=d.id " &
                "WHERE a.id=" & Id & ";"
 
             USURIO = GetUsuario_(sql)
