@@ -37,17 +37,21 @@ Namespace ABCP_NET
             ' The trailing SELECT @@IDENTITY makes the scalar the ID of the new position.
             recID = SqlHelper.ExecuteScalar(sql, CONFIG.CONN_STRING_PASS)
 
-            Dim book As CoreFoundation.eBOOK.BusinessLayer.CLS_Book = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book
-            Dim bookdata As CoreFoundation.eBook.EntityObjects.CLS_BookInfo = book.GetBook(bookName)
+            Try
+                Dim book As CoreFoundation.eBOOK.BusinessLayer.CLS_Book = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book
+                Dim bookdata As CoreFoundation.eBook.EntityObjects.CLS_BookInfo = book.GetBook(bookName)
 
-            ' The book copy is written only when the book is found and an ID came back. The header
-            ' table name is taken from the book info.
-            If bookdata IsNot Nothing AndAlso bookdata.Id > 0 And recID > 0 Then
-                sqlTmp = "select * from dbTabPuess where id=" & recID & ";"
-                data.SetDataAdapter_(sqlTmp)
-                data.DataAdapter.Fill(dt)
-                CoreFoundation.eBook.ModFunciones.insertTabPuessBook(dt, bookdata.HeaderTableName, bookdata.Id)
-            End If
+                ' The book copy is written only when the book is found and an ID came back. The header
+                ' table name is taken from the book info.
+                If bookdata IsNot Nothing AndAlso bookdata.Id > 0 And recID > 0 Then
+                    sqlTmp = "select * from dbTabPuess where id=" & recID & ";"
+                    data.SetDataAdapter_(sqlTmp)
+                    data.DataAdapter.Fill(dt)
+                    CoreFoundation.eBook.ModFunciones.insertTabPuessBook(dt, bookdata.HeaderTableName, bookdata.Id)
+                End If
+            Catch ex As Exception
+                MessageBox.Show("Error en CLS_POSITION.Insert: " & ex.Message)
+            End Try
 
             ' Permissions are keyed by the value in recID and are set after the book copy.
             m_PERMISOS.SetPermisosPuesto_(recID)

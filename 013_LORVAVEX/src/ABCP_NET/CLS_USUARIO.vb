@@ -55,16 +55,20 @@ Public Class CLS_USUARIO
 
             End If
 
-            Dim bookType = New MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Book
-            Dim book As MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo = bookType.GetBook(bookName)
+            Try
+                Dim bookType = New MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Book
+                Dim book As MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo = bookType.GetBook(bookName)
 
-            If book IsNot Nothing AndAlso book.Id > 0 And tmp > 0 Then
-                QueryString = String.Format("select * from dbTabPass where id={0};", tmp)
+                If book IsNot Nothing AndAlso book.Id > 0 And tmp > 0 Then
+                    QueryString = String.Format("select * from dbTabPass where id={0};", tmp)
 
-                datax.SetDataAdapter_(QueryString)
-                datax.DataAdapter.Fill(tmpdt)
-                MINETRA.CoreFoundation.eBook.ModFunciones.insertTabPassBook(tmpdt, book.HeaderTableName, book.Id)
-            End If
+                    datax.SetDataAdapter_(QueryString)
+                    datax.DataAdapter.Fill(tmpdt)
+                    MINETRA.CoreFoundation.eBook.ModFunciones.insertTabPassBook(tmpdt, book.HeaderTableName, book.Id)
+                End If
+            Catch ex As Exception
+                MessageBox.Show(String.Format("Error 102:{0}", ex.Message))
+            End Try
 
             If tmp > 0 Then
                 m_PERMISOS.Save(tmp)
