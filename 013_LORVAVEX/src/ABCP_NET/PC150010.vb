@@ -188,9 +188,11 @@ Public Class PC150010
                 If rows.Length > 0 Then
                     Dim row As DataRow
                     row = rows(0)
-                    ' Delete only marks the row; the server row goes on da.Update. With no match,
-                    ' Update has nothing to send.
+                    ' Delete only marks the row; the server row goes on da.Update.
                     row.Delete()
+                Else
+                    MessageBox.Show("No existe el registro", "Presione el botón para continuar", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Exit Sub
                 End If
                 da.Update(ds.Tables(0))
                 ds.Tables(0).AcceptChanges()
