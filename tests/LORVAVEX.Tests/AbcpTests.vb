@@ -79,10 +79,10 @@ Public Class AbcpTests
         Return New CLS_GROUP With {.Clave = Clave, .Descripcion = Descripcion, .Nivel = 99, .Viernes = True}.Insert()
     End Function
 
-    ''' <summary>J18: a position saved by ABCP's class gets its row and its copy in the positions book.</summary>
+    ''' <summary>J18: a position saved by ABCP's class gets its row and its copy in the positions book; one updated keeps its permissions on its own id.</summary>
     <Fact>
     Public Sub Position_Inserted_IsStoredAndCopiedToItsBook()
-        NewDatabases(True)
+        Dim cs As String = NewDatabases(True)
         Dim Id As Integer = NewPosition("VEN", "Ventas")
 
         Assert.True(Id > 0)
@@ -93,12 +93,20 @@ Public Class AbcpTests
         Dim Copy As DataRow = BookRows(2).Rows.Cast(Of DataRow).Single
         Assert.Equal(Id, CInt(Copy("TabPues_ID")))
         Assert.Equal("VEN", Copy("CVEPUESS").ToString)
+
+        ' A second position, updated with a permission, keeps it on its own id.
+        Dim OtherId As Integer = NewPosition("ADM", "Administración")
+        Dim Other As CLS_POSITION = CLS_POSITION.GetPuestoByClave("ADM")
+        Other.Permisos.Sistema = "1"
+        Other.Permisos(3) = True
+        Assert.Equal(1, Other.Update())
+        Assert.Equal(OtherId, CInt(SqlHelper.ExecuteScalar("SELECT CVEPUES FROM dbROLPERMIT WHERE PERMISO = 3", cs)))
     End Sub
 
-    ''' <summary>J19: a group saved by ABCP's class gets its row and its copy in the groups book.</summary>
+    ''' <summary>J19: a group saved by ABCP's class gets its row and its copy in the groups book; one updated keeps its permissions on its own id.</summary>
     <Fact>
     Public Sub Group_Inserted_IsStoredAndCopiedToItsBook()
-        NewDatabases(True)
+        Dim cs As String = NewDatabases(True)
         Dim Id As Integer = NewGroup("CAJA", "Cajeros")
 
         Assert.True(Id > 0)
@@ -109,10 +117,18 @@ Public Class AbcpTests
         Dim Copy As DataRow = BookRows(3).Rows.Cast(Of DataRow).Single
         Assert.Equal(Id, CInt(Copy("Group_ID")))
         Assert.Equal("CAJA", Copy("GROUP_NAME").ToString)
+
+        ' A second group, updated with a permission, keeps it on its own id.
+        Dim OtherId As Integer = NewGroup("VIP", "Clientes")
+        Dim Other As CLS_GROUP = CLS_GROUP.GetGroupByCode("VIP")
+        Other.Permisos.Sistema = "1"
+        Other.Permisos(3) = True
+        Assert.Equal(1, Other.Update())
+        Assert.Equal(OtherId, CInt(SqlHelper.ExecuteScalar("SELECT GROUP_ID FROM dbGROUPPERMIT WHERE PERMISO = 3", cs)))
     End Sub
 
     ''' <summary>
-    ''' J17 and J20: a system saved on the systems screen, a permission of it on the permissions
+    ''' J17 and J20: a system saved on the systems screen (a key never saved can't be deleted), a permission of it on the permissions
     ''' screen, then a user of a position and a group saved by ABCP's class with that permission
     ''' granted: the user signs in, is read back with position and group, holds the permission and
     ''' is in the users book.
@@ -125,6 +141,10 @@ Public Class AbcpTests
             Find(Systems, "txtClave").Text = "ABCP"
             Find(Systems, "txtNombre").Text = "Control de accesos"
             Assert.Equal({"Registro actualizado"}, MessagesOf(Sub() CType(Find(Systems, "btnGrabar"), Button).PerformClick()))
+            ' Deleting a key that was never saved says so.
+            Find(Systems, "txtClave").Text = "XYZ"
+            Find(Systems, "txtNombre").Text = "Sin guardar"
+            Assert.Equal({"¿Desea eliminar el registro?", "No existe el registro"}, MessagesOf(Sub() CType(Find(Systems, "btnBorrar"), Button).PerformClick(), DialogResult.Yes))
         End Using
         Dim SystemId As Integer = Classes.CLS_SISTEMA.GetSistemaId("ABCP", cs)
         Assert.True(SystemId > 0)
