@@ -102,7 +102,10 @@ Namespace ABCP_NET
                 CoreFoundation.eBook.ModFunciones.updateGroupsBook(dt, bookdata.HeaderTableName, bookdata.Id)
             End If
 
-            m_PERMISOS.SetPermGroup_(SqlHelper.ExecuteScalar("SELECT ID FROM dbGROUPS WHERE GROUP_NAME='" & Replace(Clave, "'", "''") & "';", CONFIG.CONN_STRING_PASS))
+            Using Query As New SqlClient.SqlCommand("SELECT ID FROM dbGROUPS WHERE GROUP_NAME = @GROUP_NAME")
+                Query.Parameters.AddWithValue("@GROUP_NAME", Clave)
+                m_PERMISOS.SetPermGroup_(SqlHelper.ExecuteScalar(Query, CONFIG.CONN_STRING_PASS))
+            End Using
             Return actualID
         Catch ex As Exception
             MessageBox.Show("Error en CLS_GROUP.Update: " & ex.Message)

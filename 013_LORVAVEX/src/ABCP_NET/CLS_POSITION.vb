@@ -93,7 +93,10 @@ Namespace ABCP_NET
                 CoreFoundation.eBook.ModFunciones.updateTabPuessBook(dt, bookdata.HeaderTableName, bookdata.Id)
             End If
 
-            m_PERMISOS.SetPermisosPuesto_(SqlHelper.ExecuteScalar("SELECT ID FROM dbTABPUESS WHERE CVEPUESS='" & Replace(Clave, "'", "''") & "';", CONFIG.CONN_STRING_PASS))
+            Using Query As New SqlClient.SqlCommand("SELECT ID FROM dbTABPUESS WHERE CVEPUESS = @CVEPUESS")
+                Query.Parameters.AddWithValue("@CVEPUESS", Clave)
+                m_PERMISOS.SetPermisosPuesto_(SqlHelper.ExecuteScalar(Query, CONFIG.CONN_STRING_PASS))
+            End Using
             Return recID
         Catch ex As Exception
             MessageBox.Show("Error en CLS_POSITION.Update: " & ex.Message)
