@@ -79,7 +79,7 @@ Public Class AbcpTests
         Return New CLS_GROUP With {.Clave = Clave, .Descripcion = Descripcion, .Nivel = 99, .Viernes = True}.Insert()
     End Function
 
-    ''' <summary>J18: a position saved by ABCP's class gets its row and its copy in the positions book; one updated keeps its permissions on its own id.</summary>
+    ''' <summary>A position saved by ABCP's class gets its row and its copy in the positions book; one updated keeps its permissions on its own id.</summary>
     <Fact>
     Public Sub Position_Inserted_IsStoredAndCopiedToItsBook()
         Dim cs As String = NewDatabases(True)
@@ -103,7 +103,7 @@ Public Class AbcpTests
         Assert.Equal(OtherId, CInt(SqlHelper.ExecuteScalar("SELECT CVEPUES FROM dbROLPERMIT WHERE PERMISO = 3", cs)))
     End Sub
 
-    ''' <summary>J19: a group saved by ABCP's class gets its row and its copy in the groups book; one updated keeps its permissions on its own id.</summary>
+    ''' <summary>A group saved by ABCP's class gets its row and its copy in the groups book; one updated keeps its permissions on its own id.</summary>
     <Fact>
     Public Sub Group_Inserted_IsStoredAndCopiedToItsBook()
         Dim cs As String = NewDatabases(True)
@@ -128,7 +128,7 @@ Public Class AbcpTests
     End Sub
 
     ''' <summary>
-    ''' J17 and J20: a system saved on the systems screen (a key never saved can't be deleted), a permission of it on the permissions
+    ''' A system saved on the systems screen (a key never saved can't be deleted), a permission of it on the permissions
     ''' screen, then a user of a position and a group saved by ABCP's class with that permission
     ''' granted: the user signs in, is read back with position and group, holds the permission and
     ''' is in the users book.
@@ -184,7 +184,7 @@ Public Class AbcpTests
         Assert.True(CLS_USUARIO.ExistUsuario_("ANA", "D'Angelo1"))
     End Sub
 
-    ''' <summary>J21: option BAA copies every user, position and group that the books lack, once.</summary>
+    ''' <summary>Option BAA copies every user, position and group that the books lack, once.</summary>
     <Fact>
     Public Sub OptionBAA_SynchronisesUsersPositionsAndGroupsIntoTheirBooks()
         NewDatabases(False)
@@ -231,7 +231,7 @@ Public Class AbcpTests
     End Function
 
     ''' <summary>
-    ''' J16 to J21: the main window that Sub Main opens past its licence check; each ribbon entry opens
+    ''' The main window that Sub Main opens past its licence check; each ribbon entry opens
     ''' its screen (the systems, permissions and menu screens inside it), and the synchronisation says
     ''' it is done.
     ''' </summary>
@@ -261,7 +261,7 @@ Public Class AbcpTests
     End Sub
 
     ''' <summary>
-    ''' J08 from ABCP's main window: its "B. Permisos de Menu" items "A. Por Usuario", "B. Por Puesto" and
+    ''' ABCP's main window: its "B. Permisos de Menu" items "A. Por Usuario", "B. Por Puesto" and
     ''' "C. Por Grupo" open their screens inside it, where a user's, a position's and a group's permission to
     ''' a menu option is ticked and saved; the user's screen, reopened once the position and the group hold
     ''' permissions, loads them with no error and saves again.
@@ -298,7 +298,7 @@ Public Class AbcpTests
     End Sub
 
     ''' <summary>
-    ''' J16: ABCP's start cannot read a licence: it says so, and once that is acknowledged it opens
+    ''' ABCP's start cannot read a licence: it says so, and once that is acknowledged it opens
     ''' CHK_NET.exe of its own folder and ends.
     ''' </summary>
     <Fact>
@@ -307,7 +307,7 @@ Public Class AbcpTests
     End Sub
 
     ''' <summary>
-    ''' Issue 35: ABCP started from a copy of the programs' folder, whose settings name the project's
+    ''' ABCP started from a copy of the programs' folder, whose settings name the project's
     ''' licence and whose licence record (written through CHK_NET's CLS_LocalLicense) was last verified
     ''' seven months ago: the licence service refuses it, so the start says that over six months have
     ''' passed, opens CHK_NET and ends without its main window, as LORVAVEX.exe's and eBOOK.exe's starts do.
@@ -333,7 +333,7 @@ Public Class AbcpTests
         Assert.EndsWith(" " & IO.Path.Combine(Folder, "CHK_NET.exe"), MainProgramTests.ChkNetOpenedAfterTheLicenceWarning(IO.Path.Combine(Folder, "ABCP.exe")))
     End Sub
 
-    ''' <summary>J16: a code that ABCP doesn't know opens nothing and says so.</summary>
+    ''' <summary>A code that ABCP doesn't know opens nothing and says so.</summary>
     <Fact>
     Public Sub UnknownOption_OpensNothingAndSaysSo()
         Assert.Equal({"La opción especificada no es una opción válida para el programa."}, MessagesOf(Sub() PerformOption("ZZ")))

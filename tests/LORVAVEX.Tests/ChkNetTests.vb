@@ -207,7 +207,7 @@ Public Class ChkNetTests
     End Sub
 
     ''' <summary>
-    ''' Issue 35: a project chosen on the projects screen xCNC180010 (listed as the licence service
+    ''' A project chosen on the projects screen xCNC180010 (listed as the licence service
     ''' lists a validated licence's projects) and selected with "Seleccionar proyecto" is saved to
     ''' Lorvavex.sys with the install's own settings that it held: the licence service address, the
     ''' mail server and the help folder.

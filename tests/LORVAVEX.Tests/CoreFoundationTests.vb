@@ -90,7 +90,7 @@ Public Class CoreFoundationTests
         Assert.Equal(Table.Rows(0).ItemArray, SQLDisconectedSchema.ExecuteDatatable(Sql, cs).Rows(0).ItemArray)
     End Sub
 
-    ''' <summary>Issue 70: a book's dataset with its details saves an edited detail row, which keeps its creator.</summary>
+    ''' <summary>A book's dataset with its details saves an edited detail row, which keeps its creator.</summary>
     <Fact>
     Public Sub BookDataset_EditedDetailRow_IsSavedAndKeepsItsCreator()
         Dim cs As String = NewEbookDatabase()
@@ -143,7 +143,7 @@ Public Class CoreFoundationTests
     End Sub
 
     ''' <summary>
-    ''' Issue 72: a workspace saved again with a query that returns a book's fixed column (NUM_DOC) and
+    ''' A workspace saved again with a query that returns a book's fixed column (NUM_DOC) and
     ''' a text without a length limit takes the query's other columns into its template.
     ''' </summary>
     <Fact>
@@ -163,7 +163,7 @@ Public Class CoreFoundationTests
     End Sub
 
     ''' <summary>
-    ''' Issue 72: the month close of the balances book takes a trial balance row with charges and no
+    ''' The month close of the balances book takes a trial balance row with charges and no
     ''' closing balance as a zero balance, and saves every account's balance of the month.
     ''' </summary>
     <Fact>
@@ -182,7 +182,7 @@ Public Class CoreFoundationTests
     End Sub
 
     ''' <summary>
-    ''' Issue 72: a key field's display format and environment variable, and a number field's
+    ''' A key field's display format and environment variable, and a number field's
     ''' environment variable, are stored with the book's template and read back.
     ''' </summary>
     <Fact>
@@ -202,7 +202,7 @@ Public Class CoreFoundationTests
     End Sub
 
     ''' <summary>
-    ''' Issue 72: sorting a template's fields by tab index keeps each of two fields that share a name
+    ''' Sorting a template's fields by tab index keeps each of two fields that share a name
     ''' and a tab index, as a fixed field and a template field of the same name do.
     ''' </summary>
     <Fact>
@@ -281,7 +281,7 @@ Public Class CoreFoundationTests
         Assert.Equal({"C02:4.25", "C04:2.75"}, Rows.Rows.Cast(Of DataRow).Select(Function(r) r("Clave").ToString.Trim & ":" & CDbl(r("Saldo")).ToString(Globalization.CultureInfo.InvariantCulture)).ToArray)
     End Sub
 
-    ''' <summary>Issue 72: a saved report whose name and settings change is saved again with them, and its delete counts the row.</summary>
+    ''' <summary>A saved report whose name and settings change is saved again with them, and its delete counts the row.</summary>
     <Fact>
     Public Sub Report_ChangedAndSavedAgain_KeepsItsNameAndSettings_AndItsDeleteCountsTheRow()
         Dim cs As String = NewEbookDatabase()
@@ -302,7 +302,7 @@ Public Class CoreFoundationTests
         Assert.Equal(1, Report.deletelog())
     End Sub
 
-    ''' <summary>Issue 72: a date and an amount typed as a day-first, decimal-comma culture (es-ES) writes them are found in their helps.</summary>
+    ''' <summary>A date and an amount typed as a day-first, decimal-comma culture (es-ES) writes them are found in their helps.</summary>
     <Fact>
     Public Sub HelpValue_DateAndAmountTypedInTheUsersCulture_AreFoundInTheirHelps()
         Dim cs As String = NewEbookDatabase()

@@ -83,8 +83,8 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' J23: configuration, code AAB opens the book configuration; codes are trimmed and upper-cased.
-    ''' Issue 22: its Agregar (EC200020) saves a book and disposes itself while shown modally, and the
+    ''' Configuration, code AAB opens the book configuration; codes are trimmed and upper-cased.
+    ''' Its Agregar (EC200020) saves a book and disposes itself while shown modally, and the
     ''' eBook window is enabled again.
     ''' </summary>
     <Fact>
@@ -104,7 +104,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 68: AAB's Agregar on a book whose template was deleted (a logical delete, as the template list does)
+    ''' AAB's Agregar on a book whose template was deleted (a logical delete, as the template list does)
     ''' opens the new book's dialog without a template preset.
     ''' </summary>
     <Fact>
@@ -117,7 +117,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 70: AAB's Modificar on a book, its description changed and saved (EC200020), keeps the book's
+    ''' AAB's Modificar on a book, its description changed and saved (EC200020), keeps the book's
     ''' closing date with its time.
     ''' </summary>
     <Fact>
@@ -137,7 +137,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 22: in the template editor xEBC100013 (as the template list edits a book's template), a
+    ''' In the template editor xEBC100013 (as the template list edits a book's template), a
     ''' field's properties (FrmPropiedades, opened by a double click on its label) dispose themselves
     ''' on Aceptar while shown modally; the editor is enabled again and saves the template.
     ''' </summary>
@@ -155,7 +155,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 68: a field whose default value and display format are empty (NULL, as CHK_NET's import leaves the
+    ''' A field whose default value and display format are empty (NULL, as CHK_NET's import leaves the
     ''' display format) keeps them empty when the template editor saves its template; they don't become "0".
     ''' </summary>
     <Fact>
@@ -171,11 +171,11 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 42 (3): ABE's process buttons (xEBC750010), Agregar: the add dialog (xEBC750011) shows the program,
+    ''' ABE's process buttons (xEBC750010), Agregar: the add dialog (xEBC750011) shows the program,
     ''' section and group lists; a save with none chosen says that the program is needed; two buttons made with
-    ''' the three picked from their lists are saved, listed and stored. Issue 45 (1): their group is made on the
+    ''' the three picked from their lists are saved, listed and stored. Their group is made on the
     ''' dialog's group configuration (xEBD570010): Agregar's dialog (xEBD560010) takes what is typed in its boxes
-    ''' (with no key it says so and, issue 48 (1), stays open with what was typed until the key is typed too), a
+    ''' (with no key it says so and stays open with what was typed until the key is typed too), a
     ''' second group is made, the first is edited and the second deleted (each row clicked; Yes clicked), and the
     ''' group list offers the edited group.
     ''' </summary>
@@ -259,7 +259,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' J32: code ABG opens the task-list configuration (not the parameter builder of a button). Issue 41: a new
+    ''' Code ABG opens the task-list configuration (not the parameter builder of a button). A new
     ''' item's type is picked with the mouse in its list, whose rows show the types' fields; EXE shows the parameters field.
     ''' </summary>
     <Fact>
@@ -279,11 +279,11 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 45 (2), 48 (2): on ABG, each task added with the mouse (Agregar, type BOOK picked from its list, its book
+    ''' On ABG, each task added with the mouse (Agregar, type BOOK picked from its list, its book
     ''' clicked in the book help and OK, Aceptar) is shown in the task grid at once; of three, the last, clicked and
     ''' deleted (Eliminar, Yes), leaves two shown, and a fourth added shows three; the second, clicked and moved up
-    ''' (Subir), is saved first, and the list opened again on its id shows them in that order. Issue 60: Editar on the
-    ''' first shows its type and book; another book picked and Aceptar changes that row in place. Issue 63: Cancelar after
+    ''' (Subir), is saved first, and the list opened again on its id shows them in that order. Editar on the
+    ''' first shows its type and book; another book picked and Aceptar changes that row in place. Cancelar after
     ''' Editar shows no message; an EXE task's parameters, shown by Editar on the list reopened, are kept by Aceptar and Guardar.
     ''' </summary>
     <Fact>
@@ -376,7 +376,7 @@ Public Class EBookProgramTests
             Saved.Show()
             Application.DoEvents()
             Assert.Equal(Order, Shown(Saved))
-            ' Issue 63: on the list reopened, Editar on the EXE task shows its parameters, and Aceptar and Guardar keep them.
+            ' On the list reopened, Editar on the EXE task shows its parameters, and Aceptar and Guardar keep them.
             Screen = Saved
             Grid = Find(Saved, "TasksGridControl").Controls.OfType(Of DataGridView).Single
             Panel = Find(Saved, "NewRowPanelControl")
@@ -406,7 +406,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' J41: BA lists the books; Aceptar on a book of three fields opens its capture, where ANA saves
+    ''' BA lists the books; Aceptar on a book of three fields opens its capture, where ANA saves
     ''' three documents (each the next folio of the book), finds one by the number typed in the number
     ''' box and saves her edit of it, then finds another by its number in the box's help (its double
     ''' click), which offers the three.
@@ -490,7 +490,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' J50 and J49: the CRM's code CC, answered Yes, makes the CRM's books and tables; its screens
+    ''' The CRM's code CC, answered Yes, makes the CRM's books and tables; its screens
     ''' BA, BB, BC, BD, BH and BE then open on their books without a message, and AB opens the client
     ''' tree over the companies typed on AA's company screen (xCRC150011, from the list's Agregar, by a
     ''' user of level 1) and saved with Grabar, each with its code (a group, and its branch under it).
@@ -539,7 +539,7 @@ Public Class EBookProgramTests
         Dim Saved = SqlHelper.ExecuteDatatable("select NombreComercial, Clave from eClient order by num_doc", [GLOBAL].CONFIG.SystemConnectionString)
         Assert.Equal({"Grupo Norte", "Sucursal Centro"}, Saved.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("NombreComercial")).Trim))
         Assert.DoesNotContain(Saved.Rows.Cast(Of DataRow), Function(r) r("Clave").ToString.Trim = "")
-        ' Issue 66: a user of another level gets AA's list with Agregar and Borrar disabled.
+        ' A user of another level gets AA's list with Agregar and Borrar disabled.
         [GLOBAL].gUsuario.Nivel = 2
         Assert.Empty(MessagesOf(AddressOf New MINETRA.WinForms.CRM.MenuOptions("AA") With {.ParentForm = m_Main}.PerformOption))
         Using List As Form = m_Main.MdiChildren.Single
@@ -573,7 +573,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 37: on a licence of code 328 the CRM's company screen is xCRC150410. A company added
+    ''' On a licence of code 328 the CRM's company screen is xCRC150410. A company added
     ''' there from AA's list, then edited twice from AB's client tree (its phone changed each time),
     ''' keeps the code it was given.
     ''' </summary>
@@ -624,7 +624,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 37: on a new project, whose report 1 (the CRM's ActividadesPendientes, made by CC) asks
+    ''' On a new project, whose report 1 (the CRM's ActividadesPendientes, made by CC) asks
     ''' @FECHAINICIAL and @FECHAFINAL, a dashboard added on XEBD450010 (xEBD470010, its design picked)
     ''' with the question @EXISTMIN, then opened with Editar and saved again, lists only its own
     ''' question; report 1's editor (CA, Editar, xEBR210012) still lists only its two.
@@ -675,7 +675,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 36 (1): on AA's company screen (xCRC150011, from Agregar) a company saved with the country
+    ''' On AA's company screen (xCRC150011, from Agregar) a company saved with the country
     ''' and the state chosen stores those, and one saved with none chosen stores none.
     ''' </summary>
     <Fact>
@@ -696,7 +696,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 45 (3): a Mexican company (Jalisco) and a US one (Texas; the US and two of its states added to
+    ''' A Mexican company (Jalisco) and a US one (Texas; the US and two of its states added to
     ''' the CRM's books), added on AA's company screen and each opened again from AA's list with Editar,
     ''' show in their state list, opened with the mouse, only their country's states.
     ''' </summary>
@@ -742,7 +742,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 36 (3): a company saved with Grabar closes its screen without validating its hidden boxes
+    ''' A company saved with Grabar closes its screen without validating its hidden boxes
     ''' (the contact's empty e-mail); a second screen closed unsaved, an RFC of the first typed, validates
     ''' nothing either (no RFC check, no duplicate companies).
     ''' </summary>
@@ -805,7 +805,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 42 (1): CA, a report with three questions, Visualizar: its question window (xEBR230013) shows each
+    ''' CA, a report with three questions, Visualizar: its question window (xEBR230013) shows each
     ''' prompt, where a click and the value typed go; the report (xEBR100016) lists the three values.
     ''' </summary>
     <Fact>
@@ -834,7 +834,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 36 (2): on the advanced report editor (CA, Nuevo, Avanzada: xEBR210012) a question whose
+    ''' On the advanced report editor (CA, Nuevo, Avanzada: xEBR210012) a question whose
     ''' Comparación is chosen last and one whose help is picked last (F4) are saved as chosen.
     ''' </summary>
     <Fact>
@@ -864,7 +864,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 36 (2): on the dashboard editor (XEBD450010, Agregar: xEBD470010) a question whose field
+    ''' On the dashboard editor (XEBD450010, Agregar: xEBD470010) a question whose field
     ''' type is chosen last is saved with that type.
     ''' </summary>
     <Fact>
@@ -1093,7 +1093,7 @@ Public Class EBookProgramTests
     End Function
 
     ''' <summary>
-    ''' Issue 42 (2): ABAD on a SQL Server virtual book whose source table was renamed says that the book could not
+    ''' ABAD on a SQL Server virtual book whose source table was renamed says that the book could not
     ''' be updated, and its progress window's clock stops: eBOOK's main window stays open and opens another option,
     ''' and ABAD once the table has its name again updates the book; a second update keeps a row with a NULL column.
     ''' </summary>
@@ -1136,7 +1136,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issues 13 and 21: "eBOOK.exe login password" on the project of the shipped settings (its databases
+    ''' "eBOOK.exe login password" on the project of the shipped settings (its databases
     ''' made by CHK_NET's import, the client named as CHK_NET's wizard names it, the user saved by ABCP's
     ''' class) stops at the licence check, which refuses here, and hands over to CHK_NET without signing
     ''' in; behind that check, with the settings read and the user signed in as the start does, the main
@@ -1171,7 +1171,7 @@ Public Class EBookProgramTests
         End Using
     End Sub
 
-    ''' <summary>Issue 10: a ribbon item of the main window xEBM100012 opens its screen inside the window.</summary>
+    ''' <summary>A ribbon item of the main window xEBM100012 opens its screen inside the window.</summary>
     <Fact>
     Public Sub MainWindowRibbonItem_OpensItsScreenInsideTheWindow()
         Using Main As Form = CType(Activator.CreateInstance(Type.GetType("LORVAVEX.xEBM100012, eBOOK", True)), Form)
@@ -1198,14 +1198,14 @@ Public Class EBookProgramTests
     End Function
 
     ''' <summary>
-    ''' J39: two signature cycles added on a book of purchase orders through XEBD270010 (its book
+    ''' Two signature cycles added on a book of purchase orders through XEBD270010 (its book
     ''' chosen with F4); the menu option CICLOFIRMAS of one opens its menu (xEBD430010), whose
     ''' reports list the book's documents: the general signatures both; those to sign both, until
     ''' ANA, signer of the cycle's group, checks OC-1 there and signs it (her login asked: a wrong password typed
-    ''' first is refused and, issue 48 (1), the login stays open for the right one); the signed
+    ''' first is refused and the login stays open for the right one); the signed
     ''' ones OC-1; the history both, with the group's signature on OC-1. Each report but the
-    ''' general asks the user's initials (xEBR230013). Issue 51 (2): the group, made on xEBD290010
-    ''' with a step picked in its list, is found as the user's step by GetWorkFlowStep. Issue 57 (2):
+    ''' general asks the user's initials (xEBR230013). The group, made on xEBD290010
+    ''' with a step picked in its list, is found as the user's step by GetWorkFlowStep.
     ''' OC-2 signed with the Firmar of BA's capture, GASTOS chosen, is stored under the group REV.
     ''' </summary>
     <Fact>
@@ -1251,7 +1251,7 @@ Public Class EBookProgramTests
             Grant(Permission) = True
         Next
         Grant.Save([GLOBAL].gUsuario.ID)
-        ' Issue 51 (2): the cycle's group REV is made on xEBD290010, PASO1 picked in its step list (PASO2 saved
+        ' The cycle's group REV is made on xEBD290010, PASO1 picked in its step list (PASO2 saved
         ' first, so that PASO1's record number is not its order); ANA (ANB) is its only signer, as xEBD300010 saves them.
         For Each S In {("PASO2", 2), ("PASO1", 1)}
             Call New CLS_PasosFlujoDeTrabajoBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_PasosFlujoDeTrabajoInfo With {.IdCiclo = CycleId.ToString, .ClavePaso = S.Item1, .Nombre = S.Item1, .OrdenDelPaso = S.Item2})
@@ -1329,7 +1329,7 @@ Public Class EBookProgramTests
         Assert.Equal({"FIRMAS GENERALES DE CICLOGASTOS: OC-1, OC-2", "FIRMAS POR REALIZAR DE CICLOGASTOS: OC-1, OC-2", "FIRMAS POR REALIZAR DE CICLOGASTOS: OC-2",
                       "FIRMAS REALIZADAS DE CICLOGASTOS: OC-1", "FIRMAS HISTORIAL DE CICLOGASTOS: OC-1 firmado, OC-2"}, Listed)
 
-        ' Issue 57 (2): OC-2 signed on BA's capture (its number typed, Firmar in the ribbon, GASTOS chosen) is stored under REV.
+        ' OC-2 signed on BA's capture (its number typed, Firmar in the ribbon, GASTOS chosen) is stored under REV.
         m_Main.Bounds = New Drawing.Rectangle(0, 0, 1280, 1000)
         Dim List As Form = Perform("BA")
         Dim BookRows = Find(List, "BooksGridControl").Controls.OfType(Of DataGridView).Single
@@ -1360,7 +1360,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' J40: two visual menus made on XEBD350010: Agregar, the header (key, name, picture) at the
+    ''' Two visual menus made on XEBD350010: Agregar, the header (key, name, picture) at the
     ''' right, Guardar, then a button placed on the designer (xEBD380010), named in its properties
     ''' (xEBD390010) and saved; the list shows both, and the menu option MENUVISUAL of one opens it
     ''' (xEBD370010) on its picture with its button.
@@ -1415,7 +1415,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' J36: two agendas added on ABI's list (xSCC120010 → Agregar → xSCC110010) are listed there
+    ''' Two agendas added on ABI's list (xSCC120010 → Agregar → xSCC110010) are listed there
     ''' with the system's agenda, and the activity agenda XAGENDA (xSCC130011) opens on all three, the system's ticked;
     ''' a click on its ribbon's agenda picker shows their list, where a click on another switches to it alone.
     ''' </summary>
@@ -1537,7 +1537,7 @@ Public Class EBookProgramTests
                                    Types.SelectedIndex = -1
                                    Messages.AddRange(MessagesOf(Sub() Save.PerformClick()))
                                Else
-                                   ' Issue 66: a new activity moved to yesterday in the start date editor is refused.
+                                   ' A new activity moved to yesterday in the start date editor is refused.
                                    Types.SelectedIndex = Types.FindStringExact("Visita")
                                    Dim Start = CType(Find(Dialog, "StartDateEdit"), DevExpress.XtraEditors.DateEdit)
                                    Start.DateTime = Date.Today.AddDays(-1)
@@ -1555,7 +1555,7 @@ Public Class EBookProgramTests
         Assert.Equal({"Es necesario que seleccione un tipo de actividad.", "La fecha de inicio de la actividad debe ser a futuro."}, Messages)
         Dim Stored = SqlHelper.ExecuteDatatable("SELECT ScheduleConfigCode, Comentario, TipoActividad FROM " & New CLS_Book().GetBook(BookId).HeaderTableName & " WHERE NUM_DOC > 0 ORDER BY NUM_DOC", [GLOBAL].CONFIG.SystemConnectionString)
         Assert.Equal({"SOPORTE:Llamar a soporte:Visita", "COMPRAS:Pedir a compras:Visita"}, Stored.Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", r.ItemArray)))
-        ' Issue 66: the activity first refused with yesterday's start is stored with today's.
+        ' The activity first refused with yesterday's start is stored with today's.
         Assert.Equal({Date.Today, Date.Today}, SqlHelper.ExecuteDatatable("SELECT FechaInicio FROM " & New CLS_Book().GetBook(BookId).HeaderTableName & " WHERE NUM_DOC > 0 ORDER BY NUM_DOC", [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0)).Date))
         Assert.Equal({"Llamar a soporte", "Pedir a compras", "Llamar a soporte"}, Shown)
     End Sub
@@ -1583,7 +1583,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 41: on XAGENDA, the activity of each of two agendas is double-clicked; its dialog's Agenda box shows
+    ''' On XAGENDA, the activity of each of two agendas is double-clicked; its dialog's Agenda box shows
     ''' that agenda, and Guardar saves a new subject and time, which Agenda_Sistema holds and XAGENDA opened again shows.
     ''' </summary>
     <Fact>
@@ -1630,7 +1630,7 @@ Public Class EBookProgramTests
         Assert.Equal({"xSCC130011"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("XAGENDA"), Answers))
         Assert.Equal({"Revisar 1 10:00-11:00", "Revisar 2 11:00-12:00"}, Shown)
 
-        ' Issue 66: an activity whose type has an apostrophe is listed on its agenda too.
+        ' An activity whose type has an apostrophe is listed on its agenda too.
         Call New CLS_ScheduleAppointment With {.ScheduleConfigInfo = New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleConfigInfo With {.Code = "CAJA", .BookId = BookId}}.SaveAppointment(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ScheduleAppointmentInfo With {
             .Comment = "Visitar CAJA", .ActivityTypeName = "Visita d'obra", .AssignedUser = "ANA", .HighPriority = "False", .StartDate = Start, .EstimatedDate = Start.AddHours(1)})
         Shown.Clear()
@@ -1646,7 +1646,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' J36: two calendars made on FB (xEBD600010 → Agregar → the wizard xEBD620010: code, name and
+    ''' Two calendars made on FB (xEBD600010 → Agregar → the wizard xEBD620010: code, name and
     ''' the book of appointments, then Next to Finish) are saved with their layout and listed;
     ''' Ejecutar runs the first (xEBD610010).
     ''' </summary>
@@ -1711,7 +1711,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 72: a template filter saved with a question, loaded again, all its questions removed and
+    ''' A template filter saved with a question, loaded again, all its questions removed and
     ''' saved once more keeps none of them.
     ''' </summary>
     <Fact>
@@ -1730,7 +1730,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 72: an application's book registration saved twice on the same new instance is one record,
+    ''' An application's book registration saved twice on the same new instance is one record,
     ''' the second save writing over the first.
     ''' </summary>
     <Fact>
@@ -1746,7 +1746,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' J27: code AAE opens the subsets (xEBC590011); Agregar saves on xEBC580013 a subset over a book,
+    ''' Code AAE opens the subsets (xEBC590011); Agregar saves on xEBC580013 a subset over a book,
     ''' chosen as "Documental" with the book help and given a filter of the book, and one over a view
     ''' of the book, chosen with the view help; Ver runs each (xEBC560013) on the rows of its source,
     ''' the book's filtered by its filter.
@@ -1817,7 +1817,7 @@ Public Class EBookProgramTests
         Next
         Assert.Equal({"NORTE:1,3", "ZONAS:1,2,3"}, Shown)
 
-        ' Issue 68: a filter picked for the book is dropped when the source becomes the view before Grabar.
+        ' A filter picked for the book is dropped when the source becomes the view before Grabar.
         Answers("xEBC580013") = Sub(Screen)
                                     Activate(Screen)
                                     Find(Screen, "CodeTextEdit").Text = "CAMBIO"
@@ -1837,10 +1837,10 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' J34: code ABH opens the integrators v1 (xEBC820010): Agregar saves two integrators on their
+    ''' Code ABH opens the integrators v1 (xEBC820010): Agregar saves two integrators on their
     ''' dialog xEBC870011, Editar renames one there (its Clave kept), and Ejecutar opens each
-    ''' (xEBC860010) on the rows of its book. Issue 51 (3): SubConjuntos (xEBC880010) lists every subset
-    ''' added with Agregar on xEBC890010 after each Aceptar. Issue 54 (1): one deleted with Borrar (Yes) leaves
+    ''' (xEBC860010) on the rows of its book. SubConjuntos (xEBC880010) lists every subset
+    ''' added with Agregar on xEBC890010 after each Aceptar. One deleted with Borrar (Yes) leaves
     ''' the list, the other stays.
     ''' </summary>
     <Fact>
@@ -1927,7 +1927,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 37: an integrator over a book of this project with a statistics field (a key of the
+    ''' An integrator over a book of this project with a statistics field (a key of the
     ''' header with a help) opens its record screen (Ejecutar, then Agregar on xEBC860010) with no
     ''' message; the field is shown in the statistics panel and what is typed in it is saved.
     ''' </summary>
@@ -1961,7 +1961,7 @@ Public Class EBookProgramTests
             Next
             Assert.Equal({"Datos actualizados correctamente."}, MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Record, "SaveBarButtonItem").PerformClick()))
         End Using
-        ' Issue 68: the record opened again with Editar and saved keeps its zone, not the field's default (SUR).
+        ' The record opened again with Editar and saved keeps its zone, not the field's default (SUR).
         CType(Run, MINETRA.WinForms.eBook.Forms.xEBC860010).CtrL_SeguimientoEmpresas1.ClientGridView.FocusedRowHandle = 0
         Assert.Equal({"Datos actualizados correctamente."}, MessagesOf(Sub()
                                                                           MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Run, "EditBarButtonItem").PerformClick()
@@ -1985,7 +1985,7 @@ Public Class EBookProgramTests
     End Function
 
     ''' <summary>
-    ''' Issue 36 (4): on a project of its own, an integrator over a view with a statistics field (a CLAVE
+    ''' On a project of its own, an integrator over a view with a statistics field (a CLAVE
     ''' field with a help), run from ABH (Ejecutar, xEBC860010): on its capture (Agregar, xEBC850010) a
     ''' value typed in the statistics editor is saved in the book with Grabar.
     ''' </summary>
@@ -2009,7 +2009,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' J37: on the procedure screen (code XEBD140010), Agregar saves two procedures on xEBD130010, each
+    ''' On the procedure screen (code XEBD140010), Agregar saves two procedures on xEBD130010, each
     ''' made in the database as its usp_ procedure; "eBOOK.exe ANA CLAVE1 PROCEDIMIENTOS id" then runs
     ''' the one of the id that the screen lists, and says so.
     ''' </summary>
@@ -2042,9 +2042,9 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' J37: a procedure whose two parameters are typed cell by cell in xEBD130010's grid (where a click
+    ''' A procedure whose two parameters are typed cell by cell in xEBD130010's grid (where a click
     ''' in the new row adds a blank item under Mono) is made with those two; Ejecutar on XEBD140010 asks
-    ''' their values (xEBD190010, issue 42: each prompt shown, clicked and typed into) and runs it with them.
+    ''' their values (xEBD190010: each prompt shown, clicked and typed into) and runs it with them.
     ''' </summary>
     <Fact>
     Public Sub ProceduresScreen_ProcedureWithTwoParametersTypedInItsGrid_RunsWithTheirValues()
@@ -2091,7 +2091,7 @@ Public Class EBookProgramTests
         Loop
         Assert.Equal({"Acme:12"}, Written())
 
-        ' Issue 68: with both values given beforehand (each parameter's default), xEBD190010 runs it by itself once shown.
+        ' With both values given beforehand (each parameter's default), xEBD190010 runs it by itself once shown.
         Dim Parameters As New MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ProgramParametersBAL
         For Each Parameter In Parameters.GetEntityObjectsList(CInt(Procedures.GetFocusedRowCellValue("Id")))
             Parameter.DefaultValue = If(Parameter.Name = "@Cliente", "Beta", "7")
@@ -2107,7 +2107,7 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
-    ''' Issue 57 (1): ABB's mail templates (xEBC570011), Agregar: a template with a report attached (Reporte, picked
+    ''' ABB's mail templates (xEBC570011), Agregar: a template with a report attached (Reporte, picked
     ''' on the report help), Guardar and named, is saved with its message; Editar opens it with that report.
     ''' </summary>
     <Fact>

@@ -24,7 +24,7 @@ Public Class ImageListTests
         [GLOBAL].gUsuario = New Classes.CLS_USUARIO With {.ID = 1, .Iniciales = "ADM", .Nombre = "Administrador", .Login = "admin", .Nivel = 1}
     End Sub
 
-    ''' <summary>J24: eBOOK's template list (code AAA), button New: the template screen opens with its field icons.</summary>
+    ''' <summary>eBOOK's template list (code AAA), button New: the template screen opens with its field icons.</summary>
     <Fact>
     Public Sub NewTemplate_OpensTheTemplateScreenWithItsFieldIcons()
         Using Main As New Form With {.IsMdiContainer = True}

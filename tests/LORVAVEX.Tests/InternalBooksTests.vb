@@ -36,7 +36,7 @@ Public Class InternalBooksTests
                                         CLS_Button.m_BookName, CLS_ActiveUsersBAL.m_BookName, New CLS_SubSet().BookName}
             Assert.Equal(BookName, Books.GetHeaderTableName(BookName).Trim, ignoreCase:=True)
         Next
-        ' Issue 72: the default search keys are seeded key first, TRF for TRANSFERENCIA as the others.
+        ' The default search keys are seeded key first, TRF for TRANSFERENCIA as the others.
         Assert.Equal("TRF", Convert.ToString(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("select CveBusqueda from [{0}] where Descripcion = 'TRANSFERENCIA'",
             Books.GetHeaderTableName(CLS_ClaveBusquedaBAL.m_BookName).Trim), Books.ConnectionString)).Trim)
         ' With no alert yet, none is new (the list is Nothing, as coded).

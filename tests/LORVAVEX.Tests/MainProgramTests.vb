@@ -88,7 +88,7 @@ Public Class MainProgramTests
 #End Region
 
     ''' <summary>
-    ''' J01: the start reads the shipped settings, finds the project's databases, and cannot read a
+    ''' The start reads the shipped settings, finds the project's databases, and cannot read a
     ''' licence: it says so, and once that is acknowledged it opens CHK_NET for the user (none is
     ''' signed in yet, so "LORVAVEX") and ends without showing the main window.
     ''' </summary>
@@ -136,7 +136,7 @@ Public Class MainProgramTests
     End Function
 
     ''' <summary>
-    ''' J01, a settings file that can't be read: the start says so ("Main : ...") and ends, without
+    ''' A settings file that can't be read: the start says so ("Main : ...") and ends, without
     ''' its licence check and without the main window.
     ''' </summary>
     <Fact>
@@ -180,7 +180,7 @@ Public Class MainProgramTests
     End Sub
 
     ''' <summary>
-    ''' J01, its other way out: when one of the project's databases cannot be opened, the start
+    ''' The start's other way out: when one of the project's databases cannot be opened, the start
     ''' opens CHK_NET at once, before the licence is read and without a message, and ends.
     ''' </summary>
     <Fact>
@@ -324,7 +324,7 @@ Public Class MainProgramTests
     End Function
 
     ''' <summary>
-    ''' J04: the user signs in on the login the main window shows, and the window builds its
+    ''' The user signs in on the login the main window shows, and the window builds its
     ''' application menu from dbNIVMEN00: the rows the user is permitted (granted here by the
     ''' program's own AgregaOpcionaTodos up the option's menu path), in Claves00 order and with
     ''' accelerators, then "Miscelaneos" and "Salir"; rows without permission are left out.
@@ -347,7 +347,7 @@ Public Class MainProgramTests
     End Sub
 
     ''' <summary>
-    ''' J08: F2 on the main window opens the menu permissions screen for a user of level 1 only; for
+    ''' F2 on the main window opens the menu permissions screen for a user of level 1 only; for
     ''' another user the key does nothing.
     ''' </summary>
     <Fact>
@@ -363,7 +363,7 @@ Public Class MainProgramTests
     End Sub
 
     ''' <summary>
-    ''' J04: menu options of the types that open their own screen (OLAPCUBE, INTEGRADOR, SEMAFORO,
+    ''' Menu options of the types that open their own screen (OLAPCUBE, INTEGRADOR, SEMAFORO,
     ''' CTRLCALENDARIO), clicked in the main window's menu, open it through CLS_EXEC_MENU_OPTIONS
     ''' inside the main window.
     ''' </summary>
@@ -384,7 +384,7 @@ Public Class MainProgramTests
     End Sub
 
     ''' <summary>
-    ''' J04: menu options of the types that first read what they show (VISTA, TABLERO, DASHBOARD,
+    ''' Menu options of the types that first read what they show (VISTA, TABLERO, DASHBOARD,
     ''' ARBOL, PROCESO) each say so when the project has no such view, panel, dashboard, tree or process.
     ''' </summary>
     <Fact>
@@ -409,7 +409,7 @@ Public Class MainProgramTests
     End Sub
 
     ''' <summary>
-    ''' J04: menu options on what they name, saved by the code's own classes (a book of journal
+    ''' Menu options on what they name, saved by the code's own classes (a book of journal
     ''' entries made by CLS_Book, a grid report by CLS_ReportBAL, a capture over that book by
     ''' CLS_PolicyBAL, a subset of it by CLS_SubSet, a view of it by CLS_View, a dashboard by
     ''' CLS_DashboardBAL, a tree over it by CLS_BookTreeStructCfg, a process running the report by
@@ -454,7 +454,7 @@ Public Class MainProgramTests
         Next
         Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
         OpenMainWindow(Main)
-        ' Issue 66: on CAPTURA two lines are added; Editar loads the first, and Agregar, pressed after
+        ' On CAPTURA two lines are added; Editar loads the first, and Agregar, pressed after
         ' the other line took the focus, writes the edit into the line that was loaded.
         Dim Lines As New List(Of String)
         Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
@@ -485,7 +485,7 @@ Public Class MainProgramTests
     End Sub
 
     ''' <summary>
-    ''' J04 through the ribbon (dbRibbonConfiguration): a button of a page's group, clicked as
+    ''' Through the ribbon (dbRibbonConfiguration): a button of a page's group, clicked as
     ''' DevExpress clicks it, runs its menu option of type EXE, with &amp;USR and &amp;PASS given as the
     ''' signed-in user's login and password.
     ''' </summary>
@@ -519,7 +519,7 @@ Public Class MainProgramTests
     End Sub
 
     ''' <summary>
-    ''' J04: menu options on what they name: CICLOFIRMAS opens its signature cycle's screen inside the
+    ''' Menu options on what they name: CICLOFIRMAS opens its signature cycle's screen inside the
     ''' main window; PROC runs its procedure (saved and created as the code's own CLS_ProceduresDbBAL
     ''' does) and says so; WEB hands its address to the system to open (Process.Start). Mono on Linux
     ''' opens no web address (it finds xdg-open but never runs it), so the address here is a local
@@ -556,7 +556,7 @@ Public Class MainProgramTests
     End Sub
 
     ''' <summary>
-    ''' J08: F6 and F8 on the main window, for a user of level 1, start eBOOK.exe and ABCP.exe of the
+    ''' F6 and F8 on the main window, for a user of level 1, start eBOOK.exe and ABCP.exe of the
     ''' program's folder with the user's login and password (F6 waits until eBOOK ends); the test
     ''' reads the command line that started each and ends it.
     ''' </summary>

@@ -40,7 +40,7 @@ Public Class MainWindowJobsTests
     End Function
 
     ''' <summary>
-    ''' J07: Ctrl+R's ribbon configuration, for a user of level 1, adds two pages (each with its first
+    ''' Ctrl+R's ribbon configuration, for a user of level 1, adds two pages (each with its first
     ''' group) and an option of the menu to each group, and saves; the main window's ribbon then shows
     ''' both pages with their group and the option's button. Once ANA lacks the second option, her next
     ''' login shows its page without it, and says no error.
@@ -88,7 +88,7 @@ Public Class MainWindowJobsTests
     End Sub
 
     ''' <summary>
-    ''' Issue 41: F12's menu configuration (xESC100013 → Agregar → xESC200011) makes a folder, then an EXE and a WEB
+    ''' F12's menu configuration (xESC100013 → Agregar → xESC200011) makes a folder, then an EXE and a WEB
     ''' option inside it, each type picked with the mouse in the "Acción a Realizar" list, whose rows show the option
     ''' types' fields; Guardar without a key says so. The tree shows them, stored with their types.
     ''' </summary>
@@ -141,7 +141,7 @@ Public Class MainWindowJobsTests
     End Sub
 
     ''' <summary>
-    ''' J13: the tool bar's mail, Nuevo: two recipients picked in the F4 help, a subject and a body typed
+    ''' The tool bar's mail, Nuevo: two recipients picked in the F4 help, a subject and a body typed
     ''' in, saved; the message then shows in the inbox of each recipient.
     ''' </summary>
     <Fact>
@@ -187,7 +187,7 @@ Public Class MainWindowJobsTests
     End Sub
 
     ''' <summary>
-    ''' J14: the tool bar's password button opens the change of password, whose Permisos button shows
+    ''' The tool bar's password button opens the change of password, whose Permisos button shows
     ''' the signed-in user's permissions: the user, then each permission with its result.
     ''' </summary>
     <Fact>
@@ -218,7 +218,7 @@ Public Class MainWindowJobsTests
     End Sub
 
     ''' <summary>
-    ''' J03: F9 lists the projects of the project file; choosing one switches to it and saves its
+    ''' F9 lists the projects of the project file; choosing one switches to it and saves its
     ''' settings in Lorvavex.sys, the file every start reads; choosing the other saves that one. Where
     ''' the user's password differs in the chosen project, she signs in there, even after opening and
     ''' cancelling the login's own project switch. The shipped Lorvavex.sys is put back afterwards.
@@ -261,7 +261,7 @@ Public Class MainWindowJobsTests
                     Start.Read()
                     Assert.Equal({Projects(Chosen).ConfigurationName, CStr(Projects(Chosen).Id)}, {Start.ProjectName, Start.ProjectCode})
                 Next
-                ' Issue 66: ANA's password differs in the chosen project, so the switch asks her to sign in
+                ' ANA's password differs in the chosen project, so the switch asks her to sign in
                 ' there; on that login she opens the project switch and cancels it, then signs in.
                 Chosen = 1
                 [GLOBAL].gUsuario.Password = "OTRA"

@@ -28,7 +28,7 @@ Public Class MainWindowTests
     End Function
 
     ''' <summary>
-    ''' J08: F12, F11, F5 and Ctrl+R open the menu configuration, the backup, the general
+    ''' F12, F11, F5 and Ctrl+R open the menu configuration, the backup, the general
     ''' configuration and the ribbon configuration for a user of level 1 only (for ANA, of level 2,
     ''' they do nothing); after F12 the menu is rebuilt from the database.
     ''' </summary>
@@ -52,9 +52,9 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' J08: the Minetra tool bar's keys help, mail and password buttons, and the application menu's
+    ''' The Minetra tool bar's keys help, mail and password buttons, and the application menu's
     ''' "W. Miscelaneos" items (change of password, about this program), each open their screen; the
-    ''' licence service's refusal in the about screen is shown and the window goes on (issue 22: F9).
+    ''' licence service's refusal in the about screen is shown and the window goes on (F9 then opens its screen).
     ''' </summary>
     <Fact>
     Public Sub MainWindow_ToolBarAndMiscelaneosMenu_OpenTheirScreens()
@@ -80,7 +80,7 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' J08 and J05: a shortcut of ANA to a menu option, saved by the program's own CLS_AccesoDirecto,
+    ''' A shortcut of ANA to a menu option, saved by the program's own CLS_AccesoDirecto,
     ''' appears in the window's shortcut panel; "Agregar Acceso Directo" opens the shortcut
     ''' configuration, whose tree holds the menu options (an option without an icon of its own gets
     ''' the blank one), and a shortcut to the option picked there is saved and joins the panel;
@@ -122,7 +122,7 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' J03: a user without permission on the project of the start is offered the project switch twice;
+    ''' A user without permission on the project of the start is offered the project switch twice;
     ''' cancelling the first and picking a project she is permitted on in the second, she goes on there.
     ''' The shipped Lorvavex.sys is put back afterwards.
     ''' </summary>
@@ -165,7 +165,7 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' J08: an active alert, saved by the program's own CLS_AlertasConfigBAL, is announced at Load by
+    ''' An active alert, saved by the program's own CLS_AlertasConfigBAL, is announced at Load by
     ''' the status bar's alert item while the alert panel stays hidden; clicking the item shows the
     ''' panel with the alert's title, value and instructions, whose link runs the alert's process (here
     ''' an OLAP cube, opened as a dialog).
@@ -193,7 +193,7 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' J10: Respaldar on the backup screen (xESP130011, which F11 opens), with the backup folder of
+    ''' Respaldar on the backup screen (xESP130011, which F11 opens), with the backup folder of
     ''' the client configuration, backs up the project's three databases into that folder (two
     ''' backups, a second apart: six files); CHK_NET's project restore (xCNC260010) loads the second
     ''' backup into three new databases, with the menu option saved between the backups and the

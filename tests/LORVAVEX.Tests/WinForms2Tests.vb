@@ -85,7 +85,7 @@ Public Class WinForms2Tests
     End Function
 
     ''' <summary>
-    ''' J08: the menu permissions of a user are saved for every item under the root, nested ones
+    ''' The menu permissions of a user are saved for every item under the root, nested ones
     ''' included, and saving again updates the user's rows instead of adding new ones.
     ''' </summary>
     <Fact>
@@ -103,7 +103,7 @@ Public Class WinForms2Tests
     End Sub
 
     ''' <summary>
-    ''' J19: a group typed on the group screen (xPWC170011) is saved with its level, days and hours,
+    ''' A group typed on the group screen (xPWC170011) is saved with its level, days and hours,
     ''' and the groups screen (xPWC290010) lists it.
     ''' </summary>
     <Fact>
@@ -133,7 +133,7 @@ Public Class WinForms2Tests
     End Sub
 
     ''' <summary>
-    ''' J17: the user screen (xPWC100011) opened on a user's initials shows that user; a changed name
+    ''' The user screen (xPWC100011) opened on a user's initials shows that user; a changed name
     ''' and level are saved, and the summary of the user's permissions (xPWC180011) follows.
     ''' </summary>
     <Fact>
@@ -164,7 +164,7 @@ Public Class WinForms2Tests
     End Sub
 
     ''' <summary>
-    ''' J08: the menu permissions screen of groups (xESC140011) opened on a group shows the menu with
+    ''' The menu permissions screen of groups (xESC140011) opened on a group shows the menu with
     ''' that group's grants; ticking an entry ticks its sub-entries, and saving stores the whole tree.
     ''' </summary>
     <Fact>
@@ -187,7 +187,7 @@ Public Class WinForms2Tests
             Root.Nodes(1).Checked = False
             Assert.True(Root.Nodes(0).Nodes(0).Checked)
             Assert.Equal({"Permisivos actualizados"}, MessagesOf(Sub() Part(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()))
-            ' Issue 66: a group typed after the save but never looked up saves nothing over the saved one.
+            ' A group typed after the save but never looked up saves nothing over the saved one.
             Find(Screen, "txtIniciales").Text = "VENTAS"
             Assert.Contains("Indique Clave de Grupo", MessagesOf(Sub() Part(Of DevExpress.XtraBars.BarItem)(Screen, "SaveBarButtonItem").PerformClick()))
             Find(Screen, "txtIniciales").Text = ""
@@ -199,8 +199,8 @@ Public Class WinForms2Tests
     End Sub
 
     ''' <summary>
-    ''' J08: the menu permissions screen of users (xESC120011) opened on a user saves the ticked tree
-    ''' for that user; initials typed after the save but never looked up save nothing (issue 66).
+    ''' The menu permissions screen of users (xESC120011) opened on a user saves the ticked tree
+    ''' for that user; initials typed after the save but never looked up save nothing.
     ''' </summary>
     <Fact>
     Public Sub UserMenuPermissions_SaveTheTickedTree_AndNothingForInitialsNotLookedUp()
@@ -225,7 +225,7 @@ Public Class WinForms2Tests
         Assert.Equal({"ANB 1 True", "ANB 2 False"}, Rows)
     End Sub
 
-    ''' <summary>J49: CRM option AB opens the client tree (xCRC190010); a code CRM doesn't know opens nothing and says so.</summary>
+    ''' <summary>CRM option AB opens the client tree (xCRC190010); a code CRM doesn't know opens nothing and says so.</summary>
     <Fact>
     Public Sub CrmOptionAB_OpensTheClientTree_AndAnUnknownCodeSaysSo()
         NewDatabases()
@@ -234,7 +234,7 @@ Public Class WinForms2Tests
     End Sub
 
     ''' <summary>
-    ''' J36: the schedule configurations screen (xSCC120010) of a project whose eBook database lacks the
+    ''' The schedule configurations screen (xSCC120010) of a project whose eBook database lacks the
     ''' schedule template asks for the table verification and lists nothing.
     ''' </summary>
     <Fact>
@@ -253,7 +253,7 @@ Public Class WinForms2Tests
     End Sub
 
     ''' <summary>
-    ''' J36: eBOOK's code ABI (its ribbon's Configuración de Agenda) opens the schedule configurations
+    ''' eBOOK's code ABI (its ribbon's Configuración de Agenda) opens the schedule configurations
     ''' (xSCC120010) inside the main window, listing the system's agenda that the table verification installs.
     ''' </summary>
     <Fact>

@@ -36,7 +36,7 @@ Public Class WinFormsTests
         Return config.WelraviaConnectionString
     End Function
 
-    ''' <summary>J32: the log of a task list shows that list's events only, newest first, with date, step and user.</summary>
+    ''' <summary>The log of a task list shows that list's events only, newest first, with date, step and user.</summary>
     <Fact>
     Public Sub TaskListLog_ShowsTheEventsOfItsList_NewestFirst()
         Dim cs As String = NewWelraviaDatabase()
@@ -80,7 +80,7 @@ Public Class WinFormsTests
         End Using
     End Sub
 
-    ''' <summary>J41: the date dialog of the capture names itself and the signed user on its status bar, and Escape closes it.</summary>
+    ''' <summary>The date dialog of the capture names itself and the signed user on its status bar, and Escape closes it.</summary>
     <Fact>
     Public Sub DateDialog_ShowsItsNameAndUser_AndEscapeClosesIt()
         Dim Dialog As New LORVAVEX.MINETRA.WinForms.frm_Fecha()
@@ -188,7 +188,7 @@ Public Class WinFormsTests
     End Sub
 
     ''' <summary>
-    ''' Issue 10: in the properties of a header number field, leaving the description copies it into
+    ''' In the properties of a header number field, leaving the description copies it into
     ''' the empty documentation, and a double-click on the formula offers the letters of the other
     ''' number fields and adds the chosen one.
     ''' </summary>
@@ -252,7 +252,7 @@ Public Class WinFormsTests
     End Function
 
     ''' <summary>
-    ''' Issue 10: the books page of the report wizard (xEBR120011) lists the books of the project,
+    ''' The books page of the report wizard (xEBR120011) lists the books of the project,
     ''' doesn't let the user go on without a master book, and once one is chosen commits and opens
     ''' the relations page.
     ''' </summary>
