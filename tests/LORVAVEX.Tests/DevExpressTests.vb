@@ -237,7 +237,7 @@ Public Class DevExpressTests
                                                       End Sub
                                                Walk(Tree.Nodes, "")
                                                Assert.True(Nodes.Count = 3, String.Join(", ", Nodes))
-                                               Tree.FocusedNode = CType(Tree.Nodes(0).Nodes(0), DevExpress.XtraTreeList.Nodes.TreeListNode)
+                                               Tree.FocusedNode = Tree.Nodes(0).Nodes(0)
                                                Buttons.Add(Part(Of DevExpress.XtraBars.BarItem)(Screen, "AddGroupBarButtonItem").Enabled)
                                                Buttons.Add(Part(Of DevExpress.XtraBars.BarItem)(Screen, "AddOptionBarButtonItem").Enabled)
                                            End Sub)
