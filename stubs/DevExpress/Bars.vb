@@ -531,8 +531,7 @@ Namespace DevExpress.XtraBars
             If inMenu Then Return New ToolStripMenuItem With {.Enabled = False}
             Dim l As New ToolStripLabel
             If AutoSize = BarStaticItemSize.Spring Then
-                Dim s As New ToolStripStatusLabel With {.Spring = True, .TextAlign = ContentAlignment.MiddleLeft}
-                Return s
+                Return New ToolStripStatusLabel With {.Spring = True, .TextAlign = ContentAlignment.MiddleLeft}
             End If
             Return l
         End Function
@@ -626,8 +625,7 @@ Namespace DevExpress.XtraBars
             End Try
             m_Editors.Add(editor)
             AddHandler editor.Disposed, Sub(s, e) m_Editors.Remove(DirectCast(s, Control))
-            Dim host As New ToolStripControlHost(editor) With {.AutoSize = False, .Width = editor.Width}
-            Return host
+            Return New ToolStripControlHost(editor) With {.AutoSize = False, .Width = editor.Width}
         End Function
 
         Protected Friend Overrides Sub UpdateView(v As ToolStripItem)
