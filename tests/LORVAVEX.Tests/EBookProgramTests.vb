@@ -1368,7 +1368,7 @@ Public Class EBookProgramTests
     <Fact>
     Public Sub VisualMenus_TwoMade_MenuOptionShowsOneWithItsPictureAndButton()
         SignInOnTheOwnProject()
-        Dim Picture As String = IO.Path.Combine(IO.Path.GetTempPath(), "EBookJobsTests_fondo.png")
+        Dim Picture As String = IO.Path.Combine(IO.Path.GetTempPath(), "EBookProgramTests_fondo.png")
         Using Image As New Drawing.Bitmap(40, 30)
             Image.Save(Picture, Drawing.Imaging.ImageFormat.Png)
         End Using
