@@ -155,8 +155,7 @@ Public Class CLS_AssemblyManager
             Return ExecuteMethodInfo
         End Function
         Public Sub VerifyAssemblyRequirements()
-            Dim ClsExecuteType = GetClsExecuteType()
-            Dim ExecuteMethodInfo = GetDefaultMethodInfo(ClsExecuteType)
+            GetDefaultMethodInfo(GetClsExecuteType())
         End Sub
         Public Function ExecuteOption(Key As String, Params As String) As Object
 

@@ -274,15 +274,13 @@ Namespace Classes
     Public Shared Function GetAllPermisosBySystem_(ByVal nIDSIST As Integer) As DataTable
         Dim mSQL As String
         mSQL = "SELECT * FROM dbPERMISOS WHERE CVESIST=" & nIDSIST.ToString & ";"
-        Dim dt As DataTable = SqlHelper.ExecuteDatatable(mSQL, [GLOBAL].CONFIG.CONN_STRING_PASS)
-        Return dt
+        Return SqlHelper.ExecuteDatatable(mSQL, [GLOBAL].CONFIG.CONN_STRING_PASS)
     End Function
 
     Public Shared Function GetAllPermisosByUser_(ByVal nIDUSER As Integer) As DataTable
         Dim mSQL As String
         mSQL = "SELECT * FROM dbTABPERMIT WHERE CVEUSER=" & nIDUSER.ToString & ";"
-        Dim dt As DataTable = SqlHelper.ExecuteDatatable(mSQL, [GLOBAL].CONFIG.CONN_STRING_PASS)
-        Return dt
+        Return SqlHelper.ExecuteDatatable(mSQL, [GLOBAL].CONFIG.CONN_STRING_PASS)
     End Function
     ''' <summary>
     ''' Flags are only ever set here, never cleared, so the result is the union of the user,
