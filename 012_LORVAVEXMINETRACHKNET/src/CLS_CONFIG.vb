@@ -370,7 +370,7 @@ Friend Module Mod_FUNCIONES
             DTactual = dt
             DtTemp = New DataTable
             ' Clone copies the columns but no rows, so the result has the same layout as dt.
-            BDTActual = CType(dt.Clone, DataTable)
+            BDTActual = dt.Clone
             BDTActual.TableName = dt.TableName
             Conexion = New SqlClient.SqlConnection(CurrentConnectionString)
             Conexion.Open()
