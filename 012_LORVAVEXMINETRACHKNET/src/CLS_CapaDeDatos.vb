@@ -13,7 +13,7 @@ Public Class CLS_CapaDeDatos
     Private CapaDeDatosOK_ As Boolean
     Private Mensaje_ As String
     Private ConfigPath_ As String
-    Private Sqlcommand As SqlCommandBuilder
+    Private CommandBuilder_ As SqlCommandBuilder
     Private Command_ As New SqlClient.SqlCommand
     ReadOnly Property Connection() As SqlConnection
         Get
@@ -105,10 +105,10 @@ Public Class CLS_CapaDeDatos
     Public Sub SetDataAdapter(ByVal Query As String, ByVal Sql_Connection As SqlConnection)
         Try
             DataAdapter_ = New SqlDataAdapter(Query, Sql_Connection)
-            Sqlcommand = New SqlCommandBuilder(DataAdapter_)
-            DataAdapter_.UpdateCommand = Sqlcommand.GetUpdateCommand
-            DataAdapter_.InsertCommand = Sqlcommand.GetInsertCommand
-            DataAdapter_.DeleteCommand = Sqlcommand.GetDeleteCommand
+            CommandBuilder_ = New SqlCommandBuilder(DataAdapter_)
+            DataAdapter_.UpdateCommand = CommandBuilder_.GetUpdateCommand
+            DataAdapter_.InsertCommand = CommandBuilder_.GetInsertCommand
+            DataAdapter_.DeleteCommand = CommandBuilder_.GetDeleteCommand
             CapaDeDatosOK_ = True
         Catch ex As Exception
             CapaDeDatosOK_ = False
@@ -157,10 +157,10 @@ Public Class CLS_CapaDeDatos
                 ' When neither server answers, any earlier DataAdapter is left in place.
                 If CapaDeDatosOK_ = True Then
                     DataAdapter_ = New SqlDataAdapter(Query, Conn)
-                    Sqlcommand = New SqlCommandBuilder(DataAdapter_)
-                    DataAdapter_.UpdateCommand = Sqlcommand.GetUpdateCommand
-                    DataAdapter_.InsertCommand = Sqlcommand.GetInsertCommand
-                    DataAdapter_.DeleteCommand = Sqlcommand.GetDeleteCommand
+                    CommandBuilder_ = New SqlCommandBuilder(DataAdapter_)
+                    DataAdapter_.UpdateCommand = CommandBuilder_.GetUpdateCommand
+                    DataAdapter_.InsertCommand = CommandBuilder_.GetInsertCommand
+                    DataAdapter_.DeleteCommand = CommandBuilder_.GetDeleteCommand
                 End If
 
             Else

@@ -187,8 +187,8 @@ Partial Class MyApplication
     ''' which is 12 bytes.
     ''' </summary>
     Private Sub SendMessage(Message As String)
-        Dim ReadBuff As Byte() = System.Text.Encoding.ASCII.GetBytes(Message)
-        namedPipeClientStream.Write(ReadBuff, 0, ReadBuff.Length)
+        Dim messageBytes As Byte() = System.Text.Encoding.ASCII.GetBytes(Message)
+        namedPipeClientStream.Write(messageBytes, 0, messageBytes.Length)
     End Sub
 End Class
 End Namespace
