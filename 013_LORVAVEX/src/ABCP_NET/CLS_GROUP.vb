@@ -72,7 +72,7 @@ Namespace ABCP_NET
     ''' <returns>El número de registros actualizados en la tabla dbGROUPS, en el caso de que la actualización sea exitosa, de lo contrario 0</returns>
     Public Overrides Function Update() As Integer
         Dim sql As String
-        Dim actualID As Integer
+        Dim rowCount As Integer
         Dim dt As DataTable = New DataTable
         Dim sqlTmp As String
         Dim data As CLS_DATA = New CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
@@ -87,9 +87,9 @@ Namespace ABCP_NET
                     "HORAINI='" & Format(m_HORAINI, "HH:mm:ss") & "'," & _
                     "HORAFIN='" & Format(m_HORAFIN, "HH:mm:ss") & "' " & _
                     " WHERE GROUP_NAME='" & Replace(Clave, "'", "''") & "';"
-            ' ExecuteNonQuery gives the number of rows matched by GROUP_NAME, not an ID. That
-            ' count is what is returned.
-            actualID = SqlHelper.ExecuteNonQuery(sql, CONFIG.CONN_STRING_PASS)
+            ' ExecuteNonQuery gives the number of rows matched by GROUP_NAME, which is what is
+            ' returned.
+            rowCount = SqlHelper.ExecuteNonQuery(sql, CONFIG.CONN_STRING_PASS)
 
             Dim book As CoreFoundation.eBOOK.BusinessLayer.CLS_Book = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book
             Dim bookdata As CoreFoundation.eBook.EntityObjects.CLS_BookInfo = book.GetBook(bookName)
@@ -106,7 +106,7 @@ Namespace ABCP_NET
                 Query.Parameters.AddWithValue("@GROUP_NAME", Clave)
                 m_PERMISOS.SetPermGroup_(SqlHelper.ExecuteScalar(Query, CONFIG.CONN_STRING_PASS))
             End Using
-            Return actualID
+            Return rowCount
         Catch ex As Exception
             MessageBox.Show("Error en CLS_GROUP.Update: " & ex.Message)
             Return 0

@@ -64,7 +64,7 @@ Namespace ABCP_NET
 
     Overrides Function Update() As Integer
         Dim sql As String
-        Dim recID As Integer
+        Dim rowCount As Integer
         Dim dt As DataTable = New DataTable
         Dim sqlTmp As String
         Dim data As CLS_DATA = New CLS_DATA(LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_PASS)
@@ -78,9 +78,8 @@ Namespace ABCP_NET
                                                         "HORAINI='" & Format(m_HORAINI, "HH:mm:ss") & "'," & _
                                                         "HORAFIN='" & Format(m_HORAFIN, "HH:mm:ss") & "' " & _
                                                         " WHERE CVEPUESS='" & Replace(Clave, "'", "''") & "';"
-            ' recID here holds the number of rows matched by CVEPUESS, not an ID. That count is
-            ' what is returned.
-            recID = SqlHelper.ExecuteNonQuery(sql, CONFIG.CONN_STRING_PASS)
+            ' The number of rows matched by CVEPUESS is what is returned.
+            rowCount = SqlHelper.ExecuteNonQuery(sql, CONFIG.CONN_STRING_PASS)
 
             Dim book As CoreFoundation.eBOOK.BusinessLayer.CLS_Book = New CoreFoundation.eBOOK.BusinessLayer.CLS_Book
             Dim bookdata As CoreFoundation.eBook.EntityObjects.CLS_BookInfo = book.GetBook(bookName)
@@ -97,7 +96,7 @@ Namespace ABCP_NET
                 Query.Parameters.AddWithValue("@CVEPUESS", Clave)
                 m_PERMISOS.SetPermisosPuesto_(SqlHelper.ExecuteScalar(Query, CONFIG.CONN_STRING_PASS))
             End Using
-            Return recID
+            Return rowCount
         Catch ex As Exception
             MessageBox.Show("Error en CLS_POSITION.Update: " & ex.Message)
             Return 0

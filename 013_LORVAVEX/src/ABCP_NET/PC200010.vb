@@ -52,7 +52,7 @@ Public Class PC200010
         Dim dcColumn As New DataColumn
         Dim drRow As DataRow
         Dim dtReporte As New DataTable
-        Dim XX As Integer, strSelect As String
+        Dim i As Integer, strSelect As String
         Dim DBA As New CLS_DATA(PROCNASA.[GLOBAL].CONFIG.PassConnectionString)
         dcColumn.ColumnName = "Iniciales"
         dcColumn.Caption = "Iniciales"
@@ -87,15 +87,15 @@ Public Class PC200010
             DBA.SetDataAdapter_(strSelect)
             DBA.DataAdapter.Fill(dtReporte)
             ' When the query returns no rows, the loop does not run and an empty table is bound.
-            For XX = 1 To dtReporte.Rows.Count
+            For i = 1 To dtReporte.Rows.Count
                 drRow = dtTable.NewRow()
                 ' Target names must match the column MappingNames in the designer, or the cells
                 ' show blank.
-                drRow("Iniciales") = dtReporte.Rows(XX - 1).Item("INICPW").ToString.Trim()
-                drRow("Nombre") = dtReporte.Rows(XX - 1).Item("NOMBREPW").ToString.Trim()
-                drRow("Correo") = dtReporte.Rows(XX - 1).Item("EMAIL").ToString.Trim()
-                drRow("Login") = dtReporte.Rows(XX - 1).Item("LOGIN").ToString.Trim()
-                drRow("Puesto") = dtReporte.Rows(XX - 1).Item("DESPUESS").ToString.Trim()
+                drRow("Iniciales") = dtReporte.Rows(i - 1).Item("INICPW").ToString.Trim()
+                drRow("Nombre") = dtReporte.Rows(i - 1).Item("NOMBREPW").ToString.Trim()
+                drRow("Correo") = dtReporte.Rows(i - 1).Item("EMAIL").ToString.Trim()
+                drRow("Login") = dtReporte.Rows(i - 1).Item("LOGIN").ToString.Trim()
+                drRow("Puesto") = dtReporte.Rows(i - 1).Item("DESPUESS").ToString.Trim()
                 dtTable.Rows.Add(drRow)
             Next
             DataGrid1.DataSource = dtTable
