@@ -44,7 +44,7 @@ Public Class frmArbolTableros
     Private Sub SC100011_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is set in the designer, so Escape reaches the form even while the tree has
         ' focus.
-        If CType(e.KeyCode, Keys) = CType(Keys.Escape, Keys) Then
+        If e.KeyCode = Keys.Escape Then
             Me.Dispose()
         End If
     End Sub
@@ -75,7 +75,7 @@ Public Class frmArbolTableros
         ' determine that Node.
         ' If the mouse moves outside the source TreeView
         ' control, then no node will be selected.
-        Dim TargetPoint As Point = CType(TryCast(sender, System.Windows.Forms.TreeView), System.Windows.Forms.TreeView).PointToClient(New Point(e.X, e.Y))
+        Dim TargetPoint As Point = TryCast(sender, System.Windows.Forms.TreeView).PointToClient(New Point(e.X, e.Y))
         Dim TargetNode As System.Windows.Forms.TreeNode = ThisBox.GetNodeAt(TargetPoint)
 
         ' Select the node the mouse is directly over.
