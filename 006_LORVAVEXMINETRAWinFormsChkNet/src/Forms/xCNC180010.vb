@@ -151,16 +151,16 @@ Public Class xCNC180010
                     Application.DoEvents()
                     Dim sError As String = ""
                     ' Each pass retries VerifyProjectDatabases. The loop ends when it returns True
-                    ' or the user declines another attempt. An exception leaves buggy as it was
+                    ' or the user declines another attempt. An exception leaves verified as it was
                     ' and shows its message in the prompt.
-                    Dim buggy As Boolean = Nothing
+                    Dim verified As Boolean = Nothing
                     Do
                         Try
-                            buggy = BAL_SetupProject.VerifyProjectDatabases(Project)
+                            verified = BAL_SetupProject.VerifyProjectDatabases(Project)
                         Catch ex As System.Exception
                             sError = ex.Message
                         End Try
-                    Loop While Not buggy AndAlso MessageBox.Show(String.Format("El proceso de verificación no se completó, ¿Desea volver a intentar desde el paso en el que se interrumpió?{0}{0}El Error: {1}", vbCrLf, sError), "Pregunta", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes
+                    Loop While Not verified AndAlso MessageBox.Show(String.Format("El proceso de verificación no se completó, ¿Desea volver a intentar desde el paso en el que se interrumpió?{0}{0}El Error: {1}", vbCrLf, sError), "Pregunta", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes
                     ProgressForm.Close()
                 End Using
             End If
