@@ -18,23 +18,23 @@ Partial Public Class BookEventHandlers
                 ' Only a form whose runtime type is named xEBC110014 is handled. eBookForm is
                 ' late-bound, so a missing member fails at run time and ends in the message box.
                 If eBookForm.GetType().Name = "xEBC110014" Then
-                    Dim compponesvalues = eBookForm.objDocumentUI.GetFieldValue("defcves2").ToString().Trim()
+                    Dim campoCV2 = eBookForm.objDocumentUI.GetFieldValue("defcves2").ToString().Trim()
                     ' With a second code, both names are joined: names "A" and "B" write "A + B"
                     ' into descves.
-                    If compponesvalues <> "" Then
+                    If campoCV2 <> "" Then
                         Dim campoCV = eBookForm.objDocumentUI.GetFieldValue("defcves").ToString().Trim()
-                        compponesvalues = eBookForm.objDocumentUI.GetFieldValue("defcves2").ToString().Trim()
+                        campoCV2 = eBookForm.objDocumentUI.GetFieldValue("defcves2").ToString().Trim()
                         Dim Tabla = eBookForm.BookDataset.dtEnc.Rows(0).ItemArray(2).ToString()
                         ' Quotes are doubled so a code containing ' stays inside the SQL literal.
                         Dim sql = String.Format("select NUM_DOC from F_TABCONFENC where cvetab ='{0}'", campoCV.Replace("'", "''"))
                         Dim numver = CType(SqlHelper.ExecuteScalar(sql, ConnectionString), Integer)
-                        sql = String.Format("select NUM_DOC from F_TABCONFENC where cvetab ='{0}'", compponesvalues.Replace("'", "''"))
+                        sql = String.Format("select NUM_DOC from F_TABCONFENC where cvetab ='{0}'", campoCV2.Replace("'", "''"))
                         Dim numver2 = CType(SqlHelper.ExecuteScalar(sql, ConnectionString), Integer)
                         ' The name is read for the code together with the NUM_DOC found just
                         ' above.
                         sql = String.Format("select nomtab from F_TABCONFENC where cvetab = '{0}' and NUM_DOC = '{1}'", campoCV.Replace("'", "''"), numver)
                         Dim deseccion1 = SqlHelper.ExecuteScalar(sql, ConnectionString).ToString()
-                        sql = String.Format("select nomtab from F_TABCONFENC where cvetab = '{0}' and NUM_DOC = '{1}'", compponesvalues.Replace("'", "''"), numver2)
+                        sql = String.Format("select nomtab from F_TABCONFENC where cvetab = '{0}' and NUM_DOC = '{1}'", campoCV2.Replace("'", "''"), numver2)
                         Dim deseccion2 = SqlHelper.ExecuteScalar(sql, ConnectionString).ToString()
                         Dim descsec = deseccion1 + " + " + deseccion2
                         eBookForm.objDocumentUI.WriteinHeaderField("descves", descsec)
