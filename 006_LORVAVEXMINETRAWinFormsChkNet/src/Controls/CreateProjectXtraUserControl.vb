@@ -628,12 +628,8 @@ Public Class CreateProjectXtraUserControl
     ''' <returns>Retorn el string con los argumentos</returns>
     ''' <remarks></remarks>
     Private Function GetArguments(ByVal SQlName As String) As String
-        Dim resutl As String = ""
-        resutl = String.Format("{0} /QS /ACTION=Install /FEATURES=SQLEngine /SECURITYMODE=SQL /SAPWD=""SA_PASSWORD_PLACEHOLDER"" /INSTANCENAME=SQLExpress /SQLSVCACCOUNT=""NT AUTHORITY\SYSTEM"" ", SQlName) &
+        Return String.Format("{0} /QS /ACTION=Install /FEATURES=SQLEngine /SECURITYMODE=SQL /SAPWD=""SA_PASSWORD_PLACEHOLDER"" /INSTANCENAME=SQLExpress /SQLSVCACCOUNT=""NT AUTHORITY\SYSTEM"" ", SQlName) &
            "/SQLSYSADMINACCOUNTS=""BUILTIN\ADMINISTRATORS"" /AGTSVCACCOUNT=""NT AUTHORITY\Network Service"" /IACCEPTSQLSERVERLICENSETERMS "
-
-
-        Return resutl
     End Function
     ''' <summary>
     ''' Muestra info en pantalla acerca de lo que esta haciendo
