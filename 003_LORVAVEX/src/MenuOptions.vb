@@ -133,37 +133,37 @@ Public Class MenuOptions
             Case "Y"
                 PerfomPruebas()
             Case "Z" 'Update o Insert en Semáforos
-                Dim obj1 As String
-                Dim obj2 As String
+                Dim idFactura As String
+                Dim serie As String
                 If Me.ParameterList.Count = 2 Then
-                    obj1 = Me.ParameterList.Item(0).ToString
-                    obj2 = Me.ParameterList.Item(1).ToString
+                    idFactura = Me.ParameterList.Item(0).ToString
+                    serie = Me.ParameterList.Item(1).ToString
                 Else
                     MessageBox.Show("Validación: Parámetros a recibir [IdFactura] y [Serie]." & vbCrLf & "Verificar si alguno está vacío.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End
                 End If
-                Perform_CambiaStatusSemaforo(obj1, obj2)
+                Perform_CambiaStatusSemaforo(idFactura, serie)
             Case "SEMAINTEGRADOR"
                 'Semáforo Integrador en la ficha del cliente
-                Dim obj1 As Integer = 0
+                Dim idCliente As Integer = 0
                 If Me.ParameterList.Count = 1 Then
-                    obj1 = Me.ParameterList.Item(0)
+                    idCliente = Me.ParameterList.Item(0)
                 Else
                     MessageBox.Show("No recibí IdCliente, favor de verificar.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End
                 End If
-                Perform_SemaforoIntegradorCliente(obj1)
+                Perform_SemaforoIntegradorCliente(idCliente)
             Case "SEMANOTAFACTURA" 'Semaforo para aprobar notas de un documentos de tipo Factura
-                Dim obj1 As String = ""
-                Dim obj2 As Integer = 0
+                Dim serieFactura As String = ""
+                Dim idPreFactura As Integer = 0
                 If Me.ParameterList.Count = 2 Then
-                    obj1 = Me.ParameterList.Item(0) 'Serie
-                    obj2 = Me.ParameterList.Item(1) 'IdPreFactura
+                    serieFactura = Me.ParameterList.Item(0) 'Serie
+                    idPreFactura = Me.ParameterList.Item(1) 'IdPreFactura
                 Else
                     MessageBox.Show("Parámetros a recibir [SerieFactura] y [IdPreFactura=] , favor de verificar.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End
                 End If
-                Perform_SemaforoNotasFactura(obj1, obj2)
+                Perform_SemaforoNotasFactura(serieFactura, idPreFactura)
             Case "XEBR140011"
                 PerformReportAdministratorForm()
             Case "XEBR160011"
