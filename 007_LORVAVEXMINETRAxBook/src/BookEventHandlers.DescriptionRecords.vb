@@ -72,8 +72,7 @@ Partial Public Class BookEventHandlers
                     If Mid(text, 36).Trim() = "" Then
                         ' With no number on the form, the record is tied to the largest num_doc
                         ' already in F_TAB_DESCENC, not to a new number.
-                        Dim NumDoc1 = SqlHelper.ExecuteScalar("select MAX(num_doc) from F_TAB_DESCENC", ConnectionString)
-                        NumDoc = NumDoc1
+                        NumDoc = SqlHelper.ExecuteScalar("select MAX(num_doc) from F_TAB_DESCENC", ConnectionString)
                     Else
                         NumDoc = Convert.ToInt32(Mid(text, 36).Trim())
                     End If
