@@ -41,12 +41,12 @@ Partial Public Class BookEventHandlers
                         ' Looks up the non-cancelled purchasing document that carries this order
                         ' number. The first row found is the order that gets updated.
                         Dim dsComprabook As New CLS_BookDataset("COM_DocumentoGeneral", "ordendecompra='" & strOrdenCompraSql & "' and estatus<> 'C'")
-                        Dim setting2 As New CLS_Book_Document(New CLS_Book().GetBook("COM_DocumentoGeneral"))
+                        Dim docOrdenCompra As New CLS_Book_Document(New CLS_Book().GetBook("COM_DocumentoGeneral"))
 
                         If dsComprabook.HeaderTable IsNot Nothing AndAlso dsComprabook.HeaderTable.Rows.Count > 0 Then
                             ' Loads that order as a document, so the pending quantities of its detail
                             ' lines can be changed and saved.
-                            setting2.SetNumDocto(dsComprabook.HeaderTable.Rows(0)("num_doc"))
+                            docOrdenCompra.SetNumDocto(dsComprabook.HeaderTable.Rows(0)("num_doc"))
                             Dim intNumDoc As Integer
                             If eBookForm.txtnumdoc.text.trim <> String.Empty Then
                                 intNumDoc = Convert.ToInt32(eBookForm.txtnumdoc.text.trim)
@@ -118,7 +118,7 @@ Partial Public Class BookEventHandlers
                                     Next
 
                                     For Each drD As DataRow In dtDetalle.Rows
-                                        For Each drDet As DataRow In setting2.dtDet.Rows
+                                        For Each drDet As DataRow In docOrdenCompra.dtDet.Rows
                                             If drDet("Codigo") = drD("Codigo").ToString() Then
                                                 If drDet("CantFaltante") > 0 Then
 
@@ -165,7 +165,7 @@ Partial Public Class BookEventHandlers
                                     ' FueFaltante to S. Otherwise the order is marked A and no
                                     ' longer accepts new entries.
                                     Dim FueFaltante As Boolean = False
-                                    For Each dr As DataRow In setting2.dtDet.Rows
+                                    For Each dr As DataRow In docOrdenCompra.dtDet.Rows
                                         If dr("CantFaltante") > 0 Then
                                             FueFaltante = True
                                         End If
@@ -174,13 +174,13 @@ Partial Public Class BookEventHandlers
 
                                     If FueFaltante Then
                                         Dim numsave = 0
-                                        setting2.dtEnc.Rows(0)("Estatus") = "F"
-                                        setting2.dtEnc.Rows(0)("FueFaltante") = "S"
-                                        numsave = setting2.Save()
+                                        docOrdenCompra.dtEnc.Rows(0)("Estatus") = "F"
+                                        docOrdenCompra.dtEnc.Rows(0)("FueFaltante") = "S"
+                                        numsave = docOrdenCompra.Save()
                                     Else
                                         Dim numsave = 0
-                                        setting2.dtEnc.Rows(0)("Estatus") = "A"
-                                        numsave = setting2.Save()
+                                        docOrdenCompra.dtEnc.Rows(0)("Estatus") = "A"
+                                        numsave = docOrdenCompra.Save()
                                     End If
 
                                     Dim infoTable As DataTable
@@ -237,7 +237,7 @@ Partial Public Class BookEventHandlers
                                     ' quantity, because a document without a number has nothing
                                     ' saved yet.
                                     For Each drD As DataRow In dtDetalle.Rows
-                                        For Each drDet As DataRow In setting2.dtDet.Rows
+                                        For Each drDet As DataRow In docOrdenCompra.dtDet.Rows
                                             If drDet("Codigo") = drD("Codigo").ToString() Then
                                                 If drDet("CantFaltante") > 0 Then
                                                     drDet("CantFaltante") = drDet("CantFaltante") - CDbl(drD("Cantidad").ToString())
@@ -253,7 +253,7 @@ Partial Public Class BookEventHandlers
                                     Next
 
                                     Dim FueFaltante As Boolean = False
-                                    For Each dr As DataRow In setting2.dtDet.Rows
+                                    For Each dr As DataRow In docOrdenCompra.dtDet.Rows
                                         If dr("CantFaltante") > 0 Then
                                             FueFaltante = True
                                         End If
@@ -261,13 +261,13 @@ Partial Public Class BookEventHandlers
 
                                     If FueFaltante Then
                                         Dim numsave = 0
-                                        setting2.dtEnc.Rows(0)("Estatus") = "F"
-                                        setting2.dtEnc.Rows(0)("FueFaltante") = "S"
-                                        numsave = setting2.Save()
+                                        docOrdenCompra.dtEnc.Rows(0)("Estatus") = "F"
+                                        docOrdenCompra.dtEnc.Rows(0)("FueFaltante") = "S"
+                                        numsave = docOrdenCompra.Save()
                                     Else
                                         Dim numsave = 0
-                                        setting2.dtEnc.Rows(0)("Estatus") = "A"
-                                        numsave = setting2.Save()
+                                        docOrdenCompra.dtEnc.Rows(0)("Estatus") = "A"
+                                        numsave = docOrdenCompra.Save()
                                     End If
 
                                     Dim infoTable As DataTable
