@@ -67,12 +67,12 @@ Partial Public Class xBook
     ''' </summary>
     Private Shared Function Compras_ValidaClaveDepartamento(ByVal ClientForm As Object, ByVal ClaveControl As Object) As Boolean
         Try
-            Dim TipoDocumentoOrdenCompraxx As String = ""
+            Dim TipoDocumento As String = ""
             Dim ClaveDepartamento As String = ""
             Dim NumDoctoOrigen As String = ""
             Dim Numdoc As Integer = 0
 
-            TipoDocumentoOrdenCompraxx = ClientForm.objDocumentUI.GetFieldValue("TipodeDocumento").ToString.Trim
+            TipoDocumento = ClientForm.objDocumentUI.GetFieldValue("TipodeDocumento").ToString.Trim
             ClaveDepartamento = ClientForm.objDocumentUI.GetFieldValue("ClaveDepartamen").ToString.Trim
             NumDoctoOrigen = ClientForm.objDocumentUI.GetFieldValue("DoctoOrigen").ToString.Trim
 
@@ -80,7 +80,7 @@ Partial Public Class xBook
             Dim ConfigGeneralDocument As CLS_Book_Document = New CLS_Book_Document(ConfigGeneralBook.GetBook("COM_Config_General"))
             Dim Query As String = ""
             ConfigGeneralDocument.SetNumDocto(1)
-            If ConfigGeneralDocument.dtEnc IsNot Nothing AndAlso ConfigGeneralDocument.dtEnc.Rows.Count > 0 AndAlso ConfigGeneralDocument.dtEnc.Rows(0).Item("ID_RC") = TipoDocumentoOrdenCompraxx Then
+            If ConfigGeneralDocument.dtEnc IsNot Nothing AndAlso ConfigGeneralDocument.dtEnc.Rows.Count > 0 AndAlso ConfigGeneralDocument.dtEnc.Rows(0).Item("ID_RC") = TipoDocumento Then
                 If ClientForm.txtnumdoc.text.trim <> String.Empty Then
                     ' Non-numeric text throws here. The catch then shows a message and returns
                     ' False.
@@ -132,15 +132,15 @@ Partial Public Class xBook
         End Try
 
         Try
-            Dim TipoDocumentoOrdenCompraxx As String = ""
-            TipoDocumentoOrdenCompraxx = ClientForm.objDocumentUI.GetFieldValue("TipodeDocumento").ToString.Trim
+            Dim TipoDocumento As String = ""
+            TipoDocumento = ClientForm.objDocumentUI.GetFieldValue("TipodeDocumento").ToString.Trim
 
             Dim ConfigGeneralBook As CLS_Book = New CLS_Book()
             Dim ConfigGeneralDocument As CLS_Book_Document = New CLS_Book_Document(ConfigGeneralBook.GetBook("COM_Config_General"))
             Dim Query As String = ""
             ConfigGeneralDocument.SetNumDocto(1)
             ' Proceeds only when the document type equals ID_RC in the general configuration.
-            If ConfigGeneralDocument.dtEnc IsNot Nothing AndAlso ConfigGeneralDocument.dtEnc.Rows.Count > 0 AndAlso ConfigGeneralDocument.dtEnc.Rows(0).Item("ID_RC") = TipoDocumentoOrdenCompraxx Then
+            If ConfigGeneralDocument.dtEnc IsNot Nothing AndAlso ConfigGeneralDocument.dtEnc.Rows.Count > 0 AndAlso ConfigGeneralDocument.dtEnc.Rows(0).Item("ID_RC") = TipoDocumento Then
                 If Not String.IsNullOrEmpty(ControlGrid.CurrentRow.Cells("Codigo").Value) AndAlso ControlGrid.CurrentRow.Cells("Codigo").Value.ToString.Trim <> "" _
                     AndAlso Not String.IsNullOrEmpty(ControlGrid.CurrentRow.Cells("FolioProveedor").Value) AndAlso ControlGrid.CurrentRow.Cells("FolioProveedor").Value.ToString.Trim <> "" Then
                     Dim CaracteristicaEsSuppiler As String = ""
@@ -207,12 +207,12 @@ Partial Public Class xBook
                     Return True
                 End If
                 Dim Sql As String = ""
-                Dim TipoDocumentoOrdenCompraxx As String = ClientForm.objDocumentUI.GetFieldValue("TipodeDocumento").ToString.Trim
+                Dim TipoDocumento As String = ClientForm.objDocumentUI.GetFieldValue("TipodeDocumento").ToString.Trim
                 Dim TipoDocumentoOrdenCompra As Double = 0
                 Try
                     ' The type is parsed and written back with the invariant culture, so the
                     ' filter always uses "." as decimal separator whatever the machine's locale.
-                    Dim TipoDocumentoValor As Decimal = Decimal.Parse(TipoDocumentoOrdenCompraxx, System.Globalization.NumberStyles.Number, System.Globalization.CultureInfo.InvariantCulture)
+                    Dim TipoDocumentoValor As Decimal = Decimal.Parse(TipoDocumento, System.Globalization.NumberStyles.Number, System.Globalization.CultureInfo.InvariantCulture)
                     Dim Filtro As String = String.Format("{0} = {1}", "TipodeDocumento", TipoDocumentoValor.ToString(System.Globalization.CultureInfo.InvariantCulture))
                     Dim dsTipoDocumentos As CLS_BookDataset = New CLS_BookDataset("COM_TipoDocumento", Filtro)
                     ' An unknown document type leaves no row, so Rows(0) throws and the field is
@@ -287,15 +287,15 @@ Partial Public Class xBook
 
                 Try
                     If ConfigGeneralDocument.dtEnc.Rows(0).Item("ID_OC") = TipoDocumentoOrdenCompra.ToString Then
-                        Dim ProveedorXX As String = ClientForm.objDocumentUI.GetFieldValue("ClaveProveedor").ToString.Trim
+                        Dim ClaveProveedor As String = ClientForm.objDocumentUI.GetFieldValue("ClaveProveedor").ToString.Trim
                         ' The ID_OC tolerance uses the supplier from the header, so the header
                         ' supplier must be filled first.
-                        If ProveedorXX = "" Or ProveedorXX = String.Empty Then
+                        If ClaveProveedor = "" Or ClaveProveedor = String.Empty Then
                             MsgBox("Primero capturar RFC de Proveedor")
                             Return False
                         End If
 
-                        Dim UltimoPrecioProveedor As CLS_BookDataset = New CLS_BookDataset("COM_ListaPrecios", "clavearticulo = '" & Replace(codigo, "'", "''") & "' and claveproveedor= '" & Replace(ProveedorXX, "'", "''") & "'")
+                        Dim UltimoPrecioProveedor As CLS_BookDataset = New CLS_BookDataset("COM_ListaPrecios", "clavearticulo = '" & Replace(codigo, "'", "''") & "' and claveproveedor= '" & Replace(ClaveProveedor, "'", "''") & "'")
                         Dim PrecioProveedor As Double = 0
                         If UltimoPrecioProveedor.HeaderTable IsNot Nothing AndAlso UltimoPrecioProveedor.HeaderTable.Rows.Count > 0 AndAlso UltimoPrecioProveedor.HeaderTable.Rows(0).Item("PrecioArticulo") <> 0 Then
                             PrecioProveedor = UltimoPrecioProveedor.HeaderTable.Rows(0).Item("PrecioArticulo")
