@@ -211,24 +211,24 @@ Partial Public Class xBook
         Dim sentencia As String = ""
         Dim dt As New DataTable
 
-        Dim EstatusAnterior As String = ClientForm.objDocumentUI.GetFieldValue("Estatus").ToString.Trim
+        Dim EstatusNuevo As String = ClientForm.objDocumentUI.GetFieldValue("Estatus").ToString.Trim
         '===========================
         '0.- Primera vez
         '     pueden cambiarse libremente
         '1.- Sólo autorización
 
-        Dim stripo As Object = ClientForm.objDocumentUI.GetFieldValue("Id")
-        Dim ipo As Integer = 0
+        Dim valorId As Object = ClientForm.objDocumentUI.GetFieldValue("Id")
+        Dim idDocumento As Integer = 0
 
-        If stripo Is Nothing Then
-            ipo = 0
+        If valorId Is Nothing Then
+            idDocumento = 0
         Else
             ' A non-integer Id throws here. This method has no handler, so the exception reaches
             ' the caller.
-            ipo = Integer.Parse(stripo.ToString)
+            idDocumento = Integer.Parse(valorId.ToString)
         End If
-        If ipo = 0 Then 'Documento Nuevo, No se buscaria -valio directo
-            If (EstatusAnterior <> "N") Then
+        If idDocumento = 0 Then 'Documento Nuevo, No se buscaria -valio directo
+            If (EstatusNuevo <> "N") Then
                 If MsgBox(String.Format("El cambio de Estatus de Documento podría afectar la integridad de la información. ¿Continuar?"), vbYesNo) = vbYes Then
                     If gUsuario.Nivel <> 1 Then
                         Return ClaveCorrecta(ClientForm)
@@ -242,14 +242,14 @@ Partial Public Class xBook
                 Return True
             End If
         Else
-            Dim EstatusAnterior2 As String = ""
-            sentencia = String.Format("select Estatus from INV_DocumentoGeneralENC where NUM_DOC>0 and NUM_DOC='{0}';", ipo)
+            Dim EstatusGuardado As String = ""
+            sentencia = String.Format("select Estatus from INV_DocumentoGeneralENC where NUM_DOC>0 and NUM_DOC='{0}';", idDocumento)
 
             dt = SqlHelper.ExecuteDatatable(sentencia, CONFIG.SystemConnectionString)
             If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
                 If (Not IsDBNull(dt.Rows(0)(0))) Then
-                    EstatusAnterior2 = dt.Rows(0)(0).ToString
-                    If (EstatusAnterior2 <> EstatusAnterior) Then
+                    EstatusGuardado = dt.Rows(0)(0).ToString
+                    If (EstatusGuardado <> EstatusNuevo) Then
                         If MsgBox(String.Format("El cambio de Estatus de Documento podría afectar la integridad de la información. ¿Continuar?"), vbYesNo) = vbYes Then
                             If gUsuario.Nivel <> 1 Then
                                 Return ClaveCorrecta(ClientForm)
