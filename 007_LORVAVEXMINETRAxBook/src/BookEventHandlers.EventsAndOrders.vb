@@ -219,7 +219,7 @@ Partial Public Class BookEventHandlers
         Try
             Dim Consulta As String
             Dim oDT As New DataTable
-            Dim oDblock As Boolean = False
+            Dim hayBloqueCompras As Boolean = False
             'buscar el tab_enc del bloque de documento general
             Consulta = ("select m.tab_enc from dbmaestra m inner join dbconf_bloq bloq on m.cve_bloq = bloq.cve_bloq where bloq.des_bloq = 'COM_DocumentoGeneral' and bloq.estatus = 'A' and bloq.fol_init > 0;")
             oDT = SqlHelper.ExecuteDatatable(Consulta, CONFIG.SystemConnectionString)
@@ -227,10 +227,10 @@ Partial Public Class BookEventHandlers
             If oDT IsNot Nothing AndAlso oDT.Rows.Count > 0 Then
                 If oDT.Rows(0).Item("TAB_ENC").ToString.Trim <> String.Empty Then
                     'si hay tabla de compras
-                    oDblock = True
+                    hayBloqueCompras = True
                 End If
             End If
-            If oDblock = True And lEstatus <> "C" Then
+            If hayBloqueCompras = True And lEstatus <> "C" Then
                 'si es el bloque de compras y la opcion de las facturas tambien esta habilitada
                 Consulta = ("update  COM_DocumentoGeneralENC set estatus = 'A' where estatus <> 'F' and num_doc > 0 and tipodedocumento = (select top(1) ID_OC from COM_Config_GeneralENC where num_doc > 0) and ordendecompra in (select ordendecompra from INV_DocumentoGeneralENC where num_doc > 0 and isnull(ordendecompra,'') <> '' and estatus<>'C')")
                 SqlHelper.ExecuteNonQuery(Consulta, CONFIG.SystemConnectionString)
@@ -242,7 +242,7 @@ Partial Public Class BookEventHandlers
                 With eBookForm
                     .objDocumentUI.ChangeHeaderControlReadOnlyProperty("OrdendeCompra", True)
                 End With
-                If OC <> "" And oDblock = True Then
+                If OC <> "" And hayBloqueCompras = True Then
                     Dim fin As Boolean = False
                     Consulta = String.Format("select FueFaltante from com_documentogeneralenc where num_doc>0 and ordendecompra='{0}' and estatus<>'C'", OC.Replace("'", "''"))
                     Dim oDT2 As New DataTable
