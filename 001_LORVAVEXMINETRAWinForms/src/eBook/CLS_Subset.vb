@@ -187,7 +187,7 @@ Namespace eBOOK
                                     Parameters = Replace(Parameters, "&PWD", PROCNASA.GLOBAL.gUsuario.Password)
                                     Dim dtEvent As DataTable = TryCast(SubsetGridView.GridControl.DataSource, DataTable)
                                     If Not dtEvent Is Nothing AndAlso dtEvent.Columns.Contains("NUM_DOC") Then
-                                        Parameters = Replace(Parameters, "&NUM_DOC", CType(SubsetGridView.GetFocusedRowCellValue("NUM_DOC"), Object).ToString.Trim)
+                                        Parameters = Replace(Parameters, "&NUM_DOC", SubsetGridView.GetFocusedRowCellValue("NUM_DOC").ToString.Trim)
                                     End If
                                     StartProcess(process.FullPath, Parameters)
                                 End If

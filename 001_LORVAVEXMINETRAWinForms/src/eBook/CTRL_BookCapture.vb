@@ -1480,7 +1480,7 @@ Public Class CTRL_BookCapture
                             End Using
                         End If
                         objCRM = New CoreFoundation.eBook.BusinessLayer.CLS_CRM(m_objBook)
-                        If ProgressBarEditItem IsNot Nothing AndAlso ProgressBarEditItem.EditValue IsNot Nothing Then ProgressBarEditItem.EditValue = CType(ProgressBarEditItem.EditValue, Object) + 1
+                        If ProgressBarEditItem IsNot Nothing AndAlso ProgressBarEditItem.EditValue IsNot Nothing Then ProgressBarEditItem.EditValue = ProgressBarEditItem.EditValue + 1
                     Else
                         MessageBox.Show("No encuentro la configuración del book " & m_BookId, "Importante", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         ' The parent form is asked to close, but LoadData still runs its remaining
@@ -1511,7 +1511,7 @@ Public Class CTRL_BookCapture
                         m_BookDoc.ParentBook = m_BookParent
                         If m_BookDoc.dtEnc IsNot Nothing AndAlso m_BookDoc.dtEnc.Columns.Count > 0 AndAlso
                         m_BookDoc.dtDet IsNot Nothing AndAlso m_BookDoc.dtDet.Columns.Count > 0 Then
-                            If ProgressBarEditItem.EditValue IsNot Nothing Then ProgressBarEditItem.EditValue = CType(ProgressBarEditItem.EditValue, Object) + 1
+                            If ProgressBarEditItem.EditValue IsNot Nothing Then ProgressBarEditItem.EditValue = ProgressBarEditItem.EditValue + 1
                         Else
                             MessageBox.Show("No pude obtener la estructura de la tablas del book.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             CloseParentForm()

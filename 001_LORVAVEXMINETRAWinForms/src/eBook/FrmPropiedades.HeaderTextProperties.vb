@@ -78,10 +78,10 @@ Partial Public Class FrmPropiedades
                 TXTDescriptionTextEdit.Text = Ctrl.Descripcion.Trim
                 ' These flags are stored as the combo index in text form ("0", "1"), which matches
                 ' how they are written back below. The item order in the combo must not change.
-                TXTMandatoryComboBoxEdit.SelectedIndex = (CStr(Ctrl.Obligatorio.Trim))
-                TXTSearchFieldComboBoxEdit.SelectedIndex = CStr(Ctrl.esCampoBase.Trim)
-                cmbunicoTXT.SelectedIndex = CStr(Ctrl.Duplicado.Trim)
-                cmbmultiple.SelectedIndex = CStr(Ctrl.Multiple.Trim)
+                TXTMandatoryComboBoxEdit.SelectedIndex = Ctrl.Obligatorio.Trim
+                TXTSearchFieldComboBoxEdit.SelectedIndex = Ctrl.esCampoBase.Trim
+                cmbunicoTXT.SelectedIndex = Ctrl.Duplicado.Trim
+                cmbmultiple.SelectedIndex = Ctrl.Multiple.Trim
                 TXTTabindexSpinEdit.Text() = CStr(Ctrl.TabIndex)
                 TXTWidthSpinEdit.Text() = CStr(Ctrl.Width)
                 ' FindString returns -1 when the stored text is not in the list, which leaves
@@ -99,7 +99,7 @@ Partial Public Class FrmPropiedades
                 cmbcampopadreTXT.SelectedValue = Ctrl.Campo_Padre
                 txtcampofiltroTXT.Text = Ctrl.Campo_Filtro.Trim
                 TXTMaxLengthSpinEdit.Text() = CStr(Ctrl.Longitud)
-                cmbRelacionalTXT.SelectedIndex = CStr(Ctrl.Relacional.Trim)
+                cmbRelacionalTXT.SelectedIndex = Ctrl.Relacional.Trim
                 TXTFieldNameTextEdit.Text = Ctrl.Nombre
                 TXTDocumentationMemoEdit.Text = Ctrl.Documentacion
                 txtValidaEspTXT.Text = Ctrl.ValidacionEspecial

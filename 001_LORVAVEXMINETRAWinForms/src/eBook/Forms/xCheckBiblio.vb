@@ -765,7 +765,7 @@ Public Class xCheckBiblio
                         ' the object after Save.
                         IntegradorId = IntegradorSafiLight.Id
 
-                        Me.SetProgramMessage("Obteniendo INTEGRADOR..." & CStr(Clave))
+                        Me.SetProgramMessage("Obteniendo INTEGRADOR..." & Clave)
 
                         If Not Table7 Is Nothing AndAlso Table7.Rows.Count > 0 Then
                             For Each reg7 As DataRow In Table7.Rows

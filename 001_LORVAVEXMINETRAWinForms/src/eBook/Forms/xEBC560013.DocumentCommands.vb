@@ -201,7 +201,7 @@ FIN:
                             For i As Integer = 0 To Me.SubSetGridView.RowCount - 1
                                 ' GetRow must return a DataRowView, so the grid has to be bound to
                                 ' a DataTable. The id cell must convert to Integer.
-                                obj(i) = CType(CType(CType(Me.SubSetGridView.GetRow(i), Object), System.Data.DataRowView).Item(docColumnView.FieldName), Integer)
+                                obj(i) = CType(CType(Me.SubSetGridView.GetRow(i), System.Data.DataRowView).Item(docColumnView.FieldName), Integer)
                             Next
                             docs = obj
 

@@ -298,44 +298,44 @@ Namespace eBOOK.Forms
 
                     If m_Subset.IdCicloDeFirmas > 0 Then
 
-                        If CType(CType(Me.SubSetGridView, DevExpress.XtraGrid.Views.Grid.GridView).FocusedColumn.FieldName, String) = "Nota" Then
+                        If Me.SubSetGridView.FocusedColumn.FieldName = "Nota" Then
                             Me.NotaBarButtonItem.PerformClick()
                             ' Exit Sub inside the Try still runs Finally, so the cursor and
                             ' bEnableEvents are restored.
                             Exit Sub
                         End If
 
-                        If CType(CType(Me.SubSetGridView, DevExpress.XtraGrid.Views.Grid.GridView).FocusedColumn.FieldName, String) = "NOTA" Then
+                        If Me.SubSetGridView.FocusedColumn.FieldName = "NOTA" Then
                             Me.NotaBarButtonItem.PerformClick()
                             Exit Sub
                         End If
 
-                        If CType(CType(Me.SubSetGridView, DevExpress.XtraGrid.Views.Grid.GridView).FocusedColumn.FieldName, String) = "Adjunto" Then
+                        If Me.SubSetGridView.FocusedColumn.FieldName = "Adjunto" Then
                             Me.AgregarDoctoBarButtonItem.PerformClick()
                             Exit Sub
                         End If
 
-                        If CType(CType(Me.SubSetGridView, DevExpress.XtraGrid.Views.Grid.GridView).FocusedColumn.FieldName, String) = "ADJUNTO" Then
+                        If Me.SubSetGridView.FocusedColumn.FieldName = "ADJUNTO" Then
                             Me.AgregarDoctoBarButtonItem.PerformClick()
                             Exit Sub
                         End If
                     Else
-                        If CType(CType(Me.SubSetGridView, DevExpress.XtraGrid.Views.Grid.GridView).FocusedColumn.FieldName, String) = "Nota" Then
+                        If Me.SubSetGridView.FocusedColumn.FieldName = "Nota" Then
                             Me.NotaBarButtonItem.PerformClick()
                             Exit Sub
                         End If
 
-                        If CType(CType(Me.SubSetGridView, DevExpress.XtraGrid.Views.Grid.GridView).FocusedColumn.FieldName, String) = "NOTA" Then
+                        If Me.SubSetGridView.FocusedColumn.FieldName = "NOTA" Then
                             Me.NotaBarButtonItem.PerformClick()
                             Exit Sub
                         End If
 
-                        If CType(CType(Me.SubSetGridView, DevExpress.XtraGrid.Views.Grid.GridView).FocusedColumn.FieldName, String) = "Adjunto" Then
+                        If Me.SubSetGridView.FocusedColumn.FieldName = "Adjunto" Then
                             Me.AgregarDoctoBarButtonItem.PerformClick()
                             Exit Sub
                         End If
 
-                        If CType(CType(Me.SubSetGridView, DevExpress.XtraGrid.Views.Grid.GridView).FocusedColumn.FieldName, String) = "ADJUNTO" Then
+                        If Me.SubSetGridView.FocusedColumn.FieldName = "ADJUNTO" Then
                             Me.AgregarDoctoBarButtonItem.PerformClick()
                             Exit Sub
                         End If

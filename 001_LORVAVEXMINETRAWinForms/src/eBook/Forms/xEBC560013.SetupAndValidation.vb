@@ -307,7 +307,7 @@ Namespace eBOOK.Forms
 
                         ' Clone copies only the schema, so tablafinal holds just the checked rows,
                         ' copied from SubsetDataTable by Id.
-                        Dim tablafinal As DataTable = CType(CType(Me.TempGridCheckMarksSelection.View.DataSource, DataView).ToTable, DataTable).Clone()
+                        Dim tablafinal As DataTable = CType(Me.TempGridCheckMarksSelection.View.DataSource, DataView).ToTable.Clone()
 
                         For x As Integer = 0 To Me.TempGridCheckMarksSelection.SelectedCount - 1
                             Dim filater As DataRow = tablafinal.NewRow()
