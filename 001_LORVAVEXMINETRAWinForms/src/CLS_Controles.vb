@@ -493,9 +493,9 @@ Public Class CLS_Controles
     End Sub
     Private Sub TabOrderKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
         Try
-            ' Key code 13 is Enter. It is turned into a Tab keystroke so focus moves on, which
+            ' Enter is turned into a Tab keystroke so focus moves on, which
             ' raises Leave and commits the value.
-            If e.KeyCode = 13 Then
+            If e.KeyCode = Keys.Enter Then
                 Dim Tecla As String = "{TAB}"
                 PROCNASA.Components.Keysend.Sendkey(Tecla, 0)
             End If

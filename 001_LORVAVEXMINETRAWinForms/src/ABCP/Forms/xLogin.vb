@@ -196,7 +196,7 @@ Partial Public Class xLogin
     End Sub
 
     Private Sub txtLogin_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtLogin.KeyPress, txtPass.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             ' Enter moves focus to the next control by TabIndex, from login to password and from
             ' password to Entrar. Enter does not submit by itself.
             Me.ProcessTabKey(True)
