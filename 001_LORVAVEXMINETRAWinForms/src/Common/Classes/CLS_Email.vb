@@ -362,8 +362,7 @@ Namespace Common.Classes
         ''' </summary>
         Public Shared Function PerformUsersEmailHelp() As String
             Dim _DtbUsEm As DataTable = CLS_USUARIO.GetAllUsuario_()
-            Dim _DestinatariosText As String = Funciones.ayudaMultiplex_(_DtbUsEm, "", "Ayuda de destinatarios", "EMAIL", "Email", "INICPW", "Iniciales", "NOMBREPW", "Nombre", "", "")
-            Return _DestinatariosText
+            Return Funciones.ayudaMultiplex_(_DtbUsEm, "", "Ayuda de destinatarios", "EMAIL", "Email", "INICPW", "Iniciales", "NOMBREPW", "Nombre", "", "")
         End Function
 
         ''' <summary>
