@@ -138,8 +138,8 @@ Public Class CTRL_COMMONTOOLS
     ''' </summary>
     Public Sub startNewAgenda()
 
-        Dim sgg As New CLS_Schedule
-        Call sgg.ExecuteSchedule()
+        Dim oSchedule As New CLS_Schedule
+        Call oSchedule.ExecuteSchedule()
 
     End Sub
 

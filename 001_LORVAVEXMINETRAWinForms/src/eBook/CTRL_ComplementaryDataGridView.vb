@@ -215,8 +215,8 @@ Public Class CTRL_ComplementaryDataGridView
 																			Case "NUM_DOC"
 																				ReportParameters.Add(m_DocumentUI.NumDocTextBox.Text.Trim)
 																			Case Else
-																				Dim xx As Object = m_DocumentUI.GetFieldValue(oRelation.BookSourceField)
-																				ReportParameters.Add(xx)
+																				Dim FieldValue As Object = m_DocumentUI.GetFieldValue(oRelation.BookSourceField)
+																				ReportParameters.Add(FieldValue)
 																		End Select
 																	End If
 																Next

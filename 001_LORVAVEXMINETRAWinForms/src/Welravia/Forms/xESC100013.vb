@@ -25,8 +25,8 @@ Public Class xESC100013
                 ' Reloads from the database so the dialog's changes appear. This also collapses
                 ' everything except the root.
                 SetMenuTreeview()
-            Catch E7 As Exception
-                MessageBox.Show($"AddElementBarButtonItem_ItemClick: {E7.Message}")
+            Catch ex As Exception
+                MessageBox.Show($"AddElementBarButtonItem_ItemClick: {ex.Message}")
             Finally
                 SetProgramMessage("")
                 bEnableEvents = True
@@ -57,8 +57,8 @@ Public Class xESC100013
                     treeMenu.HideSelection = False
                     SetMenuTreeview()
 
-                Catch E7 As Exception
-                    MessageBox.Show($"xESC100012_Load: {E7.Message}")
+                Catch ex As Exception
+                    MessageBox.Show($"xESC100012_Load: {ex.Message}")
                 Finally
                     SetProgramMessage("")
                     bEnableEvents = True
@@ -232,8 +232,8 @@ Public Class xESC100013
             ' before DragDrop attaches it under the new parent.
             If canDelete Then Update_Item.Remove()
 
-        Catch E7 As Exception
-            MessageBox.Show("treeMenu_Moved: " + E7.Message)
+        Catch ex As Exception
+            MessageBox.Show("treeMenu_Moved: " + ex.Message)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -262,8 +262,8 @@ Public Class xESC100013
             Remove_Item.Collapse()
             Remove_Item.Remove()
 
-        Catch E7 As Exception
-            MessageBox.Show("treeMenu_Remove: " + E7.Message)
+        Catch ex As Exception
+            MessageBox.Show("treeMenu_Remove: " + ex.Message)
         End Try
     End Sub
 
@@ -283,8 +283,8 @@ Public Class xESC100013
                 fMN.Delete(CType(tnx.Tag, Integer))
             Next
             fMN.Delete(CType(Explore_Item.Tag, Integer))
-        Catch E7 As Exception
-            MessageBox.Show("treeMenu_Explore: " + E7.Message)
+        Catch ex As Exception
+            MessageBox.Show("treeMenu_Explore: " + ex.Message)
         End Try
     End Sub
 
@@ -389,8 +389,8 @@ Public Class xESC100013
                     MsgBox($"El elemento '{sNodeText}' fue eliminado con exito", MsgBoxStyle.OkOnly, "Aviso")
 
                 End If
-            Catch E7 As Exception
-                MessageBox.Show($"DeleteBarLargeButtonItem_ItemClick: {E7.Message}")
+            Catch ex As Exception
+                MessageBox.Show($"DeleteBarLargeButtonItem_ItemClick: {ex.Message}")
             Finally
                 SetProgramMessage("")
                 bEnableEvents = True
@@ -406,8 +406,8 @@ Public Class xESC100013
             Me.Cursor = Cursors.WaitCursor
             Try
                 changeOrder()
-            Catch E7 As Exception
-                MessageBox.Show($"ReorderBarLargeButtonItem_ItemClick: {E7.Message}")
+            Catch ex As Exception
+                MessageBox.Show($"ReorderBarLargeButtonItem_ItemClick: {ex.Message}")
             Finally
                 SetProgramMessage("")
                 bEnableEvents = True
@@ -432,8 +432,8 @@ Public Class xESC100013
                     MoveBarButtonItem.LargeImageIndex = 12
                     treeMenu.AllowDrop = False
                 End If
-            Catch E7 As Exception
-                MessageBox.Show($"MoveBarLargeButtonItem_ItemClick: {E7.Message}")
+            Catch ex As Exception
+                MessageBox.Show($"MoveBarLargeButtonItem_ItemClick: {ex.Message}")
             Finally
                 SetProgramMessage("")
                 bEnableEvents = True
@@ -451,8 +451,8 @@ Public Class xESC100013
                 Using xESC120011_1 As xESC120011 = New xESC120011
                     xESC120011_1.ShowDialog()
                 End Using
-            Catch E7 As Exception
-                MessageBox.Show($"PermitionsBarLargeButtonItem_ItemClick: {E7.Message}")
+            Catch ex As Exception
+                MessageBox.Show($"PermitionsBarLargeButtonItem_ItemClick: {ex.Message}")
             Finally
                 SetProgramMessage("")
                 bEnableEvents = True
@@ -469,8 +469,8 @@ Public Class xESC100013
             Try
                 Dim fFFT As New CLS_FormFunctionTrigger
                 fFFT.PerformRibbonConfigurationForm()
-            Catch E7 As Exception
-                MessageBox.Show($"RibbonBarLargeButtonItem_ItemClick: {E7.Message}")
+            Catch ex As Exception
+                MessageBox.Show($"RibbonBarLargeButtonItem_ItemClick: {ex.Message}")
             Finally
                 SetProgramMessage("")
                 bEnableEvents = True
@@ -499,8 +499,8 @@ Public Class xESC100013
             rootnode.ImageIndex = 0
             rootnode.Expand()
 
-        Catch e7 As Exception
-            MessageBox.Show("SetMenuTreeview : " + e7.Message)
+        Catch ex As Exception
+            MessageBox.Show("SetMenuTreeview : " + ex.Message)
         End Try
     End Sub
 
@@ -550,8 +550,8 @@ Public Class xESC100013
                 RemoveNode(node.Nodes(i - 1))
             Next
             fMenu.Delete(CType(node.Tag, Integer))
-        Catch E7 As Exception
-            MessageBox.Show("Error al tratar de eliminar el elemento '" & node.Text & "': " + E7.Message)
+        Catch ex As Exception
+            MessageBox.Show("Error al tratar de eliminar el elemento '" & node.Text & "': " + ex.Message)
         End Try
     End Sub
 
@@ -579,8 +579,8 @@ Public Class xESC100013
                 Code = mni.Code
             End If
             Code = Code & CType(Chr(childrenCount + 1 + Asc("A") - 1), String)
-        Catch E7 As Exception
-            MessageBox.Show("Error en getNextCode: " & E7.Message)
+        Catch ex As Exception
+            MessageBox.Show("Error en getNextCode: " & ex.Message)
             Code = ""
         End Try
 
@@ -623,8 +623,8 @@ Public Class xESC100013
                 RearrangeChildren(node.Nodes(i - 1))
             Next i
 
-        Catch E7 As Exception
-            MessageBox.Show("Error en RearrangeChildren: " + E7.Message)
+        Catch ex As Exception
+            MessageBox.Show("Error en RearrangeChildren: " + ex.Message)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -654,14 +654,14 @@ Public Class xESC100013
     Private Sub editItem()
         Try
             If treeMenu.SelectedNode Is Nothing Then Return
-            Dim f22 As New xESC200011
-            f22.SelectedNode = treeMenu.SelectedNode
-            f22.EditElement = True
-            f22.ShowDialog()
-            f22.Dispose()
+            Dim f As New xESC200011
+            f.SelectedNode = treeMenu.SelectedNode
+            f.EditElement = True
+            f.ShowDialog()
+            f.Dispose()
             SetMenuTreeview()
-        Catch E7 As Exception
-            MessageBox.Show("EditItem: " + E7.Message)
+        Catch ex As Exception
+            MessageBox.Show("EditItem: " + ex.Message)
         End Try
     End Sub
 

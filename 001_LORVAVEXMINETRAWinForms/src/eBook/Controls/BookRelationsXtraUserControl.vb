@@ -21,9 +21,9 @@ Public Class BookRelationsXtraUserControl
                 ' Adds one editor per companion id; all editors get the same relations result read
                 ' once for the main book.
                 For Each ComplementaryBookId As Integer In ComplementaryBookIds
-                    Dim asdasd As New BookRelationXtraUserControl(MasterBookId, ComplementaryBookId)
-                    asdasd.dtMasterBookRelations = dtMasterBookRelations
-                    asdasd.AddControl(RelationConainerXtraScrollableControl, "", "")
+                    Dim RelationControl As New BookRelationXtraUserControl(MasterBookId, ComplementaryBookId)
+                    RelationControl.dtMasterBookRelations = dtMasterBookRelations
+                    RelationControl.AddControl(RelationConainerXtraScrollableControl, "", "")
                 Next
             End If
 

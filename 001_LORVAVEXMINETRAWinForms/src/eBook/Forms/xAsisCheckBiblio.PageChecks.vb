@@ -179,8 +179,8 @@ Partial Class xAsisCheckBiblio
                                 If GridView_F4.GetRowCellValue(fil, "plantillapadre") > 0 Then
                                     ' The value is converted to Integer, so a null or non-numeric
                                     ' IdPlantilla throws and ends the whole pass.
-                                    Dim REsutaldoVista1 As Integer = GridView_F4.GetRowCellValue(fil, "IdPlantilla")
-                                    foundRows = dt.Select(String.Format("cve_doc={0}", REsutaldoVista1))
+                                    Dim IdPlantilla As Integer = GridView_F4.GetRowCellValue(fil, "IdPlantilla")
+                                    foundRows = dt.Select(String.Format("cve_doc={0}", IdPlantilla))
                                     If foundRows.Length > 0 Then
                                         TempGridCheckMarksSelectionF4.SelectRow(m, True)
                                     End If

@@ -141,15 +141,15 @@ Partial Public Class xAsisCheckBiblio
                         ' The library connection string is stored only after the connection has
                         ' been verified.
                         ConnectionStringBiblioteca = strDBConn
-                        Dim bbb As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book
+                        Dim BookBibliotecaBAL As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book
                         'Consulta de la Biblioteca.
-                        bbb.ConnectionString = ConnectionStringBiblioteca
+                        BookBibliotecaBAL.ConnectionString = ConnectionStringBiblioteca
                         ' This read uses the instance's own ConnectionString, not the global
                         ' setting.
-                        dtBooks_Biblioteca = bbb.GetSimpleHelpTable
+                        dtBooks_Biblioteca = BookBibliotecaBAL.GetSimpleHelpTable
                         GridControlBooks.DataSource = dtBooks_Biblioteca
                         'VISTAS
-                        Dim vvv As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_View
+                        Dim ViewBAL As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_View
                         ' The shared query takes no connection argument, so the global connection
                         ' is pointed at the library before the call.
                         LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString = ConnectionStringBiblioteca
@@ -186,15 +186,15 @@ Partial Public Class xAsisCheckBiblio
                         dtTodosCamposConAyuda = LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteDatatable(query, ConnectionStringBiblioteca)
                         GridControlF4.DataSource = dtTodosCamposConAyuda
 
-                        Dim dtBooks_PB As DataTable = bbb.GetBookSimpleReport                         'Origen 
+                        Dim dtBooks_PB As DataTable = BookBibliotecaBAL.GetBookSimpleReport                         'Origen 
                         ' Points the global connection at the current project for the next book
                         ' read. It is switched back to the library straight after.
                         LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString = ConnectionStringActual
 
-                        Dim bbc As New CLS_Book
+                        Dim BookActualBAL As New CLS_Book
 
                         'BOOKS ORIGEN
-                        Dim dtBooks_Origen As DataTable = bbc.GetBookSimpleReport
+                        Dim dtBooks_Origen As DataTable = BookActualBAL.GetBookSimpleReport
 
                         ' Every later read in this method depends on the global connection
                         ' pointing at the library. It is still pointing there when the method
