@@ -492,7 +492,7 @@ Public Class CLS_Book_Document
             ' Cuadricula de conceptos
             If m_DetailGrid IsNot Nothing AndAlso m_DetailGrid.DataSource IsNot Nothing Then
                 If GetType(CLS_EBOOKCAPTURA_DATAGRIDVIEW).Equals(m_DetailGrid.GetType) Then
-                    CType(Me.m_DetailGrid, CLS_EBOOKCAPTURA_DATAGRIDVIEW).ClearDataGrid()
+                    Me.m_DetailGrid.ClearDataGrid()
                 End If
             End If
 
@@ -687,7 +687,7 @@ Public Class CLS_Book_Document
                 ' para la actual cve_enc, si es una nueva cve_enc no habrán. En caso de modificación los detalles originales
                 ' serán borrados y regrabados, por tanto los id_det de dichos archivos pudieran ya no existir o corresponder
                 ' a otros conceptos.
-                If GetType(CLS_EBOOKCAPTURA_DATAGRIDVIEW).Equals(m_DetailGrid.GetType) Then CType(Me.m_DetailGrid, CLS_EBOOKCAPTURA_DATAGRIDVIEW).DeleteUploadedFiles()
+                If GetType(CLS_EBOOKCAPTURA_DATAGRIDVIEW).Equals(m_DetailGrid.GetType) Then Me.m_DetailGrid.DeleteUploadedFiles()
 
                 ' 1. Obtener la información del libro para la cve_enc indicada
                 Dim dtDetail As DataTable = getTable(CType(Me.m_DetailGrid.DataSource, DataTable).TableName, "cve_enc = " & CveEnc)
@@ -751,7 +751,7 @@ Public Class CLS_Book_Document
                 ' para la actual cve_enc, si es una nueva cve_enc no habrán. En caso de modificación los detalles originales
                 ' serán borrados y regrabados, por tanto los id_det de dichos archivos pudieran ya no existir o corresponder
                 ' a otros conceptos.
-                If GetType(CLS_EBOOKCAPTURA_DATAGRIDVIEW).Equals(m_DetailGrid.GetType) Then CType(Me.m_DetailGrid, CLS_EBOOKCAPTURA_DATAGRIDVIEW).DeleteUploadedFiles()
+                If GetType(CLS_EBOOKCAPTURA_DATAGRIDVIEW).Equals(m_DetailGrid.GetType) Then Me.m_DetailGrid.DeleteUploadedFiles()
 
                 ' 1. Obtener la información del libro para la cve_enc indicada
                 Dim dtDetail As DataTable = getTable(CType(Me.m_DetailGrid.DataSource, DataTable).TableName, "cve_enc = " & CveEnc, connectionString)
@@ -890,7 +890,7 @@ Public Class CLS_Book_Document
                 If GetType(CLS_EBOOKCAPTURA_DATAGRIDVIEW).Equals(m_DetailGrid.GetType) Then
                     ' The grid receives NUM_DOC only; CVE_ENC is passed only to the header
                     ' controls.
-                    CType(Me.m_DetailGrid, CLS_EBOOKCAPTURA_DATAGRIDVIEW).NumDoc = intNumDoc
+                    Me.m_DetailGrid.NumDoc = intNumDoc
                 End If
             End If
 
@@ -1869,7 +1869,7 @@ Public Class CLS_Book_Document
             '****************************************************************************************************************************************************
             ' Validación del detalle del documento
             If m_DetailGrid IsNot Nothing AndAlso m_DetailGrid.DataSource IsNot Nothing AndAlso m_DetailGrid.Rows.Count > 0 AndAlso GetType(CLS_EBOOKCAPTURA_DATAGRIDVIEW).Equals(m_DetailGrid.GetType) Then
-                If Not CType(m_DetailGrid, CLS_EBOOKCAPTURA_DATAGRIDVIEW).dataIsValid Then
+                If Not m_DetailGrid.dataIsValid Then
                     bValor = False
                     Return bValor
                 End If

@@ -1108,7 +1108,7 @@ Public Class xEBC810010
             ' Header fields not found in Fields are skipped. Each flag compares, ignoring case,
             ' against the names set by AsignaCamposNumericos during the numeric step, so that step
             ' must have run first.
-            Dim FLD As CLS_Template_Fields = Fields.GetField((CType(N, TreeNode)).Text, "E"c)
+            Dim FLD As CLS_Template_Fields = Fields.GetField(N.Text, "E"c)
             'Guardar los campos del encabezado.
             If Not FLD Is Nothing Then
                 PolicyFieldsCfg.Add(New CLS_PolicyFieldConfigInfo With {
@@ -1125,7 +1125,7 @@ Public Class xEBC810010
 
         For Each N As TreeNode In DetailTreeView.Nodes
             ' Detail fields follow the same rules as the header loop, stored with SectionType "D".
-            Dim FLD As CLS_Template_Fields = Fields.GetField((CType(N, TreeNode)).Text, "E"c)
+            Dim FLD As CLS_Template_Fields = Fields.GetField(N.Text, "E"c)
             If Not FLD Is Nothing Then
                 PolicyFieldsCfg.Add(New CLS_PolicyFieldConfigInfo With {
                     .FieldName = FLD.FieldName,

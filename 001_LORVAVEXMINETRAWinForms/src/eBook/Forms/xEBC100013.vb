@@ -405,7 +405,7 @@ Namespace eBook.Forms
 
                 ' DoDragDrop does not return until the drag ends, so the PartialPush toggle below
                 ' runs after the drop has already been handled.
-                ToolBarCampos.DoDragDrop(data:=CType(Me.tbbclave, ToolBarButton), allowedEffects:=DragDropEffects.Copy)
+                ToolBarCampos.DoDragDrop(data:=Me.tbbclave, allowedEffects:=DragDropEffects.Copy)
                 tbbclave.PartialPush = Not (tbbclave.PartialPush)
             ElseIf p.X > 41 And p.X <= 83 Then
 
@@ -416,7 +416,7 @@ Namespace eBook.Forms
                 pic5 = False
                 pic6 = False
 
-                ToolBarCampos.DoDragDrop(data:=CType(Me.tbbtexto, ToolBarButton), allowedEffects:=DragDropEffects.Copy)
+                ToolBarCampos.DoDragDrop(data:=Me.tbbtexto, allowedEffects:=DragDropEffects.Copy)
                 tbbtexto.PartialPush = Not (tbbtexto.PartialPush)
             ElseIf p.X > 83 And p.X <= 128 Then
 
@@ -427,7 +427,7 @@ Namespace eBook.Forms
                 pic5 = False
                 pic6 = False
 
-                ToolBarCampos.DoDragDrop(data:=CType(Me.tbbfecha, ToolBarButton), allowedEffects:=DragDropEffects.Copy)
+                ToolBarCampos.DoDragDrop(data:=Me.tbbfecha, allowedEffects:=DragDropEffects.Copy)
                 tbbfecha.PartialPush = Not (tbbfecha.PartialPush)
             ElseIf p.X > 128 And p.X <= 183 Then
 
@@ -438,7 +438,7 @@ Namespace eBook.Forms
                 pic5 = False
                 pic6 = False
 
-                ToolBarCampos.DoDragDrop(data:=CType(Me.tbbnumero, ToolBarButton), allowedEffects:=DragDropEffects.Copy)
+                ToolBarCampos.DoDragDrop(data:=Me.tbbnumero, allowedEffects:=DragDropEffects.Copy)
                 tbbnumero.PartialPush = Not (tbbnumero.PartialPush)
             ElseIf p.X > 183 And p.X <= 238 Then
 
@@ -449,7 +449,7 @@ Namespace eBook.Forms
                 pic5 = True
                 pic6 = False
 
-                ToolBarCampos.DoDragDrop(data:=CType(Me.tbbFile, ToolBarButton), allowedEffects:=DragDropEffects.Copy)
+                ToolBarCampos.DoDragDrop(data:=Me.tbbFile, allowedEffects:=DragDropEffects.Copy)
                 tbbFile.PartialPush = Not (tbbFile.PartialPush)
             ElseIf p.X > 238 And p.X <= 293 Then
 
@@ -463,7 +463,7 @@ Namespace eBook.Forms
                 ' File and yes/no both drag tbbFile, so the drag data cannot tell them apart. The
                 ' drop reads pic5/pic6 instead, and that is why exactly one pic flag is set before
                 ' each drag.
-                ToolBarCampos.DoDragDrop(data:=CType(Me.tbbFile, ToolBarButton), allowedEffects:=DragDropEffects.Copy)
+                ToolBarCampos.DoDragDrop(data:=Me.tbbFile, allowedEffects:=DragDropEffects.Copy)
                 tbbCheckBox.PartialPush = Not (tbbCheckBox.PartialPush)
 
             End If

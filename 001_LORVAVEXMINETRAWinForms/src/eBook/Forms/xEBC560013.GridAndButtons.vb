@@ -24,8 +24,8 @@ Namespace eBOOK.Forms
 
                     ' The view must already have a column named Sustitucion. It stays hidden
                     ' because it only carries the pending-substitution flag for each row.
-                    CType(Me.SubSetGridView, DevExpress.XtraGrid.Views.Grid.GridView).Columns("Sustitucion").FieldName = "Sustitucion"
-                    CType(Me.SubSetGridView, DevExpress.XtraGrid.Views.Grid.GridView).Columns("Sustitucion").Visible = False
+                    Me.SubSetGridView.Columns("Sustitucion").FieldName = "Sustitucion"
+                    Me.SubSetGridView.Columns("Sustitucion").Visible = False
 
                 End If
 
@@ -123,13 +123,13 @@ Namespace eBOOK.Forms
                                                         ' A DBNull in the lookup row leaves the target
                                                         ' cell's current value in place.
                                                         If lSelAyuda.Length > 0 AndAlso Not IsDBNull(lSelAyuda(0)(cpoAyudante.FieldName)) Then
-                                                            CType(SubSetGridView, DevExpress.XtraGrid.Views.Grid.GridView).SetRowCellValue(e.RowHandle, cpoAyudante.FieldName, lSelAyuda(0)(cpoAyudante.FieldName))
+                                                            SubSetGridView.SetRowCellValue(e.RowHandle, cpoAyudante.FieldName, lSelAyuda(0)(cpoAyudante.FieldName))
                                                         End If
                                                     Else
                                                         If lAyuda.Columns.Contains(cpoAyudante.BindingField) Then
                                                             Dim lSelAyuda As DataRow() = lAyuda.Select(String.Format("{0} = '{1}'", field.BindingField, Convert.ToString(e.Value).Replace("'", "''")))
                                                             If lSelAyuda.Length > 0 AndAlso Not IsDBNull(lSelAyuda(0)(cpoAyudante.BindingField)) Then
-                                                                CType(SubSetGridView, DevExpress.XtraGrid.Views.Grid.GridView).SetRowCellValue(e.RowHandle, cpoAyudante.FieldName, lSelAyuda(0)(cpoAyudante.BindingField))
+                                                                SubSetGridView.SetRowCellValue(e.RowHandle, cpoAyudante.FieldName, lSelAyuda(0)(cpoAyudante.BindingField))
                                                             End If
                                                         End If
                                                     End If
