@@ -344,14 +344,14 @@ Partial Public Class xEBC850010
 				Me.Cursor = Cursors.WaitCursor
 				' The button's Tag holds the template id. If the item is not a BarButtonItem this
 				' is Nothing, and the Tag access below throws into the catch.
-				Dim eMailTemplateId As BarButtonItem = TryCast(e.Item, BarButtonItem)
+				Dim eMailTemplateButton As BarButtonItem = TryCast(e.Item, BarButtonItem)
 				Me.SetProgramMessage("Mostramos la configuración de los campos email...")
 				Dim mEmailFields = CLS_Email.GetSelectedEmailFields(Me.BookHeaderXtraUserControlPrincipal.Fields)
 				If Not mEmailFields Is Nothing AndAlso mEmailFields.Count > 0 Then
 					Dim mEmailField As String = Me.BookHeaderXtraUserControlPrincipal.objDocumentUI.GetFieldValue(mEmailFields(0))
 					Dim eMailClient As List(Of String) = (New String() {mEmailField}).ToList
 					SetProgramMessage("Cargando la configuración del correo.")
-					Dim tmpTemplateConfig As CLS_EmailTemplateInfo = (New CLS_EmailTemplate).GetEmailTemplate(eMailTemplateId.Tag)
+					Dim tmpTemplateConfig As CLS_EmailTemplateInfo = (New CLS_EmailTemplate).GetEmailTemplate(eMailTemplateButton.Tag)
 					If tmpTemplateConfig Is Nothing Then
 						' Exit Sub inside Try still runs Finally, so bEnableEvents and the cursor
 						' are restored.
