@@ -110,7 +110,7 @@ Public Class xEP110021
                     dsWorksheets = oWorkBook.GetDataSet(CType(7, SpreadsheetGear.Data.GetDataFlags))
                     Dim iWorksheets As Integer = oWorkSheets.Count
                     For index = 0 To iWorksheets - 1
-                        sWorkSheetName = CStr(oWorkSheets.Item(index).Name.Trim)
+                        sWorkSheetName = oWorkSheets.Item(index).Name.Trim
                         lboxWorksheets.Items.Add(sWorkSheetName)
                     Next index
             End Select
