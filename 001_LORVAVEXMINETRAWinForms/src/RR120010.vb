@@ -126,9 +126,9 @@ Public Class RR120010
                 ' leaves the box unchanged.
                 If BookId > 0 Then
                     Dim emailAddr As String = ""
-                    Dim boo As New CLS_Book
+                    Dim oBook As New CLS_Book
                     Dim objBo As New CLS_BookInfo
-                    objBo = boo.GetBook(BookId)
+                    objBo = oBook.GetBook(BookId)
                     If Not objBo Is Nothing Then
                         Dim bd As New CoreFoundation.eBook.BusinessLayer.CLS_Book_Document(objBo)
                         bd.SetNumDocto(DocNumber)

@@ -281,10 +281,10 @@ Partial Public Class xAsisCheckBiblio
                     ayuda.Header4 = TableHelpInfo.Header4
                     ayuda.Header5 = TableHelpInfo.Header5
                     ayuda.Header6 = TableHelpInfo.Header6
-                    Dim boo As New MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Book
-                    Dim bx As New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo
-                    bx = boo.GetBook(bookName)
-                    ayuda.TableName = bx.HeaderTableName
+                    Dim oBook As New MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Book
+                    Dim oBookInfo As New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo
+                    oBookInfo = oBook.GetBook(bookName)
+                    ayuda.TableName = oBookInfo.HeaderTableName
                     ayuda.Description = TableHelpInfo.Description
                     ayuda.Code = TableHelpInfo.Code
                     ' Copied helps are always saved as Activo, whatever their status in the

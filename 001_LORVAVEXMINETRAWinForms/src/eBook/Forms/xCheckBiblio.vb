@@ -740,9 +740,9 @@ Public Class xCheckBiblio
                         Dim oSubConjuntosBAL = New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_SubConjuntosIntegradorBAL()
                         ' Child subsets and tabs are read from the library before switching to the
                         ' current project.
-                        Dim Table7 As DataTable = oSubConjuntosBAL.getSimpleTableByIdConfig(NumDoc)
+                        Dim TablaSubconjuntos As DataTable = oSubConjuntosBAL.getSimpleTableByIdConfig(NumDoc)
                         Dim oTabs As New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_IntegradorPestanasBAL()
-                        Dim Table8 As DataTable = oTabs.GetSimpleReportByIdConfig(NumDoc)
+                        Dim TablaPestanas As DataTable = oTabs.GetSimpleReportByIdConfig(NumDoc)
 
 
                         PROCNASA.GLOBAL.CONFIG.SystemConnectionString = ConnectionStringActual
@@ -767,9 +767,9 @@ Public Class xCheckBiblio
 
                         Me.SetProgramMessage("Obteniendo INTEGRADOR..." & Clave)
 
-                        If Not Table7 Is Nothing AndAlso Table7.Rows.Count > 0 Then
-                            For Each reg7 As DataRow In Table7.Rows
-                                Dim SubconjuntoId As Integer = CInt(reg7("SubconjuntoId"))
+                        If Not TablaSubconjuntos Is Nothing AndAlso TablaSubconjuntos.Rows.Count > 0 Then
+                            For Each regSubconjunto As DataRow In TablaSubconjuntos.Rows
+                                Dim SubconjuntoId As Integer = CInt(regSubconjunto("SubconjuntoId"))
 
                                 PROCNASA.GLOBAL.CONFIG.SystemConnectionString = ConnectionStringBiblioteca
                                 Dim oSubConjuntoBAL = New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_SubSet()
@@ -796,9 +796,9 @@ Public Class xCheckBiblio
                             Next
                         End If
 
-                        If Not Table8 Is Nothing AndAlso Table8.Rows.Count > 0 Then
-                            For Each reg8 As DataRow In Table8.Rows
-                                Dim BookOrigenId As Integer = CInt(reg8("NUM_DOC"))
+                        If Not TablaPestanas Is Nothing AndAlso TablaPestanas.Rows.Count > 0 Then
+                            For Each regPestana As DataRow In TablaPestanas.Rows
+                                Dim BookOrigenId As Integer = CInt(regPestana("NUM_DOC"))
                                 PROCNASA.GLOBAL.CONFIG.SystemConnectionString = ConnectionStringBiblioteca
 
                                 Dim oIntegrdorPestanaBAL = New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_IntegradorPestanasBAL()

@@ -311,8 +311,8 @@ Public Class xEBD260010
                         ' report runs directly below using that row's GrupoId.
                         If m_dtGroupsByUser IsNot Nothing AndAlso m_dtGroupsByUser.Rows.Count > 1 AndAlso m_bGruposIdSameUser Then
                             If Not String.IsNullOrWhiteSpace(m_MsgInfo) Then MessageBox.Show(m_MsgInfo, "Información", MessageBoxButtons.OK, MessageBoxIcon.Question)
-                            Dim frmasd As New xEBD420010
-                            With frmasd
+                            Dim frmSeleccionGrupo As New xEBD420010
+                            With frmSeleccionGrupo
                                 .Text = If(m_BandGrupoPaso = True, "Selección de Paso", "Selección de Grupo")
                                 .CicloDeFirmas = m_CicloDeFirmasInfo
                                 .Iniciales = PROCNASA.GLOBAL.gUsuario.Iniciales
@@ -326,8 +326,8 @@ Public Class xEBD260010
                             End With
                             ' The report runs only when the dialog returns a group id above zero.
                             ' Otherwise the handler ends without a message.
-                            If frmasd.m_IdGrupoSelect > 0 Then Call ejecutaSubset(frmasd.TipoFirma, frmasd.m_IdGrupoSelect, frmasd.CicloDeFirmas)
-                            frmasd.Dispose()
+                            If frmSeleccionGrupo.m_IdGrupoSelect > 0 Then Call ejecutaSubset(frmSeleccionGrupo.TipoFirma, frmSeleccionGrupo.m_IdGrupoSelect, frmSeleccionGrupo.CicloDeFirmas)
+                            frmSeleccionGrupo.Dispose()
                         Else
                             If Not String.IsNullOrEmpty(m_MsgInfo) Then
                                 MessageBox.Show(m_MsgInfo, "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -396,8 +396,8 @@ Public Class xEBD260010
                         End If
                         If m_dtGroupsByUser IsNot Nothing AndAlso m_dtGroupsByUser.Rows.Count > 1 AndAlso m_bGruposIdSameUser Then
                             If Not String.IsNullOrWhiteSpace(m_MsgInfo) Then MessageBox.Show(m_MsgInfo, "Información", MessageBoxButtons.OK, MessageBoxIcon.Question)
-                            Dim frmasd As New xEBD420010
-                            With frmasd
+                            Dim frmSeleccionGrupo As New xEBD420010
+                            With frmSeleccionGrupo
                                 .Text = If(m_BandGrupoPaso = True, "Selección de Paso", "Selección de Grupo")
                                 .CicloDeFirmas = m_CicloDeFirmasInfo
                                 .Iniciales = PROCNASA.GLOBAL.gUsuario.Iniciales
@@ -408,8 +408,8 @@ Public Class xEBD260010
                                 .TipoCiclo = CInt(Me.CicloDeFirmasGridView.GetFocusedRowCellValue(TipoCicloGridColumn))
                                 .ShowDialog()
                             End With
-                            If frmasd.m_IdGrupoSelect > 0 Then Call ejecutaSubset(frmasd.TipoFirma, frmasd.m_IdGrupoSelect, frmasd.CicloDeFirmas)
-                            frmasd.Dispose()
+                            If frmSeleccionGrupo.m_IdGrupoSelect > 0 Then Call ejecutaSubset(frmSeleccionGrupo.TipoFirma, frmSeleccionGrupo.m_IdGrupoSelect, frmSeleccionGrupo.CicloDeFirmas)
+                            frmSeleccionGrupo.Dispose()
                         Else
                             If Not String.IsNullOrEmpty(m_MsgInfo) Then
                                 MessageBox.Show(m_MsgInfo, "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -565,8 +565,8 @@ Public Class xEBD260010
                         End If
                         If m_dtGroupsByUser IsNot Nothing AndAlso m_dtGroupsByUser.Rows.Count > 1 AndAlso m_bGruposIdSameUser Then
                             If Not String.IsNullOrWhiteSpace(m_MsgInfo) Then MessageBox.Show(m_MsgInfo, "Información", MessageBoxButtons.OK, MessageBoxIcon.Question)
-                            Dim frmasd As New xEBD420010
-                            With frmasd
+                            Dim frmSeleccionGrupo As New xEBD420010
+                            With frmSeleccionGrupo
                                 .Text = If(m_BandGrupoPaso = True, "Selección de Paso", "Selección de Grupo")
                                 .CicloDeFirmas = m_CicloDeFirmasInfo
                                 .Iniciales = PROCNASA.GLOBAL.gUsuario.Iniciales
@@ -577,8 +577,8 @@ Public Class xEBD260010
                                 .TipoCiclo = CInt(Me.CicloDeFirmasGridView.GetFocusedRowCellValue(TipoCicloGridColumn))
                                 .ShowDialog()
                             End With
-                            If frmasd.m_IdGrupoSelect > 0 Then Call ejecutaSubset(frmasd.TipoFirma, frmasd.m_IdGrupoSelect, frmasd.CicloDeFirmas)
-                            frmasd.Dispose()
+                            If frmSeleccionGrupo.m_IdGrupoSelect > 0 Then Call ejecutaSubset(frmSeleccionGrupo.TipoFirma, frmSeleccionGrupo.m_IdGrupoSelect, frmSeleccionGrupo.CicloDeFirmas)
+                            frmSeleccionGrupo.Dispose()
                         Else
                             If Not String.IsNullOrEmpty(m_MsgInfo) Then
                                 MessageBox.Show(m_MsgInfo, "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
