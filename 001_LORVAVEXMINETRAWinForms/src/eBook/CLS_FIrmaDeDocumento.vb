@@ -344,8 +344,8 @@ Public Class CLS_FIrmaDeDocumento
                     ' The group is taken only when GetFirmas found no active signature for it on
                     ' this document.
                     If UsTable(0)(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_UsuariosFirmantesInfo.Iniciales)) = iniciales And Table Is Nothing Then
-                        Dim temp As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_UsuariosFirmantesInfo = GetUsuarioFirmante(row.Item("NUM_DOC"), iniciales)
-                        If temp IsNot Nothing Then GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC"))) : Exit For
+                        Dim UsuarioFirmante As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_UsuariosFirmantesInfo = GetUsuarioFirmante(row.Item("NUM_DOC"), iniciales)
+                        If UsuarioFirmante IsNot Nothing Then GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC"))) : Exit For
                     Else
                         Continue For
                     End If
@@ -482,8 +482,8 @@ Public Class CLS_FIrmaDeDocumento
                     Dim Table As DataTable = GetFirmas(Ciclo.Id, row.Item("NUM_DOC"), i)
                     Dim UsTable As DataTable = GetUsuariosFirmantes(row.Item("NUM_DOC"))
                     If UsTable(0)(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_UsuariosFirmantesInfo.Iniciales)) = iniciales And Table Is Nothing Then
-                        Dim temp As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_UsuariosFirmantesInfo = GetUsuarioFirmante(row.Item("NUM_DOC"), iniciales)
-                        If temp IsNot Nothing Then GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC"))) : Exit For
+                        Dim UsuarioFirmante As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_UsuariosFirmantesInfo = GetUsuarioFirmante(row.Item("NUM_DOC"), iniciales)
+                        If UsuarioFirmante IsNot Nothing Then GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC"))) : Exit For
                     Else
                         Continue For
                     End If

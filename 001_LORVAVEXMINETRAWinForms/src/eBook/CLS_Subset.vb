@@ -385,9 +385,9 @@ Namespace eBOOK
                                         Dim VarsEnv As New CLS_SESS_VARS(Me.SessionId)
                                         Dim VarExist As Boolean = False
                                         For i As Integer = 1 To 9
-                                            Dim Temp As String = VarsEnv.getVar(String.Format("{0}.{1}{2}", ModuleName, "FILTER_PARM0", i), VarExist)
+                                            Dim FilterParmValue As String = VarsEnv.getVar(String.Format("{0}.{1}{2}", ModuleName, "FILTER_PARM0", i), VarExist)
                                             If VarExist Then
-                                                UseEnvVars.Add(Temp)
+                                                UseEnvVars.Add(FilterParmValue)
                                             End If
                                         Next
                                     End If
@@ -660,9 +660,9 @@ Namespace eBOOK
                                         Dim VarsEnv As New CLS_SESS_VARS(Me.SessionId)
                                         Dim VarExist As Boolean = False
                                         For i As Integer = 1 To 9
-                                            Dim Temp As String = VarsEnv.getVar(String.Format("{0}.{1}{2}", ModuleName, "FILTER_PARM0", i), VarExist)
+                                            Dim FilterParmValue As String = VarsEnv.getVar(String.Format("{0}.{1}{2}", ModuleName, "FILTER_PARM0", i), VarExist)
                                             If VarExist Then
-                                                UseEnvVars.Add(Temp)
+                                                UseEnvVars.Add(FilterParmValue)
                                             End If
                                         Next
                                     End If
@@ -989,9 +989,9 @@ Namespace eBOOK
                                 If Me.SessionId > 0 Then
                                     Dim VarsEnv As New CLS_SESS_VARS(Me.SessionId)
                                     Dim VarExist As Boolean = False
-                                    Dim Temp As String = VarsEnv.getVar(String.Format("{0}.FILTER_PARM0{1}", ModuleName, iIdx), VarExist)
-                                    If Not String.IsNullOrEmpty(Temp) Then
-                                        filterQuestion.DefValue = Temp
+                                    Dim FilterParmValue As String = VarsEnv.getVar(String.Format("{0}.FILTER_PARM0{1}", ModuleName, iIdx), VarExist)
+                                    If Not String.IsNullOrEmpty(FilterParmValue) Then
+                                        filterQuestion.DefValue = FilterParmValue
                                         filterQuestion.Ask = False
                                     End If
                                 End If
@@ -1347,9 +1347,9 @@ Namespace eBOOK
                                         Dim VarsEnv As New CLS_SESS_VARS(Me.SessionId)
                                         Dim VarExist As Boolean = False
                                         For i As Integer = 1 To 9
-                                            Dim Temp As String = VarsEnv.getVar(String.Format("{0}.{1}{2}", ModuleName, "FILTER_PARM0", i), VarExist)
+                                            Dim FilterParmValue As String = VarsEnv.getVar(String.Format("{0}.{1}{2}", ModuleName, "FILTER_PARM0", i), VarExist)
                                             If VarExist Then
-                                                UseEnvVars.Add(Temp)
+                                                UseEnvVars.Add(FilterParmValue)
                                             End If
                                         Next
                                     End If
@@ -1452,9 +1452,9 @@ Namespace eBOOK
                                         Dim VarsEnv As New CLS_SESS_VARS(Me.SessionId)
                                         Dim VarExist As Boolean = False
                                         For i As Integer = 1 To 9
-                                            Dim Temp As String = VarsEnv.getVar(String.Format("{0}.{1}{2}", ModuleName, "FILTER_PARM0", i), VarExist)
+                                            Dim FilterParmValue As String = VarsEnv.getVar(String.Format("{0}.{1}{2}", ModuleName, "FILTER_PARM0", i), VarExist)
                                             If VarExist Then
-                                                UseEnvVars.Add(Temp)
+                                                UseEnvVars.Add(FilterParmValue)
                                             End If
                                         Next
                                     End If
