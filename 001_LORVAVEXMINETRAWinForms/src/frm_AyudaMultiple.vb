@@ -123,7 +123,7 @@ Public Class frm_AyudaMultiple
 
     'ACEPTA LA SELECCION
     Private Sub btnAceptar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAceptar.Click
-        Dim temp As String = ""
+        Dim SelectionText As String = ""
         Dim lMultipleBook As Boolean = False
         Dim s As ListViewItem
         Try
@@ -139,21 +139,21 @@ Public Class frm_AyudaMultiple
                 ' SelectionList keeps items in the order they were ticked, so the text follows
                 ' that order rather than the list order. Ticking "B" then "A" gives "B; A".
                 For Each s In SelectionList
-                    temp &= IIf(temp.Trim = "", s.Text, "; " & s.Text)
+                    SelectionText &= IIf(SelectionText.Trim = "", s.Text, "; " & s.Text)
                 Next
             End If
 
             ' Because m_selection was emptied above, this branch runs only when at least one item
             ' is ticked. With nothing ticked the result stays empty and no detail rows are
             ' touched.
-            If temp.Trim <> m_selection.Trim Then
+            If SelectionText.Trim <> m_selection.Trim Then
                 If lMultipleBook Then
-                    m_selection = temp
+                    m_selection = SelectionText
                     ' SaveinTables changes only the in-memory header and detail tables. The rows
                     ' are written only when the public Save is called.
                     SaveinTables()
                 Else
-                    m_selection = temp
+                    m_selection = SelectionText
                 End If
             End If
 

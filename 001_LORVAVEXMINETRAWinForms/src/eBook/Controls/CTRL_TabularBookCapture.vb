@@ -348,8 +348,8 @@ Public Class CTRL_TabularBookCapture
                 Dim DetailsRows As DataRow() = rows(0).GetChildRows("Details")
                 Dim rowsToDelete As New List(Of DataRow)
                 For Each item As DataRow In DetailsRows
-                    Dim temp As DataRow() = DetailsTable.Select(String.Format("row_guid = '{0}'", item("row_guid").ToString))
-                    If temp.Length <= 0 Then rowsToDelete.Add(item)
+                    Dim MatchingRows As DataRow() = DetailsTable.Select(String.Format("row_guid = '{0}'", item("row_guid").ToString))
+                    If MatchingRows.Length <= 0 Then rowsToDelete.Add(item)
                 Next
                 For Each deletedItem As DataRow In rowsToDelete
                     deletedItem.Delete()
