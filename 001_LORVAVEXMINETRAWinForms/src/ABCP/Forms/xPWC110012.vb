@@ -125,7 +125,7 @@ Public Class xPWC110012
 
     Private Sub Load_checks()
         Try
-            Dim nIdPermit As Integer = CInt(0)
+            Dim nIdPermit As Integer = 0
             Dim xTabs_ As New List(Of DevExpress.XtraTab.XtraTabPage)
 
             Dim ni_ As Integer = 200

@@ -44,7 +44,7 @@ Namespace eBOOK.Forms
                     ' The series key is the group's Clave plus "_ANTICIPO", e.g. Clave "GF01"
                     ' gives "GF01_ANTICIPO". matricula starts as a new instance, so the prompt
                     ' below appears only when this lookup returns Nothing.
-                    matricula = matriculaBAL.GetMatriculas(CStr(String.Format("{0}_ANTICIPO", oCicloDeFirmas.Clave)))
+                    matricula = matriculaBAL.GetMatriculas(String.Format("{0}_ANTICIPO", oCicloDeFirmas.Clave))
                 Else
                     MessageBox.Show("No se encontró el grupo firmante.", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
@@ -54,7 +54,7 @@ Namespace eBOOK.Forms
                     If MessageBox.Show($"No se encontró una serie asociada a este grupo firmante,{vbNewLine}es necesario contar con una serie para poder continuar el proceso de anticipo{vbNewLine}¿Desea generar la serie [{String.Format("{0}_ANTICIPO", oCicloDeFirmas.Clave)}] y asociarla a este grupo firmante?", "Información", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = Windows.Forms.DialogResult.OK Then
                         matricula = New CLS_MatriculaInfo
                         With matricula
-                            .Serie = CStr(String.Format("{0}_ANTICIPO", oCicloDeFirmas.Clave))
+                            .Serie = String.Format("{0}_ANTICIPO", oCicloDeFirmas.Clave)
                             .Descripcion = oCicloDeFirmas.Descripcion
                             ' A newly created series starts its numbering at 1.
                             .NextFol = 1
