@@ -1155,10 +1155,10 @@ Public Class CLS_eSchedulesConfig_BAL
                     If .TableAppointments.Columns.Contains("End") Then
                         ' Same as above for the latest End value. Only a date later than EndDate
                         ' moves the upper limit.
-                        Dim FechaMenor As Object = .TableAppointments.Compute(String.Format("MAX([{0}])", "End"), String.Empty)
-                        If FechaMenor IsNot Nothing AndAlso Not IsDBNull(FechaMenor) Then
-                            If CType(FechaMenor, Date).Date > .EndDate.Date Then
-                                FechaMax = CType(FechaMenor, Date).Date
+                        Dim FechaMayor As Object = .TableAppointments.Compute(String.Format("MAX([{0}])", "End"), String.Empty)
+                        If FechaMayor IsNot Nothing AndAlso Not IsDBNull(FechaMayor) Then
+                            If CType(FechaMayor, Date).Date > .EndDate.Date Then
+                                FechaMax = CType(FechaMayor, Date).Date
                             End If
                         End If
                     End If
