@@ -49,10 +49,10 @@ Public Class CLS_DashboardDAL
                                             TableName, _
                                             "num_doc", _
                                             Id)
-        Dim Dt_Organigrama As DataTable = SQL.SQLDisconectedSchema.ExecuteDatatable(Query, m_ConnectionString)
-        If Dt_Organigrama IsNot Nothing AndAlso Dt_Organigrama.Rows.Count > 0 Then
-          Dim OrganigramaRow As DataRow = Dt_Organigrama.Rows(0)
-          DashboardCfgInfo = GetEntityObject(OrganigramaRow)
+        Dim DtDashboard As DataTable = SQL.SQLDisconectedSchema.ExecuteDatatable(Query, m_ConnectionString)
+        If DtDashboard IsNot Nothing AndAlso DtDashboard.Rows.Count > 0 Then
+          Dim DashboardRow As DataRow = DtDashboard.Rows(0)
+          DashboardCfgInfo = GetEntityObject(DashboardRow)
         End If
       End If
     Catch ex As Exception
@@ -226,13 +226,13 @@ Public Class CLS_DashboardDAL
           Where.Append(String.Format("{0} > 0", "num_doc"))
 
           Dim Query As String = String.Format("select * from {0} where {1}", TableName, Where.ToString)
-          Dim Dt_Terceros As DataTable = SQL.SQLDisconectedSchema.ExecuteDatatable(Query, m_ConnectionString)
-          If Dt_Terceros IsNot Nothing AndAlso Dt_Terceros.Rows.Count > 0 Then
-            Dim Termeros As New List(Of CLS_DashboardInfo)
-            For Each TercerosRow As DataRow In Dt_Terceros.Rows
-              Termeros.Add(GetEntityObject(TercerosRow))
+          Dim DtDashboards As DataTable = SQL.SQLDisconectedSchema.ExecuteDatatable(Query, m_ConnectionString)
+          If DtDashboards IsNot Nothing AndAlso DtDashboards.Rows.Count > 0 Then
+            Dim Dashboards As New List(Of CLS_DashboardInfo)
+            For Each DashboardRow As DataRow In DtDashboards.Rows
+              Dashboards.Add(GetEntityObject(DashboardRow))
             Next
-            Result = Termeros
+            Result = Dashboards
           End If
         Else
           Throw New Exception(String.Format("No pude encontrar la tabla de encabezado del book {0}", BookName))
