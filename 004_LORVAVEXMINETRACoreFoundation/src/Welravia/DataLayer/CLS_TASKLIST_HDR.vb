@@ -259,8 +259,7 @@ Public Class CLS_TASKLIST_HDR
     Public Function GetSimpleHelpTable() As DataTable
         Try
             Dim sql As String = String.Format("select {0}, {1}, {2}, {3} from dbTaskList_HDR;", "TaskList_Id", "Code", "TaskList_Name", "Description")
-            Dim dt As DataTable = SqlHelper.ExecuteDatatable(sql, Me.ConnectionString)
-            Return dt
+            Return SqlHelper.ExecuteDatatable(sql, Me.ConnectionString)
         Catch ex As Exception
             Dim msg As String = String.Format("CLS_TAB_EST.GetSimpleHelpTable: {0}", ex.Message)
             Console.WriteLine(msg)

@@ -123,8 +123,7 @@ Namespace eBOOK.DataLayer
                 Dim tableName As String = GetHDRTableName()
                 If Not tableName Is Nothing AndAlso tableName.Trim <> "" Then
                     Dim strSQLSelect As String = "select * from " & tableName & " where list_id='" & listid & "'"
-                    Dim dt As DataTable = SqlHelper.ExecuteDatatable(strSQLSelect, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
-                    Return dt
+                    Return SqlHelper.ExecuteDatatable(strSQLSelect, LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString)
                 End If
             Catch ex As Exception
                 Console.WriteLine("Error en la función CLS_CRM_LISTMASTERFIELDS.GetFieldsInfo: " & ex.Message)

@@ -90,8 +90,7 @@ Namespace eBook.DataLayer
                             End If
 
                             Dim sqlstr As String = String.Format("select {0} from {1} where {2} order by {3}", fields_list.Trim.ToUpper, .TableName, sFilter, .Field1)
-                            Dim oHelp As DataTable = SqlHelper.ExecuteDatatable(sqlstr, ConnectionString)
-                            Return oHelp
+                            Return SqlHelper.ExecuteDatatable(sqlstr, ConnectionString)
 
                         End If
                     End With
@@ -155,8 +154,7 @@ Namespace eBook.DataLayer
                         Dim sFilter As String = "1 > 0"
 
                         Dim sqlstr As String = "select " & fields_list & " from " & .TableName & " where " & sFilter
-                        Dim oHelp As DataTable = SqlHelper.ExecuteDatatable(sqlstr, ConnectionString)
-                        Return oHelp
+                        Return SqlHelper.ExecuteDatatable(sqlstr, ConnectionString)
                     End If
                 End With
             Else
@@ -179,8 +177,7 @@ Namespace eBook.DataLayer
                         Dim sFilter As String = " num_doc > 0"
 
                         Dim sqlstr As String = "select top 10 " & fields_list & " from " & .TableName & " where " & sFilter & " order by " & .Field1
-                        Dim oHelp As DataTable = SqlHelper.ExecuteDatatable(sqlstr, ConnectionString)
-                        Return oHelp
+                        Return SqlHelper.ExecuteDatatable(sqlstr, ConnectionString)
                     End If
                 End With
             Else
@@ -266,8 +263,7 @@ Namespace eBook.DataLayer
                     Dim sFilter = " num_doc > 0"
 
                     Dim sqlstr As String = "select * from " & .TableName & " where " & sFilter & " order by " & .Field1
-                    Dim oHelp As DataTable = SqlHelper.ExecuteDatatable(sqlstr, ConnectionString)
-                    Return oHelp
+                    Return SqlHelper.ExecuteDatatable(sqlstr, ConnectionString)
                 End With
             Else
                 Throw New Exception("No se recibí la configuración de la ayuda.")

@@ -967,8 +967,7 @@ Namespace Chk_Net.BusinessLayer
 
         Public Function InfoBackUpToRestore(ByVal archivoBAK As String) As DataTable
             Try
-                Dim ResultInfo As DataTable = Common.DataLayer.DataAccess.SQL.SQLFunctions.InfoBackUpToRestore(archivoBAK)
-                Return ResultInfo
+                Return Common.DataLayer.DataAccess.SQL.SQLFunctions.InfoBackUpToRestore(archivoBAK)
             Catch ex As Exception
                 Dim ErrorMsg As String = String.Format("CLS_eFacturacion.InfoBackUpToRestore: {0}", ex.Message)
                 Console.WriteLine(ErrorMsg)

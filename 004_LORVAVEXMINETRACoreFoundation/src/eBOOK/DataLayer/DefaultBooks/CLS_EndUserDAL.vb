@@ -437,8 +437,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                 Dim HeaderTable As String = c.GetHeaderTableName(BookName)
                 If Not String.IsNullOrEmpty(HeaderTable) Then
                     Dim Sql = String.Format("select num_doc as Id, {0} as UserName, {1} as Name from {2} where num_doc > 0;", "UserName", "Name", HeaderTable)
-                    Dim dt As DataTable = DataAccess.SqlHelper.ExecuteDatatable(Sql, ConnectionString)
-                    Return dt
+                    Return DataAccess.SqlHelper.ExecuteDatatable(Sql, ConnectionString)
                 Else
                     Throw New Exception(String.Format("No encontré la tabla de encabezado del book {0}", BookName))
                 End If
@@ -461,8 +460,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                 Dim HeaderTable As String = c.GetHeaderTableName(BookId)
                 If Not String.IsNullOrEmpty(HeaderTable) Then
                     Dim Sql = String.Format("SELECT num_doc as Id, Name as Nombre FROM {0} WHERE DirectoryCode = '{1}' and num_doc >0;", HeaderTable, ModFunciones.sqlEscape(DirectoryCode))
-                    Dim dt As DataTable = DataAccess.SqlHelper.ExecuteDatatable(Sql, ConnectionString)
-                    Return dt
+                    Return DataAccess.SqlHelper.ExecuteDatatable(Sql, ConnectionString)
                 Else
                     Throw New Exception(String.Format("No encontré la tabla de encabezado del book {0}", BookName))
                 End If
@@ -502,8 +500,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                                          " as D on D.num_doc = C." & State.CountryIdField & " ",
                                          HeaderTable, ClientTable, "ClientId")
                     Sql &= String.Format("where A.num_doc > 0 {0} Order By A.{1}", conditions, "Name")
-                    Dim dt As DataTable = DataAccess.SqlHelper.ExecuteDatatable(Sql, ConnectionString)
-                    Return dt
+                    Return DataAccess.SqlHelper.ExecuteDatatable(Sql, ConnectionString)
                 Else
                     Console.WriteLine("EndUser.GetReport: No encontré la tabla de encabezado")
                     Throw New Exception("EndUser.GetReport: No encontré la tabla de encabezado")

@@ -420,8 +420,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                         .AppendLine("WHERE Num_Doc > 0;")
                     End With
 
-                    Dim RT As DataTable = SqlHelper.ExecuteDatatable(SQL.ToString(), ConnectionString)
-                    Return RT
+                    Return SqlHelper.ExecuteDatatable(SQL.ToString(), ConnectionString)
                 Else
                     Throw New Exception(String.Format("No fue posible encontrar la tabla de encabezado del book {0}", CLS_BookTreeStructCfg.BookName))
                 End If
@@ -453,8 +452,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                         .AppendLine("WHERE Num_Doc > 0;")
                     End With
 
-                    Dim RT As DataTable = SqlHelper.ExecuteDatatable(SQL.ToString(), ConnectionString)
-                    Return RT
+                    Return SqlHelper.ExecuteDatatable(SQL.ToString(), ConnectionString)
                 Else
                     Throw New Exception(String.Format("No fue posible encontrar la tabla de encabezado del book {0}", CLS_BookTreeStructCfg.BookName))
                 End If

@@ -57,8 +57,7 @@ Namespace eBook.DataLayer.InternalBooks
 
         Public Function GetEntityObject() As DataTable
             Dim strSQL As String = String.Format("Select * from {0} where num_doc > 0", HeaderTableName)
-            Dim dt As DataTable = SqlHelper.ExecuteDatatable(strSQL, ConnectionString)
-            Return dt
+            Return SqlHelper.ExecuteDatatable(strSQL, ConnectionString)
         End Function
 
         Public Function GetEntityObject(ByVal Id As Int32) As CLS_FirmaDelDocumentoInfo
@@ -71,8 +70,7 @@ Namespace eBook.DataLayer.InternalBooks
 
         Public Function GetEntityObjectByGrupo(ByVal GroupCode As Int32) As DataTable
             Dim strSQL As String = String.Format("Select * from {0} where num_doc > 0 and {1} = {2}", HeaderTableName, "GrupoFirmante", GroupCode)
-            Dim dt As DataTable = SqlHelper.ExecuteDatatable(strSQL, ConnectionString)
-            Return dt
+            Return SqlHelper.ExecuteDatatable(strSQL, ConnectionString)
         End Function
 
         ''' <summary>
@@ -89,8 +87,7 @@ Namespace eBook.DataLayer.InternalBooks
                                                 HeaderTableName, _
                                                 "IdCiclo", CicloId, _
                                                 "IdDocumento", DocId)
-            Dim dt As DataTable = SqlHelper.ExecuteDatatable(strSQL, ConnectionString)
-            Return dt
+            Return SqlHelper.ExecuteDatatable(strSQL, ConnectionString)
         End Function
 
         ''' <summary>
@@ -125,8 +122,7 @@ Namespace eBook.DataLayer.InternalBooks
                                                 HeaderTableName, _
                                                 "IdCiclo", CicloId, _
                                                 "GrupoFirmante", GrupoId)
-            Dim dt As DataTable = SqlHelper.ExecuteDatatable(strSQL, ConnectionString)
-            Return dt
+            Return SqlHelper.ExecuteDatatable(strSQL, ConnectionString)
         End Function
 
         ''' <summary>
@@ -155,8 +151,7 @@ Namespace eBook.DataLayer.InternalBooks
                                                  IdCiclo,
                                                  IdDoc,
                                                  If(Cancelado = 1, " AND FD.USUARIO IS NOT NULL", ""))
-            Dim dt As DataTable = SqlHelper.ExecuteDatatable(strSQL, ConnectionString)
-            Return dt
+            Return SqlHelper.ExecuteDatatable(strSQL, ConnectionString)
         End Function
 #End Region
 
