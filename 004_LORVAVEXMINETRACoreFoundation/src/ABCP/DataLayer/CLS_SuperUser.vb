@@ -236,8 +236,7 @@ Namespace ABCP.DataLayer
                     Dim Query As New SqlClient.SqlCommand(String.Format("{0}; select count(*) as modified from dbtabpass where CVE_ENC = @Id;",
                                                         GetUpdateScript(User)))
                     Query.Parameters.AddWithValue("@Id", User.Id)
-                    Dim Modified As Integer = CType(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(Query, m_ConnectionString), Integer)
-                    Return Modified
+                    Return CType(PROCNASA.DataAccess.SqlHelper.ExecuteScalar(Query, m_ConnectionString), Integer)
                 Else
                     Throw New Exception("No recibí los parámetros necesarios para ejecutar esta función.")
                 End If

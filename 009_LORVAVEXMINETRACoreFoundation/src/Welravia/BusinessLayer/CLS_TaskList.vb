@@ -335,8 +335,7 @@ Namespace Welravia.BusinessLayer
         Public Function UpdateNextStep(currentStep As Integer) As Integer
             Try
                 Me.ListHeader.CurrentStep = currentStep
-                Dim result As Integer = Me.m_TaskListDAO.Update(Me.ListHeader)
-                Return result
+                Return Me.m_TaskListDAO.Update(Me.ListHeader)
             Catch ex As Exception
                 Dim msgError As String
                 msgError = String.Format("CLS_TAB_EST.UpdateNextStep: {0}", ex.Message)

@@ -112,8 +112,7 @@ Namespace eBOOK.DataLayer.DefaultBooks
                 Dim Headers As New List(Of CLS_FieldValues)
                 Headers.Add(New CLS_FieldValues(IPField, Me.IpAddress07, ModEnums.FieldType.Texto))
                 Headers.Add(New CLS_FieldValues(UserField, CStr(Me.UserId07), ModEnums.FieldType.Numero))
-                Dim res = Functions.InsertinBook(BookName, Headers, Nothing)
-                Return res
+                Return Functions.InsertinBook(BookName, Headers, Nothing)
             Catch ex As Exception
                 Console.WriteLine(String.Format("Visit.insert({1}): {0}", ex.Message, ex.TargetSite.Name))
                 Throw ex

@@ -287,8 +287,7 @@ Public Class CLS_DashboardDAL
                                         FUNCIONES.sqlEscape(DashboardName)))
         ' ExecuteScalar gives Nothing when no active dashboard has this name, and CInt(Nothing) is
         ' 0, so 0 means "not found". With duplicate names, "top 1" picks an arbitrary match.
-        Dim Id As Integer = CInt(SqlHelper.ExecuteScalar(Query.ToString, ConnectionString))
-        Return Id
+        Return CInt(SqlHelper.ExecuteScalar(Query.ToString, ConnectionString))
       End If
     Catch ex As Exception
       Dim Msg As String = String.Format("CLS_DashboardDAL.GetId: {0}", ex.Message)

@@ -123,8 +123,7 @@ Public Class CLS_CompaniaBAL
                     ' The help reads from the book's header table, which is where the fields with
                     ' SectionType "E" are stored.
                     objCat.TableName = objeFactCompanyInfo.HeaderTableName
-                    Dim intIdHelp As Integer = objHelp.Save(objCat)
-                    Return intIdHelp
+                    Return objHelp.Save(objCat)
                 End If
             End If
             ' Returning Nothing from an Integer function gives 0, so a caller gets 0 when the book

@@ -1189,8 +1189,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
             Dim _TAB_EST As New CLS_TAB_EST
             ' The same FieldName is passed as both the second and the third argument. The Integer
             ' from GetBindingId is returned without any check.
-            Dim TabEst As Integer = _TAB_EST.GetBindingId(BookName, FieldName, FieldName)
-            Return TabEst
+            Return _TAB_EST.GetBindingId(BookName, FieldName, FieldName)
 
         End Function ' GetBindingTable
 

@@ -179,8 +179,7 @@ Public Class CLS_CicloDeFirmasBAL
     ''' the methods below.
     ''' </summary>
     Public Function CicloSubSetGen(ByVal CicloInfo As EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo) As Integer
-        Dim RetVal As Integer = CicloSubSet(CicloInfo, 1, 0)
-        Return RetVal
+        Return CicloSubSet(CicloInfo, 1, 0)
     End Function
     ''' <summary>
     ''' A VariableSub of zero or less is passed on as 0.

@@ -86,8 +86,7 @@ Namespace eBook.BusinessLayer.InternalBooks
 #Region " Metodos "
 
         Public Function [GetEntityObject](ByVal Id As Integer) As CLS_DashboardInfo
-            Dim DashboardInfo As CLS_DashboardInfo = m_DashboardDAO.GetEntityObject(Id)
-            Return DashboardInfo
+            Return m_DashboardDAO.GetEntityObject(Id)
         End Function
 
         ''' <summary>
