@@ -8,8 +8,8 @@ Namespace Corp.DataLayer
 
         Public Shared Function GetAllUsers() As DataTable
             Try
-                Dim sql As Object = "SELECT * FROM dbTABPASS"
-                Return ExecuteDatatable(CStr(sql), [GLOBAL].CONFIG_CORP.DbMinetraConnectionString)
+                Dim sql As String = "SELECT * FROM dbTABPASS"
+                Return ExecuteDatatable(sql, [GLOBAL].CONFIG_CORP.DbMinetraConnectionString)
             Catch ex As Exception
                 Throw New Exception(String.Format("GetAllUsers: {0}", ex.Message))
             End Try
@@ -47,9 +47,9 @@ Namespace Corp.DataLayer
             Try
 
                 Dim result As New List(Of CLS_USUARIO)
-                Dim sql As Object = String.Format("SELECT A.* FROM dbTABPASS AS A INNER JOIN dbREL_GROUP_USER AS R ON A.INICPW = R.INICPW INNER JOIN dbGROUPS AS G ON G.GROUP_NAME=R.GROUP_NAME WHERE G.GROUP_NAME = '{0}'", Replace(GroupCode, "'", "''"))
+                Dim sql As String = String.Format("SELECT A.* FROM dbTABPASS AS A INNER JOIN dbREL_GROUP_USER AS R ON A.INICPW = R.INICPW INNER JOIN dbGROUPS AS G ON G.GROUP_NAME=R.GROUP_NAME WHERE G.GROUP_NAME = '{0}'", Replace(GroupCode, "'", "''"))
 
-                Dim dt As DataTable = ExecuteDatatable(CStr(sql), [GLOBAL].CONFIG_CORP.DbMinetraConnectionString)
+                Dim dt As DataTable = ExecuteDatatable(sql, [GLOBAL].CONFIG_CORP.DbMinetraConnectionString)
                 If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
                     For Each row As DataRow In dt.Rows
                         Dim usr As CLS_USUARIO = GetUserByInitials(row.Item("INICPW").ToString)
