@@ -83,9 +83,9 @@ Namespace eBook.DataLayer.DefaultBooks
             Dim objMaester As New eBOOK.DataLayer.CLS_MAESTRA With {
                 .ConnectionString = Me.ConnectionString
             }
-            Dim BookName As String = objMaester.GetHeaderTableName(m_BookNamePrefix)
+            Dim HeaderTableName As String = objMaester.GetHeaderTableName(m_BookNamePrefix)
             Dim sql As String
-            sql = String.Format("select top 1 num_doc from {0} where num_Doc > 0;", BookName)
+            sql = String.Format("select top 1 num_doc from {0} where num_Doc > 0;", HeaderTableName)
             Dim FieldValue As Object
             FieldValue = SqlHelper.ExecuteScalar(sql, Me.ConnectionString)
             ' Returns 0 when no row with a positive num_doc exists, and 0 then means the profile

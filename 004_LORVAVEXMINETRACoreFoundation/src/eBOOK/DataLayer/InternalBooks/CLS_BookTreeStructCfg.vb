@@ -409,12 +409,12 @@ Namespace eBOOK.DataLayer.InternalBooks
         Public Function GetSimpleReport() As DataTable
             Try
                 Dim MaestraDAL As New CLS_MAESTRA With {.ConnectionString = ConnectionString}
-                Dim TreeBookId As String = MaestraDAL.GetHeaderTableName(CLS_BookTreeStructCfg.BookName)
-                If Not String.IsNullOrEmpty(TreeBookId) Then
+                Dim TreeTableName As String = MaestraDAL.GetHeaderTableName(CLS_BookTreeStructCfg.BookName)
+                If Not String.IsNullOrEmpty(TreeTableName) Then
                     Dim SQL As New StringBuilder
                     With SQL
                         .AppendLine("SELECT * ")
-                        .AppendLine(String.Format("FROM {0} ", TreeBookId))
+                        .AppendLine(String.Format("FROM {0} ", TreeTableName))
                         ' Only rows with a positive num_doc are listed, which leaves out the ones
                         ' hidden by Delete.
                         .AppendLine("WHERE Num_Doc > 0;")
@@ -439,8 +439,8 @@ Namespace eBOOK.DataLayer.InternalBooks
         Public Function GetSimpleHelpTable() As DataTable
             Try
                 Dim MaestraDAL As New CLS_MAESTRA With {.ConnectionString = ConnectionString}
-                Dim TreeBookId As String = MaestraDAL.GetHeaderTableName(CLS_BookTreeStructCfg.BookName)
-                If Not String.IsNullOrEmpty(TreeBookId) Then
+                Dim TreeTableName As String = MaestraDAL.GetHeaderTableName(CLS_BookTreeStructCfg.BookName)
+                If Not String.IsNullOrEmpty(TreeTableName) Then
                     Dim SQL As New StringBuilder
                     With SQL
                         ' Only the key and the title are returned, for binding as value and text.
@@ -448,7 +448,7 @@ Namespace eBOOK.DataLayer.InternalBooks
                         .AppendLine(String.Format("SELECT {0}, {1}",
                                                   "num_doc",
                                                   "Title"))
-                        .AppendLine(String.Format("FROM {0} ", TreeBookId))
+                        .AppendLine(String.Format("FROM {0} ", TreeTableName))
                         .AppendLine("WHERE Num_Doc > 0;")
                     End With
 
