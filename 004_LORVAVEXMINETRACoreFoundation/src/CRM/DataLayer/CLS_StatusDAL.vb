@@ -255,9 +255,7 @@ Public Class CLS_StatusDAL
                 ' The ordering is by Description, a column this query does not return.
                 sbSQL.Append(String.Format("where num_doc > 0 order by {0}", "Description"))
 
-                Dim dt As DataTable = SQL.SQLDisconectedSchema.ExecuteDatatable(sbSQL.ToString(), CONFIG.SystemConnectionString)
-
-                Return dt
+                Return SQL.SQLDisconectedSchema.ExecuteDatatable(sbSQL.ToString(), CONFIG.SystemConnectionString)
             Else
                 Throw New Exception(String.Format("No encontré la tabla de encabezado del book {0}", BookName))
             End If

@@ -105,9 +105,7 @@ Public Class CLS_StatisticReportsDAL
                             ' including the optional second key.
                             SQL_Select.AppendLine(String.Format("group by {0}.Grupal, {0}.[Desc], {1} ", RHUEsplACTHeaderTable, RHUEmplplazaGroupBy.ToString(), RHUEmplPlazaHeaderTable))
 
-                            Dim Table As DataTable = SQLDisconectedSchema.ExecuteDatatable(SQL_Select.ToString(), CONFIG.SystemConnectionString)
-
-                            Return Table
+                            Return SQLDisconectedSchema.ExecuteDatatable(SQL_Select.ToString(), CONFIG.SystemConnectionString)
                         Else
                             Throw New Exception("No fue posible encontrar la clave estadística especificada.")
                         End If

@@ -208,9 +208,7 @@ Public Class CLS_PolizaDAL
         sRightCols &= String.Format("{0},{1},{2},{3},{4},", IIf(PolizaDetalleInfo.MesSinfExport.ToString IsNot Nothing, PolizaDetalleInfo.MesSinfExport, "NULL"), IIf(PolizaDetalleInfo.INV_TipoDoc.ToString IsNot Nothing, PolizaDetalleInfo.INV_TipoDoc, "NULL"), IIf(PolizaDetalleInfo.INV_NoDoc.ToString IsNot Nothing, PolizaDetalleInfo.INV_NoDoc, "NULL"), IIf(PolizaDetalleInfo.INV_IdSupplier.ToString IsNot Nothing, PolizaDetalleInfo.INV_IdSupplier, "NULL"), IIf(PolizaDetalleInfo.IdZalrevik.ToString IsNot Nothing, PolizaDetalleInfo.IdZalrevik, "NULL"))
         sRightCols &= String.Format("{0},{1},{2},{3},{4}", IIf(PolizaDetalleInfo.MontoXML.ToString IsNot Nothing, PolizaDetalleInfo.MontoXML, "NULL"), IIf(PolizaDetalleInfo.IdGrupoXMLs.ToString IsNot Nothing, PolizaDetalleInfo.IdGrupoXMLs, "NULL"), IIf(PolizaDetalleInfo.IdProcesoImportacion.ToString IsNot Nothing, PolizaDetalleInfo.IdProcesoImportacion, "NULL"), If(PolizaDetalleInfo.Paridad IsNot Nothing, PolizaDetalleInfo.Paridad.ToString(), "NULL"), If(PolizaDetalleInfo.CopaConceptoServicio IsNot Nothing, String.Format("'{0}'", PROCNASA.Funciones.sqlEscape(PolizaDetalleInfo.CopaConceptoServicio.ToString)), "NULL"))
 
-        Dim sql = String.Format("Insert into {0} ({1}) SELECT {2} from dbconf_bloq where CVE_BLOQ={3}; update dbconf_bloq set FOL_ACT = FOL_ACT+1 where CVE_BLOQ={3};", Me.HeaderTableName, sLeftCols, sRightCols, IdBookPolizas)
-
-        Return sql
+        Return String.Format("Insert into {0} ({1}) SELECT {2} from dbconf_bloq where CVE_BLOQ={3}; update dbconf_bloq set FOL_ACT = FOL_ACT+1 where CVE_BLOQ={3};", Me.HeaderTableName, sLeftCols, sRightCols, IdBookPolizas)
     End Function
 
     Public Function Update(PolizaDetalleInfo As CLS_PolizaInfo) As String
@@ -238,9 +236,7 @@ Public Class CLS_PolizaDAL
         sqlColsValues &= String.Format("{0}={1},", "Paridad", IIf(PolizaDetalleInfo.Paridad IsNot Nothing, PolizaDetalleInfo.Paridad, "NULL"))
         sqlColsValues &= String.Format("{0}={1}", "CopaConceptoSer", IIf(PolizaDetalleInfo.CopaConceptoServicio IsNot Nothing, String.Format("'{0}'", PROCNASA.Funciones.sqlEscape(PolizaDetalleInfo.CopaConceptoServicio)), "NULL"))
 
-        Dim sql = String.Format("Update {0} SET {1} where NUM_DOC={2};", HeaderTableName, sqlColsValues, PolizaDetalleInfo.Id)
-
-        Return sql
+        Return String.Format("Update {0} SET {1} where NUM_DOC={2};", HeaderTableName, sqlColsValues, PolizaDetalleInfo.Id)
     End Function
 
     Public Function ActualizaPolizasExistentes(ListaPolizaInvert As List(Of CLS_PolizaInfo)) As String

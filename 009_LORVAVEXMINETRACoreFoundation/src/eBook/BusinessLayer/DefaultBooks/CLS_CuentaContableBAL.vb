@@ -1169,9 +1169,7 @@ Public Class CLS_CuentaContableBAL
             sSqlStatement = sSqlStatement & " WHERE num_doc > 0"
 
             ' The rows returned are only those with num_doc > 0.
-            Dim ldt_Temporal As DataTable = SqlHelper.ExecuteDatatable(sSqlStatement, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
-
-            Return ldt_Temporal
+            Return SqlHelper.ExecuteDatatable(sSqlStatement, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
         Catch ex As Exception
             Throw ex
         End Try
@@ -1588,9 +1586,7 @@ Public Class CLS_CuentaContableBAL
             'Obtengo la cta MAyor que le sigue al ingresado..
             CveCtaMayorSiguiente = obtieneSiguienteCtaDeMayor(CveCtaMayor)
             'Obtengo todas las subcuentas del Mayor Ingresado
-            Dim CveSubCuentasDT As DataTable = m_CuentaContableDAL.ObtenerSubCuentasDeUnaCtaMayor(CveCtaMayor, CveCtaMayorSiguiente)
-
-            Return CveSubCuentasDT
+            Return m_CuentaContableDAL.ObtenerSubCuentasDeUnaCtaMayor(CveCtaMayor, CveCtaMayorSiguiente)
 
         Catch ex As Exception
             Dim mensaje As String = String.Format("Cuenta.ObtenerSubCuentasDeCtaMayor: {0}", ex.Message)

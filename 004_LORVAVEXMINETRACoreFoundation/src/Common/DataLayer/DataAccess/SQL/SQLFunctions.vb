@@ -85,9 +85,7 @@ Public Class SQLFunctions
             Dim sql As String = ""
             sql = "RESTORE FILELISTONLY FROM DISK = '" & Replace(archivoBAK, "'", "''") & "'"
 
-            Dim dt1 As DataTable = SQLDisconectedSchema.ExecuteDatatable(sql, connectionString)
-
-            Return dt1
+            Return SQLDisconectedSchema.ExecuteDatatable(sql, connectionString)
 
 
         Catch ex As Exception
