@@ -50,12 +50,12 @@ Namespace eBook.BusinessLayer
                 If Not Me.HelpIsInUse(HelpInfo.Id) Then
                     If HelpInfo IsNot Nothing Then
                         If HelpInfo.MultipleBookId > 0 Then ' Marcamos el book como borrado.
-                            Dim haelpBok As New BusinessLayer.CLS_Book
+                            Dim helpBook As New BusinessLayer.CLS_Book
                             ' The book is read before its DeleteLogic runs, so TemplateId is
                             ' already known when the template is updated.
-                            Dim boookInfo As CLS_BookInfo = haelpBok.GetBook(HelpInfo.MultipleBookId)
-                            haelpBok.DeleteLogic(HelpInfo.MultipleBookId)
-                            Dim tempBo As New CLS_Template(boookInfo.TemplateId)
+                            Dim bookInfo As CLS_BookInfo = helpBook.GetBook(HelpInfo.MultipleBookId)
+                            helpBook.DeleteLogic(HelpInfo.MultipleBookId)
+                            Dim tempBo As New CLS_Template(bookInfo.TemplateId)
                             tempBo.Status = "D"
                             tempBo.Save()
                         End If
@@ -142,8 +142,8 @@ Namespace eBook.BusinessLayer
                             End If
 
                             If bookinfo IsNot Nothing AndAlso bookinfo.IsWorkSpace Then
-                                Dim WorkSpcace As New CLS_WORKSPACE(bookinfo.Id)
-                                WorkSpcace.ReBuildTable(WorkSpcace.SqlStatement)
+                                Dim WorkSpace As New CLS_WORKSPACE(bookinfo.Id)
+                                WorkSpace.ReBuildTable(WorkSpace.SqlStatement)
                             End If
                         End If
 

@@ -285,11 +285,11 @@ Namespace eBOOK.DataLayer.InternalBooks
                         Where.Append(String.Format("{0} > 0", "num_doc"))
 
                         Dim sql As String = String.Format("select * from {0} where {1}", HeaderBookName, Where.ToString)
-                        Dim RTT As DataTable = SqlHelper.ExecuteDatatable(sql, ConnectionString)
+                        Dim dtTree As DataTable = SqlHelper.ExecuteDatatable(sql, ConnectionString)
                         ' No match returns Nothing, not an empty list.
-                        If RTT IsNot Nothing AndAlso RTT.Rows.Count > 0 Then
+                        If dtTree IsNot Nothing AndAlso dtTree.Rows.Count > 0 Then
                             Dim listEntity As New List(Of CLS_BookTreeStructCfgInfo)
-                            For Each row As DataRow In RTT.Rows
+                            For Each row As DataRow In dtTree.Rows
                                 listEntity.Add(GetEntityObject(row))
                             Next
                             Return listEntity

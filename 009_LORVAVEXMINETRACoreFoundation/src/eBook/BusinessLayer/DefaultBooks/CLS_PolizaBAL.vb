@@ -1498,9 +1498,9 @@ Public Class CLS_PolizaBAL
             Dim prvAyuda As New CLS_HELP
             Dim ayuda As New CLS_TabEstInfo
             ayuda.Description = String.Format("AYUDA-Folios{0}", PolizasBookName)
-            Dim bx As List(Of CLS_TabEstInfo) = prvAyuda.FindBy(ayuda)
-            If bx IsNot Nothing AndAlso bx.Count > 0 Then
-                Return bx(0).Id
+            Dim helps As List(Of CLS_TabEstInfo) = prvAyuda.FindBy(ayuda)
+            If helps IsNot Nothing AndAlso helps.Count > 0 Then
+                Return helps(0).Id
             Else
                 ' These three columns are the ones selected by the workspace query in
                 ' GetFolioPolizasBookWorkspace, whose header table the help reads.

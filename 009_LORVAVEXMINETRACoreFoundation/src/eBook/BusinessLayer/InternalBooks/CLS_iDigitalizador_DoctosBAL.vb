@@ -159,23 +159,23 @@ Namespace eBook.BusinessLayer.InternalBooks
             Try
                 Dim cLS_MAESTRA As New DataLayer.CLS_MAESTRA
                 Dim tName As String = cLS_MAESTRA.GetHeaderTableName(m_BookName)
-                Dim Bmq As New StringBuilder
-                Bmq.AppendLine(String.Format("if (not exists(select top 1 data_type from INFORMATION_SCHEMA.COLUMNS where (table_name='{0}')and(column_name='{1}'))) ", tName, "FileSize"))
-                Bmq.AppendLine("begin ")
-                Bmq.AppendLine(String.Format("     ALTER TABLE {0} ADD {1} nvarchar(100) ", tName, "FileSize"))
-                Bmq.AppendLine("end")
-                Bmq.AppendLine("else begin ")
-                Bmq.AppendLine(String.Format("     ALTER TABLE {0} ALTER COLUMN {1} nvarchar(100) ", tName, "FileSize"))
-                Bmq.AppendLine("end")
+                Dim sbScript As New StringBuilder
+                sbScript.AppendLine(String.Format("if (not exists(select top 1 data_type from INFORMATION_SCHEMA.COLUMNS where (table_name='{0}')and(column_name='{1}'))) ", tName, "FileSize"))
+                sbScript.AppendLine("begin ")
+                sbScript.AppendLine(String.Format("     ALTER TABLE {0} ADD {1} nvarchar(100) ", tName, "FileSize"))
+                sbScript.AppendLine("end")
+                sbScript.AppendLine("else begin ")
+                sbScript.AppendLine(String.Format("     ALTER TABLE {0} ALTER COLUMN {1} nvarchar(100) ", tName, "FileSize"))
+                sbScript.AppendLine("end")
 
-                Bmq.AppendLine(String.Format("if (not exists(select top 1 data_type from INFORMATION_SCHEMA.COLUMNS where (table_name='{0}')and(column_name='{1}'))) ", tName, "FileData"))
-                Bmq.AppendLine("begin ")
-                Bmq.AppendLine(String.Format("     ALTER TABLE {0} ADD {1} image ", tName, "FileData"))
-                Bmq.AppendLine("end")
+                sbScript.AppendLine(String.Format("if (not exists(select top 1 data_type from INFORMATION_SCHEMA.COLUMNS where (table_name='{0}')and(column_name='{1}'))) ", tName, "FileData"))
+                sbScript.AppendLine("begin ")
+                sbScript.AppendLine(String.Format("     ALTER TABLE {0} ADD {1} image ", tName, "FileData"))
+                sbScript.AppendLine("end")
 
                 ' The script runs against [GLOBAL].CONFIG.SystemConnectionString, not the
                 ' ConnectionString of this object.
-                CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteNonQuery(Bmq.ToString(), [GLOBAL].CONFIG.SystemConnectionString)
+                CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteNonQuery(sbScript.ToString(), [GLOBAL].CONFIG.SystemConnectionString)
             Catch ex As Exception
                 Throw ex
             End Try
