@@ -670,8 +670,8 @@ Namespace eBook.BusinessLayer
             End If
         End Function
 
-        Public Function DeleteQuestions(ByVal QuesrionId As Integer) As Integer
-            Return m_ReportQuestionDal.Delete(QuesrionId)
+        Public Function DeleteQuestions(ByVal QuestionId As Integer) As Integer
+            Return m_ReportQuestionDal.Delete(QuestionId)
         End Function
 
         Private Function ActualConfigurationIsValid(ByVal ReportQuestionInfo As CLS_ReportQuestionInfo) As Boolean

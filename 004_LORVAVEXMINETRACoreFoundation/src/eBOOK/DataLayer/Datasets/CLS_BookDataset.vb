@@ -29,9 +29,9 @@ Namespace eBOOK.DataLayer.Datasets
             GetConnectionString()
             GetHeaderTable(BookId, DesiredFilter, "")
         End Sub
-        Public Sub New(ByVal BookId As Integer, ByVal DesiredFilter As String, ByVal OderString As String, ByVal LoadDetails As Boolean)
+        Public Sub New(ByVal BookId As Integer, ByVal DesiredFilter As String, ByVal OrderString As String, ByVal LoadDetails As Boolean)
             GetConnectionString()
-            If LoadDetails Then GetBookDataSet(BookId, DesiredFilter, OderString) Else GetHeaderTable(BookId, DesiredFilter, OderString)
+            If LoadDetails Then GetBookDataSet(BookId, DesiredFilter, OrderString) Else GetHeaderTable(BookId, DesiredFilter, OrderString)
         End Sub
 
         Public Sub New(ByVal pConnectionString As String, ByVal BookId As Integer, ByVal DesiredFilter As String)
