@@ -7,7 +7,7 @@ Namespace eBook.DataLayer.Facturak
         Public Sub New()
             If LORVAVEX.EVRERA.[GLOBAL].CONFIG IsNot Nothing Then
                 If Not String.IsNullOrEmpty(LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString) Then
-                    ConnectionString = CType(LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString, String)
+                    ConnectionString = LORVAVEX.EVRERA.[GLOBAL].CONFIG.SystemConnectionString
                 End If
             End If
         End Sub
