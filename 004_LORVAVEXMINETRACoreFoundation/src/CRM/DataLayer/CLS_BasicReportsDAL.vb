@@ -169,7 +169,7 @@ Public Class CLS_BasicReportsDAL
             Dim UsersTable As String = LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.GetHeaderTableName("TabPass_Sistema")
             Dim CustomerTable As String = LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.GetHeaderTableName("eClient")
             Dim StateTable As String = LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.GetHeaderTableName("eEstate")
-            Dim ClientTable As String = LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.GetHeaderTableName("eEndUser")
+            Dim ContactTable As String = LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.GetHeaderTableName("eEndUser")
 
             If String.IsNullOrEmpty(CoreBusinessTable) Then
                 Throw New Exception(String.Format("No fue posible encontrar la tabla de encabezado del book {0}", "iCRM_CoreBusiness"))
@@ -187,7 +187,7 @@ Public Class CLS_BasicReportsDAL
                 Throw New Exception(String.Format("No fue posible encontrar la tabla de encabezado del book {0}", "eEstate"))
             End If
 
-            If String.IsNullOrEmpty(ClientTable) Then
+            If String.IsNullOrEmpty(ContactTable) Then
                 Throw New Exception(String.Format("No fue posible encontrar la tabla de encabezado del book {0}", "eEndUser"))
             End If
 
@@ -234,7 +234,7 @@ Public Class CLS_BasicReportsDAL
                 .AppendLine(String.Format("LEFT OUTER JOIN {0} EJ ON E.{1} = EJ.TABPASS_ID ", UsersTable, "ExecutiveId"))
                 ' Joins contacts on the company's num_doc, giving one row per contact. A company
                 ' with no contacts still appears once, with NULL contact columns.
-                .AppendLine(String.Format("LEFT OUTER JOIN {0} C ON E.{1} = C.{2} ", ClientTable, "num_doc", "ClientId"))
+                .AppendLine(String.Format("LEFT OUTER JOIN {0} C ON E.{1} = C.{2} ", ContactTable, "num_doc", "ClientId"))
                 ' Only companies with a positive num_doc go into the view.
                 .AppendLine(String.Format("WHERE (E.{0} > 0) ", "num_doc"))
             End With
