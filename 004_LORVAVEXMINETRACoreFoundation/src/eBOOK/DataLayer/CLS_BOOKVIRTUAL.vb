@@ -665,7 +665,7 @@ Namespace eBOOK.DataLayer
                                                     .Coord_X = x
                                                     .Coord_Y = y
                                                     .TemplateId = templateID
-                                                    .TabIndex = CInt(i * 4)
+                                                    .TabIndex = i * 4
                                                     .FieldName = FieldConfigurations(i).Org_Col
                                                     .SectionType = "E"C
                                                 End With
