@@ -160,7 +160,7 @@ Namespace eBOOK.DataLayer.InternalBooks
         ''' <remarks></remarks>
 
         Public Function Insert(ByVal GruposFirmantesInfo As CLS_GruposFirmantesInfo) As Integer
-            Dim IsNewId As Integer
+            Dim NewId As Integer
             If GruposFirmantesInfo IsNot Nothing Then
                 With GruposFirmantesInfo
                     Dim Fieldvalues As New System.Collections.Generic.List(Of Common.DataLayer.CLS_FieldValues)
@@ -183,11 +183,11 @@ Namespace eBOOK.DataLayer.InternalBooks
 
                     ' Passing Nothing as the info object returns 0, the default Integer, and no
                     ' row is written.
-                    IsNewId = Functions.InsertinBook(BookName, Fieldvalues, Nothing, ConnectionString)
+                    NewId = Functions.InsertinBook(BookName, Fieldvalues, Nothing, ConnectionString)
                 End With
             Else
             End If
-            Return IsNewId
+            Return NewId
         End Function
 
         ''' <summary>
