@@ -151,7 +151,7 @@ Public Class CLS_FirmasPorLoteBAL
 
         Dim fields As New CLS_Template_Field_Collection
         Dim newField As CLS_Template_Fields
-        Dim X As Double = 5, X2 As Double = 20, Y As Double = 0, Y2 As Double = 5
+        Dim column_Y As Double = 5, column_Y_increment As Double = 20, tabIndex As Double = 0, tabIndex_increment As Double = 5
 
         For Each fieldSchema As String In Header 'Campos clave del header
             newField = New CLS_Template_Fields
@@ -159,14 +159,14 @@ Public Class CLS_FirmasPorLoteBAL
             ' shifts.
             Dim fs() As String = fieldSchema.Split(",")
 
-            ' X starts at 5 and rises by 20, and Y starts at 0 and rises by 5. The first field
-            ' therefore gets Coord_Y 25 and TabIndex 5, and the ninth gets Coord_Y 185 and
-            ' TabIndex 45.
-            X += X2
-            Y += Y2
+            ' column_Y starts at 5 and rises by 20, and tabIndex starts at 0 and rises by 5. The
+            ' first field therefore gets Coord_Y 25 and TabIndex 5, and the ninth gets Coord_Y 185
+            ' and TabIndex 45.
+            column_Y += column_Y_increment
+            tabIndex += tabIndex_increment
             newField.Coord_X = 5
-            newField.Coord_Y = X
-            newField.TabIndex = Y
+            newField.Coord_Y = column_Y
+            newField.TabIndex = tabIndex
             newField.Hide = False
             newField.isMandatory = False
             newField.FieldName = fs(0)

@@ -405,21 +405,21 @@ Namespace eBook.BusinessLayer.InternalBooks
 
             Dim diccionario_campos As New LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_Template_Field_Collection
             Dim Field As CLS_Template_Fields
-            ' coordX, despite its name, accumulates the vertical position. It starts at 5 and
-            ' gains coordY (20) before each field, so the seven fields land at Y 25, 45 … 145.
+            ' column_Y accumulates the vertical position. It starts at 5 and gains
+            ' column_Y_increment (20) before each field, so the seven fields land at Y 25, 45 … 145.
             ' Indice gains 5 before each field, which gives TabIndex 5 to 35 in list order.
-            Dim coordX As Double = 5
-            Dim coordY As Double = 20
+            Dim column_Y As Double = 5
+            Dim column_Y_increment As Double = 20
             Dim Indice As Double = 0
             Dim Incremento As Double = 5
             For Each Campo As String In Lista_De_Campos
                 Field = New CLS_Template_Fields
                 Dim Componentes As String() = Campo.Split(","c)
-                coordX += coordY
+                column_Y += column_Y_increment
                 Indice += Incremento
                 With Field
                     .Coord_X = 5
-                    .Coord_Y = coordX
+                    .Coord_Y = column_Y
                     .TabIndex = Indice
                     .Hide = False
                     .isMandatory = False
