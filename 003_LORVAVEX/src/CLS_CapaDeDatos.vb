@@ -14,7 +14,7 @@ Public Class CLS_CapaDeDatos
     Private ConfigPath_ As String
     Private Conn As SqlConnection
     Private DataAdapter_ As SqlDataAdapter
-    Private Sqlcommand As SqlCommandBuilder
+    Private CommandBuilder_ As SqlCommandBuilder
     Private Command_ As SqlCommand = New SqlCommand
 
     Public ReadOnly Property Connection As SqlConnection
@@ -92,10 +92,10 @@ Public Class CLS_CapaDeDatos
 
             ' The builder needs a single-table query with a key column, otherwise these calls
             ' throw; DataAdapter_ is then already replaced even though the flag is False.
-            Sqlcommand = New SqlCommandBuilder(DataAdapter_)
-            DataAdapter_.UpdateCommand = Sqlcommand.GetUpdateCommand
-            DataAdapter_.InsertCommand = Sqlcommand.GetInsertCommand
-            DataAdapter_.DeleteCommand = Sqlcommand.GetDeleteCommand
+            CommandBuilder_ = New SqlCommandBuilder(DataAdapter_)
+            DataAdapter_.UpdateCommand = CommandBuilder_.GetUpdateCommand
+            DataAdapter_.InsertCommand = CommandBuilder_.GetInsertCommand
+            DataAdapter_.DeleteCommand = CommandBuilder_.GetDeleteCommand
 
             CapaDeDatosOK_ = True
 
@@ -122,10 +122,10 @@ Public Class CLS_CapaDeDatos
 
 
                 DataAdapter_ = New SqlDataAdapter(Query, Conn)
-                Sqlcommand = New SqlCommandBuilder(DataAdapter_)
-                DataAdapter_.UpdateCommand = Sqlcommand.GetUpdateCommand
-                DataAdapter_.InsertCommand = Sqlcommand.GetInsertCommand
-                DataAdapter_.DeleteCommand = Sqlcommand.GetDeleteCommand
+                CommandBuilder_ = New SqlCommandBuilder(DataAdapter_)
+                DataAdapter_.UpdateCommand = CommandBuilder_.GetUpdateCommand
+                DataAdapter_.InsertCommand = CommandBuilder_.GetInsertCommand
+                DataAdapter_.DeleteCommand = CommandBuilder_.GetDeleteCommand
 
                 CapaDeDatosOK_ = True
             Else
