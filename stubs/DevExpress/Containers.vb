@@ -1255,6 +1255,12 @@ Namespace DevExpress.XtraBars.Docking
             DockManager = manager
         End Sub
 
+        ' The caption here is a label, but callers read the container as the panel's first control (Controls(0)).
+        Protected Overrides Sub OnControlAdded(e As ControlEventArgs)
+            MyBase.OnControlAdded(e)
+            If TypeOf e.Control Is ControlContainer Then Controls.SetChildIndex(e.Control, 0)
+        End Sub
+
         Public ReadOnly Property ControlContainer As ControlContainer
             Get
                 If m_Container Is Nothing Then
