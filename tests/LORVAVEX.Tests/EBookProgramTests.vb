@@ -1648,7 +1648,8 @@ Public Class EBookProgramTests
     ''' <summary>
     ''' Two calendars made on FB (xEBD600010 → Agregar → the wizard xEBD620010: code, name and
     ''' the book of appointments, then Next to Finish) are saved with their layout and listed;
-    ''' Ejecutar runs the first (xEBD610010).
+    ''' Ejecutar runs the first (xEBD610010), whose process buttons of groups 42 and 420 are shown in
+    ''' panels of different IDs.
     ''' </summary>
     <Fact>
     Public Sub Calendars_TwoMadeWithTheWizard_AreSavedAndListed()
@@ -1689,8 +1690,17 @@ Public Class EBookProgramTests
         Dim Rows = CType(CType(Find(Screen, "SchedulesGridControl"), DevExpress.XtraGrid.GridControl).DataSource, DataTable)
         Assert.Equal({"Calendario de CITAS", "Calendario de ENTREGAS"}, Rows.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Name")).Trim))
 
+        ' A button of the first in each of two groups whose Ids are 42 and 420.
+        Dim Db As String = [GLOBAL].CONFIG.SystemConnectionString
+        For Each Id As Integer In {42, 420}
+            SqlHelper.ExecuteNonQuery($"update dbCONF_BLOQ set FOL_ACT = {Id} where CVE_BLOQ = {New CLS_Book().GetId("iButtonsGroup")}", Db)
+            Assert.Equal(Id, New CLS_ButtonsGroup_BAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonsGroup_Info With {.Clave = $"G{Id}", .Nombre = $"G{Id}"}))
+            Call New CLS_Button().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonInfo With {.Code = $"B{Id}", .Prompt = $"B{Id}", .ProgramName = "Scheduling",
+                .ProgramSectionName = "ScheduleButtons", .IdConfiguracion = CInt(Rows.Rows(0)("NUM_DOC")), .Enabled = True, .GroupKey = $"G{Id}"})
+        Next
+
         ' Ejecutar runs the focused one (the first) on its saved layout.
-        Dim Shown As Integer
+        Dim Shown As Integer, PanelIds As New List(Of Guid)
         Assert.Equal({"xEBD610010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "EjecutarBarButtonItem").PerformClick(),
             New Dictionary(Of String, Action(Of Form)) From {
             {"xEBD610010", Sub(Calendar)
@@ -1699,10 +1709,13 @@ Public Class EBookProgramTests
                                While Now < Until
                                    Application.DoEvents()
                                End While
-                               Shown = CType(Find(Calendar, "CtrL_ScheduleViewer1"), MINETRA.WinForms.eBOOK.Controls.CTRL_ScheduleViewer).ScheduleId
+                               Dim Viewer = CType(Find(Calendar, "CtrL_ScheduleViewer1"), MINETRA.WinForms.eBOOK.Controls.CTRL_ScheduleViewer)
+                               Shown = Viewer.ScheduleId
+                               PanelIds.AddRange(MainWindowTests.Member(Of DevExpress.XtraBars.Docking.DockManager)(Viewer, "ButtonsDockManager").RootPanels.Cast(Of DevExpress.XtraBars.Docking.DockPanel).Where(Function(p) {"G42", "G420"}.Contains(CStr(p.Tag))).Select(Function(p) p.ID))
                                Calendar.Close()
                            End Sub}}))
         Assert.Equal(CInt(Rows.Rows(0)("NUM_DOC")), Shown)
+        Assert.Equal(2, PanelIds.Distinct.Count)
     End Sub
 
     ''' <summary>Saves in a book a document of the values given to its fields, as the book's capture does.</summary>

@@ -338,13 +338,14 @@ Public Class CLS_ProcessButtons
                             Dim buttonsToolBox As ToolboxControl = CreateToolBox(infoGrpAux)
 
                             dp = CreateDockPanel(infoGrpAux.Clave, infoGrpAux.Nombre, buttonsToolBox)
-                            ' The panel ID is built from the group Id and the rest of the
-                            ' template, so a group always gets the same ID on every load. For Id
-                            ' 42 it is "42" + "000000-0000-0000-0000-000000000001", giving
-                            ' "42000000-0000-0000-0000-000000000001". This holds for Ids of up to
-                            ' eight hex digits; a longer Id overwrites the first dash and
+                            ' The panel ID is built from the group Id, padded with leading zeros to
+                            ' eight digits, and the rest of the template, so a group always gets the
+                            ' same ID on every load and no two groups share one. For Id 42 it is
+                            ' "00000042-0000-0000-0000-000000000001", and for Id 420
+                            ' "00000420-0000-0000-0000-000000000001". This holds for Ids of up to
+                            ' eight digits; a longer Id makes the first block too long and
                             ' Guid.Parse throws.
-                            dp.ID = Guid.Parse($"{infoGrpAux.Id.ToString}{sTemplate.Substring(infoGrpAux.Id.ToString.Length)}")
+                            dp.ID = Guid.Parse($"{infoGrpAux.Id:D8}{sTemplate.Substring(8)}")
                             dpList.Add(dp)
                         End If
 
