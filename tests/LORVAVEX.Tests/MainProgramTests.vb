@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports System.Reflection
 Imports System.Runtime.ExceptionServices
 Imports System.Windows.Forms
@@ -414,13 +414,14 @@ Public Class MainProgramTests
     ''' CLS_PolicyBAL, a subset of it by CLS_SubSet, a view of it by CLS_View, a dashboard by
     ''' CLS_DashboardBAL, a tree over it by CLS_BookTreeStructCfg, a process running the report by
     ''' CLS_Button): BOOK, REPORTE, SUBSET, VISTA and ARBOL open their screens inside the main window,
-    ''' CAPTURA, DASHBOARD and PROCESO theirs as dialogs, each without an error.
+    ''' CAPTURA, DASHBOARD and PROCESO theirs as dialogs, each without an error; the tree's Buscar
+    ''' searches once.
     ''' </summary>
     <Fact>
     Public Sub MenuOptions_OnTheirSavedConfiguration_OpenTheirScreens()
         NewProjectWithUser()
         Dim Fields As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Field_Collection
-        For Each Name As String In {"NumMovimiento", "IdCapturaContable", "FolioPoliza", "Cargo", "Credito", "UUIDxml"}
+        For Each Name As String In {"NumMovimiento", "IdCapturaContable", "FolioPoliza", "Cargo", "Credito", "UUIDxml", "IdPadre"}
             Fields.Add(New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields With {.FieldName = Name, .Description = Name, .FieldType = "NUMERO", .SectionType = "E"c, .Length = 50, .Width = 112})
         Next
         Dim Books As New MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book
@@ -480,6 +481,17 @@ Public Class MainProgramTests
                 Dim Link As BarItemLink = MenuLink(Main, Type)
                 Assert.Equal({Screens(Type).Value}, ScreensOpenedBy(Main, Sub() Link.Item.PerformClick(Link), If(Type = "CAPTURA", Answers, Nothing)))
             Next
+            ' On ARBOL's tree, a folio typed too short and Buscar pressed once searches once, so its refusal is said once.
+            MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook(BookId, New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
+                New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("FolioPoliza", "100", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Numero),
+                New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("IdPadre", "0", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Numero)})
+            Dim TreeLink As BarItemLink = MenuLink(Main, "ARBOL")
+            TreeLink.Item.PerformClick(TreeLink)
+            Dim Tree As Form = Main.MdiChildren.Single
+            EBookProgramTests.Activate(Tree)
+            Dim Filters As Bar = MainWindowTests.Member(Of Bar)(MainWindowTests.Member(Of Object)(Find(Tree, "CtrL_Organigrama1"), "FilterBarXtraUserControl1"), "FilterBar")
+            Filters.ItemLinks.Cast(Of BarItemLink).Select(Function(l) l.Item).OfType(Of BarEditItem).Single(Function(i) i.Name = "FolioPoliza").EditValue = "12"
+            Assert.Equal({"Debe realizar una búsqueda más específica."}, MessagesOf(Sub() MainWindowTests.Member(Of BarItem)(Tree, "SearchBarButtonItem").PerformClick()))
         End Using
         Assert.Equal({"150", "200"}, Lines)
     End Sub

@@ -166,7 +166,7 @@ Public Class xEBC670010
         End Try
     End Sub
 
-    Private Sub SearchBarButtonItem_ItemClick_1(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles SearchBarButtonItem.ItemClick
+    Private Sub SearchBarButtonItem_ItemClick_1(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
         CtrL_Organigrama1.SearchBarButtonItem_ItemClick()
     End Sub
 
