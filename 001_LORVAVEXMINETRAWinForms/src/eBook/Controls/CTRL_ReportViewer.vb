@@ -380,7 +380,7 @@ Namespace eBOOK.Controls
 
                     Cursor = Cursors.Default
                     bEnableEvents = True
-                    If SplashScreenManager1.IsSplashFormVisible Then
+                    If SplashScreenManager1 IsNot Nothing AndAlso SplashScreenManager1.IsSplashFormVisible Then
                         SplashScreenManager1.CloseWaitForm()
                     End If
                 End Try
