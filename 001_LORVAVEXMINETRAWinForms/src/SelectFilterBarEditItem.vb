@@ -229,16 +229,12 @@ Public Class SelectFilterBarEditItem
 	Public Function GetFilterActualValue(ByVal FilterName As String) As Object
 		Dim pm As Object = Nothing
 		Try
-			Dim picker As LORVAVEX.MINETRA.WinForms.eBook.Controls.FilterBarXtraUserControl = Me.Container
+			Dim picker As LORVAVEX.MINETRA.WinForms.eBook.Controls.FilterBarXtraUserControl = Me.FilterBarManager.Form
 			If (Not String.IsNullOrEmpty(FilterName)) Then
-				For Each filterSelection As WinForms.eBook.Controls.FilterSelectionXtraUserControl In picker.FilterBar.ItemLinks
-					If (String.Compare(filterSelection.FilterName, FilterName, True) = 0) Then
-						Select Case filterSelection.FieldType.Trim.ToUpper
-							Case "FECHA"
-								pm = filterSelection.FilterValueDateEdit.EditValue
-							Case Else
-								pm = filterSelection.FilterValueTextEdit.EditValue
-						End Select
+				For Each filterLink As BarItemLink In picker.FilterBar.ItemLinks
+					Dim filterSelection As SelectFilterBarEditItem = TryCast(filterLink.Item, SelectFilterBarEditItem)
+					If (filterSelection IsNot Nothing AndAlso String.Compare(filterSelection.VariableName, FilterName, True) = 0) Then
+						pm = filterSelection.EditValue
 						Exit For
 					End If
 				Next
