@@ -1207,6 +1207,7 @@ Public Class EBookProgramTests
     ''' general asks the user's initials (xEBR230013). The group, made on xEBD290010
     ''' with a step picked in its list, is found as the user's step by GetWorkFlowStep.
     ''' OC-2 signed with the Firmar of BA's capture, GASTOS chosen, is stored under the group REV.
+    ''' On the general report, OC-4 signed and then checked again with OC-3 is refused.
     ''' </summary>
     <Fact>
     Public Sub SignatureCycles_TwoOnABook_ReportsListTheDocumentsToSignAndSigned()
@@ -1357,6 +1358,42 @@ Public Class EBookProgramTests
                                Signed = True
                            End Sub}}))
         Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 2).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
+
+        ' On the general report ANA signs OC-4, then OC-3 and OC-4 checked together: OC-4, signed already, is refused.
+        For Each Folio As String In {"OC-3", "OC-4"}
+            MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook(BookId, New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
+                New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Folio", Folio, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
+        Next
+        Opened = MainProgramTests.ScreensOpenedBy(m_Main,
+            Sub()
+                Call New MINETRA.WinForms.Welravia.CLS_EXEC_MENU_OPTIONS With {.ParentForm = m_Main}.ExecuteOptionMenu(New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MENU_FILE().GetMenuOption(MenuId), 1, 0)
+                CType(Find(m_Main.MdiChildren.OfType(Of MINETRA.WinForms.xEBD430010).Single, "FirmasGeneralesWF"), Button).PerformClick()
+            End Sub,
+            New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBC560013", Sub(Screen)
+                               Activate(Screen)
+                               Shown(Screen, Nothing)
+                               For Each Folios As String() In {({"OC-4"}), ({"OC-3", "OC-4"})}
+                                   Dim Before As Object = CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl).DataSource
+                                   Dim View = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "SubSetGridView")
+                                   Dim Checks = CType(GetType(MINETRA.WinForms.eBook.Forms.xEBC560013).GetField("TempGridCheckMarksSelection", NonPublic).GetValue(Screen), MINETRA.WinForms.Common.GridCheckMarksSelection)
+                                   Checks.ClearSelection()
+                                   For Each Handle As Integer In Enumerable.Range(0, View.RowCount).Where(Function(h) Folios.Contains(CStr(View.GetDataRow(h)("Folio"))))
+                                       Checks.SelectRow(Handle, True)
+                                   Next
+                                   MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SignDocumentBarButtonItem").PerformClick()
+                                   If Folios.Length = 1 Then Shown(Screen, Before)
+                               Next
+                           End Sub},
+            {"xPWC310010", Sub(Login)
+                               For Each Field In {("LoginTextEdit", "ANA"), ("PasswordTextEdit", "CLAVE1")}
+                                   Dim Box As Control = Find(Login, Field.Item1)
+                                   ClickOn(Box, New Drawing.Point(10, 10), Function() Box.Text = Field.Item2, Field.Item2)
+                               Next
+                               Dim Ok As Control = Find(Login, "OkSimpleButton")
+                               ClickOn(Ok, New Drawing.Point(Ok.Width \ 2, Ok.Height \ 2), Function() Login.DialogResult = DialogResult.OK)
+                           End Sub}})
+        Assert.Equal({"xEBC560013", "xPWC310010", "Proceso finalizado. Revise la columna de mensaje", "xPWC310010", "Imposible firmar el documento [4] por el usuario [Ana Beltrán]", "xEBD430010"}, Opened)
     End Sub
 
     ''' <summary>

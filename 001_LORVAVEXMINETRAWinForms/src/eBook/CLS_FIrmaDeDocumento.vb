@@ -218,6 +218,8 @@ Public Class CLS_FIrmaDeDocumento
         Dim GruposFirmantes As DataTable = If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo, getGruposFirmantes(Ciclo.Id, iniciales), getGruposFirmantes(Ciclo.Id))
 
         For Each i As Integer In docId
+            ' Each document finds its own group; none found is refused below.
+            GrupoFirmante = Nothing
             Dim m_Bitacora As CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora = New CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
 
             ' This entry is written before group resolution, so rejected attempts are recorded
@@ -388,6 +390,8 @@ Public Class CLS_FIrmaDeDocumento
         Dim GruposFirmantes As DataTable = If(Ciclo.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo, getGruposFirmantes(Ciclo.Id, iniciales), getGruposFirmantes(Ciclo.Id))
 
         For Each i As Integer In docId
+            ' Each document finds its own group; none found is refused below.
+            GrupoFirmante = Nothing
             Dim m_Bitacora As CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora = New CoreFoundation.Welravia.BusinessLayer.CLS_Bitacora
 
             m_Bitacora.PushBitacora(PROCNASA.GLOBAL.gUsuario.ID, CoreFoundation.Welravia.EntityObjects.CLS_BitacoraInfo.eType.libro, $"Intento de firmado del documento [{i}] por el usuario [{Login.Iniciales}].")
