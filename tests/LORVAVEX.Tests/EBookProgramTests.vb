@@ -1207,7 +1207,7 @@ Public Class EBookProgramTests
     ''' general asks the user's initials (xEBR230013). The group, made on xEBD290010
     ''' with a step picked in its list, is found as the user's step by GetWorkFlowStep.
     ''' OC-2 signed with the Firmar of BA's capture, GASTOS chosen, is stored under the group REV.
-    ''' On the general report, OC-4 signed and then checked again with OC-3 is refused.
+    ''' On the general report, OC-4 signed shows its message on the refreshed list, and checked again with OC-3 is refused.
     ''' </summary>
     <Fact>
     Public Sub SignatureCycles_TwoOnABook_ReportsListTheDocumentsToSignAndSigned()
@@ -1364,6 +1364,7 @@ Public Class EBookProgramTests
             MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook(BookId, New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
                 New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Folio", Folio, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
         Next
+        Dim Message As String = Nothing
         Opened = MainProgramTests.ScreensOpenedBy(m_Main,
             Sub()
                 Call New MINETRA.WinForms.Welravia.CLS_EXEC_MENU_OPTIONS With {.ParentForm = m_Main}.ExecuteOptionMenu(New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MENU_FILE().GetMenuOption(MenuId), 1, 0)
@@ -1382,7 +1383,11 @@ Public Class EBookProgramTests
                                        Checks.SelectRow(Handle, True)
                                    Next
                                    MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SignDocumentBarButtonItem").PerformClick()
-                                   If Folios.Length = 1 Then Shown(Screen, Before)
+                                   If Folios.Length = 1 Then
+                                       Shown(Screen, Before)
+                                       Dim Refreshed = CType(CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl).DataSource, DataTable)
+                                       If Refreshed.Columns.Contains("Mensaje") Then Message = Refreshed.Select("Folio = 'OC-4'").Single()("Mensaje").ToString
+                                   End If
                                Next
                            End Sub},
             {"xPWC310010", Sub(Login)
@@ -1394,6 +1399,7 @@ Public Class EBookProgramTests
                                ClickOn(Ok, New Drawing.Point(Ok.Width \ 2, Ok.Height \ 2), Function() Login.DialogResult = DialogResult.OK)
                            End Sub}})
         Assert.Equal({"xEBC560013", "xPWC310010", "Proceso finalizado. Revise la columna de mensaje", "xPWC310010", "Imposible firmar el documento [4] por el usuario [Ana Beltrán]", "xEBD430010"}, Opened)
+        Assert.Equal("Firma del documento realizada corectamente.", Message)
     End Sub
 
     ''' <summary>

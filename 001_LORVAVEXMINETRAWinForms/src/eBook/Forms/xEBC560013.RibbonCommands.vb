@@ -393,6 +393,12 @@ Partial Public Class xEBC560013
                         bEnableEvents = True
                         'Actualizar el grid
                         Me.UpdateBarButtonItem.PerformClick()
+                        ' The refresh loads on a worker thread and hands its table to the grid
+                        ' through the message loop, so it is waited for before the table is read.
+                        Do While Me.SubsetWinForms.CallBack.ThreadToRun.IsAlive
+                            Application.DoEvents()
+                        Loop
+                        Application.DoEvents()
                         'obtener la nueva data set:
                         SubsetDataTable = Me.SubSetGridView.GridControl.DataSource
 
@@ -484,6 +490,12 @@ Partial Public Class xEBC560013
                         bEnableEvents = True
                         'Actualizar el grid
                         Me.UpdateBarButtonItem.PerformClick()
+                        ' The refresh loads on a worker thread and hands its table to the grid
+                        ' through the message loop, so it is waited for before the table is read.
+                        Do While Me.SubsetWinForms.CallBack.ThreadToRun.IsAlive
+                            Application.DoEvents()
+                        Loop
+                        Application.DoEvents()
                         'obtener la nueva data set:
                         SubsetDataTable = Me.SubSetGridView.GridControl.DataSource
 
