@@ -2201,4 +2201,27 @@ Public Class EBookProgramTests
         Assert.Equal({"Reporte " & ReportId, "Reporte " & ReportId}, Shown)
     End Sub
 
+    ''' <summary>
+    ''' On the tree of an accounting catalogue (xEBC670010), Eliminar on a level-8 account, confirmed,
+    ''' deletes it when no accounting system is active: no book of postings or balances can have used it.
+    ''' </summary>
+    <Fact>
+    Public Sub AccountTree_Delete_RemovesALevelEightAccountWhenNoAccountingSystemIsActive()
+        SignInOnTheOwnProject()
+        Dim BookId As Integer = NewBook("CatalogoCuentas", ("CveCtaContable", "TEXTO"), ("NivelSum", "NUMERO"), ("IdPadre", "NUMERO"))
+        NewDocument(BookId, ("CveCtaContable", "1101"), ("NivelSum", "8"), ("IdPadre", "0"))
+        Dim Cfg As New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_BookTreeStructCfgInfo With {.Code = "CUENTAS", .Title = "Cuentas", .BookId = BookId,
+            .ParentFieldName = "IdPadre", .IsAccountingCatalog = True, .AllowDelete = True, .FieldCfg = New List(Of MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_BookTreeStructFieldInfo) From {
+                New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_BookTreeStructFieldInfo With {.FieldName = "CveCtaContable", .FieldDescription = "Cuenta", .Order = 1}}}
+        Using Tree As New MINETRA.WinForms.eBook.xEBC670010 With {.TreeStructCfg = Cfg, .MdiParent = m_Main}
+            Tree.Show()
+            Activate(Tree)
+            Dim Accounts = CType(Find(Tree, "TreeStructTreeList"), DevExpress.XtraTreeList.TreeList)
+            Accounts.FocusedNode = Accounts.Nodes(0)
+            Assert.Equal({"¿Confirma que desea eliminar la cuenta: [1101]?", "Cuenta fué eliminada correctamente."},
+                         MessagesOf(AddressOf MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Tree, "DeleteBarButtonItem").PerformClick, DialogResult.Yes))
+        End Using
+        Assert.Equal(0, CInt(SqlHelper.ExecuteScalar("select count(*) from " & New CLS_Book().GetBook(BookId).HeaderTableName & " where NUM_DOC > 0", [GLOBAL].CONFIG.SystemConnectionString)))
+    End Sub
+
 End Class

@@ -370,8 +370,8 @@ Public Class CLS_CuentaContableDAL
                 Dim TblLibros As DataTable = New DataTable
                 Dim SQLStmnt As String = ""
                 TblLibros = SqlHelper.ExecuteDatatable(LSQLStatement, [GLOBAL].CONFIG.SystemConnectionString)
+                SQLStatement = ""
                 If TblLibros IsNot Nothing AndAlso TblLibros.Rows.Count > 0 Then
-                    SQLStatement = ""
                     Dim LSQLBooks = ""
                     Dim TblBooks As DataTable = New DataTable
                     Dim TblSaldosNumDoc = ""
@@ -382,18 +382,14 @@ Public Class CLS_CuentaContableDAL
                             LSQLBooks = "SELECT TAB_ENC FROM DBMAESTRA WHERE CVE_BLOQ= " + TblLibros.Rows(Contador)("IdBookPolizas").ToString()
                             TblBooks = SqlHelper.ExecuteDatatable(LSQLBooks, [GLOBAL].CONFIG.SystemConnectionString)
                             If TblBooks.Rows.Count > 0 Then
+                                If SQLStatement <> "" Then SQLStatement = SQLStatement + " UNION ALL "
                                 SQLStatement = SQLStatement + String.Format("SELECT CveCtaContable, FolioPoliza FROM {0} WHERE Num_doc > 0 and CveCtaContable = '{1}'", TblBooks.Rows(0)("TAB_ENC").ToString(), EscapeSql(CveCtaContable))
-                                If Contador < (TblLibros.Rows.Count - 1) Then
-                                    SQLStatement = SQLStatement + " UNION ALL "
-                                End If
                             End If
                             TblSaldosNumDoc = "SELECT TAB_ENC FROM DBMAESTRA WHERE CVE_BLOQ= " + TblLibros.Rows(Contador)("IdBookSaldos").ToString()
                             TblSaldosNumeroDoc = SqlHelper.ExecuteDatatable(TblSaldosNumDoc, [GLOBAL].CONFIG.SystemConnectionString)
                             If TblSaldosNumeroDoc.Rows.Count > 0 Then
+                                If SQLStmnt <> "" Then SQLStmnt = SQLStmnt + " UNION ALL "
                                 SQLStmnt = SQLStmnt + String.Format("SELECT CveCtaContable FROM {0} WHERE Num_doc > 0 and CveCtaContable = '{1}'", TblSaldosNumeroDoc.Rows(0)("TAB_ENC").ToString(), EscapeSql(CveCtaContable))
-                                If Contador < (TblLibros.Rows.Count - 1) Then
-                                    SQLStmnt = SQLStmnt + " UNION ALL "
-                                End If
                             End If
                         Next Contador
                     Else
@@ -404,7 +400,8 @@ Public Class CLS_CuentaContableDAL
                         End If
                     End If
                 End If
-                Dim TblCuentasDepto As DataTable = SqlHelper.ExecuteDatatable(SQLStatement, [GLOBAL].CONFIG.SystemConnectionString)
+                Dim TblCuentasDepto As DataTable = Nothing
+                If Not String.IsNullOrEmpty(SQLStatement) Then TblCuentasDepto = SqlHelper.ExecuteDatatable(SQLStatement, [GLOBAL].CONFIG.SystemConnectionString)
                 If Not String.IsNullOrEmpty(SQLStmnt) Then TblSaldos = SqlHelper.ExecuteDatatable(SQLStmnt, [GLOBAL].CONFIG.SystemConnectionString)
                 If (TblCuentasDepto Is Nothing) OrElse (TblCuentasDepto.Rows.Count <= 0) Then
                     If (TblSaldos Is Nothing) OrElse (TblSaldos.Rows.Count <= 0) Then  ' Eliminar la Cuenta o Depto
