@@ -261,6 +261,26 @@ Public Class AbcpTests
     End Sub
 
     ''' <summary>
+    ''' ABCP's users screen: "Resumen de permisos" on a user whose login differs from her initials
+    ''' opens the summary of that user.
+    ''' </summary>
+    <Fact>
+    Public Sub MainWindow_UsersScreen_PermissionSummaryShowsTheFocusedUser()
+        NewDatabases(True)
+        Assert.True(New CLS_USUARIO With {.Iniciales = "ANB", .Nombre = "Ana", .Login = "ANA", .Password = "X", .Puesto = NewPosition("VEN", "Ventas"), .GroupId = NewGroup("CAJA", "Cajeros")}.Insert() > 0)
+        Dim Shown As String = Nothing
+        Using Main As New ABCP.Forms.xPWM100012
+            Main.Show()
+            Application.DoEvents()
+            Dim Users = CType(Main.GetType.GetProperty("UserConfigBarButtonItem", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main), DevExpress.XtraBars.BarButtonItem)
+            Assert.Equal({"xPWC270010", "xPWC180011"}, MainProgramTests.ScreensOpenedBy(Main, Sub() Users.PerformClick(), New Dictionary(Of String, Action(Of Form)) From {
+                {"xPWC270010", Sub(Screen) CType(Screen.GetType.GetProperty("ResumnPBarButtonItem", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Screen), DevExpress.XtraBars.BarButtonItem).PerformClick()},
+                {"xPWC180011", Sub(Dialog) Shown = Find(Dialog, "lblInitials").Text}}))
+        End Using
+        Assert.Equal("ANB", Shown)
+    End Sub
+
+    ''' <summary>
     ''' ABCP's main window: its "B. Permisos de Menu" items "A. Por Usuario", "B. Por Puesto" and
     ''' "C. Por Grupo" open their screens inside it, where a user's, a position's and a group's permission to
     ''' a menu option is ticked and saved; the user's screen, reopened once the position and the group hold

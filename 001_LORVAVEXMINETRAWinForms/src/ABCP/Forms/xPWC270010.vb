@@ -152,12 +152,12 @@ Public Class xPWC270010
         If Me.UserGridView.GetFocusedRow() Is Nothing Then
             Exit Sub
         End If
-        Dim Usuario As String = Me.UserGridView.GetFocusedRowCellDisplayText(Me.LoginGridColumn).ToString()
+        Dim Usuario As String = Me.UserGridView.GetFocusedRowCellDisplayText(Me.InicialesGridColumn).ToString()
         Dim llUser As New CLS_User(CONFIG.PassConnectionString)
         Dim leUser As New CLS_UserInfo
         leUser = llUser.GetUser(Usuario)
-        ' The lookup uses the login shown in the grid. An unknown login or empty initials silently
-        ' does nothing.
+        ' The lookup uses the initials shown in the grid. Unknown or empty initials silently do
+        ' nothing.
         If leUser Is Nothing OrElse String.IsNullOrEmpty(leUser.Initials) Then
             Exit Sub
         End If
@@ -178,7 +178,7 @@ Public Class xPWC270010
                 If Me.UserGridView.GetFocusedRow() Is Nothing Then
                     Exit Sub
                 End If
-                Dim Usuario As String = Me.UserGridView.GetFocusedRowCellDisplayText(Me.LoginGridColumn).ToString()
+                Dim Usuario As String = Me.UserGridView.GetFocusedRowCellDisplayText(Me.InicialesGridColumn).ToString()
                 Dim llUser As New CLS_User(CONFIG.PassConnectionString)
                 Dim leUser As New CLS_UserInfo
                 leUser = llUser.GetUser(Usuario)
