@@ -52,6 +52,37 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
+    ''' F5's configuration, on "Configuración del usuario" with another user picked in its lookup,
+    ''' goes on with that user's configuration.
+    ''' </summary>
+    <Fact>
+    Public Sub MainWindow_F5_UserConfigurationOfThePickedUser()
+        MainProgramTests.NewProjectWithUser()
+        Assert.True(New Classes.CLS_USUARIO With {.Iniciales = "BTO", .Nombre = "Beto", .Login = "BETO", .Password = "X"}.Insert() > 0)
+        Call New CLS_ClientConfiguration().Save(New CLS_WelraviaConfigurationInfo With {.ClientName = "Sucursal Beto", .UserName = "BETO"})
+        Dim Shown As String = Nothing
+        Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
+        MainProgramTests.OpenMainWindow(Main)
+        Using Main
+            [GLOBAL].gUsuario.Nivel = 1
+            Assert.Equal({"xESC320010"}, MainProgramTests.Press(Main, Keys.F5, New Dictionary(Of String, Action(Of Form)) From {
+                {"xESC320010", Sub(Screen)
+                                   EBookProgramTests.Activate(Screen)
+                                   Dim Steps = Member(Of DevExpress.XtraWizard.WizardControl)(Screen, "WizardControl1")
+                                   Steps.SelectedPage = Member(Of DevExpress.XtraWizard.WizardPage)(Screen, "SelectConfigurationWizardPage")
+                                   Application.DoEvents()
+                                   Member(Of DevExpress.XtraEditors.RadioGroup)(Screen, "RadioGroup1").SelectedIndex = 1
+                                   Dim Users = Member(Of DevExpress.XtraEditors.LookUpEdit)(Screen, "UserLookUpEdit")
+                                   PickRow(Users, CType(Users.Properties.DataSource, DataTable).Rows.Cast(Of DataRow).ToList.FindIndex(Function(r) r("login").ToString.Trim = "BETO"))
+                                   Steps.SetNextPage()
+                                   Application.DoEvents()
+                                   Shown = Find(Screen, "NombreTextEdit").Text
+                               End Sub}}))
+        End Using
+        Assert.Equal("Sucursal Beto", Shown)
+    End Sub
+
+    ''' <summary>
     ''' The Minetra tool bar's keys help, mail and password buttons, and the application menu's
     ''' "W. Miscelaneos" items (change of password, about this program), each open their screen; the
     ''' licence service's refusal in the about screen is shown and the window goes on (F9 then opens its screen).

@@ -495,7 +495,7 @@ Public Class xESC320010
                         Dim generalConfigSelectedUser = New CoreFoundation.Welravia.BusinessLayer.CLS_ClientConfiguration()
                         ' When no per-user record is returned, m_objConfig keeps the configuration
                         ' loaded in Activated.
-                        Dim configSelectedByUser = generalConfigSelectedUser.GetConfig(LORVAVEX.EVRERA.[GLOBAL].gUsuario.Login)
+                        Dim configSelectedByUser = generalConfigSelectedUser.GetConfig(CStr(UserLookUpEdit.GetColumnValue("login")))
                         If configSelectedByUser IsNot Nothing Then
                             m_objConfig = configSelectedByUser
                         End If
@@ -504,7 +504,7 @@ Public Class xESC320010
                         ' the copy no longer carries that record's Id.
                         If String.IsNullOrEmpty(m_objConfig.UserName) Then
                             'If this value is empty then I have to set the username in it and change the ID = 0
-                            m_objConfig.UserName = LORVAVEX.EVRERA.[GLOBAL].gUsuario.Login
+                            m_objConfig.UserName = CStr(UserLookUpEdit.GetColumnValue("login"))
                             m_objConfig.Id = 0
                         End If
 
