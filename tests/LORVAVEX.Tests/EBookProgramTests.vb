@@ -1208,6 +1208,7 @@ Public Class EBookProgramTests
     ''' with a step picked in its list, is found as the user's step by GetWorkFlowStep.
     ''' OC-2 signed with the Firmar of BA's capture, GASTOS chosen, is stored under the group REV.
     ''' On the general report, OC-4 signed shows its message on the refreshed list, and checked again with OC-3 is refused.
+    ''' The cycle made hierarchical, OC-5 signed on the capture too is stored under REV, whose one signer has signed other documents.
     ''' </summary>
     <Fact>
     Public Sub SignatureCycles_TwoOnABook_ReportsListTheDocumentsToSignAndSigned()
@@ -1338,12 +1339,12 @@ Public Class EBookProgramTests
         BookRows.FirstDisplayedScrollingRowIndex = Book.Index
         Dim Middle = Function(Box As Drawing.Rectangle) New Drawing.Point(Box.X + Box.Width \ 2, Box.Y + Box.Height \ 2)
         ClickOn(BookRows, Middle(BookRows.GetRowDisplayRectangle(Book.Index, True)), Function() BookRows.CurrentRow Is Book)
-        Dim Aceptar As Control = Find(List, "AceptarSimpleButton"), Signed As Boolean
-        Assert.Equal({"xEBC110014", "xEBD320010", "Proceso terminado exitosamente"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Aceptar, Middle(Aceptar.ClientRectangle), Function() Signed), New Dictionary(Of String, Action(Of Form)) From {
+        Dim Aceptar As Control = Find(List, "AceptarSimpleButton"), Signed As Boolean, NumDoc As String = "2"
+        Dim OnTheCapture As New Dictionary(Of String, Action(Of Form)) From {
             {"xEBC110014", Sub(Capture)
                                Activate(Capture)
                                Dim Number As Control = Find(Capture, "txtNumDoc")
-                               ClickOn(Number, New Drawing.Point(10, Number.Height \ 2), Function() Number.Text = "2", "2")
+                               ClickOn(Number, New Drawing.Point(10, Number.Height \ 2), Function() Number.Text = NumDoc, NumDoc)
                                ' Firmar is in the overflow of the ribbon's strip, which is narrower than its items.
                                Dim Sign = MainWindowTests.Member(Of IList(Of ToolStripItem))(MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Capture, "SignDocBarButtonItem"), "Views").Single
                                If Sign.IsOnOverflow Then ClickOn(Sign.Owner, Middle(Sign.Owner.OverflowButton.Bounds), Function() Sign.Visible)
@@ -1356,7 +1357,8 @@ Public Class EBookProgramTests
                                Dim Accept As Control = Find(Chooser, "OkSimpleButton")
                                ClickOn(Accept, Middle(Accept.ClientRectangle), Function() Chooser.DialogResult = DialogResult.OK)
                                Signed = True
-                           End Sub}}))
+                           End Sub}}
+        Assert.Equal({"xEBC110014", "xEBD320010", "Proceso terminado exitosamente"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Aceptar, Middle(Aceptar.ClientRectangle), Function() Signed), OnTheCapture))
         Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 2).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
 
         ' On the general report ANA signs OC-4, then OC-3 and OC-4 checked together: OC-4, signed already, is refused.
@@ -1400,6 +1402,16 @@ Public Class EBookProgramTests
                            End Sub}})
         Assert.Equal({"xEBC560013", "xPWC310010", "Proceso finalizado. Revise la columna de mensaje", "xPWC310010", "Imposible firmar el documento [4] por el usuario [Ana Beltrán]", "xEBD430010"}, Opened)
         Assert.Equal("Firma del documento realizada corectamente.", Message)
+
+        ' The cycle made hierarchical, OC-5 signed on the capture goes to REV: its one signer has signed other documents, not this one.
+        Dim Cycle = New CLS_CicloDeFirmasBAL().GetEntityObject(CycleId)
+        Cycle.TipodeCiclo = MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.Jerarquica
+        Call New CLS_CicloDeFirmasBAL().Save(Cycle)
+        MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook(BookId, New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
+            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Folio", "OC-5", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
+        NumDoc = "5" : Signed = False
+        Assert.Equal({"xEBC110014", "xEBD320010", "Proceso terminado exitosamente"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Aceptar, Middle(Aceptar.ClientRectangle), Function() Signed), OnTheCapture))
+        Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 5).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
     End Sub
 
     ''' <summary>

@@ -70,17 +70,18 @@ Partial Public Class xEBC110014
                         Dim dtSigners As DataTable = objUsuariosFirmantes.GetEntityObjects(CInt(row("NUM_DOC")))
                         Dim dtFirmantes As DataTable = objFirma.GetEntityObjectByGroup(CInt(row("NUM_DOC")))
                         If dtSigners IsNot Nothing AndAlso dtSigners.Rows.Count > 0 _
-                            AndAlso dtFirmantes IsNot Nothing AndAlso dtFirmantes.Rows.Count > 0 Then
-                            ' A group stays open while it has fewer signatures than signers. For
-                            ' example, 3 signers and 2 signatures stops here, while 3 and 3 moves
-                            ' on to the next group.
-                            If dtSigners.Rows.Count > dtFirmantes.Rows.Count Then
+                            AndAlso dtFirmantes IsNot Nothing AndAlso dtFirmantes.Select(String.Format("{0} = {1}", "IdDocumento", CInt(Val(txtNumDoc.Text.Trim)))).Length > 0 Then
+                            ' A group stays open while it has fewer signatures on this document (the
+                            ' number in the box, which CreateFirma stores) than signers. For example,
+                            ' 3 signers and 2 signatures stops here, while 3 and 3 moves on to the
+                            ' next group.
+                            If dtSigners.Rows.Count > dtFirmantes.Select(String.Format("{0} = {1}", "IdDocumento", CInt(Val(txtNumDoc.Text.Trim)))).Length Then
                                 GroupKey = CInt(row("NUM_DOC"))
                                 Exit For
                             End If
                         Else
-                            ' A group with no listed signers or with no signatures yet also stops
-                            ' the walk here.
+                            ' A group with no listed signers or with no signatures on this document
+                            ' yet also stops the walk here.
                             GroupKey = CInt(row("NUM_DOC"))
                             Exit For
                         End If
