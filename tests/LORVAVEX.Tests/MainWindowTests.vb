@@ -60,7 +60,7 @@ Public Class MainWindowTests
         MainProgramTests.NewProjectWithUser()
         Assert.True(New Classes.CLS_USUARIO With {.Iniciales = "BTO", .Nombre = "Beto", .Login = "BETO", .Password = "X"}.Insert() > 0)
         Call New CLS_ClientConfiguration().Save(New CLS_WelraviaConfigurationInfo With {.ClientName = "Sucursal Beto", .UserName = "BETO"})
-        Dim Shown As String = Nothing
+        Dim Shown As String = Nothing, General As String = Nothing
         Dim Main As MinetraMainMenuRibbonMDIForm = Nothing
         MainProgramTests.OpenMainWindow(Main)
         Using Main
@@ -77,9 +77,16 @@ Public Class MainWindowTests
                                    Steps.SetNextPage()
                                    Application.DoEvents()
                                    Shown = Find(Screen, "NombreTextEdit").Text
+                                   Steps.SetPreviousPage()
+                                   Application.DoEvents()
+                                   Member(Of DevExpress.XtraEditors.RadioGroup)(Screen, "RadioGroup1").SelectedIndex = 0
+                                   Steps.SetNextPage()
+                                   Application.DoEvents()
+                                   General = Find(Screen, "NombreTextEdit").Text
                                End Sub}}))
         End Using
         Assert.Equal("Sucursal Beto", Shown)
+        Assert.Equal(New CLS_ClientConfiguration().GetConfig().ClientName, General)
     End Sub
 
     ''' <summary>

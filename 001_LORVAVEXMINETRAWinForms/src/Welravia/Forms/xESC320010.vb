@@ -13,8 +13,8 @@ Public Class xESC320010
 #Region "Variables"
     ''' <summary>
     ''' This is the object the editors are data-bound to. It is loaded in Activated and may be
-    ''' replaced by a per-user copy in SelectConfigurationWizardPage_PageValidating, after which
-    ''' BindControls must run again.
+    ''' replaced by a per-user copy, or by the general one read again, in
+    ''' SelectConfigurationWizardPage_PageValidating, after which BindControls must run again.
     ''' </summary>
     Private m_objConfig As CoreFoundation.Welravia.EntityObjects.CLS_WelraviaConfigurationInfo
     Private m_GeneralConfigBAL As CoreFoundation.Welravia.BusinessLayer.CLS_ClientConfiguration
@@ -512,6 +512,10 @@ Public Class xESC320010
                         ' m_objConfig instance.
                         Call BindControls()
                         e.Valid = True
+                    ElseIf RadioGroup1.SelectedIndex = 0 Then
+                        'si se elegio la configuracion general, se vuelve a cargar por si antes se eligio la de un usuario
+                        m_objConfig = m_GeneralConfigBAL.GetConfig()
+                        Call BindControls()
                     End If
 
                 End If
