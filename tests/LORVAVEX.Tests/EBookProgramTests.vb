@@ -1206,9 +1206,9 @@ Public Class EBookProgramTests
     ''' ones OC-1; the history both, with the group's signature on OC-1. Each report but the
     ''' general asks the user's initials (xEBR230013). The group, made on xEBD290010
     ''' with a step picked in its list, is found as the user's step by GetWorkFlowStep.
-    ''' OC-2 signed with the Firmar of BA's capture, GASTOS chosen, is stored under the group REV.
+    ''' OC-2 signed with the Firmar of BA's capture, GASTOS chosen, is stored under the group REV; Firmar pressed again is refused.
     ''' On the general report, OC-4 signed shows its message on the refreshed list, and checked again with OC-3 is refused.
-    ''' The cycle made hierarchical, OC-5 signed on the capture too is stored under REV, whose one signer has signed other documents.
+    ''' The cycle made hierarchical, OC-5 signed on the capture too is stored under REV, whose signer has signed other documents; pressed again, refused.
     ''' </summary>
     <Fact>
     Public Sub SignatureCycles_TwoOnABook_ReportsListTheDocumentsToSignAndSigned()
@@ -1345,10 +1345,13 @@ Public Class EBookProgramTests
                                Activate(Capture)
                                Dim Number As Control = Find(Capture, "txtNumDoc")
                                ClickOn(Number, New Drawing.Point(10, Number.Height \ 2), Function() Number.Text = NumDoc, NumDoc)
-                               ' Firmar is in the overflow of the ribbon's strip, which is narrower than its items.
+                               ' Firmar is in the overflow of the ribbon's strip, which is narrower than its items; it is pressed twice.
                                Dim Sign = MainWindowTests.Member(Of IList(Of ToolStripItem))(MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Capture, "SignDocBarButtonItem"), "Views").Single
-                               If Sign.IsOnOverflow Then ClickOn(Sign.Owner, Middle(Sign.Owner.OverflowButton.Bounds), Function() Sign.Visible)
-                               ClickOn(Sign.GetCurrentParent, Middle(Sign.Bounds), Function() Signed)
+                               For Press As Integer = 1 To 2
+                                   Signed = False
+                                   If Sign.IsOnOverflow Then ClickOn(Sign.Owner, Middle(Sign.Owner.OverflowButton.Bounds), Function() Sign.Visible)
+                                   ClickOn(Sign.GetCurrentParent, Middle(Sign.Bounds), Function() Signed)
+                               Next
                            End Sub},
             {"xEBD320010", Sub(Chooser)
                                Dim CycleRows = Find(Chooser, "SelectGridControl").Controls.OfType(Of DataGridView).Single
@@ -1358,7 +1361,7 @@ Public Class EBookProgramTests
                                ClickOn(Accept, Middle(Accept.ClientRectangle), Function() Chooser.DialogResult = DialogResult.OK)
                                Signed = True
                            End Sub}}
-        Assert.Equal({"xEBC110014", "xEBD320010", "Proceso terminado exitosamente"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Aceptar, Middle(Aceptar.ClientRectangle), Function() Signed), OnTheCapture))
+        Assert.Equal({"xEBC110014", "xEBD320010", "Proceso terminado exitosamente", "xEBD320010", "El usuario ya ha firmado este documento", "Proceso terminado exitosamente"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Aceptar, Middle(Aceptar.ClientRectangle), Function() Signed), OnTheCapture))
         Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 2).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
 
         ' On the general report ANA signs OC-4, then OC-3 and OC-4 checked together: OC-4, signed already, is refused.
@@ -1403,14 +1406,18 @@ Public Class EBookProgramTests
         Assert.Equal({"xEBC560013", "xPWC310010", "Proceso finalizado. Revise la columna de mensaje", "xPWC310010", "Imposible firmar el documento [4] por el usuario [Ana Beltrán]", "xEBD430010"}, Opened)
         Assert.Equal("Firma del documento realizada corectamente.", Message)
 
-        ' The cycle made hierarchical, OC-5 signed on the capture goes to REV: its one signer has signed other documents, not this one.
+        ' The cycle made hierarchical, OC-5 signed on the capture goes to REV: its signer ANB has signed other documents, not this one.
         Dim Cycle = New CLS_CicloDeFirmasBAL().GetEntityObject(CycleId)
         Cycle.TipodeCiclo = MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.Jerarquica
         Call New CLS_CicloDeFirmasBAL().Save(Cycle)
         MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook(BookId, New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
             New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Folio", "OC-5", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
+        ' A second signer in REV keeps the group open after ANB's signature, so her second press reaches the repeat check.
+        MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook("iUsuariosFirmantes", New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
+            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("IdGrupo", GroupId.ToString, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Numero),
+            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Iniciales", "LUZ", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
         NumDoc = "5" : Signed = False
-        Assert.Equal({"xEBC110014", "xEBD320010", "Proceso terminado exitosamente"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Aceptar, Middle(Aceptar.ClientRectangle), Function() Signed), OnTheCapture))
+        Assert.Equal({"xEBC110014", "xEBD320010", "Proceso terminado exitosamente", "xEBD320010", "El usuario ya ha firmado este documento", "Proceso terminado exitosamente"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Aceptar, Middle(Aceptar.ClientRectangle), Function() Signed), OnTheCapture))
         Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 5).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
     End Sub
 

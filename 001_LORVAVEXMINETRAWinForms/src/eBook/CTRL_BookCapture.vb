@@ -1229,14 +1229,15 @@ Public Class CTRL_BookCapture
                 Dim index As Integer
                 If CicloFirmas.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.Jerarquica Then
                     ' In a hierarchical cycle the groups are walked in ascending OrdenJerarquico.
-                    ' The current level is the first group that has no signers or no signatures,
-                    ' or fewer signatures than signers. That row's NUM_DOC becomes index.
+                    ' The current level is the first group that has no signers or no signatures on
+                    ' this document (the number in the box, which CreateFirma stores), or fewer of
+                    ' them than signers. That row's NUM_DOC becomes index.
                     JerarquiasDocumentoDt.DefaultView.Sort = $"{CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.eSchema.OrdenJerarquico} ASC"
                     For Each oRowView As DataRowView In JerarquiasDocumentoDt.DefaultView
                         Dim TempSingersDt As DataTable = BusinessFirmantes.GetEntityObjects(oRowView("NUM_DOC"))
                         Dim DocumentSignersDT As DataTable = BusinessDocumentosFirmados.GetEntityObjectByGroup(oRowView("NUM_DOC"))
-                        If TempSingersDt IsNot Nothing AndAlso TempSingersDt.Rows.Count > 0 AndAlso DocumentSignersDT IsNot Nothing AndAlso DocumentSignersDT.Rows.Count > 0 Then
-                            If TempSingersDt.Rows.Count > DocumentSignersDT.Rows.Count Then
+                        If TempSingersDt IsNot Nothing AndAlso TempSingersDt.Rows.Count > 0 AndAlso DocumentSignersDT IsNot Nothing AndAlso DocumentSignersDT.Select($"{CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.IdDocumento} = {CInt(Val(txtNumDoc.Text.Trim))}").Length > 0 Then
+                            If TempSingersDt.Rows.Count > DocumentSignersDT.Select($"{CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.IdDocumento} = {CInt(Val(txtNumDoc.Text.Trim))}").Length Then
                                 index = oRowView("NUM_DOC")
                                 Exit For
                             End If
@@ -1258,7 +1259,7 @@ Public Class CTRL_BookCapture
                                 Dim Rows As DataRow()
                                 ' A second signature with the same initials on the same document
                                 ' is refused.
-                                Rows = SignedDocumentDt.Select($"{CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.Iniciales} = '{PROCNASA.GLOBAL.gUsuario.Iniciales}' and {CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.IdDocumento} = {m_num_doc}")
+                                Rows = SignedDocumentDt.Select($"{CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.Iniciales} = '{PROCNASA.GLOBAL.gUsuario.Iniciales}' and {CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.IdDocumento} = {CInt(Val(txtNumDoc.Text.Trim))}")
                                 If Rows.Length > 0 Then
                                     Throw New Exception("El usuario ya ha firmado este documento")
                                 Else
@@ -1289,7 +1290,7 @@ Public Class CTRL_BookCapture
                     If index <> 0 Then
                         Dim DocumentSignersDT = BusinessDocumentosFirmados.GetEntityObjectByGroup(index)
                         If DocumentSignersDT IsNot Nothing AndAlso DocumentSignersDT.Rows.Count > 0 Then
-                            Dim Rows = DocumentSignersDT.Select($"{CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.Iniciales} = '{PROCNASA.GLOBAL.gUsuario.Iniciales}' and {CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.IdDocumento} = {m_num_doc}")
+                            Dim Rows = DocumentSignersDT.Select($"{CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.Iniciales} = '{PROCNASA.GLOBAL.gUsuario.Iniciales}' and {CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.IdDocumento} = {CInt(Val(txtNumDoc.Text.Trim))}")
                             If Rows IsNot Nothing AndAlso Rows.Length > 0 Then
                                 Throw New Exception("El usuario ya ha firmado este documento")
                             Else

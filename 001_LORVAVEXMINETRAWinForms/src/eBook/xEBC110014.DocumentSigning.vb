@@ -100,7 +100,7 @@ Partial Public Class xEBC110014
                                 ' one user gets one signature per document in a group.
                                 Dim rowsFirma As DataRow() = dtFirmas.Select(String.Format("{0} = '{1}' and {2} = {3}", _
                                                                                             "Iniciales", gUsuario.Iniciales, _
-                                                                                            "IdDocumento", Me.m_num_doc))
+                                                                                            "IdDocumento", CInt(Val(txtNumDoc.Text.Trim))))
                                 If rowsFirma.Length > 0 Then
                                     Throw New Exception("El usuario ya ha firmado este documento")
                                 Else
@@ -135,7 +135,7 @@ Partial Public Class xEBC110014
                         If dtFirmas IsNot Nothing AndAlso dtFirmas.Rows.Count > 0 Then
                             Dim rowsFirma As DataRow() = dtFirmas.Select(String.Format("{0} = '{1}' and {2} = {3}", _
                                                                         "Iniciales", gUsuario.Iniciales, _
-                                                                        "IdDocumento", Me.m_num_doc))
+                                                                        "IdDocumento", CInt(Val(txtNumDoc.Text.Trim))))
                             If rowsFirma IsNot Nothing AndAlso rowsFirma.Length > 0 Then
                                 Throw New Exception("El usuario ya ha firmado este documento")
                             Else
