@@ -1206,7 +1206,7 @@ Public Class EBookProgramTests
     ''' ones OC-1; the history both, with the group's signature on OC-1. Each report but the
     ''' general asks the user's initials (xEBR230013). The group, made on xEBD290010
     ''' with a step picked in its list, is found as the user's step by GetWorkFlowStep.
-    ''' OC-2 signed with the Firmar of BA's capture, GASTOS chosen, is stored under the group REV; Firmar pressed again is refused.
+    ''' OC-2 signed with the Firmar of BA's capture, GASTOS chosen, is stored under the group REV; Firmar pressed again is refused, with no success after it.
     ''' On the general report, OC-4 signed shows its message on the refreshed list, and checked again with OC-3 is refused.
     ''' The cycle made hierarchical, OC-5 signed on the capture too is stored under REV, whose signer has signed other documents; pressed again, refused.
     ''' </summary>
@@ -1361,7 +1361,7 @@ Public Class EBookProgramTests
                                ClickOn(Accept, Middle(Accept.ClientRectangle), Function() Chooser.DialogResult = DialogResult.OK)
                                Signed = True
                            End Sub}}
-        Assert.Equal({"xEBC110014", "xEBD320010", "Proceso terminado exitosamente", "xEBD320010", "El usuario ya ha firmado este documento", "Proceso terminado exitosamente"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Aceptar, Middle(Aceptar.ClientRectangle), Function() Signed), OnTheCapture))
+        Assert.Equal({"xEBC110014", "xEBD320010", "Proceso terminado exitosamente", "xEBD320010", "El usuario ya ha firmado este documento"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Aceptar, Middle(Aceptar.ClientRectangle), Function() Signed), OnTheCapture))
         Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 2).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
 
         ' On the general report ANA signs OC-4, then OC-3 and OC-4 checked together: OC-4, signed already, is refused.
@@ -1417,7 +1417,7 @@ Public Class EBookProgramTests
             New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("IdGrupo", GroupId.ToString, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Numero),
             New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Iniciales", "LUZ", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
         NumDoc = "5" : Signed = False
-        Assert.Equal({"xEBC110014", "xEBD320010", "Proceso terminado exitosamente", "xEBD320010", "El usuario ya ha firmado este documento", "Proceso terminado exitosamente"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Aceptar, Middle(Aceptar.ClientRectangle), Function() Signed), OnTheCapture))
+        Assert.Equal({"xEBC110014", "xEBD320010", "Proceso terminado exitosamente", "xEBD320010", "El usuario ya ha firmado este documento"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Aceptar, Middle(Aceptar.ClientRectangle), Function() Signed), OnTheCapture))
         Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 5).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
     End Sub
 

@@ -1189,7 +1189,7 @@ Public Class CTRL_BookCapture
 
     ''' <summary>
     ''' Adds the current user's signature to the document within one of the book's signature cycles.
-    ''' Errors are shown here and not passed on.
+    ''' Errors are passed on to the caller, which shows them instead of the success message.
     ''' </summary>
     Private Sub SignDocumment()
         Try
@@ -1307,7 +1307,7 @@ Public Class CTRL_BookCapture
                 Throw New Exception("No existe un ciclo de firmas ara este documento.")
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message, "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Throw
         End Try
     End Sub
 

@@ -24,8 +24,8 @@ Partial Public Class xEBC110014
 #Region "Procedimientos"
     ''' <summary>
     ''' The attempt is logged before any check, so refused and failed signatures also leave an audit
-    ''' entry. Every refusal is thrown and ends as an information message, and no signature is saved
-    ''' once one is thrown.
+    ''' entry. Every refusal is thrown on to the caller, which shows it as an information message
+    ''' instead of the success message, and no signature is saved once one is thrown.
     ''' </summary>
     Private Sub SignDocumment()
         Try
@@ -154,7 +154,7 @@ Partial Public Class xEBC110014
                 Throw New Exception("No existe un ciclo de firmas ara este documento.")
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message, "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Throw
         End Try
     End Sub
 
