@@ -1200,6 +1200,8 @@ Public Class CTRL_BookCapture
                                      )
 
             Dim BusinessFirmantes As New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_UsuariosFirmantesBAL
+            ' The document's number as CreateFirma stores it.
+            Dim NumDoc As Integer = CInt(Val(txtNumDoc.Text.Trim))
             Dim BusinessCicloDeFirmas As New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_CicloDeFirmasBAL
             Dim JerarquiasDT As DataTable
             JerarquiasDT = BusinessCicloDeFirmas.GetCiclosByBookId(m_BookId)
@@ -1230,14 +1232,14 @@ Public Class CTRL_BookCapture
                 If CicloFirmas.TipodeCiclo = CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.Jerarquica Then
                     ' In a hierarchical cycle the groups are walked in ascending OrdenJerarquico.
                     ' The current level is the first group that has no signers or no signatures on
-                    ' this document (the number in the box, which CreateFirma stores), or fewer of
-                    ' them than signers. That row's NUM_DOC becomes index.
+                    ' this document, or fewer of them than signers. That row's NUM_DOC becomes index.
                     JerarquiasDocumentoDt.DefaultView.Sort = $"{CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo.eSchema.OrdenJerarquico} ASC"
                     For Each oRowView As DataRowView In JerarquiasDocumentoDt.DefaultView
                         Dim TempSingersDt As DataTable = BusinessFirmantes.GetEntityObjects(oRowView("NUM_DOC"))
                         Dim DocumentSignersDT As DataTable = BusinessDocumentosFirmados.GetEntityObjectByGroup(oRowView("NUM_DOC"))
-                        If TempSingersDt IsNot Nothing AndAlso TempSingersDt.Rows.Count > 0 AndAlso DocumentSignersDT IsNot Nothing AndAlso DocumentSignersDT.Select($"{CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.IdDocumento} = {CInt(Val(txtNumDoc.Text.Trim))}").Length > 0 Then
-                            If TempSingersDt.Rows.Count > DocumentSignersDT.Select($"{CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.IdDocumento} = {CInt(Val(txtNumDoc.Text.Trim))}").Length Then
+                        Dim DocumentSignatures As Integer = If(DocumentSignersDT Is Nothing, 0, DocumentSignersDT.Select($"{CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.IdDocumento} = {NumDoc}").Length)
+                        If TempSingersDt IsNot Nothing AndAlso TempSingersDt.Rows.Count > 0 AndAlso DocumentSignatures > 0 Then
+                            If TempSingersDt.Rows.Count > DocumentSignatures Then
                                 index = oRowView("NUM_DOC")
                                 Exit For
                             End If
@@ -1259,7 +1261,7 @@ Public Class CTRL_BookCapture
                                 Dim Rows As DataRow()
                                 ' A second signature with the same initials on the same document
                                 ' is refused.
-                                Rows = SignedDocumentDt.Select($"{CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.Iniciales} = '{PROCNASA.GLOBAL.gUsuario.Iniciales}' and {CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.IdDocumento} = {CInt(Val(txtNumDoc.Text.Trim))}")
+                                Rows = SignedDocumentDt.Select($"{CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.Iniciales} = '{PROCNASA.GLOBAL.gUsuario.Iniciales}' and {CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.IdDocumento} = {NumDoc}")
                                 If Rows.Length > 0 Then
                                     Throw New Exception("El usuario ya ha firmado este documento")
                                 Else
@@ -1290,7 +1292,7 @@ Public Class CTRL_BookCapture
                     If index <> 0 Then
                         Dim DocumentSignersDT = BusinessDocumentosFirmados.GetEntityObjectByGroup(index)
                         If DocumentSignersDT IsNot Nothing AndAlso DocumentSignersDT.Rows.Count > 0 Then
-                            Dim Rows = DocumentSignersDT.Select($"{CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.Iniciales} = '{PROCNASA.GLOBAL.gUsuario.Iniciales}' and {CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.IdDocumento} = {CInt(Val(txtNumDoc.Text.Trim))}")
+                            Dim Rows = DocumentSignersDT.Select($"{CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.Iniciales} = '{PROCNASA.GLOBAL.gUsuario.Iniciales}' and {CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_FirmaDelDocumentoInfo.eSchema.IdDocumento} = {NumDoc}")
                             If Rows IsNot Nothing AndAlso Rows.Length > 0 Then
                                 Throw New Exception("El usuario ya ha firmado este documento")
                             Else

@@ -36,6 +36,8 @@ Partial Public Class xEBC110014
             Dim objCiclo As CLS_CicloDeFirmasInfo = Nothing
             Dim objFirma As CLS_FirmaDelDocumentoBAL
             Dim lngCicloId As Integer
+            ' The document's number as CreateFirma stores it.
+            Dim NumDoc As Integer = CInt(Val(txtNumDoc.Text.Trim))
             dt = objCicloFirmasBAL.GetCiclosByBookId(Me.m_BookId)
             objCiclo = objCicloFirmasBAL.GetCicloByBookId(Me.m_BookId)
 
@@ -69,13 +71,13 @@ Partial Public Class xEBC110014
                     For Each row As DataRowView In dtGroup.DefaultView
                         Dim dtSigners As DataTable = objUsuariosFirmantes.GetEntityObjects(CInt(row("NUM_DOC")))
                         Dim dtFirmantes As DataTable = objFirma.GetEntityObjectByGroup(CInt(row("NUM_DOC")))
+                        Dim FirmasDelDocumento As Integer = If(dtFirmantes Is Nothing, 0, dtFirmantes.Select(String.Format("{0} = {1}", "IdDocumento", NumDoc)).Length)
                         If dtSigners IsNot Nothing AndAlso dtSigners.Rows.Count > 0 _
-                            AndAlso dtFirmantes IsNot Nothing AndAlso dtFirmantes.Select(String.Format("{0} = {1}", "IdDocumento", CInt(Val(txtNumDoc.Text.Trim)))).Length > 0 Then
-                            ' A group stays open while it has fewer signatures on this document (the
-                            ' number in the box, which CreateFirma stores) than signers. For example,
-                            ' 3 signers and 2 signatures stops here, while 3 and 3 moves on to the
-                            ' next group.
-                            If dtSigners.Rows.Count > dtFirmantes.Select(String.Format("{0} = {1}", "IdDocumento", CInt(Val(txtNumDoc.Text.Trim)))).Length Then
+                            AndAlso FirmasDelDocumento > 0 Then
+                            ' A group stays open while it has fewer signatures on this document than
+                            ' signers. For example, 3 signers and 2 signatures stops here, while 3 and
+                            ' 3 moves on to the next group.
+                            If dtSigners.Rows.Count > FirmasDelDocumento Then
                                 GroupKey = CInt(row("NUM_DOC"))
                                 Exit For
                             End If
@@ -100,7 +102,7 @@ Partial Public Class xEBC110014
                                 ' one user gets one signature per document in a group.
                                 Dim rowsFirma As DataRow() = dtFirmas.Select(String.Format("{0} = '{1}' and {2} = {3}", _
                                                                                             "Iniciales", gUsuario.Iniciales, _
-                                                                                            "IdDocumento", CInt(Val(txtNumDoc.Text.Trim))))
+                                                                                            "IdDocumento", NumDoc))
                                 If rowsFirma.Length > 0 Then
                                     Throw New Exception("El usuario ya ha firmado este documento")
                                 Else
@@ -135,7 +137,7 @@ Partial Public Class xEBC110014
                         If dtFirmas IsNot Nothing AndAlso dtFirmas.Rows.Count > 0 Then
                             Dim rowsFirma As DataRow() = dtFirmas.Select(String.Format("{0} = '{1}' and {2} = {3}", _
                                                                         "Iniciales", gUsuario.Iniciales, _
-                                                                        "IdDocumento", CInt(Val(txtNumDoc.Text.Trim))))
+                                                                        "IdDocumento", NumDoc))
                             If rowsFirma IsNot Nothing AndAlso rowsFirma.Length > 0 Then
                                 Throw New Exception("El usuario ya ha firmado este documento")
                             Else
