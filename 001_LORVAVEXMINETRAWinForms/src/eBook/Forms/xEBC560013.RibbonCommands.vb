@@ -393,12 +393,7 @@ Partial Public Class xEBC560013
                         bEnableEvents = True
                         'Actualizar el grid
                         Me.UpdateBarButtonItem.PerformClick()
-                        ' The refresh loads on a worker thread and hands its table to the grid
-                        ' through the message loop, so it is waited for before the table is read.
-                        Do While Me.SubsetWinForms.CallBack.ThreadToRun.IsAlive
-                            Application.DoEvents()
-                        Loop
-                        Application.DoEvents()
+                        WaitForRefresh()
                         'obtener la nueva data set:
                         SubsetDataTable = Me.SubSetGridView.GridControl.DataSource
 
@@ -490,12 +485,7 @@ Partial Public Class xEBC560013
                         bEnableEvents = True
                         'Actualizar el grid
                         Me.UpdateBarButtonItem.PerformClick()
-                        ' The refresh loads on a worker thread and hands its table to the grid
-                        ' through the message loop, so it is waited for before the table is read.
-                        Do While Me.SubsetWinForms.CallBack.ThreadToRun.IsAlive
-                            Application.DoEvents()
-                        Loop
-                        Application.DoEvents()
+                        WaitForRefresh()
                         'obtener la nueva data set:
                         SubsetDataTable = Me.SubSetGridView.GridControl.DataSource
 
@@ -834,6 +824,17 @@ Partial Public Class xEBC560013
             Me.Cursor = Cursors.Default
             Me.bEnableEvents = True
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The refresh loads on a worker thread and hands its table to the grid through the message
+    ''' loop; this waits for both, so that the table read after it is the refreshed one.
+    ''' </summary>
+    Private Sub WaitForRefresh()
+        Do While Me.SubsetWinForms.CallBack.ThreadToRun.IsAlive
+            Application.DoEvents()
+        Loop
+        Application.DoEvents()
     End Sub
 
 #End Region
