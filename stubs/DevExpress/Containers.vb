@@ -1268,7 +1268,6 @@ Namespace DevExpress.XtraBars.Docking
                     If m_Container Is Nothing Then
                         m_Container = New ControlContainer With {.Dock = DockStyle.Fill}
                         Controls.Add(m_Container)
-                        m_Container.BringToFront()
                     End If
                 End If
                 Return m_Container
