@@ -1366,8 +1366,7 @@ Public Class EBookProgramTests
 
         ' On the general report ANA signs OC-4, then OC-3 and OC-4 checked together: OC-4, signed already, is refused.
         For Each Folio As String In {"OC-3", "OC-4"}
-            MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook(BookId, New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
-                New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Folio", Folio, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
+            NewDocument(BookId, ("Folio", Folio))
         Next
         Dim Message As String = Nothing
         Opened = MainProgramTests.ScreensOpenedBy(m_Main,
@@ -1410,8 +1409,7 @@ Public Class EBookProgramTests
         Dim Cycle = New CLS_CicloDeFirmasBAL().GetEntityObject(CycleId)
         Cycle.TipodeCiclo = MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.Jerarquica
         Call New CLS_CicloDeFirmasBAL().Save(Cycle)
-        MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook(BookId, New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
-            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Folio", "OC-5", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
+        NewDocument(BookId, ("Folio", "OC-5"))
         ' A second signer in REV keeps the group open after ANB's signature, so her second press reaches the repeat check.
         MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook("iUsuariosFirmantes", New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
             New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("IdGrupo", GroupId.ToString, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Numero),
