@@ -137,6 +137,40 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' AAB's Modificar on a book whose global variable is Folio, Folio replaced by Moneda in its variables
+    ''' (EC510010) and saved: the database refuses Moneda's row, the save says so, and the book keeps Folio.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfigurationCode_BookVariablesReplacedAndRefused_KeepTheOldOnes()
+        SignInOnTheOwnProject()
+        Dim BookId As Integer = NewBook("Cotizaciones", ("Folio", "TEXTO"), ("Moneda", "TEXTO"))
+        CLS_BOOK_GLOVALVARIABLES.saveVariables(BookId, {New CLS_BOOK_GLOVALVARIABLES With {.BookId = BookId, .BookField = "Folio"}})
+        Dim Table As String = SqlHelper.ExecuteScalar("select m.tab_enc from dbMaestra m inner join dbconf_bloq b on m.cve_bloq = b.cve_bloq where b.des_bloq = 'Book_GlobalVars_Sist'", [GLOBAL].CONFIG.SystemConnectionString).ToString.Trim
+        SqlHelper.ExecuteNonQuery("alter table " & Table & " add constraint CK_SinMoneda check (book_field <> 'Moneda')", [GLOBAL].CONFIG.SystemConnectionString)
+        Try
+            Dim Screen As Form = Perform("AAB")
+            Dim Grid = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "BookCollectionGridView")
+            Grid.FocusedRowHandle = Grid.LocateByValue("cve_bloq", BookId)
+            Assert.Equal({"EC200020", "EC510010", "Ocurrió un problema al tratar de actualizar las variables globales del book."},
+                         MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "EditBookBarButtonItem").PerformClick(), New Dictionary(Of String, Action(Of Form)) From {
+                                                          {"EC200020", Sub(Book)
+                                                                           CType(Find(Book, "btnGlobalVars"), Button).PerformClick()
+                                                                           MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Book, "saveBarButtonItem").PerformClick()
+                                                                       End Sub},
+                                                          {"EC510010", Sub(Variables)
+                                                                           CType(Find(Variables, "lstVariables"), ListBox).SelectedItem = "Folio"
+                                                                           CType(Find(Variables, "btnQuitar"), Button).PerformClick()
+                                                                           CType(Find(Variables, "lstCampos"), ListBox).SelectedItem = "Moneda"
+                                                                           CType(Find(Variables, "btnAgregar"), Button).PerformClick()
+                                                                           CType(Find(Variables, "btnAceptar"), Button).PerformClick()
+                                                                       End Sub}}))
+            Assert.Equal({"Folio"}, If(CLS_BOOK_GLOVALVARIABLES.getGlobalVars(BookId), New CLS_BOOK_GLOVALVARIABLES() {}).Select(Function(v) v.BookField.Trim))
+        Finally
+            SqlHelper.ExecuteNonQuery("alter table " & Table & " drop constraint CK_SinMoneda", [GLOBAL].CONFIG.SystemConnectionString)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' In the template editor xEBC100013 (as the template list edits a book's template), a
     ''' field's properties (FrmPropiedades, opened by a double click on its label) dispose themselves
     ''' on Aceptar while shown modally; the editor is enabled again and saves the template.

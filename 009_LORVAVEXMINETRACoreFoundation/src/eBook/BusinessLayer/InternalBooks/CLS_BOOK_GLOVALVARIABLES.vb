@@ -69,17 +69,21 @@ Public Class CLS_BOOK_GLOVALVARIABLES
     End Property
 
     ''' <summary>
-    ''' Replaces every stored variable of BookId with Variables. Returns the result of the last
-    ''' insert. Returns 0 when BookId is not positive or nothing is inserted, and -1 on any error.
+    ''' Replaces every stored variable of BookId with Variables, in one transaction. Returns the result
+    ''' of the last insert. Returns 0 when BookId is not positive or nothing is inserted, and -1 on any
+    ''' error, after which the book keeps its stored variables.
     ''' </summary>
     Public Shared Function saveVariables(ByVal BookId As Integer, ByVal Variables As CLS_BOOK_GLOVALVARIABLES()) As Integer
         Try
             If BookId > 0 Then
+                ' Every delete and insert below shares one connection and transaction, so a
+                ' failed insert rolls the deletes back too.
+                PROCNASA.DataAccess.SqlHelper.CHKConnections = New PROCNASA.Clases.CLS_CHKConnections
+                PROCNASA.DataAccess.SqlHelper.CHKConnections.StartConnectionsAndTransactions()
                 Dim bgvFilter As New CLS_BOOK_GLOBALVARS
                 bgvFilter.BOOK_Id = BookId
                 Dim currentvars As CLS_BOOK_GLOBALVARS() = CLS_BOOK_GLOBALVARS.findBy(bgvFilter)
-                ' All deletes run before any insert. If an insert throws, the old rows stay
-                ' deleted and -1 is returned.
+                ' All deletes run before any insert.
                 If Not currentvars Is Nothing AndAlso currentvars.Length > 0 Then
                     For Each cv As CLS_BOOK_GLOBALVARS In currentvars
                         If Not cv Is Nothing Then
@@ -101,13 +105,16 @@ Public Class CLS_BOOK_GLOVALVARIABLES
                             bgv.BOOK_Id = v.BookId
                             bgv.Book_Field = v.BookField
                             i_output = bgv.insert
+                            If i_output < 0 Then Throw New Exception("No se grabó la variable " & v.BookField)
                         End If
                     Next
                 End If
 
+                PROCNASA.DataAccess.SqlHelper.CHKConnections.CloseWithCommit()
                 Return i_output
             End If
         Catch ex As Exception
+            If PROCNASA.DataAccess.SqlHelper.CHKConnections IsNot Nothing Then PROCNASA.DataAccess.SqlHelper.CHKConnections.CloseWithRollBack()
             Console.WriteLine("Error en la función CLS_BOOK_GLOVALVARIABLES.saveVariables(" & ex.TargetSite.Name & "): " & ex.Message)
             Return -1
         End Try
