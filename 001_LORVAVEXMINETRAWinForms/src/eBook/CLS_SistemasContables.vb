@@ -484,8 +484,8 @@ Public Class CLS_SistemasContables
     End Function
 
     ''' <summary>
-    ''' Same flow, using the definition from GetOrCreateEstadoResultadosReport. It returns 0 after
-    ''' any exception.
+    ''' Same flow, using the definition from GetOrCreateEstadoResultadosPorDeptoReport. It returns 0
+    ''' after any exception.
     ''' </summary>
     Public Function VerificaEstadoResultadosPorDepto(ByVal ReportName As String, ByVal CuentasTableName As String, ByVal DeptosTableName As String, ByVal SaldosTableName As String, ByVal PolizasTableName As String) As Integer
 
@@ -493,9 +493,7 @@ Public Class CLS_SistemasContables
 
             '1. Verificamos si el sistema tiene configurado el reporte 
             Dim SystemManagerBAL As New SPV.DefaultBooks.CLS_SaldoBAL
-            ' The definition comes from the same call as in VerificaEstadoResultados. When
-            ' ReportName differs, the two reports are still looked up through one method.
-            Dim EstadoReportInfo As BE.CLS_ReportInfo = SystemManagerBAL.GetOrCreateEstadoResultadosReport(ReportName, CuentasTableName, DeptosTableName, SaldosTableName, PolizasTableName)
+            Dim EstadoReportInfo As BE.CLS_ReportInfo = SystemManagerBAL.GetOrCreateEstadoResultadosPorDeptoReport(ReportName, CuentasTableName, DeptosTableName, SaldosTableName, PolizasTableName)
 
             '2. Verificamos si tiene el RPT publicado
             SplashScreenManager.SetWaitFormDescription("Creado el RPT Estado de Resultados por Departamento...")
