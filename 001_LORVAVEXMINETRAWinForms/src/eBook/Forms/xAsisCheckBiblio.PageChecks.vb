@@ -99,7 +99,7 @@ Partial Class xAsisCheckBiblio
                             ' 0 before the next checked book.
                             For j = 0 To GridView_Vistas.DataRowCount - 1 Step 1
                                 NameTableGrposVista = dataLayer.GetHeaderTableName(GridView_Vistas.GetRowCellValue(j, "BookId"))
-                                SplashScreenManager1.SetWaitFormDescription("Validando Vistas...." + NameTableGrposVista)
+                                SetWaitDescription("Validando Vistas...." + NameTableGrposVista)
                                 If NameTableGrposVista = NombreBook Then
                                     TempGridCheckMarksSelectionVistas.SelectRow(m, True)
                                 End If
@@ -117,7 +117,7 @@ Partial Class xAsisCheckBiblio
                             Dim biU2 As CLS_BookInfo = bl.GetBook(BookId)
 
                             For fil = 0 To GridView_Filtros.DataRowCount - 1 Step 1
-                                SplashScreenManager1.SetWaitFormDescription("Validando Filtros...." + GridView_Filtros.GetRowCellValue(fil, "filterdescrip").ToString())
+                                SetWaitDescription("Validando Filtros...." + GridView_Filtros.GetRowCellValue(fil, "filterdescrip").ToString())
                                 If GridView_Filtros.GetRowCellValue(fil, "TemplateId").ToString() = biU2.TemplateId Then
                                     TempGridCheckMarksSelectionFiltros.SelectRow(m, True)
                                 End If
@@ -135,7 +135,7 @@ Partial Class xAsisCheckBiblio
                         For i2 = 0 To TempGridCheckMarksSelectionBooks.SelectedCount - 1 Step 1
                             NombreBook = dataLayer.GetHeaderTableName(CType(TempGridCheckMarksSelectionBooks.GetSelectedRow(i2), DataRowView)("des_bloq").ToString.Trim())
                             For fila1 = 0 To GridView_Ayuda.DataRowCount - 1 Step 1
-                                SplashScreenManager1.SetWaitFormDescription("Validando Ayuda...." + GridView_Ayuda.GetRowCellValue(fila1, "description").ToString())
+                                SetWaitDescription("Validando Ayuda...." + GridView_Ayuda.GetRowCellValue(fila1, "description").ToString())
                                 If GridView_Ayuda.GetRowCellValue(fila1, "BooksOrigen").ToString() = NombreBook Then
                                     TempGridCheckMarksSelectionAyuda.SelectRow(m, True)
                                 End If
@@ -167,7 +167,7 @@ Partial Class xAsisCheckBiblio
                             Next
 
                             For fil = 0 To GridView_F4.DataRowCount - 1 Step 1
-                                SplashScreenManager1.SetWaitFormDescription("Validando Ayuda(F4)...." + GridView_F4.GetRowCellValue(fil, "NombreCampo").ToString())
+                                SetWaitDescription("Validando Ayuda(F4)...." + GridView_F4.GetRowCellValue(fil, "NombreCampo").ToString())
 
                                 If GridView_F4.GetRowCellValue(fil, "plantillapadre") = 94 Then
                                 End If
@@ -207,7 +207,7 @@ Partial Class xAsisCheckBiblio
                             Dim biU2 As CLS_BookInfo = bl.GetBook(BookId)
                             For Filas = 0 To GridView_reportes.DataRowCount - 1 Step 1
 
-                                SplashScreenManager1.SetWaitFormDescription("Validando Reportes...." + GridView_reportes.GetRowCellValue(Filas, "Nombre").ToString())
+                                SetWaitDescription("Validando Reportes...." + GridView_reportes.GetRowCellValue(Filas, "Nombre").ToString())
                                 Dim ReportId As String = GridView_reportes.GetRowCellValue(Filas, "Id").ToString()
                                 ' A report belongs to a book when its Id matches either of the
                                 ' book's two report ids.
@@ -224,7 +224,7 @@ Partial Class xAsisCheckBiblio
                         For i5 = 0 To TempGridCheckMarksSelectionBooks.SelectedCount - 1 Step 1
                             Dim BookId As Integer = CType(TempGridCheckMarksSelectionBooks.GetSelectedRow(i5), DataRowView)("cve_bloq")
                             For fila6 = 0 To GridView_Integradores.DataRowCount - 1 Step 1
-                                SplashScreenManager1.SetWaitFormDescription("Validando Integradores...." + GridView_Integradores.GetRowCellValue(fila6, "Nombre").ToString())
+                                SetWaitDescription("Validando Integradores...." + GridView_Integradores.GetRowCellValue(fila6, "Nombre").ToString())
                                 ' Integrators are matched on the raw book key, with no header
                                 ' table name lookup.
                                 Dim BookId6 As Integer = GridView_Integradores.GetRowCellValue(fila6, "BookId")
@@ -242,7 +242,7 @@ Partial Class xAsisCheckBiblio
                     For i7 = 0 To GridView_Subconjunto.DataRowCount - 1 Step 1
                         Dim SourceType As Integer = GridView_Subconjunto.GetRowCellValue(i7, "SourceType")
                         Dim SourceId As Integer = GridView_Subconjunto.GetRowCellValue(i7, "SourceId")
-                        SplashScreenManager1.SetWaitFormDescription("Validando Subconuntos...." + GridView_Subconjunto.GetRowCellValue(i7, "title").ToString())
+                        SetWaitDescription("Validando Subconuntos...." + GridView_Subconjunto.GetRowCellValue(i7, "title").ToString())
                         'Bloques
                         If SourceType = 1 Then
                             If TempGridCheckMarksSelectionBooks.SelectedCount > 0 Then
@@ -361,7 +361,7 @@ Partial Class xAsisCheckBiblio
                     Dim Contador As Integer = 0
                     For i = 0 To TempGridCheckMarksSelectionVistas.SelectedCount - 1 Step 1
                         table = dataLayer.GetHeaderTableName(CType(TempGridCheckMarksSelectionVistas.GetSelectedRow(i), DataRowView)("Book").ToString.Trim())
-                        SplashScreenManager1.SetWaitFormDescription("Validando Vistas...." + table)
+                        SetWaitDescription("Validando Vistas...." + table)
                         Contador = 0
                         ' Contador follows j, so the row marked is the row that was tested.
                         For j = 0 To GridViewBooks.DataRowCount - 1 Step 1
@@ -435,7 +435,7 @@ Partial Class xAsisCheckBiblio
                         ' TemplateId throws and the pass stops.
                         Dim Plantilla As Integer = CType(TempGridCheckMarksSelectionFiltros.GetSelectedRow(i), DataRowView)("TemplateId").ToString.Trim
                         Dim Descripcion As String = CType(TempGridCheckMarksSelectionFiltros.GetSelectedRow(i), DataRowView)("desc_doc").ToString.Trim
-                        SplashScreenManager1.SetWaitFormDescription("Validando Filtros...." + CType(TempGridCheckMarksSelectionFiltros.GetSelectedRow(i), DataRowView)("filterdescrip").ToString.Trim)
+                        SetWaitDescription("Validando Filtros...." + CType(TempGridCheckMarksSelectionFiltros.GetSelectedRow(i), DataRowView)("filterdescrip").ToString.Trim)
                         For j = 0 To GridViewBooks.DataRowCount - 1 Step 1
                             ' CargarBookID turns the grid key into the id that GetBook expects.
                             ' There is one GetBook call per book row for each checked filter.
@@ -509,7 +509,7 @@ Partial Class xAsisCheckBiblio
                         Booksorigen = CType(TempGridCheckMarksSelectionAyuda.GetSelectedRow(i6), DataRowView)("BooksOrigen").ToString.Trim()
                         ' Reset for each help entry, so m indexes book rows from row 0 again.
                         m = 0
-                        SplashScreenManager1.SetWaitFormDescription("Validando Ayuda...." + CType(TempGridCheckMarksSelectionAyuda.GetSelectedRow(i6), DataRowView)("description").ToString.Trim)
+                        SetWaitDescription("Validando Ayuda...." + CType(TempGridCheckMarksSelectionAyuda.GetSelectedRow(i6), DataRowView)("description").ToString.Trim)
                         For j = 0 To GridViewBooks.DataRowCount - 1 Step 1
                             NameTableGrposVista = dataLayer.GetHeaderTableName(GridViewBooks.GetRowCellValue(j, "des_bloq"))
                             If NameTableGrposVista = Booksorigen Then
@@ -570,7 +570,7 @@ Partial Class xAsisCheckBiblio
                         Dim Plantilla As Integer = CType(TempGridCheckMarksSelectionF4.GetSelectedRow(i7), DataRowView)("IdPlantilla").ToString.Trim
                         Dim Descripcion As String = CType(TempGridCheckMarksSelectionF4.GetSelectedRow(i7), DataRowView)("Plantilla").ToString.Trim
                         Contador = 0
-                        SplashScreenManager1.SetWaitFormDescription("Validando Ayuda(F4)...." + CType(TempGridCheckMarksSelectionF4.GetSelectedRow(i7), DataRowView)("NombreCampo").ToString.Trim)
+                        SetWaitDescription("Validando Ayuda(F4)...." + CType(TempGridCheckMarksSelectionF4.GetSelectedRow(i7), DataRowView)("NombreCampo").ToString.Trim)
                         For j = 0 To GridViewBooks.DataRowCount - 1 Step 1
                             Dim Bookid As Integer = CargarBookID(CType(GridViewBooks.GetRowCellValue(j, "cve_bloq"), Integer))
                             Dim NombreBoook As String = CType(GridViewBooks.GetRowCellValue(j, "nom_largo"), String)

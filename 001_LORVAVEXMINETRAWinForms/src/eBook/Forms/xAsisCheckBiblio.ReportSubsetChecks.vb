@@ -38,7 +38,7 @@ Partial Public Class xAsisCheckBiblio
                         index = 0
                         Dim ValorReporte As String = TryCast(TempGridCheckMarksSelectionReportes.GetSelectedRow(i), DataRowView) _
                                                ("Id").ToString().Trim()
-                        SplashScreenManager1.SetWaitFormDescription("Validando Reportes...." + TryCast(TempGridCheckMarksSelectionReportes.GetSelectedRow(i), DataRowView) _
+                        SetWaitDescription("Validando Reportes...." + TryCast(TempGridCheckMarksSelectionReportes.GetSelectedRow(i), DataRowView) _
                                 ("Nombre").ToString().Trim())
 
                         ' GetBook is called once per book row for every ticked report. For
@@ -109,7 +109,7 @@ Partial Public Class xAsisCheckBiblio
                         ' An integrator matches a book only by equal integer id. No report or
                         ' table lookup is involved.
                         Dim BookId As Integer = TryCast(TempGridCheckMarksSelectionIntergrador.GetSelectedRow(i), DataRowView)("BookId")
-                        SplashScreenManager1.SetWaitFormDescription(
+                        SetWaitDescription(
                             "Validando Integradores...." & TryCast(TempGridCheckMarksSelectionIntergrador.GetSelectedRow(i), DataRowView)("Nombre"))
                         For x As Integer = 0 To GridViewBooks.DataRowCount - 1 Step 1
                             Dim cveBook As Integer = CargarBookID(GridViewBooks.GetRowCellValue(x, "cve_bloq"))
@@ -177,7 +177,7 @@ Partial Public Class xAsisCheckBiblio
                         Dim SourceId As Integer = TryCast(TempGridCheckMarksSelectionSub.GetSelectedRow(i), DataRowView) _
                                     ("SourceId").ToString().Trim()
                         index = 0
-                        SplashScreenManager1.SetWaitFormDescription("Validando Subconuntos...." + TryCast(TempGridCheckMarksSelectionSub.GetSelectedRow(i), DataRowView) _
+                        SetWaitDescription("Validando Subconuntos...." + TryCast(TempGridCheckMarksSelectionSub.GetSelectedRow(i), DataRowView) _
                                 ("title").ToString().Trim())
                         ' SourceType 1 ticks the book whose cve_bloq equals SourceId.
                         If (SourceType = 1) Then
@@ -200,7 +200,7 @@ Partial Public Class xAsisCheckBiblio
                             BookValidacion = BusinessLayerBooks.GetBook(SourceId)
 
                             For x As Integer = 0 To GridView_reportes.DataRowCount - 1 Step 1
-                                SplashScreenManager1.SetWaitFormDescription("Validando Reportes...." + (GridView_reportes.GetRowCellValue(x, "Nombre")).ToString())
+                                SetWaitDescription("Validando Reportes...." + (GridView_reportes.GetRowCellValue(x, "Nombre")).ToString())
                                 Dim SourceReporte As String = (GridView_reportes.GetRowCellValue(x, "Id")).ToString()
                                 If (SourceReporte = BookValidacion.Report1.ToString Or SourceReporte = BookValidacion.Report2.ToString) Then
                                     TempGridCheckMarksSelectionReportes.SelectRow(index, True)
