@@ -164,8 +164,8 @@ Namespace eBOOK.Controls
             ReportBAL = New CLS_ReportBAL
             ReportBAL.ConnectionString = PROCNASA.GLOBAL.CONFIG.SystemConnectionString
             LoadReportData()
-            ' Totals are added only on this path and at first load. The filter search and refresh
-            ' paths reload data without calling LoadNumericalTotals. It must run after
+            ' Totals are added on this path, at first load and after a filter search. The refresh
+            ' path reloads data without calling LoadNumericalTotals. It must run after
             ' LoadReportData because it reads the bound table's columns.
             LoadNumericalTotals()
         End Sub
@@ -373,6 +373,7 @@ Namespace eBOOK.Controls
                     ' the last load take effect.
                     ReportAnswers = FilterBarXtraUserControl1.GetReportAnswers
                     LoadReportData()
+                    LoadNumericalTotals()
                 Catch err As Exception
                     MessageBox.Show(String.Format("FilterBarXtraUserControl1_SearchButtonClick: {0}", err.Message))
                 Finally
