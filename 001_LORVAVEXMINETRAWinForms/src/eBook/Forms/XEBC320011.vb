@@ -171,17 +171,35 @@ Public Class xEBC320011
                 rows(idx)("RENGLON") = (idx + 1) * 100
             Next
 
-            ' Borrar la tabla de configuración.
-            If lImportadosDesdeExcel Then
-                ' Rows.Clear during an Excel upload removes the old rows outright instead of
-                ' marking them Deleted, so the adapter would never delete them. The table is
-                ' emptied here and the uploaded rows, all in Added state, are inserted by the
-                ' Update below.
-                Dim Qry As String = "DELETE FROM " + Tablero.ARCHIVOCONFIGURACION
-                SqlHelper.ExecuteNonQuery(Qry, [GLOBAL].CONFIG.SystemConnectionString)
-            End If
+            ' The delete and the adapter's writes share one transaction, so a failed update rolls
+            ' the delete back too, and the rows keep their changes for the next save.
+            Dim cn As New System.Data.SqlClient.SqlConnection([GLOBAL].CONFIG.SystemConnectionString)
+            cn.Open()
+            Dim tr As System.Data.SqlClient.SqlTransaction = cn.BeginTransaction(IsolationLevel.ReadCommitted)
+            Try
+                ' Borrar la tabla de configuración.
+                If lImportadosDesdeExcel Then
+                    ' Rows.Clear during an Excel upload removes the old rows outright instead of
+                    ' marking them Deleted, so the adapter would never delete them. The table is
+                    ' emptied here and the uploaded rows, all in Added state, are inserted by the
+                    ' Update below.
+                    Dim Qry As String = "DELETE FROM " + Tablero.ARCHIVOCONFIGURACION
+                    SqlHelper.ExecuteNonQuery(Qry, cn, tr, 30)
+                End If
 
-            daConfig.DataAdapter.Update(dtSource)
+                For Each cmd As System.Data.SqlClient.SqlCommand In {daConfig.DataAdapter.InsertCommand, daConfig.DataAdapter.UpdateCommand, daConfig.DataAdapter.DeleteCommand}
+                    If cmd IsNot Nothing Then cmd.Connection = cn : cmd.Transaction = tr
+                Next
+                daConfig.DataAdapter.AcceptChangesDuringUpdate = False
+                daConfig.DataAdapter.Update(dtSource)
+                tr.Commit()
+                dtSource.AcceptChanges()
+            Catch
+                tr.Rollback()
+                Throw
+            Finally
+                cn.Close()
+            End Try
             lImportadosDesdeExcel = False
             Tablero.update_AllowZeros(chkAllowCeros.Checked)
 
