@@ -35,6 +35,8 @@ Public Class InternalBooksTests
         For Each BookName As String In {CLS_AlertasConfigBAL.m_BookName, CLS_IntegradorConfigBAL.m_BookName, CLS_SemaphoreConfigBAL.m_BookName,
                                         CLS_Button.m_BookName, CLS_ActiveUsersBAL.m_BookName, New CLS_SubSet().BookName}
             Assert.Equal(BookName, Books.GetHeaderTableName(BookName).Trim, ignoreCase:=True)
+            ' Each is stored with its module name, as the book list shows it.
+            Assert.Equal("InternalBook", New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book With {.ConnectionString = Books.ConnectionString}.GetBook(BookName).ModuleName)
         Next
         ' The default search keys are seeded key first, TRF for TRANSFERENCIA as the others.
         Assert.Equal("TRF", Convert.ToString(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar(String.Format("select CveBusqueda from [{0}] where Descripcion = 'TRANSFERENCIA'",

@@ -225,10 +225,8 @@ Namespace eBook.BusinessLayer
                             .DetailTableName = BookName & "Det"
                         End If
 
-                        Book.Save(BookInfo)
-                        ' Assigned after Book.Save has already run; moving it above Save changes
-                        ' what Save receives.
                         .ModuleName = "InternalBook"
+                        Book.Save(BookInfo)
                     End With
 
                     VerifyBookStruct = Book.CreateNormalBookTables(BookInfo)
