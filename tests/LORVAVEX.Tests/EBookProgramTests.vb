@@ -944,12 +944,36 @@ Public Class EBookProgramTests
             Where(Function(r) Names.Contains(r("VARIABLE").ToString.Trim)).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString.Trim)))
     End Function
 
-    ''' <summary>Dashboards: CCB opens eBOOK's dashboard screen in advanced mode.</summary>
+    ''' <summary>
+    ''' Dashboards: CCB opens eBOOK's dashboard screen in advanced mode. Its viewer shows a dashboard
+    ''' that has no stored procedure (on a settings table with the columns that the dashboard reads)
+    ''' with the balance of its '+' row summed from the rows of its workspace, with no error.
+    ''' </summary>
     <Fact>
     Public Sub AdvancedDashboardCode_OpensTheDashboardsInAdvancedMode()
         Dim Screen As Form = Perform("CCB")
         Assert.Equal("LORVAVEX.eBOOK.frmTablerosdeControl", Screen.GetType.FullName)
         Assert.True(CBool(Screen.GetType.GetProperty("AdvancedMode").GetValue(Screen)))
+
+        Dim Connection As String = [GLOBAL].CONFIG.SystemConnectionString
+        Dim WorkSpace As Integer = NewBook("Ventas", ("Cuenta", "TEXTO"), ("Importe", "NUMERO"))
+        SqlHelper.ExecuteNonQuery("insert into Ventas (Cuenta, Importe) values ('A100', 10), ('A100', 5), ('B200', 7)", Connection)
+        SqlHelper.ExecuteNonQuery("alter table dbEFCONF20 add PROMPT nvarchar(100) NULL, CRYSTALREPORT nvarchar(100) NULL, maximoDetalleCaroneERP bit NULL, idReportCaroneERP int NULL", Connection)
+        SqlHelper.ExecuteNonQuery("insert into dbEFCONF20 (NOMBRE20, NOMREP20, ESTATUS, FORREP20, CVEBLOQ20, PROCEDURE20) values ('Saldos', 'dbEFCSaldos', 'A', 'R', " & WorkSpace & ", '')", Connection)
+        SqlHelper.ExecuteNonQuery("insert into dbCONF_NIVEL (COLUMNA, TIPO, ORDEN, TABLERO) select 'Cuenta', 'NIVEL', 1, max(ID) from dbEFCONF20 union all select 'Importe', 'DATO', 1, max(ID) from dbEFCONF20", Connection)
+        SqlHelper.ExecuteNonQuery("create table dbEFCSaldos (ID int identity primary key, RENGLON int, OPER1 nvarchar(2), CNIVELD nvarchar(100), DEPARTAMENTO nvarchar(50), C100 nvarchar(100), D100 nvarchar(50), NVAR nvarchar(50), PRINT_ROW bit, ENCABEZADO nvarchar(100), ANEXO nvarchar(100))", Connection)
+        SqlHelper.ExecuteNonQuery("insert into dbEFCSaldos (RENGLON, OPER1, CNIVELD, DEPARTAMENTO, C100, D100, PRINT_ROW, ENCABEZADO, ANEXO) values (1, '+', 'A100', '', '', '', 1, 'Cuenta A100', '')", Connection)
+        Dim Shown As DataTable = Nothing
+        Dim Opened = MainProgramTests.ScreensOpenedBy(m_Main, Sub() CType(Find(Screen, "Button1"), Button).PerformClick(), New Dictionary(Of String, Action(Of Form)) From {
+            {"frmCONFTABLEROS", Sub(Viewer)
+                                    Dim List = CType(Find(Viewer, "dgvTableros"), DataGridView)
+                                    List.CurrentCell = List.Rows(0).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+                                    CType(Find(Viewer, "btnAbrir"), Button).PerformClick()
+                                    Shown = CType(CType(Find(Viewer, "dgvTablero"), DataGridView).DataSource, DataTable)
+                                End Sub}})
+        Assert.Equal({"frmCONFTABLEROS"}, Opened)
+        Assert.Equal("Cuenta A100", Shown.Rows(0)("DISPLAYMEMBER"))
+        Assert.Equal(15.0, CDbl(Shown.Rows(0)("Importe")))
     End Sub
 
     ''' <summary>Utilities: DA opens the deletion of book records.</summary>

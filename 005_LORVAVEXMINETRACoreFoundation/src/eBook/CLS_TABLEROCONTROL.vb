@@ -51,6 +51,11 @@ Public Class CLS_TABLEROCONTROL
     ''' </summary>
     Dim _dsSaldosCalculados As DataSet
     Dim _dtSourcePrincipal As DataTable
+    ''' <summary>
+    ''' The workspace table's rows, read once per instance, that balances are summed from when no
+    ''' stored procedure is configured.
+    ''' </summary>
+    Dim _dtWorkSpace As DataTable
 
     ''' <summary>
     ''' Only the id is stored here. Configuration, levels and workspace stay unloaded, so level
@@ -677,6 +682,8 @@ Public Class CLS_TABLEROCONTROL
     Private Sub load_SP_Summatories()
 
         Try
+            ' Without a stored procedure getSaldoCuenta sums the workspace table itself.
+            If _storedProcedure = "" Then Exit Sub
             ' The per-user table name is the workspace header table plus "_" plus the user's
             ' initials. The per-user procedure name follows the same suffix rule.
             If chkifTableExists(_objWS.OriginalWSTableName & "_" & [GLOBAL].gUsuario.Iniciales) Then
@@ -1203,12 +1210,13 @@ Public Class CLS_TABLEROCONTROL
                     Dim dtGenerado As DataTable
                     'Si nos llegó un Stored Procedure, entonces buscamos el saldo por medio de él y, si no, lo buscamos por directamente de la tabla del workspace
                     If _storedProcedure = "" Then
+                        If _dtWorkSpace Is Nothing Then _dtWorkSpace = DataAccess.SqlHelper.ExecuteDatatable("select * from " & QuoteIdentifier(_objWS.TableName), [GLOBAL].CONFIG.CONN_STRING_BOOK)
                         renglones = dtNiveles_.Select("TIPO = 'NIVEL'", "ORDEN")
                         'Sólo si la cantidad de datos a sumarizar > o = a los que requiero para sumarizar, se realiza el proceso.
                         If renglones.Length >= arCuentas.Length Then
                             For i As Integer = 0 To arCuentas.Length - 1
                                 'Revisamos cuál es el tipo de dato que se encuentra a agrupar
-                                dcGen = _dtTablero.Columns(renglones(i)("COLUMNA").ToString.Trim)
+                                dcGen = _dtWorkSpace.Columns(renglones(i)("COLUMNA").ToString.Trim)
                                 Tipo = dcGen.DataType.ToString.Trim
                                 If Tipo = "System.String" Or Tipo = "System.DateTime" Then
                                     Filtro &= renglones(i)("COLUMNA").ToString.Trim & " = '" & arCuentas(i).Trim & "' AND "
@@ -1222,7 +1230,7 @@ Public Class CLS_TABLEROCONTROL
                                 renglones = dtNiveles_.Select("TIPO = 'DEPTO'")
                                 If renglones.Length > 0 Then
                                     'Revisamos cuál es el tipo de dato que se encuentra a agrupar
-                                    dcGen = _dtTablero.Columns(renglones(0)("COLUMNA").ToString.Trim)
+                                    dcGen = _dtWorkSpace.Columns(renglones(0)("COLUMNA").ToString.Trim)
                                     Tipo = dcGen.DataType.ToString.Trim
                                     If Tipo = "System.String" Or Tipo = "System.DateTime" Then
                                         Filtro &= renglones(0)("COLUMNA").ToString.Trim & " = '" & Departamento.Trim & "' AND "
@@ -1240,7 +1248,7 @@ Public Class CLS_TABLEROCONTROL
                                 Try
                                     ' A column that cannot be summed under the filter is left null
                                     ' instead of aborting the row.
-                                    drNewRow(dCol.ColumnName.Trim) = _dtTablero.Compute("SUM(" & dCol.ColumnName.Trim & ")", Filtro)
+                                    drNewRow(dCol.ColumnName.Trim) = _dtWorkSpace.Compute("SUM(" & dCol.ColumnName.Trim & ")", Filtro)
                                 Catch
                                 End Try
                             Next
