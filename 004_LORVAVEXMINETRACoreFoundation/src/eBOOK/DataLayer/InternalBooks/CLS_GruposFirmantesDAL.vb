@@ -26,8 +26,8 @@ Namespace eBOOK.DataLayer.InternalBooks
 
                 ' The connection string and the header table name are set together, and only when
                 ' the global configuration has a system connection string. Otherwise
-                ' ConnectionString is Nothing until a caller assigns it, and the table name stays
-                ' empty.
+                ' ConnectionString is Nothing until a caller assigns it, which also looks up the
+                ' table name in that database.
                 m_connectionstring = [GLOBAL].CONFIG.SystemConnectionString
 
                 Dim MaestraDAL As New CLS_MAESTRA
@@ -46,6 +46,7 @@ Namespace eBOOK.DataLayer.InternalBooks
             End Get
             Set(ByVal value As String)
                 Me.m_connectionstring = value
+                HeaderTableName = New CLS_MAESTRA With {.ConnectionString = value}.GetHeaderTableName(BookName)
             End Set
         End Property
         '***** Fin de Propiedades
@@ -105,7 +106,7 @@ Namespace eBOOK.DataLayer.InternalBooks
         End Function
         Public Function GetEntityObjects(ByVal CicloId As Integer, ByVal Iniciales As String) As DataTable
 
-            Dim MaestraDAL As New CLS_MAESTRA
+            Dim MaestraDAL As New CLS_MAESTRA With {.ConnectionString = ConnectionString}
             Dim UsrAdmiSubgruposFirmantesHeaderTableName As String = MaestraDAL.GetHeaderTableName("iUsuariosFirmantes")
             ' Although written as a left outer join, the WHERE conditions on UF.Iniciales and
             ' UF.NUM_DOC keep only groups that have a user row with those initials that has not
