@@ -230,11 +230,10 @@ Namespace eBOOK.DataLayer
         Public Function Update() As Integer
             Try
                 Dim strSQL As String = "update dbconf_variablesx set variable = '" & sqlEscape(m_Variable) & "', descripcion = '" & sqlEscape(m_Descripcion) & "', tipo_dato = '" & sqlEscape(m_Tipo_Dato) & "', tabladato = '" & sqlEscape(m_TablaDato) & "', campo = '" & sqlEscape(m_Campo) & "', comparativo = '" & sqlEscape(m_Comparativo) & "', defvalue = '" & sqlEscape(m_DefValue) & "', id_conf = " & m_Id_Conf & ", helpid = " & m_HelpId & ", EnvironmentVariable = " & m_EnvironmentVariable & " where id = " & m_id & ";"
-                ' Unlike the other methods, a failure here is only written to the console and not
-                ' rethrown, so the caller gets the Integer default of 0.
                 Return CType(SQL.SQLDisconectedSchema.ExecuteScalar(strSQL, CONFIG.SystemConnectionString), Integer)
             Catch ex As Exception
                 Console.WriteLine("CLS_CONF_VARIABLESX.Update: " & ex.Message)
+                Throw ex
             End Try
         End Function
 
