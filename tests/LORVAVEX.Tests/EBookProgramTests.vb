@@ -946,8 +946,8 @@ Public Class EBookProgramTests
 
     ''' <summary>
     ''' Dashboards: CCB opens eBOOK's dashboard screen in advanced mode. Its viewer shows a dashboard
-    ''' that has no stored procedure (on a settings table with the columns that the dashboard reads)
-    ''' with the balance of its '+' row summed from the rows of its workspace, with no error.
+    ''' that has no stored procedure with the balance of its '+' row summed from the rows of its
+    ''' workspace, with no error.
     ''' </summary>
     <Fact>
     Public Sub AdvancedDashboardCode_OpensTheDashboardsInAdvancedMode()
@@ -958,7 +958,6 @@ Public Class EBookProgramTests
         Dim Connection As String = [GLOBAL].CONFIG.SystemConnectionString
         Dim WorkSpace As Integer = NewBook("Ventas", ("Cuenta", "TEXTO"), ("Importe", "NUMERO"))
         SqlHelper.ExecuteNonQuery("insert into Ventas (Cuenta, Importe) values ('A100', 10), ('A100', 5), ('B200', 7)", Connection)
-        SqlHelper.ExecuteNonQuery("alter table dbEFCONF20 add PROMPT nvarchar(100) NULL, CRYSTALREPORT nvarchar(100) NULL, maximoDetalleCaroneERP bit NULL, idReportCaroneERP int NULL", Connection)
         SqlHelper.ExecuteNonQuery("insert into dbEFCONF20 (NOMBRE20, NOMREP20, ESTATUS, FORREP20, CVEBLOQ20, PROCEDURE20) values ('Saldos', 'dbEFCSaldos', 'A', 'R', " & WorkSpace & ", '')", Connection)
         SqlHelper.ExecuteNonQuery("insert into dbCONF_NIVEL (COLUMNA, TIPO, ORDEN, TABLERO) select 'Cuenta', 'NIVEL', 1, max(ID) from dbEFCONF20 union all select 'Importe', 'DATO', 1, max(ID) from dbEFCONF20", Connection)
         SqlHelper.ExecuteNonQuery("create table dbEFCSaldos (ID int identity primary key, RENGLON int, OPER1 nvarchar(2), CNIVELD nvarchar(100), DEPARTAMENTO nvarchar(50), C100 nvarchar(100), D100 nvarchar(50), NVAR nvarchar(50), PRINT_ROW bit, ENCABEZADO nvarchar(100), ANEXO nvarchar(100))", Connection)

@@ -405,6 +405,10 @@ CREATE TABLE [dbo].[dbEFCONF20] (
     [VISTADET20] int NULL,
     [COLNUMDOC20] nvarchar(50) NULL,
     [ALLOWZEROS] bit DEFAULT (1) NULL,
+    [PROMPT] nvarchar(100) NULL,
+    [CRYSTALREPORT] nvarchar(100) NULL,
+    [maximoDetalleCaroneERP] bit NULL,
+    [idReportCaroneERP] int NULL,
     CONSTRAINT [PK_dbEFCONF20] PRIMARY KEY ([ID])
 );
 
