@@ -1228,10 +1228,19 @@ Public Class EBookProgramTests
         End Using
     End Sub
 
-    ''' <summary>A ribbon item of the main window xEBM100012 opens its screen inside the window.</summary>
+    ''' <summary>
+    ''' A ribbon item of the main window xEBM100012 opens its screen inside the window. Each item of the ribbon,
+    ''' the project menus' update and the second integrator among them, is in its list, found by its own id, below MaxItemId.
+    ''' </summary>
     <Fact>
     Public Sub MainWindowRibbonItem_OpensItsScreenInsideTheWindow()
         Using Main As Form = CType(Activator.CreateInstance(Type.GetType("LORVAVEX.xEBM100012, eBOOK", True)), Form)
+            Dim Ribbon = CType(Main, MINETRA.WinForms.MinetraMainMenuRibbonMDIForm).RibbonControl
+            For Each Name In {"ActualizarMenusProyectoBarButtonItem", "Integrador2BarButtonItem"}
+                Dim RibbonItem = MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Main, Name)
+                Assert.Same(RibbonItem, Ribbon.Items.FindById(RibbonItem.Id))
+                Assert.True(RibbonItem.Id < Ribbon.MaxItemId, Name)
+            Next
             Dim Item = CType(Main.GetType.GetProperty("BookConfigurationBarButtonItem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Main), DevExpress.XtraBars.BarButtonItem)
             Item.PerformClick()
             Application.DoEvents()
