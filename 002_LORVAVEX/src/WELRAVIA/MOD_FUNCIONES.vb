@@ -180,7 +180,8 @@ Module MOD_FUNCIONES
             hIcono = ExtractAssociatedIcon(Process.GetCurrentProcess.Handle, txtFic, nIcono)
             Icono = SystemIcons.WinLogo
             Icono = Icon.FromHandle(hIcono)
-            imgFic.Image = New Bitmap(Icono.ToBitmap)
+            imgFic.Image = Icono.ToBitmap
+            DestroyIcon(hIcono)
         Catch ex As Exception
             MessageBox.Show(String.Format("ExtraerIcono : {0}", ex.Message))
         End Try
@@ -200,7 +201,8 @@ Module MOD_FUNCIONES
             hIcono = ExtractAssociatedIcon(Process.GetCurrentProcess.Handle, txtFic, nIcono)
             Icono = SystemIcons.WinLogo
             Icono = Icon.FromHandle(hIcono)
-            imgFic = New Bitmap(Icono.ToBitmap)
+            imgFic = Icono.ToBitmap
+            DestroyIcon(hIcono)
         Catch ex As DllNotFoundException
             ' Sin shell32 no hay icono: queda la imagen en blanco.
         Catch ex As Exception
@@ -218,6 +220,11 @@ Module MOD_FUNCIONES
     Declare Function ExtractAssociatedIcon Lib "shell32.dll" Alias _
        "ExtractAssociatedIconA" (ByVal hInst As IntPtr, ByVal lpIconPath As _
        String, ByRef lpiIcon As Int32) As IntPtr
+
+    ''' <summary>
+    ''' Frees the icon handle that ExtractAssociatedIcon returns; Icon.FromHandle does not own it.
+    ''' </summary>
+    Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
 
     ''' <summary>
     ''' Loads settings and publishes them on the shared PROCNASA configuration that data access
