@@ -27,7 +27,7 @@ Public Class CTRL_ButtonConfig
         Set(value As CLS_ButtonInfo)
             ' Assigning a value rebinds every control at once. The combo selections in
             ' BindControls depend on the item lists that LoadCombobox fills during Load, so a
-            ' value assigned before Load is bound while those lists are still empty.
+            ' value assigned before Load is bound again once Load has filled them.
             m_ProcessInfo = value
             BindControls()
         End Set
@@ -82,6 +82,7 @@ Public Class CTRL_ButtonConfig
                 End If
 
                 LoadCombobox()
+                BindControls()
             Catch ex As Exception
                 MessageBox.Show(String.Format("CTRL_Process_Load: {0}", ex.Message))
             Finally

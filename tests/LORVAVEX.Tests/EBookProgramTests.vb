@@ -283,6 +283,13 @@ Public Class EBookProgramTests
         Assert.Equal({"ABREMES", "CIERRAMES"}, Listed.Select(Function(b) b.Code.Trim).OrderBy(Function(c) c))
         Assert.Equal({"ABREMES:abremes:eBook:Procesos:CIERRE", "CIERRAMES:cierrames:eBook:Procesos:CIERRE"},
                      New CLS_Button().FindBy(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonInfo).Select(Function(b) String.Join(":", b.Code.Trim, b.Prompt.Trim, b.ProgramName.Trim, b.ProgramSectionName.Trim, b.GroupKey.Trim)).OrderBy(Function(b) b))
+        ' A stored button given to the button screen (xEBC990010) before it loads shows its program, section and type picked.
+        Using ButtonScreen As New MINETRA.WinForms.eBook.Forms.xEBC990010
+            MainWindowTests.Member(Of MINETRA.WinForms.CTRL_ButtonConfig)(ButtonScreen, "CtrL_ButtonConfig").ProcessInfo = New CLS_Button().FindBy(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonInfo).Single(Function(b) b.Code.Trim = "CIERRAMES")
+            ButtonScreen.Show()
+            Application.DoEvents()
+            Assert.Equal({"eBook", "Procesos", "Command"}, {"ProgramComboBoxEdit", "SeccionComboBoxEdit", "ProcessComboBoxEdit"}.Select(Function(n) Find(ButtonScreen, n).Text))
+        End Using
     End Sub
 
     ''' <summary>Picks the item Text of a list of a screen with the mouse, as a user does.</summary>
