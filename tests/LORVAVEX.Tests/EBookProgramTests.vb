@@ -877,11 +877,13 @@ Public Class EBookProgramTests
     ''' <summary>
     ''' On the advanced report editor (CA, Nuevo, Avanzada: xEBR210012) a question whose
     ''' Comparación is chosen last and one whose help is picked last (F4) are saved as chosen.
+    ''' The first, edited again after both are added, offers as its parent only the second.
     ''' </summary>
     <Fact>
     Public Sub AdvancedReport_QuestionsChosenLast_AreSavedAsChosen()
         SignInOnTheOwnProject()
         Dim Help As DataRow = New CLS_HELP().GetSimpleHelpTable().Rows(0)
+        Dim Parents As String = Nothing
         Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
             {"xEBR200011", Sub(Wizard)
                                CType(Find(Wizard, "rdbAdvanced"), RadioButton).Checked = True
@@ -895,6 +897,10 @@ Public Class EBookProgramTests
                                                                                             Dim Field = CType(Find(Editor, "ParameterHelpTextEdit"), DevExpress.XtraEditors.ButtonEdit)
                                                                                             Field.PerformClick(Field.Properties.Buttons(0))
                                                                                         End Sub)
+                               MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Editor, "ParameterGridView").FocusedRowHandle = 0
+                               MainWindowTests.Member(Of ToolStripButton)(Editor, "tsbEditParameter").PerformClick()
+                               Parents = String.Join(",", CType(Find(Editor, "FiltroPadreComboBoxEdit"), DevExpress.XtraEditors.ComboBoxEdit).Properties.Items.Cast(Of Object))
+                               MainWindowTests.Member(Of ToolStripButton)(Editor, "tsbCancelParameter").PerformClick()
                                MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Editor, "SaveBarButtonItem").PerformClick()
                            End Sub},
             {"ayuda", Sub(List) Pick(List, Help(1).ToString.Trim)}}
@@ -902,6 +908,7 @@ Public Class EBookProgramTests
         Dim Opened = MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Reports, "NuevoBarButtonItem").PerformClick(), Answers)
         Assert.Equal({"xEBR200011", "xEBR210012", "ayuda", "Reporte actualizado correctamente."}, Opened)
         Assert.Equal({"RepZona|TEXTO|Diferente a|0", "RepCliente|TEXTO|Igual a|" & Help(0).ToString}, SavedQuestions("RepZona", "RepCliente"))
+        Assert.Equal("RepCliente", Parents)
     End Sub
 
     ''' <summary>

@@ -442,6 +442,7 @@ Partial Public Class xEBR210012
 
     Private Sub LoadFiltroPadreComboBox()
         If Me.ReportQuestionInfo IsNot Nothing Then
+            FiltroPadreComboBoxEdit.Properties.Items.Clear()
             For Each Pregunta As EntityObjects.CLS_ReportQuestionInfo In Me.ReportQuestionInfo
                 ' Candidate parents are the other questions' filter names, compared without case.
                 ' Empty names and names already in the list are skipped.
