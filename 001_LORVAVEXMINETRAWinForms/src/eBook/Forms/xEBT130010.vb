@@ -283,7 +283,7 @@ Partial Public Class xEBT130010
                         Dim QuestionId As Integer = CInt(ParameterGridView.GetFocusedRowCellValue("Id"))
                         Try
                             If Not isNew Then obj.DeleteQuestions(QuestionId)
-                            ParameterGridView.DeleteRow(ParameterGridView.GetFocusedDataSourceRowIndex())
+                            ParameterGridView.DeleteRow(ParameterGridView.FocusedRowHandle)
                             ParameterGridControl.RefreshDataSource()
                         Catch ex As Exception
                             MessageBox.Show(String.Format("No fue posible borrar la variable debido al siguiente problema: {0}", ex.Message))
@@ -311,7 +311,7 @@ Partial Public Class xEBT130010
             ' Only a row created by Add is removed. Cancelling an edit of an existing row keeps
             ' the row.
             If bParameterNewRow AndAlso Not ParameterGridView.DataSource Is Nothing AndAlso ParameterGridView.DataRowCount > 0 Then
-                ParameterGridView.DeleteRow(ParameterGridView.GetFocusedDataSourceRowIndex())
+                ParameterGridView.DeleteRow(ParameterGridView.FocusedRowHandle)
             End If
 
             bParameterNewRow = False
