@@ -2299,6 +2299,28 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' CM closes the month of an accounting system (xEBD220010), here a company that is not a consolidator, with
+    ''' the consolidation check of the general configuration (eConfigGral) on: at its process month 12 the results
+    ''' account is asked (xEBD340010); cancelled there, the close stops, and nothing is sent to the consolidation.
+    ''' </summary>
+    <Fact>
+    Public Sub MonthClose_CancelledAtTheResultsAccount_SendsNothingToTheConsolidation()
+        SignInOnANewProject("EBookMonthClose")
+        NewDocument(NewBook("eConfigGral", "CveCtaIva16 CveCtaIva11 CveCtaIva0 CveCtaIvaExento CveCtaMayorClientes CveCtaMayorProdcts CveCtaDescuento CveCtaIngresoPolizaApertura CveCtaPagoPolizaApertura AfectaIVAenPagosCxC CveCtaIvaTrasladado16 AfectaIVAenChequesCxP CveCtaIvaXacreeditar CveCtaIvaXacreeditable FiltraFacturasAPolizas CveFiltroFacturasAPolizas CveCtaISH CveCtaPropinaFront CveCtaMayorProveedores CveCtaGastoGeneral ctaEquivContpaqCLIENTES ctaEquivContpaqPROVEED IsCuentaEquivalencia idProyectoZalrevik idProyectoFacturak idProyectoCompras ResponsableCXC lFuncionamientoPantallaDOS lValidarUsuariosConectados FolioPolizaApertura FacturasAPolizasDolares CveCtaDolaresComplem CveCtaUtilidadPerdidaDolares lValidaConsolidaCierreApertura CuentasOmitir CveCtaAjuste CveCtaISR CveCtaImpDerecho CveCtaIvaRetenido CveCtaUtilidadUSD CveCtaPerdidaUSD CveFlujoPagosClientes CveFlujoPagosProv CMBanco CMRefBancaria CMDirectorio CMResponseWaitTime CxCContabilizaCtasOrden CtaClienteOrden CtaDevengarOrden CtaBancoOrden CtaChequeraDefault".Split(" "c).Select(Function(f) (f, "TEXTO")).ToArray), ("lValidaConsolidaCierreApertura", "S"))
+        NewBook("EmpresasConsolida", ("ClaveSINF", "TEXTO"))
+        Dim Id As Integer = New CLS_AccountingSystemBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_AccountingSystemInfo With {.Clave = "EMP1", .Nombre = "Empresa uno", .EsEmpresaConsolidadora = "N",
+            .IdAuxiliarMensualDepto = "0", .IdAuxiliarMensualDeptoNivel = "0", .IdAuxiliarAnualDepto = "0", .IdAuxiliarAnualDeptoNivel = "0", .IdPolizasXFechaResumenDepto = "0", .IdEstadoResultados = "0", .IdEstadoResultadosxDepto = "0", .IdBalanceGeneral = "0"})
+        For Each Variable In {("MesProceso", 12), ("AnioProceso", Now.Year)}
+            Call New CLS_ProjectVariableBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProjectVariableInfo With {.ProgramName = "MINETRA", .SectionName = "EMP1", .VariableName = Variable.Item1, .NumeroValue = Variable.Item2})
+        Next
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBD220010", Sub(Close) MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Close, "btnProcess").PerformClick()},
+            {"MessageBoxForm", Sub(Box) Box.DialogResult = DialogResult.Yes},
+            {"xEBD340010", Sub(Account) CType(Find(Account, "CancelSimpleButton"), Button).PerformClick()}}
+        Assert.Equal({"xEBD220010", "Cierre del Mes de Proceso Actual. ¿Desea continuar?", "xEBD340010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("CM", CStr(Id)), Answers))
+    End Sub
+
+    ''' <summary>
     ''' On the tree of an accounting catalogue (xEBC670010), Eliminar on a level-8 account, confirmed,
     ''' deletes it when no accounting system is active: no book of postings or balances can have used it.
     ''' </summary>

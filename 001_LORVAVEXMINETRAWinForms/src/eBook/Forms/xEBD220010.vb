@@ -190,6 +190,9 @@ Public Class xEBD220010
             If result = DialogResult.Yes Then
 
                 Me.Save()
+                ' Save disposes the form only when the process went through; a process it stopped
+                ' leaves the form open, and the consolidation has nothing to follow.
+                If Not Me.IsDisposed Then Exit Sub
 
                 '**Si existe la variable de configuración para validar marcar cierre en consolidado: 
                 If ConfigInfo.lValidaConsolidado_CierreApertura = "S" Then
