@@ -2302,6 +2302,8 @@ Public Class EBookProgramTests
     ''' CM closes the month of an accounting system (xEBD220010), here a company that is not a consolidator, with
     ''' the consolidation check of the general configuration (eConfigGral) on: at its process month 12 the results
     ''' account is asked (xEBD340010); cancelled there, the close stops, and nothing is sent to the consolidation.
+    ''' At month 5, with the check off, a close whose balances can't be recalculated (the project has no accounts
+    ''' catalogue) stops at its error, and the process month stays.
     ''' </summary>
     <Fact>
     Public Sub MonthClose_CancelledAtTheResultsAccount_SendsNothingToTheConsolidation()
@@ -2318,6 +2320,14 @@ Public Class EBookProgramTests
             {"MessageBoxForm", Sub(Box) Box.DialogResult = DialogResult.Yes},
             {"xEBD340010", Sub(Account) CType(Find(Account, "CancelSimpleButton"), Button).PerformClick()}}
         Assert.Equal({"xEBD220010", "Cierre del Mes de Proceso Actual. ¿Desea continuar?", "xEBD340010"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("CM", CStr(Id)), Answers))
+
+        SqlHelper.ExecuteNonQuery("update eConfigGral set lValidaConsolidaCierreApertura = 'N'", [GLOBAL].CONFIG.SystemConnectionString)
+        Call New CLS_AccountingSystemBAL With {.ProgramName = "MINETRA"}.ModificaMes("EMP1", Now.Year, 5)
+        Dim Shown = MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("CM", CStr(Id)), Answers)
+        Assert.Equal({"xEBD220010", "Cierre del Mes de Proceso Actual. ¿Desea continuar?"}, Shown.Take(2))
+        Assert.StartsWith("btnProcess:RecalculaSaldo: ", Shown.Last)
+        Assert.Equal(3, Shown.Count)
+        Assert.Equal(5, CInt(New CLS_ProjectVariableBAL().GetProjectVariable("MINETRA", "EMP1", "MesProceso").NumeroValue))
     End Sub
 
     ''' <summary>

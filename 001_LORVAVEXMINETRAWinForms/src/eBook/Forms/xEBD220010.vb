@@ -261,7 +261,7 @@ Public Class xEBD220010
                 Case "RECALCULO"
                     ' Passes the same month as start and end, so exactly one month is
                     ' recalculated, with no results account.
-                    RecalculaSaldo(CType(MesCmb.SelectedValue, Integer), CType(MesCmb.SelectedValue, Integer))
+                    If Not RecalculaSaldo(CType(MesCmb.SelectedValue, Integer), CType(MesCmb.SelectedValue, Integer)) Then Exit Sub
                 Case "CIERRE"
                     'Validar facturas de folios sin contabilizar.
                     Dim otbk_facturas_x_contabilizar As CoreFoundation.eBook.EntityObjects.CLS_BookInfo
@@ -322,7 +322,7 @@ Public Class xEBD220010
                     End If
 
                     '*** Cuando es Cierre Mensual ó RECALCULO crear registros para reconstruccion de acumulados
-                    RecalculaSaldo(CType(MesCmb.SelectedValue, Integer), CType(MesCmb.SelectedValue, Integer), lstr_CuentaResultado)
+                    If Not RecalculaSaldo(CType(MesCmb.SelectedValue, Integer), CType(MesCmb.SelectedValue, Integer), lstr_CuentaResultado) Then Exit Sub
 
                     '***Cambiar el mes de proceso
                     AccountingSystemBAL.ProgramName = ProgramName
@@ -502,9 +502,10 @@ Public Class xEBD220010
 
     ''' <summary>
     ''' Loops from Mes_Inicial to MesTope_Seleccionado inclusive, within AnioProceso. Every call in
-    ''' this form passes the same month twice.
+    ''' this form passes the same month twice. Returns False after it has shown an error, so that
+    ''' the caller stops.
     ''' </summary>
-    Private Sub RecalculaSaldo(ByVal Mes_Inicial As Integer, ByVal MesTope_Seleccionado As Integer, Optional ByVal CuentaResultado As String = "")
+    Private Function RecalculaSaldo(ByVal Mes_Inicial As Integer, ByVal MesTope_Seleccionado As Integer, Optional ByVal CuentaResultado As String = "") As Boolean
         Try
             Dim lfrm As xFrmProgress = Nothing
 
@@ -544,13 +545,14 @@ Public Class xEBD220010
                 lr("Message") = "Cerrado Número de Mes : " & i
                 Application.DoEvents()
             Next
-
+            Return True
         Catch ex As Exception
             MessageBox.Show("btnProcess:RecalculaSaldo: " & ex.Message)
+            Return False
         Finally
             If SplashScreenManager2.IsSplashFormVisible Then SplashScreenManager2.CloseWaitForm()
         End Try
-    End Sub
+    End Function
 
     Private Function CargaSeries(ByVal tableName As String) As DataTable
 
