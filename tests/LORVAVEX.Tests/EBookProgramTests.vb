@@ -145,7 +145,7 @@ Public Class EBookProgramTests
         SignInOnTheOwnProject()
         Dim BookId As Integer = NewBook("Cotizaciones", ("Folio", "TEXTO"), ("Moneda", "TEXTO"))
         CLS_BOOK_GLOVALVARIABLES.saveVariables(BookId, {New CLS_BOOK_GLOVALVARIABLES With {.BookId = BookId, .BookField = "Folio"}})
-        Dim Table As String = SqlHelper.ExecuteScalar("select m.tab_enc from dbMaestra m inner join dbconf_bloq b on m.cve_bloq = b.cve_bloq where b.des_bloq = 'Book_GlobalVars_Sist'", [GLOBAL].CONFIG.SystemConnectionString).ToString.Trim
+        Dim Table As String = New MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA().GetHeaderTableName(MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_BOOK_GLOBALVARS.bookName_).Trim
         SqlHelper.ExecuteNonQuery("alter table " & Table & " add constraint CK_SinMoneda check (book_field <> 'Moneda')", [GLOBAL].CONFIG.SystemConnectionString)
         Try
             Dim Screen As Form = Perform("AAB")
