@@ -139,9 +139,8 @@ Partial Public Class BookEventHandlers
                 If wWord.Contains("&") Then wListaVariablesEntorno.Add(wWord)
             Next
 
-            ' Each kind goes under one fixed Hashtable key, and Hashtable.Add throws on a repeated
-            ' key, so two fields, two constants or two variables end in the Catch and Nothing is
-            ' returned.
+            ' Each kind goes under one fixed Hashtable key, which keeps the first field, constant
+            ' or variable of its kind.
             wLista = GetCleanList(wListaCampos, wListaVariablesEntorno, wListaConstantes)
 
             Return wLista
@@ -165,19 +164,19 @@ Partial Public Class BookEventHandlers
                     Parametro = str.Substring(1)
                     wTamano = Parametro.Length
                     Parametro = Parametro.Substring(0, wTamano - 1)
-                    wLista.Add("Campos", String.Format("{0}", Parametro))
+                    If Not wLista.ContainsKey("Campos") Then wLista.Add("Campos", String.Format("{0}", Parametro))
                 End If
             Next
             For Each str As String In Constantes
                 If Not str.Contains("[") AndAlso Not str.Contains("&") AndAlso Not String.IsNullOrWhiteSpace(str) Then
-                    wLista.Add("Constantes", String.Format("{0}", str))
+                    If Not wLista.ContainsKey("Constantes") Then wLista.Add("Constantes", String.Format("{0}", str))
                 End If
             Next
             For Each str As String In VariableEntorno
                 If str.Contains("&") Then
                     ' Only the leading character is dropped, so "&USER" gives "USER".
                     Parametro = str.Substring(1)
-                    wLista.Add("Variable Entorno", String.Format("{0}", Parametro))
+                    If Not wLista.ContainsKey("Variable Entorno") Then wLista.Add("Variable Entorno", String.Format("{0}", Parametro))
                 End If
             Next
             Return wLista

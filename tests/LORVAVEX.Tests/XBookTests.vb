@@ -52,6 +52,12 @@ Public Class XBookTests
         Public SaveBarButtonItem As New ToolStripButton
         Public txtNumDoc As New TextBox
         Public BookId As Integer
+        Public BookDataset As CaptureDataset
+    End Class
+
+    ''' <summary>The saved header rows of the document on a capture form.</summary>
+    Public Class CaptureDataset
+        Public dtEnc As DataTable
     End Class
 
     ''' <summary>A line of a contract (a sub-book) with its document and the rows of its book.</summary>
@@ -263,6 +269,24 @@ Public Class XBookDatabaseTests
         Order.Editor.Text = "555"
         Assert.True(xBook.Validacion_Avanzada_(Capture, Order, "Garberex_BuscaFactura"))
         Assert.Equal("555", Capture.objDocumentUI.GetFieldValue("NoControl"))
+    End Sub
+
+    ''' <summary>A new enrolment whose event names two fields takes the folio of the serie in the first.</summary>
+    <Fact>
+    Public Sub ExecuteHandler_GivesANewEnrolmentTheFolioOfItsSerie()
+        Dim cs As String = NewDatabase("XBookMatricula")
+        LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer.DataAccess.SQL.SQLDisconectedSchema.ExecuteNonQuery(LORVAVEX.MINETRA.CoreFoundation.CHK_NET.DataLayer.ModGlobal.eBookCreateDatabaseScript, cs, 999)
+        LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteNonQuery("INSERT INTO dbCONF_BLOQ (DES_BLOQ, CVE_DOC, FHA_CREA, FOL_INIT, FOL_ACT, ESTATUS) VALUES ('iMatriculaConfig', 1, GETDATE(), 1, 2, 'A'), ('Alumnos', 2, GETDATE(), 1, 6, 'A'); " &
+                                                              "INSERT INTO dbMAESTRA (CVE_BLOQ, ID_DOC, TAB_ENC, TAB_DET) VALUES (1, 1, 'dbENC1', 'dbDET1'), (2, 2, 'dbENC2', 'dbDET2'); " &
+                                                              "CREATE TABLE dbENC1 (NUM_DOC numeric(9), Serie nvarchar(10), NextFol int); CREATE TABLE dbENC2 (NUM_DOC numeric(9), FolioAcademico int); " &
+                                                              "INSERT INTO dbENC1 VALUES (1, 'A-17', 31); INSERT INTO dbENC2 VALUES (5, 0)", cs)
+        Dim Document As New XBookTests.BookDocument("NUM_DOC", 5, "Matricula", "A-17", "Carrera", "ING")
+        Dim Capture As New XBookTests.CaptureForm With {.objDocumentUI = Document, .BookId = 2, .BookDataset = New XBookTests.CaptureDataset With {.dtEnc = Document.Header}}
+        Dim Result As Boolean
+        Assert.Empty(MessagesOf(Sub() Result = BookEventHandlers.ExecuteHandler(Capture, "ActualizaFolioMatricula", "[Matricula] [Carrera]", "[FolioAcademico]")))
+        Assert.True(Result)
+        Assert.Equal(31, CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("SELECT FolioAcademico FROM dbENC2", cs)))
+        Assert.Equal(32, CInt(LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteScalar("SELECT NextFol FROM dbENC1", cs)))
     End Sub
 
     ''' <summary>
