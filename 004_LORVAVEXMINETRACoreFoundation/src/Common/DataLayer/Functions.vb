@@ -7,12 +7,12 @@ Public Module Functions
 
     ''' <summary>
     ''' The count query of a select: everything from its first FROM set off by white space, a line
-    ''' break included, under "select count(*)". "SELECT a, b FROM t WHERE x=1" gives
-    ''' "select count(*)  FROM t WHERE x=1". Without such a FROM the result is not valid SQL, and
-    ''' running it fails.
+    ''' break included, under "select count(*)", without a closing ORDER BY, which a count can't
+    ''' take. "SELECT a, b FROM t WHERE x=1 ORDER BY a" gives "select count(*)  FROM t WHERE x=1".
+    ''' Without such a FROM the result is not valid SQL, and running it fails.
     ''' </summary>
     Public Function CountQuery(ByVal SelectStatement As String) As String
-        Return "select count(*) " & SelectStatement.Substring(System.Text.RegularExpressions.Regex.Match(SelectStatement, "\sFROM\s", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index)
+        Return System.Text.RegularExpressions.Regex.Replace("select count(*) " & SelectStatement.Substring(System.Text.RegularExpressions.Regex.Match(SelectStatement, "\sFROM\s", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index), "\sORDER\s+BY\s[^()]*(\([^()]*\)[^()]*)*$", "", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
     End Function
 
     ''' <summary>
