@@ -373,12 +373,15 @@ Public Class xEBP160011
                 If BookBarEditItem.EditValue IsNot Nothing AndAlso CInt(BookBarEditItem.EditValue) > 0 Then
                     Dim bookInfo As CLS_BookInfo = CType(New CLS_Book(), CLS_Book).GetBook(CInt(BookBarEditItem.EditValue))
                     Dim tf As New CLS_TemplateFilters(FilterId)
-                    ' Both checks only warn; the filter is still applied and the rows are loaded.
+                    ' A filter that either check refuses is neither applied nor loaded, and the
+                    ' auto start below is skipped.
                     If CLS_TemplateFilters.FilterisValidforTemplate(FilterId, bookInfo.TemplateId) = False Then
                         MessageBox.Show("El filtro seleccionado no es valido para el Book", "Aviso")
+                        Exit Sub
                     End If
                     If tf.HasQuestions() Then
                         MessageBox.Show("El filtro seleccionado no es valido para el Book por no ser fijo", "Aviso")
+                        Exit Sub
                     End If
                     FilterBarEditItem.EditValue = tf.FilterSelection
                     LoadData()
