@@ -164,9 +164,9 @@ Namespace eBOOK.Controls
             ReportBAL = New CLS_ReportBAL
             ReportBAL.ConnectionString = PROCNASA.GLOBAL.CONFIG.SystemConnectionString
             LoadReportData()
-            ' Totals are added on this path, at first load and after a filter search. The refresh
-            ' path reloads data without calling LoadNumericalTotals. It must run after
-            ' LoadReportData because it reads the bound table's columns.
+            ' Totals are added on this path, at first load, after a filter search and after a
+            ' refresh that reloads the data. It must run after LoadReportData because it reads the
+            ' bound table's columns.
             LoadNumericalTotals()
         End Sub
 
@@ -285,7 +285,11 @@ Namespace eBOOK.Controls
                     bEnableEvents = False
                     Cursor = Cursors.WaitCursor
                     SetProgramMessage("Actualizando los datos para recargar el reporte...")
+                    Dim Shown As Object = ReportGridControl.DataSource
                     LoadReport()
+                    ' LoadReport reloads the data, and repopulates the columns, only when every
+                    ' question is answered, so the totals are added again only then.
+                    If ReportGridControl.DataSource IsNot Shown Then LoadNumericalTotals()
                 Catch err As Exception
                     MessageBox.Show(String.Format("RefreshBarButtonItem_ItemClick: {0}", err.Message))
                 Finally

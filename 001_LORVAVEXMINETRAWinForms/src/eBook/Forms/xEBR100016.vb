@@ -142,8 +142,8 @@ Public Class xEBR100016
             Try
                 Me.SetProgramMessage("Obteniendo los datos del reporte, espere un momento por favor...")
                 Me.LoadReport()
-                ' Totals are added only here. LoadReport must run first so the grid has a
-                ' DataTable and its columns.
+                ' Totals are added here and after a refresh. LoadReport must run first so the
+                ' grid has a DataTable and its columns.
                 Me.LoadNumericalTotals()
 
             Catch ex As System.Exception
@@ -298,6 +298,7 @@ Public Class xEBR100016
                 Dim ParamsMet As Boolean = True
 
                 Dim ParentForm As Form = Me.MdiParent
+                Dim Shown As Object = Me.ReportGridControl.DataSource
 
                 'si habia preguntas en el asistente del reporte, vover a generar las preguntas y recargar el reporte
                 If ReportQuestions.Count > 0 Then
@@ -315,6 +316,8 @@ Public Class xEBR100016
                     'Si no habia preguntas, solo recargar el reporte
                     Me.LoadReport()
                 End If
+                ' A reload repopulates the columns, so the totals are added to them again.
+                If Me.ReportGridControl.DataSource IsNot Shown Then Me.LoadNumericalTotals()
 
             Catch ex As System.Exception
                 MessageBox.Show(String.Format("RefreshBarButtonItem_ItemClick: {0}", ex.Message))
