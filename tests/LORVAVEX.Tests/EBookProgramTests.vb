@@ -205,6 +205,33 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' The template editor's Copiar on a template with two import settings (rows of the ConfigImportExcel
+    ''' book), the second refused by the database for the copy: the save of the copy says so, and the
+    ''' copy is left with neither of them rather than with the first alone.
+    ''' </summary>
+    <Fact>
+    Public Sub TemplateEditor_CopyWithAnImportSettingRefused_CopiesNeitherOfThem()
+        SignInOnTheOwnProject()
+        Dim Table As String = New MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA().GetHeaderTableName("ConfigImportExcel").Trim
+        Dim TemplateId As Integer = New CLS_Book().GetBook(NewBook("Inventario", ("Folio", "TEXTO"))).TemplateId
+        SqlHelper.ExecuteNonQuery(String.Format("insert into {0} (num_doc, ListOrder, Prompt, HelpId, TemplateId) values (1, 1, 'Almacen', '', '{1}'), (2, 2, 'Producto', '', '{1}')", Table, TemplateId), [GLOBAL].CONFIG.SystemConnectionString)
+        SqlHelper.ExecuteNonQuery(String.Format("alter table {0} add constraint CK_ProductoSoloOrigen check (Prompt <> 'Producto' or TemplateId = '{1}')", Table, TemplateId), [GLOBAL].CONFIG.SystemConnectionString)
+        Try
+            Using Editor As New MINETRA.WinForms.eBook.Forms.xEBC100013(TemplateId)
+                Editor.Show()
+                MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Editor, "CopyBarButtonItem").PerformClick())
+                Assert.Contains(MessagesOf(Sub() MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Editor, "SaveBarButtonItem").PerformClick(), DialogResult.No),
+                                Function(m) m.StartsWith("Error en funcion CLS_CONFIGIMPORTEXCEL.insert"))
+            End Using
+        Finally
+            SqlHelper.ExecuteNonQuery("alter table " & Table & " drop constraint CK_ProductoSoloOrigen", [GLOBAL].CONFIG.SystemConnectionString)
+        End Try
+        Dim Copy As Integer = CInt(SqlHelper.ExecuteScalar("select max(CVE_DOC) from dbCONF_DOC", [GLOBAL].CONFIG.SystemConnectionString))
+        Assert.NotEqual(TemplateId, Copy)
+        Assert.Equal(0, CInt(SqlHelper.ExecuteScalar(String.Format("select count(*) from {0} where TemplateId = '{1}'", Table, Copy), [GLOBAL].CONFIG.SystemConnectionString)))
+    End Sub
+
+    ''' <summary>
     ''' ABE's process buttons (xEBC750010), Agregar: the add dialog (xEBC750011) shows the program,
     ''' section and group lists; a save with none chosen says that the program is needed; two buttons made with
     ''' the three picked from their lists are saved, listed and stored. Their group is made on the

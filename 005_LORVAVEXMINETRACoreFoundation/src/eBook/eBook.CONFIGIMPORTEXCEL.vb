@@ -100,8 +100,10 @@ Namespace eBook
         Public Shared Function replaceConfigInfo(ByVal templateId As Integer, ByVal dt As DataTable) As Integer
             Try
                 If IsNothing(dt) Then Return -1
-                ' Deletion happens before and apart from the inserts. If an insert or a conversion
-                ' fails later, the old rows are already gone and only part of dt is stored.
+                ' The delete and every insert share one connection and transaction, so a failed
+                ' conversion or insert rolls the delete back too and the template keeps its rows.
+                SqlHelper.CHKConnections = New LORVAVEX.EVRERA.Clases.CLS_CHKConnections
+                SqlHelper.CHKConnections.StartConnectionsAndTransactions()
                 Dim n As Integer = deleteConfig(templateId)
                 If n < 0 Then Return n
                 Dim i As Integer
@@ -113,16 +115,20 @@ Namespace eBook
                     configImportExcel.HelpId = dt.Rows(i - 1)("HelpID").ToString.Trim
                     configImportExcel.prompt = dt.Rows(i - 1)("Prompt").ToString.Trim
                     ' A ListOrder that is not an integer throws here. The handler returns -1, and
-                    ' the rows inserted so far remain.
+                    ' the rows inserted so far are rolled back with the delete.
                     configImportExcel.ListOrder = CInt(dt.Rows(i - 1)("ListOrder").ToString.Trim)
                     ' Each insert shows its own message on failure and returns -1. The loop stops
                     ' at the first such failure and the function returns -1.
                     If configImportExcel.insert() < 0 Then Return -1
                 Next
+                SqlHelper.CHKConnections.CloseWithCommit()
                 replaceConfigInfo = 0
             Catch ex As Exception
                 MessageBox.Show("Error en CLS_CONFIGIMPORTEXCEL.replaceConfigInfo: " & ex.Message, "Aviso")
                 Return -1
+            Finally
+                ' Every way out before the commit (a refused delete or insert, an error) rolls back.
+                If SqlHelper.CHKConnections IsNot Nothing Then SqlHelper.CHKConnections.CloseWithRollBack()
             End Try
         End Function
         Public Shared Function deleteConfig(ByVal templateId As Integer) As Integer

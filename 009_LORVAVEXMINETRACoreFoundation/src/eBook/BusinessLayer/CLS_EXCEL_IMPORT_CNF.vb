@@ -344,11 +344,17 @@ Public Class CLS_EXCEL_IMPORT_CNF
                 strsql = strsql & StrSqlIns & "0," & templateId & ",'" & EscapeSql(dt.Rows(i - 1)("HOJA_TRABAJO").ToString.Trim()) & "','',getdate(),'" & EscapeSql(dt.Rows(i - 1)("ULT_ARCHIVO").ToString.Trim()) & "','" & EscapeSql(dt.Rows(i - 1)("INC_COL").ToString.Trim()) & "','" & EscapeSql(dt.Rows(i - 1)("NOM_COL").ToString.Trim()) & "','" & EscapeSql(dt.Rows(i - 1)("TIP_COL").ToString.Trim()) & "');"
             Next
 
+            ' The delete and the inserts run in one transaction, so a refused insert rolls the
+            ' delete back too and the template keeps its rows.
+            PROCNASA.DataAccess.SqlHelper.CHKConnections = New PROCNASA.Clases.CLS_CHKConnections
+            PROCNASA.DataAccess.SqlHelper.CHKConnections.StartConnectionsAndTransactions()
             rw = PROCNASA.DataAccess.SqlHelper.ExecuteNonQuery(strsql, PROCNASA.GLOBAL.CONFIG.SystemConnectionString)
+            PROCNASA.DataAccess.SqlHelper.CHKConnections.CloseWithCommit()
 
             Return 0
 
         Catch ex As Exception
+            If PROCNASA.DataAccess.SqlHelper.CHKConnections IsNot Nothing Then PROCNASA.DataAccess.SqlHelper.CHKConnections.CloseWithRollBack()
             MessageBox.Show("Error en CLS_EXCEL_IMPORT_CNF.replaceConfigInfo: " & ex.Message)
             Return -1
         End Try
