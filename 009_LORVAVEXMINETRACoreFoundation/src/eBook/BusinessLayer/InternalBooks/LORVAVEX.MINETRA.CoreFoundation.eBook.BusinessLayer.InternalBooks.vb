@@ -141,11 +141,13 @@ Namespace eBook.BusinessLayer.InternalBooks
                     .WS_Id = m_WsId
 
                     ' The choice depends on the data-layer Id. Setting Me.Id by itself does not
-                    ' turn an insert into an update.
+                    ' turn an insert into an update. The number given to the new record is kept
+                    ' as that Id, so a second Save updates it.
                     If .Id > 0 Then
                         Return .update
                     Else
-                        Return .insert
+                        .Id = .insert
+                        Return .Id
                     End If
                 End With
             Catch ex As Exception
@@ -512,9 +514,11 @@ Namespace eBook.BusinessLayer.InternalBooks
                         End If
 
                         ' An Id of 0 means insert. Any other value, including a negative one, goes
-                        ' to Update.
+                        ' to Update. The number given to the new record is kept as Id, so a second
+                        ' Save updates it.
                         If Me.Id = 0 Then
-                            Return .Insert
+                            Me.Id = .Insert
+                            Return Me.Id
                         Else
                             Return .Update
                         End If
