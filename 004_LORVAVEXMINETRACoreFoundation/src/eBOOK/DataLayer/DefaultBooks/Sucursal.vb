@@ -452,7 +452,7 @@ Public Class Sucursal
 
                         If .Pais.Trim.ToUpper <> DefSucursal.Pais.Trim.ToUpper Then
                             If Wheres.ToString.Trim <> "" Then Wheres.Append(" and ")
-                            Wheres.AppendFormat("{0} = '{1}'", CityField, .Municipio.Replace("'", "''"))
+                            Wheres.AppendFormat("Pais = '{0}'", .Pais.Replace("'", "''"))
                         End If
 
                         If .Telefono.Trim.ToUpper <> DefSucursal.Telefono.Trim.ToUpper Then
