@@ -292,7 +292,8 @@ Public Class WinFormsTests
     ''' <summary>
     ''' The capture of a book (xEBC110014, as the menu and the linked fields open it, with only the
     ''' book's id) reads the book from the project's database, takes its title from the book and
-    ''' builds a field for each header field of its template, without an error on the way.
+    ''' builds a field for each header field of its template, without an error on the way; the
+    ''' products' Impuesto and Descuento are shown apart, not one over the other.
     ''' </summary>
     <Fact>
     Public Sub BookCapture_OpenedByItsId_ShowsTheFieldsOfItsTemplate()
@@ -313,6 +314,7 @@ Public Class WinFormsTests
         Dim TemplateFields = Structure_.Template.Fields.Cast(Of LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Template_Fields).Select(Function(f) f.FieldName.Trim.ToUpper).ToList()
 
         Dim Shown As New List(Of String)
+        Dim Overlap As Boolean = True
         Dim Messages = MessagesOf(Sub()
                                       Using Capture As New LORVAVEX.MINETRA.WinForms.eBook.xEBC110014() With {.BookId = BookId}
                                           Capture.Show()
@@ -328,6 +330,9 @@ Public Class WinFormsTests
                                                      Next
                                                  End Sub
                                           Walk(Capture)
+                                          Dim Tax = Capture.Controls.Find("Impuesto", True).OfType(Of LORVAVEX.MINETRA.WinForms.eBook.CTRL_BASE).Single
+                                          Dim Discount = Capture.Controls.Find("Descuento", True).OfType(Of LORVAVEX.MINETRA.WinForms.eBook.CTRL_BASE).Single
+                                          Overlap = Tax.RectangleToScreen(Tax.ClientRectangle).IntersectsWith(Discount.RectangleToScreen(Discount.ClientRectangle))
                                       End Using
                                   End Sub)
 
@@ -335,6 +340,7 @@ Public Class WinFormsTests
         Assert.Equal("CAPTURA DE PRODUCTOS", Shown(0))
         Assert.NotEmpty(Shown.Skip(1))
         Assert.All(Shown.Skip(1), Sub(f) Assert.Contains(f, TemplateFields))
+        Assert.False(Overlap)
     End Sub
 
 End Class

@@ -467,7 +467,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
             BookField = New CLS_Template_Fields()
 
             With BookField
-                .Coord_X = 5
+                .Coord_X = 600
                 .Coord_Y = 105
                 .Description = "Descuento"
                 .Documentation = "Descuento"
@@ -478,7 +478,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                 .Letter = "E"
                 .Read_Only = False
                 .SectionType = "E"c
-                .TabIndex = 20
+                .TabIndex = 22
                 .Validation = "0-100^"
             End With
             TemplateFields.Add(BookField)
