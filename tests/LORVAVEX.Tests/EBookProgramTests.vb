@@ -2330,7 +2330,8 @@ Public Class EBookProgramTests
     ''' the consolidation check of the general configuration (eConfigGral) on: at its process month 12 the results
     ''' account is asked (xEBD340010); cancelled there, the close stops, and nothing is sent to the consolidation.
     ''' At month 5, with the check off, a close whose balances can't be recalculated (the project has no accounts
-    ''' catalogue) stops at its error, and the process month stays.
+    ''' catalogue) stops at its error, and the process month stays. With an invoice book (eFact_Cfds) whose
+    ''' invoices can't be read, the close stops at that error, before the balances.
     ''' </summary>
     <Fact>
     Public Sub MonthClose_CancelledAtTheResultsAccount_SendsNothingToTheConsolidation()
@@ -2355,6 +2356,13 @@ Public Class EBookProgramTests
         Assert.StartsWith("btnProcess:RecalculaSaldo: ", Shown.Last)
         Assert.Equal(3, Shown.Count)
         Assert.Equal(5, CInt(New CLS_ProjectVariableBAL().GetProjectVariable("MINETRA", "EMP1", "MesProceso").NumeroValue))
+
+        NewBook("eFact_Folios", ("FolioSerie", "TEXTO"))
+        NewBook("eFact_Cfds", ("RFC", "TEXTO"))
+        Shown = MainProgramTests.ScreensOpenedBy(m_Main, Sub() PerformOption("CM", CStr(Id)), Answers)
+        Assert.Equal({"xEBD220010", "Cierre del Mes de Proceso Actual. ¿Desea continuar?"}, Shown.Take(2))
+        Assert.StartsWith("SqlHelper.ExecuteDatatable: ", Shown.Last)
+        Assert.Equal(3, Shown.Count)
     End Sub
 
     ''' <summary>

@@ -270,6 +270,8 @@ Public Class xEBD220010
                     If otbk_facturas_x_contabilizar IsNot Nothing Then
                         Dim dt_facturas_XContabilizar As DataTable
                         dt_facturas_XContabilizar = Me.VerifyInvoices2Accounting(otbk_facturas_x_contabilizar.HeaderTableName)
+                        ' Nothing: the invoices could not be read and the error has been shown.
+                        If dt_facturas_XContabilizar Is Nothing Then Exit Sub
                         If Not dt_facturas_XContabilizar Is Nothing Then
                             If dt_facturas_XContabilizar.Rows.Count > 0 Then
 
@@ -449,8 +451,8 @@ Public Class xEBD220010
     End Function
 
     ''' <summary>
-    ''' Returns the unposted invoices of the process month only. It returns Nothing when no table
-    ''' comes back or after an error has been shown, and the caller then treats the check as passed.
+    ''' Returns the unposted invoices of the process month only, an empty table when there is no
+    ''' invoice book. It returns Nothing after an error has been shown, so that the caller stops.
     ''' </summary>
     Private Function VerifyInvoices2Accounting(ByVal HeaderTableName As String) As DataTable
         Try
@@ -468,7 +470,7 @@ Public Class xEBD220010
                 Dim lTable As DataTable = lbal.GetFacturasXContabilizar(AnioProceso, MesProceso)
 
                 If lTable Is Nothing Then
-                    Return Nothing
+                    Return New DataTable
                 End If
 
                 '***Filtrar las facturas que le pertenecen al mes y anio de proceso:
