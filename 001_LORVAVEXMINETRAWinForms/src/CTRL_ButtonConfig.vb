@@ -338,7 +338,9 @@ Public Class CTRL_ButtonConfig
                 Me.IconPathButtonEdit.DataBindings.Add("Text", Me.ProcessInfo, "IconPath")
                 Me.ParametersExeTextEdit.DataBindings.Add("Text", Me.ProcessInfo, "ExeParameters")
                 Me.IdConfiguracionTextEdit.DataBindings.Add("Text", Me.ProcessInfo, "IdConfiguracion")
-                Me.GroupsLookUpEdit.DataBindings.Add("EditValue", Me.ProcessInfo, "GroupKey")
+                ' A cleared group (EditValue Nothing) is written back as an empty key, as .NET does;
+                ' Mono's binding writes DBNull, which the String property refuses.
+                Me.GroupsLookUpEdit.DataBindings.Add("EditValue", Me.ProcessInfo, "GroupKey").DataSourceNullValue = ""
 
                 ' The option id travels through Tag; Text only displays the same value.
                 Me.IdOptionMinetraButtonEdit.DataBindings.Add("Tag", Me.ProcessInfo, "OptionTypeId")
@@ -436,9 +438,9 @@ Public Class CTRL_ButtonConfig
             ProcessInfo.ProcessType = Me.ProcessComboBoxEdit.SelectedIndex
             ProcessInfo.MinetraOptionType = Me.MinetraOptionTypeComboBoxEdit.SelectedIndex
             ProcessInfo.ProgramSectionName = Me.SeccionComboBoxEdit.SelectedItem
-            ' With no group selected, EditValue is Nothing and ToString throws. The catch reports
-            ' it, and the fields assigned below keep their previous values.
-            ProcessInfo.GroupKey = Me.GroupsLookUpEdit.EditValue.ToString
+            ' With no group selected, EditValue is Nothing and the key is empty: the button goes
+            ' in the general group.
+            ProcessInfo.GroupKey = Convert.ToString(Me.GroupsLookUpEdit.EditValue)
             ProcessInfo.Code = Me.ClaveTextEdit.Text
             ProcessInfo.Prompt = Me.BotonNameTextEdit.Text
             ProcessInfo.Description = Me.DescriptionTextEdit.Text

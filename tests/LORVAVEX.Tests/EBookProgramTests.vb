@@ -319,6 +319,33 @@ Public Class EBookProgramTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' ABE's add dialog (xEBC750011): a button whose group is cleared before Guardar (as Ctrl+Supr clears a DevExpress
+    ''' list, which the stand-in's list can't) is saved with what was typed and no group, so it goes in the general group.
+    ''' </summary>
+    <Fact>
+    Public Sub ProcessButtonsCode_ButtonWithItsGroupCleared_IsStoredWithoutAGroup()
+        SignInOnTheOwnProject()
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBC750011", Sub(Dialog)
+                               Activate(Dialog)
+                               For Each Choice In {("ProgramComboBoxEdit", "eBook"), ("SeccionComboBoxEdit", "Procesos"), ("ProcessComboBoxEdit", "Command")}
+                                   PickFromList(Dialog, Choice.Item1, Choice.Item2)
+                               Next
+                               For Each Field In {("ClaveTextEdit", "SINGRUPO"), ("BotonNameTextEdit", "singrupo")}
+                                   Dim Box As Control = Find(Dialog, Field.Item1)
+                                   ClickOn(Box, New Drawing.Point(10, Box.Height \ 2), Function() Box.Text = Field.Item2, Field.Item2)
+                               Next
+                               CType(Find(Dialog, "GroupsLookUpEdit"), DevExpress.XtraEditors.LookUpEdit).EditValue = Nothing
+                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Dialog, "SaveBarButtonItem").PerformClick()
+                           End Sub}}
+        Dim Screen As Form = Perform("ABE")
+        Assert.Equal({"xEBC750011", "Proceso almacenado correctamente"},
+                     MainProgramTests.ScreensOpenedBy(m_Main, AddressOf MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "AddBarButtonItem").PerformClick, Answers))
+        Assert.Equal({"singrupo:eBook:Procesos:"}, New CLS_Button().FindBy(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonInfo).Where(Function(b) b.Code.Trim = "SINGRUPO").
+                     Select(Function(b) String.Join(":", b.Prompt.Trim, b.ProgramName.Trim, b.ProgramSectionName.Trim, b.GroupKey.Trim)))
+    End Sub
+
     ''' <summary>Picks the item Text of a list of a screen with the mouse, as a user does.</summary>
     Private Shared Sub PickFromList(ByVal Screen As Form, ByVal Name As String, ByVal Text As String)
         Dim List = CType(Find(Screen, Name), ComboBox)
