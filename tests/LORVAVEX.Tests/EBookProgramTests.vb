@@ -2180,6 +2180,41 @@ Public Class EBookProgramTests
         Assert.Equal({"Cliente del norte|NORTE"}, SqlHelper.ExecuteDatatable("select Nombre, Zona from " & New CLS_Book().GetBook(BookId).HeaderTableName, [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) r("Nombre").ToString.Trim & "|" & r("Zona").ToString.Trim))
     End Sub
 
+    ''' <summary>
+    ''' A process button of an integrator's run screen (xEBC860010) that runs the integrator opens its record screen
+    ''' (xEBC850010) as a window of its own; there the help of a statistics field whose help is filtered by a parent
+    ''' field (double click) opens (ayudaF4x__CxC) with no error.
+    ''' </summary>
+    <Fact>
+    Public Sub IntegratorRecord_OpenedByAProcessButton_OpensTheHelpOfAFieldWithAParentField()
+        SignInOnANewProject("EBookIntegratorButton")
+        Dim Zonas As Integer = NewBook("ZonasIntegrador", ("Nombre", "TEXTO"))
+        NewDocument(Zonas, ("Nombre", "NORTE"))
+        Dim HelpId As Integer = New CLS_HELP().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_TabEstInfo With {
+            .Code = "ZONAS", .Description = "Zonas", .TableName = New CLS_Book().GetBook(Zonas).HeaderTableName, .Field1 = "Nombre", .Header1 = "Zona"})
+        Dim Fields As New CLS_Template_Field_Collection
+        For Each Field In {("Nombre", "TEXTO", 0), ("Zona", "CLAVE", HelpId)}
+            Fields.Add(New CLS_Template_Fields With {.FieldName = Field.Item1, .Description = Field.Item1, .FieldType = Field.Item2, .HelpId = Field.Item3,
+                       .SectionType = "E"c, .Length = 50, .Width = 112, .Coord_Y = 5 + 25 * Fields.Count, .TabIndex = Fields.Count, .ParentField = If(Field.Item3 > 0, "Nombre", ""), .FilterField = If(Field.Item3 > 0, "Nombre", "")})
+        Next
+        Dim BookId As Integer = New CLS_Book().CreateBook(New CLS_BookStructure("Minetra", New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Name = "ClientesZona", .HeaderTableName = "ClientesZona", .Description = "ClientesZona"},
+                                                                               "ClientesZona", New CLS_Template With {.Description = "ClientesZona", .Fields = Fields}))
+        NewDocument(BookId, ("Nombre", "Cliente del norte"), ("Zona", "NORTE"))
+        Dim IntegradorId As Integer = New CLS_IntegradorConfigBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_IntegradorConfigInfo With {.Clave = "ZON", .Nombre = "Clientes por zona", .BookId = BookId})
+        Call New CLS_Button().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonInfo With {.Code = "ZONA", .Prompt = "Zona", .ProgramName = "Integrador", .ProgramSectionName = "IntegradorPrincipal",
+            .IdConfiguracion = IntegradorId, .ProcessType = MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonInfo.eType.iBtnMinetra, .Enabled = True,
+            .MinetraOptionType = MINETRA.CoreFoundation.Welravia.EntityObjects.CLS_OptionTypeInfo.eMinetraElement.Integrador, .OptionTypeId = CStr(IntegradorId)})
+        Dim Run As Form = RunIntegrator("ZON")
+        CType(Run, MINETRA.WinForms.eBook.Forms.xEBC860010).CtrL_SeguimientoEmpresas1.ClientGridView.FocusedRowHandle = 0
+        Dim Answers As New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBC850010", Sub(Record)
+                               Activate(Record)
+                               GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Find(Record, "lookupeditZona"), {EventArgs.Empty})
+                           End Sub}}
+        Assert.Equal({"xEBC850010", "ayudaF4x__CxC"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.Ribbon.RibbonPageGroup)(Run, "ProcessesRibbonPageGroup").ItemLinks(0).Item.PerformClick(), Answers))
+        Run.Dispose()
+    End Sub
+
     ''' <summary>ABH, then Ejecutar on the integrator of Clave: its run screen (xEBC860010).</summary>
     Private Function RunIntegrator(ByVal Clave As String) As Form
         PerformOption("ABH")

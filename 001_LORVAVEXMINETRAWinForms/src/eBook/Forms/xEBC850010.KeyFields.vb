@@ -185,7 +185,7 @@ Partial Public Class xEBC850010
 			If Not objField Is Nothing Then
 				With objField
 					If .HelpId > 0 AndAlso Not (.Help Is Nothing) AndAlso .Help.Id > 0 Then
-						Filter = GetParentFilter(objField)
+						Filter = GetParentFilter(objField, Sender.Parent)
 						Dim PerformHelp As New CLS_PERFORMHELP(Sender, .Help, objField.Multiple, Filter, BookHeaderXtraUserControlPrincipal.Book.Id)
 						PerformHelp.PerformHelp()
 					End If
@@ -196,7 +196,10 @@ Partial Public Class xEBC850010
 		End Try
 	End Sub
 
-	Private Function GetParentFilter(ByVal m_objField As CLS_Template_Fields) As String
+	''' <summary>
+	''' Parent is the field control's container, where its parent field is looked for.
+	''' </summary>
+	Private Function GetParentFilter(ByVal m_objField As CLS_Template_Fields, ByVal Parent As Control) As String
 		Try
 			If Not m_objField Is Nothing Then
 				With m_objField
@@ -244,8 +247,8 @@ Partial Public Class xEBC850010
 			Else
 				Return ""
 			End If
-			' Reached when no control matches ParentField or the form's Parent is none of the four
-			' handled types, so the help opens unfiltered.
+			' Reached when no control matches ParentField or the control's container is none of the
+			' four handled types, so the help opens unfiltered.
 			Return ""
 		Catch ex As Exception
 			MessageBox.Show("Error en la función CTRL_BASE.getParentFilter(" + ex.TargetSite.Name + "): " + ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
