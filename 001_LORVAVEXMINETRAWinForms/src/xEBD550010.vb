@@ -314,7 +314,7 @@ Public Class xEBD550010
 
                     'en el caso el usuario puede firmar, realizamos el foreach
 
-                    miFolio = gruBal.GetEntityObject(drv("NUM_DOC"))
+                    miFolio = gruBal.GetEntityObject(CInt(drv("NUM_DOC")))
                     Exit For
 
                 Next
@@ -327,7 +327,7 @@ Public Class xEBD550010
                     'valida si pertenece al grupo firmante
                     If ufirs(0)("Iniciales") = Iniciales And fir Is Nothing Then
                         If GetUsuarioFirmante(drv("NUM_DOC"), Iniciales) IsNot Nothing Then
-                            miFolio = gruBal.GetEntityObject(drv("NUM_DOC"))
+                            miFolio = gruBal.GetEntityObject(CInt(drv("NUM_DOC")))
 
                             Exit For
                         End If

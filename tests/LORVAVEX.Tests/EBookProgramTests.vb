@@ -1554,6 +1554,73 @@ Public Class EBookProgramTests
     End Sub
 
     ''' <summary>
+    ''' A workflow cycle of steps PASO1 to PASO3 whose group ADV (PASO1) lets ANA (ANB) sign and
+    ''' advance: on its list to sign she checks AN-1 and presses Anticipar Firma, the group's series
+    ''' made when asked; the advance (xEBD550010) lists PASO2 and PASO3, PASO2 is picked with a
+    ''' reason, and AN-1 is signed by ADV.
+    ''' </summary>
+    <Fact>
+    Public Sub AdvanceSignature_FirstLaterStepPicked_SignsTheDocumentAndStoresTheStep()
+        SignInOnTheOwnProject()
+        Dim BookId As Integer = NewBook("Anticipos", ("Folio", "TEXTO"))
+        NewDocument(BookId, ("Folio", "AN-1"))
+        Dim CycleId As Integer = New CLS_CicloDeFirmasBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo With {.Clave = "ANTICIPA", .Nombre = "Ciclo ANTICIPA", .BookId = BookId,
+            .TipodeCiclo = MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_CicloDeFirmasInfo.eTipoDeCiclo.FlujoDeTrabajo})
+        For Each S In {("PASO1", 1), ("PASO2", 2), ("PASO3", 3)}
+            Call New CLS_PasosFlujoDeTrabajoBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_PasosFlujoDeTrabajoInfo With {.IdCiclo = CycleId.ToString, .ClavePaso = S.Item1, .Nombre = S.Item1, .OrdenDelPaso = S.Item2})
+        Next
+        Dim GroupId As Integer = New CLS_GruposFirmantesBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo With {
+            .Clave = "ADV", .Nombre = "Anticipo", .CicloId = CycleId, .OrdenJerarquico = 1, .PasoFlujoTrabajo = 1, .ActivarFirma = True, .ActivarAnticipar = True})
+        MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook("iUsuariosFirmantes", New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
+            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("IdGrupo", GroupId.ToString, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Numero),
+            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Iniciales", "ANB", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
+        Dim Grant As New Classes.CLS_PERMISOS With {.Sistema = CStr(New MINETRA.CoreFoundation.ABCP.BusinessLayer.CLS_System().GetEntityObject("CICLOFIRMA").Id)}
+        Grant(1) = True
+        Grant.Save([GLOBAL].gUsuario.ID)
+        Dim MenuId As Integer = MainProgramTests.NewMenuOption("Ciclo ANTICIPA", "CICLOFIRMAS", CycleId)
+
+        Dim NonPublic As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim Destinations As String() = Nothing
+        Dim Opened = MainProgramTests.ScreensOpenedBy(m_Main,
+            Sub()
+                Call New MINETRA.WinForms.Welravia.CLS_EXEC_MENU_OPTIONS With {.ParentForm = m_Main}.ExecuteOptionMenu(New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MENU_FILE().GetMenuOption(MenuId), 1, 0)
+                CType(Find(m_Main.MdiChildren.OfType(Of MINETRA.WinForms.xEBD430010).Single, "FirmasPorRealizarWF"), Button).PerformClick()
+            End Sub,
+            New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBC560013", Sub(Screen)
+                               ' The list reads its rows in the background once activated.
+                               Activate(Screen)
+                               Dim Deadline As Date = Now.AddSeconds(20)
+                               Do While (CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl).DataSource Is Nothing OrElse Not CBool(GetType(MINETRA.WinForms.eBookGeneralRibbonForm).GetField("bEnableEvents", NonPublic).GetValue(Screen))) AndAlso Now < Deadline
+                                   Application.DoEvents()
+                               Loop
+                               CType(GetType(MINETRA.WinForms.eBook.Forms.xEBC560013).GetField("TempGridCheckMarksSelection", NonPublic).GetValue(Screen), MINETRA.WinForms.Common.GridCheckMarksSelection).SelectRow(0, True)
+                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "AnticiparFirmaBarButtonItem").PerformClick()
+                           End Sub},
+            {"xEBR230013", AddressOf Activate},
+            {"MessageBoxForm", Sub(Box) Box.DialogResult = DialogResult.OK},
+            {"xEBD550010", Sub(Advance)
+                               Dim Steps = CType(Find(Advance, "OPFirmaDestinoComboBoxEdit"), ComboBox)
+                               Destinations = Steps.Items.Cast(Of Object).Select(Function(i) CStr(i).Trim).ToArray
+                               PickRow(Steps, 0)
+                               Dim Reason As Control = Find(Advance, "MotivoAntiMemoEdit")
+                               ClickOn(Reason, New Drawing.Point(10, 10), Function() Reason.Text = "Urgente", "Urgente")
+                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Advance, "AceparBarButtonItem").PerformClick()
+                           End Sub},
+            {"xPWC310010", Sub(Login)
+                               For Each Field In {("LoginTextEdit", "ANA"), ("PasswordTextEdit", "CLAVE1")}
+                                   Dim Box As Control = Find(Login, Field.Item1)
+                                   ClickOn(Box, New Drawing.Point(10, 10), Function() Box.Text = Field.Item2, Field.Item2)
+                               Next
+                               Dim Ok As Control = Find(Login, "OkSimpleButton")
+                               ClickOn(Ok, New Drawing.Point(Ok.Width \ 2, Ok.Height \ 2), Function() Login.DialogResult = DialogResult.OK)
+                           End Sub}})
+        Assert.Equal({"PASO2", "PASO3"}, Destinations)
+        Assert.Contains("El documento [1] se firmó hasta el paso [PASO2].", Opened)
+        Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 1).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
+    End Sub
+
+    ''' <summary>
     ''' Two visual menus made on XEBD350010: Agregar, the header (key, name, picture) at the
     ''' right, Guardar, then a button placed on the designer (xEBD380010), named in its properties
     ''' (xEBD390010) and saved; the list shows both, and the menu option MENUVISUAL of one opens it
