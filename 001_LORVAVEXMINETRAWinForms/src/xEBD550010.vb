@@ -497,11 +497,10 @@ Public Class xEBD550010
                     .GrupoFirmanteId = m_GrupoFirmanteId
                     .FechaAnticipo = Now
                     .MotivoAnticipo = MotivoAntiMemoEdit.Text
-                    ' The destination order is the current order plus the combo index, so it
-                    ' relies on the combo listing the remaining steps in order, one item per step.
-                    ' With OrdenAct = 3 and the second item picked (index 1), OrdenPasoDestino is
-                    ' 4.
-                    .OrdenPasoDestino = OrdenAct + (Me.OPFirmaDestinoComboBoxEdit.SelectedIndex)
+                    ' The destination order is the OrdenDelPaso of the step picked: the combo lists
+                    ' the cycle's steps after OrdenAct in ascending order, one item per step. With
+                    ' OrdenAct = 3 and steps 4 and 6 after it, the second item (index 1) gives 6.
+                    .OrdenPasoDestino = dtWorkFlowSteps.Select($"OrdenDelPaso > {OrdenAct}", "OrdenDelPaso ASC")(Me.OPFirmaDestinoComboBoxEdit.SelectedIndex)("OrdenDelPaso")
                     .OrdenPasoOrigen = OPFirmaOrigenTextEdit.Tag
                     .ClaveSerie = m_MatriculaInfo.Serie
                     ' NextFol is read here and in each detail line before UpdateFol advances the

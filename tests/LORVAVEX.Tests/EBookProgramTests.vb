@@ -1557,7 +1557,7 @@ Public Class EBookProgramTests
     ''' A workflow cycle of steps PASO1 to PASO3 whose group ADV (PASO1) lets ANA (ANB) sign and
     ''' advance: on its list to sign she checks AN-1 and presses Anticipar Firma, the group's series
     ''' made when asked; the advance (xEBD550010) lists PASO2 and PASO3, PASO2 is picked with a
-    ''' reason, and AN-1 is signed by ADV.
+    ''' reason, and AN-1 is signed by ADV, its advance stored from PASO1 (order 1) to PASO2 (order 2).
     ''' </summary>
     <Fact>
     Public Sub AdvanceSignature_FirstLaterStepPicked_SignsTheDocumentAndStoresTheStep()
@@ -1618,6 +1618,8 @@ Public Class EBookProgramTests
         Assert.Equal({"PASO2", "PASO3"}, Destinations)
         Assert.Contains("El documento [1] se firmó hasta el paso [PASO2].", Opened)
         Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 1).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
+        Dim Table As String = New MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA().GetHeaderTableName("iCicloFirmaAnticipo").Trim
+        Assert.Equal({"1>2"}, SqlHelper.ExecuteDatatable($"SELECT OrdenPasoOrigen, OrdenPasoDestino FROM {Table} WHERE CicloId = {CycleId}", [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) $"{r(0)}>{r(1)}"))
     End Sub
 
     ''' <summary>
