@@ -374,17 +374,21 @@ Public Class CLS_TASK_LIST
             Return -1
         End Try
     End Function
+    ''' <summary>
+    ''' Saves an edited list. ItemPreProc, ItemPostProc, NextItemSucc and NextItemFail must have at
+    ''' least as many elements as MenuItems.
+    ''' </summary>
     Public Function updateTaskList() As Integer
         Try
             Dim sqlStr As String
-            ' Detail rows are deleted and inserted again, so RUN_STATUS and LAST_RUN of earlier
-            ' runs are not kept, and the header restarts at step 0.
+            ' Detail rows are deleted and inserted again with their procedures and next steps, so
+            ' RUN_STATUS and LAST_RUN of earlier runs are not kept, and the header restarts at step 0.
             sqlStr = "update dbTASKLIST_HDR set TASKLIST_NAME='" & SqlText(TaskListDesc_) & "',current_step=0 where TASKLIST_ID=" & TaskListId & ";" &
                 "delete dbTASKLIST_DET where TASKLIST_ID=" & TaskListId & ";"
             Dim i As Integer
             Dim dbResult As Integer
             For i = 1 To MenuItems_.Length
-                sqlStr = sqlStr & "insert into dbTASKLIST_DET (TASKLIST_ID,ITEM_ID,ITEM_DESC,ITEM_ORDER, PRE_PROC) values (" & TaskListId & "," & MenuItems_(i - 1).ItemConfiguration.MenuId & ",'" & SqlText(MenuItems_(i - 1).ItemConfiguration.LongDescription) & "'," & i & ",'" & SqlText(ItemPreProc_(i - 1)) & "');"
+                sqlStr = sqlStr & "insert into dbTASKLIST_DET (TASKLIST_ID,ITEM_ID,ITEM_DESC,ITEM_ORDER, PRE_PROC, POST_PROC, NEXT_ITEM_SUCC, NEXT_ITEM_FAIL) values (" & TaskListId & "," & MenuItems_(i - 1).ItemConfiguration.MenuId & ",'" & SqlText(MenuItems_(i - 1).ItemConfiguration.LongDescription) & "'," & i & ",'" & SqlText(ItemPreProc_(i - 1)) & "','" & SqlText(ItemPostProc_(i - 1)) & "'," & NextItemSucc_(i - 1) & "," & NextItemFail_(i - 1) & ");"
             Next
             dbResult = SqlHelper.ExecuteNonQuery(sqlStr, CONFIG.CONN_STRING_SIST)
             Return dbResult

@@ -448,6 +448,9 @@ Namespace Welravia.BusinessLayer
                         .ItemParam = Me.ItemParams(i)
                         .ItemOrder = i + 1
                         .InputVariables = Me.ItemPreProc_(i)
+                        .OutputVariables = Me.ItemPostProc_(i)
+                        .NextItemSucc = Me.NextItemSucc_(i)
+                        .NextItemFail = Me.NextItemFail_(i)
                     End With
                     Me.m_TaskItemDAO.Insert(taskItem)
                     Me.ListDetail.Add(taskItem)
