@@ -383,7 +383,7 @@ Public Class xEBD440010
                     ' initials, and only groups without an active signature on this document
                     ' count. GetUsuarioFirmante then confirms membership and throws when the
                     ' initials are not in the group.
-                    If Usuarios(0).Item("Iniciales") = iniciales And Firmas Is Nothing Then
+                    If Usuarios.Rows.Count > 0 AndAlso Usuarios(0).Item("Iniciales") = iniciales And Firmas Is Nothing Then
 
                         If GetUsuarioFirmante(Row.Item("NUM_DOC"), iniciales) IsNot Nothing Then
 

@@ -325,7 +325,7 @@ Public Class xEBD550010
                     Dim ufirs = GetUsuariosFirmantes(drv("NUM_DOC"))
 
                     'valida si pertenece al grupo firmante
-                    If ufirs(0)("Iniciales") = Iniciales And fir Is Nothing Then
+                    If ufirs.Rows.Count > 0 AndAlso ufirs(0)("Iniciales") = Iniciales And fir Is Nothing Then
                         If GetUsuarioFirmante(drv("NUM_DOC"), Iniciales) IsNot Nothing Then
                             miFolio = gruBal.GetEntityObject(CInt(drv("NUM_DOC")))
 

@@ -1343,6 +1343,7 @@ Public Class EBookProgramTests
     ''' OC-2 signed with the Firmar of BA's capture, GASTOS chosen, is stored under the group REV; Firmar pressed again is refused, with no success after it.
     ''' On the general report, OC-4 signed shows its message on the refreshed list, and checked again with OC-3 is refused.
     ''' The cycle made hierarchical, OC-5 signed on the capture too is stored under REV, whose signer has signed other documents; pressed again, refused.
+    ''' A first level with no signers yet added ahead of REV, OC-6 signed on the general report is stored under REV.
     ''' </summary>
     <Fact>
     Public Sub SignatureCycles_TwoOnABook_ReportsListTheDocumentsToSignAndSigned()
@@ -1503,6 +1504,15 @@ Public Class EBookProgramTests
             NewDocument(BookId, ("Folio", Folio))
         Next
         Dim Message As String = Nothing
+        Dim AnaSignsIn As Action(Of Form) =
+            Sub(Login)
+                For Each Field In {("LoginTextEdit", "ANA"), ("PasswordTextEdit", "CLAVE1")}
+                    Dim Box As Control = Find(Login, Field.Item1)
+                    ClickOn(Box, New Drawing.Point(10, 10), Function() Box.Text = Field.Item2, Field.Item2)
+                Next
+                Dim Ok As Control = Find(Login, "OkSimpleButton")
+                ClickOn(Ok, New Drawing.Point(Ok.Width \ 2, Ok.Height \ 2), Function() Login.DialogResult = DialogResult.OK)
+            End Sub
         Opened = MainProgramTests.ScreensOpenedBy(m_Main,
             Sub()
                 Call New MINETRA.WinForms.Welravia.CLS_EXEC_MENU_OPTIONS With {.ParentForm = m_Main}.ExecuteOptionMenu(New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MENU_FILE().GetMenuOption(MenuId), 1, 0)
@@ -1528,14 +1538,7 @@ Public Class EBookProgramTests
                                    End If
                                Next
                            End Sub},
-            {"xPWC310010", Sub(Login)
-                               For Each Field In {("LoginTextEdit", "ANA"), ("PasswordTextEdit", "CLAVE1")}
-                                   Dim Box As Control = Find(Login, Field.Item1)
-                                   ClickOn(Box, New Drawing.Point(10, 10), Function() Box.Text = Field.Item2, Field.Item2)
-                               Next
-                               Dim Ok As Control = Find(Login, "OkSimpleButton")
-                               ClickOn(Ok, New Drawing.Point(Ok.Width \ 2, Ok.Height \ 2), Function() Login.DialogResult = DialogResult.OK)
-                           End Sub}})
+            {"xPWC310010", AnaSignsIn}})
         Assert.Equal({"xEBC560013", "xPWC310010", "Proceso finalizado. Revise la columna de mensaje", "xPWC310010", "Imposible firmar el documento [4] por el usuario [Ana Beltrán]", "xEBD430010"}, Opened)
         Assert.Equal("Firma del documento realizada corectamente.", Message)
 
@@ -1551,6 +1554,37 @@ Public Class EBookProgramTests
         NumDoc = "5" : Signed = False
         Assert.Equal({"xEBC110014", "xEBD320010", "Proceso terminado exitosamente", "xEBD320010", "El usuario ya ha firmado este documento"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Aceptar, Middle(Aceptar.ClientRectangle), Function() Signed), OnTheCapture))
         Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 5).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
+
+        ' A first level DIR with no signers yet, REV moved to the second: ANA signs OC-6 on the general report, under REV.
+        Call New CLS_GruposFirmantesBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo With {.Clave = "DIR", .Nombre = "Direccion", .CicloId = CycleId, .OrdenJerarquico = 1, .ActivarFirma = True})
+        Dim Rev = New CLS_GruposFirmantesBAL().GetEntityObject(GroupId)
+        Rev.OrdenJerarquico = 2
+        Call New CLS_GruposFirmantesBAL().Save(Rev)
+        NewDocument(BookId, ("Folio", "OC-6"))
+        Message = Nothing
+        Opened = MainProgramTests.ScreensOpenedBy(m_Main,
+            Sub()
+                Call New MINETRA.WinForms.Welravia.CLS_EXEC_MENU_OPTIONS With {.ParentForm = m_Main}.ExecuteOptionMenu(New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MENU_FILE().GetMenuOption(MenuId), 1, 0)
+                CType(Find(m_Main.MdiChildren.OfType(Of MINETRA.WinForms.xEBD430010).Single, "FirmasGeneralesWF"), Button).PerformClick()
+            End Sub,
+            New Dictionary(Of String, Action(Of Form)) From {
+            {"xEBC560013", Sub(Screen)
+                               Activate(Screen)
+                               Shown(Screen, Nothing)
+                               Dim Before As Object = CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl).DataSource
+                               Dim View = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "SubSetGridView")
+                               Dim Checks = CType(GetType(MINETRA.WinForms.eBook.Forms.xEBC560013).GetField("TempGridCheckMarksSelection", NonPublic).GetValue(Screen), MINETRA.WinForms.Common.GridCheckMarksSelection)
+                               Checks.ClearSelection()
+                               Checks.SelectRow(Enumerable.Range(0, View.RowCount).Single(Function(h) CStr(View.GetDataRow(h)("Folio")) = "OC-6"), True)
+                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SignDocumentBarButtonItem").PerformClick()
+                               Shown(Screen, Before)
+                               Dim Refreshed = CType(CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl).DataSource, DataTable)
+                               If Refreshed.Columns.Contains("Mensaje") Then Message = Refreshed.Select("Folio = 'OC-6'").Single()("Mensaje").ToString
+                           End Sub},
+            {"xPWC310010", AnaSignsIn}})
+        Assert.Equal({"xEBC560013", "xPWC310010", "Proceso finalizado. Revise la columna de mensaje", "xEBD430010"}, Opened)
+        Assert.Equal("Firma del documento realizada corectamente.", Message)
+        Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 6).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
     End Sub
 
     ''' <summary>

@@ -345,7 +345,7 @@ Public Class CLS_FIrmaDeDocumento
                     ' Only the first user row of each group is compared with the login initials.
                     ' The group is taken only when GetFirmas found no active signature for it on
                     ' this document.
-                    If UsTable(0)(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_UsuariosFirmantesInfo.Iniciales)) = iniciales And Table Is Nothing Then
+                    If UsTable.Rows.Count > 0 AndAlso UsTable(0)(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_UsuariosFirmantesInfo.Iniciales)) = iniciales And Table Is Nothing Then
                         Dim UsuarioFirmante As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_UsuariosFirmantesInfo = GetUsuarioFirmante(row.Item("NUM_DOC"), iniciales)
                         If UsuarioFirmante IsNot Nothing Then GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC"))) : Exit For
                     Else
@@ -485,7 +485,7 @@ Public Class CLS_FIrmaDeDocumento
                 For Each row As DataRowView In GruposFirmantes.DefaultView
                     Dim Table As DataTable = GetFirmas(Ciclo.Id, row.Item("NUM_DOC"), i)
                     Dim UsTable As DataTable = GetUsuariosFirmantes(row.Item("NUM_DOC"))
-                    If UsTable(0)(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_UsuariosFirmantesInfo.Iniciales)) = iniciales And Table Is Nothing Then
+                    If UsTable.Rows.Count > 0 AndAlso UsTable(0)(NameOf(CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_UsuariosFirmantesInfo.Iniciales)) = iniciales And Table Is Nothing Then
                         Dim UsuarioFirmante As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_UsuariosFirmantesInfo = GetUsuarioFirmante(row.Item("NUM_DOC"), iniciales)
                         If UsuarioFirmante IsNot Nothing Then GrupoFirmante = m_GruposFirmantesBAL.GetEntityObject(CInt(row.Item("NUM_DOC"))) : Exit For
                     Else
