@@ -367,7 +367,7 @@ Public Class xEBD440010
 
                     Else
 
-                        grupoFirmante = GrupoBal.GetEntityObject(Row.Item("NUM_DOC"))
+                        grupoFirmante = GrupoBal.GetEntityObject(CInt(Row.Item("NUM_DOC")))
                         Exit For
 
                     End If
@@ -387,7 +387,7 @@ Public Class xEBD440010
 
                         If GetUsuarioFirmante(Row.Item("NUM_DOC"), iniciales) IsNot Nothing Then
 
-                            grupoFirmante = GrupoBal.GetEntityObject(Row.Item("NUM_DOC"))
+                            grupoFirmante = GrupoBal.GetEntityObject(CInt(Row.Item("NUM_DOC")))
 
                             Exit For
 
