@@ -1504,41 +1504,35 @@ Public Class EBookProgramTests
             NewDocument(BookId, ("Folio", Folio))
         Next
         Dim Message As String = Nothing
-        Dim AnaSignsIn As Action(Of Form) =
-            Sub(Login)
-                For Each Field In {("LoginTextEdit", "ANA"), ("PasswordTextEdit", "CLAVE1")}
-                    Dim Box As Control = Find(Login, Field.Item1)
-                    ClickOn(Box, New Drawing.Point(10, 10), Function() Box.Text = Field.Item2, Field.Item2)
-                Next
-                Dim Ok As Control = Find(Login, "OkSimpleButton")
-                ClickOn(Ok, New Drawing.Point(Ok.Width \ 2, Ok.Height \ 2), Function() Login.DialogResult = DialogResult.OK)
-            End Sub
-        Opened = MainProgramTests.ScreensOpenedBy(m_Main,
-            Sub()
-                Call New MINETRA.WinForms.Welravia.CLS_EXEC_MENU_OPTIONS With {.ParentForm = m_Main}.ExecuteOptionMenu(New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MENU_FILE().GetMenuOption(MenuId), 1, 0)
-                CType(Find(m_Main.MdiChildren.OfType(Of MINETRA.WinForms.xEBD430010).Single, "FirmasGeneralesWF"), Button).PerformClick()
-            End Sub,
-            New Dictionary(Of String, Action(Of Form)) From {
-            {"xEBC560013", Sub(Screen)
-                               Activate(Screen)
-                               Shown(Screen, Nothing)
-                               For Each Folios As String() In {({"OC-4"}), ({"OC-3", "OC-4"})}
-                                   Dim Before As Object = CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl).DataSource
-                                   Dim View = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "SubSetGridView")
-                                   Dim Checks = CType(GetType(MINETRA.WinForms.eBook.Forms.xEBC560013).GetField("TempGridCheckMarksSelection", NonPublic).GetValue(Screen), MINETRA.WinForms.Common.GridCheckMarksSelection)
-                                   Checks.ClearSelection()
-                                   For Each Handle As Integer In Enumerable.Range(0, View.RowCount).Where(Function(h) Folios.Contains(CStr(View.GetDataRow(h)("Folio"))))
-                                       Checks.SelectRow(Handle, True)
+        ' Each selection of folios is checked and signed in turn; a single folio's message is read from the refreshed list.
+        Dim SignOnTheGeneralReport As Func(Of String()(), List(Of String)) =
+            Function(Selections) MainProgramTests.ScreensOpenedBy(m_Main,
+                Sub()
+                    Call New MINETRA.WinForms.Welravia.CLS_EXEC_MENU_OPTIONS With {.ParentForm = m_Main}.ExecuteOptionMenu(New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MENU_FILE().GetMenuOption(MenuId), 1, 0)
+                    CType(Find(m_Main.MdiChildren.OfType(Of MINETRA.WinForms.xEBD430010).Single, "FirmasGeneralesWF"), Button).PerformClick()
+                End Sub,
+                New Dictionary(Of String, Action(Of Form)) From {
+                {"xEBC560013", Sub(Screen)
+                                   Activate(Screen)
+                                   Shown(Screen, Nothing)
+                                   For Each Folios As String() In Selections
+                                       Dim Before As Object = CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl).DataSource
+                                       Dim View = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "SubSetGridView")
+                                       Dim Checks = CType(GetType(MINETRA.WinForms.eBook.Forms.xEBC560013).GetField("TempGridCheckMarksSelection", NonPublic).GetValue(Screen), MINETRA.WinForms.Common.GridCheckMarksSelection)
+                                       Checks.ClearSelection()
+                                       For Each Handle As Integer In Enumerable.Range(0, View.RowCount).Where(Function(h) Folios.Contains(CStr(View.GetDataRow(h)("Folio"))))
+                                           Checks.SelectRow(Handle, True)
+                                       Next
+                                       MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SignDocumentBarButtonItem").PerformClick()
+                                       If Folios.Length = 1 Then
+                                           Shown(Screen, Before)
+                                           Dim Refreshed = CType(CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl).DataSource, DataTable)
+                                           If Refreshed.Columns.Contains("Mensaje") Then Message = Refreshed.Select("Folio = '" & Folios(0) & "'").Single()("Mensaje").ToString
+                                       End If
                                    Next
-                                   MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SignDocumentBarButtonItem").PerformClick()
-                                   If Folios.Length = 1 Then
-                                       Shown(Screen, Before)
-                                       Dim Refreshed = CType(CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl).DataSource, DataTable)
-                                       If Refreshed.Columns.Contains("Mensaje") Then Message = Refreshed.Select("Folio = 'OC-4'").Single()("Mensaje").ToString
-                                   End If
-                               Next
-                           End Sub},
-            {"xPWC310010", AnaSignsIn}})
+                               End Sub},
+                {"xPWC310010", AddressOf AnaSignsIn}})
+        Opened = SignOnTheGeneralReport({({"OC-4"}), ({"OC-3", "OC-4"})})
         Assert.Equal({"xEBC560013", "xPWC310010", "Proceso finalizado. Revise la columna de mensaje", "xPWC310010", "Imposible firmar el documento [4] por el usuario [Ana Beltrán]", "xEBD430010"}, Opened)
         Assert.Equal("Firma del documento realizada corectamente.", Message)
 
@@ -1562,29 +1556,20 @@ Public Class EBookProgramTests
         Call New CLS_GruposFirmantesBAL().Save(Rev)
         NewDocument(BookId, ("Folio", "OC-6"))
         Message = Nothing
-        Opened = MainProgramTests.ScreensOpenedBy(m_Main,
-            Sub()
-                Call New MINETRA.WinForms.Welravia.CLS_EXEC_MENU_OPTIONS With {.ParentForm = m_Main}.ExecuteOptionMenu(New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MENU_FILE().GetMenuOption(MenuId), 1, 0)
-                CType(Find(m_Main.MdiChildren.OfType(Of MINETRA.WinForms.xEBD430010).Single, "FirmasGeneralesWF"), Button).PerformClick()
-            End Sub,
-            New Dictionary(Of String, Action(Of Form)) From {
-            {"xEBC560013", Sub(Screen)
-                               Activate(Screen)
-                               Shown(Screen, Nothing)
-                               Dim Before As Object = CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl).DataSource
-                               Dim View = MainWindowTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(Screen, "SubSetGridView")
-                               Dim Checks = CType(GetType(MINETRA.WinForms.eBook.Forms.xEBC560013).GetField("TempGridCheckMarksSelection", NonPublic).GetValue(Screen), MINETRA.WinForms.Common.GridCheckMarksSelection)
-                               Checks.ClearSelection()
-                               Checks.SelectRow(Enumerable.Range(0, View.RowCount).Single(Function(h) CStr(View.GetDataRow(h)("Folio")) = "OC-6"), True)
-                               MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Screen, "SignDocumentBarButtonItem").PerformClick()
-                               Shown(Screen, Before)
-                               Dim Refreshed = CType(CType(Find(Screen, "SubsetGridControl"), DevExpress.XtraGrid.GridControl).DataSource, DataTable)
-                               If Refreshed.Columns.Contains("Mensaje") Then Message = Refreshed.Select("Folio = 'OC-6'").Single()("Mensaje").ToString
-                           End Sub},
-            {"xPWC310010", AnaSignsIn}})
+        Opened = SignOnTheGeneralReport({({"OC-6"})})
         Assert.Equal({"xEBC560013", "xPWC310010", "Proceso finalizado. Revise la columna de mensaje", "xEBD430010"}, Opened)
         Assert.Equal("Firma del documento realizada corectamente.", Message)
         Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 6).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
+    End Sub
+
+    ''' <summary>ANA signs in with her password on the signing login (xPWC310010).</summary>
+    Private Shared Sub AnaSignsIn(ByVal Login As Form)
+        For Each Field In {("LoginTextEdit", "ANA"), ("PasswordTextEdit", "CLAVE1")}
+            Dim Box As Control = Find(Login, Field.Item1)
+            ClickOn(Box, New Drawing.Point(10, 10), Function() Box.Text = Field.Item2, Field.Item2)
+        Next
+        Dim Ok As Control = Find(Login, "OkSimpleButton")
+        ClickOn(Ok, New Drawing.Point(Ok.Width \ 2, Ok.Height \ 2), Function() Login.DialogResult = DialogResult.OK)
     End Sub
 
     ''' <summary>
@@ -1641,14 +1626,7 @@ Public Class EBookProgramTests
                                ClickOn(Reason, New Drawing.Point(10, 10), Function() Reason.Text = "Urgente", "Urgente")
                                MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Advance, "AceparBarButtonItem").PerformClick()
                            End Sub},
-            {"xPWC310010", Sub(Login)
-                               For Each Field In {("LoginTextEdit", "ANA"), ("PasswordTextEdit", "CLAVE1")}
-                                   Dim Box As Control = Find(Login, Field.Item1)
-                                   ClickOn(Box, New Drawing.Point(10, 10), Function() Box.Text = Field.Item2, Field.Item2)
-                               Next
-                               Dim Ok As Control = Find(Login, "OkSimpleButton")
-                               ClickOn(Ok, New Drawing.Point(Ok.Width \ 2, Ok.Height \ 2), Function() Login.DialogResult = DialogResult.OK)
-                           End Sub}})
+            {"xPWC310010", AddressOf AnaSignsIn}})
         Assert.Equal({"PASO2", "PASO3"}, Destinations)
         Assert.Contains("El documento [1] se firmó hasta el paso [PASO2].", Opened)
         Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 1).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
@@ -2243,18 +2221,7 @@ Public Class EBookProgramTests
     ''' </summary>
     <Fact>
     Public Sub IntegratorRecord_WithAStatisticsField_ShowsAndSavesIt()
-        SignInOnANewProject("EBookIntegrator")
-        Dim Zonas As Integer = NewBook("ZonasIntegrador", ("Nombre", "TEXTO"))
-        NewDocument(Zonas, ("Nombre", "NORTE"))
-        Dim HelpId As Integer = New CLS_HELP().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_TabEstInfo With {
-            .Code = "ZONAS", .Description = "Zonas", .TableName = New CLS_Book().GetBook(Zonas).HeaderTableName, .Field1 = "Nombre", .Header1 = "Zona"})
-        Dim Fields As New CLS_Template_Field_Collection
-        For Each Field In {("Nombre", "TEXTO", 0), ("Zona", "CLAVE", HelpId)}
-            Fields.Add(New CLS_Template_Fields With {.FieldName = Field.Item1, .Description = Field.Item1, .FieldType = Field.Item2, .HelpId = Field.Item3,
-                       .SectionType = "E"c, .Length = 50, .Width = 112, .Coord_Y = 5 + 25 * Fields.Count, .TabIndex = Fields.Count, .DefaultValue = If(Field.Item3 > 0, "SUR", "")})
-        Next
-        Dim BookId As Integer = New CLS_Book().CreateBook(New CLS_BookStructure("Minetra", New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Name = "ClientesZona", .HeaderTableName = "ClientesZona", .Description = "ClientesZona"},
-                                                                               "ClientesZona", New CLS_Template With {.Description = "ClientesZona", .Fields = Fields}))
+        Dim BookId As Integer = NewZonedClientsBook("EBookIntegrator", Sub(Zona) Zona.DefaultValue = "SUR")
         Call New CLS_IntegradorConfigBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_IntegradorConfigInfo With {.Clave = "ZON", .Nombre = "Clientes por zona", .BookId = BookId})
         Dim Run As Form = RunIntegrator("ZON")
         Assert.Empty(MessagesOf(Sub()
@@ -2290,18 +2257,10 @@ Public Class EBookProgramTests
     ''' </summary>
     <Fact>
     Public Sub IntegratorRecord_OpenedByAProcessButton_OpensTheHelpOfAFieldWithAParentField()
-        SignInOnANewProject("EBookIntegratorButton")
-        Dim Zonas As Integer = NewBook("ZonasIntegrador", ("Nombre", "TEXTO"))
-        NewDocument(Zonas, ("Nombre", "NORTE"))
-        Dim HelpId As Integer = New CLS_HELP().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_TabEstInfo With {
-            .Code = "ZONAS", .Description = "Zonas", .TableName = New CLS_Book().GetBook(Zonas).HeaderTableName, .Field1 = "Nombre", .Header1 = "Zona"})
-        Dim Fields As New CLS_Template_Field_Collection
-        For Each Field In {("Nombre", "TEXTO", 0), ("Zona", "CLAVE", HelpId)}
-            Fields.Add(New CLS_Template_Fields With {.FieldName = Field.Item1, .Description = Field.Item1, .FieldType = Field.Item2, .HelpId = Field.Item3,
-                       .SectionType = "E"c, .Length = 50, .Width = 112, .Coord_Y = 5 + 25 * Fields.Count, .TabIndex = Fields.Count, .ParentField = If(Field.Item3 > 0, "Nombre", ""), .FilterField = If(Field.Item3 > 0, "Nombre", "")})
-        Next
-        Dim BookId As Integer = New CLS_Book().CreateBook(New CLS_BookStructure("Minetra", New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Name = "ClientesZona", .HeaderTableName = "ClientesZona", .Description = "ClientesZona"},
-                                                                               "ClientesZona", New CLS_Template With {.Description = "ClientesZona", .Fields = Fields}))
+        Dim BookId As Integer = NewZonedClientsBook("EBookIntegratorButton", Sub(Zona)
+                                                                                  Zona.ParentField = "Nombre"
+                                                                                  Zona.FilterField = "Nombre"
+                                                                              End Sub)
         NewDocument(BookId, ("Nombre", "Cliente del norte"), ("Zona", "NORTE"))
         Dim IntegradorId As Integer = New CLS_IntegradorConfigBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_IntegradorConfigInfo With {.Clave = "ZON", .Nombre = "Clientes por zona", .BookId = BookId})
         Call New CLS_Button().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ButtonInfo With {.Code = "ZONA", .Prompt = "Zona", .ProgramName = "Integrador", .ProgramSectionName = "IntegradorPrincipal",
@@ -2317,6 +2276,27 @@ Public Class EBookProgramTests
         Assert.Equal({"xEBC850010", "ayudaF4x__CxC"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() MainWindowTests.Member(Of DevExpress.XtraBars.Ribbon.RibbonPageGroup)(Run, "ProcessesRibbonPageGroup").ItemLinks(0).Item.PerformClick(), Answers))
         Run.Dispose()
     End Sub
+
+    ''' <summary>
+    ''' Signs in on a new project with a book of zones (NORTE) and a book ClientesZona of Nombre and Zona, a key with
+    ''' the zones' help, whose field Zona is then set up by SetUp.
+    ''' </summary>
+    Private Function NewZonedClientsBook(ByVal Project As String, ByVal SetUp As Action(Of CLS_Template_Fields)) As Integer
+        SignInOnANewProject(Project)
+        Dim Zonas As Integer = NewBook("ZonasIntegrador", ("Nombre", "TEXTO"))
+        NewDocument(Zonas, ("Nombre", "NORTE"))
+        Dim HelpId As Integer = New CLS_HELP().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_TabEstInfo With {
+            .Code = "ZONAS", .Description = "Zonas", .TableName = New CLS_Book().GetBook(Zonas).HeaderTableName, .Field1 = "Nombre", .Header1 = "Zona"})
+        Dim Fields As New CLS_Template_Field_Collection
+        For Each Field In {("Nombre", "TEXTO", 0), ("Zona", "CLAVE", HelpId)}
+            Dim NewField As New CLS_Template_Fields With {.FieldName = Field.Item1, .Description = Field.Item1, .FieldType = Field.Item2, .HelpId = Field.Item3,
+                       .SectionType = "E"c, .Length = 50, .Width = 112, .Coord_Y = 5 + 25 * Fields.Count, .TabIndex = Fields.Count}
+            If Field.Item3 > 0 Then SetUp(NewField)
+            Fields.Add(NewField)
+        Next
+        Return New CLS_Book().CreateBook(New CLS_BookStructure("Minetra", New MINETRA.CoreFoundation.eBook.EntityObjects.CLS_BookInfo With {.Name = "ClientesZona", .HeaderTableName = "ClientesZona", .Description = "ClientesZona"},
+                                                                 "ClientesZona", New CLS_Template With {.Description = "ClientesZona", .Fields = Fields}))
+    End Function
 
     ''' <summary>ABH, then Ejecutar on the integrator of Clave: its run screen (xEBC860010).</summary>
     Private Function RunIntegrator(ByVal Clave As String) As Form
