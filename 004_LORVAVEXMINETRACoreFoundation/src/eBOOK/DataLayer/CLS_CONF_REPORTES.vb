@@ -432,8 +432,7 @@ Public Class CLS_CONF_REPORTES
 
     ''' <summary>
     ''' Short list of id and name only, using the same filter rules as FindBy but without tablero.
-    ''' Errors are logged and swallowed, and the result is then Nothing. It is also Nothing when no
-    ''' row matches.
+    ''' Errors are logged and thrown again. The result is Nothing when no row matches.
     ''' </summary>
     Shared Function SimpleHelp_findBy(Report As CLS_CONF_REPORTES) As CLS_CONF_REPORTES()
         Dim sSql As String = ""
@@ -516,6 +515,7 @@ Public Class CLS_CONF_REPORTES
             End If
         Catch ex As Exception
             Console.WriteLine("Error en la función CLS_CONF_REPORTES.SimpleHelp_findBy(" & ex.TargetSite.Name & "): " & ex.Message)
+            Throw ex
         End Try
         Return result
     End Function

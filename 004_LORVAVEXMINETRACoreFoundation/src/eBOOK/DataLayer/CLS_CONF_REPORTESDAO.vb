@@ -279,6 +279,7 @@ Partial Public Class CLS_Conf_ReportesDAL
 
 		Catch ex As Exception
 			Console.WriteLine("Error en la función CLS_REPORT.SimpleHelp_findBy(" & ex.TargetSite.Name & "): " & ex.Message)
+			Throw New Exception(ex.Message)
 		End Try
 	End Function
 

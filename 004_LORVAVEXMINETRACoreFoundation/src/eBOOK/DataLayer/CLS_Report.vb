@@ -349,6 +349,7 @@ Public Class CLS_Report
 
         Catch ex As Exception
             Console.WriteLine("Error en la función CLS_REPORT.SimpleHelp_findBy(" & ex.TargetSite.Name & "): " & ex.Message)
+            Throw ex
         End Try
     End Function
 
