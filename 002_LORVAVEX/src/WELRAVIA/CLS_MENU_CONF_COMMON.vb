@@ -195,6 +195,8 @@ Namespace WELRAVIA
                 dtComplete.Columns.Add(col)
                 col = New DataColumn("BookId")
                 dtComplete.Columns.Add(col)
+                col = New DataColumn("PlantillaPadre")
+                dtComplete.Columns.Add(col)
 
                 sConexion = New SqlClient.SqlConnection(LORVAVEX.EVRERA.GLOBAL.CONFIG.CONN_STRING_BOOK)
                 sSql = "SELECT * FROM dbCONF_BLOQ WHERE ESTATUS = 'A' AND FOL_INIT > 0 and INTERNO=0;"
@@ -227,12 +229,40 @@ Namespace WELRAVIA
                     dr("ObjectId") = dtTemp.Rows(iterador - 1).Item("CVE_DOC")
                     dr("Description") = dtTemp.Rows(iterador - 1).Item("DESC_DOC")
                     dr("BookId") = dtTemp.Rows(iterador - 1).Item("CVE_BLOQ")
+                    dr("PlantillaPadre") = dtTemp.Rows(iterador - 1).Item("PLANTILLAPADRE")
                     dtComplete.Rows.Add(dr)
                 Next
 
                 ' Books and views share one list, and the Tipo column tells them apart.
                 Dim Libros As DataRow = Minetra_Funciones.ayudaF4x_(dtComplete, txtarchivo0.Text, "Ayuda de Books o Vistas", "Description", "Descripción", "Tipo", "Tipo", "", "", "", "")
                 If Not Libros Is Nothing Then
+                    ' As in the view help, a view whose own CVE_BLOQ is not a positive number takes
+                    ' the book of its PLANTILLAPADRE: one is taken, among several the user picks one,
+                    ' and with none (or no pick) the box is cleared.
+                    If Libros("Tipo") = "Vista" AndAlso Not (IsNumeric(Libros("BookId")) AndAlso Libros("BookId") > 0) Then
+                        sSql = "SELECT CVE_BLOQ, DES_BLOQ FROM dbCONF_BLOQ WHERE CVE_DOC = @CVE_DOC"
+                        Dim adpBooksVista As New SqlClient.SqlDataAdapter(sSql, sConexion)
+                        adpBooksVista.SelectCommand.Parameters.AddWithValue("@CVE_DOC", Libros("PlantillaPadre"))
+                        Dim dtBooksVista As New DataTable
+                        adpBooksVista.Fill(dtBooksVista)
+                        If dtBooksVista.Rows.Count > 1 Then
+                            Dim libroTemp As DataRow = Minetra_Funciones.ayudaF4x_(dtBooksVista, "", "Ayuda de Books", "DES_BLOQ", "Descripción", "", "", "", "", "", "")
+                            If libroTemp Is Nothing Then
+                                MessageBox.Show("Es necesario elegir un book", "Alerta", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                                txtarchivo0.Text = ""
+                                txtarchivo0.Tag = ""
+                                Return
+                            End If
+                            Libros("BookId") = libroTemp("CVE_BLOQ")
+                        ElseIf dtBooksVista.Rows.Count = 1 Then
+                            Libros("BookId") = dtBooksVista.Rows(0).Item("CVE_BLOQ")
+                        Else
+                            MessageBox.Show("Esta vista no puede ser utilizada debido a que no tiene un book", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            txtarchivo0.Text = ""
+                            txtarchivo0.Tag = ""
+                            Return
+                        End If
+                    End If
                     txtarchivo0.Text = Libros("Description").trim
                     txtarchivo0.Tag = Libros("ObjectId")
                     ' Only views carry a real BookId, so only they get the compound Tag.
