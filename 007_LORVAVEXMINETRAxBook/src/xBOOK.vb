@@ -162,7 +162,7 @@ Partial Public Class xBook
             S.AppendLine("       Dim RFCMatch As Match = Regex.Match(sender.txtfield.text.trim, pattern)")
             S.AppendLine("       If sender.txtField.text.trim <> String.Empty Then")
             S.AppendLine("           If Not RFCMatch.Success Then")
-            S.AppendLine("               MsgBox('Debe escribir un RFC válido. Ejemplo: ABC-010101-5A1")
+            S.AppendLine("               MsgBox('Debe escribir un RFC válido. Ejemplo: ABC-010101-5A1')")
             S.AppendLine("               Return False")
             S.AppendLine("           End If")
             S.AppendLine("       End If")
