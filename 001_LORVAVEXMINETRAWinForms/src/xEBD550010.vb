@@ -349,8 +349,8 @@ Public Class xEBD550010
 
     Private Sub ActualFirmado(ByVal grupoFirmante As CLS_GruposFirmantesInfo, ByVal Ciclo As CLS_CicloDeFirmasInfo, ByVal docId As Integer, ByVal iniciales As String, ByVal cancelar As Integer)
 
-        ' The Throw statements below end in the empty Catch. A document that cannot be signed is
-        ' skipped without a message, and FirmarDocumento goes on with the next one.
+        ' A document that cannot be signed, or whose signature fails to save, ends FirmarDocumento
+        ' with the error, which the caller shows instead of its success message.
         Try
             If grupoFirmante IsNot Nothing Then
 
@@ -411,7 +411,7 @@ Public Class xEBD550010
 
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 

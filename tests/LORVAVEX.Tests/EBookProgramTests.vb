@@ -1562,9 +1562,9 @@ Public Class EBookProgramTests
         Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 6).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
     End Sub
 
-    ''' <summary>ANA signs in with her password on the signing login (xPWC310010).</summary>
-    Private Shared Sub AnaSignsIn(ByVal Login As Form)
-        For Each Field In {("LoginTextEdit", "ANA"), ("PasswordTextEdit", "CLAVE1")}
+    ''' <summary>ANA (or User) signs in with her password on the signing login (xPWC310010).</summary>
+    Private Shared Sub AnaSignsIn(ByVal Login As Form, Optional ByVal User As String = "ANA")
+        For Each Field In {("LoginTextEdit", User), ("PasswordTextEdit", "CLAVE1")}
             Dim Box As Control = Find(Login, Field.Item1)
             ClickOn(Box, New Drawing.Point(10, 10), Function() Box.Text = Field.Item2, Field.Item2)
         Next
@@ -1577,6 +1577,7 @@ Public Class EBookProgramTests
     ''' advance: on its list to sign she checks AN-1 and presses Anticipar Firma, the group's series
     ''' made when asked; the advance (xEBD550010) lists PASO2 and PASO3, PASO2 is picked with a
     ''' reason, and AN-1 is signed by ADV, its advance stored from PASO1 (order 1) to PASO2 (order 2).
+    ''' AN-2's advance, authorized by LUZ of another group, ends in an error, not a success.
     ''' </summary>
     <Fact>
     Public Sub AdvanceSignature_FirstLaterStepPicked_SignsTheDocumentAndStoresTheStep()
@@ -1600,7 +1601,8 @@ Public Class EBookProgramTests
 
         Dim NonPublic As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
         Dim Destinations As String() = Nothing
-        Dim Opened = MainProgramTests.ScreensOpenedBy(m_Main,
+        Dim Signer As String = "ANA"
+        Dim AdvanceOn = Function() MainProgramTests.ScreensOpenedBy(m_Main,
             Sub()
                 Call New MINETRA.WinForms.Welravia.CLS_EXEC_MENU_OPTIONS With {.ParentForm = m_Main}.ExecuteOptionMenu(New MINETRA.CoreFoundation.Welravia.BusinessLayer.CLS_MENU_FILE().GetMenuOption(MenuId), 1, 0)
                 CType(Find(m_Main.MdiChildren.OfType(Of MINETRA.WinForms.xEBD430010).Single, "FirmasPorRealizarWF"), Button).PerformClick()
@@ -1626,12 +1628,25 @@ Public Class EBookProgramTests
                                ClickOn(Reason, New Drawing.Point(10, 10), Function() Reason.Text = "Urgente", "Urgente")
                                MainWindowTests.Member(Of DevExpress.XtraBars.BarItem)(Advance, "AceparBarButtonItem").PerformClick()
                            End Sub},
-            {"xPWC310010", AddressOf AnaSignsIn}})
+            {"xPWC310010", Sub(Login) AnaSignsIn(Login, Signer)}})
+        Dim Opened = AdvanceOn()
         Assert.Equal({"PASO2", "PASO3"}, Destinations)
         Assert.Contains("El documento [1] se firmó hasta el paso [PASO2].", Opened)
         Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 1).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
         Dim Table As String = New MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA().GetHeaderTableName("iCicloFirmaAnticipo").Trim
         Assert.Equal({"1>2"}, SqlHelper.ExecuteDatatable($"SELECT OrdenPasoOrigen, OrdenPasoDestino FROM {Table} WHERE CicloId = {CycleId}", [GLOBAL].CONFIG.SystemConnectionString).Rows.Cast(Of DataRow).Select(Function(r) $"{r(0)}>{r(1)}"))
+
+        ' LUZ, of PASO2's group REV, authorizes ADV's advance of AN-2: ADV can't sign it under her initials, and she is told so.
+        Dim Rev As Integer = New CLS_GruposFirmantesBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo With {.Clave = "REV", .Nombre = "Revision", .CicloId = CycleId, .OrdenJerarquico = 2, .PasoFlujoTrabajo = 2, .ActivarFirma = True})
+        MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook("iUsuariosFirmantes", New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
+            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("IdGrupo", Rev.ToString, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Numero),
+            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Iniciales", "LUZ", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
+        Assert.True(New Classes.CLS_USUARIO With {.Iniciales = "LUZ", .Nombre = "Luz Ortega", .Login = "LUZ", .Password = "CLAVE1", .Nivel = 1}.Insert() > 0)
+        NewDocument(BookId, ("Folio", "AN-2"))
+        Signer = "LUZ"
+        Opened = AdvanceOn()
+        Assert.Contains("AceparBarButtonItem_ItemClick: No se ha podido encontrar el Grupo Firmante", Opened)
+        Assert.Empty(New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 2).Rows)
     End Sub
 
     ''' <summary>
