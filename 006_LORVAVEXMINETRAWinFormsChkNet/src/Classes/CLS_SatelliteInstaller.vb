@@ -815,6 +815,7 @@ Public Class CLS_SatelliteInstaller
                     AddHandler myWebClient.DownloadProgressChanged, AddressOf DownloadProgressChanged
                     AddHandler myWebClient.DownloadFileCompleted, AddressOf DownloadFileCompleted
                     myWebClient.Credentials = New NetworkCredential("download_user", "<DOWNLOAD_PASSWORD>")
+                    completeEvent.Reset()
                     myWebClient.DownloadFileAsync(New Uri(InstalacionInfo.URLDescarga), PathFiles.DownloadFullFileName)
                     completeEvent.Wait()
                 End If
