@@ -1400,6 +1400,7 @@ Public Class CLS_SatelliteInstaller
                                     End Try
                                     complete = Eresult = False AndAlso MessageBox.Show(String.Format("El proceso de verificación no se completó, ¿Desea volver a intentar desde el paso en el que se interrumpió?{0}{0}El Error: {1}", vbCrLf, mError), "Pregunta", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes
                                 Loop While (complete)
+                                If Not Eresult Then Throw New Exception(mError)
                             Else
 
                                 Dim params As String = regla.Parametros.Replace(chk_name, "").Trim
