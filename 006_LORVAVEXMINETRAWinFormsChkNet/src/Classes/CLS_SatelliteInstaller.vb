@@ -1001,6 +1001,7 @@ Public Class CLS_SatelliteInstaller
                 Dim copyAmount As Double = 0
                 For Each f In filesInfo
                     CopyFileToDirectory(f.FullName, PathFiles.BackupSatelliteFullFolderName)
+                    listOldFiles.Add(f.Name)
                     copyAmount += pStep
                     With statusStep
                         .Status = StatusStepType._Processing
@@ -1281,7 +1282,7 @@ Public Class CLS_SatelliteInstaller
 
                 For Each item In downloadedFiles
                     If Not item.Name = SatelliteName + ".zip" Then
-                        If MoveFileToDirectory(item.FullName, PathFiles.MainPath, True, item.Extension = ".exe") Then
+                        If MoveFileToDirectory(item.FullName, PathFiles.MainPath, True, item.Extension = ".exe" OrElse listOldFiles.Contains(item.Name, StringComparer.OrdinalIgnoreCase)) Then
                             listFiles.Add(item.Name)
                         End If
                     End If
