@@ -1305,6 +1305,8 @@ Public Class CLS_SatelliteInstaller
                     If Not Directory.Exists(newPath) Then
                         FileIO.FileSystem.MoveDirectory(f.FullName, newPath)
                         listFiles.Add(f.Name)
+                    Else
+                        FileIO.FileSystem.MoveDirectory(f.FullName, newPath, True)
                     End If
 
                     pCount += pStep
