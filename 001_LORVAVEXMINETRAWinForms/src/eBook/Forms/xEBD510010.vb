@@ -252,6 +252,7 @@ Namespace eBook.Forms
                                 Try
 
                                     If Not isNew Then
+                                        eLayoutBookConfig_BAL.Delete(Id)
                                     End If
 
                                     ' DeleteRow expects a row handle but gets the data source

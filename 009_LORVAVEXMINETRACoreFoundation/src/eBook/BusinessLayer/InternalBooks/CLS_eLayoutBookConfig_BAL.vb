@@ -35,6 +35,13 @@ Namespace eBook.BusinessLayer.InternalBooks
             End With
         End Function
 
+        ''' <summary>
+        ''' Deletes the link as the internal books do (its NUM_DOC made negative); returns its id, or 0 when there is none.
+        ''' </summary>
+        Public Function Delete(ByVal Id As Integer) As Integer
+            Return eBOOK.DataLayer.Functions.UpdateinBook(m_BookName, New List(Of CLS_FieldValues) From {New CLS_FieldValues("num_doc", CStr(-Id), FieldType.Numero)}, Nothing, Id)
+        End Function
+
         Public Function GetTemplateFieldCollection() As CLS_Template_Field_Collection
             Dim tfc As New CLS_Template_Field_Collection
             tfc.Add(HeaderField(Names.eLayoutConfigId, "Layout", "NUMERO", 1, 0))
