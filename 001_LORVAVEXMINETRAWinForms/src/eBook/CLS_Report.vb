@@ -557,8 +557,8 @@ Namespace eBook
                             Throw New System.Exception("No fue posible descargar el archivo repx del reporte.")
                         End If
                     Else
-                        ' Unlike PerformReport, the form's ReportAnswers keeps the ArrayList
-                        ' passed to the constructor.
+                        ' Unlike PerformReport, no questions are asked here: the form answers them
+                        ' from the ArrayList passed to the constructor.
                         Dim reportForm = New xEBR100016(objReport, ReportAnswers) With {.SessionId = SessionId, .UrlDocumentation = UrlDocumentation}
                         With reportForm
                             If Not MdiParent Is Nothing AndAlso MdiParent.IsMdiContainer = True Then

@@ -567,6 +567,12 @@ Public Class xEBR100016
                         ' The questions are kept so Refresh can ask them again. They are read
                         ' before the data so the current ReportAnswers are used.
                         Me.ReportQuestions = ReportBAL.GetReportVariables(Me.ReportConfiguration.Id)
+                        ' Answers given to the constructor, when the caller asked none, answer the
+                        ' questions in their order.
+                        If Me.ReportAnswers Is Nothing AndAlso Me.ParameterAnswers IsNot Nothing Then
+                            Me.FilterBarXtraUserControl1.LoadReportQuestions(Me.ReportQuestions, Me.ParameterAnswers)
+                            Me.ReportAnswers = Me.FilterBarXtraUserControl1.GetReportAnswers()
+                        End If
 
                         Me.LoadReportData()
 
