@@ -150,7 +150,8 @@ Public Class xEBD220010
             End Select
 
             'Validar Usuarios Conectados
-            Me.LoadActiveUsers()
+            ' False: other users of this system are connected and the form is closing, so nothing runs.
+            If Not Me.LoadActiveUsers() Then Exit Sub
 
             '**  Proceso Silencioso
             If m_prop_silencioso Then
@@ -360,7 +361,11 @@ Public Class xEBD220010
         End Try
     End Sub
 
-    Private Sub LoadActiveUsers()
+    ''' <summary>
+    ''' Returns False after it has listed the connected users of this system and closed the form,
+    ''' so that Load stops.
+    ''' </summary>
+    Private Function LoadActiveUsers() As Boolean
         Dim ActiveUsersList As New List(Of CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ActiveUsersEntity)
         'Obtener los usuarios conectados 
         Dim lbal_ActiveUsers As New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ActiveUsersBAL
@@ -382,12 +387,14 @@ Public Class xEBD220010
 
                         MessageBox.Show(l_ActiveUsersStringBuilder.ToString())
                         Me.Close()
+                        Return False
                     End If
                 End If
 
             End If
         End If
-    End Sub
+        Return True
+    End Function
     Private Function validaForm() As Boolean
         Select Case TipoDeProceso
             Case "APERTURA"
