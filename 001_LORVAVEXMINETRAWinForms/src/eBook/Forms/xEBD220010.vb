@@ -711,14 +711,17 @@ Public Class xEBD220010
                                     ' consolidating company. That name is used as SectionName to
                                     ' read the consolidator's period.
                                     Dim lstr_ColumnName As String = Column.ColumnName.ToString().Trim()
+                                    ' Each consolidator starts again from the selected period.
+                                    llMes = CType(MesCmb.SelectedValue, Integer)
+                                    llAnio = CType(AnioCmb.SelectedValue, Integer)
 
                                     'Encontrar la menor fecha
                                     Dim lrSelectedMenorFecha() As DataRow = lDtBook.Select(Column.ColumnName & "='True'")
                                     For Each drMenorFecha As DataRow In lrSelectedMenorFecha
-                                        ' Built from the running llAnio and llMes, which are not
-                                        ' reset per column. Each comparison is therefore against
-                                        ' the earliest period found so far, starting from the
-                                        ' selected month.
+                                        ' Built from the running llAnio and llMes, which start
+                                        ' from the selected period for each column. Each comparison
+                                        ' is therefore against the earliest period found so far
+                                        ' among this consolidator's members.
                                         Dim FechaEmpresaComparar As New DateTime(llAnio, llMes, 1)
                                         Dim CveSinftemp As String = drMenorFecha("ClaveSINF")
                                         SectionName = CveSinftemp
