@@ -1406,9 +1406,7 @@ Public Class EBookProgramTests
                                ClickOn(Ok, New Drawing.Point(Ok.Width \ 2, Ok.Height \ 2), Function() Group.DialogResult = DialogResult.OK)
                            End Sub}}))
         Dim GroupId As Integer = New CLS_GruposFirmantesBAL().GetEntityObject("REV").Id
-        MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook("iUsuariosFirmantes", New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
-            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("IdGrupo", GroupId.ToString, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Numero),
-            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Iniciales", "ANB", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
+        NewSigner(GroupId, "ANB")
         ' GetWorkFlowStep (the steps of a workflow cycle's signer) finds PASO1 as the user's step.
         Assert.Equal({GroupId & ":PASO1"}, New CLS_PasosFlujoDeTrabajoBAL().GetWorkFlowStep("ANB", CycleId).Rows.Cast(Of DataRow).Select(Function(r) r("GrupoId") & ":" & CStr(r("ClavePaso")).Trim))
 
@@ -1542,9 +1540,7 @@ Public Class EBookProgramTests
         Call New CLS_CicloDeFirmasBAL().Save(Cycle)
         NewDocument(BookId, ("Folio", "OC-5"))
         ' A second signer in REV keeps the group open after ANB's signature, so her second press reaches the repeat check.
-        MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook("iUsuariosFirmantes", New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
-            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("IdGrupo", GroupId.ToString, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Numero),
-            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Iniciales", "LUZ", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
+        NewSigner(GroupId, "LUZ")
         NumDoc = "5" : Signed = False
         Assert.Equal({"xEBC110014", "xEBD320010", "Proceso terminado exitosamente", "xEBD320010", "El usuario ya ha firmado este documento"}, MainProgramTests.ScreensOpenedBy(m_Main, Sub() ClickOn(Aceptar, Middle(Aceptar.ClientRectangle), Function() Signed), OnTheCapture))
         Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 5).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
@@ -1560,6 +1556,13 @@ Public Class EBookProgramTests
         Assert.Equal({"xEBC560013", "xPWC310010", "Proceso finalizado. Revise la columna de mensaje", "xEBD430010"}, Opened)
         Assert.Equal("Firma del documento realizada corectamente.", Message)
         Assert.Equal({GroupId}, New CLS_FirmaDelDocumentoBAL().GetEntityObjectByCicloDocumento(CycleId, 6).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("GrupoFirmante"))))
+    End Sub
+
+    ''' <summary>Adds the user of Iniciales to the signers of the group GroupId (iUsuariosFirmantes).</summary>
+    Private Shared Sub NewSigner(ByVal GroupId As Integer, ByVal Iniciales As String)
+        MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook("iUsuariosFirmantes", New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
+            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("IdGrupo", GroupId.ToString, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Numero),
+            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Iniciales", Iniciales, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
     End Sub
 
     ''' <summary>ANA (or User) signs in with her password on the signing login (xPWC310010).</summary>
@@ -1591,9 +1594,7 @@ Public Class EBookProgramTests
         Next
         Dim GroupId As Integer = New CLS_GruposFirmantesBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo With {
             .Clave = "ADV", .Nombre = "Anticipo", .CicloId = CycleId, .OrdenJerarquico = 1, .PasoFlujoTrabajo = 1, .ActivarFirma = True, .ActivarAnticipar = True})
-        MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook("iUsuariosFirmantes", New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
-            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("IdGrupo", GroupId.ToString, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Numero),
-            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Iniciales", "ANB", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
+        NewSigner(GroupId, "ANB")
         Dim Grant As New Classes.CLS_PERMISOS With {.Sistema = CStr(New MINETRA.CoreFoundation.ABCP.BusinessLayer.CLS_System().GetEntityObject("CICLOFIRMA").Id)}
         Grant(1) = True
         Grant.Save([GLOBAL].gUsuario.ID)
@@ -1638,9 +1639,7 @@ Public Class EBookProgramTests
 
         ' LUZ, of PASO2's group REV, authorizes ADV's advance of AN-2: ADV can't sign it under her initials, and she is told so.
         Dim Rev As Integer = New CLS_GruposFirmantesBAL().Save(New MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_GruposFirmantesInfo With {.Clave = "REV", .Nombre = "Revision", .CicloId = CycleId, .OrdenJerarquico = 2, .PasoFlujoTrabajo = 2, .ActivarFirma = True})
-        MINETRA.CoreFoundation.eBOOK.DataLayer.Functions.InsertinBook("iUsuariosFirmantes", New List(Of MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues) From {
-            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("IdGrupo", Rev.ToString, MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Numero),
-            New MINETRA.CoreFoundation.Common.DataLayer.CLS_FieldValues("Iniciales", "LUZ", MINETRA.CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.Texto)})
+        NewSigner(Rev, "LUZ")
         Assert.True(New Classes.CLS_USUARIO With {.Iniciales = "LUZ", .Nombre = "Luz Ortega", .Login = "LUZ", .Password = "CLAVE1", .Nivel = 1}.Insert() > 0)
         NewDocument(BookId, ("Folio", "AN-2"))
         Signer = "LUZ"
